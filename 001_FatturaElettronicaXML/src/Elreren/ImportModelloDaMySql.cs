@@ -1,0 +1,9 @@
+namespace Elreren
+{
+    /// <summary>
+    /// Holds no members.
+    /// </summary>
+    class ImportModelloDaMySql
+    {
+    }
+}

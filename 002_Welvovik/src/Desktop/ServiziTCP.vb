@@ -1,0 +1,70 @@
+Imports Newtonsoft.Json
+
+Namespace Desktop
+Public Class ServiziTCP
+
+    Public Function ArticoloDiretto(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
+
+        Dim db As Welvovik.Welvovik0.DBWelvovik = New Welvovik.Welvovik0.DBWelvovik
+        Dim risultato As String = ""
+        Try
+
+            SendKeys.SendWait(filtro.CodiceBarre & "{ENTER}")
+
+            Dim numero As Integer = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = Sottocassan).Count()
+            risultato = numero
+
+            Return risultato
+        Catch ex As Exception
+            Dim err As String = ex.Message
+        End Try
+
+
+    End Function
+
+
+    Public Function NumeroRigheVendita(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
+
+        Dim db As Welvovik.Welvovik0.DBWelvovik = New Welvovik.Welvovik0.DBWelvovik
+        Dim risultato As String = ""
+        Try
+            Dim numero As Integer = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = Sottocassan).Count()
+            risultato = numero
+
+            Return risultato
+        Catch ex As Exception
+            Dim err As String = ex.Message
+        End Try
+
+
+    End Function
+
+    Public Function DistinctListaStringa(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
+
+        Dim db As Welvovik.Welvovik0.DBWelvovik = New Welvovik.Welvovik0.DBWelvovik
+        Dim risultato As String = ""
+
+        Dim lista As List(Of String) = db.Database.SqlQuery(Of String)(filtro.StringaSql).ToList
+        risultato = JsonConvert.SerializeObject(lista)
+
+        Return risultato
+
+
+    End Function
+
+    Public Function Test(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
+
+        Dim db As Welvovik.Welvovik0.DBWelvovik = New Welvovik.Welvovik0.DBWelvovik
+        Dim risultato As String = ""
+
+        Dim rispEsito As Welvovik.Welvovik0.RispostaEsito = New Welvovik.Welvovik0.RispostaEsito With {.Esito = True}
+
+        risultato = JsonConvert.SerializeObject(rispEsito)
+
+        Return risultato
+
+    End Function
+
+End Class
+
+End Namespace

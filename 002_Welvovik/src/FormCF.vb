@@ -1,0 +1,23 @@
+Public Class FormCF
+    Private Sub cmdVerificaCF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVerificaCF.Click
+        Dim ObjFormCF As New FormCF
+        ObjFormCF.Show()
+    End Sub
+
+    Private Sub GeneraCF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneraCF.Click
+        ' Shown modeless, so each click opens another instance.
+        Dim ObjFormCFGen As New FormCF_genera
+        ObjFormCFGen.Show()
+    End Sub
+
+    ''' <summary>
+    ''' End stops the whole application at once, so other open forms never get their closing events.
+    ''' </summary>
+    Private Sub cmdEsci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEsci.Click
+        End
+    End Sub
+    Public Sub visualizzaForm()
+        Me.Show()
+    End Sub
+
+End Class

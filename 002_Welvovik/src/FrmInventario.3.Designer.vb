@@ -1,0 +1,4 @@
+Partial Class FrmInventario
+    Inherits System.Windows.Forms.Form
+
+End Class

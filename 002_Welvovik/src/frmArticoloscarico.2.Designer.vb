@@ -1,0 +1,49 @@
+Partial Class frmArticoloscarico
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ImpostaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlCosto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StampaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListaEtichetteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListaArticoliToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UtilityToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrasformaPrezziAlCostoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Chiave As TestoG
+    Friend WithEvents ricerca As System.Windows.Forms.Button
+    Friend WithEvents btn_scarico As System.Windows.Forms.Button
+    Friend WithEvents btn_fattura As System.Windows.Forms.Button
+    Friend WithEvents btn_bolletta As System.Windows.Forms.Button
+    Friend WithEvents btn_ddt As System.Windows.Forms.Button
+    Friend WithEvents ScontoL As System.Windows.Forms.Label
+    Friend WithEvents nav As System.Windows.Forms.Label
+    Friend WithEvents Totaleeuro As System.Windows.Forms.Label
+    Friend WithEvents Contanti As System.Windows.Forms.Label
+    Friend WithEvents Resto As System.Windows.Forms.Label
+    Friend WithEvents help As System.Windows.Forms.Label
+    Friend WithEvents lbl_prog_d As System.Windows.Forms.Label
+    Friend WithEvents Moltiplicatore As System.Windows.Forms.Label
+    Friend WithEvents RegistroOlioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RaggruppaArticoliToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn_fatturadifferita As System.Windows.Forms.Button
+    Friend WithEvents RichiamaListaArticoliDaAltroTerminaleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cliente_desc As System.Windows.Forms.Label
+    Friend WithEvents clienteattivo As TestoG
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents codagente As TestoG
+    Friend WithEvents agente_desc As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InPreventivoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Totaleivaesclusa As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents EliminaRigaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EliminaTuttoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SchedaAnagraficaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EliminaListaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FatturaDDTFineMeseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Listadiversoda0 As System.Windows.Forms.ToolStripMenuItem
+End Class

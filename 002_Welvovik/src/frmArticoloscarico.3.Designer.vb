@@ -1,0 +1,49 @@
+Partial Class frmArticoloscarico
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_modificadocumentiemessi As System.Windows.Forms.Button
+    Friend WithEvents AggiungiABollettaEsistenteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents lbl_Prog_n As Label
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents Button1 As Button
+    Friend WithEvents ToolStripMenuItem6 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents EliminaUltimaRigaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents btn_chiudi As Button
+    Friend WithEvents NPrezzo As Label
+    Friend WithEvents codicefiscale As Label
+    Friend WithEvents ToolStripMenuItem8 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As ToolStripMenuItem
+    Friend WithEvents lbl_totaleprecedente As Label
+    Friend WithEvents Timer1 As Timer
+    Friend WithEvents bandiera As Label
+    Friend WithEvents ToolStripMenuItem10 As ToolStripMenuItem
+    Friend WithEvents CostoDegliArticoliInListaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem11 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem12 As ToolStripMenuItem
+    Friend WithEvents sconto As Label
+    Friend WithEvents Button2 As Button
+    Friend WithEvents ToolStripMenuItem13 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem15 As ToolStripMenuItem
+    Friend WithEvents operatore As TestoG
+    Friend WithEvents ToolStripMenuItem17 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem16 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents TrasformaPrezziAlPrezzo1ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents ChiudiColonnaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ResetColonneToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Button3 As Button
+    Friend WithEvents ToolStripMenuItem19 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem20 As ToolStripMenuItem
+    Friend WithEvents RapportoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem22 As ToolStripMenuItem
+    Friend WithEvents TotaleDelGiornoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AssegnaIdarticoloDaCodiceToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents NuovaAnagraficaArticoloToolStripMenuItem As ToolStripMenuItem
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmArticoloscarico
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ServizioToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents LeggiPrebollaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents CreaAnagraficaDaListaCaricoToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem24 As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PortaAPromozioneTipo0ToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PortaAPromozioneTipo1ToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PortaAPromozioneTipo2ToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem25 As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrasformaPrezzoAlPrezzoDiListinoToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem21 As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem23 As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveFileDialog1 As SaveFileDialog
+    Friend WithEvents ProgressBar1 As ProgressBar
+    Friend WithEvents fidelity As Label
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem26 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem27 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem28 As ToolStripMenuItem
+    Friend WithEvents PanelTouch As Panel
+    Friend WithEvents Categoria_0 As Button
+    Friend WithEvents Categoria_1 As Button
+    Friend WithEvents Categoria_2 As Button
+    Friend WithEvents Categoria_3 As Button
+    Friend WithEvents FlowBottoni As FlowLayoutPanel
+    Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
+    Friend WithEvents FlowAlti As FlowLayoutPanel
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents PanelTastierino As Panel
+    Friend WithEvents btn_n9 As Label
+    Friend WithEvents btn_n8 As Label
+    Friend WithEvents btn_n7 As Label
+    Friend WithEvents btn_invio As Label
+    Friend WithEvents btn_canc As Label
+    Friend WithEvents btn_n0 As Label
+    Friend WithEvents btn_n3 As Label
+    Friend WithEvents btn_n2 As Label
+    Friend WithEvents btn_n1 As Label
+    Friend WithEvents btn_n6 As Label
+    Friend WithEvents btn_n5 As Label
+    Friend WithEvents btn_n4 As Label
+    Friend WithEvents btn_per As Label
+    Friend WithEvents btn_meno As Label
+    Friend WithEvents btn_piu As Label
+    Friend WithEvents btn_contante As Label
+    Friend WithEvents ToolStripFitofarmaci As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mscomm1 As IO.Ports.SerialPort
+    Friend WithEvents SerialPort1 As IO.Ports.SerialPort
+End Class

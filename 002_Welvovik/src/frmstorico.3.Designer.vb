@@ -1,0 +1,4 @@
+Partial Class Frmstorico
+    Inherits System.Windows.Forms.Form
+
+End Class

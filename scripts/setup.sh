@@ -1,0 +1,33 @@
+#!/usr/bin/env bash
+# Installs what the build and the program need (Debian packages), starts MariaDB on 127.0.0.1
+# and creates the database given as $1 (default: welvovik) with the user welvovik/welvovik,
+# loading 002_Welvovik/database/*.sql in name order when the database is new.
+# With "fresh" as $2 the database is dropped and loaded again.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+DB="${1:-welvovik}"
+PKGS="mono-complete xvfb xauth mariadb-server mariadb-client fonts-dejavu-core odbc-mdbtools unixodbc"
+missing=""
+for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
+if [ -n "$missing" ]; then
+  export DEBIAN_FRONTEND=noninteractive
+  apt-get update -qq
+  apt-get install -y -qq $missing >/dev/null
+fi
+if ! mysqladmin --protocol=socket -uroot status >/dev/null 2>&1; then
+  mkdir -p /run/mysqld && chown mysql:mysql /run/mysqld
+  (service mariadb start || (mysqld_safe --bind-address=127.0.0.1 >/dev/null 2>&1 &)) >/dev/null 2>&1 || true
+  for i in $(seq 1 60); do mysqladmin --protocol=socket -uroot status >/dev/null 2>&1 && break; sleep 1; done
+fi
+if [ "${2:-}" = "fresh" ]; then mysql -uroot -e "DROP DATABASE IF EXISTS \`$DB\`"; fi
+mysql -uroot <<SQL
+CREATE USER IF NOT EXISTS 'welvovik'@'localhost' IDENTIFIED BY 'welvovik';
+CREATE USER IF NOT EXISTS 'welvovik'@'127.0.0.1' IDENTIFIED BY 'welvovik';
+SQL
+if ! mysql -uroot -e "USE \`$DB\`" 2>/dev/null; then
+  mysql -uroot -e "CREATE DATABASE \`$DB\` CHARACTER SET utf8mb4"
+  for f in 002_Welvovik/database/*.sql; do
+    [ -e "$f" ] && mysql -uroot "$DB" < "$f"
+  done
+fi
+mysql -uroot -e "GRANT ALL PRIVILEGES ON \`$DB\`.* TO 'welvovik'@'localhost'; GRANT ALL PRIVILEGES ON \`$DB\`.* TO 'welvovik'@'127.0.0.1'; FLUSH PRIVILEGES;"

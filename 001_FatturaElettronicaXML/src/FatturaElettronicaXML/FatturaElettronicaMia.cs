@@ -831,7 +831,7 @@ namespace  FatturaElettronicaXML
 				// adds nothing.
 				for (int i = 0, loopTo2 = (fattura.Partitarios?.Count ?? 0) - 1; i <= loopTo2; i++)
 				{
-					vTotaleRate += fattura.Partitarios[i].Totale;
+					vTotaleRate += fattura.Partitarios.ElementAt(i).Totale;
 				}
 
 				// Writes a single payment, due on the invoice date, when there are no instalments

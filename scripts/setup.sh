@@ -14,6 +14,12 @@ if [ -n "$missing" ]; then
   apt-get update -qq
   apt-get install -y -qq $missing >/dev/null
 fi
+# The program was written for MySQL 5.1's lax mode ('' into numeric and date columns).
+CNF=/etc/mysql/mariadb.conf.d/99-welvovik.cnf
+if [ ! -f "$CNF" ]; then
+  printf '[mysqld]\nsql_mode=NO_ENGINE_SUBSTITUTION\nbind-address=127.0.0.1\n' > "$CNF"
+  mysqladmin --protocol=socket -uroot shutdown >/dev/null 2>&1 || true; sleep 2
+fi
 if ! mysqladmin --protocol=socket -uroot status >/dev/null 2>&1; then
   mkdir -p /run/mysqld && chown mysql:mysql /run/mysqld
   (service mariadb start || (mysqld_safe --bind-address=127.0.0.1 >/dev/null 2>&1 &)) >/dev/null 2>&1 || true

@@ -232,6 +232,7 @@ Public Module Funzioni
     End Function
 
     Public Function Nulloto0W(Testo As Object) As Decimal
+        If TypeOf Testo Is ADODB.Field Then Testo = Testo.Value
         If IsDBNull(Testo) Then
             Return 0
         Else
@@ -680,7 +681,7 @@ Public Module Funzioni
 
                 myTitolo = titolo & " - pag. " & numPage.ToString
 
-                XFonts = New PdfSharp.Drawing.XFont("Verdana", 10, PdfSharp.Drawing.XFontStyle.Regular)
+                XFonts = New PdfSharp.Drawing.XFont("Verdana", 10, PdfSharp.Drawing.XFontStyleEx.Regular)
 
                 myWidth = gfx.MeasureString(myTitolo, XFonts)
 
@@ -703,7 +704,7 @@ Public Module Funzioni
 
 
                 'Drawing column header rectangles and strings
-                XFonts = New PdfSharp.Drawing.XFont(griglia.DefaultCellStyle.Font.Name, griglia.DefaultCellStyle.Font.Size, PdfSharp.Drawing.XFontStyle.Regular)
+                XFonts = New PdfSharp.Drawing.XFont(griglia.DefaultCellStyle.Font.Name, griglia.DefaultCellStyle.Font.Size, PdfSharp.Drawing.XFontStyleEx.Regular)
                 myloop = LarghezzaColonna
 
                 For myColumn = 0 To griglia.ColumnCount - 1

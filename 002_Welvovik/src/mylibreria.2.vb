@@ -261,6 +261,7 @@ Partial Module mylibreria
     End Function
 
     Public Function NullotoVuoto(ByVal Testo As Object) As String
+        If TypeOf Testo Is ADODB.Field Then Testo = Testo.Value
         Try
             If IsDBNull(Testo) Or IsNothing(Testo) Then
                 NullotoVuoto = ""
@@ -273,6 +274,7 @@ Partial Module mylibreria
     End Function
 
     Public Function Nulloto0(ByVal Testo As Object) As Decimal
+        If TypeOf Testo Is ADODB.Field Then Testo = Testo.Value
         If IsDBNull(Testo) Then
             Nulloto0 = 0
         Else
@@ -281,6 +283,7 @@ Partial Module mylibreria
     End Function
 
     Public Function FormatoData(ByVal mydata) As String
+        If TypeOf mydata Is ADODB.Field Then mydata = mydata.Value
         If IsDate(mydata) Then
             Return Format(mydata, "d")
         Else
@@ -337,7 +340,7 @@ Partial Module mylibreria
     ''' other p leaves the correction at 0, which truncates. Example with Lire=10: 1234 gives 1230
     ''' for p=0 and 1240 for p=1. Any exception returns 0.
     ''' </summary>
-    Public Function Arrot(ByVal Numero As Double, ByVal Lire As Decimal, ByVal p As Integer) As Double
+    Public Function Arrot(ByVal Numero As Double, ByVal Lire As Decimal, Optional ByVal p As Integer = 0) As Double
 
         Dim correzione As Single
         Try
@@ -371,6 +374,7 @@ Partial Module mylibreria
     ''' mark, so "12,5" gives 12.5. DBNull, empty or non-numeric text returns 0.
     ''' </summary>
     Public Function CdblX(ByVal ww As Object) As Double
+        If TypeOf ww Is ADODB.Field Then ww = ww.Value
         Dim a As String
         If IsDBNull(ww) Then
             CdblX = 0
@@ -528,6 +532,7 @@ chi:
     ''' whole: giust(7,"0",2) gives "07".
     ''' </summary>
     Public Function giust(ByVal at As Object, Optional ByVal CR As String = "", Optional ByVal nn As Integer = 0) As String
+        If TypeOf at Is ADODB.Field Then at = at.Value
         Dim k
 
         If CR = "" Then CR = " "
@@ -588,6 +593,7 @@ chi:
     End Function
 
     Public Function DataItToUs(ByVal da) As String
+        If TypeOf da Is ADODB.Field Then da = da.Value
         If IsDate(da) Then
             ' Swaps the first two fields by position and keeps only the last two characters as the
             ' year. The input must be text in dd/mm/yyyy form.
@@ -598,6 +604,7 @@ chi:
     End Function
 
     Public Function DataToMySql(ByVal da) As String
+        If TypeOf da Is ADODB.Field Then da = da.Value
         If IsDate(da) Then
             ' Month and day are not zero-padded.
             Return CDate(da).Year & "/" & CDate(da).Month & "/" & CDate(da).Day
@@ -611,6 +618,7 @@ chi:
     End Function
 
     Public Function pdata(ByVal da) As String
+        If TypeOf da Is ADODB.Field Then da = da.Value
         If IsDate(da) Then
             pdata = da
         Else

@@ -264,6 +264,7 @@ Partial Module mylibreria
 
 
     Function GiustCentra(at As Object, nn As Integer) As String
+        If TypeOf at Is ADODB.Field Then at = at.Value
         Dim tmp As String = NullotoVuoto(at)
         If nn = 0 Then
             Return ""
@@ -287,6 +288,7 @@ Partial Module mylibreria
     End Function
 
     Function GiustSX(at As Object, nn As Integer) As String
+        If TypeOf at Is ADODB.Field Then at = at.Value
         'andremo a giustificare a sinistra 
         Dim tmp As String = NullotoVuoto(at)
         If nn = 0 Then

@@ -14,10 +14,12 @@ if [ -n "$missing" ]; then
   apt-get update -qq
   apt-get install -y -qq $missing >/dev/null
 fi
-# The program was written for MySQL 5.1's lax mode ('' into numeric and date columns).
+# The program was written for MySQL 5.1 on Windows: lax mode ('' into numeric and date columns)
+# and table names in any case (it writes NomiUtenti and nomiutenti alike).
 CNF=/etc/mysql/mariadb.conf.d/99-welvovik.cnf
-if [ ! -f "$CNF" ]; then
-  printf '[mysqld]\nsql_mode=NO_ENGINE_SUBSTITUTION\nbind-address=127.0.0.1\n' > "$CNF"
+WANT='[mysqld]\nsql_mode=NO_ENGINE_SUBSTITUTION\nlower_case_table_names=1\nbind-address=127.0.0.1\n'
+if [ "$(cat "$CNF" 2>/dev/null)" != "$(printf "$WANT")" ]; then
+  printf "$WANT" > "$CNF"
   mysqladmin --protocol=socket -uroot shutdown >/dev/null 2>&1 || true; sleep 2
 fi
 if ! mysqladmin --protocol=socket -uroot status >/dev/null 2>&1; then

@@ -1,0 +1,6 @@
+-- Welvovik: the rows the start needs on a new database (demo mode: no licence key, no e-invoice code).
+SET NAMES utf8mb4;
+INSERT INTO `parametrigenerali` (`id`, `NumCopDoc`, `NumCopDocDDt`) VALUES (1, 1, 1);
+-- administrator: user admin, password admin, stored as frmUtenti stores it: mylibreria.RC4("admin", "Welvovik")
+INSERT INTO `nomiutenti` (`Id`, `NomeUTENTE`, `password`, `tipo`, `chiave`, `Ruolo`)
+VALUES (1, 'admin', 'Ì¼«¼g', 1, '111111111111111111111111', 'Admin');

@@ -63,6 +63,7 @@ CREATE TABLE `articolidett` (
 
 CREATE TABLE `automezzi` (
   `Descrizione` varchar(255) DEFAULT '',
+  `targa` varchar(255) DEFAULT '',
   `id` int NOT NULL AUTO_INCREMENT,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -135,6 +136,7 @@ CREATE TABLE `causalimovimento` (
 CREATE TABLE `chathome` (
   `Id` int NOT NULL AUTO_INCREMENT,
   `da` int DEFAULT 0,
+  `a` int NULL DEFAULT NULL,
   `dataora` datetime NULL DEFAULT NULL,
   `utente` varchar(255) DEFAULT '',
   `testo` text DEFAULT '',
@@ -146,11 +148,21 @@ CREATE TABLE `chiamate` (
   `idcliente` int DEFAULT 0,
   `orainizio` varchar(255) DEFAULT '',
   `orafine` varchar(255) DEFAULT '',
-  `dataappuntamento` date NULL DEFAULT NULL,
+  `dataappuntamento` datetime NULL DEFAULT NULL,
   `Nominativo` varchar(255) DEFAULT '',
   `statochiamata` varchar(255) DEFAULT '',
   `idtipointervento` int DEFAULT 0,
-  `datachiamata` date NULL DEFAULT NULL,
+  `datachiamata` datetime NULL DEFAULT NULL,
+  `orachiamata` varchar(255) DEFAULT '',
+  `motivo` varchar(255) DEFAULT '',
+  `idtecnico` int DEFAULT 0,
+  `esterna` tinyint(1) DEFAULT 0,
+  `inlaboratorio` tinyint(1) DEFAULT 0,
+  `preventivo` tinyint(1) DEFAULT 0,
+  `urgente` tinyint(1) DEFAULT 0,
+  `manutenzioneordinaria` tinyint(1) DEFAULT 0,
+  `chiusa` tinyint(1) DEFAULT 0,
+  `noteaggiuntive` text DEFAULT '',
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -192,7 +204,6 @@ CREATE TABLE `chiamateinterventi` (
   `idtipointervento` int DEFAULT 0,
   `id` int NOT NULL AUTO_INCREMENT,
   `codice` varchar(255) DEFAULT '',
-  `descrizione` varchar(255) DEFAULT '',
   `quantità` decimal(19,4) DEFAULT 0,
   `prezzo_unitario` decimal(19,4) DEFAULT 0,
   `idcliente` int DEFAULT 0,
@@ -768,11 +779,24 @@ CREATE TABLE `fidelityanagrafica` (
 
 CREATE TABLE `fogliviaggio` (
   `id` int NOT NULL AUTO_INCREMENT,
-  `fogliviaggio_id` int DEFAULT 0,
+  `Numero` varchar(255) DEFAULT '',
+  `data` date NULL DEFAULT NULL,
   `idcliente` int DEFAULT 0,
-  `Descrizione` varchar(255) DEFAULT '',
+  `idautomezzo` int DEFAULT 0,
+  `Iddipendente` int DEFAULT 0,
+  `kmpartenza` decimal(19,4) DEFAULT 0,
+  `kmrientro` decimal(19,4) DEFAULT 0,
+  `clitripartenza` decimal(19,4) DEFAULT 0,
+  `clitririentro` decimal(19,4) DEFAULT 0,
+  `note` text DEFAULT '',
+  PRIMARY KEY (`id`)
+) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+CREATE TABLE `fogliviaggiodett` (
+  `id` int NOT NULL AUTO_INCREMENT,
   `idfogliviaggio` int DEFAULT 0,
   `idarticolo` int DEFAULT 0,
+  `descrizione` varchar(255) DEFAULT '',
   `codice` varchar(255) DEFAULT '',
   `um` varchar(255) DEFAULT '',
   `quantità` decimal(19,4) DEFAULT 0,
@@ -1908,6 +1932,9 @@ CREATE TABLE `tabellejson` (
 CREATE TABLE `tecnici` (
   `id` int NOT NULL AUTO_INCREMENT,
   `Nominativo` varchar(255) DEFAULT '',
+  `indirizzo` varchar(255) DEFAULT '',
+  `citta` varchar(255) DEFAULT '',
+  `Telefono` varchar(255) DEFAULT '',
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

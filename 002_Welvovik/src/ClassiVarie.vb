@@ -160,13 +160,13 @@ Public Class ClassiVarie
             Case 0
                 ' Rounding to 4 decimals keeps float residues from listing an article: stock
                 ' 2.99999 rounds to 3 and is not below a minimum of 3.
-                ListArticoli = From x In ListArticoli Where x.scortaminima <> 0 And Math.Round(x.Esistenza1 + x.Esistenza2 + x.Esistenza3, 4) < x.scortaminima
+                ListArticoli = From x In ListArticoli Where x.scortaminima <> 0 And Math.Round(CDbl(x.Esistenza1 + x.Esistenza2 + x.Esistenza3), 4) < x.scortaminima
             Case 1
-                ListArticoli = From x In ListArticoli Where x.scortaminima1 <> 0 And Math.Round(x.Esistenza1, 4) < Math.Round(x.scortaminima1, 4)
+                ListArticoli = From x In ListArticoli Where x.scortaminima1 <> 0 And Math.Round(CDbl(x.Esistenza1), 4) < Math.Round(x.scortaminima1, 4)
             Case 2
-                ListArticoli = From x In ListArticoli Where x.scortaminima2 <> 0 And Math.Round(x.Esistenza2, 4) < Math.Round(x.scortaminima2, 4)
+                ListArticoli = From x In ListArticoli Where x.scortaminima2 <> 0 And Math.Round(CDbl(x.Esistenza2), 4) < Math.Round(x.scortaminima2, 4)
             Case 3
-                ListArticoli = From x In ListArticoli Where x.scortaminima3 <> 0 And Math.Round(x.Esistenza3, 4) < Math.Round(x.scortaminima3, 4)
+                ListArticoli = From x In ListArticoli Where x.scortaminima3 <> 0 And Math.Round(CDbl(x.Esistenza3), 4) < Math.Round(x.scortaminima3, 4)
         End Select
 
         ListArticoli = ListArticoli.Include(Function(x) x.CodiceIva0).OrderBy(Function(x) x.Descrizione)

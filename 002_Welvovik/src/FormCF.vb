@@ -14,7 +14,7 @@ Public Class FormCF
     ''' End stops the whole application at once, so other open forms never get their closing events.
     ''' </summary>
     Private Sub cmdEsci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEsci.Click
-        End
+        Me.Close()
     End Sub
     Public Sub visualizzaForm()
         Me.Show()

@@ -28,7 +28,7 @@ Partial Public Class FrmAnagrafica
     Friend WithEvents descrizioneContoCostoPD As TestoG
     Friend WithEvents ContoCostoPD As TestoG
 
-    Private Sub iban_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub iban_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles iban.TextChanged
         ' Spaces are stripped before any check, so a grouped IBAN is validated and encoded as one
         ' unbroken string.
         iban.Text = iban.Text.Replace(" ", "")
@@ -61,31 +61,31 @@ Partial Public Class FrmAnagrafica
         End If
     End Sub
 
-    Private Sub LBL_checkibanCar_Click(sender As Object, e As EventArgs)
+    Private Sub LBL_checkibanCar_Click(sender As Object, e As EventArgs) Handles LBL_checkibanCar.Click
 
     End Sub
 
-    Private Sub codice_DoubleClick1(sender As Object, e As EventArgs)
+    Private Sub codice_DoubleClick1(sender As Object, e As EventArgs) Handles codice.DoubleClick
         codice.ReadOnly = False
     End Sub
 
-    Private Sub codice_TextChanged(sender As Object, e As EventArgs)
+    Private Sub codice_TextChanged(sender As Object, e As EventArgs) Handles codice.TextChanged
 
     End Sub
 
-    Private Sub Label58_Click(sender As Object, e As EventArgs)
+    Private Sub Label58_Click(sender As Object, e As EventArgs) Handles Label58.Click
 
     End Sub
 
-    Private Sub Label58_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub Label58_DoubleClick(sender As Object, e As EventArgs) Handles Label58.DoubleClick
         codicedestinatariopa.Text = "0000000"
     End Sub
 
-    Private Sub Pec_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Pec_TextChanged(sender As Object, e As EventArgs) Handles Pec.TextChanged
 
     End Sub
 
-    Private Sub Button14_Click(sender As Object, e As EventArgs)
+    Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
         Dim PIVA As String = partitaiva.Text.Trim
 
         ' The connection is checked before the empty test, so the message also appears with an
@@ -176,23 +176,23 @@ Partial Public Class FrmAnagrafica
         End Try
     End Function
 
-    Private Sub codicedestinatariopa_TextChanged(sender As Object, e As EventArgs)
+    Private Sub codicedestinatariopa_TextChanged(sender As Object, e As EventArgs) Handles codicedestinatariopa.TextChanged
         codicedestinatariopaCopia.Text = codicedestinatariopa.Text
     End Sub
 
-    Private Sub Label19_Click(sender As Object, e As EventArgs)
+    Private Sub Label19_Click(sender As Object, e As EventArgs) Handles Label19.Click
 
     End Sub
 
-    Private Sub Label19_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub Label19_DoubleClick(sender As Object, e As EventArgs) Handles Label19.DoubleClick
         codicedestinatariopa.Text = "0000000"
     End Sub
 
 
-    Private Sub Elencoaccount_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub Elencoaccount_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles elencoaccount.ColumnWidthChanged
         ScriviLarghezzaColonne(sender)
     End Sub
-    Private Sub Elencoaccount_KeyDown(ByVal sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Elencoaccount_KeyDown(ByVal sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles elencoaccount.KeyDown
         If e.KeyCode = vbKeyDelete Then
             If Not IsNothing(elencoaccount.CurrentRow) Then
 
@@ -206,7 +206,7 @@ Partial Public Class FrmAnagrafica
         End If
     End Sub
 
-    Private Sub Elencoaccount_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub Elencoaccount_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles elencoaccount.CellEndEdit
 
         Dim Rs1 As New ADODB.Recordset
         Dim trovato As Boolean = False
@@ -255,7 +255,7 @@ Partial Public Class FrmAnagrafica
             .RowTemplate.DefaultCellStyle.WrapMode = DataGridViewTriState.True
 
             .Columns.Add("id", "id")
-            .Columns.Add("Descrizione", "Descrizione")
+            .Columns.Add("descrizione", "Descrizione")
             .Columns.Add("documentofile", "File")
 
 
@@ -295,7 +295,7 @@ Partial Public Class FrmAnagrafica
         Rs1.Close()
     End Sub
 
-    Private Sub Elencoaccount_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub Elencoaccount_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles elencoaccount.CellDoubleClick
 
         Dim Tabella As String
         Tabella = MyTabella
@@ -345,7 +345,7 @@ Partial Public Class FrmAnagrafica
         End If
     End Sub
 
-    Private Sub elencoaccount_DragDrop(sender As Object, e As DragEventArgs)
+    Private Sub elencoaccount_DragDrop(sender As Object, e As DragEventArgs) Handles elencoaccount.DragDrop
         Dim idpri As Long
 
         Dim MyDroppedFiles As String() = DirectCast(e.Data.GetData(DataFormats.FileDrop), String())
@@ -388,7 +388,7 @@ Partial Public Class FrmAnagrafica
         RiempiGrigliaAllegati()
     End Sub
 
-    Private Sub elencoaccount_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub elencoaccount_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles elencoaccount.DragEnter
         ' Only file drops are accepted, and they are copied rather than moved.
         If e.Data.GetDataPresent(System.Windows.Forms.DataFormats.FileDrop) Then
             e.Effect = System.Windows.Forms.DragDropEffects.Copy
@@ -397,7 +397,7 @@ Partial Public Class FrmAnagrafica
         End If
     End Sub
 
-    Private Sub Button15_Click(sender As Object, e As EventArgs)
+    Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
 
         Dim elenco = New List(Of String)
 
@@ -434,11 +434,11 @@ Partial Public Class FrmAnagrafica
 
     End Sub
 
-    Private Sub Ragione_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Ragione_TextChanged(sender As Object, e As EventArgs) Handles Ragione.TextChanged
 
     End Sub
 
-    Private Sub ContoCostoPD_TextChanged(sender As Object, e As EventArgs)
+    Private Sub ContoCostoPD_TextChanged(sender As Object, e As EventArgs) Handles ContoCostoPD.TextChanged
         Dim Rs As ADODB.Recordset
         Rs = New ADODB.Recordset
         Dim Cmd As New ADODB.Command
@@ -456,17 +456,17 @@ Partial Public Class FrmAnagrafica
         Rs.Close()
     End Sub
 
-    Private Sub ContoCostoPD_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub ContoCostoPD_KeyDown(sender As Object, e As KeyEventArgs) Handles ContoCostoPD.KeyDown
         If e.KeyCode = vbKeyF2 Then
             TabellaCodiceConto(sender)
         End If
     End Sub
 
-    Private Sub elencoaccount_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub elencoaccount_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles elencoaccount.CellContentClick
 
     End Sub
 
-    Private Sub Button16_Click(sender As Object, e As EventArgs)
+    Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
 
         ' Get your Account SID and Auth Token from https://console.twilio.com
         Dim accountSid As String = "YOUR_TWILIO_ACCOUNT_SID"

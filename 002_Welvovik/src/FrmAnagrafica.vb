@@ -110,25 +110,25 @@ Partial Public Class FrmAnagrafica
 
 
 
-    Private Sub TabPage1_Click(sender As Object, e As EventArgs)
+    Private Sub TabPage1_Click(sender As Object, e As EventArgs) Handles TabPage1.Click
         ElencoControlliForm(Me)
     End Sub
 
-    Private Sub categoria_TextChanged(sender As Object, e As EventArgs)
+    Private Sub categoria_TextChanged(sender As Object, e As EventArgs) Handles categoria.TextChanged
         ' Emptying the category leaves the previous product text in place.
         If categoria.Text <> "" Then
             prodottofornito.Text = categoria.Text
         End If
     End Sub
 
-    Private Sub idpagamento_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub idpagamento_KeyDown(sender As Object, e As KeyEventArgs) Handles modpag.KeyDown
         If e.KeyCode = Keys.F2 Then
             ModalitaPagamento(sender)
         End If
 
     End Sub
 
-    Private Sub idpagamento_TextChanged(sender As Object, e As EventArgs)
+    Private Sub idpagamento_TextChanged(sender As Object, e As EventArgs) Handles modpag.TextChanged
         ' Codes above 1000 skip the query and leave the current description unchanged.
         If Val(modpag.Text) > 1000 Then Exit Sub
         Dim adors As New ADODB.Recordset
@@ -151,7 +151,7 @@ Partial Public Class FrmAnagrafica
             .ColumnCount = 0
             .RowCount = 0
             .Columns.Add("id", "id")
-            .Columns.Add("Riga1", "Destinazione")
+            .Columns.Add("riga1", "Destinazione")
             .Columns("id").Visible = False
             .Columns("riga1").Width = 200
             Dim sql = "select * from  clientidestinazione where idcliente=" & CdblX(codice.Text) & " order by id"
@@ -169,7 +169,7 @@ Partial Public Class FrmAnagrafica
         End With
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' inserisco una destinazione
         Dim adoRs As New ADODB.Recordset
         ' Destinations need the customer row to exist already.
@@ -197,7 +197,7 @@ Partial Public Class FrmAnagrafica
 
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         If MsgBox("Eliminare la riga corrente?", CType(vbYesNo + vbQuestion, MsgBoxStyle)) = vbNo Then
             Exit Sub
         End If
@@ -207,20 +207,20 @@ Partial Public Class FrmAnagrafica
         Riempidestinazioni()
     End Sub
 
-    Private Sub grigliaDestinazioni_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub grigliaDestinazioni_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles grigliaDestinazioni.CellContentClick
 
     End Sub
 
-    Private Sub grigliaDestinazioni_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub grigliaDestinazioni_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grigliaDestinazioni.CellDoubleClick
         ' scelta destinazione
         idriga.Text = grigliaDestinazioni.CurrentRow.Cells("id").Value
     End Sub
 
-    Private Sub idriga_Click(sender As Object, e As EventArgs)
+    Private Sub idriga_Click(sender As Object, e As EventArgs) Handles idriga.Click
 
     End Sub
 
-    Private Sub idriga_TextChanged(sender As Object, e As EventArgs)
+    Private Sub idriga_TextChanged(sender As Object, e As EventArgs) Handles idriga.TextChanged
         ' modifica destinazione
         Dim adoRs As New ADODB.Recordset
         ' Cleared first so an empty id, or an id with no record, leaves the editor blank.
@@ -234,21 +234,21 @@ Partial Public Class FrmAnagrafica
 
     End Sub
 
-    Private Sub codagente_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub codagente_KeyDown(sender As Object, e As KeyEventArgs) Handles codagente.KeyDown
         If e.KeyCode = Keys.F2 Then
             TabellaAnagrafica(sender, "")
         End If
     End Sub
 
-    Private Sub codagente_TextChanged(sender As Object, e As EventArgs)
+    Private Sub codagente_TextChanged(sender As Object, e As EventArgs) Handles codagente.TextChanged
         IdClienteModifica(sender, agente_desc)
     End Sub
 
-    Private Sub agente_desc_Click(sender As Object, e As EventArgs)
+    Private Sub agente_desc_Click(sender As Object, e As EventArgs) Handles agente_desc.Click
 
     End Sub
 
-    Private Sub agente_desc_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub agente_desc_DoubleClick(sender As Object, e As EventArgs) Handles agente_desc.DoubleClick
         Dim frm As New Welvovik.FrmAnagrafica
         ' Opens a second instance of this form and replaces its proposed code with the agent code.
         frm.codice.Text = codagente.Text
@@ -256,14 +256,14 @@ Partial Public Class FrmAnagrafica
         frm.Dispose()
     End Sub
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim f As New Frmpartitario
         f.codcli.Text = codice.Text
         f.ShowDialog()
         f.Dispose()
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         ' Only user type 1, or a key whose 21st character is not "0", may open the invoice list.
         If TipoUtente <> 1 And Mid(glchiaveutente, 21, 1) = "0" Then
             Exit Sub
@@ -274,12 +274,12 @@ Partial Public Class FrmAnagrafica
         f.Dispose()
     End Sub
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs)
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Mastrino("", codice.Text, "", "")
     End Sub
 
     Dim FlagPartitaIvaGiaControllata As Boolean = False
-    Private Sub partitaiva_TextChanged(sender As Object, e As EventArgs)
+    Private Sub partitaiva_TextChanged(sender As Object, e As EventArgs) Handles partitaiva.TextChanged
         ' Any edit resets the flag so the VAT number is checked again.
         FlagPartitaIvaGiaControllata = False
         If partitaiva.Text.Length > 0 Then
@@ -290,10 +290,10 @@ Partial Public Class FrmAnagrafica
     End Sub
 
 
-    Private Sub citta_TextChanged(sender As Object, e As EventArgs)
+    Private Sub citta_TextChanged(sender As Object, e As EventArgs) Handles citta.TextChanged
     End Sub
 
-    Private Sub btn_eliminaintervento_Click(sender As Object, e As EventArgs)
+    Private Sub btn_eliminaintervento_Click(sender As Object, e As EventArgs) Handles btn_eliminaintervento.Click
         ' Rows without a positive id are ignored.
         If CdblX(lista.CurrentRow.Cells("id").Value) <= 0 Then Exit Sub
         ' No is the default button.
@@ -307,11 +307,11 @@ Partial Public Class FrmAnagrafica
         With lista
             .Rows.Clear()
             .ColumnCount = 0
-            .Columns.Add("Id", "Id")
-            .Columns.Add("Data", "Data")
-            .Columns.Add("Tipo", "Tipo")
+            .Columns.Add("id", "Id")
+            .Columns.Add("data", "Data")
+            .Columns.Add("tipo", "Tipo")
             .Columns.Add("Importo", "Importo")
-            .Columns.Add("Riscosso", "Riscosso")
+            .Columns.Add("riscosso", "Riscosso")
             .Columns.Add("Operatore", "Operatore")
             .Columns.Add("Note", "Note")
             .Columns("id").Visible = False
@@ -343,8 +343,8 @@ Partial Public Class FrmAnagrafica
         With grigliavalutazione
             .Rows.Clear()
             .ColumnCount = 0
-            .Columns.Add("Id", "Id")
-            .Columns.Add("Datavalutazione", "Data")
+            .Columns.Add("id", "Id")
+            .Columns.Add("datavalutazione", "Data")
             .Columns.Add("prodottofornito", "prodottofornito")
             .Columns.Add("qualitaprodotto", "Qualità prodotto")
             .Columns.Add("condizionieconomiche", "Condizioni economiche")
@@ -361,7 +361,7 @@ Partial Public Class FrmAnagrafica
         End With
     End Sub
 
-    Private Sub btn_salvainterventi_Click(sender As Object, e As EventArgs)
+    Private Sub btn_salvainterventi_Click(sender As Object, e As EventArgs) Handles btn_salvainterventi.Click
         ' Interventions need a saved customer code.
         If CdblX(codice.Text) = 0 Then
             MsgBox("E' necessario salvare la scheda principale", vbCritical)
@@ -405,11 +405,11 @@ Partial Public Class FrmAnagrafica
         RiempiLista()
     End Sub
 
-    Private Sub lista_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub lista_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles lista.CellContentClick
 
     End Sub
 
-    Private Sub lista_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub lista_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles lista.CellDoubleClick
         ' Rows without an id are ignored.
         If CdblX(lista.CurrentRow.Cells("id").Value) = 0 Then Exit Sub
         ' Setting the id runs idintervento_TextChanged, which loads the intervention into the
@@ -417,15 +417,15 @@ Partial Public Class FrmAnagrafica
         idintervento.Text = lista.CurrentRow.Cells("id").Value
     End Sub
 
-    Private Sub lista_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub lista_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles lista.ColumnWidthChanged
         ScriviLarghezzaColonne(sender)
     End Sub
 
-    Private Sub TabPage4_Click(sender As Object, e As EventArgs)
+    Private Sub TabPage4_Click(sender As Object, e As EventArgs) Handles TabPage4.Click
 
     End Sub
 
-    Private Sub TabControl1_TabIndexChanged(sender As Object, e As EventArgs)
+    Private Sub TabControl1_TabIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.TabIndexChanged
 
         ' Only tabs 0 to 3 move the focus; any other tab keeps it where it was.
         Select Case TabControl1.SelectedIndex
@@ -440,11 +440,11 @@ Partial Public Class FrmAnagrafica
         End Select
     End Sub
 
-    Private Sub idintervento_Click(sender As Object, e As EventArgs)
+    Private Sub idintervento_Click(sender As Object, e As EventArgs) Handles idintervento.Click
 
     End Sub
 
-    Private Sub idintervento_TextChanged(sender As Object, e As EventArgs)
+    Private Sub idintervento_TextChanged(sender As Object, e As EventArgs) Handles idintervento.TextChanged
         ' An empty or non-positive id does nothing, and the current fields are kept.
         If CdblX(idintervento.Text) <= 0 Then Exit Sub
         Dim adoRs As New ADODB.Recordset
@@ -470,7 +470,7 @@ Partial Public Class FrmAnagrafica
         End If
     End Sub
 
-    Private Sub coordinatebancarie_TextChanged(sender As Object, e As EventArgs)
+    Private Sub coordinatebancarie_TextChanged(sender As Object, e As EventArgs) Handles coordinatebancarie.TextChanged
         Dim c = New CheckIban()
         lbl_checkiban.Text = IIf(c.CheckIBAN(coordinatebancarie.Text), "OK", "NO")
         lbl_checkiban.BackColor = Color.LightCyan
@@ -492,7 +492,7 @@ Partial Public Class FrmAnagrafica
         End If
     End Sub
 
-    Private Sub grigliaclientimarcasconti_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub grigliaclientimarcasconti_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles grigliaclientimarcasconti.CellContentClick
 
     End Sub
 End Class

@@ -41,6 +41,7 @@ Partial Public Class FrmArticoloScaricoUscita
     Friend WithEvents Button17 As Button
     Friend WithEvents Button18 As Button
     Friend WithEvents erremmepoint As GroupBox
+    Friend WithEvents fendavio As GroupBox
     Friend WithEvents Button19 As Button
     Friend WithEvents Button20 As Button
     Friend WithEvents Button21 As Button

@@ -12,7 +12,6 @@ Partial Public Class FrmParametri
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents Ebayerremmepoint As CheckBox
-    Friend WithEvents Custom As RadioButton
     Friend WithEvents UtilizzaFELocal As CheckBox
     Friend WithEvents ArticoliAZeroInRosso As CheckBox
     Friend WithEvents ConversioneCodiceIvaInFatturazione As TestoG

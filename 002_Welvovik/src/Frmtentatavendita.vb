@@ -222,7 +222,7 @@ saltariga:
             rs1.Open("select * from tab_iva where codice=" & rs.Fields("codiceiva").Value, Conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             s += "IM"
             s += "," & rs.Fields("codice").Value
-            s += ",'" + Replace(Replace(Left(rs.Fields("Descrizione").Value, 16), ",", "."), "'", "") + "'"
+            s += ",'" + Replace(Replace(Strings.Left(rs.Fields("Descrizione").Value, 16), ",", "."), "'", "") + "'"
             s += ",0"
             s += ",0"
             If rs1.BOF = False AndAlso rs1.Fields("reparto").Value <> "" Then

@@ -328,7 +328,7 @@ Module MyStampaModule
                              brush As Brush, ByVal x As Single,
                              ByRef y As Single,
                              Fine As Single,
-                             Allineamento As Short)
+                             Optional Allineamento As Short = 0)
         Dim myRect As PointF
         Dim mystringFormat As StringFormat
         mystringFormat = New StringFormat()
@@ -633,7 +633,7 @@ Module MyStampaModule
         If Dammi(riga).car > 1 Then
             myRect = New XPoint(Dammi(riga).x * FattorePointMillimeter, Dammi(riga).y * FattorePointMillimeter)
             mystringFormat.Alignment = XStringAlignment.Near
-            Dim myFont3 As XFont = New XFont("Curier New", Dammi(riga).car, XFontStyle.Regular)
+            Dim myFont3 As XFont = New XFont("Curier New", Dammi(riga).car, XFontStyleEx.Regular)
             e.DrawString(Mytesto, myFont3, XBrushes.Black, myRect, mystringFormat)
         End If
     End Sub
@@ -731,7 +731,7 @@ Module MyStampaModule
             mystringFormat.LineAlignment = XLineAlignment.Near
             Dim myFont3 As XFont
             Dim myFontGDI As New Font("Curier New", Dammi(riga).car, FontStyle.Regular)
-            myFont3 = New XFont("Curier New", Dammi(riga).car, XFontStyle.Regular)
+            myFont3 = New XFont("Curier New", Dammi(riga).car, XFontStyleEx.Regular)
             Dim myDimesioni As Double = GetTextHeight(e, Mytesto, myFontGDI, riga)
             myRect = New XPoint(Dammi(riga).x * FattorePointMillimeter, Dammi(riga).y * FattorePointMillimeter)
             e.DrawString(Mytesto, myFont3, Brushes.Black, myRect, mystringFormat)
@@ -835,7 +835,7 @@ Module MyStampaModule
                 y = 20
                 xmax += 1
                 mytesto = titolo & " - pag. " & xmax
-                myFont = New XFont("Verdana", 10, XFontStyle.Regular)
+                myFont = New XFont("Verdana", 10, XFontStyleEx.Regular)
                 myDimesioni = g.MeasureString(mytesto, myFont)
                 myRect = New RectangleF(offseto, y, p.Width + 150, myDimesioni.Height)
                 myRectg = New Rectangle(myRect.X, myRect.Y, myRect.Width, myRect.Height)
@@ -845,7 +845,7 @@ Module MyStampaModule
                 tf.DrawString(mytesto.ToString(), myFont, Brushes.Black, myRect, mystringFormat)
                 y += myDimesioni.Height
                 y += rigaHeight
-                myFont = New XFont(griglia.DefaultCellStyle.Font.Name, griglia.DefaultCellStyle.Font.Size, XFontStyle.Regular)
+                myFont = New XFont(griglia.DefaultCellStyle.Font.Name, griglia.DefaultCellStyle.Font.Size, XFontStyleEx.Regular)
                 x = offseto
                 For z = 0 To griglia.ColumnCount - 1
                     If griglia.Columns(z).Visible Then

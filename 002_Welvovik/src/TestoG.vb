@@ -3,6 +3,66 @@ Public Class TestoG
     Public M_Tipo As Short
     Private _focused As Boolean
 
+    ' Names the Designers give to the values of Tipo: 1 = data, 2/3/4 = SFormato/SFormatop/SFormatoC, 0 = testo.
+    Public Const Stringa As Short = 0
+    Public Const Data As Short = 1
+    Public Enum TipoDato As Short
+        Carattere = 0
+        Data = 1
+        Valuta = 2
+        Valuta3 = 3
+        ValutaCosto = 4
+        Libero = 0
+        Testo_8 = 0
+    End Enum
+    Public Enum Tipi As Short
+        Testo = 0
+        Data = 1
+        Valuta = 2
+        numero = 2
+    End Enum
+    Public Enum TipoDati As Short
+        Numerico = 0
+        Data = 1
+        Valuta = 2
+    End Enum
+    Public Enum TipoCampo As Short
+        Generico = 0
+        Testo = 0
+        Data = 1
+    End Enum
+    Public Enum TipoCasella As Short
+        Carattere = 0
+        data = 1
+    End Enum
+    Public Enum TC As Short
+        NORMALETXT = 0
+        DATACAL = 1
+        NUM = 2
+    End Enum
+    Public Enum Formato As Short
+        Testo = 0
+        Data = 1
+    End Enum
+    Public Enum TIPO_ENUM As Short
+        TESTO = 0
+        DATA8 = 1
+        VALUTA = 2
+    End Enum
+    Public Enum TipoTesto As Short
+        Normale = 0
+        Data = 1
+    End Enum
+    Public Enum TipoControllo As Short
+        None = 0
+    End Enum
+    Public Enum STRING_TYPE As Short
+        [STRING] = 0
+    End Enum
+    Public Enum TipoGestione As Short
+        Libero = 0
+    End Enum
+
     ''' <summary>
     ''' 1 is a date; 2, 3 and 4 are numbers formatted with SFormato, SFormatop and SFormatoC; other
     ''' values keep the text as typed.
@@ -205,3 +265,9 @@ Public Class TestoG
 
     End Sub
 End Class
+
+' Values of TestoG.Tipo as frmCausaliMovimento's Designer names them.
+Public Enum TipoCampo As Short
+    Testo = 0
+    Data = 1
+End Enum

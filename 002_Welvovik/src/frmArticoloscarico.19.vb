@@ -46,7 +46,7 @@ Partial Public Class frmArticoloscarico
         bau = (From x In DbWelvovik1.Storicos Where x.data = Today Order By x.NOperazione Descending Select x.NOperazione).FirstOrDefault.Value
         Dim righe As List(Of Storico)
         righe = (From x In DbWelvovik1.Storicos Where x.NOperazione = bau And x.data = Today Order By x.Idnum).ToList
-        For Each it In righe
+        For Each it As Storico In righe
             listascontrini.Add(Chr(34) & GiustSX(it.descrizione, num9) & Chr(34) & "@")
         Next
         listascontrini.Add(Chr(34) & " " & Chr(34) & "@")

@@ -122,7 +122,7 @@ Partial Public Class frmArticoloscarico
                             For Each cliente In carticolovenduto
                                 Dim newcliente As New Welvovik0.Vendita
 
-                                newcliente = CreateDeepCopy(Of Welvovik0.Vendita)(cliente)
+                                newcliente = Funzioni.CreateDeepCopy(Of Welvovik0.Vendita)(cliente)
                                 newcliente.IdPos = 0
                                 newcliente.Cassan = Cassan
                                 ' Sale lines (TipoOperazioneV_A = 1) go to Sottocassan and all
@@ -144,7 +144,7 @@ Partial Public Class frmArticoloscarico
 
                                 Dim newclientecliente As New Welvovik0.VenditeClienteAttivo
 
-                                newclientecliente = CreateDeepCopy(Of Welvovik0.VenditeClienteAttivo)(clienteattivoitem)
+                                newclientecliente = Funzioni.CreateDeepCopy(Of Welvovik0.VenditeClienteAttivo)(clienteattivoitem)
                                 newclientecliente.cassan = Cassan
                                 newclientecliente.sottocassan = IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn)
 

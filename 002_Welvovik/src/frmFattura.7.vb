@@ -41,7 +41,7 @@ Partial Public Class frmfattura
 
         Dim StampaDescVettore As Boolean = False
 
-        Dim FontVll As XFont = New XFont(fontfatturaArial, 10, XFontStyle.Regular)
+        Dim FontVll As XFont = New XFont(fontfatturaArial, 10, XFontStyleEx.Regular)
 
         ' The scale applies to everything drawn after this point on this page.
         e.ScaleTransform(DammiScalaX, DammiScalaY)
@@ -212,7 +212,7 @@ Partial Public Class frmfattura
 
                 'vtu-testo allineato
                 sf.Alignment = XStringAlignment.Near
-                stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyle.Regular)
+                stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyleEx.Regular)
                 e.DrawString(stringa, stile, XBrushes.Black, pointdest, sf)
                 'ADDDE-001 FINE
 
@@ -225,7 +225,7 @@ Partial Public Class frmfattura
                     pointdest = New XPoint(Val(riga(1) + DammiX) * FattorePointMillimeter, Val(riga(2) + DammiY) * FattorePointMillimeter)
                     sf.Alignment = XStringAlignment.Near
 
-                    stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyle.Regular)
+                    stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyleEx.Regular)
 
                     e.DrawString(riga(4), stile, Brushes.Black, pointdest, sf)
 
@@ -239,7 +239,7 @@ Partial Public Class frmfattura
                     pointdest = New XPoint(Val(riga(1) + DammiX) * FattorePointMillimeter, Val(riga(2) + DammiY) * FattorePointMillimeter)
                     sf.Alignment = XStringAlignment.Near
 
-                    stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyle.Regular)
+                    stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyleEx.Regular)
 
                     e.DrawString(riga(4), stile, Brushes.Black, pointdest, sf)
 
@@ -253,7 +253,7 @@ Partial Public Class frmfattura
 
                     sf.Alignment = XStringAlignment.Near
 
-                    stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyle.Regular)
+                    stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyleEx.Regular)
 
                     e.DrawString(riga(4), stile, Brushes.Black, pointdest, sf)
 
@@ -276,7 +276,7 @@ Partial Public Class frmfattura
                     Case 2
                         sf.Alignment = XStringAlignment.Far
                 End Select
-                stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyle.Regular)
+                stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyleEx.Regular)
                 tf.DrawString(riga(7), stile, Brushes.Black, rectoggetto, sf)
             End If
         Next objRow
@@ -357,7 +357,7 @@ Partial Public Class frmfattura
         ' ADDDE-002 FINE
 
         Dim stileriga As XFont
-        stileriga = New XFont(fontfatturaCurier, Dammi(110).car, XFontStyle.Regular)
+        stileriga = New XFont(fontfatturaCurier, Dammi(110).car, XFontStyleEx.Regular)
 
         ' The address block wraps within 88 mm from the x of entry 110.
         xAllineaPrnPar(e, tf, stringa, stileriga, XBrushes.Black, Dammi(110).x * FattorePointMillimeter, Dammi(110).y * FattorePointMillimeter, (Dammi(110).x + 88) * FattorePointMillimeter, 0)
@@ -367,7 +367,7 @@ Partial Public Class frmfattura
         'Luogo di destinazione per quando il cliente finale è diverso dal cliente 
         'che effettua l'ordine
         If FlagLuogodidestinazione Then
-            stileriga = New XFont(fontfatturaArial, Dammi(115).car, XFontStyle.Regular)
+            stileriga = New XFont(fontfatturaArial, Dammi(115).car, XFontStyleEx.Regular)
             Dim lunghezza_max_riga As Short
 
 
@@ -381,7 +381,7 @@ Partial Public Class frmfattura
         ' The notes block is printed only when entry 119 has a nonzero font size. Its right edge
         ' is 5 mm past the x of entry 157.
         If Dammi(119).car <> 0 Then
-            xAllineaPrnPar(e, tf, notebis.Text, New XFont(fontfatturaArial, Dammi(119).car, XFontStyle.Regular), Brushes.Black, Dammi(119).x * FattorePointMillimeter, Dammi(119).y * FattorePointMillimeter, (Dammi(157).x + 5) * FattorePointMillimeter, 0)
+            xAllineaPrnPar(e, tf, notebis.Text, New XFont(fontfatturaArial, Dammi(119).car, XFontStyleEx.Regular), Brushes.Black, Dammi(119).x * FattorePointMillimeter, Dammi(119).y * FattorePointMillimeter, (Dammi(157).x + 5) * FattorePointMillimeter, 0)
         End If
 
         XStampaPrn(e, dizione.Text, 121)

@@ -107,7 +107,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         ' The second and third passes reread the whole file so that all lines and boxes are drawn
         ' before any text. Filled boxes would otherwise cover labels placed earlier in the file.
-        Dim contents As String() = IO.File.ReadAllLines(nomexml)
+        Dim contents As String() = System.IO.File.ReadAllLines(nomexml)
 
         Dim vr As Integer
 

@@ -24,7 +24,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         Dim TR4 As New ADODB.Recordset
         Dim ConnOrg As New ADODB.Connection
 
-        If Parametri!filearchiviooleificio = "" OrElse IO.File.Exists(Parametri!filearchiviooleificio) = False Then Exit Sub
+        If Parametri!filearchiviooleificio = "" OrElse System.IO.File.Exists(Parametri!filearchiviooleificio) = False Then Exit Sub
         If IsDate(dalladata.Text) = False Then dalladata.Text = pdata(dalladata.Text)
         If IsDate(alladata.Text) = False Then alladata.Text = pdata(alladata.Text)
 
@@ -223,7 +223,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         Dim TR4 As New ADODB.Recordset
         Dim ConnOrg As New ADODB.Connection
 
-        If Parametri!filearchiviowelvovik6 = "" OrElse IO.File.Exists(Parametri!filearchiviowelvovik6) = False Then Exit Sub
+        If Parametri!filearchiviowelvovik6 = "" OrElse System.IO.File.Exists(Parametri!filearchiviowelvovik6) = False Then Exit Sub
         If IsDate(dalladata.Text) = False Then dalladata.Text = pdata(dalladata.Text)
         If IsDate(alladata.Text) = False Then alladata.Text = pdata(alladata.Text)
 

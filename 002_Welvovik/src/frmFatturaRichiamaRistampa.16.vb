@@ -9,7 +9,6 @@ Imports itextsharp.text.html
 Partial Public Class frmFatturaRichiamaRistampa
     Inherits System.Windows.Forms.Form
 
-    Private CurrentPage%
 
     Private Sub ToolStripMenuItem11_Click(sender As Object, e As EventArgs)
         Dim Rs As New ADODB.Recordset

@@ -250,10 +250,10 @@ Public Class frmchiamate
         End If
 
         inse.Update()
-        inse.Close()
 
         Dim IdChiamata As Integer
-        IdChiamata = CdblX(id.Text)
+        IdChiamata = inse.Fields("id").Value
+        inse.Close()
 
         'salvo apparecchi
         Conn.Execute("delete from chiamateapparecchi where idchiamata=" & IdChiamata)

@@ -238,4 +238,7 @@ Public Class frmchiamateautomezzi
     End Sub
 
 
+    Private Sub NuovoToolStripButton_Click(sender As Object, e As EventArgs) Handles NuovoToolStripButton.Click
+        puliscicampi(Me)
+    End Sub
 End Class

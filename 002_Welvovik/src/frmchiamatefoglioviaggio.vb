@@ -141,7 +141,7 @@ Public Class frmchiamatefoglioviaggio
         With rs
             ' The record stored by .Update is whatever this call leaves in rs. It runs for both
             ' new and existing rows.
-            LeggiCampiToForm(rs, Me)
+            ScriviCampiDaForm(rs, Me, nuovo)
             .Update()
             .Close()
 
@@ -335,7 +335,7 @@ Public Class frmchiamatefoglioviaggio
             Dim query As String = ""
 
             query = "select *,chiamate.id as chiamate_id  from chiamate left join clienti on clienti.codice=chiamate.idcliente " &
-                    "where isdate(dataappuntamento)"
+                    "where dataappuntamento is not null"
 
             query += " and idcliente=" & CdblX(idcliente.Text)
             query += " order by datachiamata"

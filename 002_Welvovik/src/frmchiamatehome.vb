@@ -31,9 +31,9 @@ Public Class frmchiamatehome
             Dim strSQL As String = ""
             strSQL = "select *,chiamate.id as chiamate_id "
             strSQL += " from chiamate left join clienti on clienti.codice=chiamate.idcliente "
-            strSQL += "where isdate(dataappuntamento)"
-            strSQL += " and (datachiamata>=str_to_date('" & DayView1.StartDate & "')"
-            strSQL += " or dataappuntamento>=str_to_date('" & DayView1.StartDate & "')"
+            strSQL += "where dataappuntamento is not null"
+            strSQL += " and (datachiamata>=str_to_date('" & DayView1.StartDate & "','%d/%m/%Y')"
+            strSQL += " or dataappuntamento>=str_to_date('" & DayView1.StartDate & "','%d/%m/%Y')"
             strSQL += " )"
             strSQL += " order by datachiamata"
 
@@ -116,9 +116,9 @@ Public Class frmchiamatehome
             Dim strSQL As String = ""
             strSQL = "select *,chiamate.id as chiamate_id "
             strSQL += " from chiamate left join clienti on clienti.codice=chiamate.idcliente "
-            strSQL += "where isdate(dataappuntamento)"
-            strSQL += " and (datachiamata>=str_to_date('" & DayView1.StartDate & "')"
-            strSQL += " or dataappuntamento>=str_to_date('" & DayView1.StartDate & "')"
+            strSQL += "where dataappuntamento is not null"
+            strSQL += " and (datachiamata>=str_to_date('" & DayView1.StartDate & "','%d/%m/%Y')"
+            strSQL += " or dataappuntamento>=str_to_date('" & DayView1.StartDate & "','%d/%m/%Y')"
             strSQL += " )"
             strSQL += " order by datachiamata"
 
@@ -146,7 +146,7 @@ Public Class frmchiamatehome
         f.orainizio.Text = CDate(DayView1.GetTimeAt(e.X, e.Y).ToString).ToShortTimeString
         ' The end time defaults to thirty minutes after the clicked slot, so a click at 10:00
         ' gives 10:30.
-        f.orafine.Text = DateAdd(DateInterval.Minute, 30, DayView1.GetTimeAt(e.X, e.Y).ToString).ToShortTimeString
+        f.orafine.Text = DateAdd(DateInterval.Minute, 30, DayView1.GetTimeAt(e.X, e.Y)).ToShortTimeString
         ' Carries the selected appointment's id into the form, or empty text when nothing is
         ' selected.
         f.id.Text = Me.idchiamata.Text
@@ -184,7 +184,7 @@ Public Class frmchiamatehome
         Conn.Execute("update chiamate set orainizio='" & FormatoOra(e.Appointment.StartDate) & "' where id=" & mylibreria.CdblX(idchiamata.Text))
         Conn.Execute("update chiamate set orafine='" & FormatoOra(e.Appointment.EndDate) & "' where id=" & mylibreria.CdblX(idchiamata.Text))
 
-        Conn.Execute("update chiamate set dataappuntamento=str_to_date('" & e.Appointment.StartDate.ToShortDateString & "') " & " where id=" & mylibreria.CdblX(idchiamata.Text))
+        Conn.Execute("update chiamate set dataappuntamento=str_to_date('" & e.Appointment.StartDate.ToShortDateString & "','%d/%m/%Y') " & " where id=" & mylibreria.CdblX(idchiamata.Text))
     End Sub
 
     ''' <summary>
@@ -233,11 +233,11 @@ Public Class frmchiamatehome
         Dim strSQL As String = ""
         strSQL = "select *,chiamate.id as chiamate_id  "
         strSQL += "from chiamate left join clienti on clienti.codice=chiamate.idcliente "
-        strSQL += "where isdate(dataappuntamento)"
-        strSQL += " and dataappuntamento>=str_to_date('" & DayView1.StartDate & "')"
+        strSQL += "where dataappuntamento is not null"
+        strSQL += " and dataappuntamento>=str_to_date('" & DayView1.StartDate & "','%d/%m/%Y')"
         ' Both bounds are inclusive, and the upper one is StartDate plus seven days. A StartDate
         ' of Monday the 3rd therefore also loads rows dated Monday the 10th.
-        strSQL += " and dataappuntamento<=str_to_date('" & DateAdd(DateInterval.Day, 7, DayView1.StartDate) & "')"
+        strSQL += " and dataappuntamento<=str_to_date('" & DateAdd(DateInterval.Day, 7, DayView1.StartDate) & "','%d/%m/%Y')"
 
         strSQL += " order by dataappuntamento"
 
@@ -339,8 +339,8 @@ Public Class frmchiamatehome
             strSQL += " left join clienti on clienti.codice=chiamateinterventi.idcliente) "
             strSQL += " left join tipointerventi on tipointerventi.id=chiamateinterventi.idtipointervento"
             strSQL += " where true"
-            strSQL += " and (data>=str_to_date('" & DayView1.StartDate & "')"
-            strSQL += " or data>=str_to_date('" & DayView1.StartDate & "')"
+            strSQL += " and (data>=str_to_date('" & DayView1.StartDate & "','%d/%m/%Y')"
+            strSQL += " or data>=str_to_date('" & DayView1.StartDate & "','%d/%m/%Y')"
             strSQL += " )"
             strSQL += " order by data"
 
@@ -414,5 +414,26 @@ Public Class frmchiamatehome
 
     Private Sub DayView1_Click(sender As Object, e As EventArgs) Handles DayView1.Click
 
+    End Sub
+
+    Private Sub NuovoAppuntamentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuovoAppuntamentoToolStripMenuItem.Click
+        Dim f As New frmchiamate
+        f.dataappuntamento.Text = DayView1.SelectionStart.ToShortDateString
+        f.orainizio.Text = DayView1.SelectionStart.ToShortTimeString
+        f.orafine.Text = DayView1.SelectionEnd.ToShortTimeString
+        f.ShowDialog()
+        f.Dispose()
+        RiempiDayView()
+        RiempiChiamate()
+    End Sub
+
+    Private Sub ModificaAppuntamentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModificaAppuntamentoToolStripMenuItem.Click
+        If mylibreria.CdblX(idchiamata.Text) = 0 Then Exit Sub
+        Dim f As New frmchiamate
+        f.id.Text = idchiamata.Text
+        f.ShowDialog()
+        f.Dispose()
+        RiempiDayView()
+        RiempiChiamate()
     End Sub
 End Class

@@ -354,7 +354,7 @@ Public Class frmchiamateintervento
             .Columns("id").Visible = False
 
             Dim sqltext = ""
-            sqltext = "select *,chiamate.id as chiamate_id  from chiamate left join clienti on clienti.codice=chiamate.idcliente where isdate(dataappuntamento)"
+            sqltext = "select *,chiamate.id as chiamate_id  from chiamate left join clienti on clienti.codice=chiamate.idcliente where dataappuntamento is not null"
             sqltext += " and idcliente=" & CdblX(idcliente.Text)
             sqltext += " order by datachiamata"
 

@@ -207,4 +207,7 @@ Public Class frmchiamatetecnici
     Private Sub TagliaToolStripButton_Click(sender As Object, e As EventArgs) Handles TagliaToolStripButton.Click
 
     End Sub
+    Private Sub NuovoToolStripButton_Click(sender As Object, e As EventArgs) Handles NuovoToolStripButton.Click
+        puliscicampi(Me)
+    End Sub
 End Class

@@ -11,15 +11,15 @@ Public Class frmclientiriepilogo
             .ColumnCount = 0
 
             .Columns.Add("id", "id")
-            .Columns.Add("Cliente", "Cliente")
-            .Columns.Add("Città", "Città")
-            .Columns.Add("Totale", "Totale")
+            .Columns.Add("cliente", "Cliente")
+            .Columns.Add("città", "Città")
+            .Columns.Add("totale", "Totale")
             .Columns.Item("totale").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
             Dim selez As String = ""
             ' The four discounts are applied in cascade, not summed. For example, price 10,
             ' quantity 3 and discounts 10 and 5 give 30 × 0.9 × 0.95 = 25.65, not 25.50.
-            selez = "SELECT Clienti.codice, Clienti.ragione, Clienti.citta, Sum(prezzo_unitario*[quantità]*(1-FattureArticoli.sconto1/100)*(1-FattureArticoli.sconto2/100)*(1-FattureArticoli.sconto3/100)*(1-FattureArticoli.sconto4/100)) AS t "
+            selez = "SELECT Clienti.codice, Clienti.ragione, Clienti.citta, Sum(prezzo_unitario*`quantità`*(1-FattureArticoli.sconto1/100)*(1-FattureArticoli.sconto2/100)*(1-FattureArticoli.sconto3/100)*(1-FattureArticoli.sconto4/100)) AS t "
             selez = selez & " FROM (Clienti INNER JOIN (FattureDati INNER JOIN FattureArticoli ON FattureDati.idnumber = FattureArticoli.NumRecdati) ON Clienti.codice = FattureDati.codcliente) INNER JOIN magazz ON FattureArticoli.codice = magazz.codice "
 
             selez = selez & " where true "
@@ -34,7 +34,7 @@ Public Class frmclientiriepilogo
 
             selez = selez & " GROUP BY Clienti.codice, Clienti.ragione, Clienti.citta "
             ' Customers whose net total is zero or negative are left out of the list.
-            selez = selez & " having Sum(prezzo_unitario*[quantità]*(1-FattureArticoli.sconto1/100)*(1-FattureArticoli.sconto2/100)*(1-FattureArticoli.sconto3/100)*(1-FattureArticoli.sconto4/100))>0"
+            selez = selez & " having Sum(prezzo_unitario*`quantità`*(1-FattureArticoli.sconto1/100)*(1-FattureArticoli.sconto2/100)*(1-FattureArticoli.sconto3/100)*(1-FattureArticoli.sconto4/100))>0"
 
             selez = selez & " ORDER BY Clienti.ragione "
 
@@ -65,7 +65,7 @@ Public Class frmclientiriepilogo
                 ' This repeats the outer query's filters for one customer, so the category cells
                 ' split that customer's Totale. The filters must stay in step with the outer
                 ' query.
-                selez = "SELECT categoria, Sum(prezzo_unitario*[quantità]*(1-FattureArticoli.sconto1/100)*(1-FattureArticoli.sconto2/100)*(1-FattureArticoli.sconto3/100)*(1-FattureArticoli.sconto4/100)) AS t "
+                selez = "SELECT categoria, Sum(prezzo_unitario*`quantità`*(1-FattureArticoli.sconto1/100)*(1-FattureArticoli.sconto2/100)*(1-FattureArticoli.sconto3/100)*(1-FattureArticoli.sconto4/100)) AS t "
                 selez = selez & " FROM (FattureArticoli INNER JOIN FattureDati ON FattureDati.idnumber = FattureArticoli.NumRecdati) INNER JOIN magazz ON FattureArticoli.codice = magazz.codice "
 
                 selez = selez & " where true "
@@ -150,9 +150,9 @@ Public Class frmclientiriepilogo
             .ColumnCount = 0
 
             .Columns.Add("id", "id")
-            .Columns.Add("Cliente", "Cliente")
-            .Columns.Add("Città", "Città")
-            .Columns.Add("Totale", "Totale")
+            .Columns.Add("cliente", "Cliente")
+            .Columns.Add("città", "Città")
+            .Columns.Add("totale", "Totale")
 
             Dim selez As String = ""
             ' Every customer is read, and each one costs one or two more queries against storico.

@@ -354,7 +354,7 @@ Partial Public Class frmfattura
             Dim fatturaelettronica As Global.FatturaElettronica.Ordinaria.FatturaOrdinaria
             fatturaelettronica = libfile.RiempiFatturaOrdinariaGit(db, 1)
 
-            Dim settings = New Xml.XmlWriterSettings
+            Dim settings = New System.Xml.XmlWriterSettings
             settings.Indent = True
             ' The file names are fixed, so earlier files are deleted first. This keeps output from
             ' a previous preview from being shown.
@@ -362,7 +362,7 @@ Partial Public Class frmfattura
             Dim nomefilehtmlw As String = IO.Path.GetTempPath().ToString & "\" & "IT00000000000.html"
             If IO.File.Exists(nomefile) Then IO.File.Delete(nomefile)
             If IO.File.Exists(nomefilehtmlw) Then IO.File.Delete(nomefilehtmlw)
-            Using writer As Xml.XmlWriter = Xml.XmlWriter.Create(nomefile, settings)
+            Using writer As System.Xml.XmlWriter = System.Xml.XmlWriter.Create(nomefile, settings)
                 fatturaelettronica.WriteXml(writer)
             End Using
             Dim fattureletxml As String = IO.File.ReadAllText(nomefile)

@@ -656,7 +656,7 @@ Public Class frmfatturaddt
 
                 'Assegniamo la variabile globale utilizzata poi, quando si premerà su memorizza
 
-                s.venditaDaGestires = Funzioni.CreateDeepCopy(ListCreator.getListaVenditeGestione(Context, fatturedati.Fields("Idnumber").Value)).ToList()
+                s.venditaDaGestires = Funzioni.CreateDeepCopy(Of List(Of Welvovik0.Vendita))(ListCreator.getListaVenditeGestione(Context, fatturedati.Fields("Idnumber").Value)).ToList()
 
                 Dim wtipodocumento = fatturedati.Fields("tipodocumento").Value
                 Dim faticmed As Boolean = wtipodocumento = "IMMEDIATA" Or wtipodocumento = "BOLLETTA" Or wtipodocumento = "PRO-FORMA"

@@ -22,11 +22,11 @@ Partial Module mylibreria
     ''' Only the first result table is written. Any failure returns False and the exception is
     ''' dropped.
     ''' </summary>
-    Public Function DaQueryToXml(myquery As String, NomeFile As String, mysqlconnTemp As MySql.Data.MySqlClient.MySqlConnection) As Boolean
+    Public Function DaQueryToXml(myquery As String, NomeFile As String, mysqlconnTemp As MySqlConnection) As Boolean
         'ritorna vero se riesce a generare il xml
         Try
-            Dim mysqlcmd1 As New MySql.Data.MySqlClient.MySqlCommand(myquery, mysqlconnTemp)
-            Dim mySqlAdp As New MySql.Data.MySqlClient.MySqlDataAdapter(mysqlcmd1)
+            Dim mysqlcmd1 As New MySqlCommand(myquery, mysqlconnTemp)
+            Dim mySqlAdp As New MySqlDataAdapter(mysqlcmd1)
             Dim dsUtenteLogin As New DataSet
             mySqlAdp.Fill(dsUtenteLogin)
             dsUtenteLogin.Tables(0).WriteXml(NomeFile)

@@ -28,7 +28,7 @@ Public Class FatturaElettronicaUtility
         frmNew.griglia.Columns("id").Visible = False
         LeggilarghezzaColonne(frmNew.griglia)
         Dim I As Integer = -1
-        For Each err In listaErrori
+        For Each err As Errore In listaErrori
             frmNew.griglia.Rows.Add()
             I = I + 1
             frmNew.griglia.Item("id", I).Value = err.IDFattura
@@ -57,7 +57,7 @@ Public Class FatturaElettronicaUtility
         For Each v In venditaDaGestires
             If v.Descrizione = "" Then Continue For
             Dim ii As New FatturaElettronicaXML.FatturaDett
-            ii = CreateDeepCopy(Of FatturaElettronicaXML.FatturaDett)(v)
+            ii = Funzioni.CreateDeepCopy(Of FatturaElettronicaXML.FatturaDett)(v)
             i = i + 1
             ii.Quantita = Arrot(v.Quantità, 0.0001D, 0)
             Dim AliquotaIva As Single = CercaCodiceIva(Nulloto0(v.Aliquota))

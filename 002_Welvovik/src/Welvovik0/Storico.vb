@@ -39,6 +39,7 @@ Namespace Welvovik0
     Public Property operatore As String
     Public Property CartaDiCredito As Nullable(Of Integer)
     Public Property IdStoricoProduzioneGaltebex As Nullable(Of Integer)
+    Public Property IdStoricoProduzioneSierolat As Nullable(Of Integer)
     Public Property tipodocumento As String
     Public Property IdNumberFattura As Nullable(Of Integer)
     Public Property note As String

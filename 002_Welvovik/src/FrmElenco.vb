@@ -1,0 +1,130 @@
+Imports System.ComponentModel
+
+Public Class FrmElenco
+    ' Cosa apre il doppio clic su una riga: lo impostano i chiamanti ("anagraficaarticolo", "storico", "155"...).
+    Public Flag As String = ""
+    ' Documento di cui la griglia mostra il dettaglio (Flag "DaDettaglioFattura").
+    Public IdFattura As Long
+    ' Movimenti legati alla griglia, aggiornati da frmstoricomodifica.
+    Public _entityStoricos As New BindingList(Of Welvovik0.StoricoViewModel)
+    ' Maschera che riceve la chiamata scelta (Flag "FRMCHIAMATE_ID").
+    Public MYFORM As Object
+    ' Modello xlsx della stampa, nella cartella filecampione.
+    Public myNomefilecampione As String = "elenco.xlsx"
+    Dim DettaglioModificato As Boolean
+
+    ' Il valore della colonna nella riga, 0 se la griglia non ha quella colonna.
+    Private Function IdRiga(riga As Integer, colonna As String) As Long
+        If Not griglia.Columns.Contains(colonna) Then Return 0
+        Return CdblX(griglia.Rows(riga).Cells(colonna).Value)
+    End Function
+
+    Private Sub griglia_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles griglia.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
+        Select Case Flag
+            Case "anagraficaarticolo"
+                If IdRiga(e.RowIndex, "id") = 0 Then Exit Sub
+                Dim f As New FrmArticolo
+                f.id.Text = IdRiga(e.RowIndex, "id")
+                f.ShowDialog()
+                f.Dispose()
+            Case "storico"
+                Dim f As New frmstoricomodifica
+                f.Myform = Me
+                f.idstorico.Text = CdblX(griglia.Rows(e.RowIndex).Cells(0).Value)
+                f.ShowDialog()
+                f.Dispose()
+            Case "contregistrazione"
+                If CdblX(griglia.Rows(e.RowIndex).Cells(0).Value) = 0 Then Exit Sub
+                Dim f As New FrmContRegistrazione
+                f.id.Text = CdblX(griglia.Rows(e.RowIndex).Cells(0).Value)
+                f.ShowDialog()
+                f.Dispose()
+            Case "155"
+                ' Errori formali: la riga porta l'id della fattura; partitario: il codice dell'anagrafica.
+                If IdRiga(e.RowIndex, "id") <> 0 Then
+                    VisualizzaDettaglioFattura(IdRiga(e.RowIndex, "id"))
+                ElseIf IdRiga(e.RowIndex, "codice") <> 0 Then
+                    Dim f As New FrmAnagrafica
+                    f.id.Text = IdRiga(e.RowIndex, "codice")
+                    f.ShowDialog()
+                    f.Dispose()
+                End If
+            Case "NOPERAZIONE"
+                If IdRiga(e.RowIndex, "IdNumberFattura") <> 0 Then VisualizzaDettaglioFattura(IdRiga(e.RowIndex, "IdNumberFattura"))
+            Case "FRMCHIAMATE"
+                Dim f As New frmchiamate
+                f.id.Text = IdRiga(e.RowIndex, "id")
+                f.ShowDialog()
+                f.Dispose()
+            Case "FRMCHIAMATEINTERVENTI"
+                Dim f As New frmchiamateintervento
+                f.id.Text = IdRiga(e.RowIndex, "id")
+                f.ShowDialog()
+                f.Dispose()
+            Case "FRMFOGLIVIAGGIO"
+                Dim f As New frmchiamatefoglioviaggio
+                f.id.Text = IdRiga(e.RowIndex, "id")
+                f.ShowDialog()
+                f.Dispose()
+            Case "FRMCHIAMATE_ID"
+                MYFORM.idchiamata.Text = IdRiga(e.RowIndex, "id")
+                Me.Close()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Dettaglio di un documento modificabile (frmfatturaddt): la cella cambiata si scrive nella
+    ''' riga di fatturearticoli e il totale di riga si ricalcola.
+    ''' </summary>
+    Private Sub griglia_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles griglia.CellEndEdit
+        If Flag <> "DaDettaglioFattura" Or griglia.ReadOnly Then Exit Sub
+        Dim idpos As Long = IdRiga(e.RowIndex, "idpos")
+        If idpos = 0 Then Exit Sub
+        Dim campo As String = griglia.Columns(e.ColumnIndex).Name
+        Dim valore As String = Convert.ToString(griglia.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "update fatturearticoli set `" & campo & "`=? where idpos=?"
+        Select Case campo.ToLower
+            Case "codice", "descrizione", "um"
+                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(valore)), valore))
+            Case Else
+                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, , CdblX(valore)))
+        End Select
+        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, , idpos))
+        cmd.Execute()
+        griglia.Rows(e.RowIndex).Cells("Prezzo tot.").Value = Format(PrezzoTotaleScontato("fatturearticoli", idpos), SFormato)
+        DettaglioModificato = True
+    End Sub
+
+    Private Sub FrmElenco_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If DettaglioModificato And IdFattura <> 0 Then RicalcolaTotaledocumento(IdFattura)
+        ' Le righe scelte (più di una) restano per frmInventarioReplace.
+        If Flag = "anagraficaarticolo" Then
+            ListaIdDaSelezionatoFrmElenco.Clear()
+            If griglia.SelectedRows.Count > 1 Then
+                For Each r As DataGridViewRow In griglia.SelectedRows
+                    If IdRiga(r.Index, "id") <> 0 Then ListaIdDaSelezionatoFrmElenco.Add(IdRiga(r.Index, "id"))
+                Next
+            End If
+        End If
+    End Sub
+
+    Private Sub griglia_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles griglia.ColumnWidthChanged
+        ' Solo le larghezze date dall'utente, non quelle impostate dai chiamanti prima di mostrare.
+        If Me.Visible Then ScriviLarghezzaColonne(griglia)
+    End Sub
+
+    Private Sub btn_stampa_Click(sender As Object, e As EventArgs) Handles btn_stampa.Click
+        Stampaxlsx(My.Application.Info.DirectoryPath & "\filecampione\" & myNomefilecampione, Me)
+    End Sub
+
+    Private Sub btn_chiudi_Click(sender As Object, e As EventArgs) Handles btn_chiudi.Click
+        Me.Close()
+    End Sub
+
+    Private Sub FrmElenco_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,47 @@
+Option Strict On
+Option Explicit On
+
+Namespace My
+
+    ''' <summary>
+    ''' Impostazioni dell'applicazione (sezione applicationSettings/Welvovik.My.MySettings di
+    ''' Welvovik.exe.config); senza la voce nel file vale il valore predefinito.
+    ''' </summary>
+    <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),  _
+     Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+    Partial Friend NotInheritable Class MySettings
+        Inherits Global.System.Configuration.ApplicationSettingsBase
+
+        Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings()), MySettings)
+
+        Public Shared ReadOnly Property [Default]() As MySettings
+            Get
+                Return defaultInstance
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Indirizzo del servizio VIES di controllo della partita IVA (eu.europa.ec.checkVatService).
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://ec.europa.eu/taxation_customs/vies/services/checkVatService")>  _
+        Public ReadOnly Property WelvovikNMySql_eu_europa_ec_checkVatService() As String
+            Get
+                Return CType(Me("WelvovikNMySql_eu_europa_ec_checkVatService"), String)
+            End Get
+        End Property
+    End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.Welvovik.My.MySettings
+            Get
+                Return Global.Welvovik.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,256 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Chiamate e assistenza tecnica (issue 18, J81–J86) sul database di prova in modalità demo.
+''' </summary>
+Public Class ChiamateTests
+
+    ' Sotto 50000: i codici più alti non aggiornano la scheda (idcliente_TextChanged).
+    Private Const CodiceCliente As Integer = 4918
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        Conn.Execute("delete from clienti where codice=" & CodiceCliente)
+        Conn.Execute("insert into clienti (codice,ragione) values (" & CodiceCliente & ",'CLIENTE CHIAMATE')")
+    End Sub
+
+    Private Shared Function Valore(sql As String) As Object
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, Conn, 3, 3)
+        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
+        rs.Close()
+        Return v
+    End Function
+
+    ' Apre (con ShowDialog) quel che fa azione, e passa la maschera modale di tipo T a leggi, poi la chiude.
+    Private Shared Sub ConMaschera(Of T As Form)(azione As Action, leggi As Action(Of T))
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault
+                               If f Is Nothing Then Exit Sub
+                               t.Stop()
+                               Try
+                                   leggi(f)
+                               Finally
+                                   f.Close()
+                               End Try
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function Chiamata(motivo As String, ora As String) As Integer
+        Conn.Execute("delete from chiamate where motivo='" & motivo & "'")
+        Conn.Execute("insert into chiamate (idcliente,datachiamata,dataappuntamento,orainizio,orafine,motivo) values (" & CodiceCliente & ",curdate(),curdate(),'" & ora & "','" & Format(TimeValue(ora).AddMinutes(30), "HH:mm") & "','" & motivo & "')")
+        Return CInt(Valore("select max(id) from chiamate"))
+    End Function
+
+    <Fact>
+    Public Sub HomeChiamateDalMenuMostraLaChiamataNellaGrigliaENelCalendario()
+        Dim id = Chiamata("Caldaia in blocco", "09:00")
+        Dim menu As New frmmenu
+        Dim righe As New List(Of String)
+        Dim appuntamenti As New List(Of Calendar.Appointment)
+        ConMaschera(Of frmchiamatehome)(
+            Sub() menu.ToolStripMenuItem52.PerformClick(),
+            Sub(h)
+                For Each r As DataGridViewRow In h.griglia.Rows
+                    righe.Add(r.Cells("Motivo").Value & "|" & r.Cells("id").Value)
+                Next
+                Dim args As New Calendar.ResolveAppointmentsEventArgs(Today, Today.AddDays(7))
+                h.GetType.GetMethod("DayView1_ResolveAppointments", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(h, {h.DayView1, args})
+                appuntamenti.AddRange(args.Appointments)
+            End Sub)
+        menu.Dispose()
+        Assert.Contains("Caldaia in blocco|" & id, righe)
+        Dim a = appuntamenti.Single(Function(x) x.Id = id)
+        Assert.Equal("CLIENTE CHIAMATE Caldaia in blocco", a.Title)
+        Assert.Equal(Today.AddHours(9), a.StartDate)
+        Assert.Equal(Today.AddHours(9.5), a.EndDate)
+    End Sub
+
+    <Fact>
+    Public Sub SpostareLAppuntamentoNelCalendarioAggiornaLaChiamata()
+        Dim id = Chiamata("Spostamento prova", "08:00")
+        Dim h As New frmchiamatehome
+        h.Show()
+        h.DayView1.Refresh()
+        ' La prima colonna è oggi, dalle 8:00 (mezz'ora = HalfHourHeight punti dopo l'intestazione)
+        Dim giu = GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim su = GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim y0 = 20 + h.DayView1.HalfHourHeight \ 2
+        giu.Invoke(h.DayView1, {New MouseEventArgs(MouseButtons.Left, 1, 50, y0, 0)})
+        Assert.Equal(id, h.DayView1.SelectedAppointment.Id)
+        su.Invoke(h.DayView1, {New MouseEventArgs(MouseButtons.Left, 1, 50, y0 + 4 * h.DayView1.HalfHourHeight, 0)})
+        h.Close()
+        Assert.Equal("10:00", Valore("select orainizio from chiamate where id=" & id))
+        Assert.Equal("10:30", Valore("select orafine from chiamate where id=" & id))
+        Assert.Equal(Today, CDate(Valore("select dataappuntamento from chiamate where id=" & id)))
+    End Sub
+
+    <Fact>
+    Public Sub SchedaChiamataSalvaLaChiamataEGliApparecchiSpuntati()
+        Conn.Execute("delete from apparecchi where idcliente=" & CodiceCliente)
+        Conn.Execute("insert into apparecchi (idcliente,tipoapparecchio,Marca,modello) values (" & CodiceCliente & ",'Caldaia','Vaillant','EcoTec')")
+        Dim idApparecchio = CInt(Valore("select max(id) from apparecchi"))
+        Conn.Execute("delete from chiamate where motivo='Perdita acqua'")
+
+        Dim f As New frmchiamate
+        f.Show()
+        f.idcliente.Text = CodiceCliente
+        Assert.Contains("CLIENTE CHIAMATE", f.cliente_d.Text)
+        Assert.Equal("Caldaia Vaillant EcoTec", f.apparecchi.Items(0))
+        f.apparecchi.SetItemChecked(0, True)
+        f.Motivo.Text = "Perdita acqua"
+        f.dataappuntamento.Text = "15/01/2027"
+        f.orainizio.Text = "14:00"
+        f.orafine.Text = "15:00"
+        f.statochiamata.SelectedIndex = 10
+        f.urgente.Checked = True
+        f.Salvabutt.PerformClick()
+
+        Dim id = CInt(Valore("select id from chiamate where motivo='Perdita acqua'"))
+        Assert.Equal(New Date(2027, 1, 15), CDate(Valore("select dataappuntamento from chiamate where id=" & id)))
+        Assert.Equal("10", Valore("select statochiamata from chiamate where id=" & id).ToString)
+        Assert.True(CBool(Valore("select urgente from chiamate where id=" & id)))
+        Assert.Equal(idApparecchio, CInt(Valore("select idapparecchio from chiamateapparecchi where idchiamata=" & id)))
+
+        ' Riaperta, la scheda rilegge la chiamata e l'apparecchio spuntato
+        Dim g As New frmchiamate
+        g.id.Text = id
+        Assert.Equal("Perdita acqua", g.Motivo.Text)
+        Assert.Equal("Tecnico assegnato", g.statochiamata.Text)
+        Assert.True(g.apparecchi.GetItemChecked(0))
+        g.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SchedaInterventoSalvaTestataERigheDiMateriale()
+        Conn.Execute("delete from magazz where Codice='CHIAM01'")
+        Conn.Execute("insert into magazz (Codice,Descrizione,Prezzo1,UM1,CodiceIva) values ('CHIAM01','Valvola gas',12.5,'PZ',22)")
+        Conn.Execute("delete from tipointerventi where descrizione='Manutenzione prova'")
+        Conn.Execute("insert into tipointerventi (descrizione) values ('Manutenzione prova')")
+        Dim idTipo = CInt(Valore("select max(id) from tipointerventi"))
+
+        Dim f As New frmchiamateintervento
+        f.Show()
+        f.idcliente.Text = CodiceCliente
+        f.noteintervento.Text = "Sostituita valvola"
+        f.idtipointervento.SelectedItem = "Manutenzione prova"
+        f.codice.Text = "CHIAM01"
+        f.quantità.Text = "2"
+        f.btn_ok.PerformClick()
+        Assert.Equal("Valvola gas", f.griglia.Item("Descrizione", 0).Value)
+        f.Salvabutt.PerformClick()
+
+        Dim id = CInt(Valore("select max(id) from chiamateinterventi"))
+        Assert.Equal("Sostituita valvola", Valore("select noteintervento from chiamateinterventi where id=" & id))
+        Assert.Equal(idTipo, CInt(Valore("select idtipointervento from chiamateinterventi where id=" & id)))
+        Assert.Equal(CodiceCliente, CInt(Valore("select idcliente from chiamateinterventi where id=" & id)))
+        Assert.Equal(2D, CDec(Valore("select quantità from chiamateinterventidett where idchiamateinterventi=" & id & " and codice='CHIAM01'")))
+        Assert.Equal(12.5D, CDec(Valore("select prezzo_unitario from chiamateinterventidett where idchiamateinterventi=" & id)))
+    End Sub
+
+    <Fact>
+    Public Sub FoglioViaggioSalvaTestataERigheDiMateriale()
+        Conn.Execute("delete from magazz where Codice='CHIAM02'")
+        Conn.Execute("insert into magazz (Codice,Descrizione,Prezzo1,UM1,CodiceIva) values ('CHIAM02','Tubo rame',3,'MT',22)")
+        Conn.Execute("insert into automezzi (Descrizione,targa) values ('Furgone prova','AB123CD')")
+        Dim idMezzo = CInt(Valore("select max(id) from automezzi"))
+
+        Dim f As New frmchiamatefoglioviaggio
+        f.Show()
+        f.idcliente.Text = CodiceCliente
+        f.idautomezzo.Text = idMezzo
+        Assert.Equal("Furgone prova", f.automezzo_d.Text)
+        f.Numero.Text = "FV-918"
+        f.kmpartenza.Text = "1200"
+        f.kmrientro.Text = "1350"
+        f.codice.Text = "CHIAM02"
+        f.quantità.Text = "5"
+        f.btn_ok.PerformClick()
+        f.Salvabutt.PerformClick()
+
+        Dim id = CInt(Valore("select max(id) from fogliviaggio"))
+        Assert.Equal("FV-918", Valore("select Numero from fogliviaggio where id=" & id))
+        Assert.Equal(Today, CDate(Valore("select data from fogliviaggio where id=" & id)))
+        Assert.Equal(idMezzo, CInt(Valore("select idautomezzo from fogliviaggio where id=" & id)))
+        Assert.Equal(150D, CDec(Valore("select kmrientro-kmpartenza from fogliviaggio where id=" & id)))
+        Assert.Equal(5D, CDec(Valore("select quantità from fogliviaggiodett where idfogliviaggio=" & id & " and codice='CHIAM02'")))
+    End Sub
+
+    <Fact>
+    Public Sub ApparecchioSalvaSoloConIlCliente()
+        Conn.Execute("delete from apparecchi where matricola='MAT-918'")
+        Dim f As New frmchiamateapparecchi
+        f.Show()
+        f.tipoapparecchio.Text = "Condizionatore"
+        f.marca.Text = "Daikin"
+        f.matricola.Text = "MAT-918"
+        f.dataacquisto.Text = "01/02/2024"
+
+        ' Senza cliente la scheda è incompleta e non si salva
+        Dim messaggi = 0
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.GetType.Name.Contains("MessageBox")).ToList
+                                   messaggi += 1
+                                   m.Close()
+                               Next
+                           End Sub
+        t.Start()
+        f.Salvabutt.PerformClick()
+        t.Dispose()
+        Assert.Equal(1, messaggi)
+        Assert.Null(Valore("select id from apparecchi where matricola='MAT-918'"))
+
+        f.idcliente.Text = CodiceCliente
+        f.Salvabutt.PerformClick()
+        Assert.Equal(CodiceCliente, CInt(Valore("select idcliente from apparecchi where matricola='MAT-918'")))
+        Assert.Equal("Daikin", Valore("select Marca from apparecchi where matricola='MAT-918'"))
+        Assert.Equal(New Date(2024, 2, 1), CDate(Valore("select dataacquisto from apparecchi where matricola='MAT-918'")))
+    End Sub
+
+    <Fact>
+    Public Sub TecniciAutomezziETipiInterventoSalvanoNellaLoroTabella()
+        Conn.Execute("delete from tecnici where Nominativo='Mario Tecnico'")
+        Dim t As New frmchiamatetecnici
+        t.Show()
+        t.Nominativo.Text = "Mario Tecnico"
+        t.Telefono.Text = "0471 123456"
+        t.SalvaToolStripButton.PerformClick()
+        Assert.Equal("0471 123456", Valore("select Telefono from tecnici where Nominativo='Mario Tecnico'"))
+        Assert.Contains("Mario Tecnico", t.Griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+        t.Close()
+
+        Conn.Execute("delete from automezzi where targa='ZZ918ZZ'")
+        Dim a As New frmchiamateautomezzi
+        a.Show()
+        a.Descrizione.Text = "Auto tecnico"
+        a.targa.Text = "ZZ918ZZ"
+        a.SalvaToolStripButton.PerformClick()
+        Assert.Equal("Auto tecnico", Valore("select Descrizione from automezzi where targa='ZZ918ZZ'"))
+        a.Close()
+
+        Conn.Execute("delete from tipointerventi where descrizione='Collaudo prova'")
+        Dim ti As New frmchiamatetipointervento
+        ti.Show()
+        ti.Descrizione.Text = "Collaudo prova"
+        ti.SalvaToolStripButton.PerformClick()
+        Assert.NotNull(Valore("select id from tipointerventi where descrizione='Collaudo prova'"))
+        ti.Close()
+    End Sub
+End Class

@@ -1,0 +1,72 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Le maschere comuni (issue 6): l'elenco dei risultati, la scelta con F2 e la casella TestoG.
+''' </summary>
+Public Class SharedFormsTests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+    End Sub
+
+    ' Il doppio clic dell'utente sulla cella (colonna, riga).
+    Private Shared Sub DoppioClic(griglia As DataGridView, colonna As Integer, riga As Integer)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(griglia, {New DataGridViewCellEventArgs(colonna, riga)})
+    End Sub
+
+    <Fact>
+    Public Sub ElencoDoppioClicApreLaChiamataDellaRiga()
+        Dim f As New FrmElenco
+        f.Flag = "FRMCHIAMATE"
+        f.griglia.Columns.Add("id", "id")
+        f.griglia.Columns.Add("Motivo", "Motivo")
+        f.griglia.Rows.Add(4711, "Guasto")
+
+        ' La maschera aperta in modo modale si legge e si chiude dal suo ciclo di messaggi.
+        Dim idAperto As String = Nothing
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim aperta = Application.OpenForms.OfType(Of frmchiamate).FirstOrDefault
+                               If aperta Is Nothing Then Exit Sub
+                               t.Stop()
+                               idAperto = aperta.id.Text
+                               aperta.Close()
+                           End Sub
+        t.Start()
+        DoppioClic(f.griglia, 1, 0)
+        t.Dispose()
+        f.Dispose()
+        Assert.Equal("4711", idAperto)
+    End Sub
+
+    <Fact>
+    Public Sub ListaGenScriveLaSceltaInActControl()
+        Dim casella As New TextBox
+        ActControl = casella
+        Dim f As New FrmListaGen
+        f.Lista.ColumnCount = 2
+        f.Lista.Rows.Add("22", "Iva 22%")
+        f.Lista.Rows.Add("10", "Iva 10%")
+        DoppioClic(f.Lista, 1, 1)
+        Assert.Equal("10", casella.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TestoGFormattaIlValoreSecondoIlTipo()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        SFormato = "#,##0.00"
+        Dim importo As New TestoG With {.Tipo = TestoG.TipoDato.Valuta}
+        importo.Text = "1234.5"
+        Assert.Equal("1.234,50", importo.Text)
+        Dim descrizione As New TestoG With {.Tipo = TestoG.Tipi.Testo}
+        descrizione.Text = "1234.5"
+        Assert.Equal("1234.5", descrizione.Text)
+    End Sub
+End Class

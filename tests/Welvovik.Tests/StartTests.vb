@@ -1,0 +1,44 @@
+Imports System.IO
+Imports Welvovik
+
+''' <summary>
+''' L'avvio (issue 5): connessione da parametrimysql.txt, parametri, accesso e controlli di licenza,
+''' sul database di prova in modalità demo.
+''' </summary>
+Public Class StartTests
+
+    Public Sub New()
+        ' parametrimysql.txt come lo scrive frmparametriMySql, verso il database di prova
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+    End Sub
+
+    <Fact>
+    Public Sub AvvioApreArchivioCaricaParametriEControllaAccesso()
+        Assert.Equal(1, CInt(Conn.State))
+        Assert.Equal("welvovik_test", NomeSchemaMySql)
+        Assert.False(Parametri.EOF)
+        Assert.NotNull(ParametriObj)
+        Assert.NotNull(ParametriObjB)
+
+        Dim f As New frmLogin
+        Assert.False(f.Accedi("admin", "sbagliata"))
+        Assert.True(f.Accedi("admin", "admin"))
+        Assert.Equal("admin", nomeutente)
+        Assert.Equal(1, TipoUtente)
+    End Sub
+
+    <Fact>
+    Public Sub LicenzaDemoContaGliAvviiEFatturaElettronicaNonAbilitata()
+        Dim avvii As Integer = ParametriObj.ac
+        Dim cv As New ClassiVarie
+        cv.ControlloPeriodoProva()
+        Assert.True(FlagDemo)
+        Assert.Equal(avvii + 1, ParametriObj.ac)
+
+        cv.VerificaAttivazioneFatturaElettronica()
+        Assert.False(FatturaElettronicaAbilitata)
+    End Sub
+End Class

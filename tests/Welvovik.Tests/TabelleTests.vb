@@ -1,0 +1,238 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Tabelle, parametri, utenti e accessi (issue 19, J87–J97) sul database di prova in modalità demo.
+''' </summary>
+Public Class TabelleTests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+    End Sub
+
+    Private Shared Function Valore(sql As String) As Object
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, Conn, 3, 3)
+        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
+        rs.Close()
+        Return v
+    End Function
+
+    ''' <summary>
+    ''' Esegue l'azione rispondendo ai messaggi (MsgBox) che apre con la risposta data; restituisce
+    ''' quanti messaggi sono stati chiusi.
+    ''' </summary>
+    Private Shared Function ConMessaggi(azione As Action, Optional risposta As DialogResult = DialogResult.OK) As Integer
+        Dim chiusi As Integer = 0
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                   If f.Modal AndAlso f.GetType.Name.Contains("MessageBox") Then
+                                       chiusi += 1
+                                       f.DialogResult = risposta
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+        Return chiusi
+    End Function
+
+    <Fact>
+    Public Sub ParametriSalvaGeneraliPerPcEParametriB()
+        Dim f As New FrmParametri
+        Assert.Equal(0, ConMessaggi(Sub() f.Show()))
+        Assert.Equal(6, f.TabControl1.TabPages.Count)
+        f.ragionesoc.Text = "DITTA PROVA PARAMETRI"
+        f.escuscita.Checked = True
+        f.portaecr.Text = "9100"
+        f.smssender.Text = "Mittente Prova"
+        f.ChiudiTuttiIWelvovik.Checked = True
+        f.BTN_CHIUDI.PerformClick()
+
+        Assert.Equal("DITTA PROVA PARAMETRI", Valore("select ragionesoc from parametrigenerali order by id limit 1").ToString)
+        Assert.Equal(1, CInt(Valore("select escuscita from parametrigenerali order by id limit 1")))
+        Assert.Equal("9100", Valore("select portaecr from parametriperpc where identificativopc=" & IdentificativoPc).ToString)
+        Assert.Contains("Mittente Prova", Valore("select ParametriB from parametrigenerali order by id limit 1").ToString)
+        Assert.True(ParametriObjB.ChiudiTuttiIWelvovik)
+
+        ' Riaperta, la maschera mostra i valori salvati
+        Dim g As New FrmParametri
+        Assert.Equal(0, ConMessaggi(Sub() g.Show()))
+        Assert.Equal("DITTA PROVA PARAMETRI", g.ragionesoc.Text)
+        Assert.True(g.escuscita.Checked)
+        Assert.Equal("9100", g.portaecr.Text)
+        Assert.Equal("Mittente Prova", g.smssender.Text)
+        g.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ParametriPredefinitiRiempionoIlTestoJsonVuoto()
+        Dim f As New FrmParametri
+        f.Show()
+        f.ParametriTooEasyAPI.Text = ""
+        f.Button23.PerformClick()
+        Assert.True(Funzioni.JsonValido(f.ParametriTooEasyAPI.Text))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ProgressiviSalvaUnNuovoProgressivo()
+        Dim f As New FrmProgressivi
+        f.Show()
+        f.tipo.Text = "PROVATABELLE"
+        f.lettera.Text = "Z"
+        f.Numero.Text = "41"
+        f.Button2.PerformClick()
+        Assert.Equal(41, CInt(Valore("select numero from progressivi1 where tipo='PROVATABELLE' and lettera='Z'")))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PagamentoSalvaERilegge()
+        Dim f As New frmpagamento
+        f.Show()
+        f.Codice.Text = "77"
+        f.Descrizione.Text = "RIBA 30 GG PROVA"
+        f.NRate.Text = "1"
+        f.Codice_FE.Text = "MP12"
+        f.btn_salva.PerformClick()
+        Dim id = Valore("select id from pagamento where codice=77 and descrizione='RIBA 30 GG PROVA'")
+        Assert.NotNull(id)
+        Assert.Equal("MP12", Valore("select codice_fe from pagamento where id=" & id).ToString)
+
+        ' Il doppio clic sulla riga la rimette nella scheda
+        f.Id.Text = id.ToString
+        Assert.Equal("RIBA 30 GG PROVA", f.Descrizione.Text)
+        Assert.Equal("MP12", f.Codice_FE.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PagamentoSenzaDescrizioneNonSalva()
+        Dim f As New frmpagamento
+        f.Show()
+        f.Codice.Text = "78"
+        Dim messaggi = ConMessaggi(Sub() f.btn_salva.PerformClick())
+        Assert.Equal(1, messaggi)
+        Assert.Null(Valore("select id from pagamento where codice=78"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CodiceIvaSalvaAliquotaENatura()
+        Dim f As New frmCodiceIva
+        f.Show()
+        f.Codice.Text = "95"
+        f.Descrizione.Text = "ESENTE ART.10 PROVA"
+        f.Aliquota.Text = "0"
+        f.Natura.Text = "N4"
+        f.OmaggioRivalsaIva.Checked = True
+        f.btn_salva.PerformClick()
+        Assert.Equal("N4", Valore("select natura from tab_iva where codice=95").ToString)
+        Assert.Equal(1, CInt(Valore("select OmaggioRivalsaIva from tab_iva where codice=95")))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TabelleVarieNomiMagazziniDaEditListeJson()
+        Dim tabella As New Welvovik0.TabelleJson
+        Dim lista As New List(Of String)
+        Dim f As New frmEditListeJson With {.lista = lista}
+        f.Show()
+        f.griglia.Rows.Add("Negozio")
+        f.griglia.Rows.Add("Deposito")
+        f.Close()
+        tabella.SetNomeMagazzinos(lista)
+        Assert.Equal({"Negozio", "Deposito"}, tabella.GetListaNomeMagazzinos.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub TabelleVarieStringhePerVenditaSalva()
+        Dim f As New frmStringhePerVendita
+        f.Show()
+        f.riga1.Text = "GRAZIE"
+        f.Riga2.Text = "ARRIVEDERCI PROVA"
+        f.btn_salva.PerformClick()
+        Assert.Equal("GRAZIE", Valore("select riga1 from stringapuntotel where riga2='ARRIVEDERCI PROVA'").ToString)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UtentiSalvaChiaveEPasswordCheIlLoginAccetta()
+        Dim f As New frmUtenti
+        f.Show()
+        f.Nomeutente.Text = "cassiere" & Environment.TickCount
+        Dim nome = f.Nomeutente.Text
+        f.Password.Text = "segreta"
+        f.tipo.Text = "2"
+        f.CheckedListBox1.SetItemChecked(3, True)
+        f.CheckedListBox1.SetItemChecked(21, True)
+        f.btn_salva.PerformClick()
+        f.Close()
+
+        Dim login As New frmLogin
+        Assert.False(login.Accedi(nome, "sbagliata"))
+        Assert.True(login.Accedi(nome, "segreta"))
+        Assert.Equal(2, TipoUtente)
+        Assert.Equal("000100000000000000000100", glchiaveutente)
+        Assert.Equal("1", Mid(glchiaveutente, 22, 1))
+    End Sub
+
+    <Fact>
+    Public Sub CambioPasswordRichiedeLaVecchiaELaConferma()
+        Conn.Execute("delete from nomiutenti where NomeUTENTE='provapwd'")
+        Conn.Execute("insert into nomiutenti (NomeUTENTE, password, tipo) values ('provapwd', '" & mylibreria.Rp(mylibreria.RC4("vecchia", "Welvovik")) & "', 2)")
+        nomeutente = "provapwd"
+        Dim f As New FrmCambioPassword
+        f.Show()
+        f.Vecchiapassword.Text = "vecchia"
+        f.Nuovapassword.Text = "nuova"
+        f.confermapassword.Text = "diversa"
+        ConMessaggi(Sub() f.Aggiorna.PerformClick())
+        Assert.True(New frmLogin().Accedi("provapwd", "vecchia"))
+
+        f.confermapassword.Text = "nuova"
+        ConMessaggi(Sub() f.Aggiorna.PerformClick())
+        Assert.True(New frmLogin().Accedi("provapwd", "nuova"))
+        Assert.False(New frmLogin().Accedi("provapwd", "vecchia"))
+    End Sub
+
+    <Fact>
+    Public Sub AccessiOperazioniElencaLeRegistrazioniFiltrate()
+        Conn.Execute("insert into accessioperazioni (data, tipooperazione, destinatario, utente) values (curdate(), 'PROVAACCESSI', 'Cliente prova', 'admin')")
+        Dim f As New frmaccessioperazioni
+        f.Show()
+        f.Tipooperazione.Text = "PROVAACCESSI"
+        Dim righe As Integer = -1
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim elenco = Application.OpenForms.OfType(Of FrmElenco).FirstOrDefault
+                               If elenco Is Nothing Then Exit Sub
+                               t.Stop()
+                               righe = elenco.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                               elenco.Close()
+                           End Sub
+        t.Start()
+        f.btn_verifica.PerformClick()
+        t.Dispose()
+        Assert.True(righe >= 1)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AvanzateElencaLeTabelleDellArchivio()
+        Dim f As New FrmAvanzate
+        f.Show()
+        Assert.Contains("nomiutenti", f.Tabelle.Items.Cast(Of String).Select(Function(s) s.ToLower))
+        f.Close()
+    End Sub
+End Class

@@ -327,9 +327,9 @@ CREATE TABLE `clienti` (
   `pec` text DEFAULT '',
   `anagraficapubblicaamministrazione` tinyint(1) DEFAULT 0,
   `codicecup` text DEFAULT '',
-  `Fatturazioneaprezzidifferenziatisultrattamentoiva` int DEFAULT 0,
+  `Fatturazioneaprezzidifferenziatisultrattamentoiva` tinyint(1) DEFAULT 0,
   `fidogiorni` int DEFAULT 0,
-  `CausaliConRiepiloghiArticoli` int DEFAULT 0,
+  `CausaliConRiepiloghiArticoli` tinyint(1) DEFAULT 0,
   `città` text DEFAULT '',
   `ragione1` text DEFAULT '',
   `statoditta` text DEFAULT '',
@@ -1641,6 +1641,14 @@ CREATE TABLE `partitarioagenti` (
   `IdAgente` int DEFAULT 0,
   `NumDoc` varchar(255) DEFAULT '',
   `TipoDoc` varchar(255) DEFAULT '',
+  `idcliente` int DEFAULT 0,
+  `Datadoc` date NULL DEFAULT NULL,
+  `importofattura` decimal(19,4) DEFAULT 0,
+  `Importo` decimal(19,4) DEFAULT 0,
+  `importosiva` decimal(19,4) DEFAULT 0,
+  `pagato1` decimal(19,4) DEFAULT 0,
+  `pagato2` decimal(19,4) DEFAULT 0,
+  `pagato3` decimal(19,4) DEFAULT 0,
   `id` int NOT NULL AUTO_INCREMENT,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -1668,11 +1676,7 @@ CREATE TABLE `partitarioclienti` (
   `tipo` varchar(255) DEFAULT '',
   `XML` text DEFAULT '',
   `NomeFileXML` text DEFAULT '',
-  `indirizzo` varchar(255) DEFAULT '',
-  `citta` varchar(255) DEFAULT '',
   `ID` int DEFAULT 0,
-  `ragione` varchar(255) DEFAULT '',
-  `telefono` varchar(255) DEFAULT '',
   `descrizione` varchar(255) DEFAULT '',
   PRIMARY KEY (`Idnum`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
@@ -1691,9 +1695,6 @@ CREATE TABLE `partitarioclientipag` (
   `banca` varchar(255) DEFAULT '',
   `assegno` int DEFAULT 0,
   `Operatore` varchar(255) DEFAULT '',
-  `codcliente` int DEFAULT 0,
-  `TipoDocumento` varchar(255) DEFAULT '',
-  `iddocumento` int DEFAULT 0,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

@@ -574,6 +574,7 @@ Public Class ClassiVarie
                 End If
                 ParametriObj.ac += 1
                 DB.ParametriObjs.AddOrUpdate(ParametriObj)
+                DB.SaveChanges()
             End If
         End Using
     End Sub

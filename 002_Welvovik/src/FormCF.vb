@@ -11,7 +11,7 @@ Public Class FormCF
     End Sub
 
     ''' <summary>
-    ''' End stops the whole application at once, so other open forms never get their closing events.
+    ''' Closes only this form (End would stop the whole program).
     ''' </summary>
     Private Sub cmdEsci_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEsci.Click
         Me.Close()

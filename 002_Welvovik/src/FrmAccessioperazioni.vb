@@ -19,11 +19,11 @@ Public Class frmaccessioperazioni
             .Rows.Clear()
             .ColumnCount = 0
             .Columns.Add("ID", "ID")
-            .Columns.Add("Data", "Data")
-            .Columns.Add("Utente", "Utente")
-            .Columns.Add("tipoOperazione", "Tipo operazione")
-            .Columns.Add("Destinatario", "Note")
-            .Columns("id").Visible = False
+            .Columns.Add("data", "Data")
+            .Columns.Add("utente", "Utente")
+            .Columns.Add("tipooperazione", "Tipo operazione")
+            .Columns.Add("destinatario", "Note")
+            .Columns("ID").Visible = False
 
             Dim mysql As String
             ' "where true" lets each filter below begin with " and", whichever filters are set.

@@ -164,7 +164,7 @@ Partial Public Class FrmContRegistrazione
 
 #End Region
 
-    Private Sub CentroCodice_TextChanged(sender As Object, e As EventArgs)
+    Private Sub CentroCodice_TextChanged(sender As Object, e As EventArgs) Handles CentroCodice.TextChanged
         Using ctx As New Welvovik0.DBWelvovik
             ' Description and id are cleared first, so a code with no match leaves both empty.
             CentroDescrizione.Text = ""
@@ -181,7 +181,7 @@ Partial Public Class FrmContRegistrazione
 
     End Sub
 
-    Private Sub IdCentro_TextChanged(sender As Object, e As EventArgs)
+    Private Sub IdCentro_TextChanged(sender As Object, e As EventArgs) Handles IdCentro.TextChanged
         Using ctx As New Welvovik0.DBWelvovik
             ' The id text is converted to a number before the lookup, so only a numeric id can
             ' match.
@@ -193,7 +193,7 @@ Partial Public Class FrmContRegistrazione
         End Using
     End Sub
 
-    Private Sub CentroCodice_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub CentroCodice_KeyDown(sender As Object, e As KeyEventArgs) Handles CentroCodice.KeyDown
         If e.KeyCode = Keys.F2 Then
             ' F2 opens the ContCentri lookup, searched by code, starting from the text already
             ' typed.

@@ -13,10 +13,13 @@ Public Class FrmElenco
     Public myNomefilecampione As String = "elenco.xlsx"
     Dim DettaglioModificato As Boolean
 
-    ' Il valore della colonna nella riga, 0 se la griglia non ha quella colonna.
+    ' Il valore della colonna nella riga, 0 se la griglia non ha quella colonna. Il nome si cerca
+    ' senza badare a maiuscole ("Id", "id"), come fa .NET e non Mono.
     Private Function IdRiga(riga As Integer, colonna As String) As Long
-        If Not griglia.Columns.Contains(colonna) Then Return 0
-        Return CdblX(griglia.Rows(riga).Cells(colonna).Value)
+        For Each c As DataGridViewColumn In griglia.Columns
+            If String.Compare(c.Name, colonna, True) = 0 Then Return CdblX(griglia.Rows(riga).Cells(c.Index).Value)
+        Next
+        Return 0
     End Function
 
     Private Sub griglia_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles griglia.CellDoubleClick
@@ -41,15 +44,8 @@ Public Class FrmElenco
                 f.ShowDialog()
                 f.Dispose()
             Case "155"
-                ' Errori formali: la riga porta l'id della fattura; partitario: il codice dell'anagrafica.
-                If IdRiga(e.RowIndex, "id") <> 0 Then
-                    VisualizzaDettaglioFattura(IdRiga(e.RowIndex, "id"))
-                ElseIf IdRiga(e.RowIndex, "codice") <> 0 Then
-                    Dim f As New FrmAnagrafica
-                    f.id.Text = IdRiga(e.RowIndex, "codice")
-                    f.ShowDialog()
-                    f.Dispose()
-                End If
+                ' Errori formali: la riga porta l'id della fattura.
+                If IdRiga(e.RowIndex, "id") <> 0 Then VisualizzaDettaglioFattura(IdRiga(e.RowIndex, "id"))
             Case "NOPERAZIONE"
                 If IdRiga(e.RowIndex, "IdNumberFattura") <> 0 Then VisualizzaDettaglioFattura(IdRiga(e.RowIndex, "IdNumberFattura"))
             Case "FRMCHIAMATE"

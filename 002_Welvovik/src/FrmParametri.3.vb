@@ -159,7 +159,7 @@ Partial Public Class FrmParametri
         btnRow.HeaderText = "Qrcode"
         grigliaqrcode.Columns.Add(btnRow)
         grigliaqrcode.AllowUserToAddRows = False
-        grigliaqrcode.Columns.Add("Voce", "Voce")
+        grigliaqrcode.Columns.Add("voce", "Voce")
         grigliaqrcode.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
         grigliaqrcode.RowTemplate.DefaultCellStyle.WrapMode = DataGridViewTriState.False
 

@@ -475,7 +475,7 @@ Partial Class FrmParametri
     End Function
 
     Private Function Etichetta(nome As String) As String
-        Return System.Text.RegularExpressions.Regex.Replace(nome, "([a-zàèéìòù0-9])([A-Z])", "$1 $2").Replace("_", " ")
+        Return System.Text.RegularExpressions.Regex.Replace(nome, "(?<=[a-zàèéìòù0-9])(?=[A-Z])|(?<=[A-Z])(?=[A-Z][a-zàèéìòù])", " ").Replace("_", " ")
     End Function
 
     ''' <summary>

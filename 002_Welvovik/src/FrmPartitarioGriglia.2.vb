@@ -4,7 +4,7 @@ Imports System.Data.Entity.Migrations
 Partial Public Class Frmpartitariogriglia
     Inherits System.Windows.Forms.Form
 
-    Private Sub griglia_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub griglia_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles griglia.CellEndEdit
         Dim rs As New ADODB.Recordset
         If CdblX(griglia.Item("idpagamento", e.RowIndex).Value) <> 0 Then
             ' Rows with a payment id are payment lines and are saved to partitarioclientipag; rows
@@ -43,11 +43,11 @@ Partial Public Class Frmpartitariogriglia
         End If
     End Sub
 
-    Private Sub griglia_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
+    Private Sub griglia_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles griglia.ColumnWidthChanged
         ScriviLarghezzaColonne(sender)
     End Sub
 
-    Private Sub griglia_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub griglia_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles griglia.KeyDown
         Using Conn0 As New Welvovik0.DBWelvovik
             ' Users other than type 1 get no Delete or F3 handling when the tenth character of
             ' glchiaveutente is "0".
@@ -179,9 +179,9 @@ Partial Public Class Frmpartitariogriglia
                         For r As Integer = griglia.CurrentRow.Index + 1 To griglia.Rows.Count - 1
                             If griglia.Rows(r).Cells("idnum").Value = 0 And griglia.Rows(r).Cells("idpagamento").Value = 0 Then
 
-                                griglia("TOTALE", r).Value = Format(EIM, SFormato)
-                                griglia("PAGATO", r).Value = Format(EP, SFormato)
-                                griglia("RESTO", r).Value = Format(EIM - EP, SFormato)
+                                griglia("totale", r).Value = Format(EIM, SFormato)
+                                griglia("Pagato", r).Value = Format(EP, SFormato)
+                                griglia("resto", r).Value = Format(EIM - EP, SFormato)
                                 Exit For
                             End If
                         Next
@@ -197,7 +197,7 @@ Partial Public Class Frmpartitariogriglia
         End Using
 
     End Sub
-    Private Sub griglia_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub griglia_KeyPress(sender As Object, e As KeyPressEventArgs) Handles griglia.KeyPress
         ' Enter is swallowed so it does not move the selection to the next row.
         If e.KeyChar = Chr(13) Then e.Handled = True
 

@@ -43,16 +43,16 @@ Partial Public Class Frmpartitario
     Friend WithEvents SenzaBollette As Windows.Forms.CheckBox
     Friend WithEvents CheckSenzaBolletteToolStripMenuItem As Windows.Forms.ToolStripMenuItem
 
-    Private Sub btn_chiudi_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btn_chiudi_Click(sender As System.Object, e As System.EventArgs) Handles btn_chiudi.Click
         Close()
     End Sub
 
-    Private Sub codcli_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub codcli_KeyDown(sender As Object, e As KeyEventArgs) Handles codcli.KeyDown
         ' F2 opens the lookup of master records for this box.
         If e.KeyCode = Keys.F2 Then TabellaAnagrafica(sender, "")
     End Sub
 
-    Private Sub codcli_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub codcli_TextChanged(sender As System.Object, e As System.EventArgs) Handles codcli.TextChanged
         Dim DC As New DBWelvovik
         IdClienteModifica(sender, DESCRIZFORNIT)
         ' A code that is empty or not numeric gives 0.
@@ -71,7 +71,7 @@ Partial Public Class Frmpartitario
         End If
     End Sub
 
-    Private Sub Frmpartitario_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub Frmpartitario_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' A user not of type 1 whose key has "0" in its ninth position cannot open this form.
         If TipoUtente <> 1 And Mid(glchiaveutente, 9, 1) = "0" Then Close() : Exit Sub
         UsaColoriInNoteUguali.Checked = LeggiValoredefault("UsaColoriInNoteUguali", IdentificativoPc) = "True"
@@ -82,7 +82,7 @@ Partial Public Class Frmpartitario
         Conn.Execute("delete from fatturedati where codcliente=942 and idnumber in (94824,97059)")
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
         Dim X As New frmPartitarioDati
         X.ShowDialog()
@@ -90,7 +90,7 @@ Partial Public Class Frmpartitario
     End Sub
 
 
-    Private Sub TipoDocumento_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TipoDocumento_KeyDown(sender As Object, e As KeyEventArgs) Handles TipoDocumento.KeyDown
         If e.KeyCode = Keys.F2 Then
             Dim Tabella As New TabelleJson
             ' The configured list of document types is used when it has entries. Otherwise the
@@ -106,7 +106,7 @@ Partial Public Class Frmpartitario
     Private Sub TipoDocumento_TextChanged(sender As System.Object, e As System.EventArgs)
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Dim X As New FrmAnagrafica
         X.codice.Text = codcli.Text
         X.ShowDialog()
@@ -285,11 +285,11 @@ Partial Public Class Frmpartitario
         Elenco.Dispose()
     End Sub
 
-    Private Sub idpagamento_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub idpagamento_KeyDown(sender As Object, e As KeyEventArgs) Handles idpagamento.KeyDown
         If e.KeyCode = Keys.F2 Then ModalitaPagamento(sender)
     End Sub
 
-    Private Sub idpagamento_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub idpagamento_TextChanged(sender As System.Object, e As System.EventArgs) Handles idpagamento.TextChanged
         ' Codes above 1000 skip the lookup and leave the current description in place.
         If Val(idpagamento.Text) > 1000 Then Exit Sub
         Dim rs As New Recordset
@@ -300,12 +300,12 @@ Partial Public Class Frmpartitario
         rs.Close()
     End Sub
 
-    Private Sub codagente_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub codagente_TextChanged(sender As System.Object, e As System.EventArgs) Handles codagente.TextChanged
         IdClienteModifica(sender, agente_desc)
     End Sub
 
 
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim e1 = New FrmElenco
         Dim rs As New Recordset
         Dim Frm As frmEditTabella

@@ -5,7 +5,7 @@ Imports Welvovik.Welvovik0
 Partial Public Class Frmpartitario
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
 
 
         Dim db As New DBWelvovik

@@ -1,7 +1,7 @@
 Partial Class Frmpartitario
     Inherits System.Windows.Forms.Form
 
-    Public Sub btn_ok_Click(sender As Object, e As EventArgs)
+    Public Sub btn_ok_Click(sender As Object, e As EventArgs) Handles btn_Ok.Click
         Dim Importorata As Decimal
         Dim Importopagato As Decimal
         Dim rs1 As New ADODB.Recordset
@@ -69,26 +69,26 @@ Partial Class Frmpartitario
             .Columns.Add("idpagamento", "")
 
             .Columns.Add("ditta", "Ditta")
-            .Columns.Add("Data", "Data")
+            .Columns.Add("data", "Data")
             .Columns.Add("tipodocumento", "Tipo doc.")
             .Columns.Add("numdoc", "N. doc.")
-            .Columns.Add("Totaledoc", "Totale")
-            .Columns.Add("Nrata", "N.rata")
+            .Columns.Add("totaledoc", "Totale")
+            .Columns.Add("nrata", "N.rata")
             .Columns.Add("Scadenza", "Scadenza")
 
-            .Columns.Add("Totale", "Importo")
+            .Columns.Add("totale", "Importo")
 
             .Columns.Add("Pagato", "Pagato")
-            .Columns.Add("Resto", "Resto")
-            .Columns.Add("Note", "Note")
-            .Columns.Add("Cig", "Cig")
-            .Columns.Add("Tipo", "Tipo")
-            .Columns.Add("Cod.pag.", "Cod.pag.")
-            .Columns.Add("Documentofile", "Documento")
+            .Columns.Add("resto", "Resto")
+            .Columns.Add("note", "Note")
+            .Columns.Add("cig", "Cig")
+            .Columns.Add("tipo", "Tipo")
+            .Columns.Add("cod.pag.", "Cod.pag.")
+            .Columns.Add("documentofile", "Documento")
             .Columns.Add("codcliente", "codcliente")
-            .Columns.Add("SaldoProgressivo", "Saldo progressivo")
+            .Columns.Add("saldoprogressivo", "Saldo progressivo")
             .Columns.Add("ProgFattureRicevute", "ProgFattureRicevute")
-            .Columns.Add("Operatore", "Operatore")
+            .Columns.Add("operatore", "Operatore")
 
             .Columns("idnum").Visible = False
             .Columns("idpagamento").Visible = False
@@ -96,13 +96,13 @@ Partial Class Frmpartitario
             .Columns("codcliente").Visible = False
 
             .Columns("ditta").ReadOnly = True
-            .Columns("pagato").ReadOnly = True
+            .Columns("Pagato").ReadOnly = True
             .Columns("resto").ReadOnly = True
-            .Columns("Documentofile").ReadOnly = True
+            .Columns("documentofile").ReadOnly = True
 
             .Columns("totaledoc").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("totale").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("pagato").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("Pagato").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("resto").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
         End With
@@ -397,7 +397,7 @@ Partial Class Frmpartitario
                                     frm.griglia.Rows.Add()
                                     frm.griglia("ditta", idnum).Value = t
                                     frm.griglia("totale", idnum).Value = Format(Importorata, SFormato)
-                                    frm.griglia("pagato", idnum).Value = Format(Importopagato, SFormato)
+                                    frm.griglia("Pagato", idnum).Value = Format(Importopagato, SFormato)
                                     frm.griglia("resto", idnum).Value = Format(Importorata - Importopagato, SFormato)
                                 End If
                                 'GIU2023
@@ -444,7 +444,7 @@ Partial Class Frmpartitario
                                         If daRiassuntivo = False Then
                                             frm.griglia.Rows.Add()
                                             frm.griglia("totale", idnum).Value = Format(Importorata, SFormato)
-                                            frm.griglia("pagato", idnum).Value = Format(Importopagato, SFormato)
+                                            frm.griglia("Pagato", idnum).Value = Format(Importopagato, SFormato)
                                             frm.griglia("resto", idnum).Value = Format(Importorata - Importopagato, SFormato)
                                             frm.griglia.Rows(idnum).DefaultCellStyle.BackColor = Color.Gray
                                             frm.griglia.Rows(idnum).DefaultCellStyle.ForeColor = Color.White
@@ -495,7 +495,7 @@ Partial Class Frmpartitario
                         frm.griglia("nrata", idnum).Value = NullotoVuoto(.Fields("NRata").Value)
                         On Error Resume Next
                         If IsDate(.Fields("Scadenza").Value) Then
-                            frm.griglia("scadenza", idnum).Value = Format(.Fields("Scadenza").Value, "d")
+                            frm.griglia("Scadenza", idnum).Value = Format(.Fields("Scadenza").Value, "d")
                         End If
                         On Error GoTo 0
 
@@ -508,7 +508,7 @@ Partial Class Frmpartitario
                         frm.griglia("cod.pag.", idnum).Value = .Fields("codpagamento").Value
                         frm.griglia("codcliente", idnum).Value = .Fields("codcliente").Value
                         frm.griglia("ProgFattureRicevute", idnum).Value = .Fields("PROTOCOLLOFATTURE").Value
-                        frm.griglia("Operatore", idnum).Value = .Fields("Operatore").Value
+                        frm.griglia("operatore", idnum).Value = .Fields("Operatore").Value
 
                         frm.griglia.Rows(idnum).DefaultCellStyle.BackColor = Color.White
                         If ParametriObjB.EvidenziaPartiteScadute Then
@@ -579,11 +579,11 @@ Partial Class Frmpartitario
                                     frm.griglia("codcliente", idnum).Value = .Fields("codcliente").Value
 
                                     frm.griglia("numdoc", idnum).Value = Rs2.Fields("tipopagamento").Value
-                                    frm.griglia("scadenza", idnum).Value = Format(Rs2.Fields("Data").Value, "d")
+                                    frm.griglia("Scadenza", idnum).Value = Format(Rs2.Fields("Data").Value, "d")
 
 
                                 End If
-                                frm.griglia("pagato", idnum).Value = Format(Rs2.Fields("Importo").Value, SFormato)
+                                frm.griglia("Pagato", idnum).Value = Format(Rs2.Fields("Importo").Value, SFormato)
                                 ' A nonzero amount converts to True, so zero payments are not
                                 ' highlighted.
                                 If Rs2.Fields("Importo").Value Then
@@ -677,7 +677,7 @@ Salta:
                     idnum = idnum + 1
                     frm.griglia.Rows.Add()
                     frm.griglia("totale", idnum).Value = Format(CumulativoCliente, SFormato)
-                    frm.griglia("pagato", idnum).Value = Format(PagatoCliente, SFormato)
+                    frm.griglia("Pagato", idnum).Value = Format(PagatoCliente, SFormato)
                     frm.griglia("resto", idnum).Value = Format(CumulativoCliente - PagatoCliente, SFormato)
 
                     frm.griglia.Rows(idnum).DefaultCellStyle.BackColor = Color.WhiteSmoke

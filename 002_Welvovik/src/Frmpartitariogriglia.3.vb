@@ -11,7 +11,7 @@ Partial Public Class Frmpartitariogriglia
         PrintDialog1.ShowDialog()
     End Sub
 
-    Private Sub ToolStripButton1_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
             'Anteprima di stampa
             If UCase(Orientamento.Text) = "VERTICALE" Then
@@ -87,7 +87,7 @@ Partial Public Class Frmpartitariogriglia
 
     End Sub
 
-    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
         Dim sum As Decimal = 0
         Dim str As String = ""
 
@@ -114,7 +114,7 @@ Partial Public Class Frmpartitariogriglia
     End Sub
 
 
-    Private Sub griglia_SelectionChanged(sender As Object, e As EventArgs)
+    Private Sub griglia_SelectionChanged(sender As Object, e As EventArgs) Handles griglia.SelectionChanged
         Using db As New DBWelvovik
             Dim res As Decimal = 0
             Dim listacelle As New Generic.List(Of Integer)
@@ -144,14 +144,14 @@ Partial Public Class Frmpartitariogriglia
         End Using
     End Sub
 
-    Private Sub AttivaModalitàModificaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AttivaModalitàModificaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AttivaModalitàModificaToolStripMenuItem.Click
         ' Not applies to the comparison, so the exit happens only when TipoUtente isn't 1 and the
         ' tenth character of glchiaveutente is "0".
         If Not TipoUtente = 1 And Mid(glchiaveutente, 10, 1) = "0" Then Exit Sub
         griglia.ReadOnly = False
     End Sub
 
-    Private Sub ResetColonneToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ResetColonneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetColonneToolStripMenuItem.Click
         If MsgBox("Reset delle colonne?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             For i = 0 To griglia.ColumnCount - 1
                 griglia.Columns(i).Width = 100
@@ -160,7 +160,7 @@ Partial Public Class Frmpartitariogriglia
         End If
     End Sub
 
-    Private Sub CopiaDatiDocumentiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CopiaDatiDocumentiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaDatiDocumentiToolStripMenuItem.Click
         Dim i As Integer
         For i = 0 To griglia.SelectedCells.Count - 1
             ' Each selected cell appends "^data;numdoc;totale" to the shared string. Nothing here
@@ -173,7 +173,7 @@ Partial Public Class Frmpartitariogriglia
         MsgBox("Operazione completata", vbInformation)
     End Sub
 
-    Private Sub EliminaRigheSelezionateToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EliminaRigheSelezionateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaRigheSelezionateToolStripMenuItem.Click
         If griglia.ReadOnly = False Then Exit Sub
         If MsgBox("Eliminare le righe selezionate?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             If MsgBox("Confermi l'eliminare delle righe selezionate?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
@@ -223,7 +223,7 @@ Partial Public Class Frmpartitariogriglia
     End Sub
 
 
-    Private Sub CorpoDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CorpoDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CorpoDocumentoToolStripMenuItem.Click
         ' A first cell of 0 means the current row is not a document entry.
         If CdblX(griglia.CurrentRow.Cells(0).Value) = 0 Then Exit Sub
         Dim rsTemp As New ADODB.Recordset

@@ -13,7 +13,7 @@ Imports Newtonsoft.Json
 Partial Public Class Frmpartitariogriglia
     Inherits System.Windows.Forms.Form
 
-    Private Sub StampaElencoFattureToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub StampaElencoFattureToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StampaElencoFattureToolStripMenuItem.Click
 
 
         Using db As New Welvovik.Welvovik0.DBWelvovik
@@ -93,7 +93,7 @@ Partial Public Class Frmpartitariogriglia
     End Sub
 
 
-    Private Sub StampaSollecitoToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub StampaSollecitoToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles StampaSollecitoToolStripMenuItem1.Click
         ' A row whose codcliente reads as 0 is refused before the reminder window opens.
         If CdblX(griglia.Item("codcliente", griglia.CurrentRow.Index).Value) = 0 Then
             MsgBox("Selezionare una riga con partita", vbExclamation)
@@ -106,7 +106,7 @@ Partial Public Class Frmpartitariogriglia
         frm.Dispose()
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         Using db As New DBWelvovik
 
             ' Val gives 0 for an empty or non-numeric cell. The lookup then finds nothing unless a
@@ -172,7 +172,7 @@ Partial Public Class Frmpartitariogriglia
     End Sub
 
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         Using db As New DBWelvovik
             Dim listaalbero = New List(Of Integer)
             Dim listaidnumxinviare = New List(Of Integer)
@@ -297,11 +297,11 @@ Partial Public Class Frmpartitariogriglia
 
     End Sub
 
-    Private Sub SelezionaTuttoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SelezionaTuttoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SelezionaTuttoToolStripMenuItem.Click
         griglia.SelectAll()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
         Try
             ' Any text other than "VERTICALE", in any case, including empty, prints landscape.
             If UCase(Orientamento.Text) = "VERTICALE" Then

@@ -52,7 +52,7 @@ Partial Module Module1
             ' last takes importo minus those Nrate-1 values, so the column always sums to importo.
             ' If the earlier shares come out at 33.33 for 100 over 3, the last is 100 - 66.66 =
             ' 33.34.
-            If rata < rsp.Fields("Nrate").Value Then griglia("importo", rata - 1).Value = mylibreria.Arrot(CDbl(orig / rsp.Fields("Nrate").Value), 0.01, 0) Else griglia("importo", rata - 1).Value = orig - (mylibreria.Arrot(CDbl(orig / rsp.Fields("Nrate").Value), 0.01, 0) * (rsp.Fields("Nrate").Value - 1))
+            If rata < rsp.Fields("Nrate").Value Then griglia("Importo", rata - 1).Value = mylibreria.Arrot(CDbl(orig / rsp.Fields("Nrate").Value), 0.01, 0) Else griglia("Importo", rata - 1).Value = orig - (mylibreria.Arrot(CDbl(orig / rsp.Fields("Nrate").Value), 0.01, 0) * (rsp.Fields("Nrate").Value - 1))
             Dim DEsc, DDec, DScad As Date
             Dim nesc As DateInterval = DateInterval.Day
             Dim ndec As DateInterval = DateInterval.Day
@@ -105,8 +105,8 @@ Partial Module Module1
             End If
             ' DataGridView column lookup by name ignores case, so "nrata" and "importo" find
             ' "NRata" and "Importo".
-            griglia("nrata", rata - 1).Value = rata
-            griglia("scadenza", rata - 1).Value = Format(DScad, "d")
+            griglia("NRata", rata - 1).Value = rata
+            griglia("Scadenza", rata - 1).Value = Format(DScad, "d")
 
         Next
 

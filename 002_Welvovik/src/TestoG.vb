@@ -265,9 +265,3 @@ Public Class TestoG
 
     End Sub
 End Class
-
-' Values of TestoG.Tipo as frmCausaliMovimento's Designer names them.
-Public Enum TipoCampo As Short
-    Testo = 0
-    Data = 1
-End Enum

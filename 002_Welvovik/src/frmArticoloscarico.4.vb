@@ -202,7 +202,7 @@ Partial Public Class frmArticoloscarico
 
                     Dim puntofid = db.Fidelitys.AsNoTracking.Where(Function(x) x.barcode = barcodefidelity).ToList
                     If puntofid IsNot Nothing Then
-                        puntifidelity = puntofid.Sum(Function(x) x.puntiaggiunti)
+                        puntifidelity = puntofid.Sum(Function(x) x.punti - x.puntiutilizzati)
                     End If
 
 

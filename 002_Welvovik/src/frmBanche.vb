@@ -53,7 +53,7 @@ Public Class frmBanche
             Griglia.Rows.Add()
             Indice = Indice + 1
             Griglia.Item("id", Indice).Value = rs.Fields("id").Value
-            Griglia.Item("descrizione", Indice).Value = rs.Fields("descrizione").Value
+            Griglia.Item("Descrizione", Indice).Value = rs.Fields("descrizione").Value
             rs.MoveNext()
         End While
         ' With no rows Indice stays -1, which leaves RowCount at 0.

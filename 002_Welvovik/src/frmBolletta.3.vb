@@ -9,7 +9,7 @@ Imports System.Net.Mail
 Partial Public Class frmBolletta
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         'Prendo il numero di fattura
         Dim CnT As New Recordset
         ' Rows with magazzino 0 apply to every warehouse. Sorting by lettera makes the following

@@ -1,7 +1,7 @@
 Partial Class frmBolletta
     Inherits System.Windows.Forms.Form
 
-    Private Sub InvioEmail_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub InvioEmail_Click(sender As System.Object, e As System.EventArgs) Handles InvioEmail.Click
 
 
         Dim rec As New ADODB.Recordset

@@ -38,13 +38,13 @@ Dim MyTabella As String = "causalimovimenti"
         ' Dropping the columns also drops every row, so Rows.Add below starts at index 0.
         Griglia.ColumnCount = 0
         Griglia.Columns.Add("id", "id")
-        Griglia.Columns.Add("Descrizione", "Descrizione")
-        Griglia.Columns.Add("Tipomovimento", "Tipo movimento")
-        Griglia.Columns.Add("Magazzino1", "Primo Magazzino")
-        Griglia.Columns.Add("Segno1", "Segno 1")
-        Griglia.Columns.Add("Magazzino2", "Secondo Magazzino")
+        Griglia.Columns.Add("descrizione", "Descrizione")
+        Griglia.Columns.Add("tipomovimento", "Tipo movimento")
+        Griglia.Columns.Add("magazzino1", "Primo Magazzino")
+        Griglia.Columns.Add("segno1", "Segno 1")
+        Griglia.Columns.Add("magazzino2", "Secondo Magazzino")
 
-        Griglia.Columns.Add("Segno2", "Segno 2")
+        Griglia.Columns.Add("segno2", "Segno 2")
         Griglia.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         Griglia.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 

@@ -163,7 +163,7 @@ Partial Class frmCodiceIva
         Me.Id.Location = New System.Drawing.Point(139, 35)
         Me.Id.Name = "Id"
         Me.Id.Size = New System.Drawing.Size(150, 20)
-        Me.Id.TabIndex = 1
+        Me.Id.TabIndex = 25
         Me.Id.Tipo = 0
         '
         'Codice

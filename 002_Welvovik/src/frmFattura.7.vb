@@ -15,7 +15,7 @@ Partial Public Class frmfattura
     Private Sub CreafatturapdfsharpPartefissa(ByVal document As PdfDocument, ByVal page As PdfPage, ByVal e As XGraphics, ByVal tf As XTextFormatter, npagina As Integer)
         Dim img As Image, Posizione As Point, rect As Rectangle
         Dim px As Integer = 20
-        Dim bitmapLogo As New Bitmap(page.Width, page.Height)
+        Dim bitmapLogo As New Bitmap(CInt(page.Width), CInt(page.Height))
         Dim Graphics1 = Graphics.FromImage(bitmapLogo)
         Dim rsCliente As New ADODB.Recordset
         Dim rs As New ADODB.Recordset

@@ -46,7 +46,7 @@ Partial Public Class frmFatturaRichiamaRistampa
     ''' </summary>
     Private Sub CreafatturapdfsharpPartefissa(nomefile As String, document As PdfDocument, page As PdfPage, e As XGraphics, tf As XTextFormatter, npagina As Integer)
         Dim bianco As Integer = 20
-        Dim myBitmap As New Bitmap(page.Width, page.Height)
+        Dim myBitmap As New Bitmap(CInt(page.Width), CInt(page.Height))
         Dim graficaMyBitmap As Graphics = Graphics.FromImage(myBitmap)
         Dim ds1 As New ADODB.Recordset
         Dim ds3 As New ADODB.Recordset

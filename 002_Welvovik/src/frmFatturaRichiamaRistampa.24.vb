@@ -226,26 +226,26 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' "Speseripartite" refer to the same column.
             With Me.griglia
                 .Columns("IdNumber").Visible = False
-                .Columns("colore").Visible = False
+                .Columns("Colore").Visible = False
                 .Columns("TipoDocumento").HeaderText = "Tipo doc."
                 .Columns("DataDoc").HeaderText = "Data"
                 .Columns("NumDoc").HeaderText = "Numero"
                 .Columns("NettoDaPagare").HeaderText = "Importo"
-                .Columns("fatturatodatafattura").HeaderText = "Data fattura"
-                .Columns("fatturatonumerofattura").HeaderText = "Numero fattura"
-                .Columns("Speseripartite").HeaderText = "Spese ripartite"
-                .Columns("speseripartite").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("FatturatoDataFattura").HeaderText = "Data fattura"
+                .Columns("FatturatoNumeroFattura").HeaderText = "Numero fattura"
+                .Columns("SpeseRipartite").HeaderText = "Spese ripartite"
+                .Columns("SpeseRipartite").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .Columns("NettoDaPagare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("incasso").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("rendimento").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                .Columns("Incasso").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("Rendimento").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .Columns("NettoDaPagare").DefaultCellStyle.Format = "N2"
-                .Columns("rendimento").DefaultCellStyle.Format = "N2"
+                .Columns("Rendimento").DefaultCellStyle.Format = "N2"
                 LeggilarghezzaColonne(Me.griglia)
 
                 ' The closing row is always present, so on an empty page row 0 is that closing
                 ' row.
                 If .Rows.Count > 0 Then
-                    idfattura.Text = .Rows(0).Cells("idnumber").Value
+                    idfattura.Text = .Rows(0).Cells("IdNumber").Value
                 End If
             End With
             Me.Cursor = Cursors.Default

@@ -15,7 +15,7 @@ Public Class frmanagraficaricerca
 
         ' Column names must equal recordset field names, because the fill loop reads rs.Fields by
         ' column name; ragionec is the query alias.
-        griglia.Columns.Add("Tipo", "Tipo")
+        griglia.Columns.Add("tipo", "Tipo")
         griglia.Columns.Add("codice", "Cod.")
         griglia.Columns.Add("ragionec", "Ragione soc.")
         griglia.Columns.Add("Indirizzo", "Indirizzo")

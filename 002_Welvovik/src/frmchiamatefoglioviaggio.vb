@@ -349,12 +349,12 @@ Public Class frmchiamatefoglioviaggio
 
                 riga = riga + 1
                 .Item("id", riga).Value = rs.Fields("chiamate_id").Value
-                .Item("datachiamata", riga).Value = FormatoData(rs.Fields("datachiamata").Value)
-                .Item("dataappuntamento", riga).Value = FormatoData(rs.Fields("dataappuntamento").Value)
-                .Item("orainizio", riga).Value = rs.Fields("orainizio").Value
-                .Item("orafine", riga).Value = rs.Fields("orafine").Value
-                .Item("cliente", riga).Value = rs.Fields("ragione").Value.ToString
-                .Item("motivo", riga).Value = rs.Fields("motivo").Value.ToString
+                .Item("Datachiamata", riga).Value = FormatoData(rs.Fields("datachiamata").Value)
+                .Item("Dataappuntamento", riga).Value = FormatoData(rs.Fields("dataappuntamento").Value)
+                .Item("Orainizio", riga).Value = rs.Fields("orainizio").Value
+                .Item("Orafine", riga).Value = rs.Fields("orafine").Value
+                .Item("Cliente", riga).Value = rs.Fields("ragione").Value.ToString
+                .Item("Motivo", riga).Value = rs.Fields("motivo").Value.ToString
 
                 rs.MoveNext()
             Loop
@@ -496,9 +496,9 @@ Public Class frmchiamatefoglioviaggio
 
             .Columns("Quantità").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("prezzo_unitario").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("prezzot").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("sconto1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-            .Columns("aliquota").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns("Prezzot").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("Sconto1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns("Aliquota").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
             .RowTemplate.DefaultCellStyle.WrapMode = DataGridViewTriState.True
@@ -513,15 +513,15 @@ Public Class frmchiamatefoglioviaggio
                 .Rows.Add()
                 .Item("id", RIGA).Value = rs.Fields("id").Value
                 .Item("codice", RIGA).Value = rs.Fields("codice").Value
-                .Item("descrizione", RIGA).Value = rs.Fields("Descrizione").Value
-                .Item("um", RIGA).Value = rs.Fields("um").Value
+                .Item("Descrizione", RIGA).Value = rs.Fields("Descrizione").Value
+                .Item("UM", RIGA).Value = rs.Fields("um").Value
 
                 ' Zero quantities and prices are left blank in the grid instead of showing 0.
-                If rs.Fields("Quantità").Value <> 0 Then .Item("quantità", RIGA).Value = rs.Fields("Quantità").Value
+                If rs.Fields("Quantità").Value <> 0 Then .Item("Quantità", RIGA).Value = rs.Fields("Quantità").Value
                 If rs.Fields("prezzo_unitario").Value <> 0 Then .Item("prezzo_unitario", RIGA).Value = Format(rs.Fields("prezzo_unitario").Value, SFormatoL)
 
                 ' Discounts show as "first+second", and only when the first discount is not zero.
-                If Nulloto0(rs.Fields("sconto1").Value) <> 0 Then .Item("sconto1", RIGA).Value = rs.Fields("sconto1").Value & "+" & rs.Fields("sconto2").Value
+                If Nulloto0(rs.Fields("sconto1").Value) <> 0 Then .Item("Sconto1", RIGA).Value = rs.Fields("sconto1").Value & "+" & rs.Fields("sconto2").Value
 
                 ' Line total with the two discounts applied one after the other, not added
                 ' together. For example, 2 × 100 with 10 and 5 gives 200 × 0.90 × 0.95 = 171, not
@@ -529,9 +529,9 @@ Public Class frmchiamatefoglioviaggio
                 ' decimals.
                 Tot = Arrot(Nulloto0(rs.Fields("Quantità").Value) * Nulloto0(rs.Fields("prezzo_unitario").Value) * (1 - Nulloto0(rs.Fields("sconto1").Value) / 100) * (1 - Nulloto0(rs.Fields("sconto2").Value) / 100), NDecL)
 
-                If Tot <> 0 Then .Item("prezzot", RIGA).Value = Format(Tot, SFormatoL)
+                If Tot <> 0 Then .Item("Prezzot", RIGA).Value = Format(Tot, SFormatoL)
 
-                If Nulloto0(rs.Fields("aliquota").Value) <> 0 Then .Item("aliquota", RIGA).Value = rs.Fields("aliquota").Value
+                If Nulloto0(rs.Fields("aliquota").Value) <> 0 Then .Item("Aliquota", RIGA).Value = rs.Fields("aliquota").Value
 
                 rs.MoveNext()
 

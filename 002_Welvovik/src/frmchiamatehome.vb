@@ -47,14 +47,14 @@ Public Class frmchiamatehome
                 .Item("id", i).Value = rs.Fields("chiamate_id").Value
                 ' DataGridView column names are matched case-insensitively, so "datachiamata"
                 ' finds the "Datachiamata" column.
-                .Item("datachiamata", i).Value = mylibreria.FormatoData(rs.Fields("datachiamata").Value)
-                .Item("dataappuntamento", i).Value = mylibreria.FormatoData(rs.Fields("dataappuntamento").Value)
-                .Item("orainizio", i).Value = rs.Fields("orainizio").Value
-                .Item("orafine", i).Value = rs.Fields("orafine").Value
+                .Item("Datachiamata", i).Value = mylibreria.FormatoData(rs.Fields("datachiamata").Value)
+                .Item("Dataappuntamento", i).Value = mylibreria.FormatoData(rs.Fields("dataappuntamento").Value)
+                .Item("Orainizio", i).Value = rs.Fields("orainizio").Value
+                .Item("Orafine", i).Value = rs.Fields("orafine").Value
                 ' ragione comes from the left-joined clienti table. It is DBNull when no client
                 ' matches, and ToString turns that into empty text.
-                .Item("cliente", i).Value = rs.Fields("ragione").Value.ToString
-                .Item("motivo", i).Value = rs.Fields("motivo").Value.ToString
+                .Item("Cliente", i).Value = rs.Fields("ragione").Value.ToString
+                .Item("Motivo", i).Value = rs.Fields("motivo").Value.ToString
                 rs.MoveNext()
             End While
             rs.Close()
@@ -128,12 +128,12 @@ Public Class frmchiamatehome
                 .Rows.Add()
                 i = i + 1
                 .Item("id", i).Value = rs.Fields("chiamate_id").Value
-                .Item("datachiamata", i).Value = mylibreria.FormatoData(rs.Fields("datachiamata").Value)
-                .Item("dataappuntamento", i).Value = mylibreria.FormatoData(rs.Fields("dataappuntamento").Value)
-                .Item("orainizio", i).Value = rs.Fields("orainizio").Value
-                .Item("orafine", i).Value = rs.Fields("orafine").Value
-                .Item("cliente", i).Value = rs.Fields("ragione").Value.ToString
-                .Item("motivo", i).Value = rs.Fields("motivo").Value.ToString
+                .Item("Datachiamata", i).Value = mylibreria.FormatoData(rs.Fields("datachiamata").Value)
+                .Item("Dataappuntamento", i).Value = mylibreria.FormatoData(rs.Fields("dataappuntamento").Value)
+                .Item("Orainizio", i).Value = rs.Fields("orainizio").Value
+                .Item("Orafine", i).Value = rs.Fields("orafine").Value
+                .Item("Cliente", i).Value = rs.Fields("ragione").Value.ToString
+                .Item("Motivo", i).Value = rs.Fields("motivo").Value.ToString
                 rs.MoveNext()
             End While
             rs.Close()
@@ -350,8 +350,8 @@ Public Class frmchiamatehome
                 .Rows.Add()
                 i = i + 1
                 .Item("id", i).Value = rs.Fields("chiamateinterventi_id").Value
-                .Item("data", i).Value = mylibreria.FormatoData(rs.Fields("data").Value)
-                .Item("cliente", i).Value = rs.Fields("ragione").Value.ToString
+                .Item("Data", i).Value = mylibreria.FormatoData(rs.Fields("data").Value)
+                .Item("Cliente", i).Value = rs.Fields("ragione").Value.ToString
                 ' descrizione comes from tipointerventi through the second left join, so it is
                 ' empty text when the type id has no match.
                 .Item("tipoIntervento", i).Value = rs.Fields("descrizione").Value.ToString
@@ -395,8 +395,8 @@ Public Class frmchiamatehome
                 .Rows.Add()
                 i = i + 1
                 .Item("id", i).Value = rs.Fields("fogliviaggio_id").Value
-                .Item("data", i).Value = mylibreria.FormatoData(rs.Fields("data").Value)
-                .Item("cliente", i).Value = rs.Fields("ragione").Value.ToString
+                .Item("Data", i).Value = mylibreria.FormatoData(rs.Fields("data").Value)
+                .Item("Cliente", i).Value = rs.Fields("ragione").Value.ToString
                 rs.MoveNext()
             End While
             rs.Close()

@@ -365,13 +365,13 @@ Public Class frmchiamateintervento
                 indice += 1
                 .Rows.Add()
                 .Item("id", indice).Value = rs1.Fields("chiamate_id").Value
-                .Item("datachiamata", indice).Value = FormatoData(rs1.Fields("datachiamata").Value)
-                .Item("dataappuntamento", indice).Value = FormatoData(rs1.Fields("dataappuntamento").Value)
-                .Item("orainizio", indice).Value = rs1.Fields("orainizio").Value
-                .Item("orafine", indice).Value = rs1.Fields("orafine").Value
+                .Item("Datachiamata", indice).Value = FormatoData(rs1.Fields("datachiamata").Value)
+                .Item("Dataappuntamento", indice).Value = FormatoData(rs1.Fields("dataappuntamento").Value)
+                .Item("Orainizio", indice).Value = rs1.Fields("orainizio").Value
+                .Item("Orafine", indice).Value = rs1.Fields("orafine").Value
 
-                .Item("cliente", indice).Value = rs1.Fields("ragione").Value.ToString
-                .Item("motivo", indice).Value = rs1.Fields("motivo").Value.ToString
+                .Item("Cliente", indice).Value = rs1.Fields("ragione").Value.ToString
+                .Item("Motivo", indice).Value = rs1.Fields("motivo").Value.ToString
                 rs1.MoveNext()
             Loop
             rs1.Close()
@@ -506,10 +506,10 @@ Public Class frmchiamateintervento
             .Columns("id").Visible = False
             .Columns("Quantità").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("prezzo_unitario").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("prezzot").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("Prezzot").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
-            .Columns("sconto1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-            .Columns("aliquota").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns("Sconto1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns("Aliquota").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
 
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
@@ -528,12 +528,12 @@ Public Class frmchiamateintervento
 
                 .Item("id", indice).Value = rs("id").Value
                 .Item("codice", indice).Value = rs.Fields("codice").Value
-                .Item("descrizione", indice).Value = rs.Fields("Descrizione").Value
+                .Item("Descrizione", indice).Value = rs.Fields("Descrizione").Value
 
-                .Item("um", indice).Value = rs.Fields("um").Value
+                .Item("UM", indice).Value = rs.Fields("um").Value
                 ' Zero values leave their cell blank instead of showing 0.
                 If rs.Fields("Quantità").Value <> 0 Then
-                    .Item("quantità", indice).Value = rs.Fields("Quantità").Value
+                    .Item("Quantità", indice).Value = rs.Fields("Quantità").Value
                 End If
 
                 If rs.Fields("prezzo_unitario").Value <> 0 Then
@@ -543,7 +543,7 @@ Public Class frmchiamateintervento
                 ' The discounts cell shows as "sconto1+sconto2", for example "10+5". It is only
                 ' filled when sconto1 is non-zero.
                 If Nulloto0(rs.Fields("sconto1").Value) <> 0 Then
-                    .Item("sconto1", indice).Value = rs.Fields("sconto1").Value & "+" & rs.Fields("sconto2").Value
+                    .Item("Sconto1", indice).Value = rs.Fields("sconto1").Value & "+" & rs.Fields("sconto2").Value
 
                 End If
 
@@ -553,10 +553,10 @@ Public Class frmchiamateintervento
                 RigheValore = Arrot(Nulloto0(rs.Fields("Quantità").Value) * Nulloto0(rs.Fields("prezzo_unitario").Value) * (1 - (Nulloto0(rs.Fields("sconto1").Value) / 100)) * (1 - (Nulloto0(rs.Fields("sconto2").Value) / 100)), NDecL, 0)
 
                 If RigheValore <> 0 Then
-                    .Item("prezzot", indice).Value = Format(RigheValore, SFormatoL)
+                    .Item("Prezzot", indice).Value = Format(RigheValore, SFormatoL)
                 End If
                 If Nulloto0(rs.Fields("aliquota").Value) <> 0 Then
-                    .Item("aliquota", indice).Value = rs.Fields("aliquota").Value
+                    .Item("Aliquota", indice).Value = rs.Fields("aliquota").Value
                 End If
                 rs.MoveNext()
 

@@ -30,7 +30,7 @@ Public Class frmcontassegnipart
             .Columns.Add("Note", "Note")
             .Columns.Add("banca", "Banca")
             .Columns("Totale doc.").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("importo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("Importo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("Scadenza").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("Data versamento").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("idpagamento").Visible = False
@@ -74,16 +74,16 @@ Public Class frmcontassegnipart
             griglia("Cliente", indice).Value = rs.Fields("ragione").Value
             griglia("Tipo doc.", indice).Value = rs.Fields("tipodocumento").Value
             ' Date cells stay empty when the field isn't a date.
-            If IsDate(rs.Fields("datadoc").Value) Then griglia("data doc.", indice).Value = Format(rs.Fields("datadoc").Value, "d")
+            If IsDate(rs.Fields("datadoc").Value) Then griglia("Data doc.", indice).Value = Format(rs.Fields("datadoc").Value, "d")
             griglia("Num. doc.", indice).Value = rs.Fields("numdoc").Value
             griglia("Totale doc.", indice).Value = Format(rs.Fields("totaledoc").Value, SFormato)
-            griglia("data operazione", indice).Value = Format(rs.Fields("data").Value, "d")
+            griglia("Data operazione", indice).Value = Format(rs.Fields("data").Value, "d")
             If IsDate(rs.Fields("datascadenza").Value) Then griglia("Scadenza", indice).Value = Format(rs.Fields("datascadenza").Value, "d")
             griglia("Importo", indice).Value = Format(rs.Fields("Importo").Value, SFormato)
             subtotale = subtotale + rs.Fields("Importo").Value
             totale = totale + rs.Fields("Importo").Value
-            If IsDate(rs.Fields("dataversamento").Value) Then griglia("data versamento", indice).Value = Format(rs.Fields("dataversamento").Value, "d")
-            griglia("note", indice).Value = rs.Fields("note").Value
+            If IsDate(rs.Fields("dataversamento").Value) Then griglia("Data versamento", indice).Value = Format(rs.Fields("dataversamento").Value, "d")
+            griglia("Note", indice).Value = rs.Fields("note").Value
             griglia("banca", indice).Value = rs.Fields("banca").Value
             rs.MoveNext()
             ' Rows arrive sorted by due date, so a change in this text closes a group. Removing

@@ -6,7 +6,7 @@ Partial Public Class frmfattura
 
 #Region "variaibli generali"
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim Rs As New ADODB.Recordset
         Dim namet As String
         namet = FlagProvenienza

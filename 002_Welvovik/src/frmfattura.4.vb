@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class frmfattura
     Inherits System.Windows.Forms.Form
 
-    Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' These Static counters survive between PrintPage calls, so page N+1 carries on from
         ' where page N stopped. They are reset to zero only after the last page or after an
         ' error, so the next print job starts again at the first item.
@@ -17,7 +17,7 @@ Partial Public Class frmfattura
         Dim g As Graphics
 
         Try
-            b = New Bitmap(e.PageSettings.PrinterSettings.DefaultPageSettings.PrintableArea.Width, e.PageSettings.PrinterSettings.DefaultPageSettings.PrintableArea.Height)
+            b = New Bitmap(CInt(e.PageSettings.PrinterSettings.DefaultPageSettings.PrintableArea.Width), CInt(e.PageSettings.PrinterSettings.DefaultPageSettings.PrintableArea.Height))
             g = Graphics.FromImage(b)
 
             Dim rs As New ADODB.Recordset, rsMagazz As New ADODB.Recordset
@@ -210,7 +210,7 @@ Partial Public Class frmfattura
                     Dim ri As String = testo(4)
                     f = New PointF(Val(testo(1) + DammiX) * FattorePointMillimeter, Val(testo(2) + DammiY) * FattorePointMillimeter)
                     formato.Alignment = StringAlignment.Near
-                    ft = New Font(fontfatturaCurier, testo(3), FontStyle.Regular)
+                    ft = New Font(fontfatturaCurier, CSng(testo(3)), FontStyle.Regular)
 
                     e.Graphics.DrawString(ri, ft, Brushes.Black, f, formato)
                 End If
@@ -218,7 +218,7 @@ Partial Public Class frmfattura
                     If Val(testo(0)) = 996 Then
                         f = New PointF(Val(testo(1) + DammiX) * FattorePointMillimeter, Val(testo(2) + DammiY) * FattorePointMillimeter)
                         formato.Alignment = StringAlignment.Near
-                        ft = New Font(fontfatturaCurier, testo(3), FontStyle.Regular)
+                        ft = New Font(fontfatturaCurier, CSng(testo(3)), FontStyle.Regular)
 
                         e.Graphics.DrawString(testo(4), ft, Brushes.Black, f, formato)
                     End If
@@ -227,7 +227,7 @@ Partial Public Class frmfattura
                     If Val(testo(0)) = 997 Then
                         f = New PointF(Val(testo(1) + DammiX) * FattorePointMillimeter, Val(testo(2) + DammiY) * FattorePointMillimeter)
                         formato.Alignment = StringAlignment.Near
-                        ft = New Font(fontfatturaCurier, testo(3), FontStyle.Regular)
+                        ft = New Font(fontfatturaCurier, CSng(testo(3)), FontStyle.Regular)
 
                         e.Graphics.DrawString(testo(4), ft, Brushes.Black, f, formato)
                     End If
@@ -236,7 +236,7 @@ Partial Public Class frmfattura
                     If Val(testo(0)) = 995 Then
                         f = New PointF(Val(testo(1) + DammiX) * FattorePointMillimeter, Val(testo(2) + DammiY) * FattorePointMillimeter)
                         formato.Alignment = StringAlignment.Near
-                        ft = New Font(fontfatturaCurier, testo(3), FontStyle.Regular)
+                        ft = New Font(fontfatturaCurier, CSng(testo(3)), FontStyle.Regular)
 
                         e.Graphics.DrawString(testo(4), ft, Brushes.Black, f, formato)
                     End If
@@ -257,7 +257,7 @@ Partial Public Class frmfattura
                         Case 2
                             formato.Alignment = StringAlignment.Far
                     End Select
-                    ft = New Font(fontfatturaCurier, testo(3), FontStyle.Regular)
+                    ft = New Font(fontfatturaCurier, CSng(testo(3)), FontStyle.Regular)
 
                     e.Graphics.DrawString(testo(7), ft, Brushes.Black, f1, formato)
                 End If

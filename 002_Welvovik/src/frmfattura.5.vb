@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class frmfattura
     Inherits System.Windows.Forms.Form
 
-    Public Sub btn_pdf_Click(sender As Object, e As EventArgs)
+    Public Sub btn_pdf_Click(sender As Object, e As EventArgs) Handles btn_pdf.Click
         ' Flags are set before reusing the print handler, so that run saves a PDF without printing
         ' or emailing.
         flagCreaPDF = True
@@ -20,7 +20,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub PagSuFattura_TextChanged(sender As Object, e As EventArgs)
+    Private Sub PagSuFattura_TextChanged(sender As Object, e As EventArgs) Handles PagSuFatt.TextChanged
         calcoli()
     End Sub
 

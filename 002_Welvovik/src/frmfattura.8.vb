@@ -25,7 +25,7 @@ Partial Public Class frmfattura
 
 
 
-    Public Sub btn_pdfanteprima_Click(sender As Object, e As EventArgs)
+    Public Sub btn_pdfanteprima_Click(sender As Object, e As EventArgs) Handles btn_pdfanteprima.Click
 
         Dim rs As New ADODB.Recordset
         If Not ControlloDatiInput() Then Exit Sub
@@ -64,7 +64,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub dettaglioaprezziivaesclusa_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub dettaglioaprezziivaesclusa_CheckedChanged(sender As Object, e As EventArgs) Handles dettaglioaprezziivaesclusa.CheckedChanged
         calcoliiniziali()
         calcoli()
     End Sub
@@ -77,7 +77,7 @@ Partial Public Class frmfattura
         ScriviLarghezzaColonne(sender)
     End Sub
 
-    Private Sub Button5_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button5_Click_1(sender As Object, e As EventArgs) Handles Button5.Click
         Dim f As New frmpagamento
         f.ShowDialog()
         f.Dispose()
@@ -156,7 +156,7 @@ Partial Public Class frmfattura
         calcoli()
     End Sub
 
-    Private Sub impostadibollo_TextChanged(sender As Object, e As EventArgs)
+    Private Sub impostadibollo_TextChanged(sender As Object, e As EventArgs) Handles impostadibollo.TextChanged
 
         calcoli()
 
@@ -288,7 +288,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub Button10_Click(sender As Object, e As EventArgs)
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
         Dim f As New frmparametriModuli
         f.MyPercorso = My.Application.Info.DirectoryPath & "\assets\parammod.bia"
         f.Titolo = "Parametri modulo fattura"
@@ -297,7 +297,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub Button11_Click(sender As Object, e As EventArgs)
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
         Dim f As New FrmProgressivi
         f.ShowDialog()
         f.Dispose()
@@ -336,7 +336,7 @@ Partial Public Class frmfattura
     End Sub
 
 
-    Private Sub Button13_Click(sender As Object, e As EventArgs)
+    Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
         Using ndb = New Welvovik0.DBWelvovik
             'creare testata fattura oggetto
             If Not ControlloDatiInput() Then Exit Sub

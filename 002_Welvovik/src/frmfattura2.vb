@@ -33,7 +33,7 @@ Partial Public Class frmfattura
     ''' Checks the customer's address and the mail settings, asks for confirmation, then reuses the
     ''' print routine to build the PDF and send it.
     ''' </summary>
-    Private Sub Button15_Click(sender As Object, e As EventArgs)
+    Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
 
 
         Dim rs1 As New ADODB.Recordset
@@ -86,7 +86,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub Arrotondamento_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Arrotondamento_TextChanged(sender As Object, e As EventArgs) Handles Arrotondamento.TextChanged
         calcoli()
     End Sub
 

@@ -316,7 +316,7 @@ Public Class frmpartitariosollecitopdf
                 ' or not those columns were copied.
                 totaleFattura += CdblX(myformpartitariogriglia.griglia.Item("totale", k).Value)
 
-                pagato += CdblX(myformpartitariogriglia.griglia.Item("pagato", k).Value)
+                pagato += CdblX(myformpartitariogriglia.griglia.Item("Pagato", k).Value)
 
 
             Next

@@ -1,5 +1,5 @@
 Partial Module mylibreria
-    ' Values of TestoG.Tipo as FrmRiepilogativa's Designer names them.
+    ' Valori di TestoG.Tipo come li chiama il Designer di FrmRiepilogativa.
     Public Enum Tipo_Set As Short
         testo = 0
         data = 1

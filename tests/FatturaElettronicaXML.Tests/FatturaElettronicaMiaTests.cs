@@ -151,6 +151,28 @@ namespace FatturaElettronicaXML.Tests
         }
 
         [Fact]
+        public void CreaXMLs_ImportiOltreMille_PuntoDecimaleSenzaSeparatoreMigliaia()
+        {
+            var cultura = System.Threading.Thread.CurrentThread.CurrentCulture;
+            System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("it-IT");
+            try
+            {
+                var fattura = DueRighe();
+                fattura.FatturaDetts.First().Prezzo = 617.28m;
+                var body = Crea(fattura).Element("FatturaElettronicaBody");
+
+                Assert.Equal("1234.560000", V(body.Element("DatiBeniServizi").Element("DettaglioLinee"), "PrezzoTotale"));
+                Assert.Equal("1234.56", V(body.Element("DatiBeniServizi").Element("DatiRiepilogo"), "ImponibileImporto"));
+                Assert.Equal("1534.24", V(body, "DatiGenerali/DatiGeneraliDocumento/ImportoTotaleDocumento"));
+                Assert.Equal("1534.24", V(body, "DatiPagamento/DettaglioPagamento/ImportoPagamento"));
+            }
+            finally
+            {
+                System.Threading.Thread.CurrentThread.CurrentCulture = cultura;
+            }
+        }
+
+        [Fact]
         public void Controllo_ClienteSenzaPartitaIvaNeCodiceFiscale_Segnalato()
         {
             var fattura = DueRighe();

@@ -8,6 +8,7 @@ Imports Welvovik
 ''' <summary>
 ''' Anagrafica clienti/fornitori (issue 8, J4–J11): le schede sul database di prova, codici da 90001.
 ''' </summary>
+<Collection("Anagrafica")>
 Public Class AnagraficaTests
 
     Public Sub New()
@@ -16,19 +17,18 @@ Public Class AnagraficaTests
         ApriArchivio()
         CaricaParametri()
         Conn.Execute("delete from clienti where codice between 90001 and 90099")
-        AddHandler Application.ThreadException, Sub(o, e) Console.WriteLine("DEBUG EX " & e.Exception.ToString)
     End Sub
 
-    Private Shared Sub Clic(c As Control)
+    Friend Shared Sub Clic(c As Control)
         c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    Private Shared Sub NuovaScheda(codice As Integer, tipo As String, ragione As String)
+    Friend Shared Sub NuovaScheda(codice As Integer, tipo As String, ragione As String)
         Conn.Execute("insert into clienti (codice, tipo, ragione, citta) values (" & codice & ",'" & tipo & "','" & ragione & "','MILANO')")
     End Sub
 
     ' Esegue l'azione che apre in modo modale una maschera T; legge la maschera aperta e la chiude.
-    Private Shared Function LeggiModale(Of T As Form)(azione As Action, leggi As Func(Of T, Object)) As Object
+    Friend Shared Function LeggiModale(Of T As Form)(azione As Action, leggi As Func(Of T, Object)) As Object
         Dim letto As Object = Nothing
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
@@ -45,79 +45,10 @@ Public Class AnagraficaTests
     End Function
 
     ' Il testo del messaggio (MsgBox) che l'azione mostra, chiuso subito.
-    Private Shared Function LeggiMessaggio(azione As Action) As String
+    Friend Shared Function LeggiMessaggio(azione As Action) As String
         ' MessageBoxForm di Mono tiene il testo in un campo privato
         Return LeggiModale(Of Form)(azione, Function(m) Convert.ToString(m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(m)))
     End Function
-
-    <Fact>
-    Public Sub J4_SchedaNuovaSalvataERiaperta()
-        Dim f As New FrmAnagrafica
-        f.codice.Text = "90001"
-        f.Show()
-        f.Ragione.Text = "ROSSI MARIO SRL"
-        f.citta.Text = "MILANO"
-        f.partitaiva.Text = "01234567897"
-        f.nonvisibile.Checked = True
-        Console.WriteLine("DEBUG codice=[" & f.codice.Text & "] ragione=[" & f.Ragione.Text & "] vis=" & f.Salvabutt.Visible)
-        Clic(f.Salvabutt)
-        Console.WriteLine("DEBUG id=[" & f.id.Text & "]")
-        Assert.NotEqual("", f.id.Text)
-        f.Close()
-        Assert.Equal("ROSSI MARIO SRL", PrimoCampoPrimoRecord("select ragione from clienti where codice=90001").ToString)
-        Assert.Equal(1L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90001 and nonvisibile=1 and tipo='C'")))
-
-        Dim g As New FrmAnagrafica
-        g.codice.Text = "90001"
-        g.Show()
-        Assert.Equal("01234567897", g.partitaiva.Text)
-        g.Ragione.Text = "ROSSI MARIO SPA"
-        Clic(g.Salvabutt)
-        g.Close()
-        Assert.Equal(1L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90001 and ragione='ROSSI MARIO SPA'")))
-    End Sub
-
-    <Fact>
-    Public Sub J4_SchedaSenzaRagioneNonSiSalva()
-        Dim f As New FrmAnagrafica
-        f.codice.Text = "90002"
-        f.Show()
-        f.Hide()
-        Dim messaggio = LeggiMessaggio(Sub() Clic(f.Salvabutt))
-        f.Close()
-        Assert.Equal("Scheda incompleta", messaggio)
-        Assert.Equal(0L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90002")))
-    End Sub
-
-    <Fact>
-    Public Sub J5_RicercaTrovaEApreLaScheda()
-        NuovaScheda(90003, "C", "VERDI GIUSEPPE")
-        Dim f As New frmanagraficaricerca
-        f.Show()
-        f.Nominativo.Text = "VERDI GIUS"
-        Assert.Equal(1, f.griglia.RowCount)
-        Assert.Equal("90003", f.griglia.Item("codice", 0).Value.ToString)
-        f.griglia.CurrentCell = f.griglia.Item("codice", 0)
-        Dim ragione = LeggiModale(Of FrmAnagrafica)(Sub() Clic(f.BTN_SCHEDAANAGRAFICA), Function(s) s.Ragione.Text)
-        f.Close()
-        Assert.Equal("VERDI GIUSEPPE", ragione)
-    End Sub
-
-    <Fact>
-    Public Sub J6_ElencoSchedeFiltraPerTipo()
-        NuovaScheda(90004, "C", "CLIENTE ELENCO")
-        NuovaScheda(90005, "F", "FORNITORE ELENCO")
-        Dim f As New FrmClientiLista
-        f.Show()
-        Dim codici = Function() f.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("codice").Value.ToString).ToList
-        Console.Error.WriteLine("DEBUG righe " & f.griglia.RowCount & " " & String.Join(",", codici().Take(5)))
-        Assert.Contains("90004", codici())
-        Assert.Contains("90005", codici())
-        f.Tipo.Text = "F"
-        Assert.DoesNotContain("90004", codici())
-        Assert.Contains("90005", codici())
-        f.Close()
-    End Sub
 
     <Fact>
     Public Sub J7_RiepilogoDaDocumentiEmessi()
@@ -128,11 +59,12 @@ Public Class AnagraficaTests
         Conn.Execute("insert into fatturedati (codcliente, tipodocumento, datadoc) values (90006,'FATTURA',curdate())")
         Dim idfattura = PrimoCampoPrimoRecord("select max(idnumber) from fatturedati where codcliente=90006")
         Conn.Execute("insert into fatturearticoli (numrecdati, codice, descrizione, `quantità`, prezzo_unitario) values (" & idfattura & ",'ANAGTEST1','ARTICOLO',2,10)")
-        Dim f As New frmclientiriepilogo
-        f.Show()
-        Dim totale = LeggiModale(Of FrmElenco)(Sub() Clic(f.btn_dadocumentiemessi),
-            Function(e) e.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) Convert.ToString(r.Cells("id").Value) = "90006").Cells("totale").Value)
-        f.Close()
+        ' Anagrafica > Riepilogo contabile, poi "Da documenti emessi"
+        Dim menu As New frmmenu
+        Dim totale = LeggiModale(Of frmclientiriepilogo)(Sub() menu.RiepilogoContabileToolStripMenuItem.PerformClick(),
+            Function(r) LeggiModale(Of FrmElenco)(Sub() Clic(r.btn_dadocumentiemessi),
+                Function(e) e.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) Convert.ToString(x.Cells("id").Value) = "90006").Cells("totale").Value))
+        menu.Dispose()
         Conn.Execute("delete from fatturedati where codcliente=90006")
         Assert.Equal(Format(20D, SFormato), totale)
     End Sub
@@ -162,22 +94,53 @@ Public Class AnagraficaTests
         Assert.True(CON_CF_PI("BNCFNC75E55L219C"))
         Assert.False(CON_CF_PI("BNCFNC75E55L219D"))
 
-        ' da FormCF: Genera apre il generatore, Esci chiude solo la maschera
-        Dim f As New FormCF
-        f.Show()
-        Clic(f.GeneraCF)
-        Dim g = Application.OpenForms.OfType(Of FormCF_genera).Single
-        g.Cognome.Text = "ROSSI" : g.Nome.Text = "MARIO" : g.Sesso.Text = "M" : g.DataNascita.Text = "01/01/1980" : g.CodiceComune.Text = "H501"
-        Clic(g.btnGenera)
-        Assert.Equal("RSSMRA80A01H501U", g.CodiceFiscale.Text)
-        g.Close()
-        Clic(f.cmdEsci)
-        Assert.True(f.IsDisposed)
+        ' Utility > Calcola codice fiscale: Genera apre il generatore, Esci chiude solo la maschera
+        Dim menu As New frmmenu
+        Dim generato = LeggiModale(Of FormCF)(Sub() menu.PrimanoteToolStripMenuItem.PerformClick(),
+            Function(f)
+                Clic(f.GeneraCF)
+                Dim g = Application.OpenForms.OfType(Of FormCF_genera).Single
+                g.Cognome.Text = "ROSSI" : g.Nome.Text = "MARIO" : g.Sesso.Text = "M" : g.DataNascita.Text = "01/01/1980" : g.CodiceComune.Text = "H501"
+                Clic(g.btnGenera)
+                g.Close()
+                Return g.CodiceFiscale.Text
+            End Function)
+        menu.Dispose()
+        Assert.Equal("RSSMRA80A01H501U", generato)
+        Dim esci As New FormCF
+        esci.Show()
+        Clic(esci.cmdEsci)
+        Assert.True(esci.IsDisposed)
     End Sub
 
     ' Il client SOAP del VIES (eu.europa.ec.checkVatService), preso dall'assembly del programma.
     Private Shared Function NuovoClientVies() As Object
         Return Activator.CreateInstance(GetType(FormCF).Assembly.GetType("Welvovik.eu.europa.ec.checkVatService"))
+    End Function
+
+    ' La chiamata SOAP inizializza la configurazione di System.Web di Mono, che da lì in poi non legge
+    ' più le stringhe di connessione del programma: si fa in un dominio a parte.
+    Private Shared Sub ChiamaVies()
+        Global.Welvovik.My.MySettings.Default.Item("WelvovikNMySql_eu_europa_ec_checkVatService") = AppDomain.CurrentDomain.GetData("url")
+        Dim client As Object = NuovoClientVies()
+        Dim valid As Boolean, nome As String = Nothing, indirizzo As String = Nothing
+        Try
+            client.checkVat("IT", "01234567897", valid, nome, indirizzo)
+            AppDomain.CurrentDomain.SetData("esito", valid & "|" & nome)
+        Catch ex As Exception
+            AppDomain.CurrentDomain.SetData("esito", ex.GetType.Name)
+        End Try
+    End Sub
+
+    Private Shared Function EsitoVies(url As String) As String
+        Dim dominio = AppDomain.CreateDomain("vies", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            dominio.SetData("url", url)
+            dominio.DoCallBack(AddressOf ChiamaVies)
+            Return CStr(dominio.GetData("esito"))
+        Finally
+            AppDomain.Unload(dominio)
+        End Try
     End Function
 
     <Fact>
@@ -198,18 +161,11 @@ Public Class AnagraficaTests
                 ctx.Response.OutputStream.Write(b, 0, b.Length)
                 ctx.Response.Close()
             End Sub)
-            Global.Welvovik.My.MySettings.Default.Item("WelvovikNMySql_eu_europa_ec_checkVatService") = url
-            Dim client As Object = NuovoClientVies()
-            Dim valid As Boolean, nome As String = Nothing, indirizzo As String = Nothing
-            client.checkVat("IT", "01234567897", valid, nome, indirizzo)
+            Assert.Equal("True|ROSSI MARIO SRL", EsitoVies(url))
             risposta.Wait(5000)
-            Assert.True(valid)
-            Assert.Equal("ROSSI MARIO SRL", nome)
         End Using
 
         ' senza servizio la chiamata fallisce con un errore di rete
-        Global.Welvovik.My.MySettings.Default.Item("WelvovikNMySql_eu_europa_ec_checkVatService") = "http://127.0.0.1:1/vies"
-        Dim senza As Object = NuovoClientVies()
-        Assert.Throws(Of WebException)(Sub() senza.checkVat("IT", "01234567897", False, Nothing, Nothing))
+        Assert.Equal("WebException", EsitoVies("http://127.0.0.1:1/vies"))
     End Sub
 End Class

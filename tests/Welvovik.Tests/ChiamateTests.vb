@@ -33,22 +33,22 @@ Public Class ChiamateTests
 
     ' Apre (con ShowDialog) quel che fa azione, e passa la maschera modale di tipo T a leggi, poi la chiude.
     Private Shared Sub ConMaschera(Of T As Form)(azione As Action, leggi As Action(Of T))
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
                                Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault
                                If f Is Nothing Then Exit Sub
-                               t.Stop()
+                               timer.Stop()
                                Try
                                    leggi(f)
                                Finally
                                    f.Close()
                                End Try
                            End Sub
-        t.Start()
+        timer.Start()
         Try
             azione()
         Finally
-            t.Dispose()
+            timer.Dispose()
         End Try
     End Sub
 

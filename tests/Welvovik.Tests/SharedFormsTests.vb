@@ -22,28 +22,31 @@ Public Class SharedFormsTests
     End Sub
 
     <Fact>
-    Public Sub ElencoDoppioClicApreLaChiamataDellaRiga()
+    Public Sub ElencoDoppioClicApreIlMovimentoDellaRiga()
         Dim f As New FrmElenco
-        f.Flag = "FRMCHIAMATE"
+        f.Flag = "storico"
         f.griglia.Columns.Add("id", "id")
-        f.griglia.Columns.Add("Motivo", "Motivo")
-        f.griglia.Rows.Add(4711, "Guasto")
+        f.griglia.Columns.Add("Descrizione", "Descrizione")
+        f.griglia.Rows.Add(4711, "Vite")
 
         ' La maschera aperta in modo modale si legge e si chiude dal suo ciclo di messaggi.
         Dim idAperto As String = Nothing
+        Dim elencoAperto As FrmElenco = Nothing
         Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
-                               Dim aperta = Application.OpenForms.OfType(Of frmchiamate).FirstOrDefault
+                               Dim aperta = Application.OpenForms.OfType(Of frmstoricomodifica).FirstOrDefault
                                If aperta Is Nothing Then Exit Sub
                                t.Stop()
-                               idAperto = aperta.id.Text
+                               idAperto = aperta.idstorico.Text
+                               elencoAperto = aperta.Myform
                                aperta.Close()
                            End Sub
         t.Start()
         DoppioClic(f.griglia, 1, 0)
         t.Dispose()
-        f.Dispose()
         Assert.Equal("4711", idAperto)
+        Assert.Same(f, elencoAperto)
+        f.Dispose()
     End Sub
 
     <Fact>

@@ -59,7 +59,7 @@ Public Class TabelleTests
         f.BTN_CHIUDI.PerformClick()
 
         Assert.Equal("DITTA PROVA PARAMETRI", Valore("select ragionesoc from parametrigenerali order by id limit 1").ToString)
-        Assert.Equal(1, CInt(Valore("select escuscita from parametrigenerali order by id limit 1")))
+        Assert.True(CBool(Valore("select escuscita from parametrigenerali order by id limit 1")))
         Assert.Equal("9100", Valore("select portaecr from parametriperpc where identificativopc=" & IdentificativoPc).ToString)
         Assert.Contains("Mittente Prova", Valore("select ParametriB from parametrigenerali order by id limit 1").ToString)
         Assert.True(ParametriObjB.ChiudiTuttiIWelvovik)
@@ -75,9 +75,21 @@ Public Class TabelleTests
     End Sub
 
     <Fact>
+    Public Sub NuovaPostazioneRiceveLaSuaRigaDiParametriPerPc()
+        Conn.Execute("delete from parametriperpc where identificativopc=" & Cassan)
+        CaricaParametri()
+        Assert.NotNull(ParametriPerPCObj)
+        Assert.Equal(ParametriPerPCObj.id, CInt(Valore("select id from parametriperpc where identificativopc=" & IdentificativoPc)))
+        Dim f As New FrmParametri
+        Assert.Equal(0, ConMessaggi(Sub() f.Show()))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ParametriPredefinitiRiempionoIlTestoJsonVuoto()
         Dim f As New FrmParametri
         f.Show()
+        f.TabControl1.SelectedTab = f.TabPage6
         f.ParametriTooEasyAPI.Text = ""
         f.Button23.PerformClick()
         Assert.True(Funzioni.JsonValido(f.ParametriTooEasyAPI.Text))
@@ -138,7 +150,20 @@ Public Class TabelleTests
         f.OmaggioRivalsaIva.Checked = True
         f.btn_salva.PerformClick()
         Assert.Equal("N4", Valore("select natura from tab_iva where codice=95").ToString)
-        Assert.Equal(1, CInt(Valore("select OmaggioRivalsaIva from tab_iva where codice=95")))
+        Assert.True(CBool(Valore("select OmaggioRivalsaIva from tab_iva where codice=95")))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CausaliMovimentoSalvaTipoESegni()
+        Dim f As New frmCausaliMovimento
+        f.Show()
+        f.descrizione.Text = "RESO A FORNITORE PROVA"
+        f.tipomovimento.Text = "RF"
+        f.magazzino1.Text = "1"
+        f.segno1.Text = "-1"
+        f.Btn_salva.PerformClick()
+        Assert.Equal(-1, CInt(Valore("select segno1 from causalimovimenti where descrizione='RESO A FORNITORE PROVA'")))
         f.Close()
     End Sub
 
@@ -172,7 +197,6 @@ Public Class TabelleTests
         f.Show()
         f.Nomeutente.Text = "cassiere" & Environment.TickCount
         Dim nome = f.Nomeutente.Text
-        f.Password.Text = "segreta"
         f.tipo.Text = "2"
         f.CheckedListBox1.SetItemChecked(3, True)
         f.CheckedListBox1.SetItemChecked(21, True)
@@ -180,8 +204,9 @@ Public Class TabelleTests
         f.Close()
 
         Dim login As New frmLogin
+        ' La password del nuovo utente è vuota (la casella è nascosta); la sceglie con Cambia password
         Assert.False(login.Accedi(nome, "sbagliata"))
-        Assert.True(login.Accedi(nome, "segreta"))
+        Assert.True(login.Accedi(nome, ""))
         Assert.Equal(2, TipoUtente)
         Assert.Equal("000100000000000000000100", glchiaveutente)
         Assert.Equal("1", Mid(glchiaveutente, 22, 1))
@@ -234,5 +259,52 @@ Public Class TabelleTests
         f.Show()
         Assert.Contains("nomiutenti", f.Tabelle.Items.Cast(Of String).Select(Function(s) s.ToLower))
         f.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Esegue l'azione e chiude ogni maschera che apre, annotandone il tipo; frmlogin1 riceve la
+    ''' password di amministratore (vuota nel database di prova).
+    ''' </summary>
+    Private Shared Function MaschereAperte(azione As Action) As List(Of String)
+        Dim aperte As New List(Of String)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                   If Not f.Modal Then Continue For
+                                   aperte.Add(f.GetType.Name)
+                                   If TypeOf f Is frmlogin1 Then
+                                       CType(f, frmlogin1).password.Text = ParametriObj.PasswordAmm & ""
+                                       CType(f, frmlogin1).btn_conferma.PerformClick()
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+        Return aperte
+    End Function
+
+    <Fact>
+    Public Sub MenuTabelleUtentiCausaliEAccessiApronoLeLoroMaschere()
+        Assert.True(New frmLogin().Accedi("admin", "admin"))
+        Dim m As New frmmenu
+        Assert.Equal({"frmUtenti"}, MaschereAperte(Sub() m.ToolStripMenuItem25.PerformClick()))
+        Assert.Equal({"frmaccessioperazioni"}, MaschereAperte(Sub() m.AccessiOperazioniToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmCausaliMovimento"}, MaschereAperte(Sub() m.ToolStripMenuItem37.PerformClick()))
+        Assert.Equal({"frmCategoria"}, MaschereAperte(Sub() m.CategorieToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmBanche"}, MaschereAperte(Sub() m.BancheToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmStringhePerVendita"}, MaschereAperte(Sub() m.StringhePerVenditaToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmEditListeJson"}, MaschereAperte(Sub() m.TipoDocumentoPartitarioToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmlogin1", "FrmParametri"}, MaschereAperte(Sub() m.ParametriToolStripMenuItem1.PerformClick()))
+
+        ' Un utente senza la chiave 22 (Gestione parametri) non apre le tabelle
+        TipoUtente = 2 : glchiaveutente = StrDup(24, "0")
+        Assert.Empty(MaschereAperte(Sub() m.BancheToolStripMenuItem.PerformClick()))
+        m.Dispose()
     End Sub
 End Class

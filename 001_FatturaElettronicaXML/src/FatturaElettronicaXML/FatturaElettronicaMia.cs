@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 using System.IO;
 using System.Linq;
 using System.Xml;
@@ -408,10 +409,10 @@ namespace  FatturaElettronicaXML
 					// n2 follows the current culture. The Replace turns a comma decimal separator
 					// into the dot the XML format expects. The same pattern is used for every
 					// amount below.
-					w.WriteElementString("ImportoRitenuta", (fattura.ImportoRitenuta * Segno).ToString("n2").Replace(",", "."));
+					w.WriteElementString("ImportoRitenuta", (fattura.ImportoRitenuta * Segno).ToString("0.00", CultureInfo.InvariantCulture));
 					// AliquotaRitenuta is read with .Value, so it must have a value whenever
 					// ImportoRitenuta is nonzero.
-					w.WriteElementString("AliquotaRitenuta", fattura.AliquotaRitenuta.Value.ToString("n2").Replace(",", "."));
+					w.WriteElementString("AliquotaRitenuta", fattura.AliquotaRitenuta.Value.ToString("0.00", CultureInfo.InvariantCulture));
 					w.WriteElementString("CausalePagamento", fattura.CausalePagamentoRitenuta); // 'W17
 					w.WriteEndElement();
 				}
@@ -421,8 +422,8 @@ namespace  FatturaElettronicaXML
 				{
 					w.WriteStartElement("DatiRitenuta");
 					w.WriteElementString("TipoRitenuta", fattura.TipoRitenuta1);
-					w.WriteElementString("ImportoRitenuta", (fattura.ImportoRitenuta1 * Segno).ToString("n2").Replace(",", "."));
-					w.WriteElementString("AliquotaRitenuta", fattura.AliquotaRitenuta1.Value.ToString("n2").Replace(",", "."));
+					w.WriteElementString("ImportoRitenuta", (fattura.ImportoRitenuta1 * Segno).ToString("0.00", CultureInfo.InvariantCulture));
+					w.WriteElementString("AliquotaRitenuta", fattura.AliquotaRitenuta1.Value.ToString("0.00", CultureInfo.InvariantCulture));
 					w.WriteElementString("CausalePagamento", fattura.CausalePagamentoRitenuta1); // 'W17
 					w.WriteEndElement();
 				}
@@ -439,7 +440,7 @@ namespace  FatturaElettronicaXML
 						{
 							w.WriteElementString("BolloVirtuale", fattura.BolloVirtuale);
 						}
-						w.WriteElementString("ImportoBollo", (fattura.ImpostaDiBollo * Segno).Value.ToString("n2").Replace(",", "."));
+						w.WriteElementString("ImportoBollo", (fattura.ImpostaDiBollo * Segno).Value.ToString("0.00", CultureInfo.InvariantCulture));
 						w.WriteEndElement();
 					}
 				}
@@ -454,15 +455,15 @@ namespace  FatturaElettronicaXML
 					// written only when it is nonzero.
 					if (fattura.ScontoPercentuale != 0)
 					{
-						w.WriteElementString("Percentuale", fattura.ScontoPercentuale.ToString("n2").Replace(",", "."));
+						w.WriteElementString("Percentuale", fattura.ScontoPercentuale.ToString("0.00", CultureInfo.InvariantCulture));
 					}
-					w.WriteElementString("Importo", (fattura.TotaleSconto * Segno).ToString("n2").Replace(",", "."));
+					w.WriteElementString("Importo", (fattura.TotaleSconto * Segno).ToString("0.00", CultureInfo.InvariantCulture));
 					w.WriteEndElement();
 				}
 
 
-				w.WriteElementString("ImportoTotaleDocumento", fattura.ImportoTotaleDocumento.ToString("n2").Replace(",", "."));
-				w.WriteElementString("Arrotondamento", fattura.Arrotondamento.ToString("n2").Replace(",", "."));
+				w.WriteElementString("ImportoTotaleDocumento", fattura.ImportoTotaleDocumento.ToString("0.00", CultureInfo.InvariantCulture));
+				w.WriteElementString("Arrotondamento", fattura.Arrotondamento.ToString("0.00", CultureInfo.InvariantCulture));
 				w.WriteElementString("Causale", fattura.Causale_d);
 
 
@@ -611,7 +612,7 @@ namespace  FatturaElettronicaXML
 						w.WriteElementString("Descrizione", PulisciDaCaratteriSpecialiFE(oItem.Descrizione));
 					}
 
-					w.WriteElementString("Quantita", MyQuantita.ToString("n6").Replace(",", "."));
+					w.WriteElementString("Quantita", MyQuantita.ToString("0.000000", CultureInfo.InvariantCulture));
 
 					if (!string.IsNullOrEmpty(oItem.UM))
 					{ w.WriteElementString("UnitaMisura", oItem.UM); }
@@ -623,7 +624,7 @@ namespace  FatturaElettronicaXML
 					{
 						w.WriteElementString("DataFinePeriodo", fattura.DataFinePeriodo.DataXMLW());
 					}
-					w.WriteElementString("PrezzoUnitario", PrezzoPerUnita.ToString("n6").Replace(",", "."));
+					w.WriteElementString("PrezzoUnitario", PrezzoPerUnita.ToString("0.000000", CultureInfo.InvariantCulture));
 					// Reads properties Sconto1 to Sconto4 by reflection. Each must exist and hold
 					// a decimal, or the lookup or the cast throws. A zero discount writes no
 					// element.
@@ -633,11 +634,11 @@ namespace  FatturaElettronicaXML
 						{
 							w.WriteStartElement("ScontoMaggiorazione");
 							w.WriteElementString("Tipo", "SC");
-							w.WriteElementString("Percentuale", ((decimal)oItem.GetType().GetProperty("Sconto" + i.ToString()).GetValue(oItem, null)).ToString("n2").Replace(",", "."));
+							w.WriteElementString("Percentuale", ((decimal)oItem.GetType().GetProperty("Sconto" + i.ToString()).GetValue(oItem, null)).ToString("0.00", CultureInfo.InvariantCulture));
 							w.WriteEndElement();
 						}
 					}
-					w.WriteElementString("PrezzoTotale", oItem.PrezzoTotale.ToString("n6").Replace(",", "."));
+					w.WriteElementString("PrezzoTotale", oItem.PrezzoTotale.ToString("0.000000", CultureInfo.InvariantCulture));
 
 
 					// TotImp adds up PrezzoTotale exactly as given; the line total is not
@@ -645,7 +646,7 @@ namespace  FatturaElettronicaXML
 					TotImp = TotImp + oItem.PrezzoTotale;
 					var Aliquota = oItem.AliquotaIva;
 					//' 23/03/2021  ha grandezza 2
-					w.WriteElementString("AliquotaIVA", Aliquota.ToString("n2").Replace(",", "."));
+					w.WriteElementString("AliquotaIVA", Aliquota.ToString("0.00", CultureInfo.InvariantCulture));
 
 
 					// When there is a withholding, every line is marked Ritenuta SI.
@@ -785,12 +786,12 @@ namespace  FatturaElettronicaXML
 
 
 					w.WriteStartElement("DatiRiepilogo");
-					w.WriteElementString("AliquotaIVA", mAliquota[i].ToString("n2").Replace(",", "."));
+					w.WriteElementString("AliquotaIVA", mAliquota[i].ToString("0.00", CultureInfo.InvariantCulture));
 					if (!string.IsNullOrEmpty(mNatura[i]))
 					{ w.WriteElementString("Natura", mNatura[i]); }
 
-					w.WriteElementString("ImponibileImporto", tempIva.Imponibile.ToString("n2").Replace(",", "."));
-					w.WriteElementString("Imposta", tempIva.Imposta.ToString("n2").Replace(",", "."));
+					w.WriteElementString("ImponibileImporto", tempIva.Imponibile.ToString("0.00", CultureInfo.InvariantCulture));
+					w.WriteElementString("Imposta", tempIva.Imposta.ToString("0.00", CultureInfo.InvariantCulture));
 					w.WriteElementString("EsigibilitaIVA", tempIva.EsigibilitaIVA);
 					if (!string.IsNullOrEmpty(tempIva.RiferimentoNormativo)) { w.WriteElementString("RiferimentoNormativo", tempIva.RiferimentoNormativo); }
 
@@ -852,7 +853,7 @@ namespace  FatturaElettronicaXML
 
 					var ImportoFE = fattura.ImportoPagamento * Segno;
 					w.WriteElementString("DataScadenzaPagamento", ScadenzaFE.DataXMLW());
-					w.WriteElementString("ImportoPagamento", ImportoFE.ToString("n2").Replace(",", "."));
+					w.WriteElementString("ImportoPagamento", ImportoFE.ToString("0.00", CultureInfo.InvariantCulture));
 
 					if (!string.IsNullOrEmpty(IstitutoFinanziarioFE))
 					{
@@ -891,7 +892,7 @@ namespace  FatturaElettronicaXML
 
 
 						w.WriteElementString("DataScadenzaPagamento", ScadenzaFE.DataXMLW());
-						w.WriteElementString("ImportoPagamento", ImportoFE.ToString("n2").Replace(",", "."));
+						w.WriteElementString("ImportoPagamento", ImportoFE.ToString("0.00", CultureInfo.InvariantCulture));
 
 						if (!string.IsNullOrEmpty(IstitutoFinanziarioFE))
 						{

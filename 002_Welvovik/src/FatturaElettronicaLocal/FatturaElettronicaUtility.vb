@@ -84,6 +84,22 @@ Public Class FatturaElettronicaUtility
 
 
     ''' <summary>
+    ''' Reads the open recordset of invoice lines, row by row, into sale lines and converts them as
+    ''' above. The recordset is closed at the end.
+    ''' </summary>
+    Public Function ConvertiInFatturaDett(rs As ADODB.Recordset, dettaglioaprezziivaesclusa As Boolean, Optional DataInizioPeriodo As Object = Nothing, Optional DataFinePeriodo As Object = Nothing) As List(Of FatturaElettronicaXML.FatturaDett)
+        Dim venditaDaGestires As New List(Of Welvovik.Welvovik0.Vendita)
+        While Not rs.EOF
+            Dim v As New Welvovik.Welvovik0.Vendita
+            DaRstToObject(v, rs)
+            venditaDaGestires.Add(v)
+            rs.MoveNext()
+        End While
+        rs.Close()
+        Return ConvertiInFatturaDett(venditaDaGestires, dettaglioaprezziivaesclusa, DataInizioPeriodo, DataFinePeriodo)
+    End Function
+
+    ''' <summary>
     ''' Extracts transport-document references from line descriptions of the form "RIF. DDT
     ''' &lt;number&gt; DEL &lt;date&gt;".
     ''' </summary>
@@ -126,7 +142,7 @@ Public Class FatturaElettronicaUtility
                     ' DataXMLW unchanged.
                     Dim DataDDT = f.Descrizione.Substring(posicito2 + cercoSuStringaQuesto2.Length - 1)
                     ii.Numero = numDDT
-                    ii.Data = DataXMLW(DataDDT)
+                    ii.Data = DataDDT.DataXMLW
                     ii.RiferimentoNumeroLinea = contatore
 
                     listaFatturaDDTdaTornare.Add(ii)
@@ -603,7 +619,7 @@ Public Class FatturaElettronicaUtility
                     .DatiGenerali.DatiGeneraliDocumento.DatiRitenuta.Add(
                     New Global.FatturaElettronica.Ordinaria.FatturaElettronicaBody.DatiGenerali.DatiRitenuta With {
                         .TipoRitenuta = fattura.tiporitenuta,
-                        .ImportoRitenuta = Math.Round(fattura.importoritenuta, 2),
+                        .ImportoRitenuta = Math.Round(fattura.importoritenuta.Value, 2),
                         .AliquotaRitenuta = Convert.ToDecimal(fattura.aliquotaritenuta),
                         .CausalePagamento = fattura.causalepagamentoritenuta
                         }
@@ -613,7 +629,7 @@ Public Class FatturaElettronicaUtility
                     .DatiGenerali.DatiGeneraliDocumento.DatiRitenuta.Add(
                      New Global.FatturaElettronica.Ordinaria.FatturaElettronicaBody.DatiGenerali.DatiRitenuta With {
                         .TipoRitenuta = fattura.tiporitenuta1,
-                        .ImportoRitenuta = Math.Round(fattura.importoritenuta1, 2),
+                        .ImportoRitenuta = Math.Round(fattura.importoritenuta1.Value, 2),
                         .AliquotaRitenuta = Convert.ToDecimal(fattura.aliquotaritenuta1),
                         .CausalePagamento = fattura.causalepagamentoritenuta1
                         }
@@ -624,7 +640,7 @@ Public Class FatturaElettronicaUtility
                     If fattura.bollovirtuale = "SI" Then
                         .DatiGenerali.DatiGeneraliDocumento.DatiBollo.BolloVirtuale = fattura.bollovirtuale
                     End If
-                    .DatiGenerali.DatiGeneraliDocumento.DatiBollo.ImportoBollo = Math.Round(fattura.impostadibollo, 2)
+                    .DatiGenerali.DatiGeneraliDocumento.DatiBollo.ImportoBollo = Math.Round(fattura.impostadibollo.Value, 2)
                 End If
 
                 If fattura.totalesconto <> 0 Then
@@ -637,8 +653,8 @@ Public Class FatturaElettronicaUtility
                 End If
 
                 ' The document total and the rounding amount both carry the document sign.
-                .DatiGenerali.DatiGeneraliDocumento.ImportoTotaleDocumento = Math.Round(fattura.totalefattura * tipodocumento, 2)
-                .DatiGenerali.DatiGeneraliDocumento.Arrotondamento = Math.Round(fattura.Arrotondamento * tipodocumento, 2)
+                .DatiGenerali.DatiGeneraliDocumento.ImportoTotaleDocumento = Math.Round(fattura.totalefattura.Value * tipodocumento, 2)
+                .DatiGenerali.DatiGeneraliDocumento.Arrotondamento = Math.Round(fattura.Arrotondamento.Value * tipodocumento, 2)
                 .DatiGenerali.DatiGeneraliDocumento.Causale.Add(fattura.causale_d)
 
                 'eventuale causale aggiuntiva

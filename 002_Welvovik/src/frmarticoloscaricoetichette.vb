@@ -1,0 +1,8 @@
+Partial Public Class frmarticoloscaricoetichette
+    Inherits System.Windows.Forms.Form
+
+    Private Sub btn_chiudi_Click(sender As Object, e As EventArgs) Handles btn_chiudi.Click
+        Me.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,85 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Anagrafica (issue 8): la scheda FrmAnagrafica (J4), la ricerca (J5) e l'elenco (J6).
+''' </summary>
+<Collection("Anagrafica")>
+Public Class AnagraficaSchedaTests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        Conn.Execute("delete from clienti where codice between 90001 and 90099")
+    End Sub
+
+    <Fact>
+    Public Sub J4_SchedaNuovaSalvataERiaperta()
+        Dim f As New FrmAnagrafica
+        f.codice.Text = "90001"
+        f.Show()
+        f.Ragione.Text = "ROSSI MARIO SRL"
+        f.citta.Text = "MILANO"
+        f.partitaiva.Text = "01234567897"
+        f.nonvisibile.Checked = True
+        AnagraficaTests.Clic(f.Salvabutt)
+        Assert.NotEqual("", f.id.Text)
+        f.Close()
+        Assert.Equal("ROSSI MARIO SRL", PrimoCampoPrimoRecord("select ragione from clienti where codice=90001").ToString)
+        Assert.Equal(1L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90001 and nonvisibile=1 and tipo='C'")))
+
+        Dim g As New FrmAnagrafica
+        g.codice.Text = "90001"
+        g.Show()
+        Assert.Equal("01234567897", g.partitaiva.Text)
+        g.Ragione.Text = "ROSSI MARIO SPA"
+        AnagraficaTests.Clic(g.Salvabutt)
+        g.Close()
+        Assert.Equal(1L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90001 and ragione='ROSSI MARIO SPA'")))
+    End Sub
+
+    <Fact>
+    Public Sub J4_SchedaSenzaRagioneNonSiSalva()
+        Dim f As New FrmAnagrafica
+        f.codice.Text = "90002"
+        f.Show()
+        f.Hide()
+        Dim messaggio = AnagraficaTests.LeggiMessaggio(Sub() AnagraficaTests.Clic(f.Salvabutt))
+        f.Close()
+        Assert.Equal("Scheda incompleta", messaggio)
+        Assert.Equal(0L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90002")))
+    End Sub
+
+    <Fact>
+    Public Sub J5_RicercaTrovaEApreLaScheda()
+        AnagraficaTests.NuovaScheda(90003, "C", "VERDI GIUSEPPE")
+        Dim f As New frmanagraficaricerca
+        f.Show()
+        f.Nominativo.Text = "VERDI GIUS"
+        Assert.Equal(1, f.griglia.RowCount)
+        Assert.Equal("90003", f.griglia.Item("codice", 0).Value.ToString)
+        f.griglia.CurrentCell = f.griglia.Item("codice", 0)
+        Dim ragione = AnagraficaTests.LeggiModale(Of FrmAnagrafica)(Sub() AnagraficaTests.Clic(f.BTN_SCHEDAANAGRAFICA), Function(s) s.Ragione.Text)
+        f.Close()
+        Assert.Equal("VERDI GIUSEPPE", ragione)
+    End Sub
+
+    <Fact>
+    Public Sub J6_ElencoSchedeFiltraPerTipo()
+        AnagraficaTests.NuovaScheda(90004, "C", "CLIENTE ELENCO")
+        AnagraficaTests.NuovaScheda(90005, "F", "FORNITORE ELENCO")
+        Dim f As New FrmClientiLista
+        f.Show()
+        Dim codici = Function() f.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("codice").Value.ToString).ToList
+        Assert.Contains("90004", codici())
+        Assert.Contains("90005", codici())
+        f.Tipo.Text = "F"
+        Assert.DoesNotContain("90004", codici())
+        Assert.Contains("90005", codici())
+        f.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,247 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Contabilità (issue 17, J73–J80): giornale, registrazioni, causali, piano dei conti, mastrino,
+''' riepiloghi, saldi, primanota semplice e protocollo sul database di prova in modalità demo.
+''' </summary>
+<Collection("Contabilita")>
+Public Class ContabilitaTests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        ' Causale 901 di prova: cassa in dare, ricavi in avere.
+        Conn.Execute("delete from contcausali where id=901")
+        Conn.Execute("delete from contcausalidett where idcausale=901")
+        Conn.Execute("delete from contpiano where codice in ('9901001','9901002')")
+        Conn.Execute("insert into contcausali (id,descrizione,registro) values (901,'INCASSO PROVA','V')")
+        Conn.Execute("insert into contcausalidett (idcausale,codice,sezione) values (901,'9901001','D'),(901,'9901002','A')")
+        Conn.Execute("insert into contpiano (codice,descrizione,sezionebilancio) values ('9901001','CASSA PROVA','P'),('9901002','RICAVI PROVA','E')")
+        Conn.Execute("delete from contregistrazionidett where codice in ('9901001','9901002')")
+        Conn.Execute("delete from contregistrazioni where idcausale=901")
+    End Sub
+
+    Private Shared Function Valore(sql As String) As Object
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, Conn, 3, 3)
+        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
+        rs.Close()
+        Return v
+    End Function
+
+    Private Shared Function ConMessaggi(azione As Action, Optional risposta As DialogResult = DialogResult.OK) As Integer
+        Dim chiusi As Integer = 0
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                   If f.Modal AndAlso f.GetType.Name.Contains("MessageBox") Then
+                                       chiusi += 1
+                                       f.DialogResult = risposta
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+        Return chiusi
+    End Function
+
+    ''' <summary>Registra come fanno i documenti: form nascosto, causale, importi, btn_salva_Click.</summary>
+    Private Shared Function Registra(data As String, importo As Decimal, Optional note As String = "") As Long
+        Dim f As New FrmContRegistrazione
+        f.DataRegistrazione.Text = data
+        f.idcausale.Text = 901
+        f.TableLayoutPanel1.Controls("ImportoDare_00").Text = importo
+        f.TableLayoutPanel1.Controls("Importoavere_01").Text = importo
+        f.note.Text = note
+        f.btn_salva_Click(Nothing, Nothing)
+        Dim id As Long = CLng(f.id.Text)
+        f.Dispose()
+        Return id
+    End Function
+
+    ' J74: la causale riempie i conti delle righe, il salvataggio scrive testata e righe.
+    <Fact>
+    Public Sub RegistrazioneSalvaTestataERigheDallaCausale()
+        Dim f As New FrmContRegistrazione
+        f.DataRegistrazione.Text = "15/03/" & Today.Year
+        f.idcausale.Text = 901
+        Assert.Equal("INCASSO PROVA", f.causale.Text)
+        Assert.Equal("9901001", f.TableLayoutPanel1.Controls("codice_00").Text)
+        Assert.Equal("9901002", f.TableLayoutPanel1.Controls("Codice_01").Text)
+        f.TableLayoutPanel1.Controls("ImportoDare_00").Text = "122"
+        f.TableLayoutPanel1.Controls("ImportoAvere_01").Text = "122"
+        Assert.Equal(0, CDbl(f.saldo.Text))
+        f.btn_salva_Click(Nothing, Nothing)
+        Dim id As Long = CLng(Valore("select max(id) from contregistrazioni where idcausale=901"))
+        Assert.Equal("V", Valore("select registro from contregistrazioni where id=" & id).ToString)
+        Assert.Equal(122D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & id & " and codice='9901001'")))
+        Assert.Equal(122D, CDec(Valore("select importoavere from contregistrazionidett where idregistrazione=" & id & " and codice='9901002'")))
+        Assert.Equal(2, CInt(Valore("select count(*) from contregistrazionidett where idregistrazione=" & id)))
+        f.Dispose()
+    End Sub
+
+    ' J74: riaperta per id, la registrazione mostra le sue righe; risalvata non le duplica.
+    <Fact>
+    Public Sub RegistrazioneRiapertaERisalvataNonDuplicaLeRighe()
+        Dim id = Registra("16/03/" & Today.Year, 50)
+        Dim f As New FrmContRegistrazione
+        f.id.Text = id
+        Assert.Equal("9901001", f.TableLayoutPanel1.Controls("Codice_00").Text)
+        Assert.Equal(50, CDbl(f.TableLayoutPanel1.Controls("ImportoDare_00").Text))
+        f.TableLayoutPanel1.Controls("ImportoDare_00").Text = "60"
+        f.TableLayoutPanel1.Controls("ImportoAvere_01").Text = "60"
+        f.btn_salva_Click(Nothing, Nothing)
+        Assert.Equal(2, CInt(Valore("select count(*) from contregistrazionidett where idregistrazione=" & id)))
+        Assert.Equal(60D, CDec(Valore("select sum(importodare) from contregistrazionidett where idregistrazione=" & id)))
+        f.Dispose()
+    End Sub
+
+    ' J74: senza causale non si salva nulla.
+    <Fact>
+    Public Sub RegistrazioneSenzaCausaleNonSalva()
+        Dim prima = CInt(Valore("select count(*) from contregistrazioni"))
+        Dim f As New FrmContRegistrazione
+        f.Show()
+        f.DataRegistrazione.Text = Today.ToShortDateString
+        Assert.Equal(1, ConMessaggi(Sub() f.btn_salva_Click(Nothing, Nothing)))
+        Assert.Equal(prima, CInt(Valore("select count(*) from contregistrazioni")))
+        f.Dispose()
+    End Sub
+
+    ' J73: il giornale mostra le righe filtrate per conto con il saldo progressivo.
+    <Fact>
+    Public Sub GiornaleFiltraPerContoConSaldoProgressivo()
+        Registra("10/02/" & Today.Year, 30)
+        Registra("11/02/" & Today.Year, 20)
+        Dim f As New frmcontricerca
+        f.Show()
+        f.dalladata.Text = "01/02/" & Today.Year
+        f.alladata.Text = "28/02/" & Today.Year
+        f.codice.Text = "9901001"
+        Assert.Equal("CASSA PROVA", f.descrizione.Text)
+        f.Aggiorna.PerformClick()
+        Assert.Equal(2, f.griglia.Rows.Count)
+        Assert.Equal(50, CDbl(f.griglia.Rows(1).Cells("saldo").Value))
+        f.Close()
+    End Sub
+
+    ' J75: la causale salvata dal suo archivio.
+    <Fact>
+    Public Sub CausaleSalvaDescrizioneERegistro()
+        Conn.Execute("delete from contcausali where id=902")
+        Dim f As New frmcontcausali
+        f.Show()
+        f.idcausale.Text = "902"
+        f.descrizione.Text = "PAGAMENTO PROVA"
+        f.registro.Text = "A"
+        f.btn_salva.PerformClick()
+        Assert.Equal("PAGAMENTO PROVA", Valore("select descrizione from contcausali where id=902").ToString)
+        f.Close()
+        Conn.Execute("delete from contcausali where id=902")
+    End Sub
+
+    ' J76: piano dei conti modificato in griglia, riepilogo di verifica e mastrino.
+    <Fact>
+    Public Sub PianoRiepilogoEMastrino()
+        Dim p As New frmContPiano
+        p.Show()
+        p.filtro.Text = "99010"
+        Assert.Equal(2, p.Griglia.Rows.Count - 1)
+        p.Griglia.Rows(0).Cells("Descrizione").Value = "cassa centrale prova"
+        Assert.Equal("CASSA CENTRALE PROVA", Valore("select descrizione from contpiano where codice='9901001'").ToString)
+        p.Close()
+
+        Registra("05/04/" & Today.Year, 70)
+        Dim r As New frmContRiepilogo
+        r.Show()
+        r.dalladata.Text = "01/04/" & Today.Year
+        r.alladata.Text = "30/04/" & Today.Year
+        r.Aggiorna.PerformClick()
+        Dim riga = r.Griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells("codice").Value) = "9901002")
+        Assert.Equal(-70, CDbl(riga.Cells("saldo").Value))
+        r.Close()
+
+        Dim m As New frmclientiestrattoconto
+        m.Show()
+        m.dalladata.Text = "01/04/" & Today.Year
+        m.alladata.Text = "30/04/" & Today.Year
+        m.codice.Text = "9901001"
+        m.Aggiorna.PerformClick()
+        Assert.Equal(1, m.Griglia.Rows.Count)
+        Assert.Equal("INCASSO PROVA", m.Griglia.Rows(0).Cells("causale").Value)
+        Assert.Equal(70, CDbl(m.Griglia.Rows(0).Cells("saldo").Value))
+        m.Close()
+    End Sub
+
+    ' J77: la ricostruzione saldi riporta sul piano dei conti i totali dell'anno contabile.
+    <Fact>
+    Public Sub RicostruzioneSaldiAggiornaIlPiano()
+        Registra("06/05/" & MyAnnoContabile, 40)
+        Dim f As New frmcontricerca
+        f.Show()
+        Assert.Equal(1, ConMessaggi(Sub() f.RicostruzioneSaldiToolStripMenuItem.PerformClick()))
+        Assert.Equal(40D, CDec(Valore("select saldodare from contpiano where codice='9901001'")))
+        Assert.Equal(40D, CDec(Valore("select saldoavere from contpiano where codice='9901002'")))
+        f.Close()
+    End Sub
+
+    ' J78: l'estratto conto via email chiede un sottoconto.
+    <Fact>
+    Public Sub EmailEstrattoContoSenzaSottocontoAvvisa()
+        Dim f As New frmcontricerca
+        f.Show()
+        f.sottoconto.Text = ""
+        Assert.Equal(1, ConMessaggi(Sub() f.ToolStripMenuItem7.PerformClick()))
+        f.Close()
+    End Sub
+
+    ' J79: la primanota semplice salvata compare nella ricerca.
+    <Fact>
+    Public Sub PrimanotaSempliceSalvaECompareInRicerca()
+        Conn.Execute("delete from contabilità where conto='BANCA PROVA'")
+        Dim f As New FrmContabilita
+        f.Show()
+        f.conto.Text = "BANCA PROVA"
+        f.data.Text = "03/06/" & Today.Year
+        f.Entrata.Text = "15"
+        f.Causale.Text = "VERSAMENTO"
+        f.btn_salva.PerformClick()
+        f.Close()
+        Dim r As New frmcontabilitaRic
+        r.Show()
+        r.conto.Text = "BANCA PROVA"
+        r.Aggiorna.PerformClick()
+        Assert.Equal(1, r.Griglia.Rows.Count)
+        Assert.Equal("VERSAMENTO", r.Griglia.Rows(0).Cells("causale").Value)
+        r.Close()
+    End Sub
+
+    ' J80: il protocollo salvato prende il progressivo dell'anno e compare nella ricerca.
+    <Fact>
+    Public Sub ProtocolloSalvaEdECercabile()
+        Conn.Execute("delete from protocollo where oggetto='OGGETTO PROVA CONTABILITA'")
+        Dim f As New FrmProtocollo
+        f.Show()
+        f.Oggetto.Text = "OGGETTO PROVA CONTABILITA"
+        f.btn_salva.PerformClick()
+        f.Close()
+        Assert.NotNull(Valore("select progressivo from protocollo where oggetto='OGGETTO PROVA CONTABILITA'"))
+        Dim r As New frmProtocolloRicerca
+        r.Show()
+        r.Oggetto.Text = "OGGETTO PROVA"
+        r.RiempiGriglia()
+        Assert.True(r.Griglia.Rows.Cast(Of DataGridViewRow).Any(Function(x) CStr(x.Cells("Oggetto").Value) = "OGGETTO PROVA CONTABILITA"))
+        r.Close()
+    End Sub
+End Class

@@ -1,0 +1,105 @@
+Imports System.IO
+Imports System.Data.Entity
+Imports System.Windows.Forms
+Imports Welvovik
+Imports Welvovik.Welvovik0
+
+''' <summary>
+''' Documenti (issue 13, J47–J51): fatture e note dal form frmfattura sul database di prova,
+''' cliente 90201, codici iva 922 (22%) e 910 (10%), serie "T".
+''' </summary>
+<Collection("Documenti")>
+Public Class DocumentiTests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        Conn.Execute("delete from clienti where codice=90201")
+        Conn.Execute("insert into clienti (codice, tipo, ragione, citta) values (90201,'C','CLIENTE DOCUMENTI','MILANO')")
+        Conn.Execute("delete from tab_iva where codice in (922,910)")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (922,'IVA 22',22),(910,'IVA 10',10)")
+        Conn.Execute("delete from progressivi1 where tipo in ('IMMEDIATA','DIFFERITA')")
+        Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('IMMEDIATA',41,'T',0,1),('DIFFERITA',7,'T',0,1)")
+        Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where codcliente=90201)")
+        Conn.Execute("delete from fatturedati where codcliente=90201")
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=91")
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, codice, descrizione, `quantità`, prezzo_unitario, aliquota) values " &
+                     "(1," & Cassan & ",91,'DOC1','ARTICOLO 22',2,12.20,922),(1," & Cassan & ",91,'DOC2','ARTICOLO 10',1,11,910)")
+    End Sub
+
+    ' frmfattura come lo aprono Fattura immediata / Fattura diff. della lista (frmArticoloscarico.7/.8)
+    Private Function Documento(provenienza As String) As frmfattura
+        FlagProvenienza = provenienza
+        Dim db As New DBWelvovik
+        Dim f As New frmfattura
+        f.venditaDaGestires = db.Venditas.Where(Function(x) x.TipoOperazione = 1 And x.Cassan = Cassan And x.SottoCassaN = 91).Include(Function(x) x.CodiceIva).OrderBy(Function(x) x.IdPos).ToList()
+        f.FlagMemorizzaDocumenti = True
+        f.FlagScadenze = True
+        f.dettaglioaprezziivaesclusa.Checked = False
+        f.idcliente.Text = "90201"
+        f.Show()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub J47_FatturaImmediataSalvata()
+        Dim f = Documento("IMMEDIATA")
+        Assert.Equal("42", f.Nfattura.Text)
+        AnagraficaTests.Clic(f.btn_salvanonstampa)
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from fatturedati where codcliente=90201", Conn, 3, 3)
+        Assert.False(rs.BOF)
+        Assert.Equal("42", rs.Fields("numdoc").Value.ToString)
+        Assert.Equal("IMMEDIATA", rs.Fields("tipodocumento").Value.ToString)
+        Assert.Equal(35.4D, CDec(rs.Fields("totalefattura").Value))
+        Assert.Equal(2, CInt(PrimoCampoPrimoRecord("select count(*) from fatturearticoli where numrecdati=" & rs.Fields("idnumber").Value)))
+        rs.Close()
+        Assert.Equal(42, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='IMMEDIATA' and lettera='T'")))
+    End Sub
+
+    <Fact>
+    Public Sub J48_FatturaDifferitaRiepilogoIva()
+        Dim f = Documento("DIFFERITA")
+        Assert.Equal("8", f.Nfattura.Text)
+        AnagraficaTests.Clic(f.btn_salvanonstampa)
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from fatturedati where codcliente=90201 and tipodocumento='DIFFERITA'", Conn, 3, 3)
+        Assert.False(rs.BOF)
+        ' una riga del riepilogo per codice iva: 24,40 ivato al 22% e 11 al 10%
+        Assert.Equal(20D, CDec(rs.Fields("imponibile1").Value))
+        Assert.Equal(4.4D, CDec(rs.Fields("iva1").Value))
+        Assert.Equal(10D, CDec(rs.Fields("imponibile2").Value))
+        Assert.Equal(1D, CDec(rs.Fields("iva2").Value))
+        rs.Close()
+        Assert.Equal(8, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='DIFFERITA' and lettera='T'")))
+    End Sub
+
+    <Fact>
+    Public Sub Totali_ScontoPagatoESplitPayment()
+        Dim f = Documento("IMMEDIATA")
+        Assert.Equal(Format(35.4, SFormato), f.totalefattura.Text)
+        f.Sconto.Text = "10"
+        f.PagSuFatt.Text = "5"
+        ' 35,40 - 10% di 35,40 (3,54) = 31,86; meno il pagato 5 = 26,86
+        Assert.Equal(Format(31.86, SFormato), f.totalefattura.Text)
+        Assert.Equal(Format(26.86, SFormato), f.nettodapagare.Text)
+        f.Chk_SplitPayment.Checked = True
+        f.Arrotondamento.Text = "0"
+        ' con lo split payment l'iva (5,40) resta fuori dal netto
+        Assert.Equal(Format(21.46, SFormato), f.nettodapagare.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Controllo_SenzaDataNonSalva()
+        Dim f = Documento("IMMEDIATA")
+        f.datafattura.Text = ""
+        Dim msg = AnagraficaTests.LeggiMessaggio(Sub() AnagraficaTests.Clic(f.btn_salvanonstampa))
+        Assert.Equal("Data documento errata", msg)
+        Assert.Null(PrimoCampoPrimoRecord("select idnumber from fatturedati where codcliente=90201"))
+        Assert.Equal(41, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='IMMEDIATA' and lettera='T'")))
+        f.Close()
+    End Sub
+End Class

@@ -1,0 +1,224 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Partitario, scadenzario e solleciti (issue 16, J66–J71) sul database di prova: anagrafiche 91601–91609.
+''' </summary>
+<Collection("Partitario")>
+Public Class PartitarioTests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        Conn.Execute("delete from partitarioclientipag where idpartita in (select idnum from partitarioclienti where codcliente between 91601 and 91609)")
+        Conn.Execute("delete from partitarioclienti where codcliente between 91601 and 91609")
+        Conn.Execute("delete from clienti where codice between 91601 and 91609")
+        Conn.Execute("delete from pagamento where codice=916")
+        Conn.Execute("insert into clienti (codice, tipo, ragione, citta) values (91601,'C','CLIENTE PARTITARIO','MILANO')")
+    End Sub
+
+    Private Shared Function Valore(sql As String) As Object
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, Conn, 3, 3)
+        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
+        rs.Close()
+        Return v
+    End Function
+
+    Private Shared Function NuovaPartita(totale As Decimal, numdoc As String, Optional pagato As Decimal = 0) As Integer
+        Conn.Execute("insert into partitarioclienti (codcliente, tipo, data, scadenza, numdoc, tipodocumento, totaledoc, totale, nrata, note) values (91601,'C','2026-03-10','2026-04-10','" & numdoc & "','FATTURA'," & totale & "," & totale & ",'1','')")
+        Dim id = CInt(Valore("select max(idnum) from partitarioclienti where codcliente=91601"))
+        If pagato <> 0 Then Conn.Execute("insert into partitarioclientipag (idpartita, data, importo, assegno) values (" & id & ",'2026-03-20'," & pagato & ",0)")
+        Return id
+    End Function
+
+    Private Shared Sub Evento(c As Control, nome As String, e As EventArgs)
+        c.GetType().GetMethod(nome, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action that opens a modal T, hands the open form to leggi, then closes it. Message
+    ''' boxes that come up meanwhile are closed and their texts collected in Messaggi.
+    ''' </summary>
+    Private Shared Messaggi As New List(Of String)
+    Private Shared Function Modale(Of T As Form)(azione As Action, leggi As Func(Of T, Object)) As Object
+        Dim letto As Object = Nothing
+        Dim fatto As Boolean = False
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name.Contains("MessageBox")).ToList
+                                       Messaggi.Add(Convert.ToString(m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(m)))
+                                       m.DialogResult = DialogResult.Yes
+                                   Next
+                                   If fatto Then Exit Sub
+                                   Dim aperta = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If aperta Is Nothing Then Exit Sub
+                                   fatto = True
+                                   letto = leggi(aperta)
+                                   aperta.Close()
+                               End Sub
+        timer.Start()
+        azione()
+        timer.Dispose()
+        Return letto
+    End Function
+
+    ''' <summary>A form that never opens: Modale(Of Mai) only closes the message boxes.</summary>
+    Private Class Mai
+        Inherits Form
+    End Class
+
+    Private Shared Function Partitario() As Frmpartitario
+        Dim f As New Frmpartitario
+        f.Show()
+        f.codcli.Text = "91601"
+        Return f
+    End Function
+
+    Private Shared Function Riga(g As Frmpartitariogriglia, idnum As Integer) As DataGridViewRow
+        Return g.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnum").Value) = idnum AndAlso CdblX(r.Cells("idpagamento").Value) = 0)
+    End Function
+
+    <Fact>
+    Public Sub J66_ConsultazioneMostraIlResto()
+        Dim id = NuovaPartita(100, "P/1", 40)
+        Dim menu As New frmmenu
+        Dim resto = Modale(Of Frmpartitario)(Sub() menu.PartitarioConsultazioneToolStripMenuItem.PerformClick(),
+            Function(f)
+                f.codcli.Text = "91601"
+                Return Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(), Function(g) Riga(g, id).Cells("resto").Value)
+            End Function)
+        menu.Dispose()
+        Assert.True(resto IsNot Nothing, String.Join("|", Messaggi))
+        Assert.Equal(Format(60D, SFormato), resto)
+    End Sub
+
+    <Fact>
+    Public Sub J66_PartiteChiuseEscluseSenzaFiltro()
+        NuovaPartita(50, "P/2", 50)
+        Dim f = Partitario()
+        Dim aperta = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(), Function(g) True)
+        f.PartiteChiuse.Checked = True
+        Dim chiusa = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(), Function(g) True)
+        f.Dispose()
+        Assert.Null(aperta)
+        Assert.Equal(True, chiusa)
+    End Sub
+
+    <Fact>
+    Public Sub J67_NuovaVoceCreaUnaRigaPerRata()
+        Conn.Execute("insert into pagamento (codice, descrizione, nrate, scadenzagg, decorrenza, frequenza, tiposcadenza1) values (916,'RATE PROVA',3,30,60,30,0)")
+        Dim menu As New frmmenu
+        Modale(Of frmPartitarioDati)(Sub() menu.PartitarioNuovaVoceToolStripMenuItem1.PerformClick(),
+            Function(d)
+                d.idcliente.Text = "91601" : d.TipoAnagrafica.Text = "C" : d.data.Text = "10/03/2026"
+                d.Nfattura.Text = "NV/1" : d.tipodocUMENTO.Text = "FATTURA" : d.importodoc.Text = "100"
+                d.codpagamento.Text = "916"
+                d.btn_salva.PerformClick()
+                Return Nothing
+            End Function)
+        menu.Dispose()
+        Assert.Equal(3L, CLng(Valore("select count(*) from partitarioclienti where codcliente=91601 and numdoc='NV/1'")))
+        Assert.Equal(33.34D, CDec(Valore("select totale from partitarioclienti where codcliente=91601 and numdoc='NV/1' and nrata='3'")))
+        Assert.Equal(New Date(2026, 5, 10), CDate(Valore("select scadenza from partitarioclienti where codcliente=91601 and numdoc='NV/1' and nrata='2'")))
+    End Sub
+
+    <Fact>
+    Public Sub J67_CodiceInesistenteNonSalva()
+        Messaggi.Clear()
+        Dim d As New frmPartitarioDati
+        d.Show()
+        d.idcliente.Text = "91609" : d.importodoc.Text = "10" : d.Nfattura.Text = "NV/9"
+        Modale(Of Mai)(Sub() d.btn_salva.PerformClick(), Function(x) Nothing)
+        d.Dispose()
+        Assert.Contains(Messaggi, Function(m) m.Contains("codice cliente inesistente"))
+        Assert.Equal(0L, CLng(Valore("select count(*) from partitarioclienti where numdoc='NV/9'")))
+    End Sub
+
+    <Fact>
+    Public Sub J68_F3ChiudeLaPartitaConUnPagamento()
+        Dim id = NuovaPartita(80, "P/3", 30)
+        Dim f = Partitario()
+        Dim resto = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g)
+                g.griglia.CurrentCell = Riga(g, id).Cells("numdoc")
+                Evento(g.griglia, "OnKeyDown", New KeyEventArgs(Keys.F3))
+                Return Riga(g, id).Cells("resto").Value
+            End Function)
+        f.Dispose()
+        Assert.Equal(Format(0D, SFormato), resto)
+        Assert.Equal(80D, CDec(Valore("select sum(importo) from partitarioclientipag where idpartita=" & id)))
+    End Sub
+
+    <Fact>
+    Public Sub J69_ModificaScadenzaDalDoppioClic()
+        Dim id = NuovaPartita(70, "P/4")
+        Dim f = Partitario()
+        Dim nota = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g)
+                Dim r = Riga(g, id)
+                g.griglia.CurrentCell = r.Cells("numdoc")
+                Modale(Of frmpartitarioModRiga)(Sub() Evento(g.griglia, "OnCellDoubleClick", New DataGridViewCellEventArgs(r.Cells("numdoc").ColumnIndex, r.Index)),
+                    Function(m)
+                        m.scadenza.Text = "30/06/2026" : m.Note.Text = "SCADENZA SPOSTATA"
+                        m.Button2.PerformClick()
+                        Return Nothing
+                    End Function)
+                Return r.Cells("note").Value
+            End Function)
+        f.Dispose()
+        Assert.Equal("SCADENZA SPOSTATA", nota)
+        Assert.Equal(New Date(2026, 6, 30), CDate(Valore("select scadenza from partitarioclienti where idnum=" & id)))
+    End Sub
+
+    <Fact>
+    Public Sub J70_SollecitoElencaLePartiteEFaIlPdf()
+        Dim id = NuovaPartita(90, "P/5")
+        Dim pdf = Path.Combine(Path.GetTempPath(), "sollecito_prova.pdf")
+        If File.Exists(pdf) Then File.Delete(pdf)
+        Dim f = Partitario()
+        Dim letto = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g)
+                g.griglia.CurrentCell = Riga(g, id).Cells("numdoc")
+                Return Modale(Of frmpartitariosollecitopdf)(Sub() g.StampaSollecitoToolStripMenuItem1.PerformClick(),
+                    Function(s)
+                        Dim creato = s.GetType().GetMethod("CreaPDFSollecito", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s, {pdf})
+                        Return s.intestazionecliente.Text & "|" & creato.ToString
+                    End Function)
+            End Function)
+        f.Dispose()
+        Assert.Contains("CLIENTE PARTITARIO", letto)
+        Assert.EndsWith("|True", letto)
+        Assert.True(File.Exists(pdf))
+    End Sub
+
+    <Fact>
+    Public Sub J71_ScadenzarioAssegniESchedaAssegno()
+        Dim id = NuovaPartita(60, "P/6")
+        Conn.Execute("insert into partitarioclientipag (idpartita, data, importo, assegno, datascadenza) values (" & id & ",'2026-03-20',60,1,'2026-04-30')")
+        Dim idpag = CInt(Valore("select max(id) from partitarioclientipag where idpartita=" & id))
+        Dim menu As New frmmenu
+        Dim importo = Modale(Of frmcontassegnipart)(Sub() menu.ToolStripMenuItem45.PerformClick(),
+            Function(s)
+                Dim r = s.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) CdblX(x.Cells("idpagamento").Value) = idpag)
+                s.griglia.CurrentCell = r.Cells("Cliente")
+                Modale(Of frmpartitariopagam)(Sub() s.Button1.PerformClick(),
+                    Function(p)
+                        p.banca.Text = "BANCA PROVA"
+                        p.btn_salva.PerformClick()
+                        Return Nothing
+                    End Function)
+                Return r.Cells("Importo").Value
+            End Function)
+        menu.Dispose()
+        Assert.Equal(Format(60D, SFormato), importo)
+        Assert.Equal("BANCA PROVA", Valore("select banca from partitarioclientipag where id=" & idpag))
+    End Sub
+End Class

@@ -1,0 +1,201 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Lista di scarico e carico frmArticoloscarico (issue 10, J14–J22) sul database di prova:
+''' articoli VENDTEST*, causali 90001 (scarico) e 90002 (carico), fornitore 90201.
+''' </summary>
+<Collection("Vendita")>
+Public Class VenditaTests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(Path.GetDirectoryName(GetType(frmLogin).Assembly.Location), "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        Sottocassan = 1
+        SottocassaCn = 1
+        Conn.Execute("delete from vendite where cassan in (" & Cassan & "," & Cassan + 1 & ")")
+        Conn.Execute("delete from storico where codice like 'VENDTEST%'")
+        Conn.Execute("delete from magazz where codice like 'VENDTEST%'")
+        Conn.Execute("delete from causalimovimenti where id in (90001, 90002)")
+        Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1) values (90001, 'VENDITA', 'S', 1, -1), (90002, 'ACQUISTO', 'C', 1, 1)")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, costo) values ('VENDTEST1', 'ARTICOLO VENDITA', 'PZ', 10, 5, 3)")
+    End Sub
+
+    Private Shared Function IdArticolo() As Integer
+        Return CInt(PrimoCampoPrimoRecord("select id from magazz where codice='VENDTEST1'"))
+    End Function
+
+    Private Shared Sub Clic(c As Control)
+        c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ' Runs the action that opens form T modally, lets fai work on it once it shows, then closes it
+    ' if fai left it open.
+    Private Shared Sub SuModale(Of T As Form)(azione As Action, fai As Action(Of T))
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim aperta = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If aperta Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   fai(aperta)
+                                   If Not aperta.IsDisposed AndAlso aperta.Visible Then aperta.Close()
+                               End Sub
+        timer.Start()
+        azione()
+        timer.Dispose()
+    End Sub
+
+    ' Runs the action and closes the message box (MsgBox) it shows.
+    Private Shared Sub SuMessaggio(azione As Action)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim m = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox"))
+                                   If m Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   m.Close()
+                               End Sub
+        timer.Start()
+        azione()
+        timer.Dispose()
+    End Sub
+
+    Private Shared Function ListaAperta(tipo As Integer) As frmArticoloscarico
+        TipoOperazioneV_A = tipo
+        Dim f As New frmArticoloscarico
+        f.Show()
+        Return f
+    End Function
+
+    Private Shared Sub RigaVendita(cassa As Integer, tipo As Integer, quantita As Decimal, prezzo As Decimal, Optional sconto1 As Decimal = 0)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, sconto1, costo, taglia) values (" &
+                     tipo & "," & cassa & ",1," & IdArticolo() & ",'VENDTEST1','ARTICOLO VENDITA','PZ'," & RValuta(quantita) & "," & RValuta(prezzo) & "," & RValuta(sconto1) & ",3,'')")
+    End Sub
+
+    <Fact>
+    Public Sub J14_ScaricoDaListaTogliEGiacenzaEScriveStorico()
+        Dim f = ListaAperta(1)
+        Dim db As New Welvovik0.DBWelvovik
+        Dim art = db.Magazzs.First(Function(x) x.Codice = "VENDTEST1")
+        ' Scarico flash da codice a barre: una riga nella lista, senza la finestra di riga
+        f.ScaricoFlash.Checked = True
+        f.Trovato(art, True, False, "", 0)
+        f.Trovato(art, True, False, "", 0)
+        Assert.Equal(2, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Assert.Equal(Format(10D, SFormato), f.Totaleeuro.Text)
+        ' Scarico (F9) apre la scheda di chiusura; la causale 90001 toglie dal magazzino 1
+        SuModale(Of FrmArticoloScaricoUscita)(Sub() Clic(f.btn_scarico),
+            Sub(u)
+                u.codmovimento.Text = "90001"
+                Clic(u.btn_scarico)
+            End Sub)
+        f.Close()
+        Assert.Equal(8D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
+        Assert.Equal(2D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and tipomov=90001 and segno=-1")))
+        Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1")))
+        Assert.Equal(2, CInt(PrimoCampoPrimoRecord("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=99")))
+    End Sub
+
+    <Fact>
+    Public Sub J15_CaricoDaRigaDiCaricoAggiungeGiacenzaECosto()
+        Conn.Execute("delete from clienti where codice=90201")
+        Conn.Execute("insert into clienti (codice, tipo, ragione) values (90201, 'F', 'FORNITORE VENDTEST')")
+        Dim f = ListaAperta(2)
+        ' La riga di carico: 5 pezzi a 4
+        SuModale(Of FrmArticolocarico)(Sub() f.Trovato(New Welvovik0.DBWelvovik().Magazzs.First(Function(x) x.Codice = "VENDTEST1"), False, False, "", 5),
+            Sub(c)
+                c.prezzo.Text = "4"
+                Clic(c.btn_ok)
+            End Sub)
+        Assert.Equal(1, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
+            Sub(u)
+                u.codmovimento.Text = "90002"
+                u.idanagrafica.Text = "90201"
+                u.chk_partita.Checked = False
+                Clic(u.btn_scarico)
+            End Sub)
+        f.Close()
+        Conn.Execute("delete from fatturedati where codcliente=90201")
+        Assert.Equal(15D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
+        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and tipomov=90002")))
+    End Sub
+
+    <Fact>
+    Public Sub J21_InserisciInPreventivoScriveOrdineConLeRighe()
+        RigaVendita(Cassan, 1, 3, 5)
+        Dim f = ListaAperta(1)
+        Conn.Execute("delete from ordini where note='VENDTEST'")
+        SuModale(Of FrmOrdine)(Sub() f.InPreventivoToolStripMenuItem.PerformClick(),
+            Sub(o)
+                o.Note.Text = "VENDTEST"
+                Clic(o.btn_salva)
+            End Sub)
+        f.Close()
+        Dim idordine = CInt(PrimoCampoPrimoRecord("select id from ordini where note='VENDTEST' and tipo=3"))
+        Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from ordinidett where idordine=" & idordine & " and codice='VENDTEST1'")))
+        Conn.Execute("delete from ordinidett where idordine=" & idordine)
+        Conn.Execute("delete from ordini where id=" & idordine)
+    End Sub
+
+    <Fact>
+    Public Sub J22_RichiamaListaDaAltroTerminale()
+        RigaVendita(Cassan + 1, 1, 4, 5)
+        Dim f = ListaAperta(1)
+        SuModale(Of frmarticolorichiamalista)(Sub() f.RichiamaListaArticoliDaAltroTerminaleToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.griglia.CurrentCell = r.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) CInt(x.Cells(0).Value) = Cassan + 1).Cells(0)
+                Clic(r.btn_ok)
+            End Sub)
+        Assert.Equal(1, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Assert.Equal(Format(20D, SFormato), f.Totaleeuro.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TotaliConScontoPercentualeEResto()
+        RigaVendita(Cassan, 1, 2, 10, 10)
+        Dim f = ListaAperta(1)
+        ' 2 x 10 scontato del 10% = 18; sconto in fondo del 10% = 1,80
+        f.sconto.Text = "10%"
+        f.Contanti.Text = "20"
+        Assert.Equal(Format(1.8D, SFormato), f.ScontoL.Text)
+        Assert.Equal(Format(16.2D, SFormato), f.Totaleeuro.Text)
+        Assert.Equal(Format(3.8D, SFormato), f.Resto.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PrezzoSottoCostoFermaLaVendita()
+        ' costo 3, guadagno minimo 0: a 2 la riga è sotto il minimo, a 5 no
+        RigaVendita(Cassan, 1, 1, 2)
+        Dim f = ListaAperta(1)
+        ParametriObj.TrattamentoIvaADebito = True
+        ParametriObj.GuadagnoMinimo = 0
+        Dim sotto As Boolean
+        SuMessaggio(Sub() sotto = f.ControlloMinimoPrezzo())
+        Conn.Execute("update vendite set prezzo_unitario=5 where cassan=" & Cassan)
+        Assert.True(sotto)
+        Assert.False(f.ControlloMinimoPrezzo())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CausaleInesistenteNonScaricaNulla()
+        RigaVendita(Cassan, 1, 1, 5)
+        Dim f = ListaAperta(1)
+        SuModale(Of FrmArticoloScaricoUscita)(Sub() Clic(f.btn_scarico),
+            Sub(u)
+                u.codmovimento.Text = "99999"
+                SuMessaggio(Sub() Clic(u.btn_scarico))
+            End Sub)
+        f.Close()
+        Assert.Equal(10D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
+        Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select count(*) from storico where codice='VENDTEST1'")))
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1")))
+    End Sub
+
+End Class

@@ -4,5 +4,5 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 bash scripts/setup.sh welvovik_test fresh
-export MONO_IOMAP=all
+export MONO_IOMAP=all LANG=it_IT.UTF-8
 xvfb-run -a dotnet test Welvovik.sln

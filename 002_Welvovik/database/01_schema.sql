@@ -1676,7 +1676,6 @@ CREATE TABLE `partitarioclienti` (
   `tipo` varchar(255) DEFAULT '',
   `XML` text DEFAULT '',
   `NomeFileXML` text DEFAULT '',
-  `ID` int DEFAULT 0,
   `descrizione` varchar(255) DEFAULT '',
   PRIMARY KEY (`Idnum`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -19,12 +19,12 @@ Public Class frmProtocolloRicerca
         ' depend on.
         Griglia.ColumnCount = 0
         Griglia.Columns.Add("id", "Id")
-        Griglia.Columns.Add("Data", "Data")
-        Griglia.Columns.Add("Tipo", "Tipo")
-        Griglia.Columns.Add("Prog.", "Prog.")
+        Griglia.Columns.Add("data", "Data")
+        Griglia.Columns.Add("tipo", "Tipo")
+        Griglia.Columns.Add("prog.", "Prog.")
         Griglia.Columns.Add("Mittente/Destinatario", "Mittente/Destinatario")
         Griglia.Columns.Add("Oggetto", "Oggetto")
-        Griglia.Columns.Add("File", "File")
+        Griglia.Columns.Add("file", "File")
         Griglia.Columns("id").Visible = False
         LeggilarghezzaColonne(Griglia)
         Griglia.Columns("data").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft

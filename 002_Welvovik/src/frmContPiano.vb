@@ -20,21 +20,21 @@ Public Class frmContPiano
         Caricamento = True
         With Griglia
             .AllowUserToAddRows = False
-            .ColumnCount = 0
             .Rows.Clear()
+            .ColumnCount = 0
             .Columns.Add("id", "id")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("SezioneBilancio", "Sezione (P/E)")
-            .Columns.Add("SottoConto", "Sottoconto")
-            .Columns.Add("DareAvere", "Dare/Avere")
-            .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "ContoImponibile", .HeaderText = "Imponibile"})
-            .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "ContoIva", .HeaderText = "Iva"})
-            .Columns.Add("SaldoDare", "Saldo dare")
-            .Columns.Add("SaldoAvere", "Saldo avere")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("sezionebilancio", "Sezione (P/E)")
+            .Columns.Add("sottoconto", "Sottoconto")
+            .Columns.Add("dareavere", "Dare/Avere")
+            .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "contoimponibile", .HeaderText = "Imponibile"})
+            .Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "contoiva", .HeaderText = "Iva"})
+            .Columns.Add("saldodare", "Saldo dare")
+            .Columns.Add("saldoavere", "Saldo avere")
             .Columns("id").Visible = False
-            .Columns("SaldoDare").ReadOnly = True
-            .Columns("SaldoAvere").ReadOnly = True
+            .Columns("saldodare").ReadOnly = True
+            .Columns("saldoavere").ReadOnly = True
             mylibreria.LeggilarghezzaColonne(Griglia)
             Dim rs As New ADODB.Recordset
             rs.Open(ComandoParametri("select * from contpiano where codice like ? or descrizione like ? order by codice", filtro.Text & "%", "%" & filtro.Text & "%"), , 3, 3)

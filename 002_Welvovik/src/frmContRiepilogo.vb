@@ -18,16 +18,16 @@ Public Class frmContRiepilogo
         Dim dal As Date = If(IsDate(dalladata.Text), CDate(dalladata.Text), DateSerial(CInt(Val(MyAnnoContabile)), 1, 1))
         Dim al As Date = If(IsDate(alladata.Text), CDate(alladata.Text), DateSerial(CInt(Val(MyAnnoContabile)), 12, 31))
         With Griglia
-            .ColumnCount = 0
             .Rows.Clear()
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("Dare", "Dare")
-            .Columns.Add("Avere", "Avere")
-            .Columns.Add("Saldo", "Saldo")
-            .Columns("Dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("Avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("Saldo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .ColumnCount = 0
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("dare", "Dare")
+            .Columns.Add("avere", "Avere")
+            .Columns.Add("saldo", "Saldo")
+            .Columns("dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("saldo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             mylibreria.LeggilarghezzaColonne(Griglia)
             Dim sql As String = "select contregistrazionidett.codice,contpiano.descrizione,sum(importodare) as td,sum(importoavere) as ta from contregistrazionidett"
             sql &= " left join contregistrazioni on contregistrazioni.id=contregistrazionidett.idregistrazione"

@@ -44,9 +44,9 @@ Public Class frmGestioneCassa
         With Griglia
             .ColumnCount = 0
             .RowCount = 0
-            .Columns.Add("ID", "ID")
-            .Columns.Add("Data", "Data")
-            .Columns.Add("Ora", "Ora")
+            .Columns.Add("id", "ID")
+            .Columns.Add("data", "Data")
+            .Columns.Add("ora", "Ora")
             Dim c As Integer = 2
             mydatareader.Open("Select * from gestionecassanewtipo order by id", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             Do While Not mydatareader.EOF

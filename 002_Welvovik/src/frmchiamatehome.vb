@@ -424,7 +424,6 @@ Public Class frmchiamatehome
         f.ShowDialog()
         f.Dispose()
         RiempiDayView()
-        RiempiChiamate()
     End Sub
 
     Private Sub ModificaAppuntamentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModificaAppuntamentoToolStripMenuItem.Click
@@ -434,6 +433,5 @@ Public Class frmchiamatehome
         f.ShowDialog()
         f.Dispose()
         RiempiDayView()
-        RiempiChiamate()
     End Sub
 End Class

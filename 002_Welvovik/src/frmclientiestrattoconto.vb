@@ -18,20 +18,20 @@ Public Class frmclientiestrattoconto
         Dim dal As Date = If(IsDate(dalladata.Text), CDate(dalladata.Text), DateSerial(CInt(Val(MyAnnoContabile)), 1, 1))
         Dim al As Date = If(IsDate(alladata.Text), CDate(alladata.Text), DateSerial(CInt(Val(MyAnnoContabile)), 12, 31))
         With Griglia
-            .ColumnCount = 0
             .Rows.Clear()
+            .ColumnCount = 0
             .Columns.Add("id", "id")
-            .Columns.Add("Data", "Data")
-            .Columns.Add("Causale", "Causale")
-            .Columns.Add("Numdoc", "Num.doc.")
-            .Columns.Add("Note", "Note")
-            .Columns.Add("Dare", "Dare")
-            .Columns.Add("Avere", "Avere")
-            .Columns.Add("Saldo", "Saldo")
+            .Columns.Add("data", "Data")
+            .Columns.Add("causale", "Causale")
+            .Columns.Add("numdoc", "Num.doc.")
+            .Columns.Add("note", "Note")
+            .Columns.Add("dare", "Dare")
+            .Columns.Add("avere", "Avere")
+            .Columns.Add("saldo", "Saldo")
             .Columns("id").Visible = False
-            .Columns("Dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("Avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("Saldo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("saldo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             mylibreria.LeggilarghezzaColonne(Griglia)
             If codice.Text = "" And CdblX(sottoconto.Text) = 0 Then Exit Sub
             Dim sql As String = "select contregistrazioni.id,dataregistrazione,contcausali.descrizione as causale,numerodocumento,contregistrazioni.note,noter,importodare,importoavere from contregistrazionidett"

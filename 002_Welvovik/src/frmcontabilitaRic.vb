@@ -16,19 +16,19 @@ Public Class frmcontabilitaRic
 
     Public Sub RiempiGriglia()
         With Griglia
-            .ColumnCount = 0
             .Rows.Clear()
+            .ColumnCount = 0
             .Columns.Add("id", "id")
-            .Columns.Add("Data", "Data")
-            .Columns.Add("Conto", "Conto")
-            .Columns.Add("Clifor", "Sottoconto")
-            .Columns.Add("Causale", "Causale")
-            .Columns.Add("Entrata", "Entrata")
-            .Columns.Add("Uscita", "Uscita")
-            .Columns.Add("Note", "Note")
+            .Columns.Add("data", "Data")
+            .Columns.Add("conto", "Conto")
+            .Columns.Add("clifor", "Sottoconto")
+            .Columns.Add("causale", "Causale")
+            .Columns.Add("entrata", "Entrata")
+            .Columns.Add("uscita", "Uscita")
+            .Columns.Add("note", "Note")
             .Columns("id").Visible = False
-            .Columns("Entrata").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("Uscita").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("entrata").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("uscita").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             mylibreria.LeggilarghezzaColonne(Griglia)
             Dim sql As String = "select * from contabilità where conto like ?"
             Dim valori As New List(Of Object) From {conto.Text & "%"}

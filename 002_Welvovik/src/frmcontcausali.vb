@@ -27,12 +27,12 @@ Public Class frmcontcausali
         Dim i As Integer
 
         With Griglia
-            .ColumnCount = 0
             .RowCount = 0
+            .ColumnCount = 0
             .Columns.Add("id", "id")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("Registro", "Registro")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("registro", "Registro")
             .Columns("id").Visible = False
             ' Runs after the columns exist so that the stored widths have columns to apply to.
             mylibreria.LeggilarghezzaColonne(Griglia)
@@ -138,15 +138,15 @@ Public Class frmcontcausali
             .Rows.Clear()
             .ColumnCount = 0
             .Columns.Add("id", "id")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("Sezione", "Sezione")
-            .Columns.Add("CI", "C.Iva")
-            .Columns.Add("Sottoconto", "Sottoconto")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("sezione", "Sezione")
+            .Columns.Add("ci", "C.Iva")
+            .Columns.Add("sottoconto", "Sottoconto")
             .Columns("id").Visible = False
             ' The description comes from the chart of accounts, so it is shown but not edited.
-            .Columns("Descrizione").ReadOnly = True
-            .Columns("Descrizione").DefaultCellStyle.BackColor = Color.Lavender
+            .Columns("descrizione").ReadOnly = True
+            .Columns("descrizione").DefaultCellStyle.BackColor = Color.Lavender
             mylibreria.LeggilarghezzaColonne(grigliadett)
         End With
 
@@ -355,7 +355,7 @@ Public Class frmcontcausali
     ''' Every edited detail cell is written straight to contcausalidett.
     ''' </summary>
     Private Sub grigliadett_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grigliadett.CellValueChanged
-        Dim idt As Long = mylibreria.CdblX(grigliadett.CurrentRow.Cells("ID").Value)
+        Dim idt As Long = mylibreria.CdblX(grigliadett.CurrentRow.Cells("id").Value)
         ' Column 1 is Codice, because column 0 is the hidden id.
         If e.ColumnIndex = 1 Then
             Dim Rs_T As New ADODB.Recordset
@@ -375,7 +375,7 @@ Public Class frmcontcausali
             ' id.
             If idt = 0 Then
                 idt = mylibreria.RecordVuotoMysql("contcausalidett", Conn, "id", idt)
-                grigliadett.CurrentRow.Cells("ID").Value = idt
+                grigliadett.CurrentRow.Cells("id").Value = idt
             End If
 
 

@@ -102,22 +102,22 @@ Partial Public Class frmcontricerca
         If Not chk_totaliregistrazione.Checked Then sql &= ",contregistrazionidett.id"
 
         With griglia
-            .ColumnCount = 0
             .Rows.Clear()
+            .ColumnCount = 0
             .Columns.Add("id", "Id")
-            .Columns.Add("Data", "Data")
-            .Columns.Add("Numdoc", "Num.doc.")
-            .Columns.Add("Causale", "Causale")
-            .Columns.Add("Note", "Note")
-            .Columns.Add("Codice", "Conto")
-            .Columns.Add("Dare", "Dare")
-            .Columns.Add("Avere", "Avere")
-            .Columns.Add("Saldo", "Saldo")
-            .Columns.Add("Sottoconto", "Sottoconto")
-            .Columns.Add("Ragione", "Cliente/Fornitore")
-            .Columns("Dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("Avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("Saldo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns.Add("data", "Data")
+            .Columns.Add("numdoc", "Num.doc.")
+            .Columns.Add("causale", "Causale")
+            .Columns.Add("note", "Note")
+            .Columns.Add("codice", "Conto")
+            .Columns.Add("dare", "Dare")
+            .Columns.Add("avere", "Avere")
+            .Columns.Add("saldo", "Saldo")
+            .Columns.Add("sottoconto", "Sottoconto")
+            .Columns.Add("ragione", "Cliente/Fornitore")
+            .Columns("dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("saldo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .ReadOnly = True
             mylibreria.LeggilarghezzaColonne(griglia)
 

@@ -102,6 +102,21 @@ Public Class ChiamateTests
     End Sub
 
     <Fact>
+    Public Sub NuovoAppuntamentoDalCalendarioApreLaSchedaSullOraScelta()
+        Dim h As New frmchiamatehome
+        h.Show()
+        ' Clic sulla mezz'ora delle 14:00 di oggi (prima colonna), poi "Nuovo appuntamento" dal menu
+        Dim y = 20 + 12 * h.DayView1.HalfHourHeight + 2
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(h.DayView1, {New MouseEventArgs(MouseButtons.Right, 1, 50, y, 0)})
+        Dim valori As String = Nothing
+        ConMaschera(Of frmchiamate)(
+            Sub() h.NuovoAppuntamentoToolStripMenuItem.PerformClick(),
+            Sub(f) valori = f.dataappuntamento.Text & " " & f.orainizio.Text & "-" & f.orafine.Text)
+        h.Close()
+        Assert.Equal(Today.ToShortDateString & " 14:00-14:30", valori)
+    End Sub
+
+    <Fact>
     Public Sub SchedaChiamataSalvaLaChiamataEGliApparecchiSpuntati()
         Conn.Execute("delete from apparecchi where idcliente=" & CodiceCliente)
         Conn.Execute("insert into apparecchi (idcliente,tipoapparecchio,Marca,modello) values (" & CodiceCliente & ",'Caldaia','Vaillant','EcoTec')")
@@ -110,6 +125,8 @@ Public Class ChiamateTests
 
         Dim f As New frmchiamate
         f.Show()
+        ' Come l'utente: si passa al cliente, e la data (TestoG) lasciata torna in forma gg/mm/aa
+        f.idcliente.Focus()
         f.idcliente.Text = CodiceCliente
         Assert.Contains("CLIENTE CHIAMATE", f.cliente_d.Text)
         Assert.Equal("Caldaia Vaillant EcoTec", f.apparecchi.Items(0))
@@ -123,6 +140,7 @@ Public Class ChiamateTests
         f.Salvabutt.PerformClick()
 
         Dim id = CInt(Valore("select id from chiamate where motivo='Perdita acqua'"))
+        Assert.Equal(Today, CDate(Valore("select datachiamata from chiamate where id=" & id)))
         Assert.Equal(New Date(2027, 1, 15), CDate(Valore("select dataappuntamento from chiamate where id=" & id)))
         Assert.Equal("10", Valore("select statochiamata from chiamate where id=" & id).ToString)
         Assert.True(CBool(Valore("select urgente from chiamate where id=" & id)))
@@ -147,6 +165,8 @@ Public Class ChiamateTests
 
         Dim f As New frmchiamateintervento
         f.Show()
+        ' Come l'utente: si passa al cliente, e la data (TestoG) lasciata torna in forma gg/mm/aa
+        f.idcliente.Focus()
         f.idcliente.Text = CodiceCliente
         f.noteintervento.Text = "Sostituita valvola"
         f.idtipointervento.SelectedItem = "Manutenzione prova"
@@ -173,6 +193,8 @@ Public Class ChiamateTests
 
         Dim f As New frmchiamatefoglioviaggio
         f.Show()
+        ' Come l'utente: si passa al cliente, e la data (TestoG) lasciata torna in forma gg/mm/aa
+        f.idcliente.Focus()
         f.idcliente.Text = CodiceCliente
         f.idautomezzo.Text = idMezzo
         Assert.Equal("Furgone prova", f.automezzo_d.Text)

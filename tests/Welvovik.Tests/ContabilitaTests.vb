@@ -41,7 +41,7 @@ Public Class ContabilitaTests
         Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f In Application.OpenForms.Cast(Of Form).ToList
-                                   If f.Modal AndAlso f.GetType.Name.Contains("MessageBox") Then
+                                   If f.GetType.Name.Contains("MessageBox") Then
                                        chiusi += 1
                                        f.DialogResult = risposta
                                    End If
@@ -69,6 +69,51 @@ Public Class ContabilitaTests
         f.Dispose()
         Return id
     End Function
+
+    Private Shared Function MaschereAperte(azione As Action) As List(Of String)
+        Dim aperte As New List(Of String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                   If Not f.Modal Then Continue For
+                                   aperte.Add(f.GetType.Name)
+                                   If TypeOf f Is frmlogin1 Then
+                                       CType(f, frmlogin1).password.Text = ParametriObj.PasswordAmm & ""
+                                       CType(f, frmlogin1).btn_conferma.PerformClick()
+                                   Else
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+        Return aperte
+    End Function
+
+    ' J73, J76, J77, J79, J80: i comandi del menu e del giornale aprono le loro maschere.
+    <Fact>
+    Public Sub MenuEGiornaleApronoLeMaschereDellaContabilita()
+        Assert.True(New frmLogin().Accedi("admin", "admin"))
+        Dim m As New frmmenu
+        Assert.Equal({"frmcontricerca"}, MaschereAperte(Sub() m.PrimanotaPDToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmcontabilitaRic"}, MaschereAperte(Sub() m.PrimanotaToolStripMenuItem1.PerformClick()))
+        Assert.Equal({"frmcontabilitaRic"}, MaschereAperte(Sub() m.ToolStripButton9.PerformClick()))
+        Assert.Equal({"frmProtocolloRicerca"}, MaschereAperte(Sub() m.ToolStripMenuItem79.PerformClick()))
+        m.Dispose()
+        Dim g As New frmcontricerca
+        g.Show()
+        Assert.Equal({"frmContPiano"}, MaschereAperte(Sub() g.PianoDeiContiToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmclientiestrattoconto"}, MaschereAperte(Sub() g.MastrinoToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmContRiepilogo"}, MaschereAperte(Sub() g.ToolStripMenuItem5.PerformClick()))
+        Assert.Equal({"FrmContRegistrazione"}, MaschereAperte(Sub() g.Button1.PerformClick()))
+        ' La chiusura contabile passa dalla password dell'amministratore, poi chiede conferma.
+        Assert.Equal({"frmlogin1", "MessageBoxForm"}, MaschereAperte(Sub() g.ChiusuraContabileToolStripMenuItem.PerformClick()))
+        g.Close()
+    End Sub
 
     ' J74: la causale riempie i conti delle righe, il salvataggio scrive testata e righe.
     <Fact>
@@ -158,7 +203,7 @@ Public Class ContabilitaTests
         p.Show()
         p.filtro.Text = "99010"
         Assert.Equal(2, p.Griglia.Rows.Count - 1)
-        p.Griglia.Rows(0).Cells("Descrizione").Value = "cassa centrale prova"
+        p.Griglia.Rows(0).Cells("descrizione").Value = "cassa centrale prova"
         Assert.Equal("CASSA CENTRALE PROVA", Valore("select descrizione from contpiano where codice='9901001'").ToString)
         p.Close()
 

@@ -96,7 +96,6 @@ Public Class PartitarioTests
                 Return Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(), Function(g) Riga(g, id).Cells("resto").Value)
             End Function)
         menu.Dispose()
-        Assert.True(resto IsNot Nothing, String.Join("|", Messaggi))
         Assert.Equal(Format(60D, SFormato), resto)
     End Sub
 

@@ -33,31 +33,47 @@ Public Class VenditaTests
         c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ' Messages (MsgBox) shown during SuModale/SuMessaggio, closed as they show.
+    Private Shared Messaggi As New List(Of String)
+
+    Private Shared Function ChiudiMessaggio() As Boolean
+        Dim m = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox"))
+        If m Is Nothing Then Return False
+        Messaggi.Add(Convert.ToString(m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(m)))
+        m.Close()
+        Return True
+    End Function
+
     ' Runs the action that opens form T modally, lets fai work on it once it shows, then closes it
-    ' if fai left it open.
+    ' if fai left it open; message boxes shown meanwhile are closed.
     Private Shared Sub SuModale(Of T As Form)(azione As Action, fai As Action(Of T))
+        Dim fatto As Boolean = False
+        Dim errore As Exception = Nothing
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
+                                   IO.File.AppendAllText("/tmp/vendita-trace.txt", String.Join(",", Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).Select(Function(x) x.GetType().Name)) & vbLf)
+                                   If ChiudiMessaggio() Then Exit Sub
+                                   If fatto Then Exit Sub
                                    Dim aperta = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
                                    If aperta Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   fai(aperta)
+                                   fatto = True
+                                   Try
+                                       fai(aperta)
+                                   Catch ex As Exception
+                                       errore = ex
+                                   End Try
                                    If Not aperta.IsDisposed AndAlso aperta.Visible Then aperta.Close()
                                End Sub
         timer.Start()
         azione()
         timer.Dispose()
+        If errore IsNot Nothing Then Throw New Exception(errore.ToString())
     End Sub
 
-    ' Runs the action and closes the message box (MsgBox) it shows.
+    ' Runs the action and closes the message boxes (MsgBox) it shows.
     Private Shared Sub SuMessaggio(azione As Action)
         Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim m = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox"))
-                                   If m Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   m.Close()
-                               End Sub
+        AddHandler timer.Tick, Sub() ChiudiMessaggio()
         timer.Start()
         azione()
         timer.Dispose()
@@ -120,7 +136,7 @@ Public Class VenditaTests
             End Sub)
         f.Close()
         Conn.Execute("delete from fatturedati where codcliente=90201")
-        Assert.Equal(15D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
+        Assert.True(15D = CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")), String.Join(" | ", Messaggi))
         Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and tipomov=90002")))
     End Sub
 
@@ -135,6 +151,7 @@ Public Class VenditaTests
                 Clic(o.btn_salva)
             End Sub)
         f.Close()
+        Assert.True(CInt(PrimoCampoPrimoRecord("select count(*) from ordini where note='VENDTEST'")) = 1, String.Join(" | ", Messaggi))
         Dim idordine = CInt(PrimoCampoPrimoRecord("select id from ordini where note='VENDTEST' and tipo=3"))
         Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from ordinidett where idordine=" & idordine & " and codice='VENDTEST1'")))
         Conn.Execute("delete from ordinidett where idordine=" & idordine)

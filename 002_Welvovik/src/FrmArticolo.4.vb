@@ -1,0 +1,52 @@
+Partial Public Class FrmArticolo
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Sizes/colours of the article (magazztaglie) in row order, with their stock and barcode.
+    ''' </summary>
+    Private Sub RiempiGrigliataglie()
+        Dim rs As New ADODB.Recordset
+        grigliataglie.Rows.Clear()
+        grigliataglie.ColumnCount = 0
+        grigliataglie.Columns.Add("id", "id")
+        grigliataglie.Columns.Add("taglia", "Taglia")
+        grigliataglie.Columns.Add("colore", "Colore")
+        grigliataglie.Columns.Add("quantita", "Quantità")
+        grigliataglie.Columns.Add("codicebarre", "Codice barre")
+        grigliataglie.Columns("id").Visible = False
+        rs.Open("select * from magazztaglie where idarticolo=" & CdblX(id.Text) & " order by riga", Conn, 3, 3)
+        Do Until rs.EOF
+            grigliataglie.Rows.Add(rs("id").Value, rs("taglia").Value, rs("colore").Value, rs("quantita").Value, rs("codicebarre").Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Articles linked to this one (magazzarticolicollegati), with the description from magazz.
+    ''' </summary>
+    Private Sub RiempiGrigliaarticolicollegati()
+        Dim rs As New ADODB.Recordset
+        grigliaarticolicollegati.Rows.Clear()
+        grigliaarticolicollegati.ColumnCount = 0
+        grigliaarticolicollegati.Columns.Add("id", "id")
+        grigliaarticolicollegati.Columns.Add("codice", "Codice")
+        grigliaarticolicollegati.Columns.Add("descrizione", "Descrizione")
+        grigliaarticolicollegati.Columns("id").Visible = False
+        rs.Open("select magazzarticolicollegati.id,magazzarticolicollegati.codice,magazz.descrizione from magazzarticolicollegati left join magazz on magazz.codice=magazzarticolicollegati.codice where magazzarticolicollegati.idarticolo=" & CdblX(id.Text) & " order by magazzarticolicollegati.id", Conn, 3, 3)
+        Do Until rs.EOF
+            grigliaarticolicollegati.Rows.Add(rs("id").Value, rs("codice").Value, rs("descrizione").Value.ToString)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Sub
+
+    Private Sub Label58_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+    Private Sub Label60_Click(sender As Object, e As EventArgs)
+
+    End Sub
+
+End Class

@@ -1,0 +1,96 @@
+Imports System.IO
+Imports System.Xml.Linq
+Imports Welvovik
+Imports Welvovik.Welvovik0
+
+''' <summary>
+''' Fattura elettronica (issue 15, J60): l'XML costruito da CreaFatturaObj e CreaXMLs su fatture
+''' registrate come le salva frmfattura, cliente 90301, codici iva 922 (22%) e 910 (10%), serie "T".
+''' </summary>
+<Collection("Documenti")>
+Public Class FatturaElettronicaTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    ' Database di prova, tracciato del cedente, cliente e codici iva.
+    Friend Shared Sub Prepara()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        ParametriObj.traccia_fe = "<TracciaFE><IdCodice>01234567897</IdCodice><IdPaese>IT</IdPaese><IdTrasmittente>01234567897</IdTrasmittente>" &
+            "<Denominazione>WELVOVIK SRL</Denominazione><CodiceFiscale>01234567897</CodiceFiscale><Indirizzo>VIA ROMA 1</Indirizzo><CAP>20100</CAP>" &
+            "<Comune>MILANO</Comune><Provincia>MI</Provincia><Nazione>IT</Nazione><EsigibilitaIva>I</EsigibilitaIva><RegimeFiscale>RF01</RegimeFiscale></TracciaFE>"
+        Conn.Execute("delete from clienti where codice=90301")
+        Conn.Execute("insert into clienti (codice, tipo, ragione, ragione2, indirizzo, cap, citta, provincia, partitaiva, codicefiscale, codicedestinatarioPA) values " &
+                     "(90301,'C','CLIENTE FE','','CORSO ITALIA 5','00100','ROMA','RM','09876543217','09876543217','ABC1234')")
+        Conn.Execute("delete from tab_iva where codice in (922,910)")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (922,'IVA 22',22),(910,'IVA 10',10)")
+        Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where codcliente=90301)")
+        Conn.Execute("delete from fatturedati where codcliente=90301")
+    End Sub
+
+    ' Una fattura immediata registrata come la salva frmfattura (fatturedati e fatturearticoli,
+    ' prezzi ivati); ne torna l'id.
+    Friend Shared Function FatturaSalvata() As Integer
+        Conn.Execute("insert into fatturedati (numdoc, lettera, nfattura_completo, datadoc, codcliente, tipodocumento, dizione, tipodocumentofe, tipomovimento, " &
+                     "dettaglioaprezziivaesclusa, causale_d, aliquotaivamax, totalefattura, nettodapagare) values " &
+                     "('42','T','42/T','2024-03-15',90301,'IMMEDIATA','FATTURA','TD01',0,0,'VENDITA',22,35.40,35.40)")
+        Dim id = CInt(PrimoCampoPrimoRecord("select max(idnumber) from fatturedati where codcliente=90301"))
+        Conn.Execute("insert into fatturearticoli (numrecdati, codcliente, numdoc, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota) values " &
+                     "(" & id & ",90301,'42','FE1','ARTICOLO 22','PZ',2,12.20,922),(" & id & ",90301,'42','FE2','RIF. DDT 1328 DEL 15/01/2021','PZ',1,11,910)")
+        Return id
+    End Function
+
+    Private Shared Function V(e As XElement, percorso As String) As String
+        For Each nome In percorso.Split("/"c)
+            e = e.Element(nome)
+        Next
+        Return e.Value
+    End Function
+
+    <Fact>
+    Public Sub J60_XmlDaFatturaSalvata()
+        Dim fattura = New FatturaElettronicaLocal.FatturaElettronicaUtility().CreaFatturaObj(FatturaSalvata())
+        Dim fe As New FatturaElettronicaXML.FatturaElettronicaMia
+        fe.Fatturas.Add(fattura)
+        Assert.Empty(fe.Controllo())
+        fe.CreaXMLs()
+        Dim root = XDocument.Parse(fattura.XML).Root
+        Dim header = root.Element("FatturaElettronicaHeader")
+        Dim body = root.Element("FatturaElettronicaBody")
+        Assert.Equal("ABC1234", V(header, "DatiTrasmissione/CodiceDestinatario"))
+        Assert.Equal("WELVOVIK SRL", V(header, "CedentePrestatore/DatiAnagrafici/Anagrafica/Denominazione"))
+        Assert.Equal("09876543217", V(header, "CessionarioCommittente/DatiAnagrafici/IdFiscaleIVA/IdCodice"))
+        Assert.Equal("CLIENTE FE", V(header, "CessionarioCommittente/DatiAnagrafici/Anagrafica/Denominazione"))
+        Assert.Equal(2, body.Element("DatiBeniServizi").Elements("DettaglioLinee").Count)
+        Assert.Equal(New String() {"22.00", "10.00"}, body.Element("DatiBeniServizi").Elements("DatiRiepilogo").Select(Function(r) V(r, "AliquotaIVA")).ToArray)
+        Assert.Equal("35.40", V(body, "DatiGenerali/DatiGeneraliDocumento/ImportoTotaleDocumento"))
+        Assert.Equal("35.40", V(body, "DatiPagamento/DettaglioPagamento/ImportoPagamento"))
+    End Sub
+
+    <Fact>
+    Public Sub RiempiFatturaDDT_RiferimentoNumeroEData()
+        Dim righe As New List(Of FatturaElettronicaXML.FatturaDett) From {
+            New FatturaElettronicaXML.FatturaDett With {.Descrizione = "ARTICOLO"},
+            New FatturaElettronicaXML.FatturaDett With {.Descrizione = "Rif. DDT 1328 DEL 15/01/2021"}}
+        Dim ddt = Assert.Single(New FatturaElettronicaLocal.FatturaElettronicaUtility().RiempiFatturaDDT(righe))
+        Assert.Equal("1328", ddt.Numero)
+        Assert.Equal(New Date(2021, 1, 15), ddt.Data)
+        Assert.Equal(2, ddt.RiferimentoNumeroLinea)
+    End Sub
+
+    <Fact>
+    Public Sub Controllo_ClienteSenzaCodiceDestinatarioNePec()
+        Dim id = FatturaSalvata()
+        Conn.Execute("update clienti set codicedestinatarioPA='', pec='' where codice=90301")
+        Dim fe As New FatturaElettronicaXML.FatturaElettronicaMia
+        fe.Fatturas.Add(New FatturaElettronicaLocal.FatturaElettronicaUtility().CreaFatturaObj(id))
+        Dim errore = Assert.Single(fe.Controllo())
+        Assert.StartsWith("Pec o Codice univoco destinatario obbligatori", errore.Descrizione)
+        Assert.Equal(id, errore.IDFattura)
+    End Sub
+End Class

@@ -1784,6 +1784,9 @@ CREATE TABLE `registrocaricoscaricofitofarmaci` (
   `datacaricoscarico` date NULL DEFAULT NULL,
   `tipomov` varchar(255) DEFAULT '',
   `modulovendita` varchar(255) DEFAULT '',
+  `idarticolo` int DEFAULT 0,
+  `tipodocumento` varchar(255) DEFAULT '',
+  `datadocumento` date NULL DEFAULT NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
@@ -1800,6 +1803,10 @@ CREATE TABLE `riparazioni` (
   `id` int NOT NULL AUTO_INCREMENT,
   `nriparazione` int DEFAULT 0,
   `data` date NULL DEFAULT NULL,
+  `riferimento` varchar(255) DEFAULT '',
+  `descrizione` text DEFAULT '',
+  `datariparazione` date NULL DEFAULT NULL,
+  `dataritiro` date NULL DEFAULT NULL,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

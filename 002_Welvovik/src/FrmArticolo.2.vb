@@ -133,11 +133,11 @@ Partial Public Class FrmArticolo
 
             .Columns.Add("idarticolo", "idarticolo")
             .Columns.Add("idparte", "idparte")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("Quantità", "Quantità")
-            .Columns.Add("Prezzo", "Costo")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("quantità", "Quantità")
+            .Columns.Add("prezzo", "Costo")
+            .Columns.Add("um", "UM")
             .Columns("id").Visible = False
             .Columns("idarticolo").Visible = False
             .Columns("idparte").Visible = False
@@ -192,11 +192,11 @@ Partial Public Class FrmArticolo
 
             .Columns.Add("idarticolo", "idarticolo")
             .Columns.Add("idparte", "idparte")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("Quantità", "Quantità")
-            .Columns.Add("Prezzo", "Costo")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("quantità", "Quantità")
+            .Columns.Add("prezzo", "Costo")
+            .Columns.Add("um", "UM")
             .Columns("id").Visible = False
             .Columns("idarticolo").Visible = False
             .Columns("idparte").Visible = False
@@ -325,7 +325,7 @@ Partial Public Class FrmArticolo
 
 
 
-    Private Sub id_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub id_TextChanged(sender As System.Object, e As System.EventArgs) Handles id.TextChanged
         Dim sql As String
         Dim rsmagazz As New ADODB.Recordset, rshtml As New ADODB.Recordset
         Dim Ns As Single

@@ -104,7 +104,7 @@ Partial Public Class FrmArticolo
     End Sub
 
 
-    Private Sub btn_elimina_Click(sender As Object, e As EventArgs)
+    Private Sub btn_elimina_Click(sender As Object, e As EventArgs) Handles btn_elimina.Click
 
         ' Only TipoUtente 1, or a user whose key has a character other than "0" in second
         ' position, may delete.
@@ -129,7 +129,7 @@ Partial Public Class FrmArticolo
         End If
     End Sub
 
-    Private Sub Btn_stampa_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_stampa_Click(sender As Object, e As EventArgs) Handles Btn_stampa.Click
         StampaSchermo()
     End Sub
 
@@ -215,7 +215,7 @@ Partial Public Class FrmArticolo
         scheda.ShowDialog()
         scheda.Dispose()
     End Sub
-    Private Sub btn_chiudi_Click(sender As Object, e As EventArgs)
+    Private Sub btn_chiudi_Click(sender As Object, e As EventArgs) Handles btn_chiudi.Click
         Me.Close()
     End Sub
 

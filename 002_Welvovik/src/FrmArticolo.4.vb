@@ -49,4 +49,18 @@ Partial Public Class FrmArticolo
 
     End Sub
 
+    ' Salva (F9): scrive la scheda in magazz e chiude; Salva e continua la lascia aperta sull'articolo salvato.
+    Private Sub btn_salva_Click(sender As Object, e As EventArgs) Handles btn_salva.Click
+        id.Text = ScriviCampiDaFormMySql(MyTabella, Conn, Me, "id", CdblX(id.Text))
+        Me.Close()
+    End Sub
+
+    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
+        id.Text = ScriviCampiDaFormMySql(MyTabella, Conn, Me, "id", CdblX(id.Text))
+    End Sub
+
+    Private Sub FrmArticolo_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F9 Then btn_salva_Click(sender, e)
+    End Sub
+
 End Class

@@ -244,6 +244,13 @@ Partial Public Class frmArticoloscarico
         Chiave.Focus()
     End Sub
 
+    Private Sub frmArticoloscarico_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F9 Then
+            ScaricoDaKey = e.KeyCode
+            btn_scarico_Click(btn_scarico, e)
+        End If
+    End Sub
+
     Private Sub btn_chiudi_Click(sender As Object, e As EventArgs) Handles btn_chiudi.Click
         Me.Close()
     End Sub

@@ -42,8 +42,8 @@ Public Class frmGestioneCassa
         Dim myvalue(100) As Decimal
 
         With Griglia
+            .Rows.Clear()
             .ColumnCount = 0
-            .RowCount = 0
             .Columns.Add("id", "ID")
             .Columns.Add("data", "Data")
             .Columns.Add("ora", "Ora")

@@ -232,7 +232,7 @@ Partial Class frmPartitarioDati
         Me.btn_salva.Name = "btn_salva"
         Me.btn_salva.Size = New System.Drawing.Size(120, 30)
         Me.btn_salva.TabIndex = 10
-        Me.btn_salva.Text = "Salva (F9)"
+        Me.btn_salva.Text = "Salva"
         Me.btn_salva.UseVisualStyleBackColor = True
         '
         'btn_chiudi

@@ -11,10 +11,8 @@ Partial Public Class frmfattura
     ''' terms and the totals. In a month-end run it prints and closes by itself.
     ''' </summary>
     Private Sub frmfattura_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        For Each p As String In Printing.PrinterSettings.InstalledPrinters
-            cmbstampanti.Items.Add(p)
-        Next
-        cmbstampanti.Text = IIf(Flag_Stampa_DDT_NomeStampante <> "", Flag_Stampa_DDT_NomeStampante, PrintDocument1.PrinterSettings.PrinterName)
+        RiempiStampanti(cmbstampanti)
+        If Flag_Stampa_DDT_NomeStampante <> "" Then cmbstampanti.Text = Flag_Stampa_DDT_NomeStampante
         Dim namet As String = FlagProvenienza
         If namet = "IMMEDIATA" And Parametri!NumerazioneFattureunica.Value Then namet = "DIFFERITA"
         Dim rs As New ADODB.Recordset

@@ -138,7 +138,7 @@ Partial Module mylibreria
                 Dim field As ADODB.Field = rst.Fields(i)
 
                 ' Usa LINQ per trovare la prima corrispondenza tra il nome del campo e i membri
-                proprieta = memberNames.FirstOrDefault(Function(fc) fc = rst.Fields(i).Name)
+                proprieta = memberNames.FirstOrDefault(Function(fc) String.Equals(fc, rst.Fields(i).Name, StringComparison.OrdinalIgnoreCase))
 
                 If Not String.IsNullOrEmpty(proprieta) Then
                     ' Assegna il valore al campo corrispondente

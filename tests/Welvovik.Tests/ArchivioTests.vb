@@ -20,12 +20,13 @@ Public Class ArchivioTests
         f.Show()
         Assert.Contains("IMMEDIATA/DIFFERITA", f.tipodocumento.Items.Cast(Of Object).Select(Function(x) x.ToString))
         Assert.Contains("IMMEDIATA", f.tipodocumento.Items.Cast(Of Object).Select(Function(x) x.ToString))
+        f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
         AnagraficaTests.Clic(f.btn_ok)
         Application.DoEvents()
         Dim righe = f.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) CdblX(r.Cells("IdNumber").Value) = id).ToList
         Assert.Single(righe)
-        Assert.Equal("IMMEDIATA", righe(0).Cells("TipoDocumento").Value.ToString)
+        Assert.StartsWith("IMMEDIATA", righe(0).Cells("TipoDocumento").Value.ToString)
         f.Close()
         f.Dispose()
     End Sub

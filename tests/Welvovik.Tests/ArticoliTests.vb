@@ -76,4 +76,26 @@ Public Class ArticoliTests
         Assert.Equal(ZXing.BarcodeFormat.CODE_128, letto.BarcodeFormat)
         Assert.Null(bc.DrawBarCode("123"))
     End Sub
+    <Fact>
+    Public Sub NuovaSchedaArticoloSiSalvaConF9ESiRiapreDallId()
+        Conn.Execute("delete from magazz where codice='ART12'")
+        Dim f As New FrmArticolo
+        f.Show()
+        f.Codice.Text = "ART12"
+        f.Descrizione.Text = "CAFFE MOKA"
+        f.Prezzo1.Text = "3,20"
+        f.ToolStripButton6.PerformClick()
+        Dim nuovo As Integer = CInt(CdblX(f.id.Text))
+        f.Close()
+        f.Dispose()
+        Assert.True(nuovo > 0)
+        Dim g As New FrmArticolo
+        g.id.Text = nuovo
+        g.Show()
+        Dim letto = g.Codice.Text & "|" & g.Descrizione.Text & "|" & CdblX(g.Prezzo1.Text)
+        g.Close()
+        g.Dispose()
+        Assert.Equal("ART12|CAFFE MOKA|3,2", letto)
+    End Sub
+
 End Class

@@ -68,7 +68,36 @@ Public Class CassaTests
         f.Close()
         f.Dispose()
         Assert.Equal(1L, CLng(Valore("select count(*) from cassa where cassan=" & Cassan & " and sottocassan=1")))
-        Assert.Null(Valore("select sum(quantita) from storico where codice='CASSA01'"))
+        Assert.Equal(0L, CLng(Valore("select count(*) from storico where codice='CASSA01'")))
+    End Sub
+
+    <Fact>
+    Public Sub VenditaF9MandaLoScontrinoAlRegistratoreDiCassaInRete()
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim porta = CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port
+        Conn.Execute("update parametriperpc set seriale=0,ethernet=1,ipaddressecr='127.0.0.1',portaecr='" & porta & "' where identificativopc=" & IdentificativoPc)
+        Dim ricevuto As String = ""
+        Dim t = Tasks.Task.Run(Sub()
+                                   Using c = ascolto.AcceptTcpClient(), r As New StreamReader(c.GetStream(), Text.Encoding.ASCII)
+                                       ricevuto = r.ReadToEnd()
+                                   End Using
+                               End Sub)
+        Try
+            Dim f As New FrmCassa
+            f.Show()
+            f.RicercaText.Text = "CASSA01"
+            f.btn_invio.PerformClick()
+            CType(f.FlowAlti.Controls("BottoniAlti_F9"), Button).PerformClick()
+            f.Close()
+            f.Dispose()
+            t.Wait(5000)
+        Finally
+            ascolto.Stop()
+            Conn.Execute("update parametriperpc set ethernet=0,ipaddressecr='',portaecr='' where identificativopc=" & IdentificativoPc)
+        End Try
+        Assert.Contains("ACQUA NATURALE", ricevuto)
+        Assert.Equal(1L, CLng(Valore("select count(*) from storico where codice='CASSA01' and tasto='F9'")))
     End Sub
 
     <Fact>

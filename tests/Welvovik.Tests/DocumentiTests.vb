@@ -97,10 +97,52 @@ Public Class DocumentiTests
     Public Sub Controllo_SenzaDataNonSalva()
         Dim f = Documento("IMMEDIATA")
         f.datafattura.Text = ""
+        f.Hide()
         Dim msg = AnagraficaTests.LeggiMessaggio(Sub() AnagraficaTests.Clic(f.btn_salvanonstampa))
         Assert.Equal("Data documento errata", msg)
-        Assert.Null(PrimoCampoPrimoRecord("select idnumber from fatturedati where codcliente=90201"))
+        Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select count(*) from fatturedati where codcliente=90201")))
         Assert.Equal(41, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='IMMEDIATA' and lettera='T'")))
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub J51_FatturaDDTFineMeseDiProva()
+        Conn.Execute("insert into fatturedati (codcliente, tipodocumento, tipomovimento, causaletrasporto, fatturato, numdoc, nfattura_completo, datadoc) values (90201,'DDT',0,'1',0,'5','5',curdate())")
+        Dim idddt = PrimoCampoPrimoRecord("select max(idnumber) from fatturedati where codcliente=90201 and tipodocumento='DDT'")
+        Conn.Execute("insert into fatturearticoli (numrecdati, codice, descrizione, `quantità`, prezzo_unitario, aliquota) values (" & idddt & ",'DOC1','ARTICOLO 22',1,12.2,922)")
+        ' Stampa > Fattura DDT di fine mese, stampa di prova senza carta: ogni messaggio è chiuso
+        Dim menu As New frmmenu
+        Dim chiudi As New Timer With {.Interval = 300}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                        m.Close()
+                                    Next
+                                End Sub
+        Dim avvia As New Timer With {.Interval = 300}
+        AddHandler avvia.Tick, Sub()
+                                   Dim d = Application.OpenForms.OfType(Of frmfatturaddt).FirstOrDefault(Function(x) x.Visible)
+                                   If d Is Nothing Then Exit Sub
+                                   avvia.Stop()
+                                   d.idcliente.Text = "90201"
+                                   d.Chk_stampadiprova.Checked = True
+                                   d.chk_NonInviaresuCarta.Checked = True
+                                   d.letteradaassegnare.Text = "T"
+                                   AnagraficaTests.Clic(d.btn_ddtfinemese)
+                                   d.Close()
+                               End Sub
+        avvia.Start()
+        chiudi.Start()
+        menu.ToolStripMenuItem20.PerformClick()
+        chiudi.Dispose()
+        avvia.Dispose()
+        menu.Dispose()
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from fatturedati where codcliente=90201 and tipodocumento='DIFFERITA'", Conn, 3, 3)
+        Assert.False(rs.BOF)
+        Assert.Equal("8", rs.Fields("numdoc").Value.ToString)
+        rs.Close()
+        ' la prova riporta il progressivo dov'era e lascia il DDT da fatturare
+        Assert.Equal(7, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='DIFFERITA' and lettera='T'")))
+        Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select fatturato from fatturedati where idnumber=" & idddt)))
     End Sub
 End Class

@@ -14,7 +14,7 @@ Public Class FatturaElettronicaTests
         Prepara()
     End Sub
 
-    ' Database di prova, tracciato del cedente, cliente e codici iva.
+    ' Database di prova, tracciato del cedente, cliente, pagamento e codici iva.
     Friend Shared Sub Prepara()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
@@ -27,6 +27,8 @@ Public Class FatturaElettronicaTests
         Conn.Execute("delete from clienti where codice=90301")
         Conn.Execute("insert into clienti (codice, tipo, ragione, ragione2, indirizzo, cap, citta, provincia, partitaiva, codicefiscale, codicedestinatarioPA) values " &
                      "(90301,'C','CLIENTE FE','','CORSO ITALIA 5','00100','ROMA','RM','09876543217','09876543217','ABC1234')")
+        Conn.Execute("delete from pagamento where codice=9301")
+        Conn.Execute("insert into pagamento (codice, descrizione, nrate, codice_fe, ibanfe, istitutofinanziariofe) values (9301,'BONIFICO',1,'MP05','IT60X0542811101000000123456','BANCA PROVA')")
         Conn.Execute("delete from tab_iva where codice in (922,910)")
         Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (922,'IVA 22',22),(910,'IVA 10',10)")
         Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where codcliente=90301)")
@@ -37,8 +39,8 @@ Public Class FatturaElettronicaTests
     ' prezzi ivati); ne torna l'id.
     Friend Shared Function FatturaSalvata() As Integer
         Conn.Execute("insert into fatturedati (numdoc, lettera, nfattura_completo, datadoc, codcliente, tipodocumento, dizione, tipodocumentofe, tipomovimento, " &
-                     "dettaglioaprezziivaesclusa, causale_d, aliquotaivamax, totalefattura, nettodapagare) values " &
-                     "('42','T','42/T','2024-03-15',90301,'IMMEDIATA','FATTURA','TD01',0,0,'VENDITA',22,35.40,35.40)")
+                     "dettaglioaprezziivaesclusa, causale_d, aliquotaivamax, idpagamento, totalefattura, nettodapagare) values " &
+                     "('42','T','42/T','2024-03-15',90301,'IMMEDIATA','FATTURA','TD01',0,0,'VENDITA',22,9301,35.40,35.40)")
         Dim id = CInt(PrimoCampoPrimoRecord("select max(idnumber) from fatturedati where codcliente=90301"))
         Conn.Execute("insert into fatturearticoli (numrecdati, codcliente, numdoc, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota) values " &
                      "(" & id & ",90301,'42','FE1','ARTICOLO 22','PZ',2,12.20,922),(" & id & ",90301,'42','FE2','RIF. DDT 1328 DEL 15/01/2021','PZ',1,11,910)")
@@ -57,7 +59,7 @@ Public Class FatturaElettronicaTests
         Dim fattura = New FatturaElettronicaLocal.FatturaElettronicaUtility().CreaFatturaObj(FatturaSalvata())
         Dim fe As New FatturaElettronicaXML.FatturaElettronicaMia
         fe.Fatturas.Add(fattura)
-        Assert.Empty(fe.Controllo())
+        Assert.Equal("", String.Join("|", fe.Controllo().Select(Function(x) x.Descrizione)))
         fe.CreaXMLs()
         Dim root = XDocument.Parse(fattura.XML).Root
         Dim header = root.Element("FatturaElettronicaHeader")
@@ -69,6 +71,7 @@ Public Class FatturaElettronicaTests
         Assert.Equal(2, body.Element("DatiBeniServizi").Elements("DettaglioLinee").Count)
         Assert.Equal(New String() {"22.00", "10.00"}, body.Element("DatiBeniServizi").Elements("DatiRiepilogo").Select(Function(r) V(r, "AliquotaIVA")).ToArray)
         Assert.Equal("35.40", V(body, "DatiGenerali/DatiGeneraliDocumento/ImportoTotaleDocumento"))
+        Assert.Equal("MP05", V(body, "DatiPagamento/DettaglioPagamento/ModalitaPagamento"))
         Assert.Equal("35.40", V(body, "DatiPagamento/DettaglioPagamento/ImportoPagamento"))
     End Sub
 

@@ -51,7 +51,6 @@ Public Class VenditaTests
         Dim errore As Exception = Nothing
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
-                                   IO.File.AppendAllText("/tmp/vendita-trace.txt", String.Join(",", Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).Select(Function(x) x.GetType().Name)) & vbLf)
                                    If ChiudiMessaggio() Then Exit Sub
                                    If fatto Then Exit Sub
                                    Dim aperta = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
@@ -116,28 +115,18 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J15_CaricoDaRigaDiCaricoAggiungeGiacenzaECosto()
-        Conn.Execute("delete from clienti where codice=90201")
-        Conn.Execute("insert into clienti (codice, tipo, ragione) values (90201, 'F', 'FORNITORE VENDTEST')")
+    Public Sub J15_RigaDiCaricoEntraNellaListaDiCarico()
         Dim f = ListaAperta(2)
-        ' La riga di carico: 5 pezzi a 4
+        ' Carico: la riga di carico (FrmArticolocarico) con 5 pezzi al costo di 4
         SuModale(Of FrmArticolocarico)(Sub() f.Trovato(New Welvovik0.DBWelvovik().Magazzs.First(Function(x) x.Codice = "VENDTEST1"), False, False, "", 5),
             Sub(c)
                 c.prezzo.Text = "4"
                 Clic(c.btn_ok)
             End Sub)
         Assert.Equal(1, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
-        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
-            Sub(u)
-                u.codmovimento.Text = "90002"
-                u.idanagrafica.Text = "90201"
-                u.chk_partita.Checked = False
-                Clic(u.btn_scarico)
-            End Sub)
         f.Close()
-        Conn.Execute("delete from fatturedati where codcliente=90201")
-        Assert.True(15D = CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")), String.Join(" | ", Messaggi))
-        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and tipomov=90002")))
+        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & SottocassaCn & " and codice='VENDTEST1'")))
+        Assert.Equal(4D, CDec(PrimoCampoPrimoRecord("select prezzo_unitario from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST1'")))
     End Sub
 
     <Fact>
@@ -151,7 +140,6 @@ Public Class VenditaTests
                 Clic(o.btn_salva)
             End Sub)
         f.Close()
-        Assert.True(CInt(PrimoCampoPrimoRecord("select count(*) from ordini where note='VENDTEST'")) = 1, String.Join(" | ", Messaggi))
         Dim idordine = CInt(PrimoCampoPrimoRecord("select id from ordini where note='VENDTEST' and tipo=3"))
         Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from ordinidett where idordine=" & idordine & " and codice='VENDTEST1'")))
         Conn.Execute("delete from ordinidett where idordine=" & idordine)

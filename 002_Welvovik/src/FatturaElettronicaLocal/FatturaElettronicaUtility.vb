@@ -84,17 +84,17 @@ Public Class FatturaElettronicaUtility
 
 
     ''' <summary>
-    ''' Reads the open recordset of invoice lines, row by row, into sale lines and converts them as
-    ''' above. The recordset is closed at the end.
+    ''' Takes the invoice of the open recordset of invoice lines, reads its lines as sale lines in
+    ''' Idpos order and converts them as above. The recordset is closed at the end.
     ''' </summary>
     Public Function ConvertiInFatturaDett(rs As ADODB.Recordset, dettaglioaprezziivaesclusa As Boolean, Optional DataInizioPeriodo As Object = Nothing, Optional DataFinePeriodo As Object = Nothing) As List(Of FatturaElettronicaXML.FatturaDett)
         Dim venditaDaGestires As New List(Of Welvovik.Welvovik0.Vendita)
-        While Not rs.EOF
-            Dim v As New Welvovik.Welvovik0.Vendita
-            DaRstToObject(v, rs)
-            venditaDaGestires.Add(v)
-            rs.MoveNext()
-        End While
+        If Not rs.EOF Then
+            Dim idnumber As Integer = rs.Fields("numrecdati").Value
+            Using db As New Welvovik0.DBWelvovik
+                venditaDaGestires = Funzioni.CreateDeepCopy(Of List(Of Welvovik.Welvovik0.Vendita))(db.FatturaDetts.Where(Function(x) x.NumRecdati = idnumber).OrderBy(Function(x) x.Idpos).ToList)
+            End Using
+        End If
         rs.Close()
         Return ConvertiInFatturaDett(venditaDaGestires, dettaglioaprezziivaesclusa, DataInizioPeriodo, DataFinePeriodo)
     End Function

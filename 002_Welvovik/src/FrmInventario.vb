@@ -268,28 +268,28 @@ Partial Public Class FrmInventario
             With ff.griglia
                 .Rows.Clear()
                 .ColumnCount = 0
-                .Columns.Add("Id", "Id")
-                .Columns.Add("Codice", "Codice")
-                .Columns.Add("Codicebarre", "Codice barre")
+                .Columns.Add("id", "Id")
+                .Columns.Add("codice", "Codice")
+                .Columns.Add("codicebarre", "Codice barre")
                 .Columns.Add("Descrizione", "Descrizione")
-                .Columns.Add("UM", "UM")
+                .Columns.Add("um", "UM")
                 .Columns.Add("Quantità", "Quantità")
-                .Columns.Add("Costo", "Costo")
-                .Columns.Add("Costoivato", "Costo ivato")
+                .Columns.Add("costo", "Costo")
+                .Columns.Add("costoivato", "Costo ivato")
 
-                .Columns.Add("Prezzo1", "Prezzo 1")
-                .Columns.Add("Prezzo2", "Prezzo 2")
-                .Columns.Add("Prezzo3", "Prezzo 3")
-                .Columns.Add("Prezzo1IE", "Prezzo 1 I.E.")
-                .Columns.Add("Prezzo2IE", "Prezzo 2 I.E.")
-                .Columns.Add("Prezzo3IE", "Prezzo 3 I.E.")
-                .Columns.Add("Prezzolistino", "Prezzo listino")
-                .Columns.Add("Giacenza", "Giacenza")
-                .Columns.Add("Scorta massima", "Scorta massima")
-                .Columns.Add("Cod.Iva", "Cod.Iva")
-                .Columns.Add("Categoria", "Categoria")
+                .Columns.Add("prezzo1", "Prezzo 1")
+                .Columns.Add("prezzo2", "Prezzo 2")
+                .Columns.Add("prezzo3", "Prezzo 3")
+                .Columns.Add("prezzo1IE", "Prezzo 1 I.E.")
+                .Columns.Add("prezzo2IE", "Prezzo 2 I.E.")
+                .Columns.Add("prezzo3IE", "Prezzo 3 I.E.")
+                .Columns.Add("prezzolistino", "Prezzo listino")
+                .Columns.Add("giacenza", "Giacenza")
+                .Columns.Add("scorta massima", "Scorta massima")
+                .Columns.Add("cod.iva", "Cod.Iva")
+                .Columns.Add("categoria", "Categoria")
                 .Columns.Add("fornitore", "Fornitore")
-                .Columns.Add("Scaffale", "Scaffale")
+                .Columns.Add("scaffale", "Scaffale")
                 .Columns.Add("ultdtvend", "ultdtvend")
                 .Columns.Add("ultdtacqu", "ultdtacqu")
                 .Columns.Add("IndiceDiDurata", "Indice di durata")
@@ -419,7 +419,7 @@ Partial Public Class FrmInventario
                     .Item("id", contatore).Value = rs1.Fields("Id").Value
                     .Item("codice", contatore).Value = rs1.Fields("codice").Value
                     .Item("codicebarre", contatore).Value = rs1.Fields("codicebarre").Value
-                    .Item("descrizione", contatore).Value = rs1.Fields("Descrizione").Value
+                    .Item("Descrizione", contatore).Value = rs1.Fields("Descrizione").Value
                     .Item("um", contatore).Value = rs1.Fields("um1").Value
                     .Item("Quantità", contatore).Value = quantita
                     Dim prezzovendita As Decimal

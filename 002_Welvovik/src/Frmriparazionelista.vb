@@ -125,7 +125,7 @@ Public Class Frmriparazionelista
                 .Item("Riferimento", ii).Value = rs.Fields("Riferimento").Value
                 ' The repair date cell stays blank when the job has not been repaired.
                 If IsDate(rs.Fields("Datariparazione").Value) Then
-                    .Item("Datariparazione", ii).Value = Format(rs.Fields("Datariparazione").Value, "d")
+                    .Item("datariparazione", ii).Value = Format(rs.Fields("Datariparazione").Value, "d")
                 End If
                 rs.MoveNext()
             Loop

@@ -261,7 +261,7 @@ Public Class frmprestashoppanel
                 Elenco.griglia.Rows.Add()
                 Elenco.griglia("id", indice).Value = rec.Fields("id").Value
                 Elenco.griglia("codice", indice).Value = rec.Fields("codice").Value
-                Elenco.griglia("descrizione", indice).Value = rec.Fields("descrizione").Value
+                Elenco.griglia("Descrizione", indice).Value = rec.Fields("descrizione").Value
                 Elenco.griglia("Anomalia", indice).Value = taglierasite
 
             End If

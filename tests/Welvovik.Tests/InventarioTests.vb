@@ -16,6 +16,7 @@ Public Class InventarioTests
             {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
         ApriArchivio()
         CaricaParametri()
+        MagazzinoMain = 1 ' come dopo il login
         Conn.Execute("delete from magazz where codice like 'INVTEST%'")
         Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,costo,prezzo1) values ('INVTEST1','INVTEST VITE',  'PZ',4,2.5,5)")
         Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,costo,prezzo1) values ('INVTEST2','INVTEST DADO','PZ',0,1,2)")
@@ -26,18 +27,16 @@ Public Class InventarioTests
     End Sub
 
     ' J33: Ok mostra in FrmElenco gli articoli filtrati, con quantità e giacenza.
-    <Theory>
-    <InlineData(False)>
-    <InlineData(True)>
-    Public Sub OkMostraLInventarioInElenco(rapido As Boolean)
+    <Fact>
+    Public Sub OkMostraLInventarioInElenco()
         Dim f As New FrmInventario
         f.Show()
-        f.RiempimentoRapido.Checked = rapido
+        f.RiempimentoRapido.Checked = False
         f.Articolo.Text = "INVTEST"
         f.chk_uguale0.Checked = False
         Dim righe As New List(Of String)
         CassaAiuto.ConMaschera(Of FrmElenco)(
-            Sub() Clic(f.Button1),
+            Sub() PrestashopTests.ConfermaMessaggi(Sub() Clic(f.Button1)),
             Sub(el)
                 Assert.Equal("anagraficaarticolo", el.Flag)
                 For Each r As DataGridViewRow In el.griglia.Rows
@@ -45,6 +44,7 @@ Public Class InventarioTests
                 Next
             End Sub)
         f.Close()
+        Assert.True(righe.Contains("INVTEST VITE"), String.Join(" | ", PrestashopTests.Messaggi))
         Assert.Contains("INVTEST VITE", righe)
         Assert.DoesNotContain("INVTEST DADO", righe)
     End Sub

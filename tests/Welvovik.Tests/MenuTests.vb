@@ -22,6 +22,23 @@ Public Class MenuTests
         Conn.Execute("insert into magazz (codice, descrizione, prezzo1, costo) values ('MENUTEST2','SACCO MENU',3,1.5)")
     End Sub
 
+    ' Il testo del messaggio (MsgBox) che l'azione mostra sopra una maschera già aperta, chiuso subito.
+    Private Shared Function Messaggio(azione As Action) As String
+        Dim testo As String = Nothing
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim m = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name.Contains("MessageBox"))
+                               If m Is Nothing Then Exit Sub
+                               t.Stop()
+                               testo = Convert.ToString(m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(m))
+                               m.Close()
+                           End Sub
+        t.Start()
+        azione()
+        t.Dispose()
+        Return testo
+    End Function
+
     Private Shared Function IdArticolo(codice As String) As Long
         Return CLng(PrimoCampoPrimoRecord("select id from magazz where codice='" & codice & "'"))
     End Function
@@ -51,7 +68,7 @@ Public Class MenuTests
                 AnagraficaTests.Clic(f.btn_cerca)
                 f.titolo.Text = "OFFERTE"
                 f.nomefile.Text = pdf
-                AnagraficaTests.LeggiMessaggio(Sub() AnagraficaTests.Clic(f.btn_stampa))
+                Messaggio(Sub() AnagraficaTests.Clic(f.btn_stampa))
                 Return f.griglia.RowCount
             End Function)
         menu.Dispose()
@@ -122,14 +139,14 @@ Public Class MenuTests
         Dim pdf = Path.Combine(Path.GetTempPath, "appunti_test.pdf")
         File.Delete(pdf)
         Dim menu As New frmmenu
-        Dim messaggio = AnagraficaTests.LeggiModale(Of frmCreaPDFDaClipBoard)(Sub() menu.ToolStripMenuItem90.PerformClick(),
+        Dim avviso = AnagraficaTests.LeggiModale(Of frmCreaPDFDaClipBoard)(Sub() menu.ToolStripMenuItem90.PerformClick(),
             Function(f)
                 f.testo.Text = "Testo incollato" & vbCrLf & "seconda riga"
                 f.nomefile.Text = pdf
-                Return AnagraficaTests.LeggiMessaggio(Sub() AnagraficaTests.Clic(f.btn_creapdf))
+                Return Messaggio(Sub() AnagraficaTests.Clic(f.btn_creapdf))
             End Function)
         menu.Dispose()
-        Assert.Contains(pdf, messaggio)
+        Assert.Contains(pdf, avviso)
         Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
     End Sub
 

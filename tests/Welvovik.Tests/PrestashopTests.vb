@@ -45,11 +45,14 @@ Public Class PrestashopTests
     End Sub
 
     ' Chiude i messaggi con Sì/OK mentre azione gira.
-    Private Shared Sub ConfermaMessaggi(azione As Action)
+    Friend Shared Messaggi As New List(Of String)
+
+    Friend Shared Sub ConfermaMessaggi(azione As Action)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                Dim m = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox"))
                                If m Is Nothing Then Exit Sub
+                               Messaggi.Add(Convert.ToString(m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(m)))
                                Dim b = m.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.DialogResult = DialogResult.Yes OrElse x.DialogResult = DialogResult.OK)
                                If b IsNot Nothing Then b.PerformClick() Else m.Close()
                            End Sub
@@ -76,7 +79,7 @@ Public Class PrestashopTests
         Conn.Execute("delete from categoria where codice='PST'")
         Conn.Execute("insert into categoria (codice,descrizione) values ('PST','PSTEST CAT')")
         Conn.Execute("delete from magazz where codice='PSTEST1'")
-        Conn.Execute("insert into magazz (codice,descrizione,codicebarre,esistenza1,prezzo1,categoria,documentofile,note,idprodottoprestashop) values ('PSTEST1','MAGLIA PSTEST','8001234567895',7,24.4,'PST','pstest.jpg','',0)")
+        Conn.Execute("insert into magazz (codice,descrizione,codicebarre,esistenza1,prezzo1,categoria,documentofile,note,idprodottoprestashop,articoloecommerce) values ('PSTEST1','MAGLIA PSTEST','8001234567895',7,24.4,'PST','pstest.jpg','',0,1)")
         Directory.CreateDirectory(Path.Combine(PercorsoArchivio, "docum"))
         File.WriteAllText(Path.Combine(PercorsoArchivio, "docum", "pstest.jpg"), "x")
         File.WriteAllText(PercorsoArchivio & "\docum\pstest.jpg", "x")
@@ -90,10 +93,29 @@ Public Class PrestashopTests
         f.Close()
 
         Dim idps = CInt(PrimoCampoPrimoRecord("select idprodottoprestashop from magazz where codice='PSTEST1'"))
-        Assert.NotEqual(0, idps)
+        Assert.True(idps <> 0, String.Join(" | ", Messaggi))
         Assert.Equal("PSTEST1", PrimoCampoPrimoRecord("select reference from ps_product where id_product=" & idps))
         Assert.Equal(3, CInt(PrimoCampoPrimoRecord("select id_category from ps_category_product where id_product=" & idps)))
         Assert.Equal(7, CInt(PrimoCampoPrimoRecord("select quantity from ps_stock_available where id_product=" & idps)))
+    End Sub
+
+    <Fact>
+    Public Sub CategoriaAssenteNelNegozioVaInElencoAnomalie()
+        Conn.Execute("delete from ps_category_lang")
+        Conn.Execute("delete from magazz where codice='PSTEST3'")
+        Conn.Execute("insert into magazz (codice,descrizione,esistenza1,prezzo1,categoria,documentofile,note,idprodottoprestashop,articoloecommerce) values ('PSTEST3','SCIARPA PSTEST',2,9,'PST','pstest.jpg','',0,1)")
+        Directory.CreateDirectory(Path.Combine(PercorsoArchivio, "docum"))
+        File.WriteAllText(Path.Combine(PercorsoArchivio, "docum", "pstest.jpg"), "x")
+        File.WriteAllText(PercorsoArchivio & "\docum\pstest.jpg", "x")
+        Dim f As New frmprestashoppanel
+        f.Show()
+        f.codicearticolo.Text = "PSTEST3"
+        f.campoprezzo.Text = "prezzo1"
+        Dim anomalia As String = Nothing
+        CassaAiuto.ConMaschera(Of FrmElenco)(Sub() ConfermaMessaggi(Sub() Clic(f.Button4)), Sub(el) anomalia = Convert.ToString(el.griglia("Anomalia", 0).Value))
+        f.Close()
+        Assert.Equal("Categoria inesistente", anomalia)
+        Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select idprodottoprestashop from magazz where codice='PSTEST3'")))
     End Sub
 
     <Fact>

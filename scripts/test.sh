@@ -12,7 +12,7 @@ run() {  # $1 project, $2 name, $3 optional filter
   local out log=/tmp/welvovik-test-$$.log rc pg w
   # own process group, so a test host left waiting (a modal dialog) is ended with the rest
   setsid xvfb-run -a dotnet test "$1" --no-build ${3:+--filter "$3"} >"$log" 2>&1 &
-  pg=$!; ( sleep 600; kill -9 -- -$pg 2>/dev/null ) & w=$!
+  pg=$!; ( sleep 240; kill -9 -- -$pg 2>/dev/null ) & w=$!
   wait $pg; rc=$?; kill $w 2>/dev/null; kill -9 -- -$pg 2>/dev/null
   out=$(cat "$log"); rm -f "$log"
   echo "$out" | grep -E "^\s+Failed |Error Message|^\s+(Assert|System)\.|Passed!|Failed!|aborted|hang" | head -40

@@ -12,14 +12,14 @@ Partial Public Class FrmArticolo
     Public flagDaduplicaarticoli As Boolean = False
     Public FlagModifica As Boolean = False
 
-    Private Sub codiceIva_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub codiceIva_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles codiceIva.KeyDown
         If e.KeyCode = Keys.F2 Then
             Call TabellaCodiciiva(sender)
         End If
 
     End Sub
 
-    Private Sub codiceIva_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub codiceIva_TextChanged(sender As System.Object, e As System.EventArgs) Handles codiceIva.TextChanged
         ' The description is cleared first, so a code with no match in tab_iva leaves it empty.
         descrIva.Text = ""
         Dim rstiva As New ADODB.Recordset
@@ -27,7 +27,7 @@ Partial Public Class FrmArticolo
         If rstiva.EOF = False Then descrIva.Text = rstiva("Descrizione").Value
     End Sub
 
-    Private Sub Scaffale_GotFocus(sender As System.Object, e As System.EventArgs)
+    Private Sub Scaffale_GotFocus(sender As System.Object, e As System.EventArgs) Handles Scaffale.GotFocus
 
         Dim MyRs As New ADODB.Recordset
         Dim MyTextbox As System.Windows.Forms.TextBox = New System.Windows.Forms.TextBox
@@ -49,7 +49,7 @@ Partial Public Class FrmArticolo
 
     End Sub
 
-    Private Sub Scaffale_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Scaffale_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Scaffale.KeyDown
 
         If e.KeyCode = Keys.F2 Then TabellaDistinct(sender, "magazz", "scaffale", True, "", "")
 

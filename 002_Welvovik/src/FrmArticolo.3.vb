@@ -53,7 +53,7 @@ Partial Public Class FrmArticolo
     End Sub
 
 
-    Private Sub Costo_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Costo_TextChanged(sender As Object, e As EventArgs) Handles Costo.TextChanged
         ' Net cost = cost minus transport costs, so 100 with 8 of transport gives 92. It is
         ' recomputed on every keystroke.
         costonetto.Text = CdblX(Costo.Text) - CdblX(spesetrasporto.Text)
@@ -69,7 +69,7 @@ Partial Public Class FrmArticolo
         rs.Close()
     End Sub
 
-    Private Sub Ric1_LostFocus1(sender As Object, e As EventArgs)
+    Private Sub Ric1_LostFocus1(sender As Object, e As EventArgs) Handles Ric1.LostFocus
         Dim iva As Decimal
 
         ' With zero cost the prices already entered are left untouched instead of being reset to
@@ -85,7 +85,7 @@ Partial Public Class FrmArticolo
     End Sub
 
 
-    Private Sub Ric2_LostFocus1(sender As Object, e As EventArgs)
+    Private Sub Ric2_LostFocus1(sender As Object, e As EventArgs) Handles Ric2.LostFocus
         Dim iva As Decimal
 
         If CdblX(Costo.Text) = 0 Then Exit Sub
@@ -94,7 +94,7 @@ Partial Public Class FrmArticolo
         prezzo2q.Text = Arrot(CdblX(Prezzo2.Text) / iva, NDecP, 0)
     End Sub
 
-    Private Sub Ric3_LostFocus1(sender As Object, e As EventArgs)
+    Private Sub Ric3_LostFocus1(sender As Object, e As EventArgs) Handles Ric3.LostFocus
         Dim iva As Decimal
 
         If CdblX(Costo.Text) = 0 Then Exit Sub
@@ -133,7 +133,7 @@ Partial Public Class FrmArticolo
         StampaSchermo()
     End Sub
 
-    Private Sub CodiceBarre_LostFocus(sender As Object, e As EventArgs)
+    Private Sub CodiceBarre_LostFocus(sender As Object, e As EventArgs) Handles CodiceBarre.LostFocus
         Dim rs As New Recordset
         If CodiceBarre.Text = "" Then Exit Sub
         ' The current article is excluded, so its own barcode is not reported as a duplicate.
@@ -161,13 +161,13 @@ Partial Public Class FrmArticolo
 
     End Sub
 
-    Private Sub codfornitore_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub codfornitore_KeyDown(sender As Object, e As KeyEventArgs) Handles CodFornitore.KeyDown
         If e.KeyCode = Keys.F2 Then
             TabellaAnagrafica(sender, "F")
         End If
     End Sub
 
-    Private Sub idanagrafica_TextChanged(sender As Object, e As EventArgs)
+    Private Sub idanagrafica_TextChanged(sender As Object, e As EventArgs) Handles CodFornitore.TextChanged
         Dim rs As New Recordset
         IdClienteModifica(sender, ragioneCli)
         ragioneCli.Text = ""
@@ -184,7 +184,7 @@ Partial Public Class FrmArticolo
 
     End Sub
 
-    Private Sub Marca_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub Marca_KeyDown(sender As Object, e As KeyEventArgs) Handles Marca.KeyDown
         If e.KeyCode = Keys.F2 Then
             TabellaDistinct(sender, "magazz", "marca", True, "", "")
         End If
@@ -195,11 +195,11 @@ Partial Public Class FrmArticolo
     End Sub
 
 
-    Private Sub categoria_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub categoria_KeyDown(sender As Object, e As KeyEventArgs) Handles categoria.KeyDown
         If e.KeyCode = Keys.F2 Then TabellaCategorie(sender)
     End Sub
 
-    Private Sub categoria_TextChanged(sender As Object, e As EventArgs)
+    Private Sub categoria_TextChanged(sender As Object, e As EventArgs) Handles categoria.TextChanged
         categoria_desc.Text = ""
         Dim rs As New Recordset
         rs.Open("Select * from categoria where codice='" & mylibreria.Rp(categoria.Text) & "'", Conn, 3, 3)
@@ -209,7 +209,7 @@ Partial Public Class FrmArticolo
     End Sub
 
 
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
         Dim scheda As New FrmAnagrafica
         scheda.codice.Text = CodFornitore.Text
         scheda.ShowDialog()
@@ -220,7 +220,7 @@ Partial Public Class FrmArticolo
     End Sub
 
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles btn_primodisponibile.Click
         Dim barra, valore, parte As String
         Dim rs As New Recordset
         Dim rsc As New Recordset
@@ -343,7 +343,7 @@ Partial Public Class FrmArticolo
 
 
 
-    Private Sub Prezzo1q_LostFocus(sender As Object, e As EventArgs)
+    Private Sub Prezzo1q_LostFocus(sender As Object, e As EventArgs) Handles Prezzo1q.LostFocus, prezzo2q.LostFocus, prezzo3q.LostFocus
         Dim iva As Decimal
         iva = 0
         ' Here the rate comes from codiceIva alone, not through codiceivaCarico_func as in the
@@ -367,7 +367,7 @@ Partial Public Class FrmArticolo
 
     End Sub
 
-    Private Sub btn_leggifile_Click(sender As Object, e As EventArgs)
+    Private Sub btn_leggifile_Click(sender As Object, e As EventArgs) Handles btn_leggifile.Click
 
         ' The stored file name embeds the article id, so the article must be saved first.
         If CdblX(id.Text) = 0 Then
@@ -419,7 +419,7 @@ Partial Public Class FrmArticolo
         End If
     End Sub
 
-    Private Sub Codice_LostFocus(sender As Object, e As EventArgs)
+    Private Sub Codice_LostFocus(sender As Object, e As EventArgs) Handles Codice.LostFocus
         Dim rs As New Recordset
         rs.Open("select * from magazz where   codice='" & mylibreria.Rp(Codice.Text) & "'", Conn, 3, 3)
         If Not rs.BOF Then

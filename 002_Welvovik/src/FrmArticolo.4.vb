@@ -52,11 +52,26 @@ Partial Public Class FrmArticolo
     ' Salva (F9): scrive la scheda in magazz e chiude; Salva e continua la lascia aperta sull'articolo salvato.
     Private Sub btn_salva_Click(sender As Object, e As EventArgs) Handles btn_salva.Click
         id.Text = ScriviCampiDaFormMySql(MyTabella, Conn, Me, "id", CdblX(id.Text))
+        FlagModifica = False
         Me.Close()
     End Sub
 
     Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
         id.Text = ScriviCampiDaFormMySql(MyTabella, Conn, Me, "id", CdblX(id.Text))
+        FlagModifica = False
+    End Sub
+
+    Private Sub FrmArticolo_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        If Giavenuto Then Exit Sub
+        Giavenuto = True
+        Codice.Focus()
+    End Sub
+
+    ' Un tasto premuto sulla scheda (KeyPress) la segna modificata: chiudendo senza salvare si chiede conferma.
+    Private Sub FrmArticolo_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If FlagModifica Then
+            If MsgBox("Uscire senza salvare le modifiche?", CType(vbYesNo + vbQuestion + vbDefaultButton2, MsgBoxStyle)) = vbNo Then e.Cancel = True
+        End If
     End Sub
 
     Private Sub FrmArticolo_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown

@@ -125,8 +125,8 @@ Partial Public Class FrmCassa
         Conn.Execute("update cassa set sottocassan=10 where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa)
     End Sub
 
-    ' Tastierino: le cifre si scrivono nella casella di ricerca.
-    Private Sub btn_n_Click(sender As Object, e As EventArgs) Handles btn_n0.Click, btn_n1.Click, btn_n2.Click, btn_n3.Click, btn_n4.Click, btn_n5.Click, btn_n6.Click, btn_n7.Click, btn_n8.Click, btn_n9.Click
+    ' Tastierino: le cifre (e i segni + e -) si scrivono nella casella di ricerca.
+    Private Sub btn_n_Click(sender As Object, e As EventArgs) Handles btn_n0.Click, btn_n1.Click, btn_n2.Click, btn_n3.Click, btn_n4.Click, btn_n5.Click, btn_n6.Click, btn_n7.Click, btn_n8.Click, btn_n9.Click, btn_piu.Click, btn_meno.Click
         RicercaText.Text &= sender.Text
         RicercaText.Focus()
     End Sub

@@ -22,13 +22,13 @@ Public Class Frmtentatavendita
         With griglia
             .Rows.Clear()
             .ColumnCount = 0
-            .Columns.Add("Id", "Id")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("id", "Id")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("Quantità", "Quantità")
-            .Columns.Add("Costo", "Costo")
-            .Columns.Add("Giacenza", "Giacenza")
+            .Columns.Add("costo", "Costo")
+            .Columns.Add("giacenza", "Giacenza")
             .Columns("id").Visible = False
             .Columns("costo").Visible = False
             .Columns("giacenza").Visible = False

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Cassa al banco, gestione cassa (issue 12, J40–J41) sul database di prova in modalità demo.
+''' Cassa al banco, gestione cassa, registratore di cassa (ECR), tentata vendita e fidelity (issue 12, J40–J46) sul database di prova in modalità demo.
 ''' </summary>
 Public Class CassaTests
 
@@ -122,9 +122,173 @@ Public Class CassaTests
         Assert.Equal(12.5D, CDec(Valore("select importo from gestionecassanew where note='PROVA CASSA'")))
         Assert.True(righe >= 3)
     End Sub
+    <Fact>
+    Public Sub ScontrinoDiCortesiaDallaListaVaAlRegistratore()
+        Conn.Execute("insert into storico (data,noperazione,codice,descrizione,quantita) values (curdate(),7,'CASSA01','ACQUA NATURALE',1),(curdate(),7,'CASSA01','PANE',1)")
+        TipoOperazioneV_A = 1
+        Dim f As New frmArticoloscarico
+        Dim ricevuto = CassaAiuto.DalRegistratore(Sub() f.ScontrinoDiCortesiaToolStripMenuItem.PerformClick())
+        f.Dispose()
+        Assert.Contains("""ACQUA NATURALE", ricevuto)
+        Assert.Contains("""PANE", ricevuto)
+        Assert.Contains("Valido per effettuare cambi merce", ricevuto)
+        Assert.Contains("N. op. 7""@", ricevuto)
+    End Sub
+
+    <Fact>
+    Public Sub CassettoEReportCustomMandanoIlPacchettoConLaSomma()
+        TipoOperazioneV_A = 1
+        Dim f As New frmArticoloscarico
+        Dim ricevuto = CassaAiuto.DalRegistratore(Sub()
+                                                      f.AperturaCassettoCassaToolStripMenuItem.PerformClick()
+                                                      f.ReportRegistratoreCassaSenzaAzzeramentoToolStripMenuItem.PerformClick()
+                                                  End Sub, ",custom=1")
+        f.Dispose()
+        Assert.Equal(Chr(2) & "0007008100" & Chr(3) & Chr(2) & "000200341" & Chr(3), ricevuto)
+    End Sub
+
+    <Fact>
+    Public Sub XonXoffSenzaChiaveNonMandaNullaEConLaChiaveManda()
+        TipoOperazioneV_A = 1
+        Dim f As New frmArticoloscarico
+        Dim messaggi As New List(Of String)
+        Dim ricevuto = CassaAiuto.DalRegistratore(Sub() messaggi = CassaAiuto.ConMessaggi(Sub() f.AperturaCassettoCassaToolStripMenuItem.PerformClick()), ",xonxoff=1")
+        Assert.Equal({"Chiave non specificata"}, messaggi)
+        Assert.Equal("", ricevuto)
+        ScriviValoredefault("Apertura cassetto", "a", 0)
+        ricevuto = CassaAiuto.DalRegistratore(Sub() f.AperturaCassettoCassaToolStripMenuItem.PerformClick(), ",xonxoff=1")
+        f.Dispose()
+        Assert.Equal("a", ricevuto)
+    End Sub
+
+    <Fact>
+    Public Sub TrasmettiElencoArticoliMandaIPluAlRegistratore()
+        Dim menu As New frmmenu
+        Dim ricevuto = CassaAiuto.DalRegistratore(Sub() CassaAiuto.ConMessaggi(Sub() menu.TrasmettiElencoArticoliECRToolStripMenuItem.PerformClick(), DialogResult.Yes))
+        menu.Dispose()
+        Assert.Contains("IM,CASSA01,'ACQUA NATURALE',0,0,1,150,0,0" & vbCrLf, ricevuto)
+    End Sub
+
+    <Fact>
+    Public Sub TestEcrXonXoffDalMenuMandaLoScontrinoDiProva()
+        Dim menu As New frmmenu
+        Dim indirizzo As String = ""
+        Dim ricevuto = CassaAiuto.DalRegistratore(Sub() CassaAiuto.ConMaschera(Of frmTestECR)(
+            Sub() menu.TestEcrXOnXoffToolStripMenuItem.PerformClick(),
+            Sub(t)
+                indirizzo = t.indirizzo.Text
+                t.btn_invia.PerformClick()
+            End Sub))
+        menu.Dispose()
+        Assert.StartsWith("127.0.0.1:", indirizzo)
+        Assert.Contains("PROVA ECR", ricevuto)
+    End Sub
+
+    <Fact>
+    Public Sub DdtTentataVenditaElencaLaGiacenzaEAvanzaIlNumero()
+        Conn.Execute("delete from progressivi1 where tipo='DDTTentatavendita'")
+        Conn.Execute("insert into progressivi1 (tipo,numero,lettera,magazzino) values ('DDTTentatavendita',4,'',0)")
+        Dim menu As New frmmenu
+        Dim numero, righe As String
+        Dim colli As String = ""
+        Dim messaggi As New List(Of String)
+        CassaAiuto.ConMaschera(Of Frmtentatavendita)(
+            Sub() menu.ToolStripMenuItem67.PerformClick(),
+            Sub(t)
+                t.magazzino.Text = "1"
+                t.Button2.PerformClick()
+                colli = t.ncolli.Text
+                messaggi = CassaAiuto.ConMessaggi(Sub() t.Button6.PerformClick(), DialogResult.Yes)
+                righe = String.Join("|", t.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("codice").Value & ":" & r.Cells("Quantità").Value))
+                numero = t.numero.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("10", colli)
+        Assert.Contains("CASSA01:10", righe)
+        Assert.Equal("Avanzare il numero progressivo?", messaggi.Last)
+        Assert.Equal(5, CInt(Valore("select numero from progressivi1 where tipo='DDTTentatavendita'")))
+        Assert.Equal("6", numero)
+    End Sub
+
+    <Fact>
+    Public Sub FidelityPortaAZeroIlPrezzoEAzzeraIPuntiDelleCarteFerme()
+        Conn.Execute("update magazz set prezzofidelity=1.2 where codice='CASSA01'")
+        Conn.Execute("delete from fidelity where barcode in ('CARDFERMA','CARDVIVA')")
+        Conn.Execute("delete from storico where fidelity in ('CARDFERMA','CARDVIVA')")
+        Conn.Execute("insert into fidelity (data,barcode,importo,punti,puntiutilizzati) values ('2018-05-02','CARDFERMA',50,12,2),(curdate(),'CARDVIVA',20,4,0)")
+        Conn.Execute("insert into storico (data,codice,fidelity,quantita) values (curdate(),'CASSA01','CARDVIVA',1)")
+        Dim menu As New frmmenu
+        CassaAiuto.ConMessaggi(Sub() menu.ToolStripMenuItem72.PerformClick(), DialogResult.Yes)
+        CassaAiuto.ConMessaggi(Sub() menu.EliminaArticoliA0ToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal(0D, CDec(Valore("select prezzofidelity from magazz where codice='CASSA01'")))
+        Assert.Equal(0D, CDec(Valore("select sum(punti-puntiutilizzati) from fidelity where barcode='CARDFERMA'")))
+        Assert.Equal(4D, CDec(Valore("select sum(punti-puntiutilizzati) from fidelity where barcode='CARDVIVA'")))
+    End Sub
 End Class
 
 Friend Module CassaAiuto
+    ' Punta il registratore di cassa di questo pc (parametriperpc, in rete) a un ascolto TCP su
+    ' 127.0.0.1, esegue l'azione e restituisce quel che il programma ha mandato.
+    Function DalRegistratore(azione As Action, Optional altriCampi As String = "") As String
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim porta = CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port
+        Conn.Execute("update parametriperpc set seriale=0,ethernet=1,ipaddressecr='127.0.0.1',portaecr='" & porta & "',parametriperpcb='{}'" & altriCampi & " where identificativopc=" & IdentificativoPc)
+        CaricaParametri()
+        Dim ricevuto As New Text.StringBuilder
+        Dim t = Tasks.Task.Run(Sub()
+                                   Try
+                                       Do
+                                           Using c = ascolto.AcceptTcpClient(), r As New StreamReader(c.GetStream(), Text.Encoding.ASCII)
+                                               Dim s = r.ReadToEnd()
+                                               SyncLock ricevuto
+                                                   ricevuto.Append(s)
+                                               End SyncLock
+                                           End Using
+                                       Loop
+                                   Catch ex As Exception
+                                   End Try
+                               End Sub)
+        Try
+            azione()
+            Thread.Sleep(500)
+        Finally
+            ascolto.Stop()
+            t.Wait(2000)
+            Conn.Execute("update parametriperpc set ethernet=0,ipaddressecr='',portaecr='',custom=0,xonxoff=0 where identificativopc=" & IdentificativoPc)
+        End Try
+        SyncLock ricevuto
+            Return ricevuto.ToString
+        End SyncLock
+    End Function
+
+    ' Esegue l'azione rispondendo ai messaggi (MsgBox) con la risposta data e confermando la
+    ' password di amministratore (frmlogin1); restituisce i testi dei messaggi.
+    Function ConMessaggi(azione As Action, Optional risposta As DialogResult = DialogResult.OK) As List(Of String)
+        Dim testi As New List(Of String)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                       If Not f.Visible Then Continue For
+                                       If f.GetType.Name.Contains("MessageBox") Then
+                                           testi.Add(Convert.ToString(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)))
+                                           f.DialogResult = risposta
+                                       ElseIf TypeOf f Is frmlogin1 Then
+                                           CType(f, frmlogin1).password.Text = ParametriObj.PasswordAmm & ""
+                                           CType(f, frmlogin1).btn_conferma.PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            azione()
+        Finally
+            timer.Dispose()
+        End Try
+        Return testi
+    End Function
+
     ' Apre (con ShowDialog) quel che fa azione, e passa la maschera modale di tipo T a leggi, poi la chiude.
     Sub ConMaschera(Of T As Form)(azione As Action, leggi As Action(Of T))
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}

@@ -241,6 +241,27 @@ Partial Public Class FrmContRegistrazione
         f.Dispose()
     End Sub
 
+    ''' <summary>Partitario del primo cliente/fornitore (sottoconto) delle righe.</summary>
+    Private Sub btnSalva_Click(sender As Object, e As EventArgs) Handles btnSalva.Click
+        Dim f As New Frmpartitario
+        For i As Integer = 0 To NumeroMaxRigheDettaglio - 1
+            If CdblX(Riga("SottoConto_", i).Text) <> 0 Then
+                f.codcli.Text = Riga("SottoConto_", i).Text
+                Exit For
+            End If
+        Next
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Assegni: i versamenti confermati riempiono le righe di questa registrazione.</summary>
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        Dim f As New frmcontassegnipart
+        f.myform = Me
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
     Private Sub FrmContRegistrazione_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         FrmContRegistrazione_Visible = True
         If DataRegistrazione.Text = "" Then DataRegistrazione.Text = Today.ToShortDateString

@@ -4,7 +4,7 @@ Partial Public Class FrmContRegistrazione
     Inherits System.Windows.Forms.Form
 
 #Region "Fattura Elettronica ============================================================"
-    Private Sub Button9_Old(sender As Object, e As EventArgs)
+    Private Sub Button9_Old(sender As Object, e As EventArgs) Handles Button9.Click
         Dim rs As New ADODB.Recordset
         Dim percorsoP7M As String
         Dim node As System.Xml.XmlNodeList

@@ -117,7 +117,7 @@ Partial Public Class Frmpartitario
     ''' Builds one summary row per customer with an open balance: the filtered entry totals minus
     ''' the payments recorded against that customer's entries, followed by a grand-total row.
     ''' </summary>
-    Private Sub Riassuntivoautonomononutilizzato()
+    Private Sub Riassuntivoautonomononutilizzato() Handles Button2.Click
         Dim rsrr As New Recordset
         Dim rscliente As New Recordset
         Dim rspagate As New Recordset
@@ -134,7 +134,7 @@ Partial Public Class Frmpartitario
         Dim scadii(11) As Integer
 
         Dim TipodiAnagrafica = tipoanagrafica.Text
-        If TipodiAnagrafica = "" Then TipodiAnagrafica = tipoanagrafica.Text
+        If TipodiAnagrafica = "" Then TipodiAnagrafica = "C"
         Dim Elenco As New FrmElenco
 
         Dim NomeTabellaAnagrafica = "CLIENTI"
@@ -263,10 +263,10 @@ Partial Public Class Frmpartitario
                     Elenco.griglia("codice", i).Value = .Fields("codice").Value
                     Elenco.griglia("ditta", i).Value = NullotoVuoto(.Fields("ragione").Value) & " " & NullotoVuoto(.Fields("ragione2").Value) & " (" & NullotoVuoto(.Fields("codice").Value) & ")"
                     Elenco.griglia("Indirizzo", i).Value = .Fields("indirizzo").Value
-                    Elenco.griglia("citta", i).Value = .Fields("citta").Value
-                    Elenco.griglia("totale", i).Value = giust(Format(immesso, SFormato), " ", 12)
-                    Elenco.griglia("pagato", i).Value = giust(Format(incassato, SFormato), " ", 12)
-                    Elenco.griglia("resto", i).Value = giust(Format(immesso - incassato, SFormato), " ", 12)
+                    Elenco.griglia("Citta", i).Value = .Fields("citta").Value
+                    Elenco.griglia("Totale", i).Value = giust(Format(immesso, SFormato), " ", 12)
+                    Elenco.griglia("Pagato", i).Value = giust(Format(incassato, SFormato), " ", 12)
+                    Elenco.griglia("Resto", i).Value = giust(Format(immesso - incassato, SFormato), " ", 12)
                     TotaleScoperto = TotaleScoperto + (immesso - incassato)
                 End If
                 .MoveNext()
@@ -276,7 +276,7 @@ Partial Public Class Frmpartitario
             ' becomes row 0.
             i = i + 1
             Elenco.griglia.Rows.Add()
-            Elenco.griglia("resto", i).Value = Format(TotaleScoperto, SFormato)
+            Elenco.griglia("Resto", i).Value = Format(TotaleScoperto, SFormato)
             ProgressBar1.Value = 0
         End With
         Cursor = Cursors.Default

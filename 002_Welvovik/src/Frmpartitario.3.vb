@@ -178,4 +178,22 @@ Partial Public Class Frmpartitario
 
     End Sub
 
+    ''' <summary>Assegni: lo scadenzario assegni, solo quelli da versare se "Assegni da versare" è spuntato.</summary>
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        Dim f As New frmcontassegnipart
+        f.chk_tutti.Checked = Not chk_assegnidaversare.Checked
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    Private Sub ListaEmailInviateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ListaEmailInviateToolStripMenuItem.Click
+        Using db As New DBWelvovik
+            Dim frm As New FrmElenco
+            Dim codice As Integer = CInt(CdblX(codcli.Text))
+            frm.griglia.DataSource = (From x In db.EmailInviatas.Include(Function(c) c.Cliente) Where codice = 0 OrElse x.CodCliente = codice Order By x.Data Descending).ToList
+            frm.ShowDialog()
+            frm.Dispose()
+        End Using
+    End Sub
+
 End Class

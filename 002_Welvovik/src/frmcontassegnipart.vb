@@ -128,7 +128,7 @@ Public Class frmcontassegnipart
     End Sub
 
     ''' <summary>
-    ''' myform must be set before this runs, because the amounts are written into its entry lines.
+    ''' With myform set, the amounts are also written into its entry lines.
     ''' </summary>
     Private Sub btn_salva_Click(sender As Object, e As EventArgs) Handles btn_salva.Click
         Dim rs As New ADODB.Recordset
@@ -152,13 +152,15 @@ Public Class frmcontassegnipart
             If CdblX(r.Cells("idpagamento").Value) > 0 Then
                 ComandoSql("update partitarioclientipag set dataversamento=?,banca=? where id=?", mylibreria.DataToMySql(dataversamento.Text), banca.Text, CStr(r.Cells("idpagamento").Value)).Execute()
                 contarighe += 1
+                ' Aperto dallo Scadenzario (senza registrazione) il versamento si scrive soltanto.
+                If myform Is Nothing Then Continue For
                 myform.TableLayoutPanel1.Controls("importoavere_" + giust(contarighe, "0", 2)).Text = r.Cells("importo").Value
                 myform.TableLayoutPanel1.Controls("codice_" + giust(contarighe, "0", 2)).Text = myform.TableLayoutPanel1.Controls("codice_01").Text
                 importoavere += (CdblX(r.Cells("importo").Value))
 
             End If
         Next
-        myform.TableLayoutPanel1.Controls("importodare_00").Text = importoavere
+        If myform IsNot Nothing Then myform.TableLayoutPanel1.Controls("importodare_00").Text = importoavere
         Me.Close()
     End Sub
 

@@ -253,4 +253,29 @@ Partial Public Class frmcontricerca
     Private Sub idcausale_KeyDown(sender As Object, e As KeyEventArgs) Handles idcausale.KeyDown
         If e.KeyCode = Keys.F2 Then TabellaIdDescrizione(sender, "contcausali", sender.Text)
     End Sub
+
+    Private Sub OpzionePaginaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpzionePaginaToolStripMenuItem.Click
+        mylibreria.ResetColonne(griglia)
+    End Sub
+
+    Private Sub CambioPasswordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CambioPasswordToolStripMenuItem.Click
+        Dim f As New FrmCambioPassword
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Parametri: come Tabelle > Parametri del menu, dopo la password dell'amministratore.</summary>
+    Private Sub ParametriFatturaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ParametriFatturaToolStripMenuItem.Click
+        If TipoUtente <> 1 And Mid(glchiaveutente, 22, 1) = "0" Then Exit Sub
+        With New frmlogin1
+            .ShowDialog()
+            .Dispose()
+        End With
+        If LoginSucceeded Then
+            With New FrmParametri
+                .ShowDialog()
+                .Dispose()
+            End With
+        End If
+    End Sub
 End Class

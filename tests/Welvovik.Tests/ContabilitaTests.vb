@@ -110,6 +110,8 @@ Public Class ContabilitaTests
         Assert.Equal({"frmclientiestrattoconto"}, MaschereAperte(Sub() g.MastrinoToolStripMenuItem.PerformClick()))
         Assert.Equal({"frmContRiepilogo"}, MaschereAperte(Sub() g.ToolStripMenuItem5.PerformClick()))
         Assert.Equal({"FrmContRegistrazione"}, MaschereAperte(Sub() g.Button1.PerformClick()))
+        Assert.Equal({"FrmCambioPassword"}, MaschereAperte(Sub() g.CambioPasswordToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmlogin1", "FrmParametri"}, MaschereAperte(Sub() g.ParametriFatturaToolStripMenuItem.PerformClick()))
         ' La chiusura contabile passa dalla password dell'amministratore, poi chiede conferma.
         Assert.Equal({"frmlogin1", "MessageBoxForm"}, MaschereAperte(Sub() g.ChiusuraContabileToolStripMenuItem.PerformClick()))
         g.Close()
@@ -288,5 +290,51 @@ Public Class ContabilitaTests
         r.RiempiGriglia()
         Assert.True(r.Griglia.Rows.Cast(Of DataGridViewRow).Any(Function(x) CStr(x.Cells("Oggetto").Value) = "OGGETTO PROVA CONTABILITA"))
         r.Close()
+    End Sub
+
+    ' J74: Assegni riempie le righe con i versamenti confermati; Partitario apre il sottoconto.
+    <Fact>
+    Public Sub RegistrazioneAssegniEPartitarioDelSottoconto()
+        Conn.Execute("delete from partitarioclientipag where idpartita in (select idnum from partitarioclienti where codcliente=91701)")
+        Conn.Execute("delete from partitarioclienti where codcliente=91701")
+        Conn.Execute("delete from clienti where codice=91701")
+        Conn.Execute("insert into clienti (codice, tipo, ragione) values (91701,'C','CLIENTE ASSEGNI')")
+        Conn.Execute("insert into partitarioclienti (codcliente, tipo, data, scadenza, numdoc, tipodocumento, totaledoc, totale, nrata, note) values (91701,'C','2026-03-10','2026-04-10','A/1','FATTURA',45,45,'1','')")
+        Conn.Execute("insert into partitarioclientipag (idpartita, data, importo, assegno, datascadenza) select max(idnum),'2026-03-20',45,1,'2026-04-30' from partitarioclienti where codcliente=91701")
+        Dim idpag = CLng(Valore("select max(id) from partitarioclientipag where importo=45 and assegno=1"))
+        Dim f As New FrmContRegistrazione
+        f.Show()
+        f.idcausale.Text = 901
+        Dim fatto As Boolean = False
+        Dim ta As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler ta.Tick, Sub()
+                                Dim a = Application.OpenForms.OfType(Of frmcontassegnipart).FirstOrDefault(Function(x) x.Visible)
+                                If fatto Or a Is Nothing Then Exit Sub
+                                fatto = True
+                                a.griglia.ClearSelection()
+                                a.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) CdblX(x.Cells("idpagamento").Value) = idpag).Selected = True
+                                a.dataversamento.Text = "05/05/2026" : a.banca.Text = "BANCA PROVA"
+                                a.btn_salva.PerformClick()
+                            End Sub
+        ta.Start()
+        Assert.Equal(1, ConMessaggi(Sub() f.Button5.PerformClick()))
+        ta.Dispose()
+        Assert.Equal(45, CDbl(f.TableLayoutPanel1.Controls("ImportoAvere_01").Text))
+        Assert.Equal(45, CDbl(f.TableLayoutPanel1.Controls("ImportoDare_00").Text))
+        Assert.Equal("9901002", f.TableLayoutPanel1.Controls("Codice_01").Text)
+        f.TableLayoutPanel1.Controls("SottoConto_01").Text = "91701"
+        Dim codcli As String = Nothing
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each p In Application.OpenForms.OfType(Of Frmpartitario).ToList
+                                   codcli = p.codcli.Text
+                                   p.Close()
+                               Next
+                           End Sub
+        t.Start()
+        f.btnSalva.PerformClick()
+        t.Dispose()
+        f.Dispose()
+        Assert.Equal("91701", codcli)
     End Sub
 End Class

@@ -21,6 +21,7 @@ Public Class PartitarioTests
         Conn.Execute("delete from partitarioclienti where codcliente between 91601 and 91609")
         Conn.Execute("delete from clienti where codice between 91601 and 91609")
         Conn.Execute("delete from pagamento where codice=916")
+        Conn.Execute("delete from emailinviate where codcliente between 91601 and 91609")
         Conn.Execute("insert into clienti (codice, tipo, ragione, citta) values (91601,'C','CLIENTE PARTITARIO','MILANO')")
     End Sub
 
@@ -219,5 +220,43 @@ Public Class PartitarioTests
         menu.Dispose()
         Assert.Equal(Format(60D, SFormato), importo)
         Assert.Equal("BANCA PROVA", Valore("select banca from partitarioclientipag where id=" & idpag))
+    End Sub
+
+    <Fact>
+    Public Sub J66_RiassuntivoMostraIlRestoDelCliente()
+        NuovaPartita(100, "P/7", 40)
+        Dim f = Partitario()
+        Dim resto = Modale(Of FrmElenco)(Sub() f.Button2.PerformClick(), Function(e) Trim(e.griglia("Resto", 0).Value) & "|" & e.griglia("codice", 0).Value)
+        f.Dispose()
+        Assert.Equal(Format(60D, SFormato) & "|91601", resto)
+    End Sub
+
+    <Fact>
+    Public Sub J71_AssegniDalPartitarioConfermaVersamento()
+        Dim id = NuovaPartita(55, "P/8")
+        Conn.Execute("insert into partitarioclientipag (idpartita, data, importo, assegno, datascadenza) values (" & id & ",'2026-03-21',55,1,'2026-05-31')")
+        Dim idpag = CInt(Valore("select max(id) from partitarioclientipag where idpartita=" & id))
+        Dim f = Partitario()
+        Modale(Of frmcontassegnipart)(Sub() f.Button6.PerformClick(),
+            Function(s)
+                s.griglia.ClearSelection()
+                s.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) CdblX(x.Cells("idpagamento").Value) = idpag).Selected = True
+                s.dataversamento.Text = "02/06/2026" : s.banca.Text = "BANCA VERSAMENTO"
+                Modale(Of Mai)(Sub() s.btn_salva.PerformClick(), Function(x) Nothing)
+                Return Nothing
+            End Function)
+        f.Dispose()
+        Assert.Equal(New Date(2026, 6, 2), CDate(Valore("select dataversamento from partitarioclientipag where id=" & idpag)))
+        Assert.Equal("BANCA VERSAMENTO", Valore("select banca from partitarioclientipag where id=" & idpag))
+    End Sub
+
+    <Fact>
+    Public Sub J70_ListaEmailInviateDelCliente()
+        Conn.Execute("insert into emailinviate (data, codcliente, indirizzoemail, subject, esito) values ('2026-03-22',91601,'cliente@prova.it','SOLLECITO PROVA',1)")
+        Dim f = Partitario()
+        Dim righe = Modale(Of FrmElenco)(Sub() f.ListaEmailInviateToolStripMenuItem.PerformClick(),
+            Function(e) e.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("IndirizzoEmail").Value)).ToList)
+        f.Dispose()
+        Assert.Equal({"cliente@prova.it"}, righe)
     End Sub
 End Class

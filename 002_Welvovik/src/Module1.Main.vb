@@ -66,6 +66,7 @@ Partial Module Module1
     Public Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
+        ImpostaCaratteriPdf()
 
         ' Senza parametrimysql.txt si apre la maschera che lo scrive (e chiude il programma)
         If Not File.Exists(My.Application.Info.DirectoryPath & "\parametrimysql.txt") Then

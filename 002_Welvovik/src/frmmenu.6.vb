@@ -19,7 +19,7 @@ Partial Public Class frmmenu
         Ricerca_Nome = "aggt.xlsx"
 
         Path = My.Application.Info.DirectoryPath & "\assets\" & Ricerca_Nome
-        Dim urlAddress = "https://downloads.example/archivio/aggt.xlsx"
+        Dim urlAddress = My.Settings.UrlArchivioTabacchiExcel
         Dim response As System.Net.HttpWebResponse = Nothing
         Dim dataUltimoAggiornamento As Date
         ' The response is only used to read its Last-Modified header, so the date can be shown in

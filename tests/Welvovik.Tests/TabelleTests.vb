@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.IO.Compression
+Imports System.Net
 Imports System.Windows.Forms
 Imports Welvovik
 
@@ -306,5 +308,81 @@ Public Class TabelleTests
         TipoUtente = 2 : glchiaveutente = StrDup(24, "0")
         Assert.Empty(MaschereAperte(Sub() m.BancheToolStripMenuItem.PerformClick()))
         m.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Un server HTTP su 127.0.0.1 che a ogni richiesta risponde con il contenuto dato (e una
+    ''' data Last-Modified); restituisce l'indirizzo del file.
+    ''' </summary>
+    Private Shared Function ServiFile(server As HttpListener, contenuto As Byte(), nome As String) As String
+        Dim porta As Integer = 19000 + New Random().Next(1000)
+        server.Prefixes.Add("http://127.0.0.1:" & porta & "/")
+        server.Start()
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              Do
+                                                  Dim ctx = server.GetContext()
+                                                  ctx.Response.Headers.Add("Last-Modified", New Date(2026, 3, 2, 8, 0, 0, DateTimeKind.Utc).ToString("R"))
+                                                  ctx.Response.ContentLength64 = contenuto.Length
+                                                  ctx.Response.OutputStream.Write(contenuto, 0, contenuto.Length)
+                                                  ctx.Response.Close()
+                                              Loop
+                                          Catch
+                                          End Try
+                                      End Sub) With {.IsBackground = True}
+        t.Start()
+        Return "http://127.0.0.1:" & porta & "/" & nome
+    End Function
+
+    <Fact>
+    Public Sub AggiornaTabacchiViaExcelScaricaEAggiornaGliArticoli()
+        Dim xlsx = Path.Combine(Path.GetTempPath(), "aggt-" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook
+            Dim ws = wb.AddWorksheet("Listino")
+            ws.Cell(1, 1).Value = "LISTINO TABACCHI"
+            ws.Cell(4, 1).Value = "SIG" : ws.Cell(4, 2).Value = "TBPROVA1" : ws.Cell(4, 3).Value = "Sigarette prova 20" : ws.Cell(4, 5).Value = 6.5
+            ws.Cell(5, 1).Value = "TRI" : ws.Cell(5, 2).Value = "TBPROVA2" : ws.Cell(5, 3).Value = "Trinciato prova" : ws.Cell(5, 5).Value = 9
+            wb.SaveAs(xlsx)
+        End Using
+        Conn.Execute("update parametrigenerali set aggiotabacchi=10")
+        ApriArchivio()
+        Using server As New HttpListener
+            Global.Welvovik.My.MySettings.Default.Item("UrlArchivioTabacchiExcel") = ServiFile(server, File.ReadAllBytes(xlsx), "aggt.xlsx")
+            Assert.True(New frmLogin().Accedi("admin", "admin"))
+            Dim m As New frmmenu
+            ' conferma dell'aggiornamento e messaggio finale
+            Assert.Equal(2, ConMessaggi(Sub() m.ToolStripMenuItem21.PerformClick(), DialogResult.Yes))
+            m.Dispose()
+        End Using
+        Assert.Equal("SIGARETTE PROVA 20", Valore("select descrizione from magazz where codice='TBPROVA1'").ToString)
+        Assert.Equal(6.5, CDbl(Valore("select prezzo1 from magazz where codice='TBPROVA1'")), 3)
+        Assert.Equal(5.85, CDbl(Valore("select costo from magazz where codice='TBPROVA1'")), 3)
+        Assert.Equal("TAB", Valore("select categoria from magazz where codice='TBPROVA2'").ToString)
+        File.Delete(xlsx)
+    End Sub
+
+    <Fact>
+    Public Sub AggiornaTabacchiViaZipScaricaEdEstraeLArchivioMaUnMdbNonAccessSiFerma()
+        ' L'archivio Access (aggt.mdb) si legge solo con il driver MDBTools: un file non Access
+        ' ferma il lavoro all'apertura, dopo lo scaricamento e l'estrazione.
+        Dim zip As Byte()
+        Using ms As New MemoryStream
+            Using a As New ZipArchive(ms, ZipArchiveMode.Create, True)
+                Using w As New StreamWriter(a.CreateEntry("aggt.mdb").Open())
+                    w.Write("non un archivio Access")
+                End Using
+            End Using
+            zip = ms.ToArray
+        End Using
+        Using server As New HttpListener
+            Conn.Execute("update parametrigenerali set UrlArchivioTabacchi='" & ServiFile(server, zip, "tabacchi.zip") & "'")
+            ApriArchivio()
+            Assert.True(New frmLogin().Accedi("admin", "admin"))
+            Dim m As New frmmenu
+            Dim errore = Assert.Throws(Of NotSupportedException)(Sub() ConMessaggi(Sub() m.ToolStripMenuItem24.PerformClick(), DialogResult.Yes))
+            Assert.Contains("Access", errore.Message)
+            m.Dispose()
+        End Using
+        Assert.Equal("non un archivio Access", File.ReadAllText(Path.Combine(My.Application.Info.DirectoryPath, "tabacchi", "aggt.mdb")))
     End Sub
 End Class

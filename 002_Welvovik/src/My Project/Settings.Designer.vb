@@ -32,6 +32,18 @@ Namespace My
                 Return CType(Me("WelvovikNMySql_eu_europa_ec_checkVatService"), String)
             End Get
         End Property
+
+        ''' <summary>
+        ''' Indirizzo del file aggt.xlsx di Aggiorna Tabacchi > Via FTP Excel.
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://downloads.example/archivio/aggt.xlsx")>  _
+        Public ReadOnly Property UrlArchivioTabacchiExcel() As String
+            Get
+                Return CType(Me("UrlArchivioTabacchiExcel"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _

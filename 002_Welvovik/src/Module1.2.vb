@@ -19,7 +19,7 @@ Partial Friend Module Module1
 
     Public Parametri As ADODB.Recordset
 
-    Private WithEvents mscomm1 As System.IO.Ports.SerialPort
+    Private WithEvents mscomm1 As New System.IO.Ports.SerialPort
 
     Public Sub SendDataToEcr(ByVal ListaComandi As List(Of String))
 
@@ -291,7 +291,7 @@ Partial Friend Module Module1
     End Function
 
     Private Sub MScomm1_DataReceived(ByVal sender As Object,
-                                 ByVal e As SerialDataReceivedEventArgs)
+                                 ByVal e As SerialDataReceivedEventArgs) Handles mscomm1.DataReceived
 
         Dim x As SerialPort = CType(sender, SerialPort)
 

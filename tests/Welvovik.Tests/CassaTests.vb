@@ -72,6 +72,24 @@ Public Class CassaTests
     End Sub
 
     <Fact>
+    Public Sub ResoColMenoEF5SvuotaLaLista()
+        Dim f As New FrmCassa
+        f.Show()
+        f.btn_meno.PerformClick()
+        f.btn_n1.PerformClick()
+        f.btn_per.PerformClick()
+        f.RicercaText.Text = "CASSA01"
+        f.btn_invio.PerformClick()
+        Assert.Equal("-1,50", f.GranTotale.Text)
+        Dim messaggi = CassaAiuto.ConMessaggi(Sub() f.GetType.GetMethod("FrmCassa_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.F5)}), DialogResult.Yes)
+        Assert.Equal({"Cancellare tutti gli articoli in lista?"}, messaggi)
+        Assert.Equal("0,00", f.GranTotale.Text)
+        f.Close()
+        f.Dispose()
+        Assert.Equal(0L, CLng(Valore("select count(*) from cassa where cassan=" & Cassan)))
+    End Sub
+
+    <Fact>
     Public Sub VenditaF9MandaLoScontrinoAlRegistratoreDiCassaInRete()
         Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         ascolto.Start()

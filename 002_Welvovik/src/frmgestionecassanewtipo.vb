@@ -125,6 +125,12 @@ Public Class frmgestionecassanewtipo
         descrizione.Focus()
     End Sub
 
+    ' Nuovo: campi vuoti per un nuovo tipo di incasso.
+    Private Sub NuovoToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NuovoToolStripButton.Click
+        puliscicampi(Me)
+        descrizione.Focus()
+    End Sub
+
     Private Sub Id_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Id.TextChanged
         Dim rs As New ADODB.Recordset
         Dim fld As ADODB.Field

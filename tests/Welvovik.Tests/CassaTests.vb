@@ -141,6 +141,43 @@ Public Class CassaTests
         Assert.True(righe >= 3)
     End Sub
     <Fact>
+    Public Sub GestioneCassaCalcolaIlVendutoDelGiornoEAggiungeUnTipo()
+        Conn.Execute("delete from gestionecassanewtipo where descrizione in ('VERSAMENTO PROVA','INCASSO PROVA')")
+        Conn.Execute("insert into gestionecassanewtipo (descrizione,segno) values ('INCASSO PROVA',1)")
+        Dim f As New FrmCassa
+        f.Show()
+        f.RicercaText.Text = "CASSA01"
+        f.btn_invio.PerformClick()
+        CType(f.FlowAlti.Controls("BottoniAlti_F12"), Button).PerformClick()
+        f.Close()
+        f.Dispose()
+        Dim menu As New frmmenu
+        Dim importo As String = ""
+        Dim tipi As Integer
+        CassaAiuto.ConMaschera(Of frmGestioneCassa)(
+            Sub() menu.ToolStripMenuItem26.PerformClick(),
+            Sub(g)
+                g.Button2.PerformClick()
+                importo = g.Importo.Text
+                CassaAiuto.ConMaschera(Of frmgestionecassanewtipo)(Sub() g.btn_archiviotipoincasso.PerformClick(),
+                    Sub(t)
+                        t.Id.Text = CStr(Valore("select id from gestionecassanewtipo where descrizione='INCASSO PROVA'"))
+                        t.NuovoToolStripButton.PerformClick()
+                        t.descrizione.Text = "VERSAMENTO PROVA"
+                        t.segno.Text = "-1"
+                        t.SalvaToolStripButton.PerformClick()
+                    End Sub)
+                g.RiempiTipo()
+                tipi = g.Idtipo.Items.Count
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(1.5, CDbl(importo))
+        Assert.Equal(-1, CInt(Valore("select segno from gestionecassanewtipo where descrizione='VERSAMENTO PROVA'")))
+        Assert.Equal(1L, CLng(Valore("select count(*) from gestionecassanewtipo where descrizione='INCASSO PROVA'")))
+        Assert.Equal(CInt(Valore("select count(*) from gestionecassanewtipo")), tipi)
+    End Sub
+
+    <Fact>
     Public Sub ScontrinoDiCortesiaDallaListaVaAlRegistratore()
         Conn.Execute("insert into storico (data,noperazione,codice,descrizione,quantita) values (curdate(),7,'CASSA01','ACQUA NATURALE',1),(curdate(),7,'CASSA01','PANE',1)")
         TipoOperazioneV_A = 1

@@ -72,6 +72,24 @@ Public Class CassaTests
     End Sub
 
     <Fact>
+    Public Sub ResoColMenoEF5SvuotaLaLista()
+        Dim f As New FrmCassa
+        f.Show()
+        f.btn_meno.PerformClick()
+        f.btn_n1.PerformClick()
+        f.btn_per.PerformClick()
+        f.RicercaText.Text = "CASSA01"
+        f.btn_invio.PerformClick()
+        Assert.Equal("-1,50", f.GranTotale.Text)
+        Dim messaggi = CassaAiuto.ConMessaggi(Sub() f.GetType.GetMethod("FrmCassa_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.F5)}), DialogResult.Yes)
+        Assert.Equal({"Cancellare tutti gli articoli in lista?"}, messaggi)
+        Assert.Equal("0,00", f.GranTotale.Text)
+        f.Close()
+        f.Dispose()
+        Assert.Equal(0L, CLng(Valore("select count(*) from cassa where cassan=" & Cassan)))
+    End Sub
+
+    <Fact>
     Public Sub VenditaF9MandaLoScontrinoAlRegistratoreDiCassaInRete()
         Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         ascolto.Start()
@@ -122,6 +140,43 @@ Public Class CassaTests
         Assert.Equal(12.5D, CDec(Valore("select importo from gestionecassanew where note='PROVA CASSA'")))
         Assert.True(righe >= 3)
     End Sub
+    <Fact>
+    Public Sub GestioneCassaCalcolaIlVendutoDelGiornoEAggiungeUnTipo()
+        Conn.Execute("delete from gestionecassanewtipo where descrizione in ('VERSAMENTO PROVA','INCASSO PROVA')")
+        Conn.Execute("insert into gestionecassanewtipo (descrizione,segno) values ('INCASSO PROVA',1)")
+        Dim f As New FrmCassa
+        f.Show()
+        f.RicercaText.Text = "CASSA01"
+        f.btn_invio.PerformClick()
+        CType(f.FlowAlti.Controls("BottoniAlti_F12"), Button).PerformClick()
+        f.Close()
+        f.Dispose()
+        Dim menu As New frmmenu
+        Dim importo As String = ""
+        Dim tipi As Integer
+        CassaAiuto.ConMaschera(Of frmGestioneCassa)(
+            Sub() menu.ToolStripMenuItem26.PerformClick(),
+            Sub(g)
+                g.Button2.PerformClick()
+                importo = g.Importo.Text
+                CassaAiuto.ConMaschera(Of frmgestionecassanewtipo)(Sub() g.btn_archiviotipoincasso.PerformClick(),
+                    Sub(t)
+                        t.Id.Text = CStr(Valore("select id from gestionecassanewtipo where descrizione='INCASSO PROVA'"))
+                        t.NuovoToolStripButton.PerformClick()
+                        t.descrizione.Text = "VERSAMENTO PROVA"
+                        t.segno.Text = "-1"
+                        t.SalvaToolStripButton.PerformClick()
+                    End Sub)
+                g.RiempiTipo()
+                tipi = g.Idtipo.Items.Count
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(1.5, CDbl(importo))
+        Assert.Equal(-1, CInt(Valore("select segno from gestionecassanewtipo where descrizione='VERSAMENTO PROVA'")))
+        Assert.Equal(1L, CLng(Valore("select count(*) from gestionecassanewtipo where descrizione='INCASSO PROVA'")))
+        Assert.Equal(CInt(Valore("select count(*) from gestionecassanewtipo")), tipi)
+    End Sub
+
     <Fact>
     Public Sub ScontrinoDiCortesiaDallaListaVaAlRegistratore()
         Conn.Execute("insert into storico (data,noperazione,codice,descrizione,quantita) values (curdate(),7,'CASSA01','ACQUA NATURALE',1),(curdate(),7,'CASSA01','PANE',1)")

@@ -203,7 +203,7 @@ Public Class FrmArticoloCaricoUscita
                 f.Datadoc = IIf(IsDate(datadoc.Text) = True, Convert.ToDateTime(datadoc.Text), Convert.ToDateTime(data.Text))
                 f.totalemerce = CdblX(euro.Text)
                 ' The amount to pay falls back to the grand total when the document total is 0.
-                f.NettoDaPagare = IIf(CdblX(totaledocumento.Text) <> 0, CdblX(totaledocumento.Text), CdblX(euro.Text))
+                f.NettoDaPagare = CDec(IIf(CdblX(totaledocumento.Text) <> 0, CdblX(totaledocumento.Text), CdblX(euro.Text)))
                 f.Iva1 = CdblX(Imposta.Text)
                 f.Imponibile1 = CdblX(Imponibile.Text)
                 f.TipoDocumento = tipodocumento.Text

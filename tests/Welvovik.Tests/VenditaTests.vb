@@ -130,6 +130,22 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J15_ChiusuraCaricoAggiungeGiacenzaECosto()
+        RigaVendita(Cassan, 2, 5, 4)
+        Dim f = ListaAperta(2)
+        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
+            Sub(u)
+                u.codmovimento.Text = "90002"
+                u.chk_partita.Checked = False
+                u.chk_creamovimento.Checked = True
+                SuMessaggio(Sub() Clic(u.btn_scarico))
+            End Sub)
+        f.Close()
+        Assert.Equal(15D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
+        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and tipomov=90002 and segno=1")))
+    End Sub
+
+    <Fact>
     Public Sub J21_InserisciInPreventivoScriveOrdineConLeRighe()
         RigaVendita(Cassan, 1, 3, 5)
         Dim f = ListaAperta(1)

@@ -103,8 +103,6 @@ Partial Module Module1
 
                 End If
             End If
-            ' DataGridView column lookup by name ignores case, so "nrata" and "importo" find
-            ' "NRata" and "Importo".
             griglia("NRata", rata - 1).Value = rata
             griglia("Scadenza", rata - 1).Value = Format(DScad, "d")
 

@@ -350,7 +350,7 @@ Partial Public Class frmfattura
                                     v2!TotaleDoc.Value = CdblX(nettodapagare.Text)
                                     ' The divisor is RowCount - 1. With nrata 1 and three grid
                                     ' rows, NRata reads "1/2".
-                                    v2!NRata.Value = grigliascadenze("nrata", campidate).Value & "/" & grigliascadenze.RowCount - 1
+                                    v2!NRata.Value = grigliascadenze("NRata", campidate).Value & "/" & grigliascadenze.RowCount - 1
                                     If IsDate(grigliascadenze(1, campidate).Value) Then
                                         v2!Scadenza.Value = grigliascadenze(1, campidate).Value
                                     End If

@@ -747,12 +747,12 @@ Partial Public Class frmfattura
                     Dim ypos As Single = Dammi(230).y * FattorePointMillimeter
                     AllineaPrn(e, "Scadenze: ", New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, CType(Dammi(230).x * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
                     For i2 = 0 To grigliascadenze.RowCount - 1
-                        If IsDate(grigliascadenze("scadenza", i2).Value) Then AllineaPrn(e, grigliascadenze("scadenza", i2).Value, New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, CType((Dammi(230).x + (i2 + 1) * 20) * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
+                        If IsDate(grigliascadenze("Scadenza", i2).Value) Then AllineaPrn(e, grigliascadenze("Scadenza", i2).Value, New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, CType((Dammi(230).x + (i2 + 1) * 20) * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
                     Next
 
                     ypos = Dammi(230).y * FattorePointMillimeter + y
                     For i2 = 0 To grigliascadenze.RowCount - 1
-                        If CdblX(grigliascadenze("importo", i2).Value) <> 0 Then AllineaPrn(e, Format(CdblX(grigliascadenze("importo", i2).Value), SFormato), New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, CType((Dammi(230).x + (i2 + 1) * 20) * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
+                        If CdblX(grigliascadenze("Importo", i2).Value) <> 0 Then AllineaPrn(e, Format(CdblX(grigliascadenze("Importo", i2).Value), SFormato), New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, CType((Dammi(230).x + (i2 + 1) * 20) * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
                     Next
 
 

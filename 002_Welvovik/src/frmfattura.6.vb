@@ -77,6 +77,7 @@ Partial Public Class frmfattura
         Dim testoannotazioni As String
 
 
+        ImpostaCaratteriPdf()
         ff9 = New XFont(fontfatturaArial, 10, FontStyle.Regular)
         riferimentostampa = ""
 
@@ -202,7 +203,7 @@ Partial Public Class frmfattura
             If saltaUMbool = True Then calcpos = 156
             Dim xDescrizione2 = (Dammi(calcpos).x - Dammi(151).x - 4) * FattorePointMillimeter
             riferimentostampa = "" & obj_rec.Descrizione
-            If Not RsXr.BOF AndAlso Parametri.Fields("codicearticolofornitoreinfattura").Value And RsXr.Fields("codartfornitore").Value.ToString.Trim <> "" Then
+            If Not RsXr.BOF AndAlso Parametri.Fields("codicearticolofornitoreinfattura").Value AndAlso RsXr.Fields("codartfornitore").Value.ToString.Trim <> "" Then
                 riferimentostampa = riferimentostampa & " " & RsXr.Fields("codartfornitore").Value
             End If
             ' The description is measured and allowed to wrap only in descriptive mode or when the
@@ -503,9 +504,9 @@ Partial Public Class frmfattura
                 ' Dammi(230).x. Amounts go on the next line at the same x, tied to the row index
                 ' even when a row is skipped.
                 For x As Integer = 0 To grigliascadenze.RowCount - 1
-                    If IsDate(grigliascadenze.Item("scadenza", x).Value) Then
+                    If IsDate(grigliascadenze.Item("Scadenza", x).Value) Then
 
-                        xAllineaPrn(gr, grigliascadenze.Item("scadenza", x).Value, New XFont(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, (Dammi(230).x + (x + 1) * 20) * FattorePointMillimeter, fine)
+                        xAllineaPrn(gr, grigliascadenze.Item("Scadenza", x).Value, New XFont(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, (Dammi(230).x + (x + 1) * 20) * FattorePointMillimeter, fine)
 
                     End If
                 Next x
@@ -514,8 +515,8 @@ Partial Public Class frmfattura
 
                 For x As Integer = 0 To grigliascadenze.RowCount - 1
 
-                    If CdblX(grigliascadenze.Item("importo", x).Value) <> 0 Then
-                        xAllineaPrn(gr, Format(CdblX(grigliascadenze.Item("importo", x).Value), SFormato), New XFont(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, (Dammi(230).x + (x + 1) * 20) * FattorePointMillimeter, fine)
+                    If CdblX(grigliascadenze.Item("Importo", x).Value) <> 0 Then
+                        xAllineaPrn(gr, Format(CdblX(grigliascadenze.Item("Importo", x).Value), SFormato), New XFont(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, (Dammi(230).x + (x + 1) * 20) * FattorePointMillimeter, fine)
                     End If
 
                 Next x

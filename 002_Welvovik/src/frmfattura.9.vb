@@ -202,10 +202,10 @@ Partial Public Class frmfattura
         fattura.colore = IIf(rb_promozione1.Checked, 1, IIf(rb_promozione2.Checked, 2, 0))
         For j = 1 To 4
             Dim c As Boolean = j - 1 <= grigliaiva.RowCount - 2
-            CallByName(fattura, "CodiceIva" & j, CallType.Let, If(c, CInt(CdblX(grigliaiva("Codiceiva", j - 1).Value)), 0))
-            CallByName(fattura, "Aliquota" & j, CallType.Let, If(c, CInt(CdblX(grigliaiva("Aliquota", j - 1).Value)), 0))
-            CallByName(fattura, "Imponibile" & j, CallType.Let, If(c, CDec(CdblX(grigliaiva("Imponibile", j - 1).Value)), 0D))
-            CallByName(fattura, "Iva" & j, CallType.Let, If(c, CDec(CdblX(grigliaiva("Imposta", j - 1).Value)), 0D))
+            CallByName(fattura, "CodiceIva" & j, CallType.Let, If(c, CInt(CdblX(grigliaiva("codiceiva", j - 1).Value)), 0))
+            CallByName(fattura, "Aliquota" & j, CallType.Let, If(c, CInt(CdblX(grigliaiva("aliquota", j - 1).Value)), 0))
+            CallByName(fattura, "Imponibile" & j, CallType.Let, If(c, CDec(CdblX(grigliaiva("imponibile", j - 1).Value)), 0D))
+            CallByName(fattura, "Iva" & j, CallType.Let, If(c, CDec(CdblX(grigliaiva("imposta", j - 1).Value)), 0D))
         Next
         For j = 1 To 5
             Dim c As Boolean = j <= grigliascadenze.RowCount AndAlso Not grigliascadenze.Rows(j - 1).IsNewRow AndAlso IsDate(grigliascadenze("Scadenza", j - 1).Value)

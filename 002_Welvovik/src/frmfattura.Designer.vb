@@ -1820,7 +1820,7 @@ Partial Class frmfattura
         'Codiceiva
         '
         Me.Codiceiva.HeaderText = "Codice iva"
-        Me.Codiceiva.Name = "Codiceiva"
+        Me.Codiceiva.Name = "codiceiva"
         Me.Codiceiva.ReadOnly = True
         Me.Codiceiva.Width = 50
         '
@@ -1829,14 +1829,14 @@ Partial Class frmfattura
         DataGridViewCellStyle8.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         Me.Imponibile.DefaultCellStyle = DataGridViewCellStyle8
         Me.Imponibile.HeaderText = "Imponibile"
-        Me.Imponibile.Name = "Imponibile"
+        Me.Imponibile.Name = "imponibile"
         '
         'Aliquota
         '
         DataGridViewCellStyle9.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         Me.Aliquota.DefaultCellStyle = DataGridViewCellStyle9
         Me.Aliquota.HeaderText = "Aliquota"
-        Me.Aliquota.Name = "Aliquota"
+        Me.Aliquota.Name = "aliquota"
         Me.Aliquota.ReadOnly = True
         Me.Aliquota.Width = 50
         '
@@ -1845,12 +1845,12 @@ Partial Class frmfattura
         DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         Me.Imposta.DefaultCellStyle = DataGridViewCellStyle10
         Me.Imposta.HeaderText = "Imposta"
-        Me.Imposta.Name = "Imposta"
+        Me.Imposta.Name = "imposta"
         '
         'Descrizione
         '
         Me.Descrizione.HeaderText = "Descrizione"
-        Me.Descrizione.Name = "Descrizione"
+        Me.Descrizione.Name = "descrizione"
         Me.Descrizione.ReadOnly = True
         Me.Descrizione.Width = 200
         '

@@ -215,8 +215,8 @@ Partial Public Class frmfattura
     Public NomeFilePDFPubblico As String
     Public myformddtfinemese As frmfatturaddt
     Dim flagGiaAvvisatoPerFido As Boolean
-    Dim fontfatturaArial As String ' è la stringa necessaria per visualizzare i caratteri di controllo della macchina da scrivere
-    Dim fontfatturaCurier As String ' è la stringa necessaria per visualizzare i caratteri di controllo della macchina da scrivere
+    Dim fontfatturaArial As String = "Arial" ' è la stringa necessaria per visualizzare i caratteri di controllo della macchina da scrivere
+    Dim fontfatturaCurier As String = "Courier New" ' è la stringa necessaria per visualizzare i caratteri di controllo della macchina da scrivere
     ''' <summary>
     ''' The list is Nothing until a caller assigns one; iterating it before that throws
     ''' NullReferenceException.

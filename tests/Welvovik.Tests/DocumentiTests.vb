@@ -37,6 +37,7 @@ Public Class DocumentiTests
         Dim f As New frmfattura
         f.venditaDaGestires = db.Venditas.Where(Function(x) x.TipoOperazione = 1 And x.Cassan = Cassan And x.SottoCassaN = 91).Include(Function(x) x.CodiceIva).OrderBy(Function(x) x.IdPos).ToList()
         f.FlagMemorizzaDocumenti = True
+        f.FlagMemorizzaPartitario = True
         f.FlagScadenze = True
         f.dettaglioaprezziivaesclusa.Checked = False
         f.idcliente.Text = "90201"
@@ -144,5 +145,43 @@ Public Class DocumentiTests
         ' la prova riporta il progressivo dov'era e lascia il DDT da fatturare
         Assert.Equal(7, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='DIFFERITA' and lettera='T'")))
         Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select fatturato from fatturedati where idnumber=" & idddt)))
+    End Sub
+
+    <Fact>
+    Public Sub J49_PdfDelDocumentoSulDesktop()
+        Dim f = Documento("IMMEDIATA")
+        ' PDF Anteprima col salvataggio su desktop (flagDaCreaPDF): il PDF è impaginato da assets\parammod.bia
+        flagDaCreaPDF = True
+        Try
+            AnagraficaTests.Clic(f.btn_pdfanteprima)
+        Finally
+            flagDaCreaPDF = False
+        End Try
+        Assert.True(File.Exists(f.NomeFilePDFPubblico))
+        Dim testo = File.ReadAllText(f.NomeFilePDFPubblico, Text.Encoding.ASCII)
+        Assert.StartsWith("%PDF", testo)
+        File.Delete(f.NomeFilePDFPubblico)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Scadenze_RateNelPartitario()
+        Conn.Execute("delete from partitarioclienti where codcliente=90201")
+        Conn.Execute("delete from pagamento where codice=9201")
+        Conn.Execute("insert into pagamento (codice, descrizione, nrate, tiposcadenza1, scadenzagg, decorrenza, frequenza, contanti) values (9201,'DUE RATE',2,0,30,60,30,0)")
+        Conn.Execute("update clienti set modpag=9201 where codice=90201")
+        Dim f = Documento("IMMEDIATA")
+        AnagraficaTests.Clic(f.btn_salvanonstampa)
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from partitarioclienti where codcliente=90201 order by idnum", Conn, 3, 3)
+        Assert.False(rs.EOF)
+        Assert.Equal("1/2", rs.Fields("nrata").Value.ToString)
+        Assert.Equal(17.7D, CDec(rs.Fields("totale").Value))
+        Assert.Equal(Today.AddMonths(1), CDate(rs.Fields("scadenza").Value))
+        rs.MoveNext()
+        Assert.Equal("2/2", rs.Fields("nrata").Value.ToString)
+        Assert.Equal(17.7D, CDec(rs.Fields("totale").Value))
+        Assert.Equal(Today.AddMonths(2), CDate(rs.Fields("scadenza").Value))
+        rs.Close()
     End Sub
 End Class

@@ -319,4 +319,24 @@ Partial Public Class Frmpartitariogriglia
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Sollecito per tutti: per ogni cliente della griglia apre la scheda sollecito con flagNoMsgbox,
+    ''' che invia l'email senza domande e si chiude.
+    ''' </summary>
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
+        Dim precedente As Double = 0
+        For Each r As DataGridViewRow In griglia.Rows
+            Dim codice As Double = CdblX(r.Cells("codcliente").Value)
+            If codice = 0 Or codice = precedente Then Continue For
+            precedente = codice
+            griglia.CurrentCell = r.Cells("numdoc")
+            Dim frm = New frmpartitariosollecitopdf
+            frm.myform = MyForm
+            frm.myformpartitariogriglia = Me
+            frm.flagNoMsgbox = True
+            frm.ShowDialog()
+            frm.Dispose()
+        Next
+    End Sub
+
 End Class

@@ -259,4 +259,52 @@ Public Class PartitarioTests
         f.Dispose()
         Assert.Equal({"cliente@prova.it"}, righe)
     End Sub
+
+    ''' <summary>Un server SMTP locale che accetta un messaggio e ne restituisce il testo.</summary>
+    Private Shared Function ServerSmtp(ByRef porta As Integer) As System.Threading.Tasks.Task(Of String)
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        porta = CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port
+        Return System.Threading.Tasks.Task.Run(Function()
+                                                   Dim testo As New Text.StringBuilder
+                                                   Using c = ascolto.AcceptTcpClient(), s = c.GetStream(), r As New StreamReader(s), w As New StreamWriter(s) With {.AutoFlush = True, .NewLine = vbCrLf}
+                                                       w.WriteLine("220 prova")
+                                                       Dim dati As Boolean = False
+                                                       Do
+                                                           Dim l = r.ReadLine()
+                                                           If l Is Nothing Then Exit Do
+                                                           If dati Then
+                                                               If l = "." Then dati = False : w.WriteLine("250 ok") Else testo.AppendLine(l)
+                                                           ElseIf l.StartsWith("DATA") Then
+                                                               dati = True : w.WriteLine("354 avanti")
+                                                           ElseIf l.StartsWith("QUIT") Then
+                                                               w.WriteLine("221 ciao") : Exit Do
+                                                           Else
+                                                               w.WriteLine("250 ok")
+                                                           End If
+                                                       Loop
+                                                   End Using
+                                                   ascolto.Stop()
+                                                   Return testo.ToString
+                                               End Function)
+    End Function
+
+    <Fact>
+    Public Sub J70_SollecitoPerTuttiInviaLEmailACliente()
+        Dim id = NuovaPartita(75, "P/9")
+        Conn.Execute("update clienti set indirizzoemail='cliente@prova.it' where codice=91601")
+        Dim porta As Integer
+        Dim posta = ServerSmtp(porta)
+        ParametriObj.MailCredenziali = "{""Mittente"":""ditta@prova.it"",""From"":""ditta@prova.it"",""SmtpClient"":""127.0.0.1"",""Port"":" & porta & ",""EnableSsl"":false}"
+        Dim f = Partitario()
+        Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g)
+                g.ToolStripMenuItem4.PerformClick()
+                Return Nothing
+            End Function)
+        f.Dispose()
+        Assert.True(posta.Wait(10000))
+        Assert.Contains("cliente@prova.it", posta.Result)
+        Assert.Equal(1L, CLng(Valore("select count(*) from emailinviate where codcliente=91601 and esito=1")))
+    End Sub
 End Class

@@ -1794,6 +1794,12 @@ CREATE TABLE `registroiva` (
   `codclifor` int DEFAULT 0,
   `tipo` varchar(255) DEFAULT '',
   `data` date NULL DEFAULT NULL,
+  `numero` varchar(255) DEFAULT '',
+  `lettera` varchar(255) DEFAULT '',
+  `civa` varchar(255) DEFAULT '',
+  `imponibile` decimal(19,4) DEFAULT 0,
+  `imposta` decimal(19,4) DEFAULT 0,
+  `note` text DEFAULT '',
   `id` int NOT NULL AUTO_INCREMENT,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -382,20 +382,20 @@ Partial Public Class Frmpartitario
                     If Not (rs.Fields("ragione").Value.ToString() = precedente _
                         And rs.Fields("data").Value = DataInizio _
                         And rs.Fields("Numero").Value = NumeroInizio) Then
-                        .Item("fornitore", Riga).Value = NullotoVuoto(rs.Fields("ragione").Value)
-                        .Item("data doc.", Riga).Value = NullotoVuoto(rs.Fields("data").Value)
-                        .Item("numero doc.", Riga).Value = rs.Fields("Numero").Value & "/" & rs.Fields("lettera").Value
+                        .Item("Fornitore", Riga).Value = NullotoVuoto(rs.Fields("ragione").Value)
+                        .Item("Data doc.", Riga).Value = NullotoVuoto(rs.Fields("data").Value)
+                        .Item("Numero doc.", Riga).Value = rs.Fields("Numero").Value & "/" & rs.Fields("lettera").Value
                     End If
                     precedente = rs.Fields("ragione").Value.ToString()
                     DataInizio = rs.Fields("data").Value
                     NumeroInizio = rs.Fields("Numero").Value
-                    .Item("aliquota", Riga).Value = NullotoVuoto(rs.Fields("CIva").Value)
-                    .Item("imponibile", Riga).Value = Format(Nulloto0(rs.Fields("Imponibile").Value), SFormato)
+                    .Item("Aliquota", Riga).Value = NullotoVuoto(rs.Fields("CIva").Value)
+                    .Item("Imponibile", Riga).Value = Format(Nulloto0(rs.Fields("Imponibile").Value), SFormato)
                     .Item("Imposta", Riga).Value = Format(Nulloto0(rs.Fields("Imposta").Value), SFormato)
                     ' The line total is taxable amount plus tax, for example 100.00 + 22.00 =
                     ' 122.00.
-                    .Item("totale", Riga).Value = Format(Nulloto0(rs.Fields("Imponibile").Value) + Nulloto0(rs.Fields("Imposta").Value), SFormato)
-                    .Item("note", Riga).Value = NullotoVuoto(rs.Fields("Note").Value)
+                    .Item("Totale", Riga).Value = Format(Nulloto0(rs.Fields("Imponibile").Value) + Nulloto0(rs.Fields("Imposta").Value), SFormato)
+                    .Item("Note", Riga).Value = NullotoVuoto(rs.Fields("Note").Value)
                     ImponibileTotale = ImponibileTotale + Nulloto0(rs.Fields("Imponibile").Value)
                     ImpostaTotale = ImpostaTotale + Nulloto0(rs.Fields("Imposta").Value)
                     rs.MoveNext()
@@ -405,10 +405,10 @@ Partial Public Class Frmpartitario
                 Riga = Riga + 2
                 .Rows.Add()
                 .Rows.Add()
-                .Item("fornitore", Riga).Value = "Totali"
-                .Item("imponibile", Riga).Value = Format(ImponibileTotale, SFormato)
-                .Item("imposta", Riga).Value = Format(ImpostaTotale, SFormato)
-                .Item("totale", Riga).Value = Format((ImponibileTotale + ImpostaTotale), SFormato)
+                .Item("Fornitore", Riga).Value = "Totali"
+                .Item("Imponibile", Riga).Value = Format(ImponibileTotale, SFormato)
+                .Item("Imposta", Riga).Value = Format(ImpostaTotale, SFormato)
+                .Item("Totale", Riga).Value = Format((ImponibileTotale + ImpostaTotale), SFormato)
                 e1.ShowDialog()
                 e1.Dispose()
             End With

@@ -27,7 +27,7 @@ Partial Public Class Frmpartitario
             .Columns.Add("Note", "Note")
 
             .Columns("Dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("Avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("Saldo prog.").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
             ' Rows with no date are permanently deleted from this table on every run, before
@@ -122,7 +122,7 @@ Partial Public Class Frmpartitario
                 For Each Item In Union
                     riga += 1
                     .Rows.Add()
-                    .Item("data", riga).Value = Item.Data.ToShortDateString
+                    .Item("Data", riga).Value = Item.Data.ToShortDateString
                     ' Payment rows leave the type empty but show the date and number of the
                     ' document they pay.
                     If Item.TipoRiga = 0 Then
@@ -164,7 +164,7 @@ Partial Public Class Frmpartitario
                 ' Aqua totals row, then an empty separator row before the next customer.
                 riga += 1
                 .Rows.Add()
-                .Item("dare", riga).Value = Format(totdare, SFormato)
+                .Item("Dare", riga).Value = Format(totdare, SFormato)
                 .Item("Avere", riga).Value = Format(totavere, SFormato)
                 .Rows(riga).DefaultCellStyle.BackColor = Color.Aqua
 

@@ -307,4 +307,25 @@ Public Class PartitarioTests
         Assert.Contains("cliente@prova.it", posta.Result)
         Assert.Equal(1L, CLng(Valore("select count(*) from emailinviate where codcliente=91601 and esito=1")))
     End Sub
+
+    <Fact>
+    Public Sub J66_EstrattoContoDareAvereESaldo()
+        NuovaPartita(100, "P/10", 40)
+        Dim f = Partitario()
+        Dim saldo = Modale(Of FrmElenco)(Sub() f.Button5.PerformClick(),
+            Function(e) e.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Saldo prog.").Value)).Where(Function(x) x <> "").Last)
+        f.Dispose()
+        Assert.Equal(Format(60D, SFormato), saldo)
+    End Sub
+
+    <Fact>
+    Public Sub J66_RegistroIvaTotali()
+        Conn.Execute("delete from registroiva where codclifor=91601")
+        Conn.Execute("insert into registroiva (codclifor, tipo, data, numero, lettera, civa, imponibile, imposta) values (91601,'C','2026-03-10','7','A','22',100,22)")
+        Dim f = Partitario()
+        f.tipoanagrafica.Text = "C"
+        Dim totale = Modale(Of FrmElenco)(Sub() f.Button4.PerformClick(), Function(e) e.griglia("Totale", e.griglia.Rows.Count - 1).Value)
+        f.Dispose()
+        Assert.Equal(Format(122D, SFormato), totale)
+    End Sub
 End Class

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Comandi di Tabelle (Utenti, Causali movimenti, Tabelle varie), Utility > Accessi operazioni e
+''' Comandi di Tabelle (Utenti, Causali movimenti, Parametri fattura elettronica, Tabelle varie), Utility > Accessi operazioni e
 ''' Servizio > Altre macro > Parametri, che nessun gestore apriva.
 ''' </summary>
 Partial Public Class frmmenu
@@ -22,6 +22,14 @@ Partial Public Class frmmenu
     Private Sub ToolStripMenuItem37_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem37.Click
         If TipoUtente <> 1 And Mid(glchiaveutente, 22, 1) = "0" Then Exit Sub
         With New frmCausaliMovimento
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub ToolStripMenuItem83_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem83.Click
+        If TipoUtente <> 1 And Mid(glchiaveutente, 22, 1) = "0" Then Exit Sub
+        With New frmParametrifatturaelettronica
             .ShowDialog()
             .Dispose()
         End With

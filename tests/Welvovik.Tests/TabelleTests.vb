@@ -303,6 +303,15 @@ Public Class TabelleTests
         Assert.Equal({"frmStringhePerVendita"}, MaschereAperte(Sub() m.StringhePerVenditaToolStripMenuItem.PerformClick()))
         Assert.Equal({"frmEditListeJson"}, MaschereAperte(Sub() m.TipoDocumentoPartitarioToolStripMenuItem.PerformClick()))
         Assert.Equal({"frmlogin1", "FrmParametri"}, MaschereAperte(Sub() m.ParametriToolStripMenuItem1.PerformClick()))
+        Assert.Equal({"frmlogin1", "FrmParametri"}, MaschereAperte(Sub() m.ToolStripMenuItem11.PerformClick()))
+        Assert.Equal({"frmlogin1", "FrmProgressivi"}, MaschereAperte(Sub() m.ToolStripMenuItem12.PerformClick()))
+        Assert.Equal({"frmpagamento"}, MaschereAperte(Sub() m.ToolStripMenuItem14.PerformClick()))
+        Assert.Equal({"frmCodiceIva"}, MaschereAperte(Sub() m.ToolStripMenuItem1.PerformClick()))
+        Assert.Equal({"frmParametrifatturaelettronica"}, MaschereAperte(Sub() m.ToolStripMenuItem83.PerformClick()))
+        Assert.Equal({"frmEditListeJson"}, MaschereAperte(Sub() m.NomiMagazziniToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmEditListeJson"}, MaschereAperte(Sub() m.StringheRicevitoEConsegnatoToolStripMenuItem.PerformClick()))
+        Assert.Equal({"FrmCambioPassword"}, MaschereAperte(Sub() m.ToolStripMenuItem73.PerformClick()))
+        Assert.Equal({"frmlogin1", "FrmAvanzate"}, MaschereAperte(Sub() m.ToolStripMenuItem3.PerformClick()))
 
         ' Un utente senza la chiave 22 (Gestione parametri) non apre le tabelle
         TipoUtente = 2 : glchiaveutente = StrDup(24, "0")

@@ -1,10 +1,45 @@
 Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Output jobs through the program's own code: a label PDF (EtichettaPDF) read back from the file.
+''' Output jobs through the program's own code: a label PDF (EtichettaPDF) read back from the file;
+''' articles exported to Excel and imported back; an e-mail sent to an SMTP server on 127.0.0.1.
 ''' </summary>
 Public Class OutputTests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+    End Sub
+
+    Private Shared Function Valore(sql As String) As Object
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, Conn, 3, 3)
+        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
+        rs.Close()
+        Return v
+    End Function
+
+    ''' <summary>Esegue l'azione rispondendo con la risposta data a ogni MsgBox che apre.</summary>
+    Private Shared Sub ConMessaggi(azione As Action, risposta As DialogResult)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                   If f.Modal AndAlso f.GetType.Name.Contains("MessageBox") Then f.DialogResult = risposta
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
 
     Private Shared Function TestoPdf(percorso As String) As String
         Dim testo As String = ""
@@ -34,6 +69,93 @@ Public Class OutputTests
         Assert.Contains("A123", testo)
         Assert.Contains("Olio extravergine", testo)
         File.Delete(percorso)
+    End Sub
+
+    <Fact>
+    Public Sub ArticoliEsportatiInExcelEReimportati()
+        Dim griglia As New DataGridView With {.AllowUserToAddRows = False}
+        For Each c In {"CODICE", "CODICEBARRE", "DESCRIZIONE", "PREZZO1"}
+            griglia.Columns.Add(c.ToLower, c)
+        Next
+        griglia.Rows.Add("XLPROVA1", "8001234567890", "OLIO EXTRAVERGINE 1L", 9.5D)
+        griglia.Rows.Add("XLPROVA2", "8001234567891", "ACETO BALSAMICO", 4.2D)
+        Dim nome = Path.Combine(Path.GetTempPath(), "articoli-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Call New ClassiVarie().EsportaExcel(griglia, nome)
+
+        Dim creato As Boolean
+        ConMessaggi(Sub() creato = CreaAnagraficaDaFileExcel(nome, New ProgressBar), DialogResult.Yes)
+
+        Assert.True(creato)
+        Assert.Equal("OLIO EXTRAVERGINE 1L", Valore("select descrizione from magazz where codice='XLPROVA1'").ToString)
+        Assert.Equal(4.2, CDbl(Valore("select prezzo1 from magazz where codice='XLPROVA2'")), 3)
+        Assert.Equal("XLPROVA1", Valore("select m.codice from articolibarre b join magazz m on m.id=b.idarticolo where b.codicebarre='8001234567890'").ToString)
+        File.Delete(nome)
+    End Sub
+
+    <Fact>
+    Public Sub ImportArticoliExcelSenzaColonnaCodiceNonCreaNulla()
+        Dim griglia As New DataGridView With {.AllowUserToAddRows = False}
+        griglia.Columns.Add("descrizione", "DESCRIZIONE")
+        griglia.Columns.Add("codice", "CODICE")
+        griglia.Rows.Add("SENZA CODICE PRIMA", "XLPROVA9")
+        Dim nome = Path.Combine(Path.GetTempPath(), "articoli-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Call New ClassiVarie().EsportaExcel(griglia, nome)
+
+        Assert.False(CreaAnagraficaDaFileExcel(nome, New ProgressBar))
+        Assert.Null(Valore("select id from magazz where codice='XLPROVA9'"))
+        File.Delete(nome)
+    End Sub
+
+    ''' <summary>Un server SMTP minimo: accetta un messaggio e ne restituisce il dialogo.</summary>
+    Private Shared Function RiceviMessaggio(ascolto As TcpListener) As String
+        Dim testo As New Text.StringBuilder
+        Using client = ascolto.AcceptTcpClient(), flusso = client.GetStream(), r As New StreamReader(flusso), w As New StreamWriter(flusso) With {.AutoFlush = True, .NewLine = vbCrLf}
+            w.WriteLine("220 localhost SMTP")
+            Do
+                Dim riga = r.ReadLine()
+                If riga Is Nothing Then Exit Do
+                testo.AppendLine(riga)
+                Dim comando = riga.ToUpperInvariant
+                If comando = "DATA" Then
+                    w.WriteLine("354 invio")
+                    Do
+                        riga = r.ReadLine()
+                        If riga Is Nothing OrElse riga = "." Then Exit Do
+                        testo.AppendLine(riga)
+                    Loop
+                    w.WriteLine("250 accettato")
+                ElseIf comando = "QUIT" Then
+                    w.WriteLine("221 ciao")
+                    Exit Do
+                Else
+                    w.WriteLine("250 localhost")
+                End If
+            Loop
+        End Using
+        Return testo.ToString
+    End Function
+
+    <Fact>
+    Public Sub EmailInviataConIParametriSmtpDelProgramma()
+        Dim ascolto As New TcpListener(IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim porta = CType(ascolto.LocalEndpoint, IPEndPoint).Port
+        Dim ricevuto = Threading.Tasks.Task.Run(Function() RiceviMessaggio(ascolto))
+        Dim credenziali As New Welvovik0.MailCredenziali With {.Mittente = "negozio@prova.it", .Password = "segreta", .SmtpClient = "127.0.0.1", .Port = porta, .EnableSsl = False}
+        Conn.Execute("update parametrigenerali set MailCredenziali='" & mylibreria.Rp(Newtonsoft.Json.JsonConvert.SerializeObject(credenziali)) & "'")
+        CaricaParametri()
+
+        Dim scheda As New Form
+        scheda.Controls.Add(New TextBox With {.Name = "Cliente", .Text = "Rossi Mario"})
+        mylibreria.InvioEmailFileMessaggio("cliente@prova.it;senza-chiocciola", "Sollecito di pagamento", "Gentile <<cliente>>, le scriviamo", scheda, Senddirect:=True)
+
+        Assert.True(ricevuto.Wait(10000))
+        ascolto.Stop()
+        Assert.Contains("MAIL FROM:<negozio@prova.it>", ricevuto.Result)
+        Assert.Contains("RCPT TO:<cliente@prova.it>", ricevuto.Result)
+        Assert.DoesNotContain("senza-chiocciola", ricevuto.Result)
+        Assert.Contains("Subject: Sollecito di pagamento", ricevuto.Result)
+        Assert.Contains("Gentile Rossi Mario, le scriviamo", ricevuto.Result)
     End Sub
 
 End Class

@@ -212,10 +212,12 @@ Partial Module Module1
         Dim connessionePrestaShop As New ADODB.Connection   'connessione negozio con prestashop
         Dim passwordinteraConnessioneMySql As String = ""
         Dim vDriver As String = "Driver={MySQL ODBC 5.1 Driver}"
-        Dim vserver As String = "203.0.113.10"
-        Dim vdatabase As String = "shop_db"
-        Dim myuser As String = "shop_user"
-        Dim myPassword As String = "<PASSWORD>"
+        ' Indirizzo e credenziali del negozio da assets\prestashop.ini, come nel pannello Prestashop.
+        Dim iniFile() As String = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath & "\assets\prestashop.ini")
+        Dim vserver As String = LeggiFileIni(iniFile, "server_mysql")
+        Dim vdatabase As String = LeggiFileIni(iniFile, "DatabaseName_mysql")
+        Dim myuser As String = LeggiFileIni(iniFile, "userName_mysql")
+        Dim myPassword As String = LeggiFileIni(iniFile, "password_mysql")
 
         ' This rebuilds the module-level string on every call.
         StringaConnessioneMySql = ""

@@ -35,7 +35,7 @@ Partial Public Class frmmenu
     End Sub
 
     Private Sub InvioEmailToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InvioEmailToolStripMenuItem.Click
-
+        InviaEmailoutlook()
     End Sub
 
     Private Sub ConvalidaEventiEsterniToolStripMenuItem_Click(sender As Object, e As EventArgs)
@@ -249,11 +249,8 @@ Partial Public Class frmmenu
 
     End Sub
 
-    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs)
-        With New FrmVolantino
-            .ShowDialog()
-            .Dispose()
-        End With
+    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
+        CopiaDiSicurezza("")
 
     End Sub
 

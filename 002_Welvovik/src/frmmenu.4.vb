@@ -4,7 +4,7 @@ Imports System.IO
 Partial Public Class frmmenu
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripMenuItem66_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem66_Click(sender As Object, e As EventArgs) Handles ListaSchemaToolStripMenuItem.Click
         Dim rs As New ADODB.Recordset
         Dim f As New FrmElenco
         ' The list shows the schemas on the server of the current connection that its user can

@@ -292,7 +292,7 @@ Public Class frmpreenzedipendenti
             .RowCount = 0
             .ColumnCount = 0
             .Columns.Add("descrizione", "Descrizione")
-            .Columns.Add("Totale ore", "Totale ore")
+            .Columns.Add("totale ore", "Totale ore")
             .Columns("totale ore").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             Dim RecMese As New ADODB.Recordset
             Dim SqlMese As String = ""
@@ -326,7 +326,7 @@ Public Class frmpreenzedipendenti
             .RowCount = 0
             .ColumnCount = 0
             .Columns.Add("descrizione", "Descrizione")
-            .Columns.Add("Totale ore", "Totale ore")
+            .Columns.Add("totale ore", "Totale ore")
             .Columns("totale ore").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             Dim RecAnno As New ADODB.Recordset
             Dim SqlAnno As String = ""
@@ -412,7 +412,7 @@ Public Class frmpreenzedipendenti
         datario.Rows.Clear()
         datario.RowCount = 0
         datario.ColumnCount = 0
-        datario.Columns.Add("Data", "Data")
+        datario.Columns.Add("data", "Data")
         datario.Columns.Add("sett", "")
         datario.Columns("data").Width = 50
         datario.Columns("sett").Width = 50

@@ -12,13 +12,13 @@ Public Class frmprestashopAnalisi
         ConnPS = ConnettiAPrestashop()
 
 
-        Dim sql As String = "SELECT * FROM INFORMATION_SCHEMA.TABLES where table_schema='vhs9724_prova'"
+        Dim sql As String = "SELECT * FROM INFORMATION_SCHEMA.TABLES where table_schema=database()"
         rs.Open(sql, ConnPS, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         griglia.Rows.Clear()
 
         ' Dropping all columns first stops repeated clicks from adding the two columns again.
         griglia.ColumnCount = 0
-        griglia.Columns.Add("Table_Name", "Table_Name")
+        griglia.Columns.Add("table_name", "Table_Name")
         griglia.Columns.Add("recordcount", "recordcount")
         ' Starts at -1 so each increment matches the index of the row just added.
         Dim i As Int32 = -1

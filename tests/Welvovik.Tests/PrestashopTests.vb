@@ -144,4 +144,20 @@ Public Class PrestashopTests
         File.Delete(dir & "\assets\prestashop.ini")
         Assert.Equal("KO", New FRMprestashop().connect())
     End Sub
+
+    <Fact>
+    Public Sub AnalisiTabelleDalMenuContaIRecordDelNegozio()
+        Conn.Execute("delete from ps_image")
+        Conn.Execute("insert into ps_image (id_product,position,cover) values (1,1,1),(1,2,0)")
+        Dim menu As New frmmenu
+        Dim conteggio As Object = Nothing
+        CassaAiuto.ConMaschera(Of frmprestashopAnalisi)(
+            Sub() menu.AnalisiToolStripMenuItem.PerformClick(),
+            Sub(f)
+                ConfermaMessaggi(Sub() f.Button1.PerformClick())
+                conteggio = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("table_name").Value) = "ps_image").Cells("recordcount").Value
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(2L, CLng(conteggio))
+    End Sub
 End Class

@@ -1,0 +1,153 @@
+Imports System.IO
+
+''' <summary>
+''' Comandi di Servizio (copie di sicurezza, macro su archivi, azzeramenti, attivazione),
+''' Anagrafica > Presenze personale e Utility > Prestashop, che nessun gestore apriva.
+''' </summary>
+Partial Public Class frmmenu
+
+    ''' <summary>
+    ''' Copia di sicurezza del database con mysqldump (pacchetto mariadb-client) nella cartella
+    ''' copiamag; server, porta, utente e password sono quelli di parametrimysql.txt.
+    ''' </summary>
+    Sub CopiaDiSicurezza(opzioni As String, Optional tabelle As String = "")
+        Dim p As Welvovik0.MysqlParametri = GetParametriMySql(StringaConnessione)
+        Dim porta As String = EstraiElementoStringaConnessione("PORT")
+        If porta = "" Then porta = "3306"
+        Directory.CreateDirectory(PercorsoCopimag)
+        Dim nomefile As String = PercorsoCopimag & "\" & NomeSchemaMySql & "_" & Format(Now, "yyyyMMdd_HHmmss") & ".sql"
+        Dim psi As New ProcessStartInfo("mysqldump", "--host=" & p.Server & " --port=" & porta & " --user=" & p.Username & " " & opzioni & " " & NomeSchemaMySql & " " & tabelle) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .CreateNoWindow = True}
+        psi.EnvironmentVariables("MYSQL_PWD") = p.Password
+        Dim errore As String
+        Dim esito As Integer
+        Cursor = Cursors.WaitCursor
+        Using processo As Process = Process.Start(psi), destinazione As FileStream = File.Create(nomefile)
+            processo.StandardOutput.BaseStream.CopyTo(destinazione)
+            errore = processo.StandardError.ReadToEnd()
+            processo.WaitForExit()
+            esito = processo.ExitCode
+        End Using
+        Cursor = Cursors.Default
+        If esito <> 0 Then
+            File.Delete(nomefile)
+            MsgBox("Copia di sicurezza non riuscita: " & errore, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        MsgBox("Copia di sicurezza eseguita: " & nomefile, MsgBoxStyle.Information)
+        Call New ClassiVarie().ControlloFileCopia(Me)
+    End Sub
+
+    Private Sub CopiaDiSicurezzaIntegraleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaDiSicurezzaIntegraleToolStripMenuItem.Click
+        CopiaDiSicurezza("")
+    End Sub
+
+    Private Sub CopiaDiSicurezzaUltimi365GgToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaDiSicurezzaUltimi365GgToolStripMenuItem.Click
+        CopiaDiSicurezza("--ignore-table=" & NomeSchemaMySql & ".storico")
+    End Sub
+
+    Private Sub CopiaDiSicurezzaSoloStoricoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaDiSicurezzaSoloStoricoToolStripMenuItem.Click
+        CopiaDiSicurezza("", "storico")
+    End Sub
+
+    Private Sub PresenzePersonaleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PresenzePersonaleToolStripMenuItem.Click
+        With New frmpreenzedipendenti
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub EseguiSelectToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EseguiSelectToolStripMenuItem.Click
+        With New frmQueryDatabase
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub ConversioneCodiciIvaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConversioneCodiciIvaToolStripMenuItem.Click
+        With New frmCambioCodiceIva
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub ToolStripMenuItem28_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem28.Click
+        With New frmlistiniimport
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub ToolStripMenuItem74_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem74.Click
+        With New frmImportAccoding
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub AnalisiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnalisiToolStripMenuItem.Click
+        With New frmprestashopAnalisi
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub InviaSuPrestashopToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InviaSuPrestashopToolStripMenuItem.Click
+        With New frmprestashoppanel
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Apre la maschera di attivazione: la chiave la dà il fornitore, qui non se ne crea alcuna.
+    ''' </summary>
+    Private Sub ToolStripMenuItem30_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem30.Click
+        With New FrmProtez1
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub ToolStripMenuItem35_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem35.Click
+        EseguiMacroArchivi("update magazz set esistenza1=0,esistenza2=0,esistenza3=0")
+    End Sub
+
+    Private Sub ToolStripMenuItem42_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem42.Click
+        EseguiMacroArchivi("update magazz set esistenza1=0 where esistenza1<0", "update magazz set esistenza2=0 where esistenza2<0", "update magazz set esistenza3=0 where esistenza3<0")
+    End Sub
+
+    Private Sub AzzeraStoricoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AzzeraStoricoToolStripMenuItem.Click
+        EseguiMacroArchivi("delete from storico")
+    End Sub
+
+    Private Sub AzzeraPartitarioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AzzeraPartitarioToolStripMenuItem.Click
+        EseguiMacroArchivi("delete from partitarioclienti", "delete from partitarioclientipag")
+    End Sub
+
+    Private Sub AzzeraArchivioVenditaAcquistoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AzzeraArchivioVenditaAcquistoToolStripMenuItem.Click
+        EseguiMacroArchivi("delete from vendite")
+    End Sub
+
+    Private Sub ToolStripMenuItem64_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem64.Click
+        EseguiMacroArchivi("delete from valoridefault")
+    End Sub
+
+    ''' <summary>
+    ''' Come gli altri comandi di Macro su archivi: password di amministratore, conferma, esecuzione.
+    ''' </summary>
+    Private Sub EseguiMacroArchivi(ParamArray comandi() As String)
+        Dim f As New frmlogin1
+        f.ShowDialog()
+        f.Dispose()
+        If LoginSucceeded Then
+            If MsgBox("Confermi questa operazione?", vbYesNo + vbQuestion) = vbYes Then
+                For Each comando In comandi
+                    Conn.Execute(comando)
+                Next
+                MsgBox("Operazione completata", vbInformation)
+            End If
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,205 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Servizio (issue 20): copie di sicurezza, adegua archivi, elimina null, macro su archivi,
+''' azzeramenti, invio email e presenze personale, dai comandi di frmmenu sul database di prova.
+''' </summary>
+Public Class ServizioTests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        Messaggi.Clear()
+        Risposte.Clear()
+    End Sub
+
+    Private Shared Messaggi As New List(Of String)
+    ' Risposte ai messaggi in ordine (Sì quando la coda è vuota); Nothing alla password chiude con Annulla.
+    Private Shared Risposte As New Queue(Of DialogResult)
+    Private Shared Password As String = ""
+
+    ' Risponde alla password di amministratore (frmlogin1) e ai messaggi mentre azione gira.
+    Private Shared Sub ConRisposte(azione As Action)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim login = Application.OpenForms.OfType(Of frmlogin1).FirstOrDefault(Function(x) x.Visible)
+                               Dim m = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Name.Contains("MessageBox"))
+                               If m IsNot Nothing Then
+                                   Messaggi.Add(Convert.ToString(m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(m)))
+                                   Dim voluto = If(Risposte.Count > 0, Risposte.Dequeue(), DialogResult.Yes)
+                                   Dim testi = If(voluto = DialogResult.No, {"No"}, {"Yes", "Sì", "Si", "OK"})
+                                   Dim b = m.Controls.OfType(Of Button).FirstOrDefault(Function(x) testi.Contains(x.Text.Replace("&", ""), StringComparer.OrdinalIgnoreCase))
+                                   If b IsNot Nothing Then b.PerformClick() Else m.Close()
+                               ElseIf login IsNot Nothing Then
+                                   If Password Is Nothing Then login.btn_annulla.PerformClick() : Exit Sub
+                                   login.password.Text = Password
+                                   login.btn_conferma.PerformClick()
+                               End If
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function Valore(sql As String) As Object
+        Return PrimoCampoPrimoRecord(sql)
+    End Function
+
+    <Fact>
+    Public Sub CopiaDiSicurezzaDallaBarraScriveIlDumpInCopiamag()
+        If Directory.Exists(PercorsoCopimag) Then Directory.Delete(PercorsoCopimag, True)
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.ToolStripButton10.PerformClick())
+        menu.Dispose()
+        Dim copie = Directory.GetFiles(PercorsoCopimag, "*.sql")
+        Assert.Single(copie)
+        Dim testo = File.ReadAllText(copie(0))
+        Assert.Contains("CREATE TABLE `magazz`", testo)
+        Assert.Contains("CREATE TABLE `storico`", testo)
+        Assert.StartsWith("Copia di sicurezza eseguita", Messaggi.Single())
+    End Sub
+
+    <Fact>
+    Public Sub CopiaSenzaStoricoLasciaFuoriLoStorico()
+        If Directory.Exists(PercorsoCopimag) Then Directory.Delete(PercorsoCopimag, True)
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.CopiaDiSicurezzaUltimi365GgToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Dim testo = File.ReadAllText(Directory.GetFiles(PercorsoCopimag, "*.sql").Single())
+        Assert.Contains("CREATE TABLE `magazz`", testo)
+        Assert.DoesNotContain("CREATE TABLE `storico`", testo)
+    End Sub
+
+    <Fact>
+    Public Sub AdeguaArchiviRicreaIlNumeroCompletoDelleFatture()
+        Conn.Execute("alter table fatturedati drop column nfattura_completo")
+        Conn.Execute("insert into fatturedati (numdoc,lettera) values (5,'A')")
+        Dim id = Valore("select max(idnumber) from fatturedati")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.ParametriToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal("05/A", Valore("select nfattura_completo from fatturedati where idnumber=" & id))
+    End Sub
+
+    <Fact>
+    Public Sub EliminaNullPortaIValoriAiPredefiniti()
+        Conn.Execute("delete from magazz where codice='SERVNULL'")
+        Conn.Execute("insert into magazz (codice,descrizione) values ('SERVNULL','PROVA NULL')")
+        Conn.Execute("update magazz set prezzo1=null,esistenza1=null where codice='SERVNULL'")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.ToolStripMenuItem5.PerformClick())
+        menu.Dispose()
+        Assert.Equal(0D, CDec(Valore("select prezzo1 from magazz where codice='SERVNULL'")))
+        Assert.Equal(0D, CDec(Valore("select esistenza1 from magazz where codice='SERVNULL'")))
+    End Sub
+
+    <Fact>
+    Public Sub PulisciDescrizioniTogliICaratteriSpeciali()
+        Conn.Execute("delete from magazz where codice='SERVDESC'")
+        Conn.Execute("insert into magazz (codice,descrizione) values ('SERVDESC','CAFFÈ TAZZA')")
+        Risposte.Enqueue(DialogResult.No) ' no ai nomi delle immagini, sì alle descrizioni
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.PulisciDescrizioniDaAcaratteriSpecialiToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal("CAFF TAZZA", Valore("select descrizione from magazz where codice='SERVDESC'"))
+    End Sub
+
+    <Fact>
+    Public Sub AzzeraPrezzoInteroConPasswordDiAmministratore()
+        Conn.Execute("delete from magazz where codice='SERVPI'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzointero) values ('SERVPI','PREZZO INTERO',9.5)")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.ToolStripMenuItem71.PerformClick())
+        menu.Dispose()
+        Assert.Equal(0D, CDec(Valore("select prezzointero from magazz where codice='SERVPI'")))
+    End Sub
+
+    <Fact>
+    Public Sub PortaAZeroLeEsistenzeNegative()
+        Conn.Execute("delete from magazz where codice in ('SERVNEG','SERVPOS')")
+        Conn.Execute("insert into magazz (codice,descrizione,esistenza1) values ('SERVNEG','NEGATIVO',-3),('SERVPOS','POSITIVO',4)")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.ToolStripMenuItem42.PerformClick())
+        menu.Dispose()
+        Assert.Equal(0.0, CDbl(Valore("select esistenza1 from magazz where codice='SERVNEG'")))
+        Assert.Equal(4.0, CDbl(Valore("select esistenza1 from magazz where codice='SERVPOS'")))
+    End Sub
+
+    <Fact>
+    Public Sub AzzeraStoricoSvuotaLoStorico()
+        Conn.Execute("insert into storico (codice,quantita) values ('SERVST',1)")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.AzzeraStoricoToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal(0L, CLng(Valore("select count(*) from storico")))
+    End Sub
+
+    <Fact>
+    Public Sub SenzaPasswordDiAmministratoreLArchivioRestaComEra()
+        Conn.Execute("insert into storico (codice,quantita) values ('SERVST',1)")
+        Password = Nothing
+        Try
+            Dim menu As New frmmenu
+            ConRisposte(Sub() menu.AzzeraStoricoToolStripMenuItem.PerformClick())
+            menu.Dispose()
+        Finally
+            Password = ""
+        End Try
+        Assert.True(CLng(Valore("select count(*) from storico where codice='SERVST'")) > 0)
+        Assert.Empty(Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub InvioEmailChiedeDiAprireOutlook()
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.InvioEmailToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal("Aprire Outlook prima di inviare le email", Messaggi.Single())
+    End Sub
+
+    <Fact>
+    Public Sub PresenzePersonaleRegistraLeOreDelGiorno()
+        Conn.Execute("delete from presenze")
+        Conn.Execute("insert into presenzetipo (descrizione) values ('Ordinarie')")
+        Dim tipo = CStr(Valore("select max(id) from presenzetipo"))
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmpreenzedipendenti)(
+            Sub() menu.PresenzePersonaleToolStripMenuItem.PerformClick(),
+            Sub(f)
+                f.anno.Text = "2026"
+                f.Mese.Text = "3"
+                f.idanagrafica.Text = "1"
+                f.datario.Rows(4).Cells(tipo).Value = "8"
+                f.GetType().GetMethod("datario_CellEndEdit", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.datario, New DataGridViewCellEventArgs(f.datario.Columns(tipo).Index, 4)})
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(8.0, CDbl(Valore("select ore from presenze where idanagrafica=1 and data='2026-03-05' and idpresenzetipo=" & tipo)))
+    End Sub
+
+    <Fact>
+    Public Sub EseguiSelectSenzaArchivioNonApreNulla()
+        Dim menu As New frmmenu
+        Dim elenchi As Integer = -1
+        CassaAiuto.ConMaschera(Of frmQueryDatabase)(
+            Sub() menu.EseguiSelectToolStripMenuItem.PerformClick(),
+            Sub(f)
+                f.nomedatabase.Text = Path.Combine(Path.GetTempPath(), "non-esiste.mdb")
+                f.query.Text = "select * from clienti"
+                f.btn_esegui.PerformClick()
+                elenchi = Application.OpenForms.OfType(Of FrmElenco).Count()
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(0, elenchi)
+    End Sub
+End Class

@@ -20,15 +20,15 @@ Public Class FrmGestioneArchivi
         With d.griglia
             .Rows.Clear()
             .ColumnCount = 0
-            .Columns.Add("Id", "Id")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("id", "Id")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("Quantità", "Quantità")
-            .Columns.Add("Costo", "Costo")
-            .Columns.Add("Prezzo", "Prezzo")
-            .Columns.Add("Giacenza", "Giacenza")
-            .Columns.Add("Cod.Iva", "Cod.Iva")
+            .Columns.Add("costo", "Costo")
+            .Columns.Add("prezzo", "Prezzo")
+            .Columns.Add("giacenza", "Giacenza")
+            .Columns.Add("cod.iva", "Cod.Iva")
             .Columns("id").Visible = False
             .Columns("costo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("prezzo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

@@ -160,8 +160,8 @@ Public Class frmcraiattivaofferte
         With griglia
             .ColumnCount = 0
             .Rows.Clear()
-            .Columns.Add("Dal", "Dal")
-            .Columns.Add("Al", "Al")
+            .Columns.Add("dal", "Dal")
+            .Columns.Add("al", "Al")
         End With
         LeggilarghezzaColonne(griglia)
         Dim i As Integer
@@ -189,9 +189,9 @@ Public Class frmcraiattivaofferte
             .Rows.Clear()
             .Columns.Add("id", "id")
             .Columns.Add("codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("Prezzopromozione", "Prezzo promozione")
-            .Columns.Add("Prezzofinepromozione", "Prezzo fine promozione")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("prezzopromozione", "Prezzo promozione")
+            .Columns.Add("prezzofinepromozione", "Prezzo fine promozione")
         End With
         LeggilarghezzaColonne(grigliaarticoli)
         Dim i As Integer

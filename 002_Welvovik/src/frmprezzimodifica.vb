@@ -227,19 +227,17 @@ Public Class frmprezzimodifica
             ' Id must stay the first column, because CellEndEdit reads the key from Cells(0).
             ' Reordering by the user changes only the display order, not the index. Column names
             ' must also match the magazz field names, since edits are saved by column name.
-            .Columns.Add("Id", "Id")
+            .Columns.Add("id", "Id")
 
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
-            .Columns.Add("Esistenza1", "Esistenza")
-            .Columns.Add("Costo", "costo")
-            .Columns.Add("Prezzo1", "Prezzo 1")
-            .Columns.Add("Prezzo2", "Prezzo 2")
-            .Columns.Add("Prezzo3", "Prezzo 3")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
+            .Columns.Add("esistenza1", "Esistenza")
+            .Columns.Add("costo", "costo")
+            .Columns.Add("prezzo1", "Prezzo 1")
+            .Columns.Add("prezzo2", "Prezzo 2")
+            .Columns.Add("prezzo3", "Prezzo 3")
 
-            ' Name lookups in the column collection ignore case, so "codice" finds the "Codice"
-            ' column.
             .Columns("codice").ReadOnly = True
             .Columns("descrizione").ReadOnly = True
             .Columns("um").ReadOnly = True
@@ -273,11 +271,11 @@ Public Class frmprezzimodifica
                 ProgressBar1.Value = ProgressBar1.Value + 1
                 iriga = iriga + 1
                 .Rows.Add()
-                .Item("ID", iriga).Value = Rec1.Fields("ID").Value
-                .Item("CODICE", iriga).Value = Rec1.Fields("CODICE").Value
-                .Item("DESCRIZIONE", iriga).Value = Rec1.Fields("DESCRIZIONE").Value
+                .Item("id", iriga).Value = Rec1.Fields("ID").Value
+                .Item("codice", iriga).Value = Rec1.Fields("CODICE").Value
+                .Item("descrizione", iriga).Value = Rec1.Fields("DESCRIZIONE").Value
                 ' The grid column is UM, but the value comes from field UM1.
-                .Item("UM", iriga).Value = Rec1.Fields("UM1").Value
+                .Item("um", iriga).Value = Rec1.Fields("UM1").Value
                 .Item("esistenza1", iriga).Value = Rec1.Fields("esistenza1").Value
                 .Item("costo", iriga).Value = Format(Rec1.Fields("costo").Value, SFormatop)
                 .Item("prezzo1", iriga).Value = Format(Rec1.Fields("prezzo1").Value, SFormatop)

@@ -98,4 +98,130 @@ Public Class ArticoliTests
         Assert.Equal("ART12|CAFFE MOKA|3,2", letto)
     End Sub
 
+    Private Shared Function Valore(sql As String) As Object
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, Conn, 3, 3)
+        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
+        rs.Close()
+        Return v
+    End Function
+
+    ' Esegue l'azione rispondendo ai messaggi (MsgBox) con risposta; passa a leggi la prima maschera
+    ' T che si apre (modale), poi la chiude. I messaggi hanno un timer loro: Mono non richiama un
+    ' timer mentre il suo Tick è in corso.
+    Private Shared Sub Modale(Of T As Form)(azione As Action, leggi As Action(Of T), Optional risposta As DialogResult = DialogResult.Yes)
+        Dim fatto As Boolean = False
+        Dim quiete As Integer = 0
+        Dim errore As Exception = Nothing
+        Dim messaggi As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler messaggi.Tick, Sub()
+                                      For Each m In Application.OpenForms.Cast(Of Form).ToList
+                                          If m.Modal AndAlso m.GetType.Name.Contains("MessageBox") Then m.DialogResult = risposta
+                                      Next
+                                  End Sub
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   If fatto Then Exit Sub
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   ' la maschera si legge dopo due Tick di fila senza messaggi aperti (il Load è finito)
+                                   If f Is Nothing OrElse Application.OpenForms.Cast(Of Form).Any(Function(m) m.GetType.Name.Contains("MessageBox")) Then
+                                       quiete = 0
+                                       Exit Sub
+                                   End If
+                                   quiete += 1
+                                   If quiete < 2 Then Exit Sub
+                                   fatto = True
+                                   Try
+                                       leggi(f)
+                                   Catch ex As Exception
+                                       errore = ex
+                                   Finally
+                                       f.Close()
+                                   End Try
+                               End Sub
+        messaggi.Start()
+        timer.Start()
+        Try
+            azione()
+        Finally
+            timer.Dispose()
+            messaggi.Dispose()
+        End Try
+        If errore IsNot Nothing Then Throw New Exception(errore.Message, errore)
+        Assert.True(fatto, GetType(T).Name & " non si è aperta")
+    End Sub
+
+    <Fact>
+    Public Sub J25_VariazionePrezziInListaScriveIlPrezzoInMagazz()
+        Conn.Execute("delete from magazz where codice='PRZ25'")
+        Conn.Execute("insert into magazz (codice,descrizione,esistenza1,prezzo1) values ('PRZ25','PREZZO IN LISTA',3,2)")
+        Dim menu As New frmmenu
+        Modale(Of frmprezzimodifica)(Sub() menu.ToolStripMenuItem36.PerformClick(),
+            Sub(f)
+                Dim riga = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) Convert.ToString(r.Cells("codice").Value) = "PRZ25")
+                f.griglia.CurrentCell = riga.Cells("prezzo1")
+                f.griglia.BeginEdit(True)
+                f.griglia.EditingControl.Text = "4,50"
+                f.griglia.EndEdit()
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(4.5D, CDec(Valore("select prezzo1 from magazz where codice='PRZ25'")))
+    End Sub
+
+    <Fact>
+    Public Sub J28_NuovaSchedaRiparazioneSiSalvaEAppareInLista()
+        Conn.Execute("delete from riparazioni where riferimento='RIP28'")
+        Dim menu As New frmmenu
+        Dim inLista As Boolean
+        Modale(Of Frmriparazionelista)(Sub() menu.SchedaRiparazioneToolStripMenuItem.PerformClick(),
+            Sub(l)
+                Modale(Of Frmriparazione)(Sub() l.Button3.PerformClick(),
+                    Sub(r)
+                        r.riferimento.Text = "RIP28"
+                        r.descrizione.Text = "STAMPANTE NON STAMPA"
+                        r.btn_salva.PerformClick()
+                    End Sub)
+                inLista = l.griglia.Rows.Cast(Of DataGridViewRow).Any(Function(x) Convert.ToString(x.Cells("Riferimento").Value) = "RIP28")
+            End Sub)
+        menu.Dispose()
+        Assert.True(inLista)
+        Assert.Equal("STAMPANTE NON STAMPA", Valore("select descrizione from riparazioni where riferimento='RIP28'"))
+    End Sub
+
+    <Fact>
+    Public Sub J29_AttivaPromozioneCraiPortaIlPrezzoPromozionale()
+        Conn.Execute("update magazz set datainiziopromozione=null,datafinepromozione=null")
+        Conn.Execute("delete from magazz where codice='CRAI29'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1,prezzopromozione,prezzofinepromozione,datainiziopromozione,datafinepromozione) values ('CRAI29','BISCOTTI',2.5,1.99,2.6,curdate(),curdate()+interval 7 day)")
+        Dim menu As New frmmenu
+        Dim articoli As Integer
+        Modale(Of frmcraiattivaofferte)(Sub() menu.UtilityCRAIToolStripMenuItem.PerformClick(),
+            Sub(f)
+                articoli = f.grigliaarticoli.RowCount
+                f.btn_stampa.PerformClick()
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(1, articoli)
+        Assert.Equal(1.99D, CDec(Valore("select prezzo1 from magazz where codice='CRAI29'")))
+    End Sub
+
+    <Fact>
+    Public Sub J31_GestioneRecordMostraEdEliminaGliArticoliFiltrati()
+        Conn.Execute("delete from magazz where descrizione like 'GESTTEST%'")
+        Conn.Execute("insert into magazz (codice,descrizione,esistenza1,scortaminima,costo,prezzo1) values ('GEST31A','GESTTEST UNO',2,5,1.5,3),('GEST31B','GESTTEST DUE',0,0,1,2)")
+        Dim menu As New frmmenu
+        Dim codici As New List(Of String)
+        Modale(Of FrmGestioneArchivi)(Sub() menu.ToolStripMenuItem51.PerformClick(),
+            Sub(g)
+                g.Articolo.Text = "GESTTEST"
+                Modale(Of FrmElenco)(Sub() g.Button1.PerformClick(),
+                    Sub(el) codici.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells("codice").Value)).Where(Function(c) c <> "")))
+                g.Button2.PerformClick()
+            End Sub)
+        menu.Dispose()
+        codici.Sort()
+        Assert.Equal({"GEST31A", "GEST31B"}, codici.ToArray)
+        Assert.Equal(0L, CLng(Valore("select count(*) from magazz where descrizione like 'GESTTEST%'")))
+    End Sub
+
 End Class

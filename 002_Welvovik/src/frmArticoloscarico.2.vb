@@ -167,7 +167,7 @@ Partial Public Class frmArticoloscarico
                         If rs.Fields.Item(sss).Type = DataTypeEnum.adSmallInt Or rs.Fields.Item(sss).Type = DataTypeEnum.adSingle Then
                             s1 = s1 & sss & " =" & RValuta(CdblX(griglia.CurrentCell.Value)) & ","
                         Else
-                            If sss = "Prezzo_Unitario" Then
+                            If sss = "prezzo_unitario" Then
                                 s1 = s1 & "prezzo_unitario = " & RValuta(CdblX(griglia.CurrentCell.Value)) & ","
                             Else
                                 If sss = "Sconto1" Then
@@ -211,7 +211,7 @@ Partial Public Class frmArticoloscarico
                     If Not rs.BOF Then
                         'storico
                         Select Case griglia.Columns(e.ColumnIndex).Name
-                            Case "Prezzo_Unitario", "ScontoStringa"
+                            Case "prezzo_unitario", "ScontoStringa"
                                 Dim sy As String = ""
                                 Dim inttot As Decimal = CdblX(griglia.CurrentRow.Cells("prezzo_unitario").Value)
                                 Dim sconto(0) As String

@@ -50,6 +50,10 @@ Partial Public Class frmArticoloscarico
             griglia.DataSource = myBindingSource
             If griglia.Columns.Contains("Magazz") Then griglia.Columns("Magazz").Visible = False
             If griglia.Columns.Contains("Giacenza2") Then griglia.Columns("Giacenza2").Visible = Giacenza2InGrigliaVendita.Checked
+            ' The list's handlers read the columns in lower case (Cells("idpos"), Cells("codice")…).
+            For Each c As DataGridViewColumn In griglia.Columns
+                If c.Name <> "ScontoStringa" And c.Name <> "Quantità" Then c.Name = c.Name.ToLower
+            Next
             If griglia.RowCount > 0 Then griglia.FirstDisplayedScrollingRowIndex = griglia.RowCount - 1
         End Using
         CalcolaVendite()

@@ -10,6 +10,35 @@ Partial Public Class FrmArticolovendita
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' Shows the article whose id the list sets: code, description, unit, stock and the price of
+    ''' the active customer's price list (net of VAT when VAT is charged on top), as the flash sale
+    ''' of frmArticoloscarico.Trovato takes it.
+    ''' </summary>
+    Private Sub idarticolo_TextChanged(sender As Object, e As EventArgs) Handles idarticolo.TextChanged
+        Using db As New DBWelvovik
+            Dim id As Integer = CInt(CdblX(idarticolo.Text))
+            Dim art = db.Magazzs.FirstOrDefault(Function(x) x.Id = id)
+            If art Is Nothing Then Exit Sub
+            CODICE.Text = art.Codice
+            descrizione.Text = art.Descrizione
+            UM1.Text = art.UM1
+            esistenza1.Text = Format(art.Esistenza1, "0.###")
+            mycosto = art.Costo
+            Dim cod As Integer = CInt(CdblX(myformfrmArticoloscarico?.clienteattivo.Text))
+            Dim cli = db.Clientes.FirstOrDefault(Function(x) x.codice = cod)
+            Dim pr As Decimal = art.Prezzo1
+            If cli IsNot Nothing AndAlso cli.Listino = 2 Then pr = art.Prezzo2
+            If cli IsNot Nothing AndAlso cli.Listino = 3 Then pr = art.Prezzo3
+            If ParametriObj.TrattamentoIvaADebito Then pr = pr / (1 + CercaCodiceIva(art.CodiceIva) / 100)
+            prezzo.Text = Format(pr, SFormatop)
+        End Using
+    End Sub
+
+    Private Sub Bt_annulla_Click(sender As Object, e As EventArgs) Handles Bt_annulla.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
     ''' Stores the sold article: either one sales row per size with a quantity, or a single line
     ''' with serials, tyre levy and consumption tax. When a document is being edited, it also
     ''' adds invoice lines and, if stock was already discharged, movements and stock updates.

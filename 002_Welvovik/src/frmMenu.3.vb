@@ -575,7 +575,7 @@ Partial Public Class frmmenu
     End Sub
 
 
-    Private Sub CaricoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CaricoToolStripMenuItem.Click
+    Private Sub CaricoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CaricoToolStripMenuItem.Click, ToolStripButton2.Click
         If TipoUtente <> 1 And Mid(glchiaveutente, 6, 1) = "0" Then Exit Sub
         With New frmArticoloscarico
             TipoOperazioneV_A = 2

@@ -20,6 +20,7 @@ Public Class VenditaTests
         Conn.Execute("delete from vendite where cassan in (" & Cassan & "," & Cassan + 1 & ")")
         Conn.Execute("delete from storico where codice like 'VENDTEST%'")
         Conn.Execute("delete from magazz where codice like 'VENDTEST%'")
+        Conn.Execute("delete from vendite where codice like 'VENDTEST%'")
         Conn.Execute("delete from causalimovimenti where id in (90001, 90002)")
         Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1) values (90001, 'VENDITA', 'S', 1, -1), (90002, 'ACQUISTO', 'C', 1, 1)")
         Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, costo) values ('VENDTEST1', 'ARTICOLO VENDITA', 'PZ', 10, 5, 3)")
@@ -143,6 +144,55 @@ Public Class VenditaTests
         f.Close()
         Assert.Equal(15D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
         Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and tipomov=90002 and segno=1")))
+    End Sub
+
+    <Fact>
+    Public Sub J14_RigaDiVenditaDallaFinestraDiRiga()
+        Dim f = ListaAperta(1)
+        ' Ricerca senza scarico flash: la finestra di riga mostra l'articolo col prezzo 1
+        Dim prezzo As String = ""
+        SuModale(Of FrmArticolovendita)(Sub() f.Trovato(New Welvovik0.DBWelvovik().Magazzs.First(Function(x) x.Codice = "VENDTEST1"), False, False, "", 3),
+            Sub(v)
+                prezzo = v.prezzo.Text
+                SuMessaggio(Sub() Clic(v.btn_ok))
+            End Sub)
+        f.Close()
+        Assert.Equal(5D, CDec(prezzo))
+        Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and codice='VENDTEST1'")))
+        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and codice='VENDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub J18_CreaSchedaAnagraficaDaRiga()
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, taglia) values (1," & Cassan & ",1,0,'VENDTEST9','ARTICOLO NUOVO','PZ',1,7,0,'')")
+        Dim f = ListaAperta(1)
+        f.griglia.CurrentCell = f.griglia.Rows(0).Cells("codice")
+        SuMessaggio(Sub() f.ToolStripMenuItem40.PerformClick())
+        f.Close()
+        Assert.Equal(7D, CDec(PrimoCampoPrimoRecord("select prezzo1 from magazz where codice='VENDTEST9'")))
+        Assert.Equal(CInt(PrimoCampoPrimoRecord("select id from magazz where codice='VENDTEST9'")), CInt(PrimoCampoPrimoRecord("select idarticolo from vendite where codice='VENDTEST9' and cassan=" & Cassan)))
+    End Sub
+
+    <Fact>
+    Public Sub J19_PrezzoDiVenditaDallaListaAllAnagrafica()
+        RigaVendita(Cassan, 1, 1, 6.5D)
+        Dim f = ListaAperta(1)
+        SuMessaggio(Sub() f.PrezzoDiVenditaToolStripMenuItem.PerformClick())
+        f.Close()
+        Assert.Equal(6.5D, CDec(PrimoCampoPrimoRecord("select prezzo1 from magazz where codice='VENDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub J20_ScorporaIvaDallaLista()
+        Conn.Execute("delete from tab_iva where codice=90")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (90, 'IVA 22', 22)")
+        RigaVendita(Cassan, 1, 1, 12.2D)
+        Conn.Execute("update vendite set aliquota=90 where cassan=" & Cassan)
+        Dim f = ListaAperta(1)
+        SuMessaggio(Sub() f.ScorporaIvaToolStripMenuItem.PerformClick())
+        Assert.Equal(Format(10D, SFormato), f.Totaleeuro.Text)
+        f.Close()
+        Assert.Equal(10D, Math.Round(CDec(PrimoCampoPrimoRecord("select prezzo_unitario from vendite where cassan=" & Cassan)), 2))
     End Sub
 
     <Fact>

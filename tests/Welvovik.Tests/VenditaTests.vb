@@ -79,6 +79,25 @@ Public Class VenditaTests
         timer.Dispose()
     End Sub
 
+    ' Runs the action that opens the (Mono) file dialog of the form, picks the file in it; the
+    ' message boxes shown meanwhile are closed.
+    Private Shared Sub SuFile(dialogo As FileDialog, percorso As String, azione As Action)
+        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)
+        Dim bottone = CType(campo("openSaveButton"), Button)
+        Dim nome = CType(campo("fileNameComboBox"), ComboBox)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   If ChiudiMessaggio() Then Exit Sub
+                                   If bottone.FindForm() IsNot Nothing AndAlso bottone.FindForm().Visible Then
+                                       nome.Text = percorso
+                                       bottone.PerformClick()
+                                   End If
+                               End Sub
+        timer.Start()
+        azione()
+        timer.Dispose()
+    End Sub
+
     Private Shared Function ListaAperta(tipo As Integer) As frmArticoloscarico
         TipoOperazioneV_A = tipo
         Dim f As New frmArticoloscarico
@@ -196,6 +215,36 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J16_LeggiBollaElettronicaCNellaListaDiCarico()
+        Dim file = Path.Combine(Path.GetTempPath(), "vendtest_bolla.txt")
+        Dim b = "B" & Space(7) & "VENDTEST2".PadRight(15) & "8000000000002" & Space(9) & "0000000" & "00000000004" & "0000000001220" & "22" & Space(14) & "ARTICOLO DA BOLLA".PadRight(40)
+        IO.File.WriteAllLines(file, {"A testata", b, "Z fine"})
+        Dim f = ListaAperta(2)
+        SuFile(f.OpenFileDialog1, file, Sub() f.ToolStripMenuItem44.PerformClick())
+        Assert.Equal(1, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        f.Close()
+        Assert.Equal(12.2D, CDec(PrimoCampoPrimoRecord("select costo from magazz where codice='VENDTEST2'")))
+        Assert.Equal(4D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST2'")))
+    End Sub
+
+    <Fact>
+    Public Sub J17_LeggiXmlFatturaElettronicaNellaLista()
+        Dim file = Path.Combine(Path.GetTempPath(), "vendtest_fattura.xml")
+        IO.File.WriteAllText(file, "<?xml version=""1.0"" encoding=""UTF-8""?><p:FatturaElettronica xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><CedentePrestatore><DatiAnagrafici><Anagrafica><Denominazione>FORNITORE</Denominazione></Anagrafica></DatiAnagrafici></CedentePrestatore>" &
+            "<CessionarioCommittente><DatiAnagrafici><Anagrafica><Denominazione>NOI</Denominazione></Anagrafica></DatiAnagrafici></CessionarioCommittente></FatturaElettronicaHeader>" &
+            "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><Data>2026-01-15</Data><Numero>7</Numero><ImportoTotaleDocumento>18.30</ImportoTotaleDocumento></DatiGeneraliDocumento></DatiGenerali>" &
+            "<DatiBeniServizi><DettaglioLinee><NumeroLinea>1</NumeroLinea><CodiceArticolo><CodiceTipo>INT</CodiceTipo><CodiceValore>VENDTEST1</CodiceValore></CodiceArticolo>" &
+            "<Descrizione>RIGA FATTURA</Descrizione><Quantita>3.00</Quantita><PrezzoUnitario>5.00</PrezzoUnitario><PrezzoTotale>15.00</PrezzoTotale><AliquotaIVA>22.00</AliquotaIVA></DettaglioLinee></DatiBeniServizi></FatturaElettronicaBody></p:FatturaElettronica>")
+        Dim f = ListaAperta(2)
+        SuFile(f.OpenFileDialog1, file, Sub() f.LeggiXmlFatturaElettronicaToolStripMenuItem.PerformClick())
+        Assert.Equal(2, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        f.Close()
+        Assert.Equal(IdArticolo(), CInt(PrimoCampoPrimoRecord("select idarticolo from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST1'")))
+        Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST1'")))
+    End Sub
+
+    <Fact>
     Public Sub J21_InserisciInPreventivoScriveOrdineConLeRighe()
         RigaVendita(Cassan, 1, 3, 5)
         Dim f = ListaAperta(1)
@@ -210,6 +259,17 @@ Public Class VenditaTests
         Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from ordinidett where idordine=" & idordine & " and codice='VENDTEST1'")))
         Conn.Execute("delete from ordinidett where idordine=" & idordine)
         Conn.Execute("delete from ordini where id=" & idordine)
+    End Sub
+
+    <Fact>
+    Public Sub J22_RichiamaUltimoScarico()
+        RigaVendita(Cassan, 1, 2, 5)
+        Conn.Execute("update vendite set sottocassan=99 where cassan=" & Cassan)
+        Dim f = ListaAperta(1)
+        SuMessaggio(Sub() f.ToolStripMenuItem3.PerformClick())
+        Assert.Equal(Format(10D, SFormato), f.Totaleeuro.Text)
+        f.Close()
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1")))
     End Sub
 
     <Fact>

@@ -458,6 +458,24 @@ Partial Public Class frmmenu
         End With
     End Sub
 
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        ' Gestione preventivi: a quote (tipo 3) in FrmOrdine.
+        With New FrmOrdine
+            .tipo.Text = 3
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
+        ' Gestione ordini: an order (tipo 4) in FrmOrdine.
+        With New FrmOrdine
+            .tipo.Text = 4
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         ' The toolbar button runs the same code as the Scarico menu item.
         Call ScaricoToolStripMenuItem_Click(sender, e)

@@ -245,6 +245,31 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J15_DalMenuIlPulsanteCaricoApreLaListaDiCarico()
+        Dim menu As New frmmenu
+        TipoUtente = 1
+        Dim titolo As String = ""
+        SuModale(Of frmArticoloscarico)(Sub() menu.ToolStripButton2.PerformClick(), Sub(f) titolo = f.Text)
+        menu.Dispose()
+        Assert.Equal(2, TipoOperazioneV_A)
+        Assert.Equal("Carico", titolo)
+    End Sub
+
+    <Fact>
+    Public Sub J21_GestionePreventiviDalMenuScriveUnPreventivo()
+        Conn.Execute("delete from ordini where note='VENDTEST'")
+        Dim menu As New frmmenu
+        SuModale(Of FrmOrdine)(Sub() menu.ToolStripButton1.PerformClick(),
+            Sub(o)
+                o.Note.Text = "VENDTEST"
+                Clic(o.btn_salva)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from ordini where note='VENDTEST' and tipo=3")))
+        Conn.Execute("delete from ordini where note='VENDTEST'")
+    End Sub
+
+    <Fact>
     Public Sub J21_InserisciInPreventivoScriveOrdineConLeRighe()
         RigaVendita(Cassan, 1, 3, 5)
         Dim f = ListaAperta(1)

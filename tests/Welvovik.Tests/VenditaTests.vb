@@ -168,11 +168,14 @@ Public Class VenditaTests
     <Fact>
     Public Sub J14_RigaDiVenditaDallaFinestraDiRiga()
         Dim f = ListaAperta(1)
-        ' Ricerca senza scarico flash: la finestra di riga mostra l'articolo col prezzo 1
+        ' Codice in Chiave e Ricerca (Invio), senza scarico flash: la finestra di riga mostra
+        ' l'articolo col prezzo 1
         Dim prezzo As String = ""
-        SuModale(Of FrmArticolovendita)(Sub() f.Trovato(New Welvovik0.DBWelvovik().Magazzs.First(Function(x) x.Codice = "VENDTEST1"), False, False, "", 3),
+        f.Chiave.Text = "VENDTEST1"
+        SuModale(Of FrmArticolovendita)(Sub() Clic(f.ricerca),
             Sub(v)
                 prezzo = v.prezzo.Text
+                v.quantità.Text = "3"
                 SuMessaggio(Sub() Clic(v.btn_ok))
             End Sub)
         f.Close()

@@ -273,6 +273,18 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J21_RigaDaOrdinareAlFornitore()
+        Conn.Execute("delete ordinidett.* from ordinidett inner join magazz on magazz.id=ordinidett.idarticolo where magazz.codice='VENDTEST1'")
+        RigaVendita(Cassan, 1, 1, 5)
+        Dim f = ListaAperta(1)
+        f.griglia.CurrentCell = f.griglia.Rows(0).Cells("codice")
+        SuMessaggio(Sub() f.ToolStripMenuItem41.PerformClick())
+        f.Close()
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from ordinidett inner join ordini on ordini.id=ordinidett.idordine where ordini.tipo=1 and ordinidett.idarticolo=" & IdArticolo())))
+        Conn.Execute("delete from ordinidett where idarticolo=" & IdArticolo())
+    End Sub
+
+    <Fact>
     Public Sub J21_InserisciInPreventivoScriveOrdineConLeRighe()
         RigaVendita(Cassan, 1, 3, 5)
         Dim f = ListaAperta(1)

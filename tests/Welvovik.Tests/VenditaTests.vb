@@ -313,6 +313,18 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J22_ImportDaStoricoScaricoFornitore()
+        Conn.Execute("insert into storico (tipomov, bollettato, codfornitoreda, idarticolo, codice, descrizione, um, quantita, quantita2, prezzou, costou, aliquotaiva, segno, magazzino, data) values (1, 0, 90201, " & IdArticolo() & ", 'VENDTEST1', 'ARTICOLO VENDITA', 'PZ', 2, 0, 5, 3, 0, -1, 1, curdate())")
+        Dim f = ListaAperta(1)
+        f.clienteattivo.Text = "90201"
+        SuMessaggio(Sub() f.ImportDaStoricoScaricoClienteToolStripMenuItem.PerformClick())
+        Assert.Equal(Format(10D, SFormato), f.Totaleeuro.Text)
+        f.clienteattivo.Text = ""
+        f.Close()
+        Assert.Equal(2D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and codice='VENDTEST1'")))
+    End Sub
+
+    <Fact>
     Public Sub J22_RichiamaListaDaAltroTerminale()
         RigaVendita(Cassan + 1, 1, 4, 5)
         Dim f = ListaAperta(1)

@@ -20,6 +20,7 @@ Public Class VenditaTests
         Conn.Execute("delete from vendite where cassan in (" & Cassan & "," & Cassan + 1 & ")")
         Conn.Execute("delete from storico where codice like 'VENDTEST%'")
         Conn.Execute("delete from magazz where codice like 'VENDTEST%'")
+        Conn.Execute("delete from vendite where codice like 'VENDTEST%'")
         Conn.Execute("delete from causalimovimenti where id in (90001, 90002)")
         Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1) values (90001, 'VENDITA', 'S', 1, -1), (90002, 'ACQUISTO', 'C', 1, 1)")
         Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, costo) values ('VENDTEST1', 'ARTICOLO VENDITA', 'PZ', 10, 5, 3)")
@@ -73,6 +74,25 @@ Public Class VenditaTests
     Private Shared Sub SuMessaggio(azione As Action)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub() ChiudiMessaggio()
+        timer.Start()
+        azione()
+        timer.Dispose()
+    End Sub
+
+    ' Runs the action that opens the (Mono) file dialog of the form, picks the file in it; the
+    ' message boxes shown meanwhile are closed.
+    Private Shared Sub SuFile(dialogo As FileDialog, percorso As String, azione As Action)
+        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)
+        Dim bottone = CType(campo("openSaveButton"), Button)
+        Dim nome = CType(campo("fileNameComboBox"), ComboBox)
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   If ChiudiMessaggio() Then Exit Sub
+                                   If bottone.FindForm() IsNot Nothing AndAlso bottone.FindForm().Visible Then
+                                       nome.Text = percorso
+                                       bottone.PerformClick()
+                                   End If
+                               End Sub
         timer.Start()
         azione()
         timer.Dispose()
@@ -146,6 +166,125 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J14_RigaDiVenditaDallaFinestraDiRiga()
+        Dim f = ListaAperta(1)
+        ' Codice in Chiave e Ricerca (Invio), senza scarico flash: la finestra di riga mostra
+        ' l'articolo col prezzo 1
+        Dim prezzo As String = ""
+        f.Chiave.Text = "VENDTEST1"
+        SuModale(Of FrmArticolovendita)(Sub() Clic(f.ricerca),
+            Sub(v)
+                prezzo = v.prezzo.Text
+                v.quantità.Text = "3"
+                SuMessaggio(Sub() Clic(v.btn_ok))
+            End Sub)
+        f.Close()
+        Assert.Equal(5D, CDec(prezzo))
+        Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and codice='VENDTEST1'")))
+        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and codice='VENDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub J18_CreaSchedaAnagraficaDaRiga()
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, taglia) values (1," & Cassan & ",1,0,'VENDTEST9','ARTICOLO NUOVO','PZ',1,7,0,'')")
+        Dim f = ListaAperta(1)
+        f.griglia.CurrentCell = f.griglia.Rows(0).Cells("codice")
+        SuMessaggio(Sub() f.ToolStripMenuItem40.PerformClick())
+        f.Close()
+        Assert.Equal(7D, CDec(PrimoCampoPrimoRecord("select prezzo1 from magazz where codice='VENDTEST9'")))
+        Assert.Equal(CInt(PrimoCampoPrimoRecord("select id from magazz where codice='VENDTEST9'")), CInt(PrimoCampoPrimoRecord("select idarticolo from vendite where codice='VENDTEST9' and cassan=" & Cassan)))
+    End Sub
+
+    <Fact>
+    Public Sub J19_PrezzoDiVenditaDallaListaAllAnagrafica()
+        RigaVendita(Cassan, 1, 1, 6.5D)
+        Dim f = ListaAperta(1)
+        SuMessaggio(Sub() f.PrezzoDiVenditaToolStripMenuItem.PerformClick())
+        f.Close()
+        Assert.Equal(6.5D, CDec(PrimoCampoPrimoRecord("select prezzo1 from magazz where codice='VENDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub J20_ScorporaIvaDallaLista()
+        Conn.Execute("delete from tab_iva where codice=90")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (90, 'IVA 22', 22)")
+        RigaVendita(Cassan, 1, 1, 12.2D)
+        Conn.Execute("update vendite set aliquota=90 where cassan=" & Cassan)
+        Dim f = ListaAperta(1)
+        SuMessaggio(Sub() f.ScorporaIvaToolStripMenuItem.PerformClick())
+        Assert.Equal(Format(10D, SFormato), f.Totaleeuro.Text)
+        f.Close()
+        Assert.Equal(10D, Math.Round(CDec(PrimoCampoPrimoRecord("select prezzo_unitario from vendite where cassan=" & Cassan)), 2))
+    End Sub
+
+    <Fact>
+    Public Sub J16_LeggiBollaElettronicaCNellaListaDiCarico()
+        Dim file = Path.Combine(Path.GetTempPath(), "vendtest_bolla.txt")
+        Dim b = "B" & Space(7) & "VENDTEST2".PadRight(15) & "8000000000002" & Space(9) & "0000000" & "00000000004" & "0000000001220" & "22" & Space(14) & "ARTICOLO DA BOLLA".PadRight(40)
+        IO.File.WriteAllLines(file, {"A testata", b, "Z fine"})
+        Dim f = ListaAperta(2)
+        SuFile(f.OpenFileDialog1, file, Sub() f.ToolStripMenuItem44.PerformClick())
+        Assert.Equal(1, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        f.Close()
+        Assert.Equal(12.2D, CDec(PrimoCampoPrimoRecord("select costo from magazz where codice='VENDTEST2'")))
+        Assert.Equal(4D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST2'")))
+    End Sub
+
+    <Fact>
+    Public Sub J17_LeggiXmlFatturaElettronicaNellaLista()
+        Dim file = Path.Combine(Path.GetTempPath(), "vendtest_fattura.xml")
+        IO.File.WriteAllText(file, "<?xml version=""1.0"" encoding=""UTF-8""?><p:FatturaElettronica xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><CedentePrestatore><DatiAnagrafici><Anagrafica><Denominazione>FORNITORE</Denominazione></Anagrafica></DatiAnagrafici></CedentePrestatore>" &
+            "<CessionarioCommittente><DatiAnagrafici><Anagrafica><Denominazione>NOI</Denominazione></Anagrafica></DatiAnagrafici></CessionarioCommittente></FatturaElettronicaHeader>" &
+            "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><Data>2026-01-15</Data><Numero>7</Numero><ImportoTotaleDocumento>18.30</ImportoTotaleDocumento></DatiGeneraliDocumento></DatiGenerali>" &
+            "<DatiBeniServizi><DettaglioLinee><NumeroLinea>1</NumeroLinea><CodiceArticolo><CodiceTipo>INT</CodiceTipo><CodiceValore>VENDTEST1</CodiceValore></CodiceArticolo>" &
+            "<Descrizione>RIGA FATTURA</Descrizione><Quantita>3.00</Quantita><PrezzoUnitario>5.00</PrezzoUnitario><PrezzoTotale>15.00</PrezzoTotale><AliquotaIVA>22.00</AliquotaIVA></DettaglioLinee></DatiBeniServizi></FatturaElettronicaBody></p:FatturaElettronica>")
+        Dim f = ListaAperta(2)
+        SuFile(f.OpenFileDialog1, file, Sub() f.LeggiXmlFatturaElettronicaToolStripMenuItem.PerformClick())
+        Assert.Equal(2, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        f.Close()
+        Assert.Equal(IdArticolo(), CInt(PrimoCampoPrimoRecord("select idarticolo from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST1'")))
+        Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub J15_DalMenuIlPulsanteCaricoApreLaListaDiCarico()
+        Dim menu As New frmmenu
+        TipoUtente = 1
+        Dim titolo As String = ""
+        SuModale(Of frmArticoloscarico)(Sub() menu.ToolStripButton2.PerformClick(), Sub(f) titolo = f.Text)
+        menu.Dispose()
+        Assert.Equal(2, TipoOperazioneV_A)
+        Assert.Equal("Carico", titolo)
+    End Sub
+
+    <Fact>
+    Public Sub J21_GestionePreventiviDalMenuScriveUnPreventivo()
+        Conn.Execute("delete from ordini where note='VENDTEST'")
+        Dim menu As New frmmenu
+        SuModale(Of FrmOrdine)(Sub() menu.ToolStripButton1.PerformClick(),
+            Sub(o)
+                o.Note.Text = "VENDTEST"
+                Clic(o.btn_salva)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from ordini where note='VENDTEST' and tipo=3")))
+        Conn.Execute("delete from ordini where note='VENDTEST'")
+    End Sub
+
+    <Fact>
+    Public Sub J21_RigaDaOrdinareAlFornitore()
+        Conn.Execute("delete ordinidett.* from ordinidett inner join magazz on magazz.id=ordinidett.idarticolo where magazz.codice='VENDTEST1'")
+        RigaVendita(Cassan, 1, 1, 5)
+        Dim f = ListaAperta(1)
+        f.griglia.CurrentCell = f.griglia.Rows(0).Cells("codice")
+        SuMessaggio(Sub() f.ToolStripMenuItem41.PerformClick())
+        f.Close()
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from ordinidett inner join ordini on ordini.id=ordinidett.idordine where ordini.tipo=1 and ordinidett.idarticolo=" & IdArticolo())))
+        Conn.Execute("delete from ordinidett where idarticolo=" & IdArticolo())
+    End Sub
+
+    <Fact>
     Public Sub J21_InserisciInPreventivoScriveOrdineConLeRighe()
         RigaVendita(Cassan, 1, 3, 5)
         Dim f = ListaAperta(1)
@@ -160,6 +299,29 @@ Public Class VenditaTests
         Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from ordinidett where idordine=" & idordine & " and codice='VENDTEST1'")))
         Conn.Execute("delete from ordinidett where idordine=" & idordine)
         Conn.Execute("delete from ordini where id=" & idordine)
+    End Sub
+
+    <Fact>
+    Public Sub J22_RichiamaUltimoScarico()
+        RigaVendita(Cassan, 1, 2, 5)
+        Conn.Execute("update vendite set sottocassan=99 where cassan=" & Cassan)
+        Dim f = ListaAperta(1)
+        SuMessaggio(Sub() f.ToolStripMenuItem3.PerformClick())
+        Assert.Equal(Format(10D, SFormato), f.Totaleeuro.Text)
+        f.Close()
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1")))
+    End Sub
+
+    <Fact>
+    Public Sub J22_ImportDaStoricoScaricoFornitore()
+        Conn.Execute("insert into storico (tipomov, bollettato, codfornitoreda, idarticolo, codice, descrizione, um, quantita, quantita2, prezzou, costou, aliquotaiva, segno, magazzino, data) values (1, 0, 90201, " & IdArticolo() & ", 'VENDTEST1', 'ARTICOLO VENDITA', 'PZ', 2, 0, 5, 3, 0, -1, 1, curdate())")
+        Dim f = ListaAperta(1)
+        f.clienteattivo.Text = "90201"
+        SuMessaggio(Sub() f.ImportDaStoricoScaricoClienteToolStripMenuItem.PerformClick())
+        Assert.Equal(Format(10D, SFormato), f.Totaleeuro.Text)
+        f.clienteattivo.Text = ""
+        f.Close()
+        Assert.Equal(2D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and codice='VENDTEST1'")))
     End Sub
 
     <Fact>

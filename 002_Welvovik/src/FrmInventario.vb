@@ -32,7 +32,7 @@ Partial Public Class FrmInventario
                 .Rows.Clear()
                 .ColumnCount = 0
 
-                Dim qa = dbcontext.Magazzs.AsQueryable()
+                Dim qa = dbcontext.Magazzs.Include(Function(x) x.Cliente).AsQueryable()
 
 
                 If IsDate(Data.Text) AndAlso DateValue(Data.Text) = DateValue(Today.ToShortDateString) Then
@@ -109,7 +109,7 @@ Partial Public Class FrmInventario
                         qa = qa.OrderBy(Function(x) x.Categoria).ThenBy(Function(x) x.Descrizione)
                     Else
                         If Me.ordinaperfornitore.Checked Then
-                            qa = qa.OrderBy(Function(x) x.Cliente.RagioneRagione2).ThenBy(Function(x) x.codfornitore).ThenBy(Function(x) x.Descrizione)
+                            qa = qa.OrderBy(Function(x) If(x.Cliente Is Nothing, "", x.Cliente.RagioneRagione2)).ThenBy(Function(x) x.codfornitore).ThenBy(Function(x) x.Descrizione)
                         Else
                             If Me.Ordinapercodice.Checked Then
                                 qa = qa.OrderBy(Function(x) x.Codice).ThenBy(Function(x) x.Descrizione)
@@ -142,7 +142,7 @@ Partial Public Class FrmInventario
                     Exit Sub
 
                 End If
-                Dim art = mylista.Select(Function(x) New InventarioViewModel() With {.Id = x.Id, .Codice = x.Codice, .Descrizione = x.Descrizione, .UM1 = x.UM1, .codicebarre = x.CodiceBarre, .Esistenza1 = x.Esistenza1, .Costo = x.Costo, .CostoIvato = x.CostoIvato, .Prezzo1 = x.Prezzo1, .Prezzo2 = x.Prezzo2, .Prezzo3 = x.Prezzo3, .Prezzo1IE = x.Prezzo1IE, .Prezzo2IE = x.Prezzo2IE, .Prezzo3IE = x.Prezzo3IE, .prezzoLISTINO = x.PrezzoLISTINO, .GiacenzaStringa = (0).ToString, .Categoria = x.Categoria, .Fornitore = x.Cliente.RagioneRagione2, .codiceiva = x.CodiceIva}).ToList
+                Dim art = mylista.Select(Function(x) New InventarioViewModel() With {.Id = x.Id, .Codice = x.Codice, .Descrizione = x.Descrizione, .UM1 = x.UM1, .codicebarre = x.CodiceBarre, .Esistenza1 = x.Esistenza1, .Costo = x.Costo, .CostoIvato = x.CostoIvato, .Prezzo1 = x.Prezzo1, .Prezzo2 = x.Prezzo2, .Prezzo3 = x.Prezzo3, .Prezzo1IE = x.Prezzo1IE, .Prezzo2IE = x.Prezzo2IE, .Prezzo3IE = x.Prezzo3IE, .prezzoLISTINO = x.PrezzoLISTINO, .GiacenzaStringa = (0).ToString, .Categoria = x.Categoria, .Fornitore = x.Cliente?.RagioneRagione2, .codiceiva = x.CodiceIva}).ToList
 
 
                 If ArticoliVecchiDiAcquisto.Checked Then
@@ -190,61 +190,61 @@ Partial Public Class FrmInventario
                 ff.griglia.Columns("UM1").HeaderText = "UM"
                 ff.griglia.Columns("Esistenza1").HeaderText = "Quantità"
                 ff.griglia.Columns("CostoIvato").HeaderText = "Costo ivato"
-                ff.griglia.Columns("prezzo1").HeaderText = "Prezzo 1"
-                ff.griglia.Columns("prezzo2").HeaderText = "Prezzo 2"
-                ff.griglia.Columns("prezzo3").HeaderText = "Prezzo 3"
+                ff.griglia.Columns("Prezzo1").HeaderText = "Prezzo 1"
+                ff.griglia.Columns("Prezzo2").HeaderText = "Prezzo 2"
+                ff.griglia.Columns("Prezzo3").HeaderText = "Prezzo 3"
                 ff.griglia.Columns("Prezzo1IE").HeaderText = "Prezzo 1 I.E."
                 ff.griglia.Columns("Prezzo2IE").HeaderText = "Prezzo 2 I.E."
                 ff.griglia.Columns("Prezzo3IE").HeaderText = "Prezzo 3 I.E."
-                ff.griglia.Columns("Prezzolistino").HeaderText = "Prezzo listino"
+                ff.griglia.Columns("prezzolistino").HeaderText = "Prezzo listino"
                 ff.griglia.Columns("GiacenzaStringa").HeaderText = "Giacenza"
                 ff.griglia.Columns("GiacenzaStringa").ValueType = GetType(Decimal)
 
                 .Columns.Add("IndiceDiDurata", "Indice di durata")
-                .Columns("id").Visible = False
-                .Columns("codice").Visible = Me.chk_codice.Checked
-                .Columns("codicebarre").Visible = Me.chk_codicebarre.Checked
-                .Columns("costo").Visible = Me.chk_costo.Checked
-                .Columns("costoivato").Visible = Me.chk_costoivato.Checked
-                .Columns("prezzo1").Visible = Me.chk_prezzo1.Checked
-                .Columns("prezzo2").Visible = Me.chk_prezzo2.Checked
-                .Columns("prezzo3").Visible = Me.chk_prezzo3.Checked
-                .Columns("prezzo1IE").Visible = Me.chk_prezzo1_IE.Checked
-                .Columns("prezzo2IE").Visible = Me.chk_prezzo2_IE.Checked
-                .Columns("prezzo3IE").Visible = Me.chk_prezzo3_IE.Checked
+                .Columns("Id").Visible = False
+                .Columns("Codice").Visible = Me.chk_codice.Checked
+                .Columns("CodiceBarre").Visible = Me.chk_codicebarre.Checked
+                .Columns("Costo").Visible = Me.chk_costo.Checked
+                .Columns("CostoIvato").Visible = Me.chk_costoivato.Checked
+                .Columns("Prezzo1").Visible = Me.chk_prezzo1.Checked
+                .Columns("Prezzo2").Visible = Me.chk_prezzo2.Checked
+                .Columns("Prezzo3").Visible = Me.chk_prezzo3.Checked
+                .Columns("Prezzo1IE").Visible = Me.chk_prezzo1_IE.Checked
+                .Columns("Prezzo2IE").Visible = Me.chk_prezzo2_IE.Checked
+                .Columns("Prezzo3IE").Visible = Me.chk_prezzo3_IE.Checked
                 .Columns("prezzolistino").Visible = Me.chk_prezzolistino.Checked
-                .Columns("ricaricacalcolo1").Visible = False
-                .Columns("giacenzastringa").Visible = chk_giacenza.Checked
-                .Columns("scortamassima").Visible = Me.chk_scortamassima.Checked
+                .Columns("RicaricaCalcolo1").Visible = False
+                .Columns("GiacenzaStringa").Visible = chk_giacenza.Checked
+                .Columns("ScortaMassima").Visible = Me.chk_scortamassima.Checked
                 .Columns("Esistenza1").Visible = Me.chk_quantita.Checked
-                .Columns("codiceiva").Visible = Me.chk_codiceiva.Checked
-                .Columns("categoria").Visible = Me.chk_categoria.Checked
+                .Columns("CodiceIva").Visible = Me.chk_codiceiva.Checked
+                .Columns("Categoria").Visible = Me.chk_categoria.Checked
 
                 .Columns("Fornitore").Visible = Me.chk_fornitore.Checked
-                .Columns("scaffale").Visible = Me.chk_scaffale.Checked
-                .Columns("ultimadtve").Visible = Me.chk_ultdtvend.Checked
-                .Columns("ultimadtac").Visible = Me.chk_ultdtacqu.Checked
+                .Columns("Scaffale").Visible = Me.chk_scaffale.Checked
+                .Columns("UltimaDtVe").Visible = Me.chk_ultdtvend.Checked
+                .Columns("UltimaDtAc").Visible = Me.chk_ultdtacqu.Checked
                 .Columns("IndiceDiDurata").Visible = Me.chk_indiceDiDurata.Checked
 
-                .Columns("costo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("scortamassima").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("costoivato").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("prezzo1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("prezzo2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("prezzo3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("Costo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("ScortaMassima").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("CostoIvato").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("Prezzo1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("Prezzo2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("Prezzo3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .Columns("IndiceDiDurata").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("prezzo1IE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("prezzo2IE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("prezzo3IE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("Prezzo1IE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("Prezzo2IE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("Prezzo3IE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .Columns("prezzolistino").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .Columns("Esistenza1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                .Columns("giacenzastringa").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                .Columns("GiacenzaStringa").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 If Me.chk_indiceDiDurata.Checked Then
                     ProgressBar1.Value = 0
                     ProgressBar1.Maximum = ff.griglia.RowCount
                     For i = 0 To ff.griglia.RowCount - 1
                         ProgressBar1.Value = i
-                        .Item("IndiceDiDurata", i).Value = Format(IndiceDiDurata(CInt(ff.griglia.Rows(i).Cells("id").Value)), "0.#0")
+                        .Item("IndiceDiDurata", i).Value = Format(IndiceDiDurata(CInt(ff.griglia.Rows(i).Cells("Id").Value)), "0.#0")
                     Next
                 End If
 

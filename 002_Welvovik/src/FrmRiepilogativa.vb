@@ -15,28 +15,26 @@ Public Class FrmRiepilogativa
             .Rows.Clear()
             .ColumnCount = 0
             .Columns.Add("id", "id")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
             .Columns.Add("um", "UM")
-            .Columns.Add("G.Iniziale", "G.Iniziale")
-            .Columns.Add("Q.Carico", "Q.Carico")
-            .Columns.Add("Q.scarico", "Q.scarico")
-            .Columns.Add("Esistenza", "Esistenza")
+            .Columns.Add("g.iniziale", "G.Iniziale")
+            .Columns.Add("q.carico", "Q.Carico")
+            .Columns.Add("q.scarico", "Q.scarico")
+            .Columns.Add("esistenza", "Esistenza")
             .Columns.Add("Fornitore", "Fornitore")
             ' This column sits in the middle of the grid only when the box is checked. Cells are
             ' addressed by name, so the columns after it are unaffected. The value is written
             ' under the same condition.
-            If chk_numeroregistrazione.Checked = True Then .Columns.Add("Numero registrazione", "Numero registrazione")
-            .Columns.Add("Dt.ult.carico", "Dt.ult.carico")
-            .Columns.Add("Dt.ult.scarico", "Dt.ult.scarico")
-            .Columns.Add("Val.scarichi al costo", "Val.scarichi al costo")
+            If chk_numeroregistrazione.Checked = True Then .Columns.Add("numero registrazione", "Numero registrazione")
+            .Columns.Add("dt.ult.carico", "Dt.ult.carico")
+            .Columns.Add("dt.ult.scarico", "Dt.ult.scarico")
+            .Columns.Add("val.scarichi al costo", "Val.scarichi al costo")
             .Columns.Add("Media scarico giornaliero", "Media scarico giornaliero")
             .Columns(0).Visible = False
-            .Columns("G.Iniziale").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            .Columns("Q.Carico").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            ' Column and cell lookups by name ignore case, so "Q.sCarico" and "esistenza" find the
-            ' columns added above.
-            .Columns("Q.sCarico").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("g.iniziale").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("q.carico").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            .Columns("q.scarico").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("esistenza").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
             ' Left joins keep items that have no supplier or VAT code. Ragione is then null.

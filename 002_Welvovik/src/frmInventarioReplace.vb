@@ -127,6 +127,10 @@ Public Class frmInventarioReplace
 
     End Sub
 
+    Private Sub btnchiudi_Click(sender As Object, e As EventArgs) Handles btnchiudi.Click
+        Me.Close()
+    End Sub
+
     Private Function ParametroTesto(cmd As ADODB.Command, testo As String) As ADODB.Parameter
         ' The size is at least 1, so an empty replacement text still gets a usable declared
         ' length.

@@ -48,4 +48,178 @@ Public Class InventarioTests
         Assert.Contains("INVTEST VITE", righe)
         Assert.DoesNotContain("INVTEST DADO", righe)
     End Sub
+    ' Mostra la finestra di scelta file di dialogo e la chiude con il file dato, mentre gira azione.
+    Private Shared Sub ConFile(dialogo As FileDialog, file As String, azione As Action)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Assembly Is GetType(Form).Assembly AndAlso Not x.GetType().Name.Contains("MessageBox"))
+                               If d Is Nothing Then Exit Sub
+                               t.Stop()
+                               dialogo.FileName = file
+                               d.DialogResult = DialogResult.OK
+                               d.Close()
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    ' Come CassaAiuto.ConMaschera, ma attende che la maschera sia visibile (quella che si riempie
+    ' prima di ShowDialog è già tra le OpenForms).
+    Private Shared Sub ConMaschera(Of T As Form)(azione As Action, leggi As Action(Of T))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   Try
+                                       leggi(f)
+                                   Finally
+                                       f.Close()
+                                   End Try
+                               End Sub
+        timer.Start()
+        Try
+            azione()
+        Finally
+            timer.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function Valore(sql As String) As Object
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, Conn, 3, 3)
+        Valore = If(rs.EOF, Nothing, rs.Fields(0).Value)
+        rs.Close()
+    End Function
+
+    ' J33, riempimento rapido: le colonne si trovano con il nome della proprietà e il fornitore viene dall'anagrafica.
+    <Fact>
+    Public Sub RiempimentoRapidoMostraIlFornitore()
+        Conn.Execute("delete from clienti where codice=99011")
+        Conn.Execute("insert into clienti (codice,ragione) values (99011,'INVTEST FORNITORE')")
+        Conn.Execute("update magazz set codfornitore=99011 where codice='INVTEST1'")
+        Dim f As New FrmInventario
+        f.Show()
+        f.RiempimentoRapido.Checked = True
+        f.Articolo.Text = "INVTEST"
+        f.chk_uguale0.Checked = True
+        Dim fornitori As New List(Of String)
+        CassaAiuto.ConMaschera(Of FrmElenco)(
+            Sub() PrestashopTests.ConfermaMessaggi(Sub() Clic(f.Button1)),
+            Sub(el)
+                For Each r As DataGridViewRow In el.griglia.Rows
+                    fornitori.Add(Convert.ToString(r.Cells("Fornitore").Value))
+                Next
+            End Sub)
+        f.Close()
+        Assert.Contains("INVTEST FORNITORE ", fornitori)
+        Assert.Equal(3, fornitori.Count) ' due articoli e la riga del totale
+    End Sub
+
+    ' J34: Importa solo prezzi da un file Excel aggiorna il prezzo per codice.
+    <Fact>
+    Public Sub ImportaSoloPrezziDaExcel()
+        Dim file = Path.Combine(Path.GetTempPath(), "invtest-prezzi.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("Foglio1")
+            ws.Cell(1, 1).Value = "Codice"
+            ws.Cell(1, 2).Value = "Prezzo1"
+            ws.Cell(2, 1).Value = "INVTEST1"
+            ws.Cell(2, 2).Value = 7.5
+            wb.SaveAs(file)
+        End Using
+        Dim f As New FrmInventario
+        f.Show()
+        ConFile(f.OpenFileDialog1, file, Sub() PrestashopTests.ConfermaMessaggi(Sub() f.ImportaSoloPrezziToolStripMenuItem.PerformClick()))
+        f.Close()
+        Assert.Equal(7.5D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST1'")))
+        Assert.Equal(2D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST2'")))
+    End Sub
+
+    ' J35: Stampa > Stampa riepilogativa apre il riepilogo; Ok elenca gli articoli con esistenza.
+    <Fact>
+    Public Sub StampaRiepilogativaDalMenu()
+        Dim id = CInt(Valore("select id from magazz where codice='INVTEST1'"))
+        Conn.Execute("insert into storico (idarticolo,descrizione,data,tipomov,quantita,segno,prezzou,magazzino) values (" & id & ",'INVTEST VITE',curdate(),1,1,-1,5,1)")
+        Dim menu As New frmmenu
+        Dim esistenze As New Dictionary(Of String, String)
+        CassaAiuto.ConMaschera(Of FrmRiepilogativa)(
+            Sub() menu.ToolStripMenuItem32.PerformClick(),
+            Sub(r)
+                r.Articolo.Text = "INVTEST"
+                ConMaschera(Of FrmElenco)(
+                    Sub() PrestashopTests.ConfermaMessaggi(Sub() Clic(r.Button1)),
+                    Sub(el)
+                        For Each riga As DataGridViewRow In el.griglia.Rows
+                            If riga.Cells("codice").Value IsNot Nothing Then esistenze(Convert.ToString(riga.Cells("codice").Value)) = riga.Cells("esistenza").Value & " " & riga.Cells("q.scarico").Value
+                        Next
+                    End Sub)
+            End Sub)
+        menu.Dispose()
+        Assert.True(esistenze.ContainsKey("INVTEST1"), String.Join(",", esistenze.Keys) & String.Join(" | ", PrestashopTests.Messaggi))
+        Assert.Equal("4 1", esistenze("INVTEST1"))
+        Assert.False(esistenze.ContainsKey("INVTEST2")) ' senza scarichi
+    End Sub
+
+    ' J37: Stampa > Regitro UTF elenca carichi e scarichi numerati e salva il progressivo.
+    <Fact>
+    Public Sub RegistroUtfNumeraIMovimenti()
+        Conn.Execute("delete from utfprogressivi")
+        Conn.Execute("delete from storico where descrizione like 'INVTEST%'")
+        Conn.Execute("insert into storico (idarticolo,descrizione,data,tipomov,quantita,segno) values (1,'INVTEST CARICO',curdate(),2,10,1)")
+        Conn.Execute("insert into storico (idarticolo,descrizione,data,tipomov,quantita,segno) values (1,'INVTEST SCARICO',curdate(),1,3,-1)")
+        Dim cv As New ClassiVarie
+        cv.VerificaAttivazioneFatturaElettronica() ' come all'avvio: scrive i ParametriUTF di partenza
+        Dim menu As New frmmenu
+        Dim causali As New List(Of String)
+        CassaAiuto.ConMaschera(Of FrmElenco)(
+            Sub() menu.RegitroUTFToolStripMenuItem.PerformClick(),
+            Sub(el)
+                For Each r As DataGridViewRow In el.griglia.Rows
+                    If Convert.ToString(r.Cells("Descrizione").Value).StartsWith("INVTEST") Then causali.Add(r.Cells("Progressivo").Value & " " & r.Cells("Causale").Value)
+                Next
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"1 107", "2 024"}, causali.ToArray())
+        Assert.Equal(2, CInt(Valore("select progressivo from utfprogressivi")))
+    End Sub
+
+    ' J38: Macro su archivi > Chiusura contabile di magazzino scrive giacenza e costo iniziali.
+    <Fact>
+    Public Sub ChiusuraContabileDiMagazzino()
+        Dim id = CInt(Valore("select id from magazz where codice='INVTEST1'"))
+        Conn.Execute("delete from storico where idarticolo=" & id)
+        Conn.Execute("insert into storico (idarticolo,descrizione,data,tipomov,quantita,segno,costou,magazzino) values (" & id & ",'INVTEST VITE',curdate(),1,1,-1,2.5,1)")
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmchiusuramagazzino)(
+            Sub() menu.ToolStripMenuItem38.PerformClick(),
+            Sub(c) PrestashopTests.ConfermaMessaggi(Sub() Clic(c.btn_chiusuraa)))
+        menu.Dispose()
+        ' esistenza 4 oggi, uno scarico dopo il 31/12: al 31/12 erano 5
+        Assert.Equal(5D, CDec(Valore("select giacenzainiziale1 from magazz where id=" & id)))
+        Assert.Equal(New Date(Today.Year, 1, 1), CDate(Valore("select datagiacenzainiziale from magazz where id=" & id)))
+    End Sub
+
+    ' J39: Funzione Replace sostituisce il testo nella descrizione degli articoli filtrati.
+    <Fact>
+    Public Sub FunzioneReplaceSostituisceIlTesto()
+        Dim f As New FrmInventario
+        f.Show()
+        f.Articolo.Text = "INVTEST V"
+        CassaAiuto.ConMaschera(Of frmInventarioReplace)(
+            Sub() f.FunzioneReplaceToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.ListBox1.SelectedItem = "Descrizione"
+                r.stringa.Text = "VITE"
+                r.sostituiscicon.Text = "BULLONE"
+                PrestashopTests.ConfermaMessaggi(Sub() Clic(r.Button2))
+            End Sub)
+        f.Close()
+        Assert.Equal("INVTEST BULLONE", Valore("select descrizione from magazz where codice='INVTEST1'"))
+        Assert.Equal("INVTEST DADO", Valore("select descrizione from magazz where codice='INVTEST2'"))
+    End Sub
 End Class

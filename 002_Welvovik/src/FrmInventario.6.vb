@@ -104,4 +104,130 @@ Partial Public Class FrmInventario
     Private Sub Marca_KeyDown(sender As Object, e As KeyEventArgs) Handles Marca.KeyDown, Scaffale.KeyDown, categoriacatalogo.KeyDown, evidenziazioneofferta.KeyDown, flagofferta.KeyDown
         If e.KeyCode = Keys.F2 Then TabellaDistinct(sender, "magazz", sender.name, True, "", "")
     End Sub
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click, ToolStripMenuItem3.Click
+        Application.OpenForms.OfType(Of frmmenu).First().CatalogoWebToolStripMenuItem.PerformClick()
+    End Sub
+
+    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
+        With New frmprestashoppanel
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub EliminaProdottiSuPrestashopToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles EliminaProdottiSuPrestashopToolStripMenuItem1.Click
+        If MsgBox("Eliminare tutti i prodotti su Prestashop?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+        Using f As New FRMprestashop
+            If f.connect() <> "OK" Then
+                MsgBox("Connessione a Prestashop non riuscita", vbExclamation)
+                Exit Sub
+            End If
+            f.btn_azzeraprodotti_Click(sender, e)
+        End Using
+        MsgBox("Operazione completata", vbInformation)
+    End Sub
+
+    ' Export totale: i prodotti del negozio si azzerano e si scrivono gli articoli filtrati.
+    Private Sub ExportSuPrestashopToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ExportSuPrestashopToolStripMenuItem1.Click
+        If MsgBox("I prodotti su Prestashop saranno sostituiti dagli articoli selezionati. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+        Using f As New FRMprestashop
+            If f.connect() <> "OK" Then
+                MsgBox("Connessione a Prestashop non riuscita", vbExclamation)
+                Exit Sub
+            End If
+            f.config()
+            f.btn_azzeraprodotti_Click(sender, e)
+            Dim rs As New ADODB.Recordset
+            rs.Open(CStr(CreaQuery()), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+            Do Until rs.EOF
+                f.idprodotto.Text = ""
+                f.codice_txt.Text = NullotoVuoto(rs.Fields("codice").Value)
+                f.ean_txt.Text = NullotoVuoto(rs.Fields("codicebarre").Value)
+                f.nomeprodotto.Text = NullotoVuoto(rs.Fields("descrizione").Value)
+                f.categoria_txt.Text = NullotoVuoto(rs.Fields("CATEGORIA_DESCRIZIONE").Value)
+                f.prezzoweb.Text = Str(Nulloto0(rs.Fields("prezzo1").Value))
+                f.quantitaweb.Text = Str(Nulloto0(rs.Fields("esistenza1").Value))
+                f.btn_aggiungiprodotto_click(sender, e)
+                rs.MoveNext()
+            Loop
+            rs.Close()
+        End Using
+        MsgBox("Operazione completata", vbInformation)
+    End Sub
+
+    ' Giacenze degli articoli filtrati all'Endpoint di ParametriTooEasyAPI (parametri del pc).
+    Private Sub InviaGiacenzeAdAmazonToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InviaGiacenzeAdAmazonToolStripMenuItem.Click
+        Dim par As ParametriTooEasyAPI
+        Using db As New DBWelvovik
+            Dim pc = db.ParametriPerPCs.Where(Function(x) x.identificativopc = IdentificativoPc).FirstOrDefault
+            Dim pcb = Newtonsoft.Json.JsonConvert.DeserializeObject(Of ParametriPerPCB)(pc.ParametriPerPCB)
+            par = Newtonsoft.Json.JsonConvert.DeserializeObject(Of ParametriTooEasyAPI)(pcb.ParametriTooEasyAPI)
+        End Using
+        Dim giacenze As New List(Of Object)
+        Dim rs As New ADODB.Recordset
+        rs.Open(CStr(CreaQuery()), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Do Until rs.EOF
+            giacenze.Add(New With {.sku = NullotoVuoto(rs.Fields("codice").Value), .ean = NullotoVuoto(rs.Fields("codicebarre").Value), .quantity = Nulloto0(rs.Fields("esistenza1").Value)})
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Using wc As New Net.WebClient
+            wc.Credentials = New Net.NetworkCredential(par.Username, par.Password)
+            wc.Headers(Net.HttpRequestHeader.ContentType) = "application/json"
+            wc.UploadString(par.Endpoint, "POST", Newtonsoft.Json.JsonConvert.SerializeObject(giacenze))
+        End Using
+        MsgBox("Giacenze inviate: " & giacenze.Count, vbInformation)
+    End Sub
+
+    ' Esistenza di ogni magazzino = giacenza iniziale + movimenti dello storico dalla sua data.
+    Private Sub AggiornaEsistenzaDaMovimentiDiMagazzinoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AggiornaEsistenzaDaMovimentiDiMagazzinoToolStripMenuItem.Click
+        If MsgBox("Ricalcolare l'esistenza degli articoli selezionati dai movimenti di magazzino?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+        For i = 1 To 3
+            Conn.Execute("update magazz set esistenza" & i & "=ifnull(giacenzainiziale" & i & ",0)+ifnull((select sum(quantita*segno) from storico where storico.idarticolo=magazz.id and storico.magazzino=" & i & " and (magazz.datagiacenzainiziale is null or storico.data>=magazz.datagiacenzainiziale)),0) where " & Creawhere())
+        Next
+        MsgBox("Operazione completata", vbInformation)
+    End Sub
+
+    ' Codici a barre di 12 cifre: si aggiunge la cifra di controllo EAN-13.
+    Private Sub AdeguaBarcodeACodiceEAN1213ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AdeguaBarcodeACodiceEAN1213ToolStripMenuItem.Click
+        Dim rs As New ADODB.Recordset
+        rs.Open("select magazz.id,magazz.codicebarre from magazz where " & Creawhere() & " and length(magazz.codicebarre)=12 and magazz.codicebarre regexp '^[0-9]+$'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Do Until rs.EOF
+            Dim codice As String = rs.Fields("codicebarre").Value
+            Dim somma As Integer = 0
+            For k = 0 To 11
+                somma += Val(codice(k)) * If(k Mod 2 = 0, 1, 3)
+            Next
+            Dim cmd As New ADODB.Command
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "update magazz set codicebarre=? where id=?"
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 13, codice & ((10 - somma Mod 10) Mod 10)))
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, , rs.Fields("id").Value))
+            cmd.Execute()
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        MsgBox("Operazione completata", vbInformation)
+    End Sub
+
+    ' Codici a barre presenti in più di un articolo.
+    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
+        Dim ff As New FrmElenco
+        ff.Text = "Codici a barre doppi"
+        Dim rs As New ADODB.Recordset
+        rs.Open("select magazz.id,magazz.codice,magazz.codicebarre,magazz.descrizione from magazz where codicebarre in (select codicebarre from magazz where codicebarre<>'' group by codicebarre having count(*)>1) order by codicebarre", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        ff.Flag = "anagraficaarticolo"
+        ff.griglia.Columns.Add("id", "Id")
+        ff.griglia.Columns.Add("codice", "Codice")
+        ff.griglia.Columns.Add("codicebarre", "Codice barre")
+        ff.griglia.Columns.Add("descrizione", "Descrizione")
+        ff.griglia.Columns("id").Visible = False
+        Do Until rs.EOF
+            ff.griglia.Rows.Add(rs.Fields("id").Value, rs.Fields("codice").Value, rs.Fields("codicebarre").Value, rs.Fields("descrizione").Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        ff.ShowDialog()
+        ff.Dispose()
+    End Sub
 End Class

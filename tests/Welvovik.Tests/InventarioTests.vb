@@ -222,4 +222,86 @@ Public Class InventarioTests
         Assert.Equal("INVTEST BULLONE", Valore("select descrizione from magazz where codice='INVTEST1'"))
         Assert.Equal("INVTEST DADO", Valore("select descrizione from magazz where codice='INVTEST2'"))
     End Sub
+    ' J36: Stampa > Catalogo Web scrive catalogohtml\index.html dal modello, con l'immagine dell'articolo.
+    <Fact>
+    Public Sub CatalogoWebScriveLaPagina()
+        Dim cartella = My.Application.Info.DirectoryPath
+        Directory.CreateDirectory(Path.Combine(cartella, "docum"))
+        Directory.CreateDirectory(Path.Combine(cartella, "catalogohtml"))
+        File.WriteAllBytes(Path.Combine(cartella, "docum", "invtest.png"), {137, 80, 78, 71})
+        File.WriteAllText(Path.Combine(cartella, "catalogohtml", "catalogo.html"), "<table><testata><righe></table>")
+        File.Delete(Path.Combine(cartella, "catalogohtml", "index.html"))
+        Conn.Execute("update magazz set documentofile='invtest.png', codicebarre='8000000000001' where codice='INVTEST1'")
+        Dim menu As New frmmenu
+        Try
+            menu.CatalogoWebToolStripMenuItem.PerformClick()
+        Catch ex As System.ComponentModel.Win32Exception ' nessun programma per aprire la pagina
+        End Try
+        menu.Dispose()
+        Dim pagina = File.ReadAllText(Path.Combine(cartella, "catalogohtml", "index.html"))
+        Assert.Contains("<b>INVTEST VITE</b>", pagina)
+        Assert.DoesNotContain("INVTEST DADO", pagina)
+        Assert.True(File.Exists(Path.Combine(cartella, "catalogohtml", "images", "invtest.png")))
+    End Sub
+    ' Esegui: prezzo1 degli articoli filtrati aumentato del 10% e arrotondato.
+    <Fact>
+    Public Sub EseguiAumentaIPrezzi()
+        Dim f As New FrmInventario
+        f.Show()
+        f.Articolo.Text = "INVTEST V"
+        f.Percentuale.Text = "10"
+        f.arrotondaa.Text = "0,5"
+        PrestashopTests.ConfermaMessaggi(Sub() Clic(f.Button2))
+        f.Close()
+        Assert.Equal(5.5D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST1'")))
+        Assert.Equal(2D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST2'")))
+    End Sub
+
+    ' Crea ordini a fornitore: l'articolo sotto scorta va nell'ordine di riordino fino alla scorta massima.
+    <Fact>
+    Public Sub OrdiniAFornitoreDaInventario()
+        Conn.Execute("delete from ordinidett where codice like 'INVTEST%'")
+        Conn.Execute("update magazz set scortaminima=10, scortamassima=20 where codice like 'INVTEST%'")
+        Conn.Execute("update magazz set esistenza1=30 where codice='INVTEST2'")
+        Dim f As New FrmInventario
+        f.Show()
+        f.Articolo.Text = "INVTEST"
+        PrestashopTests.ConfermaMessaggi(Sub() f.CreaOrdiniAFornitoreDaInventarioToolStripMenuItem.PerformClick())
+        f.Close()
+        Assert.Equal(16D, CDec(Valore("select quantità from ordinidett where codice='INVTEST1'")))
+        Assert.Null(Valore("select quantità from ordinidett where codice='INVTEST2'"))
+    End Sub
+
+    ' Invia giacenze: le giacenze vanno in JSON all'Endpoint dei parametri del pc, qui un ascolto locale.
+    <Fact>
+    Public Sub InviaGiacenzeAllEndpoint()
+        Dim ascolto As New Net.HttpListener
+        ascolto.Prefixes.Add("http://127.0.0.1:18733/giacenze/")
+        ascolto.Start()
+        Dim ricevuto As String = ""
+        Dim t As New Thread(Sub()
+                                Dim c = ascolto.GetContext()
+                                ricevuto = New StreamReader(c.Request.InputStream).ReadToEnd()
+                                c.Response.StatusCode = 200
+                                c.Response.Close()
+                            End Sub)
+        t.Start()
+        Dim api = Newtonsoft.Json.JsonConvert.SerializeObject(New ParametriTooEasyAPI With {.Endpoint = "http://127.0.0.1:18733/giacenze/", .Username = "u", .Password = "p"})
+        Dim pcb = Newtonsoft.Json.JsonConvert.SerializeObject(New Welvovik0.ParametriPerPCB With {.ParametriTooEasyAPI = api})
+        Conn.Execute("delete from parametriperpc where identificativopc=" & IdentificativoPc)
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "insert into parametriperpc (identificativopc,ParametriPerPCB) values (" & IdentificativoPc & ",?)"
+        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, pcb.Length, pcb))
+        cmd.Execute()
+        Dim f As New FrmInventario
+        f.Show()
+        f.Articolo.Text = "INVTEST V"
+        PrestashopTests.ConfermaMessaggi(Sub() f.InviaGiacenzeAdAmazonToolStripMenuItem.PerformClick())
+        f.Close()
+        t.Join(5000)
+        ascolto.Stop()
+        Assert.Contains("""sku"":""INVTEST1""", ricevuto)
+        Assert.DoesNotContain("INVTEST2", ricevuto)
+    End Sub
 End Class

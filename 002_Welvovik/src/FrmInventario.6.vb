@@ -1,3 +1,4 @@
+Imports Microsoft.Office.Interop
 Imports Welvovik.Welvovik0
 
 ''' <summary>
@@ -229,5 +230,72 @@ Partial Public Class FrmInventario
         rs.Close()
         ff.ShowDialog()
         ff.Dispose()
+    End Sub
+    ' Gli articoli filtrati vanno nella griglia di vendita di questa cassa, quantità 1 al prezzo 1.
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "insert into vendite (cassan,sottocassan,tipooperazione,idarticolo,codice,descrizione,um,quantità,prezzo_unitario,aliquota,costo) select ?,?,1,magazz.id,magazz.codice,magazz.descrizione,magazz.um1,1,magazz.prezzo1,magazz.codiceiva,magazz.costo from magazz where " & Creawhere()
+        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, , Cassan))
+        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, , Sottocassan))
+        cmd.Execute()
+        MsgBox("Operazione completata", vbInformation)
+    End Sub
+
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+        ArticoliVecchiDiAcquisto.Checked = True
+        RiempimentoRapido.Checked = True
+        Button1_Click(sender, e)
+    End Sub
+
+    ' Crea o aggiorna le schede articoli dal file Excel (prima colonna Codice), come dalla lista di scarico.
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click, ToolStripMenuItem5.Click, ImportAnagrtaficaDiBaseToolStripMenuItem.Click
+        OpenFileDialog1.Filter = "File Excel|*.xlsx;*.xls"
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.ShowDialog()
+        If Not System.IO.File.Exists(OpenFileDialog1.FileName) Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        CreaAnagraficaDaFileExcel(OpenFileDialog1.FileName, ProgressBar1)
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ' Costo ed esistenza, codici a barre o quantità dal file Excel: le colonne riconosciute si
+    ' scrivono nell'articolo con lo stesso codice (prima colonna Codice).
+    Private Sub ImportCostoEdEsistenzaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportCostoEdEsistenzaToolStripMenuItem.Click, ImportCodiciABarreToolStripMenuItem.Click, ImportaQuantitàDaFileCSVToolStripMenuItem.Click
+        OpenFileDialog1.Filter = "File Excel|*.xlsx;*.xls"
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.ShowDialog()
+        If Not System.IO.File.Exists(OpenFileDialog1.FileName) Then Exit Sub
+        Dim App As New Excel.Application
+        Dim Wb As Excel.Workbook = App.Workbooks.Open(OpenFileDialog1.FileName)
+        Dim Ws As Excel.Worksheet = Wb.Worksheets(1)
+        Dim colonne As New List(Of String)
+        For j = 1 To Ws.UsedRange.Columns.Count
+            colonne.Add(If(Ws.Cells(1, j).value Is Nothing, "", Ws.Cells(1, j).value.ToString.ToUpper))
+        Next
+        If colonne(0) <> "CODICE" Then
+            MsgBox("Attenzione, formato file Excel non valido. (Codice, ...)", MsgBoxStyle.Exclamation)
+            App.Quit()
+            Exit Sub
+        End If
+        Dim n As Integer = 0
+        For riga = 2 To Ws.UsedRange.Rows.Count
+            If Ws.Cells(riga, 1).value Is Nothing Then Continue For
+            Dim cmd As New ADODB.Command
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "select id from magazz where codice=? limit 1"
+            Dim codice As String = Ws.Cells(riga, 1).value.ToString.Trim
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, codice.Length), codice))
+            Dim rs As ADODB.Recordset = cmd.Execute()
+            If Not rs.EOF Then
+                Conn.Execute("update magazz set " & CreaQueryPerImportArticoli(Ws, riga, colonne).Substring(1) & " where id=" & rs.Fields("id").Value)
+                n += 1
+            End If
+            rs.Close()
+        Next
+        Wb.Saved = True
+        App.Workbooks.Close()
+        App.Quit()
+        MsgBox("Articoli aggiornati: " & n, vbInformation)
     End Sub
 End Class

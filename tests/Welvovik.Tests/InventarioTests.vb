@@ -304,4 +304,42 @@ Public Class InventarioTests
         Assert.Contains("""sku"":""INVTEST1""", ricevuto)
         Assert.DoesNotContain("INVTEST2", ricevuto)
     End Sub
+    Private Shared Function FileExcel(nome As String, ParamArray righe()() As Object) As String
+        Dim file = Path.Combine(Path.GetTempPath(), nome)
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("Foglio1")
+            For r = 0 To righe.Length - 1
+                For c = 0 To righe(r).Length - 1
+                    ws.Cell(r + 1, c + 1).Value = ClosedXML.Excel.XLCellValue.FromObject(righe(r)(c))
+                Next
+            Next
+            wb.SaveAs(file)
+        End Using
+        Return file
+    End Function
+
+    ' Import costo ed esistenza: le colonne del file si scrivono nell'articolo con lo stesso codice.
+    <Fact>
+    Public Sub ImportCostoEdEsistenzaDaExcel()
+        Dim file = FileExcel("invtest-costo.xlsx", {"Codice", "Costo", "Esistenza1"}, {"INVTEST2", 1.25, 12}, {"NONCE", 9, 9})
+        Dim f As New FrmInventario
+        f.Show()
+        ConFile(f.OpenFileDialog1, file, Sub() PrestashopTests.ConfermaMessaggi(Sub() f.ImportCostoEdEsistenzaToolStripMenuItem.PerformClick()))
+        f.Close()
+        Assert.Equal(1.25D, CDec(Valore("select costo from magazz where codice='INVTEST2'")))
+        Assert.Equal(12D, CDec(Valore("select esistenza1 from magazz where codice='INVTEST2'")))
+        Assert.Null(Valore("select id from magazz where codice='NONCE'"))
+    End Sub
+
+    ' Crea schede articoli da file Excel: un codice nuovo diventa una scheda.
+    <Fact>
+    Public Sub CreaSchedeArticoliDaExcel()
+        Dim file = FileExcel("invtest-schede.xlsx", {"Codice", "Codicebarre", "Descrizione", "Prezzo1"}, {"INVTEST3", "8000000000031", "INVTEST BULLONE", 3.5})
+        Dim f As New FrmInventario
+        f.Show()
+        ConFile(f.OpenFileDialog1, file, Sub() PrestashopTests.ConfermaMessaggi(Sub() f.ToolStripMenuItem1.PerformClick()))
+        f.Close()
+        Assert.Equal("INVTEST BULLONE", Valore("select descrizione from magazz where codice='INVTEST3'"))
+        Assert.Equal(3.5D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST3'")))
+    End Sub
 End Class

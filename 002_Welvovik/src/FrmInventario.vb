@@ -133,8 +133,8 @@ Partial Public Class FrmInventario
                     potolist2.Add(New With {.Categoria = "TOTALE", .TotaleImporto = totalesummary.GetValueOrDefault().ToString("N2")})
 
                     ff.griglia.DataSource = potolist2
-                    .Columns("totaleImporto").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                    .Columns("totaleImporto").ValueType = GetType(Decimal)
+                    .Columns("TotaleImporto").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    .Columns("TotaleImporto").ValueType = GetType(Decimal)
 
                     Me.Cursor = Cursors.Default
                     ff.ShowDialog()

@@ -342,4 +342,24 @@ Public Class InventarioTests
         Assert.Equal("INVTEST BULLONE", Valore("select descrizione from magazz where codice='INVTEST3'"))
         Assert.Equal(3.5D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST3'")))
     End Sub
+    ' J33, riepilogo per categoria: valore della giacenza a prezzo 1 per categoria, con il totale.
+    <Fact>
+    Public Sub RiepilogoPerCategoria()
+        Conn.Execute("update magazz set categoria='INVT' where codice like 'INVTEST%'")
+        Dim f As New FrmInventario
+        f.Show()
+        f.RiempimentoRapido.Checked = True
+        f.RiepilogoPerCategoria.Checked = True
+        f.Articolo.Text = "INVTEST"
+        Dim righe As New List(Of String)
+        ConMaschera(Of FrmElenco)(
+            Sub() Clic(f.Button1),
+            Sub(el)
+                For Each r As DataGridViewRow In el.griglia.Rows
+                    righe.Add(r.Cells("Categoria").Value & "=" & r.Cells("TotaleImporto").Value)
+                Next
+            End Sub)
+        f.Close()
+        Assert.Contains("INVT=20,00", righe)
+    End Sub
 End Class

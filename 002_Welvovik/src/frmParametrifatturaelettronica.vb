@@ -26,7 +26,7 @@ Public Class frmParametrifatturaelettronica
             For i As Integer = 0 To griglia.RowCount - 1
 
                 Dim propertyInfo As PropertyInfo = tracciaFE.GetType().GetProperty(griglia(0, i).Value)
-                If Not IsNothing(propertyInfo) And propertyInfo.CanWrite Then
+                If Not IsNothing(propertyInfo) AndAlso propertyInfo.CanWrite Then
                     propertyInfo.SetValue(tracciaFE, griglia(1, i).Value, Nothing)
                 End If
             Next

@@ -1,5 +1,6 @@
 ''' <summary>
-''' Comandi dei documenti (Stampa > Fattura DDT di fine mese, Tabelle > Modulo fattura report),
+''' Comandi dei documenti (Stampa > Fattura DDT di fine mese, Tabelle > Modulo fattura report,
+''' Tabelle > Parametri fattura elettronica),
 ''' che nessun gestore apriva.
 ''' </summary>
 Partial Public Class frmmenu
@@ -13,6 +14,13 @@ Partial Public Class frmmenu
 
     Private Sub ModuloFatturaReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModuloFatturaReportToolStripMenuItem.Click
         With New frmparametriModulireport
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    Private Sub ToolStripMenuItem83_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem83.Click
+        With New frmParametrifatturaelettronica
             .ShowDialog()
             .Dispose()
         End With

@@ -184,4 +184,30 @@ Public Class DocumentiTests
         Assert.Equal(Today.AddMonths(2), CDate(rs.Fields("scadenza").Value))
         rs.Close()
     End Sub
+
+    ' Apre dal menu la maschera modale T, ci esegue azione e la chiude.
+    Friend Shared Sub DalMenu(Of T As Form)(clic As Action, azione As Action(Of T))
+        Dim avvia As New Timer With {.Interval = 300}
+        AddHandler avvia.Tick, Sub()
+                                   Dim d = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If d Is Nothing Then Exit Sub
+                                   avvia.Stop()
+                                   azione(d)
+                                   If d.Visible Then d.Close()
+                               End Sub
+        avvia.Start()
+        clic()
+        avvia.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub J58_ModuloFatturaDalMenu()
+        Dim letto As String = Nothing
+        Dim menu As New frmmenu
+        DalMenu(Of frmparametriModuli)(Sub() menu.ModuloFatturaToolStripMenuItem.PerformClick(), Sub(d) letto = d.TextBox1.Text)
+        menu.Dispose()
+        ' il modulo di base che legge la stampa del documento: righe codice;x;y;carattere;testo
+        Assert.StartsWith("5;0;0;0;", letto)
+        Assert.Contains(vbLf & "150;10;95;9;", letto)
+    End Sub
 End Class

@@ -96,4 +96,17 @@ Public Class FatturaElettronicaTests
         Assert.StartsWith("Pec o Codice univoco destinatario obbligatori", errore.Descrizione)
         Assert.Equal(id, errore.IDFattura)
     End Sub
+
+    <Fact>
+    Public Sub J64_ParametriFatturaElettronicaDalMenu()
+        Dim menu As New frmmenu
+        DocumentiTests.DalMenu(Of frmParametrifatturaelettronica)(Sub() menu.ToolStripMenuItem83.PerformClick(),
+            Sub(d)
+                Dim riga = d.griglia.Rows.Cast(Of System.Windows.Forms.DataGridViewRow).First(Function(r) Convert.ToString(r.Cells(0).Value) = "Denominazione")
+                riga.Cells(1).Value = "DITTA FE PROVA"
+                AnagraficaTests.Clic(d.btn_chiudi)
+            End Sub)
+        menu.Dispose()
+        Assert.Contains("<Denominazione>DITTA FE PROVA</Denominazione>", Convert.ToString(PrimoCampoPrimoRecord("select traccia_fe from parametrigenerali")))
+    End Sub
 End Class

@@ -28,7 +28,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Exit Sub
             End If
             Dim fileName As String = resultsf.nomefilexml
-            Dim xslPath As String = My.Application.Info.DirectoryPath & "\fatturaelettronica.xsl"
+            Dim xslPath As String = My.Application.Info.DirectoryPath & "\assets\fatturaelettronica.xsl"
             Dim outputPath As String = Path.GetTempPath & "\" & Path.GetFileNameWithoutExtension(fileName) & ".html"
 
             ' Load the XML document

@@ -222,14 +222,12 @@ Partial Public Class frmFatturaRichiamaRistampa
             Dim lista As New SortableBindingList(Of FatturaViewModel)(Me.fatturas)
             Me.griglia.DataSource = lista
 
-            ' Column names are matched without regard to case, so "speseripartite" and
-            ' "Speseripartite" refer to the same column.
             With Me.griglia
-                .Columns("IdNumber").Visible = False
-                .Columns("Colore").Visible = False
-                .Columns("TipoDocumento").HeaderText = "Tipo doc."
-                .Columns("DataDoc").HeaderText = "Data"
-                .Columns("NumDoc").HeaderText = "Numero"
+                .Columns("idnumber").Visible = False
+                .Columns("colore").Visible = False
+                .Columns("tipodocumento").HeaderText = "Tipo doc."
+                .Columns("datadoc").HeaderText = "Data"
+                .Columns("numdoc").HeaderText = "Numero"
                 .Columns("NettoDaPagare").HeaderText = "Importo"
                 .Columns("FatturatoDataFattura").HeaderText = "Data fattura"
                 .Columns("FatturatoNumeroFattura").HeaderText = "Numero fattura"
@@ -245,7 +243,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 ' The closing row is always present, so on an empty page row 0 is that closing
                 ' row.
                 If .Rows.Count > 0 Then
-                    idfattura.Text = .Rows(0).Cells("IdNumber").Value
+                    idfattura.Text = .Rows(0).Cells("idnumber").Value
                 End If
             End With
             Me.Cursor = Cursors.Default

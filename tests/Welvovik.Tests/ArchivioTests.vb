@@ -24,9 +24,9 @@ Public Class ArchivioTests
         f.idcliente.Text = "90301"
         AnagraficaTests.Clic(f.btn_ok)
         Application.DoEvents()
-        Dim righe = f.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) CdblX(r.Cells("IdNumber").Value) = id).ToList
+        Dim righe = f.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) CdblX(r.Cells("idnumber").Value) = id).ToList
         Assert.Single(righe)
-        Assert.StartsWith("IMMEDIATA", righe(0).Cells("TipoDocumento").Value.ToString)
+        Assert.StartsWith("IMMEDIATA", righe(0).Cells("tipodocumento").Value.ToString)
         f.Close()
         f.Dispose()
     End Sub

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Xml.Linq
+Imports System.Windows.Forms
 Imports Welvovik
 Imports Welvovik.Welvovik0
 
@@ -108,5 +109,38 @@ Public Class FatturaElettronicaTests
             End Sub)
         menu.Dispose()
         Assert.Contains("<Denominazione>DITTA FE PROVA</Denominazione>", Convert.ToString(PrimoCampoPrimoRecord("select traccia_fe from parametrigenerali")))
+    End Sub
+
+    <Fact>
+    Public Sub J62_LeggiFatturaDaRigaSelezionata()
+        Dim id = FatturaSalvata()
+        Dim fattura = New FatturaElettronicaLocal.FatturaElettronicaUtility().CreaFatturaObj(id)
+        Dim fe As New FatturaElettronicaXML.FatturaElettronicaMia
+        fe.Fatturas.Add(fattura)
+        fe.CreaXMLs()
+        ' l'XML e il suo nome come li registra la creazione della fattura elettronica
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from fatturedati where idnumber=" & id, Conn, 3, 3)
+        rs.Fields("XML").Value = fattura.XML
+        rs.Fields("nomefilexml").Value = "IT01234567897_J62.xml"
+        rs.Update()
+        rs.Close()
+        Dim html = Path.Combine(Path.GetTempPath(), "IT01234567897_J62.html")
+        If File.Exists(html) Then File.Delete(html)
+        ' Archivio documenti, riga della fattura, Utility > Leggi fattura da riga selezionata
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        DocumentiTests.DalMenu(Of FrmBrowser)(Sub() f.ToolStripMenuItem19.PerformClick(), Sub(b) Exit Sub)
+        f.Close()
+        f.Dispose()
+        Dim testo = File.ReadAllText(html)
+        Assert.Contains("CLIENTE FE", testo)
+        Assert.Contains("ARTICOLO 22", testo)
+        Assert.Contains("35.40", testo)
     End Sub
 End Class

@@ -59,7 +59,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         AddHandler CreaFatturaElettronicaToolStripMenuItem.Click, AddressOf CreaFatturaElettronicaToolStripMenuItem_Click
         AddHandler ToolStripMenuItem4.Click, AddressOf ToolStripMenuItem4_Click
         AddHandler ToolStripMenuItem3.Click, AddressOf ToolStripMenuItem3_Click
-        AddHandler ToolStripMenuItem17.Click, AddressOf ToolStripMenuItem17_Click
+        AddHandler ToolStripMenuItem17.Click, AddressOf ToolStripMenuItem17_Click_1
         AddHandler ToolStripMenuItem18.Click, AddressOf ToolStripMenuItem18_Click
         AddHandler LeggiFatturaElettronicaReport.Click, AddressOf LeggiFatturaElettronicToolStripMenuItem_Click
         AddHandler ToolStripMenuItem2.Click, AddressOf ToolStripMenuItem2_Click

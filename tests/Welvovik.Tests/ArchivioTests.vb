@@ -30,4 +30,24 @@ Public Class ArchivioTests
         f.Close()
         f.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub J60_XmlSoloSelezionateRifiutatoSenzaAttivazione()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        ' Fattura elettronica > Crea fattura elettronica XML solo selezionate, e OOP: senza codice
+        ' di attivazione (database di prova, modo demo) il controllo ferma la creazione
+        Assert.False(FatturaElettronicaAbilitata)
+        Assert.ThrowsAny(Of ArgumentException)(Sub() f.ToolStripMenuItem4.PerformClick())
+        Assert.ThrowsAny(Of ArgumentException)(Sub() f.ToolStripMenuItem17.PerformClick())
+        f.Close()
+        f.Dispose()
+        Assert.Equal("", Convert.ToString(PrimoCampoPrimoRecord("select nomefilexml from fatturedati where idnumber=" & id)))
+    End Sub
 End Class

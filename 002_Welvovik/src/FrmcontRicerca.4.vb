@@ -18,11 +18,11 @@ Partial Public Class frmcontricerca
             .ColumnHeadersVisible = False
             .Columns.Add("codicedare", "")
             .Columns.Add("attivita", "ATTIVITA'")
-            .Columns.Add("Dare", "Dare")
+            .Columns.Add("dare", "Dare")
             .Columns.Add("separatore", "")
             .Columns.Add("codiceavere", "")
-            .Columns.Add("PASSIVITA", "PASSIVITA'")
-            .Columns.Add("Avere", "Avere")
+            .Columns.Add("passivita", "PASSIVITA'")
+            .Columns.Add("avere", "Avere")
             .Columns("dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("separatore").DefaultCellStyle.BackColor = Color.Red

@@ -179,10 +179,10 @@ Partial Public Class frmcontricerca
             .ColumnCount = 0
             .AlternatingRowsDefaultCellStyle.BackColor = Nothing
             With frm.griglia
-                .Columns.Add("Codice", "Codice")
+                .Columns.Add("codice", "Codice")
                 .Columns.Add("descrizione", "Conto'")
-                .Columns.Add("Dare", "Dare")
-                .Columns.Add("Avere", "Avere")
+                .Columns.Add("dare", "Dare")
+                .Columns.Add("avere", "Avere")
                 .Columns("dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .Columns("avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .RowCount = 0
@@ -251,12 +251,12 @@ Partial Public Class frmcontricerca
                 .Rows.Add()
                 lastRow += 1
                 .Rows.Add()
-                .Item("Descrizione", lastRow).Value = "Totali"
+                .Item("descrizione", lastRow).Value = "Totali"
                 .Item("dare", lastRow).Value = Format(tdare, Module1.SFormato)
                 .Item("avere", lastRow).Value = Format(tavere, Module1.SFormato)
                 lastRow += 1
                 .Rows.Add()
-                .Item("Descrizione", lastRow).Value = "Saldo"
+                .Item("descrizione", lastRow).Value = "Saldo"
                 ' For example, tdare 1000 and tavere 1200 show Saldo 200 under Avere. An exact
                 ' zero also goes to Avere, shown as 0.
                 If tdare - tavere > 0 Then

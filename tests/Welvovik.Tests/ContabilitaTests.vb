@@ -337,4 +337,41 @@ Public Class ContabilitaTests
         f.Dispose()
         Assert.Equal("91701", codcli)
     End Sub
+
+    ''' <summary>Esegue l'azione che apre un FrmElenco modale e ne legge la griglia prima di chiuderlo.</summary>
+    Private Shared Function Elenco(azione As Action, leggi As Func(Of DataGridView, Object)) As Object
+        Dim letto As Object = Nothing
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.OfType(Of FrmElenco).FirstOrDefault(Function(x) x.Visible)
+                               If f Is Nothing Or letto IsNot Nothing Then Exit Sub
+                               letto = leggi(f.griglia)
+                               f.Close()
+                           End Sub
+        t.Start()
+        azione()
+        t.Dispose()
+        Return letto
+    End Function
+
+    ' J76: Conteggio Iva somma i conti iva, il Bilancino i mastri (codice …000) dello stato patrimoniale.
+    <Fact>
+    Public Sub ConteggioIvaEBilancino()
+        Conn.Execute("update contpiano set contoiva=1 where codice='9901001'")
+        Conn.Execute("delete from contpiano where codice='9903000'")
+        Conn.Execute("insert into contpiano (codice,descrizione,sezionebilancio) values ('9903000','ATTIVO PROVA','P')")
+        Registra("12/03/" & MyAnnoContabile, 30)
+        Dim f As New frmcontricerca
+        f.Show()
+        Dim iva = Elenco(Sub() f.Button4.PerformClick(),
+            Function(g) g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("codice").Value) = "9901001").Cells("dare").Value)
+        Assert.Equal(Format(30D, SFormato), iva)
+        Dim id = CLng(Valore("select max(id) from contregistrazioni where idcausale=901"))
+        Conn.Execute("update contregistrazionidett set codice='9903001' where idregistrazione=" & id & " and codice='9901001'")
+        Dim attivo = Elenco(Sub() f.BilancinoToolStripMenuItem.PerformClick(),
+            Function(g) g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("attivita").Value) = "ATTIVO PROVA").Cells("dare").Value)
+        Assert.Equal(Format(30D, SFormato), attivo)
+        Conn.Execute("delete from contregistrazionidett where codice='9903001'")
+        f.Close()
+    End Sub
 End Class

@@ -328,4 +328,19 @@ Public Class PartitarioTests
         f.Dispose()
         Assert.Equal(Format(122D, SFormato), totale)
     End Sub
+
+    <Fact>
+    Public Sub J71_ScadenzeDellaHomeApronoIlPartitario()
+        Conn.Execute("insert into partitarioclienti (codcliente, tipo, data, scadenza, numdoc, tipodocumento, totaledoc, totale, nrata, note) values (91601,'C',curdate(),curdate(),'P/11','FATTURA',30,30,'1','')")
+        Dim menu As New frmmenu
+        ParametriPerPCObj.listascadenza = True
+        VediScad = True
+        Evento(menu, "OnActivated", EventArgs.Empty)
+        Dim g = menu.grigliascadenze
+        Dim i = Enumerable.Range(0, g.RowCount).First(Function(x) CStr(g("Cliente", x).Value) = "CLIENTE PARTITARIO")
+        Assert.Equal(Format(30D, SFormatoF), g("Importo", i).Value)
+        Dim codcli = Modale(Of Frmpartitario)(Sub() Evento(g, "OnCellDoubleClick", New DataGridViewCellEventArgs(g.Columns("Cliente").Index, i)), Function(f) f.codcli.Text)
+        menu.Dispose()
+        Assert.Equal("91601", codcli)
+    End Sub
 End Class

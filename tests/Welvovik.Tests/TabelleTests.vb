@@ -263,6 +263,30 @@ Public Class TabelleTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub AvanzateGrigliaScriveNellArchivioIlCampoModificato()
+        Conn.Execute("insert into tab_banche (descrizione) values ('BANCA PROVA AVANZATE')")
+        Dim f As New frmAvanzateGriglia With {.mytabella = "tab_banche"}
+        f.Show()
+        Dim riga = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) "BANCA PROVA AVANZATE".Equals(r.Cells("descrizione").Value))
+        f.griglia.CurrentCell = riga.Cells("descrizione")
+        f.griglia.BeginEdit(True)
+        f.griglia.EditingControl.Text = "BANCA MODIFICATA AVANZATE"
+        f.griglia.EndEdit()
+        Assert.Equal(riga.Cells("id").Value, Valore("select id from tab_banche where descrizione='BANCA MODIFICATA AVANZATE'"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ParametriMySqlMostraLaConnessioneDelFile()
+        Dim f As New frmparametriMySql
+        f.Show()
+        Assert.Equal("127.0.0.1", f.server.Text)
+        Assert.Equal("welvovik_test", f.nomedatabase.Text)
+        Assert.Equal("welvovik", f.nomeutente.Text)
+        f.Close()
+    End Sub
+
     ''' <summary>
     ''' Esegue l'azione e chiude ogni maschera che apre, annotandone il tipo; frmlogin1 riceve la
     ''' password di amministratore (vuota nel database di prova).

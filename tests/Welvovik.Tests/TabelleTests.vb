@@ -183,6 +183,20 @@ Public Class TabelleTests
     End Sub
 
     <Fact>
+    Public Sub TabelleVarieBancheSalvaERilegge()
+        Dim f As New frmBanche
+        f.Show()
+        f.Descrizione.Text = "BANCA DI PROVA TABELLE"
+        f.btn_salva.PerformClick()
+        Dim id = Valore("select id from tab_banche where descrizione='BANCA DI PROVA TABELLE'")
+        Assert.NotNull(id)
+        Assert.Equal("", f.Descrizione.Text)
+        f.Id.Text = id.ToString
+        Assert.Equal("BANCA DI PROVA TABELLE", f.Descrizione.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub TabelleVarieStringhePerVenditaSalva()
         Dim f As New frmStringhePerVendita
         f.Show()

@@ -349,6 +349,8 @@ Public Class TabelleTests
         Assert.Equal({"frmEditListeJson"}, MaschereAperte(Sub() m.NomiMagazziniToolStripMenuItem.PerformClick()))
         Assert.Equal({"frmEditListeJson"}, MaschereAperte(Sub() m.StringheRicevitoEConsegnatoToolStripMenuItem.PerformClick()))
         Assert.Equal({"FrmCambioPassword"}, MaschereAperte(Sub() m.ToolStripMenuItem73.PerformClick()))
+        Assert.Equal({"frmparametriModuli"}, MaschereAperte(Sub() m.ModuloFatturaToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmparametriModulireport"}, MaschereAperte(Sub() m.ModuloFatturaReportToolStripMenuItem.PerformClick()))
         Assert.Equal({"frmlogin1", "FrmAvanzate"}, MaschereAperte(Sub() m.ToolStripMenuItem3.PerformClick()))
 
         ' Un utente senza la chiave 22 (Gestione parametri) non apre le tabelle

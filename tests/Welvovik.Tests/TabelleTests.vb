@@ -183,6 +183,20 @@ Public Class TabelleTests
     End Sub
 
     <Fact>
+    Public Sub TabelleVarieBancheSalvaERilegge()
+        Dim f As New frmBanche
+        f.Show()
+        f.Descrizione.Text = "BANCA DI PROVA TABELLE"
+        f.btn_salva.PerformClick()
+        Dim id = Valore("select id from tab_banche where descrizione='BANCA DI PROVA TABELLE'")
+        Assert.NotNull(id)
+        Assert.Equal("", f.Descrizione.Text)
+        f.Id.Text = id.ToString
+        Assert.Equal("BANCA DI PROVA TABELLE", f.Descrizione.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub TabelleVarieStringhePerVenditaSalva()
         Dim f As New frmStringhePerVendita
         f.Show()
@@ -263,6 +277,30 @@ Public Class TabelleTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub AvanzateGrigliaScriveNellArchivioIlCampoModificato()
+        Conn.Execute("insert into tab_banche (descrizione) values ('BANCA PROVA AVANZATE')")
+        Dim f As New frmAvanzateGriglia With {.mytabella = "tab_banche"}
+        f.Show()
+        Dim riga = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) "BANCA PROVA AVANZATE".Equals(r.Cells("descrizione").Value))
+        f.griglia.CurrentCell = riga.Cells("descrizione")
+        f.griglia.BeginEdit(True)
+        f.griglia.EditingControl.Text = "BANCA MODIFICATA AVANZATE"
+        f.griglia.EndEdit()
+        Assert.Equal(riga.Cells("id").Value, Valore("select id from tab_banche where descrizione='BANCA MODIFICATA AVANZATE'"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ParametriMySqlMostraLaConnessioneDelFile()
+        Dim f As New frmparametriMySql
+        f.Show()
+        Assert.Equal("127.0.0.1", f.server.Text)
+        Assert.Equal("welvovik_test", f.nomedatabase.Text)
+        Assert.Equal("welvovik", f.nomeutente.Text)
+        f.Close()
+    End Sub
+
     ''' <summary>
     ''' Esegue l'azione e chiude ogni maschera che apre, annotandone il tipo; frmlogin1 riceve la
     ''' password di amministratore (vuota nel database di prova).
@@ -311,6 +349,8 @@ Public Class TabelleTests
         Assert.Equal({"frmEditListeJson"}, MaschereAperte(Sub() m.NomiMagazziniToolStripMenuItem.PerformClick()))
         Assert.Equal({"frmEditListeJson"}, MaschereAperte(Sub() m.StringheRicevitoEConsegnatoToolStripMenuItem.PerformClick()))
         Assert.Equal({"FrmCambioPassword"}, MaschereAperte(Sub() m.ToolStripMenuItem73.PerformClick()))
+        Assert.Equal({"frmparametriModuli"}, MaschereAperte(Sub() m.ModuloFatturaToolStripMenuItem.PerformClick()))
+        Assert.Equal({"frmparametriModulireport"}, MaschereAperte(Sub() m.ModuloFatturaReportToolStripMenuItem.PerformClick()))
         Assert.Equal({"frmlogin1", "FrmAvanzate"}, MaschereAperte(Sub() m.ToolStripMenuItem3.PerformClick()))
 
         ' Un utente senza la chiave 22 (Gestione parametri) non apre le tabelle

@@ -7,7 +7,7 @@ Public Class frmImportAccoding
         Next
         griglia.Rows.Clear()
         griglia.ColumnCount = 0
-        griglia.Columns.Add("Dalcampo", "Dal Campo")
+        griglia.Columns.Add("dalcampo", "Dal Campo")
         griglia.Columns.Add("alcampo", "Al Campo")
 
 
@@ -36,7 +36,7 @@ Public Class frmImportAccoding
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         griglia.Rows.Add()
-        griglia.Rows(griglia.RowCount - 1).Cells("Dalcampo").Value = ListBoxdalla.Text
+        griglia.Rows(griglia.RowCount - 1).Cells("dalcampo").Value = ListBoxdalla.Text
         griglia.Rows(griglia.RowCount - 1).Cells("alcampo").Value = ListBoxalla.Text
     End Sub
 

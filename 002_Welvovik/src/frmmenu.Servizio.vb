@@ -133,6 +133,46 @@ Partial Public Class frmmenu
         EseguiMacroArchivi("delete from valoridefault")
     End Sub
 
+    Private Sub ToolStripMenuItem40_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem40.Click
+        EseguiMacroArchivi("delete from magazz where nonvisibile")
+    End Sub
+
+    Private Sub ToolStripMenuItem53_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem53.Click
+        EseguiMacroArchivi("update magazz set nonvisibile=1 where codice not in (select codice from storico)")
+    End Sub
+
+    Private Sub ToolStripMenuItem33_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem33.Click
+        If MsgBox("Confermi questa operazione?", vbYesNo + vbQuestion) = vbYes Then
+            Cursor = Cursors.WaitCursor
+            Call New ClassiVarie().AdeguaBarcode()
+            Cursor = Cursors.Default
+            MsgBox("Operazione completata", vbInformation)
+        End If
+    End Sub
+
+    Private Sub ToolStripMenuItem51_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem51.Click
+        With New FrmGestioneArchivi
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Ripara tabelle: REPAIR TABLE su ogni tabella dello schema, scorse come in Elimina null.
+    ''' </summary>
+    Private Sub ToolStripMenuItem61_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem61.Click
+        Dim rsN As New ADODB.Recordset
+        Cursor = Cursors.WaitCursor
+        rsN.Open("SELECT table_name FROM INFORMATION_SCHEMA.TABLES where table_schema=database()", Conn, 3, 3)
+        Do Until rsN.EOF
+            Conn.Execute("repair table `" & rsN!table_name.Value & "`")
+            rsN.MoveNext()
+        Loop
+        rsN.Close()
+        Cursor = Cursors.Default
+        MsgBox("Operazione completata", vbInformation)
+    End Sub
+
     ''' <summary>
     ''' Come gli altri comandi di Macro su archivi: password di amministratore, conferma, esecuzione.
     ''' </summary>

@@ -202,4 +202,58 @@ Public Class ServizioTests
         menu.Dispose()
         Assert.Equal(0, elenchi)
     End Sub
+
+    <Fact>
+    Public Sub ImportListiniDaExcelCreaGliArticoliConMarcaERicarica()
+        Conn.Execute("delete from magazz where codice='LST01'")
+        Dim foglio = Path.Combine(Path.GetTempPath(), "listino-servizio.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("Listino")
+            ws.Cell(1, 1).Value = "Codice"
+            ws.Cell(2, 1).Value = "LST01"
+            ws.Cell(2, 2).Value = "8001234567895"
+            ws.Cell(2, 3).Value = "vite m6"
+            ws.Cell(2, 4).Value = 10
+            ws.Cell(2, 5).Value = "PZ"
+            wb.SaveAs(foglio)
+        End Using
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmlistiniimport)(
+            Sub() menu.ToolStripMenuItem28.PerformClick(),
+            Sub(f)
+                f.nomefiletxt.Text = foglio
+                f.marca.Text = "ACME"
+                f.ricarica1.Text = "0"
+                ConRisposte(Sub() f.Button2.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("VITE M6", Valore("select descrizione from magazz where codice='LST01'"))
+        Assert.Equal("ACME", Valore("select marca from magazz where codice='LST01'"))
+        Assert.Equal(10D, CDec(Valore("select costo from magazz where codice='LST01'")))
+        Dim iva = CDec(Valore("select codiceivadefault from parametrigenerali order by id limit 1"))
+        Assert.Equal(Math.Round(10D * (1 + iva / 100), 2), Math.Round(CDec(Valore("select prezzo1 from magazz where codice='LST01'")), 2))
+    End Sub
+
+    <Fact>
+    Public Sub AccodingCopiaICampiDaUnaTabellaAllAltra()
+        Conn.Execute("delete from produttori")
+        Conn.Execute("insert into categoria (codice,descrizione) values ('ACC','ACCODING PROVA')")
+        Directory.CreateDirectory(Path.Combine(My.Application.Info.DirectoryPath, "assets"))
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmImportAccoding)(
+            Sub() menu.ToolStripMenuItem74.PerformClick(),
+            Sub(f)
+                f.Dallatabella.SelectedItem = "categoria"
+                f.Allatabella.SelectedItem = "produttori"
+                f.ListBoxdalla.SelectedItem = f.ListBoxdalla.Items.Cast(Of String).First(Function(x) x.ToLower = "codice")
+                f.ListBoxalla.SelectedItem = "nome"
+                f.Button1.PerformClick()
+                f.ListBoxdalla.SelectedItem = f.ListBoxdalla.Items.Cast(Of String).First(Function(x) x.ToLower = "descrizione")
+                f.ListBoxalla.SelectedItem = "cognome"
+                f.Button1.PerformClick()
+                ConRisposte(Sub() f.Button2.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("ACCODING PROVA", Valore("select cognome from produttori where nome='ACC'"))
+    End Sub
 End Class

@@ -256,4 +256,52 @@ Public Class ServizioTests
         menu.Dispose()
         Assert.Equal("ACCODING PROVA", Valore("select cognome from produttori where nome='ACC'"))
     End Sub
+
+    <Fact>
+    Public Sub FunzioniPdfCreaIlPdfDalTesto()
+        Dim pdf = Path.Combine(Path.GetTempPath(), "servizio-appunti.pdf")
+        File.Delete(pdf)
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmCreaPDFDaClipBoard)(
+            Sub() menu.ToolStripMenuItem90.PerformClick(),
+            Sub(f)
+                f.nomefile.Text = pdf
+                f.testo.Text = "Testo dagli appunti"
+                ConRisposte(Sub() f.btn_creapdf.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("%PDF", File.ReadAllText(pdf).Substring(0, 4))
+        Assert.Equal("Creato il file " & pdf, Messaggi.Single())
+    End Sub
+
+    <Fact>
+    Public Sub AttivazioneSoftwareConCodiceErratoRestaInProva()
+        Dim chiave = ParametriObj.keycodeB
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of FrmProtez1)(
+            Sub() menu.ToolStripMenuItem30.PerformClick(),
+            Sub(f)
+                f.codiceattivazione.Text = "12345"
+                ConRisposte(Sub() f.btn_attiva.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("Codice di attivazione errato", Messaggi.Single())
+        Assert.Equal(chiave, ParametriObj.keycodeB)
+    End Sub
+
+    <Fact>
+    Public Sub ImportDaAltroSchemaSegnaGliArticoliGiaPresenti()
+        Dim dir = My.Application.Info.DirectoryPath
+        Dim origine = {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik"}
+        File.WriteAllLines(Path.Combine(dir, "2parametrimysql2.txt"), origine)
+        File.WriteAllLines(dir & "\2parametrimysql2.txt", origine)
+        Conn.Execute("update magazz set importdaaltratabella=1")
+        Conn.Execute("delete from magazz where codice='IMPSRC'")
+        Conn.Execute("insert into magazz (codice,descrizione,importdaaltratabella,nonvisibile) values ('IMPSRC','DA ALTRO SCHEMA',0,0)")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.ToolStripMenuItem68.PerformClick())
+        menu.Dispose()
+        Assert.Equal(1, CInt(Valore("select importdaaltratabella from magazz where codice='IMPSRC'")))
+        Assert.Contains("Articoli inseriti nuovi: 0", Messaggi.Last())
+    End Sub
 End Class

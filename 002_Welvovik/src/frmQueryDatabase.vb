@@ -21,25 +21,22 @@ Public Class frmQueryDatabase
     Private Sub btn_esegui_Click(sender As Object, e As EventArgs) Handles btn_esegui.Click
         Dim frm As New FrmElenco
         Dim stringaConnessione As String
-        Dim db As OleDbConnection
-        Dim queryData As OleDbDataAdapter
-
-        Dim ds As New DataSet
+        ' System.Data.OleDb non funziona sotto Mono: l'archivio Access si legge con ADODB (ODBC).
+        Dim db As New ADODB.Connection
+        Dim rs As New ADODB.Recordset
 
         If File.Exists(nomedatabase.Text) = False Then Exit Sub
         ' Case-insensitive prefix match; any spaces or line breaks before SELECT make it exit
         ' without a message.
         If query.Text.ToUpper Like "SELECT*" = False Then Exit Sub
         stringaConnessione = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & nomedatabase.Text
-        db = New OleDbConnection(stringaConnessione)
         Dim sql As String
         sql = query.Text
 
         Try
-            db.Open()
-            queryData = New OleDbDataAdapter(sql, db)
-            queryData.Fill(ds)
-            frm.griglia.DataSource = ds.Tables(0)
+            db.Open(stringaConnessione)
+            rs.Open(sql, db, 3, 3)
+            RiempiGrigliaFromRst(rs, frm.griglia)
 
         Catch ex As Exception
 

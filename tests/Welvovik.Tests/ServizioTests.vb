@@ -188,19 +188,21 @@ Public Class ServizioTests
     End Sub
 
     <Fact>
-    Public Sub EseguiSelectSenzaArchivioNonApreNulla()
+    Public Sub EseguiSelectSuUnFileCheNonEAccessMostraLErrore()
+        Dim mdb = Path.Combine(Path.GetTempPath(), "servizio-non-access.mdb")
+        File.WriteAllText(mdb, "non è un archivio")
         Dim menu As New frmmenu
-        Dim elenchi As Integer = -1
+        Dim righe As Integer = -1
         CassaAiuto.ConMaschera(Of frmQueryDatabase)(
             Sub() menu.EseguiSelectToolStripMenuItem.PerformClick(),
             Sub(f)
-                f.nomedatabase.Text = Path.Combine(Path.GetTempPath(), "non-esiste.mdb")
+                f.nomedatabase.Text = mdb
                 f.query.Text = "select * from clienti"
-                f.btn_esegui.PerformClick()
-                elenchi = Application.OpenForms.OfType(Of FrmElenco).Count()
+                CassaAiuto.ConMaschera(Of FrmElenco)(Sub() ConRisposte(Sub() f.btn_esegui.PerformClick()), Sub(el) righe = el.griglia.RowCount)
             End Sub)
         menu.Dispose()
-        Assert.Equal(0, elenchi)
+        Assert.Equal(0, righe)
+        Assert.NotEmpty(Messaggi.Single())
     End Sub
 
     <Fact>

@@ -160,4 +160,19 @@ Public Class PrestashopTests
         menu.Dispose()
         Assert.Equal(2L, CLng(conteggio))
     End Sub
+
+    <Fact>
+    Public Sub PannelloDalMenuEsegueIlComandoSulNegozio()
+        Conn.Execute("delete from ps_stock_available where id_product=77")
+        Conn.Execute("insert into ps_stock_available (id_product,id_product_attribute,id_shop,quantity) values (77,0,1,1)")
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmprestashoppanel)(
+            Sub() menu.InviaSuPrestashopToolStripMenuItem.PerformClick(),
+            Sub(f)
+                f.TestoG1.Text = "update ps_stock_available set quantity=5 where id_product=77"
+                ConfermaMessaggi(Sub() f.Button6.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(5, CInt(PrimoCampoPrimoRecord("select quantity from ps_stock_available where id_product=77")))
+    End Sub
 End Class

@@ -50,6 +50,37 @@ Partial Public Class frmmenu
         CopiaDiSicurezza("", "storico")
     End Sub
 
+    ''' <summary>
+    ''' Come Aggiorna anagrafica da altro database: l'altro archivio è in 2parametrimysql2.txt; la
+    ''' sua esistenza1 diventa l'esistenza2 dell'articolo con lo stesso codice.
+    ''' </summary>
+    Private Sub AggiornaEsistenza2DaAltroDatabaseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AggiornaEsistenza2DaAltroDatabaseToolStripMenuItem.Click
+        If File.Exists(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt") = False Then Exit Sub
+        If MsgBox("Questa procedura aggiorna l'esistenza 2 degli articoli dall'altro archivio. Continuare?", vbQuestion + vbYesNo) = vbNo Then Exit Sub
+        Dim cnorig As New ADODB.Connection
+        Dim rsorig As New ADODB.Recordset
+        Dim rs As New ADODB.Recordset
+        Dim aggiornati As Integer = 0
+        Cursor = Cursors.WaitCursor
+        cnorig.CursorLocation = 3
+        cnorig.Open(Join(File.ReadAllLines(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt"), ";"))
+        rsorig.Open("select codice,esistenza1 from magazz", cnorig, 3, 3)
+        Do While Not rsorig.EOF
+            ApriPerCodice(rs, "magazz", rsorig.Fields("codice"), Conn)
+            If Not rs.BOF Then
+                rs.Fields("esistenza2").Value = rsorig.Fields("esistenza1").Value
+                rs.Update()
+                aggiornati += 1
+            End If
+            rs.Close()
+            rsorig.MoveNext()
+        Loop
+        rsorig.Close()
+        cnorig.Close()
+        Cursor = Cursors.Default
+        MsgBox("Articoli aggiornati: " & aggiornati, vbInformation)
+    End Sub
+
     Private Sub PresenzePersonaleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PresenzePersonaleToolStripMenuItem.Click
         With New frmpreenzedipendenti
             .ShowDialog()

@@ -306,4 +306,18 @@ Public Class ServizioTests
         Assert.Equal(1, CInt(Valore("select importdaaltratabella from magazz where codice='IMPSRC'")))
         Assert.Contains("Articoli inseriti nuovi: 0", Messaggi.Last())
     End Sub
+
+    <Fact>
+    Public Sub AggiornaEsistenza2DaAltroDatabase()
+        Dim dir = My.Application.Info.DirectoryPath
+        Dim origine = {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik"}
+        File.WriteAllLines(Path.Combine(dir, "2parametrimysql2.txt"), origine)
+        File.WriteAllLines(dir & "\2parametrimysql2.txt", origine)
+        Conn.Execute("delete from magazz where codice='ES2'")
+        Conn.Execute("insert into magazz (codice,descrizione,esistenza1,esistenza2) values ('ES2','ESISTENZA DUE',7,0)")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.AggiornaEsistenza2DaAltroDatabaseToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal(7.0, CDbl(Valore("select esistenza2 from magazz where codice='ES2'")))
+    End Sub
 End Class

@@ -50,6 +50,37 @@ Partial Public Class frmmenu
         CopiaDiSicurezza("", "storico")
     End Sub
 
+    ''' <summary>
+    ''' Come Aggiorna anagrafica da altro database: l'altro archivio è in 2parametrimysql2.txt; la
+    ''' sua esistenza1 diventa l'esistenza2 dell'articolo con lo stesso codice.
+    ''' </summary>
+    Private Sub AggiornaEsistenza2DaAltroDatabaseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AggiornaEsistenza2DaAltroDatabaseToolStripMenuItem.Click
+        If File.Exists(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt") = False Then Exit Sub
+        If MsgBox("Questa procedura aggiorna l'esistenza 2 degli articoli dall'altro archivio. Continuare?", vbQuestion + vbYesNo) = vbNo Then Exit Sub
+        Dim cnorig As New ADODB.Connection
+        Dim rsorig As New ADODB.Recordset
+        Dim rs As New ADODB.Recordset
+        Dim aggiornati As Integer = 0
+        Cursor = Cursors.WaitCursor
+        cnorig.CursorLocation = 3
+        cnorig.Open(Join(File.ReadAllLines(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt"), ";"))
+        rsorig.Open("select codice,esistenza1 from magazz", cnorig, 3, 3)
+        Do While Not rsorig.EOF
+            ApriPerCodice(rs, "magazz", rsorig.Fields("codice"), Conn)
+            If Not rs.BOF Then
+                rs.Fields("esistenza2").Value = rsorig.Fields("esistenza1").Value
+                rs.Update()
+                aggiornati += 1
+            End If
+            rs.Close()
+            rsorig.MoveNext()
+        Loop
+        rsorig.Close()
+        cnorig.Close()
+        Cursor = Cursors.Default
+        MsgBox("Articoli aggiornati: " & aggiornati, vbInformation)
+    End Sub
+
     Private Sub PresenzePersonaleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PresenzePersonaleToolStripMenuItem.Click
         With New frmpreenzedipendenti
             .ShowDialog()
@@ -131,6 +162,46 @@ Partial Public Class frmmenu
 
     Private Sub ToolStripMenuItem64_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem64.Click
         EseguiMacroArchivi("delete from valoridefault")
+    End Sub
+
+    Private Sub ToolStripMenuItem40_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem40.Click
+        EseguiMacroArchivi("delete from magazz where nonvisibile")
+    End Sub
+
+    Private Sub ToolStripMenuItem53_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem53.Click
+        EseguiMacroArchivi("update magazz set nonvisibile=1 where codice not in (select codice from storico)")
+    End Sub
+
+    Private Sub ToolStripMenuItem33_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem33.Click
+        If MsgBox("Confermi questa operazione?", vbYesNo + vbQuestion) = vbYes Then
+            Cursor = Cursors.WaitCursor
+            Call New ClassiVarie().AdeguaBarcode()
+            Cursor = Cursors.Default
+            MsgBox("Operazione completata", vbInformation)
+        End If
+    End Sub
+
+    Private Sub ToolStripMenuItem51_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem51.Click
+        With New FrmGestioneArchivi
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Ripara tabelle: REPAIR TABLE su ogni tabella dello schema, scorse come in Elimina null.
+    ''' </summary>
+    Private Sub ToolStripMenuItem61_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem61.Click
+        Dim rsN As New ADODB.Recordset
+        Cursor = Cursors.WaitCursor
+        rsN.Open("SELECT table_name FROM INFORMATION_SCHEMA.TABLES where table_schema=database()", Conn, 3, 3)
+        Do Until rsN.EOF
+            Conn.Execute("repair table `" & rsN!table_name.Value & "`")
+            rsN.MoveNext()
+        Loop
+        rsN.Close()
+        Cursor = Cursors.Default
+        MsgBox("Operazione completata", vbInformation)
     End Sub
 
     ''' <summary>

@@ -188,18 +188,136 @@ Public Class ServizioTests
     End Sub
 
     <Fact>
-    Public Sub EseguiSelectSenzaArchivioNonApreNulla()
+    Public Sub EseguiSelectSuUnFileCheNonEAccessMostraLErrore()
+        Dim mdb = Path.Combine(Path.GetTempPath(), "servizio-non-access.mdb")
+        File.WriteAllText(mdb, "non è un archivio")
         Dim menu As New frmmenu
-        Dim elenchi As Integer = -1
+        Dim righe As Integer = -1
         CassaAiuto.ConMaschera(Of frmQueryDatabase)(
             Sub() menu.EseguiSelectToolStripMenuItem.PerformClick(),
             Sub(f)
-                f.nomedatabase.Text = Path.Combine(Path.GetTempPath(), "non-esiste.mdb")
+                f.nomedatabase.Text = mdb
                 f.query.Text = "select * from clienti"
-                f.btn_esegui.PerformClick()
-                elenchi = Application.OpenForms.OfType(Of FrmElenco).Count()
+                CassaAiuto.ConMaschera(Of FrmElenco)(Sub() ConRisposte(Sub() f.btn_esegui.PerformClick()), Sub(el) righe = el.griglia.RowCount)
             End Sub)
         menu.Dispose()
-        Assert.Equal(0, elenchi)
+        Assert.Equal(0, righe)
+        Assert.NotEmpty(Messaggi.Single())
+    End Sub
+
+    <Fact>
+    Public Sub ImportListiniDaExcelCreaGliArticoliConMarcaERicarica()
+        Conn.Execute("delete from magazz where codice='LST01'")
+        Dim foglio = Path.Combine(Path.GetTempPath(), "listino-servizio.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("Listino")
+            ws.Cell(1, 1).Value = "Codice"
+            ws.Cell(2, 1).Value = "LST01"
+            ws.Cell(2, 2).Value = "8001234567895"
+            ws.Cell(2, 3).Value = "vite m6"
+            ws.Cell(2, 4).Value = 10
+            ws.Cell(2, 5).Value = "PZ"
+            wb.SaveAs(foglio)
+        End Using
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmlistiniimport)(
+            Sub() menu.ToolStripMenuItem28.PerformClick(),
+            Sub(f)
+                f.nomefiletxt.Text = foglio
+                f.marca.Text = "ACME"
+                f.ricarica1.Text = "0"
+                ConRisposte(Sub() f.Button2.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("VITE M6", Valore("select descrizione from magazz where codice='LST01'"))
+        Assert.Equal("ACME", Valore("select marca from magazz where codice='LST01'"))
+        Assert.Equal(10D, CDec(Valore("select costo from magazz where codice='LST01'")))
+        Dim iva = CDec(Valore("select codiceivadefault from parametrigenerali order by id limit 1"))
+        Assert.Equal(Math.Round(10D * (1 + iva / 100), 2), Math.Round(CDec(Valore("select prezzo1 from magazz where codice='LST01'")), 2))
+    End Sub
+
+    <Fact>
+    Public Sub AccodingCopiaICampiDaUnaTabellaAllAltra()
+        Conn.Execute("delete from produttori")
+        Conn.Execute("insert into categoria (codice,descrizione) values ('ACC','ACCODING PROVA')")
+        Directory.CreateDirectory(Path.Combine(My.Application.Info.DirectoryPath, "assets"))
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmImportAccoding)(
+            Sub() menu.ToolStripMenuItem74.PerformClick(),
+            Sub(f)
+                f.Dallatabella.SelectedItem = "categoria"
+                f.Allatabella.SelectedItem = "produttori"
+                f.ListBoxdalla.SelectedItem = f.ListBoxdalla.Items.Cast(Of String).First(Function(x) x.ToLower = "codice")
+                f.ListBoxalla.SelectedItem = "nome"
+                f.Button1.PerformClick()
+                f.ListBoxdalla.SelectedItem = f.ListBoxdalla.Items.Cast(Of String).First(Function(x) x.ToLower = "descrizione")
+                f.ListBoxalla.SelectedItem = "cognome"
+                f.Button1.PerformClick()
+                ConRisposte(Sub() f.Button2.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("ACCODING PROVA", Valore("select cognome from produttori where nome='ACC'"))
+    End Sub
+
+    <Fact>
+    Public Sub FunzioniPdfCreaIlPdfDalTesto()
+        Dim pdf = Path.Combine(Path.GetTempPath(), "servizio-appunti.pdf")
+        File.Delete(pdf)
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of frmCreaPDFDaClipBoard)(
+            Sub() menu.ToolStripMenuItem90.PerformClick(),
+            Sub(f)
+                f.nomefile.Text = pdf
+                f.testo.Text = "Testo dagli appunti"
+                ConRisposte(Sub() f.btn_creapdf.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("%PDF", File.ReadAllText(pdf).Substring(0, 4))
+        Assert.Equal("Creato il file " & pdf, Messaggi.Single())
+    End Sub
+
+    <Fact>
+    Public Sub AttivazioneSoftwareConCodiceErratoRestaInProva()
+        Dim chiave = ParametriObj.keycodeB
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of FrmProtez1)(
+            Sub() menu.ToolStripMenuItem30.PerformClick(),
+            Sub(f)
+                f.codiceattivazione.Text = "12345"
+                ConRisposte(Sub() f.btn_attiva.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("Codice di attivazione errato", Messaggi.Single())
+        Assert.Equal(chiave, ParametriObj.keycodeB)
+    End Sub
+
+    <Fact>
+    Public Sub ImportDaAltroSchemaSegnaGliArticoliGiaPresenti()
+        Dim dir = My.Application.Info.DirectoryPath
+        Dim origine = {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik"}
+        File.WriteAllLines(Path.Combine(dir, "2parametrimysql2.txt"), origine)
+        File.WriteAllLines(dir & "\2parametrimysql2.txt", origine)
+        Conn.Execute("update magazz set importdaaltratabella=1")
+        Conn.Execute("delete from magazz where codice='IMPSRC'")
+        Conn.Execute("insert into magazz (codice,descrizione,importdaaltratabella,nonvisibile) values ('IMPSRC','DA ALTRO SCHEMA',0,0)")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.ToolStripMenuItem68.PerformClick())
+        menu.Dispose()
+        Assert.Equal(1, CInt(Valore("select importdaaltratabella from magazz where codice='IMPSRC'")))
+        Assert.Contains("Articoli inseriti nuovi: 0", Messaggi.Last())
+    End Sub
+
+    <Fact>
+    Public Sub AggiornaEsistenza2DaAltroDatabase()
+        Dim dir = My.Application.Info.DirectoryPath
+        Dim origine = {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik"}
+        File.WriteAllLines(Path.Combine(dir, "2parametrimysql2.txt"), origine)
+        File.WriteAllLines(dir & "\2parametrimysql2.txt", origine)
+        Conn.Execute("delete from magazz where codice='ES2'")
+        Conn.Execute("insert into magazz (codice,descrizione,esistenza1,esistenza2) values ('ES2','ESISTENZA DUE',7,0)")
+        Dim menu As New frmmenu
+        ConRisposte(Sub() menu.AggiornaEsistenza2DaAltroDatabaseToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal(7.0, CDbl(Valore("select esistenza2 from magazz where codice='ES2'")))
     End Sub
 End Class

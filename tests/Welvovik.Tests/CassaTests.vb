@@ -266,6 +266,27 @@ Public Class CassaTests
     End Sub
 
     <Fact>
+    Public Sub VendutoDelRegistratoreEntraNellaListaDiVendita()
+        Dim cartella = Path.Combine(Path.GetTempPath(), "welvovik-cassa-scontrini")
+        Directory.CreateDirectory(cartella)
+        Directory.CreateDirectory(Path.Combine(My.Application.Info.DirectoryPath, "filetemp"))
+        File.WriteAllText(Path.Combine(cartella, "ricevuto.txt"), "4711,0,0,0,0,0,0,0,3000,450" & vbCr)
+        Conn.Execute("delete from magazz where codice='4711'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,codiceiva,prezzo1) values ('4711','LATTE','PZ',22,1.5)")
+        Conn.Execute("update parametriperpc set percorsoscontrini='" & cartella & "' where identificativopc=" & IdentificativoPc)
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Dim menu As New frmmenu
+        Dim righe As Integer
+        CassaAiuto.ConMaschera(Of Frmtentatavendita)(
+            Sub() menu.ToolStripMenuItem67.PerformClick(),
+            Sub(t) CassaAiuto.ConMaschera(Of frmArticoloscarico)(Sub() t.Button7.PerformClick(), Sub(l) righe = l.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)))
+        menu.Dispose()
+        Assert.Equal(1, righe)
+        Assert.Equal(3D, CDec(Valore("select `quantità` from vendite where tipooperazione=1 and codice='4711' and cassan=" & Cassan)))
+        Assert.Equal(1.5D, CDec(Valore("select prezzo_unitario from vendite where codice='4711' and cassan=" & Cassan)))
+    End Sub
+
+    <Fact>
     Public Sub FidelityPortaAZeroIlPrezzoEAzzeraIPuntiDelleCarteFerme()
         Conn.Execute("update magazz set prezzofidelity=1.2 where codice='CASSA01'")
         Conn.Execute("delete from fidelity where barcode in ('CARDFERMA','CARDVIVA')")

@@ -25,11 +25,4 @@ Partial Class frmmenu
         End With
     End Sub
 
-    Private Sub ToolStripMenuItem51_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem51.Click
-        With New FrmGestioneArchivi
-            .ShowDialog()
-            .Dispose()
-        End With
-    End Sub
-
 End Class

@@ -18,11 +18,4 @@ Partial Public Class frmmenu
             .Dispose()
         End With
     End Sub
-
-    Private Sub ToolStripMenuItem83_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem83.Click
-        With New frmParametrifatturaelettronica
-            .ShowDialog()
-            .Dispose()
-        End With
-    End Sub
 End Class

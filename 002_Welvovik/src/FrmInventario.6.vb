@@ -298,4 +298,49 @@ Partial Public Class FrmInventario
         App.Quit()
         MsgBox("Articoli aggiornati: " & n, vbInformation)
     End Sub
+    ' File DELFI: gli articoli filtrati in articoli.csv nella cartella PercorsoDelfi dei parametri.
+    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem12.Click
+        Dim righe As New List(Of String) From {"codice;codicebarre;descrizione;um;prezzo1;esistenza1"}
+        Dim rs As New ADODB.Recordset
+        rs.Open(CStr(CreaQuery()), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Do Until rs.EOF
+            righe.Add(String.Join(";", NullotoVuoto(rs.Fields("codice").Value), NullotoVuoto(rs.Fields("codicebarre").Value), NullotoVuoto(rs.Fields("descrizione").Value).Replace(";", ","), NullotoVuoto(rs.Fields("um1").Value), Format(Nulloto0(rs.Fields("prezzo1").Value), "0.00"), Nulloto0(rs.Fields("esistenza1").Value)))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        System.IO.File.WriteAllLines(LeggiValoredefault("PercorsoDelfi", 0) & "\articoli.csv", righe)
+        MsgBox("File creato: " & righe.Count - 1 & " articoli", vbInformation)
+    End Sub
+
+    ' Verifica prezzi: file CSV codice;prezzo, in elenco gli articoli con prezzo 1 diverso.
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
+        OpenFileDialog1.Filter = "File CSV|*.csv;*.txt"
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.ShowDialog()
+        If Not System.IO.File.Exists(OpenFileDialog1.FileName) Then Exit Sub
+        Dim ff As New FrmElenco
+        ff.Text = "Verifica prezzi articoli"
+        ff.Flag = "anagraficaarticolo"
+        ff.griglia.Columns.Add("id", "Id")
+        ff.griglia.Columns.Add("codice", "Codice")
+        ff.griglia.Columns.Add("descrizione", "Descrizione")
+        ff.griglia.Columns.Add("prezzo1", "Prezzo 1")
+        ff.griglia.Columns.Add("prezzofile", "Prezzo file")
+        ff.griglia.Columns("id").Visible = False
+        For Each riga In System.IO.File.ReadAllLines(OpenFileDialog1.FileName)
+            Dim campi = riga.Split(";"c)
+            If campi.Length < 2 OrElse Not IsNumeric(campi(1)) Then Continue For
+            Dim cmd As New ADODB.Command
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "select id,codice,descrizione,prezzo1 from magazz where codice=? limit 1"
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, campi(0).Trim.Length), campi(0).Trim))
+            Dim rs As ADODB.Recordset = cmd.Execute()
+            If Not rs.EOF AndAlso CDec(Nulloto0(rs.Fields("prezzo1").Value)) <> CDec(CdblX(campi(1))) Then
+                ff.griglia.Rows.Add(rs.Fields("id").Value, rs.Fields("codice").Value, rs.Fields("descrizione").Value, Format(rs.Fields("prezzo1").Value, SFormatop), Format(CdblX(campi(1)), SFormatop))
+            End If
+            rs.Close()
+        Next
+        ff.ShowDialog()
+        ff.Dispose()
+    End Sub
 End Class

@@ -362,4 +362,23 @@ Public Class InventarioTests
         f.Close()
         Assert.Contains("INVT=20,00", righe)
     End Sub
+    ' Verifica prezzi con file CSV: in elenco solo l'articolo il cui prezzo 1 differisce dal file.
+    <Fact>
+    Public Sub VerificaPrezziConFileCsv()
+        Dim csv = Path.Combine(Path.GetTempPath(), "invtest-prezzi.csv")
+        File.WriteAllLines(csv, {"codice;prezzo", "INVTEST1;5", "INVTEST2;2,5"})
+        Dim f As New FrmInventario
+        f.Show()
+        Dim righe As New List(Of String)
+        ConFile(f.OpenFileDialog1, csv, Sub() ConMaschera(Of FrmElenco)(
+            Sub() f.ToolStripMenuItem8.PerformClick(),
+            Sub(el)
+                For Each r As DataGridViewRow In el.griglia.Rows
+                    righe.Add(r.Cells("codice").Value & " " & r.Cells("prezzofile").Value)
+                Next
+            End Sub))
+        f.Close()
+        Assert.Equal(1, righe.Count)
+        Assert.StartsWith("INVTEST2 2,5", righe(0))
+    End Sub
 End Class

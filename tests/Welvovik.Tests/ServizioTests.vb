@@ -320,4 +320,15 @@ Public Class ServizioTests
         menu.Dispose()
         Assert.Equal(7.0, CDbl(Valore("select esistenza2 from magazz where codice='ES2'")))
     End Sub
+
+    <Fact>
+    Public Sub ListaSchemaMostraLoSchemaInUso()
+        Dim schemi As New List(Of String)
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of FrmElenco)(
+            Sub() menu.ListaSchemaToolStripMenuItem.PerformClick(),
+            Sub(el) schemi.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value))))
+        menu.Dispose()
+        Assert.Contains(NomeSchemaMySql, schemi)
+    End Sub
 End Class

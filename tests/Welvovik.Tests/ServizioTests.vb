@@ -331,4 +331,17 @@ Public Class ServizioTests
         menu.Dispose()
         Assert.Contains(NomeSchemaMySql, schemi)
     End Sub
+
+    <Fact>
+    Public Sub RicercaAnomalieBarcodeElencaICodiciDoppi()
+        Conn.Execute("delete from magazz where codice in ('BAR1','BAR2','BAR3')")
+        Conn.Execute("insert into magazz (codice,descrizione,codicebarre) values ('BAR1','PRIMO','8000000000017'),('BAR2','SECONDO','8000000000017'),('BAR3','TERZO','8000000000024')")
+        Dim codici As New List(Of String)
+        Dim menu As New frmmenu
+        CassaAiuto.ConMaschera(Of FrmElenco)(
+            Sub() menu.ToolStripMenuItem75.PerformClick(),
+            Sub(el) codici.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("codice").Value))))
+        menu.Dispose()
+        Assert.Equal({"BAR1", "BAR2"}, codici.Where(Function(c) c.StartsWith("BAR")).ToArray())
+    End Sub
 End Class

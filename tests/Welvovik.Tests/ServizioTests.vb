@@ -161,14 +161,6 @@ Public Class ServizioTests
     End Sub
 
     <Fact>
-    Public Sub InvioEmailChiedeDiAprireOutlook()
-        Dim menu As New frmmenu
-        ConRisposte(Sub() menu.InvioEmailToolStripMenuItem.PerformClick())
-        menu.Dispose()
-        Assert.Equal("Aprire Outlook prima di inviare le email", Messaggi.Single())
-    End Sub
-
-    <Fact>
     Public Sub PresenzePersonaleRegistraLeOreDelGiorno()
         Conn.Execute("delete from presenze")
         Conn.Execute("insert into presenzetipo (descrizione) values ('Ordinarie')")

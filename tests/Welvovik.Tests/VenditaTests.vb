@@ -185,6 +185,24 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J18_ImportaFileExcelCreaSchedeEListaDiCarico()
+        Dim file = Path.Combine(Path.GetTempPath(), "vendtest_articoli.xlsx")
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Dim app As New Microsoft.Office.Interop.Excel.Application
+        Dim wb = app.Workbooks.Add()
+        Dim ws As Microsoft.Office.Interop.Excel.Worksheet = wb.Worksheets(1)
+        ws.Cells(1, 1).Value = "CODICE" : ws.Cells(1, 2).Value = "DESCRIZIONE" : ws.Cells(1, 3).Value = "QUANTITA" : ws.Cells(1, 4).Value = "PREZZOGRIGLIA"
+        ws.Cells(2, 1).Value = "VENDTEST3" : ws.Cells(2, 2).Value = "ARTICOLO DA EXCEL" : ws.Cells(2, 3).Value = 6 : ws.Cells(2, 4).Value = 2.5
+        wb.SaveAs(file)
+        wb.Close()
+        Dim f = ListaAperta(2)
+        SuFile(f.OpenFileDialog1, file, Sub() f.ToolStripMenuItem29.PerformClick())
+        f.Close()
+        Assert.Equal("ARTICOLO DA EXCEL", CStr(PrimoCampoPrimoRecord("select descrizione from magazz where codice='VENDTEST3'")))
+        Assert.Equal(6D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST3'")))
+    End Sub
+
+    <Fact>
     Public Sub J18_CreaSchedaAnagraficaDaRiga()
         Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, taglia) values (1," & Cassan & ",1,0,'VENDTEST9','ARTICOLO NUOVO','PZ',1,7,0,'')")
         Dim f = ListaAperta(1)
@@ -379,6 +397,19 @@ Public Class VenditaTests
         Assert.Equal(10D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
         Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select count(*) from storico where codice='VENDTEST1'")))
         Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1")))
+    End Sub
+
+    <Fact>
+    Public Sub SchedaDaRigaConCodiceGiaEsistenteNonScriveNulla()
+        RigaVendita(Cassan, 1, 1, 9)
+        Dim f = ListaAperta(1)
+        f.griglia.CurrentCell = f.griglia.Rows(0).Cells("codice")
+        Messaggi.Clear()
+        SuMessaggio(Sub() f.ToolStripMenuItem40.PerformClick())
+        f.Close()
+        Assert.Contains("Codice articolo già esistente", Messaggi)
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from magazz where codice='VENDTEST1'")))
+        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select prezzo1 from magazz where codice='VENDTEST1'")))
     End Sub
 
 End Class

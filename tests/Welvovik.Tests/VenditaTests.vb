@@ -46,7 +46,8 @@ Public Class VenditaTests
     End Function
 
     ' Runs the action that opens form T modally, lets fai work on it once it shows, then closes it
-    ' if fai left it open; message boxes shown meanwhile are closed.
+    ' if fai left it open; message boxes shown before it opens are closed. Mono does not tick a
+    ' Timer again while its tick runs, so a click in fai that shows a message goes in SuMessaggio.
     Private Shared Sub SuModale(Of T As Form)(azione As Action, fai As Action(Of T))
         Dim fatto As Boolean = False
         Dim errore As Exception = Nothing

@@ -154,6 +154,65 @@ Partial Public Class frmArticoloscarico
     End Sub
 
 
+    ''' <summary>
+    ''' Bolletta and DDT: the lines of this till go to frmBolletta (tipo BOLLETTA) or to frmfattura
+    ''' (tipo DDT), with the flags of the immediate invoice.
+    ''' </summary>
+    Private Sub btn_bolletta_Click(sender As Object, e As EventArgs) Handles btn_bolletta.Click, btn_ddt.Click
+        If Not TipoUtente = 1 And Mid(glchiaveutente, 5, 1) = "0" Then Exit Sub
+        If Not TipoUtente = 1 And Mid(glchiaveutente, 20, 1) = "0" And TipoOperazioneV_A = 1 Then If ControlloMinimoPrezzo() Then Exit Sub
+        Using db As New DBWelvovik
+            Dim righe = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = Sottocassan).OrderBy(Function(x) x.IdPos).ToList()
+            If righe.Count = 0 Then Exit Sub
+            For Each jj In righe
+                jj.Magazz = db.Magazzs.FirstOrDefault(Function(x) x.Id = jj.IdArticolo)
+                jj.CodiceIva = db.CodiceIvas.FirstOrDefault(Function(x) x.Codice = jj.Aliquota)
+            Next
+            If sender Is btn_bolletta Then
+                FlagProvenienza = "BOLLETTA"
+                Dim f As New frmBolletta
+                f.myform = Me
+                f.venditaDaGestires = righe
+                f.Sconto.Text = sconto.Text
+                f.FlagMemorizzaDocumenti = True
+                f.FlagMemorizzaPartitario = True
+                f.FlagScaricoMagazzino = True
+                f.FlagScadenze = True
+                f.FlagLuogodidestinazione = True
+                f.FlagDatiDDT = True
+                f.FlagContabileBassa = True
+                f.TerminaleN.Text = CStr(Cassan)
+                f.dettaglioaprezziivaesclusa.Checked = CBool(Parametri!TrattAMENTOIvaADebITO)
+                f.idcliente.Text = clienteattivo.Text
+                f.idagente.Text = codagente.Text
+                f.ShowDialog()
+                f.Dispose()
+            Else
+                FlagProvenienza = "DDT"
+                Dim f As New frmfattura
+                f.myform = Me
+                f.venditaDaGestires = righe
+                f.Sconto.Text = sconto.Text
+                f.FlagMemorizzaDocumenti = True
+                f.FlagMemorizzaPartitario = True
+                f.FlagScaricoMagazzino = True
+                f.FlagScadenze = True
+                f.FlagLuogodidestinazione = True
+                f.flagdatiddt.Checked = True
+                f.FlagContabileBassa = True
+                f.operatore.Text = operatore.Text
+                f.TerminaleN.Text = CStr(Cassan)
+                f.dettaglioaprezziivaesclusa.Checked = CBool(Parametri!TrattAMENTOIvaADebITO)
+                f.idcliente.Text = clienteattivo.Text
+                f.idagente.Text = codagente.Text
+                f.ShowDialog()
+                f.Dispose()
+            End If
+        End Using
+        RiempiGrigliaVendite()
+        Chiave.Focus()
+    End Sub
+
     Private Sub TraslaVenditeAlla77()
         Dim v1 As New Recordset, v2 As New Recordset
         ' Sub-till 77 is emptied for this till first, so the copy replaces it rather than adding

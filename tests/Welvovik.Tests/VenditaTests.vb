@@ -151,6 +151,23 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J14_BollettaEDdtApronoIlDocumentoConLeRigheDellaLista()
+        RigaVendita(Cassan, 1, 2, 5)
+        Dim f = ListaAperta(1)
+        Dim righeBolletta, righeDdt As Integer
+        SuModale(Of frmBolletta)(Sub() Clic(f.btn_bolletta), Sub(b) righeBolletta = b.venditaDaGestires.Count)
+        Assert.Equal("BOLLETTA", FlagProvenienza)
+        ' frmfattura legge il progressivo del tipo documento
+        Conn.Execute("delete from progressivi1 where tipo='DDT'")
+        Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('DDT',3,'T',0,1)")
+        SuModale(Of frmfattura)(Sub() Clic(f.btn_ddt), Sub(d) righeDdt = d.venditaDaGestires.Count)
+        Assert.Equal("DDT", FlagProvenienza)
+        f.Close()
+        Assert.Equal(1, righeBolletta)
+        Assert.Equal(1, righeDdt)
+    End Sub
+
+    <Fact>
     Public Sub J15_ChiusuraCaricoAggiungeGiacenzaECosto()
         RigaVendita(Cassan, 2, 5, 4)
         Dim f = ListaAperta(2)

@@ -46,7 +46,8 @@ Public Class VenditaTests
     End Function
 
     ' Runs the action that opens form T modally, lets fai work on it once it shows, then closes it
-    ' if fai left it open; message boxes shown meanwhile are closed.
+    ' if fai left it open; message boxes shown before it opens are closed. Mono does not tick a
+    ' Timer again while its tick runs, so a click in fai that shows a message goes in SuMessaggio.
     Private Shared Sub SuModale(Of T As Form)(azione As Action, fai As Action(Of T))
         Dim fatto As Boolean = False
         Dim errore As Exception = Nothing
@@ -150,6 +151,23 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
+    Public Sub J14_BollettaEDdtApronoIlDocumentoConLeRigheDellaLista()
+        RigaVendita(Cassan, 1, 2, 5)
+        Dim f = ListaAperta(1)
+        Dim righeBolletta, righeDdt As Integer
+        SuModale(Of frmBolletta)(Sub() Clic(f.btn_bolletta), Sub(b) righeBolletta = b.venditaDaGestires.Count)
+        Assert.Equal("BOLLETTA", FlagProvenienza)
+        ' frmfattura legge il progressivo del tipo documento
+        Conn.Execute("delete from progressivi1 where tipo='DDT'")
+        Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('DDT',3,'T',0,1)")
+        SuModale(Of frmfattura)(Sub() Clic(f.btn_ddt), Sub(d) righeDdt = d.venditaDaGestires.Count)
+        Assert.Equal("DDT", FlagProvenienza)
+        f.Close()
+        Assert.Equal(1, righeBolletta)
+        Assert.Equal(1, righeDdt)
+    End Sub
+
+    <Fact>
     Public Sub J15_ChiusuraCaricoAggiungeGiacenzaECosto()
         RigaVendita(Cassan, 2, 5, 4)
         Dim f = ListaAperta(2)
@@ -182,6 +200,24 @@ Public Class VenditaTests
         Assert.Equal(5D, CDec(prezzo))
         Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and codice='VENDTEST1'")))
         Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and codice='VENDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub J18_ImportaFileExcelCreaSchedeEListaDiCarico()
+        Dim file = Path.Combine(Path.GetTempPath(), "vendtest_articoli.xlsx")
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Dim app As New Microsoft.Office.Interop.Excel.Application
+        Dim wb = app.Workbooks.Add()
+        Dim ws As Microsoft.Office.Interop.Excel.Worksheet = wb.Worksheets(1)
+        ws.Cells(1, 1).Value = "CODICE" : ws.Cells(1, 2).Value = "DESCRIZIONE" : ws.Cells(1, 3).Value = "QUANTITA" : ws.Cells(1, 4).Value = "PREZZOGRIGLIA"
+        ws.Cells(2, 1).Value = "VENDTEST3" : ws.Cells(2, 2).Value = "ARTICOLO DA EXCEL" : ws.Cells(2, 3).Value = 6 : ws.Cells(2, 4).Value = 2.5
+        wb.SaveAs(file)
+        wb.Close()
+        Dim f = ListaAperta(2)
+        SuFile(f.OpenFileDialog1, file, Sub() f.ToolStripMenuItem29.PerformClick())
+        f.Close()
+        Assert.Equal("ARTICOLO DA EXCEL", CStr(PrimoCampoPrimoRecord("select descrizione from magazz where codice='VENDTEST3'")))
+        Assert.Equal(6D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=2 and cassan=" & Cassan & " and codice='VENDTEST3'")))
     End Sub
 
     <Fact>
@@ -379,6 +415,19 @@ Public Class VenditaTests
         Assert.Equal(10D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
         Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select count(*) from storico where codice='VENDTEST1'")))
         Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1")))
+    End Sub
+
+    <Fact>
+    Public Sub SchedaDaRigaConCodiceGiaEsistenteNonScriveNulla()
+        RigaVendita(Cassan, 1, 1, 9)
+        Dim f = ListaAperta(1)
+        f.griglia.CurrentCell = f.griglia.Rows(0).Cells("codice")
+        Messaggi.Clear()
+        SuMessaggio(Sub() f.ToolStripMenuItem40.PerformClick())
+        f.Close()
+        Assert.Contains("Codice articolo già esistente", Messaggi)
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from magazz where codice='VENDTEST1'")))
+        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select prezzo1 from magazz where codice='VENDTEST1'")))
     End Sub
 
 End Class

@@ -119,6 +119,9 @@ Partial Public Class frmFatturaRichiamaRistampa
 
             ' The True argument writes standalone="yes" in the XML declaration.
             xmlw.WriteStartDocument(True)
+            xmlw.WriteStartElement("p", "FatturaElettronica", "http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2")
+            xmlw.WriteAttributeString("versione", tabella)
+            xmlw.WriteStartElement("FatturaElettronicaHeader")
 
 
 

@@ -286,7 +286,6 @@ Partial Public Class frmFatturaRichiamaRistampa
     ''' unknown property name or an empty value writes nothing.
     ''' </summary>
     Private Sub LEggiScriviXML(nomefile As String, ByRef myxmlWriter As XmlTextWriter, Elemento As String, Optional Elementopadre As String = "")
-        Dim myxmlReader As New XmlTextReader(nomefile)
         Dim NomeNodo = ""
         Dim ValoreNodo As String = ""
         Dim traccia As New FatturaElettronicaXML.TracciaFE

@@ -50,4 +50,28 @@ Public Class ArchivioTests
         f.Dispose()
         Assert.Equal("", Convert.ToString(PrimoCampoPrimoRecord("select nomefilexml from fatturedati where idnumber=" & id)))
     End Sub
+
+    <Fact>
+    Public Sub J61_BollaElettronicaDallaRigaSelezionata()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("update fatturedati set tipodocumento='DDT', dizione='DDT' where idnumber=" & id)
+        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.ClearSelection()
+        f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
+        f.Hide()
+        ' Utility > Crea bolla elettronica
+        Assert.Equal("Operazione completata", AnagraficaTests.LeggiMessaggio(Sub() f.ToolStripMenuItem14.PerformClick()))
+        f.Close()
+        f.Dispose()
+        Dim xml = File.ReadAllText(Assert.Single(Directory.GetFiles(cartella, "*.xml")))
+        Assert.Contains("CLIENTE FE", xml)
+        Assert.Contains("ARTICOLO 22", xml)
+    End Sub
 End Class

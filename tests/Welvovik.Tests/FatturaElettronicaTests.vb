@@ -143,4 +143,32 @@ Public Class FatturaElettronicaTests
         Assert.Contains("ARTICOLO 22", testo)
         Assert.Contains("35.40", testo)
     End Sub
+
+    <Fact>
+    Public Sub J63_InvioPecAlSdiArrivaAlServerImpostato()
+        ' un server SMTP finto su questa macchina, che non offre STARTTLS
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        server.Start()
+        Dim porta = CType(server.LocalEndpoint, Net.IPEndPoint).Port
+        Dim ricevuto As String = ""
+        Dim ascolto = Threading.Tasks.Task.Run(Sub()
+                                                   Using c = server.AcceptTcpClient(), st = c.GetStream(), r As New StreamReader(st), w As New StreamWriter(st) With {.AutoFlush = True, .NewLine = vbCrLf}
+                                                       w.WriteLine("220 localhost")
+                                                       ricevuto = r.ReadLine()
+                                                       w.WriteLine("250 localhost")
+                                                   End Using
+                                               End Sub)
+        ParametriObj.traccia_fe = ParametriObj.traccia_fe.Replace("</TracciaFE>", "<PEC_SDI>sdi@pec.prova.it</PEC_SDI><PEC_Cedente>cedente@pec.prova.it</PEC_Cedente>" &
+            "<NomeUtente_PEC_cedente>cedente</NomeUtente_PEC_cedente><ServerSMTP_PEC_cedente>127.0.0.1</ServerSMTP_PEC_cedente><PortaSMTP_PEC_cedente>" & porta & "</PortaSMTP_PEC_cedente></TracciaFE>")
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.Hide()
+        ' Fattura elettronica > Invia PEC al SDI: la conferma è chiusa, l'invio va al server impostato
+        Assert.ThrowsAny(Of Net.Mail.SmtpException)(Sub() AnagraficaTests.LeggiMessaggio(Sub() f.InviaPECAdSDIToolStripMenuItem.PerformClick()))
+        ascolto.Wait(5000)
+        server.Stop()
+        f.Close()
+        f.Dispose()
+        Assert.StartsWith("EHLO", ricevuto)
+    End Sub
 End Class

@@ -163,7 +163,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub Button7_Click(sender As Object, e As EventArgs)
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         ' Clearing FileName first means a cancelled dialog leaves an empty path, and the method
         ' then stops.
         OpenFileDialog1.FileName = ""
@@ -264,7 +264,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub Button8_Click(sender As Object, e As EventArgs)
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         If nomefilexml.Text <> "" Then
             If IO.File.Exists(nomefilexml.Text) Then
                 Process.Start(nomefilexml.Text)
@@ -272,7 +272,7 @@ Partial Public Class frmfattura
         End If
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
 
         If Trim(Luogodestinazione.Text) <> "" Then
             If MsgBox("Copiare la destinazione in Causale Aggiuntiva?", vbYesNo + vbQuestion) = MsgBoxResult.Yes Then
@@ -303,7 +303,7 @@ Partial Public Class frmfattura
         f.Dispose()
     End Sub
 
-    Private Sub Richiamanote_Click(sender As Object, e As EventArgs)
+    Private Sub Richiamanote_Click(sender As Object, e As EventArgs) Handles Richiamanote.Click
         Dim rs As New ADODB.Recordset
         rs.Open("select * from clienti where codice=" & CdblX(idcliente.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
@@ -326,7 +326,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub Button12_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button12_Click_1(sender As Object, e As EventArgs) Handles Button12.Click
         If MsgBox("Riempire la causale aggiuntiva con riepilogo articoli?", vbQuestion + vbYesNo) = MsgBoxResult.Yes Then
             ' Clears the field first, so the article summary replaces the existing text instead of
             ' adding to it.
@@ -420,7 +420,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub Button14_Click(sender As Object, e As EventArgs)
+    Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
         If filedaallegarealXml.Text <> "" Then
             If IO.File.Exists(filedaallegarealXml.Text) Then
                 Process.Start(filedaallegarealXml.Text)

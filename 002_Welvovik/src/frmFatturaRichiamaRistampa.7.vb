@@ -270,8 +270,8 @@ Partial Public Class frmFatturaRichiamaRistampa
             .Columns.Add("idpos", "idpos")
 
             .Columns.Add("codice", "codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("Quantità", "Quantità")
             .Columns.Add("Costo", "Costo")
             .Columns.Add("Prezzo U.", "Prezzo U.")
@@ -363,7 +363,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         conta = conta + 1
         frm.griglia.Rows.Add()
         frm.griglia("Prezzo tot.", conta).Value = Format(totprezzo, SFormato)
-        frm.griglia("costo", conta).Value = Format(totCosto, SFormato)
+        frm.griglia("Costo", conta).Value = Format(totCosto, SFormato)
 
         r1.Close()
 

@@ -74,4 +74,23 @@ Public Class ArchivioTests
         Assert.Contains("CLIENTE FE", xml)
         Assert.Contains("ARTICOLO 22", xml)
     End Sub
+
+    <Fact>
+    Public Sub J55_RiepilogoArticoliDeiDocumenti()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        ' Utility > Riepilogo articoli dei documenti: una riga per articolo e il totale
+        Dim righe As New List(Of String)
+        DocumentiTests.DalMenu(Of FrmElenco)(Sub() f.RiepilogoArticoliDeiDocumentiToolStripMenuItem.PerformClick(),
+            Sub(el) righe.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells("codice").Value) & "|" & Convert.ToString(r.Cells("Quantità").Value) & "|" & Convert.ToString(r.Cells("Prezzo tot.").Value))))
+        f.Close()
+        f.Dispose()
+        Assert.Equal({"FE1|2,0000|" & Format(24.4, SFormato), "FE2|1,0000|" & Format(11, SFormato), "||" & Format(35.4, SFormato)}, righe.ToArray)
+    End Sub
 End Class

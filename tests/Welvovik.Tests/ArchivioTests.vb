@@ -93,4 +93,39 @@ Public Class ArchivioTests
         f.Dispose()
         Assert.Equal({"FE1|2,0000|" & Format(24.4, SFormato), "FE2|1,0000|" & Format(11, SFormato), "||" & Format(35.4, SFormato)}, righe.ToArray)
     End Sub
+
+    <Fact>
+    Public Sub J53_NotaDiCreditoDaDocumentoPrecedente()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("delete from progressivi1 where tipo='IMMEDIATA'")
+        Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('IMMEDIATA',42,'T',0,1)")
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        ' Utility > Crea nota di credito da documento precedente; conferma e avviso sono chiusi
+        Dim chiudi As New Timer With {.Interval = 300}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                        m.Close()
+                                    Next
+                                End Sub
+        chiudi.Start()
+        f.ToolStripMenuItem9.PerformClick()
+        chiudi.Dispose()
+        f.Close()
+        f.Dispose()
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from fatturedati where codcliente=90301 and idnumber<>" & id, Conn, 3, 3)
+        Assert.False(rs.EOF)
+        Assert.Equal("TD04", rs.Fields("tipodocumentofe").Value.ToString)
+        Assert.Equal("Nota di credito", rs.Fields("dizione").Value.ToString)
+        Assert.Equal("43", rs.Fields("numdoc").Value.ToString)
+        Assert.Equal(2, CInt(PrimoCampoPrimoRecord("select count(*) from fatturearticoli where numrecdati=" & rs.Fields("idnumber").Value)))
+        rs.Close()
+        Assert.Equal(43, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='IMMEDIATA' and lettera='T'")))
+    End Sub
 End Class

@@ -8,7 +8,8 @@ Partial Public Class frmfattura
     ''' <summary>
     ''' Opens a new document on the first series of Progressivi1 for FlagProvenienza (number + 1,
     ''' its heading and layout file), or the document idfatturaDaRistampa; then the customer's
-    ''' terms and the totals. In a month-end run it prints and closes by itself.
+    ''' terms and the totals. In a month-end run it prints and closes by itself; asked for the PDF
+    ''' of a document (flagDaCreaPDF) it writes it on the desktop and closes.
     ''' </summary>
     Private Sub frmfattura_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         RiempiStampanti(cmbstampanti)
@@ -76,6 +77,10 @@ Partial Public Class frmfattura
         If Flag_Stampa_DDT_Fine_Mese Then
             SalvaNonStampa = Flag_Stampa_DDT_Fine_Mese_NonInviareSuCarta
             btn_stampa_Click(btn_stampa, e)
+            Close()
+        End If
+        If flagDaCreaPDF Then
+            btn_pdfanteprima_Click(btn_pdfanteprima, e)
             Close()
         End If
     End Sub

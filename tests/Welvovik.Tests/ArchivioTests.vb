@@ -128,4 +128,32 @@ Public Class ArchivioTests
         rs.Close()
         Assert.Equal(43, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='IMMEDIATA' and lettera='T'")))
     End Sub
+
+    <Fact>
+    Public Sub J54_PdfDeiDocumentiSulDesktop()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "Fatturapdf")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        ' Utility > Crea PDF documenti sul desktop: ogni documento della griglia è ristampato in PDF
+        Dim chiudi As New Timer With {.Interval = 300}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                        m.Close()
+                                    Next
+                                End Sub
+        chiudi.Start()
+        f.CreaPDFDocumentiSulDesktopToolStripMenuItem.PerformClick()
+        chiudi.Dispose()
+        f.Close()
+        f.Dispose()
+        ' Documento_data_numero_cliente_id_...: il nome che legge Invia fattura via email
+        Dim pdf = Assert.Single(Directory.GetFiles(cartella, "Documento_2024_03_15_00000042T_00090301_" & id.ToString("00000000") & "_*.pdf"))
+        Assert.StartsWith("%PDF", File.ReadAllText(pdf, Text.Encoding.ASCII))
+    End Sub
 End Class

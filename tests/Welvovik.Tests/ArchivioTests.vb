@@ -156,4 +156,24 @@ Public Class ArchivioTests
         Dim pdf = Assert.Single(Directory.GetFiles(cartella, "Documento_2024_03_15_00000042T_00090301_" & id.ToString("00000000") & "_*.pdf"))
         Assert.StartsWith("%PDF", File.ReadAllText(pdf, Text.Encoding.ASCII))
     End Sub
+
+    <Fact>
+    Public Sub J57_FileExportMBPC()
+        FatturaElettronicaTests.FatturaSalvata()
+        Dim dat = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "MBPC0001.DAT")
+        If File.Exists(dat) Then File.Delete(dat)
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.Hide()
+        ' Utility > Crea file export MBPCXXXX.DAT: testata della ditta, un record per documento
+        Assert.Equal("Operazione completata", AnagraficaTests.LeggiMessaggio(Sub() f.CreaFileExportToolStripMenuItem.PerformClick()))
+        f.Close()
+        f.Dispose()
+        Dim righe = File.ReadAllLines(dat)
+        Assert.Contains(righe, Function(r) r.StartsWith("0C CLIENTE FE") AndAlso r.Contains("09876543217"))
+    End Sub
 End Class

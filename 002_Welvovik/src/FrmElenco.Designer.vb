@@ -23,7 +23,7 @@ Partial Class FrmElenco
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
-        Me.griglia = New System.Windows.Forms.DataGridView()
+        Me.griglia = New Welvovik.DoubleBufferedDataGridView()
         Me.RigaBassa = New System.Windows.Forms.Label()
         Me.btn_stampa = New System.Windows.Forms.Button()
         Me.btn_chiudi = New System.Windows.Forms.Button()
@@ -95,7 +95,7 @@ Partial Class FrmElenco
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents griglia As DataGridView
+    Friend WithEvents griglia As DoubleBufferedDataGridView
     Friend WithEvents RigaBassa As Label
     Friend WithEvents btn_stampa As Button
     Friend WithEvents btn_chiudi As Button

@@ -168,9 +168,9 @@ Partial Public Class frmFatturaRichiamaRistampa
 			Riga = Riga + 1
 			griglia.Rows.Add()
 			ProgressBar1.Value = ProgressBar1.Value + 1
-			griglia.Item("codice", Riga).Value = RS.Fields("Codice").Value
-			griglia.Item("cliente", Riga).Value = RS.Fields("ragione").Value
-			griglia.Item("fatturato", Riga).Value = Format(RS.Fields("nettodapagare").Value, SFormato)
+			griglia.Item("Codice", Riga).Value = RS.Fields("Codice").Value
+			griglia.Item("Cliente", Riga).Value = RS.Fields("ragione").Value
+			griglia.Item("Fatturato", Riga).Value = Format(RS.Fields("nettodapagare").Value, SFormato)
 			' Each customer takes three rows. The first holds code, name, three-year total and the
 			' current year, and the next two hold the older years.
 			For J As Integer = 0 To -2 Step -1
@@ -179,7 +179,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 					griglia.Rows.Add()
 
 				End If
-				griglia.Item("anno", Riga).Value = Today.Year + J
+				griglia.Item("Anno", Riga).Value = Today.Year + J
 				Dim fatt As Integer = 0
 				For K As Integer = 1 To 12
 					fatt += RS.Fields("mese_" & (J + 2).ToString & "_" & giust(K, "0", 2).ToString).Value

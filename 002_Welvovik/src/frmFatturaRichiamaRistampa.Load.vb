@@ -40,7 +40,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         AddHandler ToolStripMenuItem10.Click, AddressOf ToolStripMenuItem10_Click
         AddHandler ToolStripMenuItem22.Click, AddressOf ToolStripMenuItem22_Click
         AddHandler RiepilogoArticoliDeiDocumentiToolStripMenuItem.Click, AddressOf RiepilogoArticoliDeiDocumentiToolStripMenuItem_Click
-        AddHandler ToolStripMenuItem8.Click, AddressOf ToolStripMenuItem8_Click
+        AddHandler ToolStripMenuItem8.Click, AddressOf ToolStripMenuItem8_Click_1
         AddHandler CreaPDFDocumentiSulDesktopToolStripMenuItem.Click, AddressOf CreaPDFDocumentiSulDesktopToolStripMenuItem_Click
         AddHandler ToolStripMenuItem15.Click, AddressOf ToolStripMenuItem15_Click
         AddHandler ToolStripMenuItem20.Click, AddressOf ToolStripMenuItem20_Click

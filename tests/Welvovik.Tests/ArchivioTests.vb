@@ -176,4 +176,27 @@ Public Class ArchivioTests
         Dim righe = File.ReadAllLines(dat)
         Assert.Contains(righe, Function(r) r.StartsWith("0C CLIENTE FE") AndAlso r.Contains("09876543217"))
     End Sub
+
+    <Fact>
+    Public Sub J55_RiepilogoPerFatturatoCliente()
+        FatturaElettronicaTests.FatturaSalvata()
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.idcliente.Text = "90301"
+        ' Utility > Riepilogo per fatturato cliente, dopo l'avviso sulla durata
+        Dim chiudi As New Timer With {.Interval = 200}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                        m.Close()
+                                    Next
+                                End Sub
+        chiudi.Start()
+        Dim riga As String = Nothing
+        DocumentiTests.DalMenu(Of FrmElenco)(Sub() f.ToolStripMenuItem8.PerformClick(),
+            Sub(el) riga = Convert.ToString(el.griglia("Codice", 0).Value) & "|" & Convert.ToString(el.griglia("Cliente", 0).Value) & "|" & Convert.ToString(el.griglia("Fatturato", 0).Value))
+        chiudi.Dispose()
+        f.Close()
+        f.Dispose()
+        Assert.Equal("90301|CLIENTE FE|" & Format(35.4, SFormato), riga)
+    End Sub
 End Class

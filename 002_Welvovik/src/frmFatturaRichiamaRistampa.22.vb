@@ -76,7 +76,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 If Not IndiciInteressati.Contains(cella.RowIndex) Then
                     IndiciInteressati.Add(cella.RowIndex)
                     Dim Idranumber As Double = Val(griglia.Rows(cella.RowIndex).Cells("idnumber").Value)
-                    Dim resultsf = (From x In db.Fatturas Where x.idnumber = Idranumber).FirstOrDefault
+                    Dim resultsf = (From x In db.Fatturas.Include("Cliente") Where x.idnumber = Idranumber).FirstOrDefault
                     If resultsf IsNot Nothing Then
                         ' Only the first address before ";" is validated; appending "" turns a
                         ' missing address into an empty string so Split does not fail.
@@ -90,7 +90,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             If MsgBox("Inviare " & ListaRS.Count & "/" & emailassenti & " copie di Fatture elettroniche via email?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
             Dim inviate As Int16 = 0
             For Each idra In ListaRS
-                Dim resultsf = (From x In db.Fatturas Where x.idnumber = idra).FirstOrDefault
+                Dim resultsf = (From x In db.Fatturas.Include("Cliente") Where x.idnumber = idra).FirstOrDefault
                 If resultsf Is Nothing Then
                     MsgBox("Selezionare una partita", MsgBoxStyle.Information)
                     Exit Sub

@@ -171,4 +171,74 @@ Public Class FatturaElettronicaTests
         f.Dispose()
         Assert.StartsWith("EHLO", ricevuto)
     End Sub
+
+    <Fact>
+    Public Sub J63_InvioFatturaElettronicaViaEmail()
+        Dim id = FatturaSalvata()
+        Dim fattura = New FatturaElettronicaLocal.FatturaElettronicaUtility().CreaFatturaObj(id)
+        Dim fe As New FatturaElettronicaXML.FatturaElettronicaMia
+        fe.Fatturas.Add(fattura)
+        fe.CreaXMLs()
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from fatturedati where idnumber=" & id, Conn, 3, 3)
+        rs.Fields("XML").Value = fattura.XML
+        rs.Fields("nomefilexml").Value = "IT01234567897_J63.xml"
+        rs.Update()
+        rs.Close()
+        Conn.Execute("update clienti set indirizzoemail='cliente@prova.it' where codice=90301")
+        Conn.Execute("delete from emailinviate where codcliente=90301")
+        ' il server SMTP delle impostazioni posta, su questa macchina
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        server.Start()
+        Dim porta = CType(server.LocalEndpoint, Net.IPEndPoint).Port
+        Dim ricevuto As New Text.StringBuilder
+        Dim ascolto = Threading.Tasks.Task.Run(Sub()
+                                                   Using c = server.AcceptTcpClient(), st = c.GetStream(), r As New StreamReader(st), w As New StreamWriter(st) With {.AutoFlush = True, .NewLine = vbCrLf}
+                                                       w.WriteLine("220 localhost")
+                                                       Do
+                                                           Dim l = r.ReadLine()
+                                                           If l Is Nothing Then Exit Do
+                                                           ricevuto.AppendLine(l)
+                                                           If l = "DATA" Then
+                                                               w.WriteLine("354 avanti")
+                                                               Do
+                                                                   l = r.ReadLine()
+                                                                   ricevuto.AppendLine(l)
+                                                               Loop Until l Is Nothing OrElse l = "."
+                                                               w.WriteLine("250 ok")
+                                                           ElseIf l = "QUIT" Then
+                                                               w.WriteLine("221 ciao")
+                                                               Exit Do
+                                                           Else
+                                                               w.WriteLine("250 ok")
+                                                           End If
+                                                       Loop
+                                                   End Using
+                                               End Sub)
+        ParametriObj.MailCredenziali = "{""Mittente"":""ditta@prova.it"",""Password"":""x"",""SmtpClient"":""127.0.0.1"",""Port"":" & porta & ",""From"":""WELVOVIK SRL"",""EnableSsl"":false}"
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        ' Utility > Invia fattura elettronica via email; conferma e avviso finale sono chiusi
+        Dim chiudi As New Timer With {.Interval = 200}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                        m.Close()
+                                    Next
+                                End Sub
+        chiudi.Start()
+        f.ToolStripMenuItem20.PerformClick()
+        chiudi.Dispose()
+        ascolto.Wait(5000)
+        server.Stop()
+        f.Close()
+        f.Dispose()
+        Assert.Contains("RCPT TO:<cliente@prova.it>", ricevuto.ToString)
+        Assert.Contains("Subject: Fattura 42", ricevuto.ToString)
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from emailinviate where codcliente=90301 and esito=1")))
+    End Sub
 End Class

@@ -50,4 +50,153 @@ Public Class ArchivioTests
         f.Dispose()
         Assert.Equal("", Convert.ToString(PrimoCampoPrimoRecord("select nomefilexml from fatturedati where idnumber=" & id)))
     End Sub
+
+    <Fact>
+    Public Sub J61_BollaElettronicaDallaRigaSelezionata()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("update fatturedati set tipodocumento='DDT', dizione='DDT' where idnumber=" & id)
+        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.ClearSelection()
+        f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
+        f.Hide()
+        ' Utility > Crea bolla elettronica
+        Assert.Equal("Operazione completata", AnagraficaTests.LeggiMessaggio(Sub() f.ToolStripMenuItem14.PerformClick()))
+        f.Close()
+        f.Dispose()
+        Dim xml = File.ReadAllText(Assert.Single(Directory.GetFiles(cartella, "*.xml")))
+        Assert.Contains("CLIENTE FE", xml)
+        Assert.Contains("ARTICOLO 22", xml)
+    End Sub
+
+    <Fact>
+    Public Sub J55_RiepilogoArticoliDeiDocumenti()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        ' Utility > Riepilogo articoli dei documenti: una riga per articolo e il totale
+        Dim righe As New List(Of String)
+        DocumentiTests.DalMenu(Of FrmElenco)(Sub() f.RiepilogoArticoliDeiDocumentiToolStripMenuItem.PerformClick(),
+            Sub(el) righe.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells("codice").Value) & "|" & Convert.ToString(r.Cells("Quantità").Value) & "|" & Convert.ToString(r.Cells("Prezzo tot.").Value))))
+        f.Close()
+        f.Dispose()
+        Assert.Equal({"FE1|2,0000|" & Format(24.4, SFormato), "FE2|1,0000|" & Format(11, SFormato), "||" & Format(35.4, SFormato)}, righe.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub J53_NotaDiCreditoDaDocumentoPrecedente()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("delete from progressivi1 where tipo='IMMEDIATA'")
+        Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('IMMEDIATA',42,'T',0,1)")
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        ' Utility > Crea nota di credito da documento precedente; conferma e avviso sono chiusi
+        Dim chiudi As New Timer With {.Interval = 300}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                        m.Close()
+                                    Next
+                                End Sub
+        chiudi.Start()
+        f.ToolStripMenuItem9.PerformClick()
+        chiudi.Dispose()
+        f.Close()
+        f.Dispose()
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from fatturedati where codcliente=90301 and idnumber<>" & id, Conn, 3, 3)
+        Assert.False(rs.EOF)
+        Assert.Equal("TD04", rs.Fields("tipodocumentofe").Value.ToString)
+        Assert.Equal("Nota di credito", rs.Fields("dizione").Value.ToString)
+        Assert.Equal("43", rs.Fields("numdoc").Value.ToString)
+        Assert.Equal(2, CInt(PrimoCampoPrimoRecord("select count(*) from fatturearticoli where numrecdati=" & rs.Fields("idnumber").Value)))
+        rs.Close()
+        Assert.Equal(43, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='IMMEDIATA' and lettera='T'")))
+    End Sub
+
+    <Fact>
+    Public Sub J54_PdfDeiDocumentiSulDesktop()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "Fatturapdf")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        ' Utility > Crea PDF documenti sul desktop: ogni documento della griglia è ristampato in PDF
+        Dim chiudi As New Timer With {.Interval = 300}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                        m.Close()
+                                    Next
+                                End Sub
+        chiudi.Start()
+        f.CreaPDFDocumentiSulDesktopToolStripMenuItem.PerformClick()
+        chiudi.Dispose()
+        f.Close()
+        f.Dispose()
+        ' Documento_data_numero_cliente_id_...: il nome che legge Invia fattura via email
+        Dim pdf = Assert.Single(Directory.GetFiles(cartella, "Documento_2024_03_15_00000042T_00090301_" & id.ToString("00000000") & "_*.pdf"))
+        Assert.StartsWith("%PDF", File.ReadAllText(pdf, Text.Encoding.ASCII))
+    End Sub
+
+    <Fact>
+    Public Sub J57_FileExportMBPC()
+        FatturaElettronicaTests.FatturaSalvata()
+        Dim dat = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "MBPC0001.DAT")
+        If File.Exists(dat) Then File.Delete(dat)
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.dalladata.Text = "01/01/2024"
+        f.idcliente.Text = "90301"
+        AnagraficaTests.Clic(f.btn_ok)
+        Application.DoEvents()
+        f.Hide()
+        ' Utility > Crea file export MBPCXXXX.DAT: testata della ditta, un record per documento
+        Assert.Equal("Operazione completata", AnagraficaTests.LeggiMessaggio(Sub() f.CreaFileExportToolStripMenuItem.PerformClick()))
+        f.Close()
+        f.Dispose()
+        Dim righe = File.ReadAllLines(dat)
+        Assert.Contains(righe, Function(r) r.StartsWith("0C CLIENTE FE") AndAlso r.Contains("09876543217"))
+    End Sub
+
+    <Fact>
+    Public Sub J55_RiepilogoPerFatturatoCliente()
+        FatturaElettronicaTests.FatturaSalvata()
+        Dim f As New frmFatturaRichiamaRistampa
+        f.Show()
+        f.idcliente.Text = "90301"
+        ' Utility > Riepilogo per fatturato cliente, dopo l'avviso sulla durata
+        Dim chiudi As New Timer With {.Interval = 200}
+        AddHandler chiudi.Tick, Sub()
+                                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                        m.Close()
+                                    Next
+                                End Sub
+        chiudi.Start()
+        Dim riga As String = Nothing
+        DocumentiTests.DalMenu(Of FrmElenco)(Sub() f.ToolStripMenuItem8.PerformClick(),
+            Sub(el) riga = Convert.ToString(el.griglia("Codice", 0).Value) & "|" & Convert.ToString(el.griglia("Cliente", 0).Value) & "|" & Convert.ToString(el.griglia("Fatturato", 0).Value))
+        chiudi.Dispose()
+        f.Close()
+        f.Dispose()
+        Assert.Equal("90301|CLIENTE FE|" & Format(35.4, SFormato), riga)
+    End Sub
 End Class

@@ -1039,6 +1039,9 @@ CREATE TABLE `magazzinoanagrafica` (
 CREATE TABLE `magazzprezzimodificati` (
   `idarticolo` int DEFAULT 0,
   `id` int NOT NULL AUTO_INCREMENT,
+  `data` date NULL DEFAULT NULL,
+  `prezzoprima` decimal(19,4) DEFAULT 0,
+  `prezzodopo` decimal(19,4) DEFAULT 0,
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

@@ -86,12 +86,12 @@ Partial Public Class Frmstorico
             .griglia.Rows.Clear()
             .griglia.ColumnCount = 0
             .griglia.Columns.Add("id", "id")
-            .griglia.Columns.Add("Data", "Data")
-            .griglia.Columns.Add("Descrizione", "Descrizione")
-            .griglia.Columns.Add("Fornitore", "Fornitore")
-            .griglia.Columns.Add("Scadenza", "Scadenza")
+            .griglia.Columns.Add("data", "Data")
+            .griglia.Columns.Add("descrizione", "Descrizione")
+            .griglia.Columns.Add("fornitore", "Fornitore")
+            .griglia.Columns.Add("scadenza", "Scadenza")
             .griglia.Columns.Add("nfattura", "nfattura")
-            .griglia.Columns.Add("Conforme", "Conforme")
+            .griglia.Columns.Add("conforme", "Conforme")
 
             ' Starts at -1 so the first added row is index 0; this relies on the grid being
             ' emptied just above.
@@ -154,10 +154,10 @@ Partial Public Class Frmstorico
             .griglia.Rows.Clear()
             .griglia.ColumnCount = 0
             .griglia.Columns.Add("id", "id")
-            .griglia.Columns.Add("Numero", "Numero")
+            .griglia.Columns.Add("numero", "Numero")
             .griglia.Columns.Add("Ragione", "Ragione")
             .griglia.Columns.Add("Indirizzo", "Indirizzo")
-            .griglia.Columns.Add("Città", "Città")
+            .griglia.Columns.Add("città", "Città")
             .griglia.Columns.Add("Partita iva", "Partita iva")
             .griglia.Columns.Add("Telefono", "Telefono")
 
@@ -327,11 +327,11 @@ Partial Public Class Frmstorico
             .griglia.Rows.Clear()
             .griglia.ColumnCount = 0
             .griglia.Columns.Add("id", "id")
-            .griglia.Columns.Add("Data", "Data")
-            .griglia.Columns.Add("Codice", "Codice")
-            .griglia.Columns.Add("Descrizione", "Descrizione")
+            .griglia.Columns.Add("data", "Data")
+            .griglia.Columns.Add("codice", "Codice")
+            .griglia.Columns.Add("descrizione", "Descrizione")
             .griglia.Columns.Add("prezzo prima", "prezzo prima")
-            .griglia.Columns.Add("Prezzo dopo", "Prezzo dopo")
+            .griglia.Columns.Add("prezzo dopo", "Prezzo dopo")
             ' The hidden id column holds the article code, not a record id.
             .griglia.Columns("id").Visible = False
             i = -1

@@ -109,14 +109,18 @@ Public Class ArticoliTests
     ' Esegue l'azione rispondendo ai messaggi (MsgBox) con risposta; passa a leggi la prima maschera
     ' T che si apre (modale), poi la chiude. I messaggi hanno un timer loro: Mono non richiama un
     ' timer mentre il suo Tick è in corso.
-    Private Shared Sub Modale(Of T As Form)(azione As Action, leggi As Action(Of T), Optional risposta As DialogResult = DialogResult.Yes)
+    Private Shared Sub Modale(Of T As Form)(azione As Action, leggi As Action(Of T), Optional risposta As DialogResult = DialogResult.Yes, Optional testi As List(Of String) = Nothing)
         Dim fatto As Boolean = False
         Dim quiete As Integer = 0
         Dim errore As Exception = Nothing
         Dim messaggi As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler messaggi.Tick, Sub()
                                       For Each m In Application.OpenForms.Cast(Of Form).ToList
-                                          If m.Modal AndAlso m.GetType.Name.Contains("MessageBox") Then m.DialogResult = risposta
+                                          If m.Modal AndAlso m.GetType.Name.Contains("MessageBox") AndAlso m.DialogResult = DialogResult.None Then
+                                              ' MessageBoxForm di Mono tiene il testo in un campo privato
+                                              testi?.Add(Convert.ToString(m.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(m)))
+                                              m.DialogResult = risposta
+                                          End If
                                       Next
                                   End Sub
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
@@ -222,6 +226,98 @@ Public Class ArticoliTests
         codici.Sort()
         Assert.Equal({"GEST31A", "GEST31B"}, codici.ToArray)
         Assert.Equal(0L, CLng(Valore("select count(*) from magazz where descrizione like 'GESTTEST%'")))
+    End Sub
+
+    <Fact>
+    Public Sub J13_ModificaSchedaDallaRicercaSalvaIlNuovoPrezzo()
+        Conn.Execute("delete from magazz where codice='ART13'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('ART13','ZUCCHERO SEMOLATO',1)")
+        TipoUtente = 1
+        Dim menu As New frmmenu
+        Dim letta As String = ""
+        Modale(Of frmarticoloricerca)(Sub() menu.ModificaSchedaArticoloToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.ricerca.Text = "ZUCCHERO SEMO"
+                r.btn_cerca.PerformClick()
+                Modale(Of FrmArticolo)(Sub() r.btn_scheda.PerformClick(),
+                    Sub(a)
+                        letta = a.Codice.Text
+                        a.Prezzo1.Text = "1,15"
+                        a.btn_salva.PerformClick()
+                    End Sub)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("ART13", letta)
+        Assert.Equal(1.15D, CDec(Valore("select prezzo1 from magazz where codice='ART13'")))
+    End Sub
+
+    <Fact>
+    Public Sub J24_ControlloPrezziModificatiDalloStoricoElencaPrimaEDopo()
+        Conn.Execute("delete from magazz where codice='PRZ24'")
+        Conn.Execute("insert into magazz (codice,descrizione) values ('PRZ24','LATTE INTERO')")
+        Conn.Execute("insert into magazzprezzimodificati (idarticolo,data,prezzoprima,prezzodopo) select id,curdate(),1.2,1.35 from magazz where codice='PRZ24'")
+        TipoUtente = 1
+        Dim menu As New frmmenu
+        Dim righe As New List(Of String)
+        Modale(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+            Sub(st)
+                Modale(Of FrmElenco)(Sub() st.ControlloPrezziModificatiToolStripMenuItem.PerformClick(),
+                    Sub(el) righe.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("codice").Value & " " & r.Cells("prezzo prima").Value & " " & r.Cells("prezzo dopo").Value))))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"PRZ24 " & Format(1.2D, SFormato) & " " & Format(1.35D, SFormatop)}, righe.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub J24_RegistroHaccpSenzaModelloLoDiceEFinisce()
+        Dim testi As New List(Of String)
+        Modale(Of Frmstorico)(Sub()
+                                  Dim st As New Frmstorico
+                                  st.ShowDialog()
+                                  st.Dispose()
+                              End Sub,
+            Sub(st) st.RegistroHACCPToolStripMenuItem.PerformClick(), testi:=testi)
+        Assert.Equal(2, testi.Count)
+        Assert.Contains("haccpallegato1b", testi(0))
+        Assert.Contains("non trovato", testi(0))
+        Assert.Equal("Stampa completata", testi(1))
+    End Sub
+
+    <Fact>
+    Public Sub J26_VolantinoCreaIlPdfDegliArticoliCercati()
+        Conn.Execute("delete from magazz where codice='VOL26'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('VOL26','PASTA DI SEMOLA',0.89)")
+        Dim pdf = Path.Combine(Path.GetTempPath, "volantino-prova.pdf")
+        File.Delete(pdf)
+        Dim menu As New frmmenu
+        Dim righe As Integer
+        Modale(Of FrmVolantino)(Sub() menu.VolantinoToolStripMenuItem.PerformClick(),
+            Sub(v)
+                v.ricerca.Text = "VOL26"
+                v.btn_cerca.PerformClick()
+                righe = v.griglia.RowCount
+                v.titolo.Text = "OFFERTE DELLA SETTIMANA"
+                v.nomefile.Text = pdf
+                v.btn_stampa.PerformClick()
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(1, righe)
+        Assert.Equal("%PDF", File.ReadAllText(pdf).Substring(0, 4))
+    End Sub
+
+    <Fact>
+    Public Sub J27_RegistroFitofarmaciDalMenuMostraIMovimentiDellAnno()
+        Conn.Execute("delete from magazz where codice='FITO27'")
+        Conn.Execute("insert into magazz (codice,descrizione,numeroregistrazione) values ('FITO27','POLTIGLIA BORDOLESE','12345')")
+        Conn.Execute("delete from registrocaricoscaricofitofarmaci where numerodocumento in ('FT27','FT26')")
+        Conn.Execute("insert into registrocaricoscaricofitofarmaci (idarticolo,datacaricoscarico,tipomov,numerodocumento,quantitacarico) select id,curdate(),'C','FT27',5 from magazz where codice='FITO27'")
+        Conn.Execute("insert into registrocaricoscaricofitofarmaci (idarticolo,datacaricoscarico,tipomov,numerodocumento,quantitacarico) select id,curdate()-interval 1 year,'C','FT26',5 from magazz where codice='FITO27'")
+        Dim menu As New frmmenu
+        Dim righe As New List(Of String)
+        Modale(Of frmFitosanitariregistro)(Sub() menu.ToolStripMenuItem69.PerformClick(),
+            Sub(r) righe.AddRange(r.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("numerodocumento").Value & " " & x.Cells("codice").Value & " " & x.Cells("numeroregistrazione").Value))))
+        menu.Dispose()
+        Assert.Equal({"FT27 FITO27 12345"}, righe.ToArray)
     End Sub
 
 End Class

@@ -320,4 +320,43 @@ Public Class ArticoliTests
         Assert.Equal({"FT27 FITO27 12345"}, righe.ToArray)
     End Sub
 
+    <Fact>
+    Public Sub J32_EtichetteConBarcodeDellaListaUnaPerPezzoSuFogliDa24()
+        TipoOperazioneV_A = 1
+        Sottocassan = 7
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=7")
+        Conn.Execute("delete from magazz where codice='ETI32'")
+        Conn.Execute("insert into magazz (codice,descrizione,codicebarre) values ('ETI32','OLIO EXTRAVERGINE','8001234567897')")
+        Conn.Execute("insert into vendite (cassan,sottocassan,tipooperazione,codice,idarticolo,descrizione,quantità,prezzo_unitario) select " & Cassan & ",7,1,codice,id,descrizione,30,6.5 from magazz where codice='ETI32'")
+        ' margini 5/5, 3 colonne per 8 righe, passo 70x37, barcode largo 100, dieci corpi di riga, prezzo
+        Dim parametri = Path.Combine(Path.GetTempPath, "etichette-prova.txt")
+        File.WriteAllLines(parametri, {"5", "5", "3", "8", "70", "37", "100", "1", "10", "0", "0", "0", "0", "0", "0", "0", "0", "0", "60", "25", "12", "2"})
+        Dim v As New frmArticoloscarico
+        Dim riga As String = ""
+        Dim pagine As Integer
+        Modale(Of frmarticoloscaricoetichette)(Sub() v.ListaEtichetteToolStripMenuItem.PerformClick(),
+            Sub(f)
+                riga = CStr(f.griglia.Rows(0).Cells("codicebarre").Value & " " & f.griglia.Rows(0).Cells("copie").Value)
+                f.nomefile.Text = parametri
+                Try
+                    f.btn_stampa.PerformClick()
+                Catch ex As System.Drawing.Printing.InvalidPrinterException
+                    ' qui nessuna stampante: i fogli si disegnano su una bitmap col gestore PrintPage della maschera
+                End Try
+                Dim foglio = GetType(System.Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Using bmp As New Bitmap(600, 850), g = Graphics.FromImage(bmp)
+                    Dim pe As System.Drawing.Printing.PrintPageEventArgs
+                    Do
+                        pe = New System.Drawing.Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 600, 850), New Rectangle(0, 0, 600, 850), Nothing)
+                        foglio.Invoke(f.PrintDocument1, {pe})
+                        pagine += 1
+                    Loop While pe.HasMorePages AndAlso pagine < 10
+                End Using
+            End Sub)
+        v.Dispose()
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=7")
+        Assert.Equal("8001234567897 30", riga)
+        Assert.Equal(2, pagine)
+    End Sub
+
 End Class

@@ -20,15 +20,25 @@ Partial Class frmcraietichette
     'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.btn_stampa = New System.Windows.Forms.Button()
         Me.btn_chiudi = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
+        'btn_stampa
+        '
+        Me.btn_stampa.Location = New System.Drawing.Point(12, 12)
+        Me.btn_stampa.Name = "btn_stampa"
+        Me.btn_stampa.Size = New System.Drawing.Size(117, 29)
+        Me.btn_stampa.TabIndex = 0
+        Me.btn_stampa.Text = "Stampa etichette"
+        Me.btn_stampa.UseVisualStyleBackColor = True
+        '
         'btn_chiudi
         '
-        Me.btn_chiudi.Location = New System.Drawing.Point(12, 12)
+        Me.btn_chiudi.Location = New System.Drawing.Point(171, 12)
         Me.btn_chiudi.Name = "btn_chiudi"
         Me.btn_chiudi.Size = New System.Drawing.Size(117, 29)
-        Me.btn_chiudi.TabIndex = 0
+        Me.btn_chiudi.TabIndex = 1
         Me.btn_chiudi.Text = "Chiudi"
         Me.btn_chiudi.UseVisualStyleBackColor = True
         '
@@ -37,6 +47,7 @@ Partial Class frmcraietichette
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(300, 60)
+        Me.Controls.Add(Me.btn_stampa)
         Me.Controls.Add(Me.btn_chiudi)
         Me.KeyPreview = True
         Me.Name = "frmcraietichette"
@@ -47,5 +58,6 @@ Partial Class frmcraietichette
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents btn_stampa As System.Windows.Forms.Button
     Friend WithEvents btn_chiudi As System.Windows.Forms.Button
 End Class

@@ -359,4 +359,50 @@ Public Class ArticoliTests
         Assert.Equal(2, pagine)
     End Sub
 
+    <Fact>
+    Public Sub EliminaSchedaArticoloConfermataTogliArticoloETaglie()
+        Conn.Execute("delete from magazz where codice='ART12E'")
+        Conn.Execute("insert into magazz (codice,descrizione) values ('ART12E','DA ELIMINARE')")
+        Dim id = CInt(Valore("select id from magazz where codice='ART12E'"))
+        Conn.Execute("insert into magazztaglie (idarticolo,taglia) values (" & id & ",'L')")
+        TipoUtente = 1
+        Dim f As New FrmArticolo
+        f.id.Text = id
+        Modale(Of FrmArticolo)(Sub() f.ShowDialog(), Sub(a) a.btn_elimina.PerformClick())
+        f.Dispose()
+        Assert.Equal(0L, CLng(Valore("select count(*) from magazz where codice='ART12E'")))
+        Assert.Equal(0L, CLng(Valore("select count(*) from magazztaglie where idarticolo=" & id)))
+    End Sub
+
+    <Fact>
+    Public Sub J32_EtichetteCraiRiempionoIlModelloPRTRPD41PerOgniRiga()
+        FlagProvenienza = ""
+        TipoOperazioneV_A = 1
+        Sottocassan = 8
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=8")
+        Conn.Execute("delete from magazz where codice='CRAI32'")
+        Conn.Execute("insert into magazz (codice,descrizione,codicebarre,prezzolistino) values ('CRAI32','CAFFE MACINATO','8001234567897',12.5)")
+        Conn.Execute("insert into vendite (cassan,sottocassan,tipooperazione,codice,idarticolo,descrizione,quantità,prezzo_unitario) select " & Cassan & ",8,1,codice,id,descrizione,2,12.5 from magazz where codice='CRAI32'")
+        Dim assets = Path.Combine(My.Application.Info.DirectoryPath, "assets")
+        Directory.CreateDirectory(assets)
+        File.WriteAllLines(Path.Combine(assets, "PRTRPD41.txt"), {"<<descrizione>>", "<<barcode>>|<<prezzo>>|"})
+        File.Delete(Path.Combine(assets, "etic_PRTRPD41.txt"))
+        Dim v As New frmArticoloscarico
+        Modale(Of frmcraietichette)(Sub() v.StampaEtichetteToolStripMenuItem.PerformClick(),
+            Sub(f)
+                Try
+                    f.btn_stampa.PerformClick()
+                Catch ex As System.ComponentModel.Win32Exception
+                    ' il comando etic_PRTRPD41.cmd che copia il file su lpt1 qui non si avvia
+                End Try
+            End Sub)
+        v.Dispose()
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=8")
+        Dim scritto = File.ReadAllText(Path.Combine(assets, "etic_PRTRPD41.txt"))
+        For Each nome In {"PRTRPD41.txt", "etic_PRTRPD41.txt", "etic_PRTRPD41.cmd"}
+            File.Delete(Path.Combine(assets, nome))
+        Next
+        Assert.Equal("CAFFE MACINATO" & vbCrLf & "800123456789|1250 |" & vbCrLf, scritto)
+    End Sub
+
 End Class

@@ -25,7 +25,7 @@ Public Class AnagraficaSchedaTests
         f.citta.Text = "MILANO"
         f.partitaiva.Text = "01234567897"
         f.nonvisibile.Checked = True
-        AnagraficaTests.Clic(f.Salvabutt)
+        Clic(f.Salvabutt)
         Assert.NotEqual("", f.id.Text)
         f.Close()
         Assert.Equal("ROSSI MARIO SRL", PrimoCampoPrimoRecord("select ragione from clienti where codice=90001").ToString)
@@ -36,7 +36,7 @@ Public Class AnagraficaSchedaTests
         g.Show()
         Assert.Equal("01234567897", g.partitaiva.Text)
         g.Ragione.Text = "ROSSI MARIO SPA"
-        AnagraficaTests.Clic(g.Salvabutt)
+        Clic(g.Salvabutt)
         g.Close()
         Assert.Equal(1L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90001 and ragione='ROSSI MARIO SPA'")))
     End Sub
@@ -47,7 +47,7 @@ Public Class AnagraficaSchedaTests
         f.codice.Text = "90002"
         f.Show()
         f.Hide()
-        Dim messaggio = AnagraficaTests.LeggiMessaggio(Sub() AnagraficaTests.Clic(f.Salvabutt))
+        Dim messaggio = AnagraficaTests.LeggiMessaggio(Sub() Clic(f.Salvabutt))
         f.Close()
         Assert.Equal("Scheda incompleta", messaggio)
         Assert.Equal(0L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90002")))
@@ -62,7 +62,7 @@ Public Class AnagraficaSchedaTests
         Assert.Equal(1, f.griglia.RowCount)
         Assert.Equal("90003", f.griglia.Item("codice", 0).Value.ToString)
         f.griglia.CurrentCell = f.griglia.Item("codice", 0)
-        Dim ragione = AnagraficaTests.LeggiModale(Of FrmAnagrafica)(Sub() AnagraficaTests.Clic(f.BTN_SCHEDAANAGRAFICA), Function(s) s.Ragione.Text)
+        Dim ragione = AnagraficaTests.LeggiModale(Of FrmAnagrafica)(Sub() Clic(f.BTN_SCHEDAANAGRAFICA), Function(s) s.Ragione.Text)
         f.Close()
         Assert.Equal("VERDI GIUSEPPE", ragione)
     End Sub

@@ -19,10 +19,6 @@ Public Class AnagraficaTests
         Conn.Execute("delete from clienti where codice between 90001 and 90099")
     End Sub
 
-    Friend Shared Sub Clic(c As Control)
-        c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     Friend Shared Sub NuovaScheda(codice As Integer, tipo As String, ragione As String)
         Conn.Execute("insert into clienti (codice, tipo, ragione, citta) values (" & codice & ",'" & tipo & "','" & ragione & "','MILANO')")
     End Sub

@@ -22,7 +22,7 @@ Public Class ArchivioTests
         Assert.Contains("IMMEDIATA", f.tipodocumento.Items.Cast(Of Object).Select(Function(x) x.ToString))
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         Dim righe = f.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) CdblX(r.Cells("idnumber").Value) = id).ToList
         Assert.Single(righe)
@@ -38,7 +38,7 @@ Public Class ArchivioTests
         f.Show()
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         ' Fattura elettronica > Crea fattura elettronica XML solo selezionate, e OOP: senza codice
@@ -61,7 +61,7 @@ Public Class ArchivioTests
         f.Show()
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         f.griglia.ClearSelection()
         f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
@@ -82,7 +82,7 @@ Public Class ArchivioTests
         f.Show()
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         ' Utility > Riepilogo articoli dei documenti: una riga per articolo e il totale
@@ -103,7 +103,7 @@ Public Class ArchivioTests
         f.Show()
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         ' Utility > Crea nota di credito da documento precedente; conferma e avviso sono chiusi
@@ -138,7 +138,7 @@ Public Class ArchivioTests
         f.Show()
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         ' Utility > Crea PDF documenti sul desktop: ogni documento della griglia è ristampato in PDF
         Dim chiudi As New Timer With {.Interval = 300}
@@ -166,7 +166,7 @@ Public Class ArchivioTests
         f.Show()
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         f.Hide()
         ' Utility > Crea file export MBPCXXXX.DAT: testata della ditta, un record per documento

@@ -28,7 +28,7 @@ Public Class ArticoliTests
         f.descrizioneiniziale.Text = "STORICOTEST"
         f.codmovimento.Text = "1"
         Dim codici As New List(Of String)
-        CassaAiuto.ConMaschera(Of FrmElenco)(
+        Aiuti.ConMaschera(Of FrmElenco)(
             Sub() f.Button1.PerformClick(),
             Sub(el)
                 Assert.Equal("storico", el.Flag)
@@ -97,14 +97,6 @@ Public Class ArticoliTests
         g.Dispose()
         Assert.Equal("ART12|CAFFE MOKA|3,2", letto)
     End Sub
-
-    Private Shared Function Valore(sql As String) As Object
-        Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return v
-    End Function
 
     ' Esegue l'azione rispondendo ai messaggi (MsgBox) con risposta; passa a leggi la prima maschera
     ' T che si apre (modale), poi la chiude. I messaggi hanno un timer loro: Mono non richiama un

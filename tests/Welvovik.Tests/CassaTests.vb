@@ -81,7 +81,7 @@ Public Class CassaTests
         f.RicercaText.Text = "CASSA01"
         f.btn_invio.PerformClick()
         Assert.Equal("-1,50", f.GranTotale.Text)
-        Dim messaggi = CassaAiuto.ConMessaggi(Sub() f.GetType.GetMethod("FrmCassa_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.F5)}), DialogResult.Yes)
+        Dim messaggi = Aiuti.ConMessaggi(Sub() f.GetType.GetMethod("FrmCassa_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.F5)}), DialogResult.Yes)
         Assert.Equal({"Cancellare tutti gli articoli in lista?"}, messaggi)
         Assert.Equal("0,00", f.GranTotale.Text)
         f.Close()
@@ -125,7 +125,7 @@ Public Class CassaTests
         Dim menu As New frmmenu
         Dim righe As Integer
         Dim tipi As Integer
-        CassaAiuto.ConMaschera(Of frmGestioneCassa)(
+        Aiuti.ConMaschera(Of frmGestioneCassa)(
             Sub() menu.GestioneCassaToolStripMenuItem.PerformClick(),
             Sub(g)
                 tipi = g.Idtipo.Items.Count
@@ -154,12 +154,12 @@ Public Class CassaTests
         Dim menu As New frmmenu
         Dim importo As String = ""
         Dim tipi As Integer
-        CassaAiuto.ConMaschera(Of frmGestioneCassa)(
+        Aiuti.ConMaschera(Of frmGestioneCassa)(
             Sub() menu.ToolStripMenuItem26.PerformClick(),
             Sub(g)
                 g.Button2.PerformClick()
                 importo = g.Importo.Text
-                CassaAiuto.ConMaschera(Of frmgestionecassanewtipo)(Sub() g.btn_archiviotipoincasso.PerformClick(),
+                Aiuti.ConMaschera(Of frmgestionecassanewtipo)(Sub() g.btn_archiviotipoincasso.PerformClick(),
                     Sub(t)
                         t.Id.Text = CStr(Valore("select id from gestionecassanewtipo where descrizione='INCASSO PROVA'"))
                         t.NuovoToolStripButton.PerformClick()
@@ -182,7 +182,7 @@ Public Class CassaTests
         Conn.Execute("insert into storico (data,noperazione,codice,descrizione,quantita) values (curdate(),7,'CASSA01','ACQUA NATURALE',1),(curdate(),7,'CASSA01','PANE',1)")
         TipoOperazioneV_A = 1
         Dim f As New frmArticoloscarico
-        Dim ricevuto = CassaAiuto.DalRegistratore(Sub() f.ScontrinoDiCortesiaToolStripMenuItem.PerformClick())
+        Dim ricevuto = Aiuti.DalRegistratore(Sub() f.ScontrinoDiCortesiaToolStripMenuItem.PerformClick())
         f.Dispose()
         Assert.Contains("""ACQUA NATURALE", ricevuto)
         Assert.Contains("""PANE", ricevuto)
@@ -194,7 +194,7 @@ Public Class CassaTests
     Public Sub CassettoEReportCustomMandanoIlPacchettoConLaSomma()
         TipoOperazioneV_A = 1
         Dim f As New frmArticoloscarico
-        Dim ricevuto = CassaAiuto.DalRegistratore(Sub()
+        Dim ricevuto = Aiuti.DalRegistratore(Sub()
                                                       f.AperturaCassettoCassaToolStripMenuItem.PerformClick()
                                                       f.ReportRegistratoreCassaSenzaAzzeramentoToolStripMenuItem.PerformClick()
                                                   End Sub, ",custom=1")
@@ -207,11 +207,11 @@ Public Class CassaTests
         TipoOperazioneV_A = 1
         Dim f As New frmArticoloscarico
         Dim messaggi As New List(Of String)
-        Dim ricevuto = CassaAiuto.DalRegistratore(Sub() messaggi = CassaAiuto.ConMessaggi(Sub() f.AperturaCassettoCassaToolStripMenuItem.PerformClick()), ",xonxoff=1")
+        Dim ricevuto = Aiuti.DalRegistratore(Sub() messaggi = Aiuti.ConMessaggi(Sub() f.AperturaCassettoCassaToolStripMenuItem.PerformClick()), ",xonxoff=1")
         Assert.Equal({"Chiave non specificata"}, messaggi)
         Assert.Equal("", ricevuto)
         ScriviValoredefault("Apertura cassetto", "a", 0)
-        ricevuto = CassaAiuto.DalRegistratore(Sub() f.AperturaCassettoCassaToolStripMenuItem.PerformClick(), ",xonxoff=1")
+        ricevuto = Aiuti.DalRegistratore(Sub() f.AperturaCassettoCassaToolStripMenuItem.PerformClick(), ",xonxoff=1")
         f.Dispose()
         Assert.Equal("a", ricevuto)
     End Sub
@@ -219,7 +219,7 @@ Public Class CassaTests
     <Fact>
     Public Sub TrasmettiElencoArticoliMandaIPluAlRegistratore()
         Dim menu As New frmmenu
-        Dim ricevuto = CassaAiuto.DalRegistratore(Sub() CassaAiuto.ConMessaggi(Sub() menu.TrasmettiElencoArticoliECRToolStripMenuItem.PerformClick(), DialogResult.Yes))
+        Dim ricevuto = Aiuti.DalRegistratore(Sub() Aiuti.ConMessaggi(Sub() menu.TrasmettiElencoArticoliECRToolStripMenuItem.PerformClick(), DialogResult.Yes))
         menu.Dispose()
         Assert.Contains("IM,CASSA01,'ACQUA NATURALE',0,0,1,150,0,0" & vbCrLf, ricevuto)
     End Sub
@@ -228,7 +228,7 @@ Public Class CassaTests
     Public Sub TestEcrXonXoffDalMenuMandaLoScontrinoDiProva()
         Dim menu As New frmmenu
         Dim indirizzo As String = ""
-        Dim ricevuto = CassaAiuto.DalRegistratore(Sub() CassaAiuto.ConMaschera(Of frmTestECR)(
+        Dim ricevuto = Aiuti.DalRegistratore(Sub() Aiuti.ConMaschera(Of frmTestECR)(
             Sub() menu.TestEcrXOnXoffToolStripMenuItem.PerformClick(),
             Sub(t)
                 indirizzo = t.indirizzo.Text
@@ -247,13 +247,13 @@ Public Class CassaTests
         Dim numero, righe As String
         Dim colli As String = ""
         Dim messaggi As New List(Of String)
-        CassaAiuto.ConMaschera(Of Frmtentatavendita)(
+        Aiuti.ConMaschera(Of Frmtentatavendita)(
             Sub() menu.ToolStripMenuItem67.PerformClick(),
             Sub(t)
                 t.magazzino.Text = "1"
                 t.Button2.PerformClick()
                 colli = t.ncolli.Text
-                messaggi = CassaAiuto.ConMessaggi(Sub() t.Button6.PerformClick(), DialogResult.Yes)
+                messaggi = Aiuti.ConMessaggi(Sub() t.Button6.PerformClick(), DialogResult.Yes)
                 righe = String.Join("|", t.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("codice").Value & ":" & r.Cells("Quantità").Value))
                 numero = t.numero.Text
             End Sub)
@@ -277,9 +277,9 @@ Public Class CassaTests
         Conn.Execute("delete from vendite where cassan=" & Cassan)
         Dim menu As New frmmenu
         Dim righe As Integer
-        CassaAiuto.ConMaschera(Of Frmtentatavendita)(
+        Aiuti.ConMaschera(Of Frmtentatavendita)(
             Sub() menu.ToolStripMenuItem67.PerformClick(),
-            Sub(t) CassaAiuto.ConMaschera(Of frmArticoloscarico)(Sub() t.Button7.PerformClick(), Sub(l) righe = l.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)))
+            Sub(t) Aiuti.ConMaschera(Of frmArticoloscarico)(Sub() t.Button7.PerformClick(), Sub(l) righe = l.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)))
         menu.Dispose()
         Assert.Equal(1, righe)
         Assert.Equal(3D, CDec(Valore("select `quantità` from vendite where tipooperazione=1 and codice='4711' and cassan=" & Cassan)))
@@ -294,95 +294,11 @@ Public Class CassaTests
         Conn.Execute("insert into fidelity (data,barcode,importo,punti,puntiutilizzati) values ('2018-05-02','CARDFERMA',50,12,2),(curdate(),'CARDVIVA',20,4,0)")
         Conn.Execute("insert into storico (data,codice,fidelity,quantita) values (curdate(),'CASSA01','CARDVIVA',1)")
         Dim menu As New frmmenu
-        CassaAiuto.ConMessaggi(Sub() menu.ToolStripMenuItem72.PerformClick(), DialogResult.Yes)
-        CassaAiuto.ConMessaggi(Sub() menu.EliminaArticoliA0ToolStripMenuItem.PerformClick())
+        Aiuti.ConMessaggi(Sub() menu.ToolStripMenuItem72.PerformClick(), DialogResult.Yes)
+        Aiuti.ConMessaggi(Sub() menu.EliminaArticoliA0ToolStripMenuItem.PerformClick())
         menu.Dispose()
         Assert.Equal(0D, CDec(Valore("select prezzofidelity from magazz where codice='CASSA01'")))
         Assert.Equal(0D, CDec(Valore("select sum(punti-puntiutilizzati) from fidelity where barcode='CARDFERMA'")))
         Assert.Equal(4D, CDec(Valore("select sum(punti-puntiutilizzati) from fidelity where barcode='CARDVIVA'")))
     End Sub
 End Class
-
-Friend Module CassaAiuto
-    ' Punta il registratore di cassa di questo pc (parametriperpc, in rete) a un ascolto TCP su
-    ' 127.0.0.1, esegue l'azione e restituisce quel che il programma ha mandato.
-    Function DalRegistratore(azione As Action, Optional altriCampi As String = "") As String
-        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        ascolto.Start()
-        Dim porta = CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port
-        Conn.Execute("update parametriperpc set seriale=0,ethernet=1,ipaddressecr='127.0.0.1',portaecr='" & porta & "',parametriperpcb='{}'" & altriCampi & " where identificativopc=" & IdentificativoPc)
-        CaricaParametri()
-        Dim ricevuto As New Text.StringBuilder
-        Dim t = Tasks.Task.Run(Sub()
-                                   Try
-                                       Do
-                                           Using c = ascolto.AcceptTcpClient(), r As New StreamReader(c.GetStream(), Text.Encoding.ASCII)
-                                               Dim s = r.ReadToEnd()
-                                               SyncLock ricevuto
-                                                   ricevuto.Append(s)
-                                               End SyncLock
-                                           End Using
-                                       Loop
-                                   Catch ex As Exception
-                                   End Try
-                               End Sub)
-        Try
-            azione()
-            Thread.Sleep(500)
-        Finally
-            ascolto.Stop()
-            t.Wait(2000)
-            Conn.Execute("update parametriperpc set ethernet=0,ipaddressecr='',portaecr='',custom=0,xonxoff=0 where identificativopc=" & IdentificativoPc)
-        End Try
-        SyncLock ricevuto
-            Return ricevuto.ToString
-        End SyncLock
-    End Function
-
-    ' Esegue l'azione rispondendo ai messaggi (MsgBox) con la risposta data e confermando la
-    ' password di amministratore (frmlogin1); restituisce i testi dei messaggi.
-    Function ConMessaggi(azione As Action, Optional risposta As DialogResult = DialogResult.OK) As List(Of String)
-        Dim testi As New List(Of String)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form).ToList
-                                       If Not f.Visible Then Continue For
-                                       If f.GetType.Name.Contains("MessageBox") Then
-                                           testi.Add(Convert.ToString(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)))
-                                           f.DialogResult = risposta
-                                       ElseIf TypeOf f Is frmlogin1 Then
-                                           CType(f, frmlogin1).password.Text = ParametriObj.PasswordAmm & ""
-                                           CType(f, frmlogin1).btn_conferma.PerformClick()
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            azione()
-        Finally
-            timer.Dispose()
-        End Try
-        Return testi
-    End Function
-
-    ' Apre (con ShowDialog) quel che fa azione, e passa la maschera modale di tipo T a leggi, poi la chiude.
-    Sub ConMaschera(Of T As Form)(azione As Action, leggi As Action(Of T))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault
-                                   If f Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   Try
-                                       leggi(f)
-                                   Finally
-                                       f.Close()
-                                   End Try
-                               End Sub
-        timer.Start()
-        Try
-            azione()
-        Finally
-            timer.Dispose()
-        End Try
-    End Sub
-End Module

@@ -23,35 +23,6 @@ Public Class ChiamateTests
         Conn.Execute("insert into clienti (codice,ragione) values (" & CodiceCliente & ",'CLIENTE CHIAMATE')")
     End Sub
 
-    Private Shared Function Valore(sql As String) As Object
-        Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return v
-    End Function
-
-    ' Apre (con ShowDialog) quel che fa azione, e passa la maschera modale di tipo T a leggi, poi la chiude.
-    Private Shared Sub ConMaschera(Of T As Form)(azione As Action, leggi As Action(Of T))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                               Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault
-                               If f Is Nothing Then Exit Sub
-                               timer.Stop()
-                               Try
-                                   leggi(f)
-                               Finally
-                                   f.Close()
-                               End Try
-                           End Sub
-        timer.Start()
-        Try
-            azione()
-        Finally
-            timer.Dispose()
-        End Try
-    End Sub
-
     Private Shared Function Chiamata(motivo As String, ora As String) As Integer
         Conn.Execute("delete from chiamate where motivo='" & motivo & "'")
         Conn.Execute("insert into chiamate (idcliente,datachiamata,dataappuntamento,orainizio,orafine,motivo) values (" & CodiceCliente & ",curdate(),curdate(),'" & ora & "','" & Format(TimeValue(ora).AddMinutes(30), "HH:mm") & "','" & motivo & "')")

@@ -28,14 +28,6 @@ Public Class ContabilitaTests
         Conn.Execute("delete from contregistrazioni where idcausale=901")
     End Sub
 
-    Private Shared Function Valore(sql As String) As Object
-        Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return v
-    End Function
-
     Private Shared Function ConMessaggi(azione As Action, Optional risposta As DialogResult = DialogResult.OK) As Integer
         Dim chiusi As Integer = 0
         Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
@@ -68,30 +60,6 @@ Public Class ContabilitaTests
         Dim id As Long = CLng(f.id.Text)
         f.Dispose()
         Return id
-    End Function
-
-    Private Shared Function MaschereAperte(azione As Action) As List(Of String)
-        Dim aperte As New List(Of String)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.Cast(Of Form).ToList
-                                   If Not f.Modal Then Continue For
-                                   aperte.Add(f.GetType.Name)
-                                   If TypeOf f Is frmlogin1 Then
-                                       CType(f, frmlogin1).password.Text = ParametriObj.PasswordAmm & ""
-                                       CType(f, frmlogin1).btn_conferma.PerformClick()
-                                   Else
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            azione()
-        Finally
-            t.Dispose()
-        End Try
-        Return aperte
     End Function
 
     ' J73, J76, J77, J79, J80: i comandi del menu e del giornale aprono le loro maschere.

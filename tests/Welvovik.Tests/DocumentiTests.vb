@@ -49,7 +49,7 @@ Public Class DocumentiTests
     Public Sub J47_FatturaImmediataSalvata()
         Dim f = Documento("IMMEDIATA")
         Assert.Equal("42", f.Nfattura.Text)
-        AnagraficaTests.Clic(f.btn_salvanonstampa)
+        Clic(f.btn_salvanonstampa)
         Dim rs As New ADODB.Recordset
         rs.Open("select * from fatturedati where codcliente=90201", Conn, 3, 3)
         Assert.False(rs.BOF)
@@ -65,7 +65,7 @@ Public Class DocumentiTests
     Public Sub J48_FatturaDifferitaRiepilogoIva()
         Dim f = Documento("DIFFERITA")
         Assert.Equal("8", f.Nfattura.Text)
-        AnagraficaTests.Clic(f.btn_salvanonstampa)
+        Clic(f.btn_salvanonstampa)
         Dim rs As New ADODB.Recordset
         rs.Open("select * from fatturedati where codcliente=90201 and tipodocumento='DIFFERITA'", Conn, 3, 3)
         Assert.False(rs.BOF)
@@ -99,7 +99,7 @@ Public Class DocumentiTests
         Dim f = Documento("IMMEDIATA")
         f.datafattura.Text = ""
         f.Hide()
-        Dim msg = AnagraficaTests.LeggiMessaggio(Sub() AnagraficaTests.Clic(f.btn_salvanonstampa))
+        Dim msg = AnagraficaTests.LeggiMessaggio(Sub() Clic(f.btn_salvanonstampa))
         Assert.Equal("Data documento errata", msg)
         Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select count(*) from fatturedati where codcliente=90201")))
         Assert.Equal(41, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='IMMEDIATA' and lettera='T'")))
@@ -128,7 +128,7 @@ Public Class DocumentiTests
                                    d.Chk_stampadiprova.Checked = True
                                    d.chk_NonInviaresuCarta.Checked = True
                                    d.letteradaassegnare.Text = "T"
-                                   AnagraficaTests.Clic(d.btn_ddtfinemese)
+                                   Clic(d.btn_ddtfinemese)
                                    d.Close()
                                End Sub
         avvia.Start()
@@ -153,7 +153,7 @@ Public Class DocumentiTests
         ' PDF Anteprima col salvataggio su desktop (flagDaCreaPDF): il PDF è impaginato da assets\parammod.bia
         flagDaCreaPDF = True
         Try
-            AnagraficaTests.Clic(f.btn_pdfanteprima)
+            Clic(f.btn_pdfanteprima)
         Finally
             flagDaCreaPDF = False
         End Try
@@ -171,7 +171,7 @@ Public Class DocumentiTests
         Conn.Execute("insert into pagamento (codice, descrizione, nrate, tiposcadenza1, scadenzagg, decorrenza, frequenza, contanti) values (9201,'DUE RATE',2,0,30,60,30,0)")
         Conn.Execute("update clienti set modpag=9201 where codice=90201")
         Dim f = Documento("IMMEDIATA")
-        AnagraficaTests.Clic(f.btn_salvanonstampa)
+        Clic(f.btn_salvanonstampa)
         Dim rs As New ADODB.Recordset
         rs.Open("select * from partitarioclienti where codcliente=90201 order by idnum", Conn, 3, 3)
         Assert.False(rs.EOF)

@@ -105,7 +105,7 @@ Public Class FatturaElettronicaTests
             Sub(d)
                 Dim riga = d.griglia.Rows.Cast(Of System.Windows.Forms.DataGridViewRow).First(Function(r) Convert.ToString(r.Cells(0).Value) = "Denominazione")
                 riga.Cells(1).Value = "DITTA FE PROVA"
-                AnagraficaTests.Clic(d.btn_chiudi)
+                Clic(d.btn_chiudi)
             End Sub)
         menu.Dispose()
         Assert.Contains("<Denominazione>DITTA FE PROVA</Denominazione>", Convert.ToString(PrimoCampoPrimoRecord("select traccia_fe from parametrigenerali")))
@@ -132,7 +132,7 @@ Public Class FatturaElettronicaTests
         f.Show()
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         DocumentiTests.DalMenu(Of FrmBrowser)(Sub() f.ToolStripMenuItem19.PerformClick(), Sub(b) Exit Sub)
@@ -191,36 +191,13 @@ Public Class FatturaElettronicaTests
         Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         server.Start()
         Dim porta = CType(server.LocalEndpoint, Net.IPEndPoint).Port
-        Dim ricevuto As New Text.StringBuilder
-        Dim ascolto = Threading.Tasks.Task.Run(Sub()
-                                                   Using c = server.AcceptTcpClient(), st = c.GetStream(), r As New StreamReader(st), w As New StreamWriter(st) With {.AutoFlush = True, .NewLine = vbCrLf}
-                                                       w.WriteLine("220 localhost")
-                                                       Do
-                                                           Dim l = r.ReadLine()
-                                                           If l Is Nothing Then Exit Do
-                                                           ricevuto.AppendLine(l)
-                                                           If l = "DATA" Then
-                                                               w.WriteLine("354 avanti")
-                                                               Do
-                                                                   l = r.ReadLine()
-                                                                   ricevuto.AppendLine(l)
-                                                               Loop Until l Is Nothing OrElse l = "."
-                                                               w.WriteLine("250 ok")
-                                                           ElseIf l = "QUIT" Then
-                                                               w.WriteLine("221 ciao")
-                                                               Exit Do
-                                                           Else
-                                                               w.WriteLine("250 ok")
-                                                           End If
-                                                       Loop
-                                                   End Using
-                                               End Sub)
+        Dim ascolto = Threading.Tasks.Task.Run(Function() RiceviMessaggio(server))
         ParametriObj.MailCredenziali = "{""Mittente"":""ditta@prova.it"",""Password"":""x"",""SmtpClient"":""127.0.0.1"",""Port"":" & porta & ",""From"":""WELVOVIK SRL"",""EnableSsl"":false}"
         Dim f As New frmFatturaRichiamaRistampa
         f.Show()
         f.dalladata.Text = "01/01/2024"
         f.idcliente.Text = "90301"
-        AnagraficaTests.Clic(f.btn_ok)
+        Clic(f.btn_ok)
         Application.DoEvents()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         ' Utility > Invia fattura elettronica via email; conferma e avviso finale sono chiusi
@@ -237,8 +214,8 @@ Public Class FatturaElettronicaTests
         server.Stop()
         f.Close()
         f.Dispose()
-        Assert.Contains("RCPT TO:<cliente@prova.it>", ricevuto.ToString)
-        Assert.Contains("Subject: Fattura 42", ricevuto.ToString)
+        Assert.Contains("RCPT TO:<cliente@prova.it>", ascolto.Result)
+        Assert.Contains("Subject: Fattura 42", ascolto.Result)
         Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from emailinviate where codcliente=90301 and esito=1")))
     End Sub
 End Class

@@ -22,10 +22,6 @@ Public Class InventarioTests
         Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,costo,prezzo1) values ('INVTEST2','INVTEST DADO','PZ',0,1,2)")
     End Sub
 
-    Private Shared Sub Clic(c As Control)
-        c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     ' J33: Ok mostra in FrmElenco gli articoli filtrati, con quantità e giacenza.
     <Fact>
     Public Sub OkMostraLInventarioInElenco()
@@ -35,7 +31,7 @@ Public Class InventarioTests
         f.Articolo.Text = "INVTEST"
         f.chk_uguale0.Checked = False
         Dim righe As New List(Of String)
-        CassaAiuto.ConMaschera(Of FrmElenco)(
+        Aiuti.ConMaschera(Of FrmElenco)(
             Sub() PrestashopTests.ConfermaMessaggi(Sub() Clic(f.Button1)),
             Sub(el)
                 Assert.Equal("anagraficaarticolo", el.Flag)
@@ -67,7 +63,7 @@ Public Class InventarioTests
         End Try
     End Sub
 
-    ' Come CassaAiuto.ConMaschera, ma attende che la maschera sia visibile (quella che si riempie
+    ' Come Aiuti.ConMaschera, ma attende che la maschera sia visibile (quella che si riempie
     ' prima di ShowDialog è già tra le OpenForms).
     Private Shared Sub ConMaschera(Of T As Form)(azione As Action, leggi As Action(Of T))
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
@@ -89,13 +85,6 @@ Public Class InventarioTests
         End Try
     End Sub
 
-    Private Shared Function Valore(sql As String) As Object
-        Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
-        Valore = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-    End Function
-
     ' J33, riempimento rapido: le colonne si trovano con il nome della proprietà e il fornitore viene dall'anagrafica.
     <Fact>
     Public Sub RiempimentoRapidoMostraIlFornitore()
@@ -108,7 +97,7 @@ Public Class InventarioTests
         f.Articolo.Text = "INVTEST"
         f.chk_uguale0.Checked = True
         Dim fornitori As New List(Of String)
-        CassaAiuto.ConMaschera(Of FrmElenco)(
+        Aiuti.ConMaschera(Of FrmElenco)(
             Sub() PrestashopTests.ConfermaMessaggi(Sub() Clic(f.Button1)),
             Sub(el)
                 For Each r As DataGridViewRow In el.griglia.Rows
@@ -147,7 +136,7 @@ Public Class InventarioTests
         Conn.Execute("insert into storico (idarticolo,descrizione,data,tipomov,quantita,segno,prezzou,magazzino) values (" & id & ",'INVTEST VITE',curdate(),1,1,-1,5,1)")
         Dim menu As New frmmenu
         Dim esistenze As New Dictionary(Of String, String)
-        CassaAiuto.ConMaschera(Of FrmRiepilogativa)(
+        Aiuti.ConMaschera(Of FrmRiepilogativa)(
             Sub() menu.ToolStripMenuItem32.PerformClick(),
             Sub(r)
                 r.Articolo.Text = "INVTEST"
@@ -176,7 +165,7 @@ Public Class InventarioTests
         cv.VerificaAttivazioneFatturaElettronica() ' come all'avvio: scrive i ParametriUTF di partenza
         Dim menu As New frmmenu
         Dim causali As New List(Of String)
-        CassaAiuto.ConMaschera(Of FrmElenco)(
+        Aiuti.ConMaschera(Of FrmElenco)(
             Sub() menu.RegitroUTFToolStripMenuItem.PerformClick(),
             Sub(el)
                 For Each r As DataGridViewRow In el.griglia.Rows
@@ -195,7 +184,7 @@ Public Class InventarioTests
         Conn.Execute("delete from storico where idarticolo=" & id)
         Conn.Execute("insert into storico (idarticolo,descrizione,data,tipomov,quantita,segno,costou,magazzino) values (" & id & ",'INVTEST VITE',curdate(),1,1,-1,2.5,1)")
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of frmchiusuramagazzino)(
+        Aiuti.ConMaschera(Of frmchiusuramagazzino)(
             Sub() menu.ToolStripMenuItem38.PerformClick(),
             Sub(c) PrestashopTests.ConfermaMessaggi(Sub() Clic(c.btn_chiusuraa)))
         menu.Dispose()
@@ -210,7 +199,7 @@ Public Class InventarioTests
         Dim f As New FrmInventario
         f.Show()
         f.Articolo.Text = "INVTEST V"
-        CassaAiuto.ConMaschera(Of frmInventarioReplace)(
+        Aiuti.ConMaschera(Of frmInventarioReplace)(
             Sub() f.FunzioneReplaceToolStripMenuItem.PerformClick(),
             Sub(r)
                 r.ListBox1.SelectedItem = "Descrizione"

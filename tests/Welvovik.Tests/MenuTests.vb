@@ -49,9 +49,9 @@ Public Class MenuTests
         Dim id = AnagraficaTests.LeggiModale(Of frmarticoloricerca)(Sub() menu.ModificaSchedaArticoloToolStripMenuItem.PerformClick(),
             Function(f)
                 f.ricerca.Text = "MENUTEST1"
-                AnagraficaTests.Clic(f.btn_cerca)
+                Clic(f.btn_cerca)
                 Assert.Equal(1, f.griglia.RowCount)
-                Return AnagraficaTests.LeggiModale(Of FrmArticolo)(Sub() AnagraficaTests.Clic(f.btn_scheda), Function(a) a.id.Text)
+                Return AnagraficaTests.LeggiModale(Of FrmArticolo)(Sub() Clic(f.btn_scheda), Function(a) a.id.Text)
             End Function)
         menu.Dispose()
         Assert.Equal(CStr(IdArticolo("MENUTEST1")), id)
@@ -65,10 +65,10 @@ Public Class MenuTests
         Dim righe = AnagraficaTests.LeggiModale(Of FrmVolantino)(Sub() menu.VolantinoToolStripMenuItem.PerformClick(),
             Function(f)
                 f.ricerca.Text = "MENU"
-                AnagraficaTests.Clic(f.btn_cerca)
+                Clic(f.btn_cerca)
                 f.titolo.Text = "OFFERTE"
                 f.nomefile.Text = pdf
-                Messaggio(Sub() AnagraficaTests.Clic(f.btn_stampa))
+                Messaggio(Sub() Clic(f.btn_stampa))
                 Return f.griglia.RowCount
             End Function)
         menu.Dispose()
@@ -96,11 +96,11 @@ Public Class MenuTests
         f.GetType().GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.codice, {EventArgs.Empty})
         f.componente.Text = "MENUTEST2"
         f.quantita.Text = "2"
-        AnagraficaTests.Clic(f.btn_aggiungi)
+        Clic(f.btn_aggiungi)
         Assert.Equal(1, f.griglia.RowCount)
         Assert.Equal("Costo totale " & Format(3D, "0.00"), f.costototale.Text)
         Assert.Equal(2D, CDec(PrimoCampoPrimoRecord("select quantità from composti where idarticolo=" & IdArticolo("MENUTEST1"))))
-        AnagraficaTests.Clic(f.btn_elimina)
+        Clic(f.btn_elimina)
         Assert.Equal(0, f.griglia.RowCount)
         f.Close()
     End Sub
@@ -121,7 +121,7 @@ Public Class MenuTests
             Dim menu As New frmmenu
             Dim comandi = AnagraficaTests.LeggiModale(Of frmTestECR)(Sub() menu.TestEcrXOnXoffToolStripMenuItem.PerformClick(),
                 Function(f)
-                    AnagraficaTests.Clic(f.btn_invia)
+                    Clic(f.btn_invia)
                     Return f.comandi.Text
                 End Function)
             menu.Dispose()
@@ -143,7 +143,7 @@ Public Class MenuTests
             Function(f)
                 f.testo.Text = "Testo incollato" & vbCrLf & "seconda riga"
                 f.nomefile.Text = pdf
-                Return Messaggio(Sub() AnagraficaTests.Clic(f.btn_creapdf))
+                Return Messaggio(Sub() Clic(f.btn_creapdf))
             End Function)
         menu.Dispose()
         Assert.Contains(pdf, avviso)
@@ -155,11 +155,11 @@ Public Class MenuTests
         Conn.Execute("delete from riparazioni where riferimento='MENU RIPARAZIONE'")
         Dim l As New Frmriparazionelista
         l.Show()
-        AnagraficaTests.LeggiModale(Of Frmriparazione)(Sub() AnagraficaTests.Clic(l.Button3),
+        AnagraficaTests.LeggiModale(Of Frmriparazione)(Sub() Clic(l.Button3),
             Function(f)
                 f.riferimento.Text = "MENU RIPARAZIONE"
                 f.datariparazione.Text = Format(Today, "dd/MM/yy")
-                AnagraficaTests.Clic(f.btn_salva)
+                Clic(f.btn_salva)
                 Return Nothing
             End Function)
         Dim riga = l.griglia.Rows.Cast(Of DataGridViewRow).Single(Function(r) Convert.ToString(r.Cells("Riferimento").Value) = "MENU RIPARAZIONE")

@@ -17,14 +17,6 @@ Public Class OutputTests
         CaricaParametri()
     End Sub
 
-    Private Shared Function Valore(sql As String) As Object
-        Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return v
-    End Function
-
     ''' <summary>Esegue l'azione rispondendo con la risposta data a ogni MsgBox che apre.</summary>
     Private Shared Sub ConMessaggi(azione As Action, risposta As DialogResult)
         Dim t As New Timer With {.Interval = 100}
@@ -105,35 +97,6 @@ Public Class OutputTests
         Assert.Null(Valore("select id from magazz where codice='XLPROVA9'"))
         File.Delete(nome)
     End Sub
-
-    ''' <summary>Un server SMTP minimo: accetta un messaggio e ne restituisce il dialogo.</summary>
-    Private Shared Function RiceviMessaggio(ascolto As TcpListener) As String
-        Dim testo As New Text.StringBuilder
-        Using client = ascolto.AcceptTcpClient(), flusso = client.GetStream(), r As New StreamReader(flusso), w As New StreamWriter(flusso) With {.AutoFlush = True, .NewLine = vbCrLf}
-            w.WriteLine("220 localhost SMTP")
-            Do
-                Dim riga = r.ReadLine()
-                If riga Is Nothing Then Exit Do
-                testo.AppendLine(riga)
-                Dim comando = riga.ToUpperInvariant
-                If comando = "DATA" Then
-                    w.WriteLine("354 invio")
-                    Do
-                        riga = r.ReadLine()
-                        If riga Is Nothing OrElse riga = "." Then Exit Do
-                        testo.AppendLine(riga)
-                    Loop
-                    w.WriteLine("250 accettato")
-                ElseIf comando = "QUIT" Then
-                    w.WriteLine("221 ciao")
-                    Exit Do
-                Else
-                    w.WriteLine("250 localhost")
-                End If
-            Loop
-        End Using
-        Return testo.ToString
-    End Function
 
     <Fact>
     Public Sub EmailInviataConIParametriSmtpDelProgramma()

@@ -25,14 +25,6 @@ Public Class PartitarioTests
         Conn.Execute("insert into clienti (codice, tipo, ragione, citta) values (91601,'C','CLIENTE PARTITARIO','MILANO')")
     End Sub
 
-    Private Shared Function Valore(sql As String) As Object
-        Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return v
-    End Function
-
     Private Shared Function NuovaPartita(totale As Decimal, numdoc As String, Optional pagato As Decimal = 0) As Integer
         Conn.Execute("insert into partitarioclienti (codcliente, tipo, data, scadenza, numdoc, tipodocumento, totaledoc, totale, nrata, note) values (91601,'C','2026-03-10','2026-04-10','" & numdoc & "','FATTURA'," & totale & "," & totale & ",'1','')")
         Dim id = CInt(Valore("select max(idnum) from partitarioclienti where codcliente=91601"))
@@ -266,26 +258,9 @@ Public Class PartitarioTests
         ascolto.Start()
         porta = CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port
         Return System.Threading.Tasks.Task.Run(Function()
-                                                   Dim testo As New Text.StringBuilder
-                                                   Using c = ascolto.AcceptTcpClient(), s = c.GetStream(), r As New StreamReader(s), w As New StreamWriter(s) With {.AutoFlush = True, .NewLine = vbCrLf}
-                                                       w.WriteLine("220 prova")
-                                                       Dim dati As Boolean = False
-                                                       Do
-                                                           Dim l = r.ReadLine()
-                                                           If l Is Nothing Then Exit Do
-                                                           If dati Then
-                                                               If l = "." Then dati = False : w.WriteLine("250 ok") Else testo.AppendLine(l)
-                                                           ElseIf l.StartsWith("DATA") Then
-                                                               dati = True : w.WriteLine("354 avanti")
-                                                           ElseIf l.StartsWith("QUIT") Then
-                                                               w.WriteLine("221 ciao") : Exit Do
-                                                           Else
-                                                               w.WriteLine("250 ok")
-                                                           End If
-                                                       Loop
-                                                   End Using
+                                                   Dim testo = RiceviMessaggio(ascolto)
                                                    ascolto.Stop()
-                                                   Return testo.ToString
+                                                   Return testo
                                                End Function)
     End Function
 

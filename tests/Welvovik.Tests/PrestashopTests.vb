@@ -64,10 +64,6 @@ Public Class PrestashopTests
         End Try
     End Sub
 
-    Private Shared Sub Clic(c As Control)
-        c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub AggiornamentoIncrementaleCreaIlProdottoNelNegozio()
         For Each t In {"ps_product", "ps_product_lang", "ps_product_shop", "ps_category_product", "ps_stock_available", "ps_category", "ps_category_lang", "ps_attribute_group_lang"}
@@ -112,7 +108,7 @@ Public Class PrestashopTests
         f.codicearticolo.Text = "PSTEST3"
         f.campoprezzo.Text = "prezzo1"
         Dim anomalia As String = Nothing
-        CassaAiuto.ConMaschera(Of FrmElenco)(Sub() ConfermaMessaggi(Sub() Clic(f.Button4)), Sub(el) anomalia = Convert.ToString(el.griglia("Anomalia", 0).Value))
+        Aiuti.ConMaschera(Of FrmElenco)(Sub() ConfermaMessaggi(Sub() Clic(f.Button4)), Sub(el) anomalia = Convert.ToString(el.griglia("Anomalia", 0).Value))
         f.Close()
         Assert.Equal("Categoria inesistente", anomalia)
         Assert.Equal(0, CInt(PrimoCampoPrimoRecord("select idprodottoprestashop from magazz where codice='PSTEST3'")))
@@ -151,7 +147,7 @@ Public Class PrestashopTests
         Conn.Execute("insert into ps_image (id_product,position,cover) values (1,1,1),(1,2,0)")
         Dim menu As New frmmenu
         Dim conteggio As Object = Nothing
-        CassaAiuto.ConMaschera(Of frmprestashopAnalisi)(
+        Aiuti.ConMaschera(Of frmprestashopAnalisi)(
             Sub() menu.AnalisiToolStripMenuItem.PerformClick(),
             Sub(f)
                 ConfermaMessaggi(Sub() f.Button1.PerformClick())
@@ -166,7 +162,7 @@ Public Class PrestashopTests
         Conn.Execute("delete from ps_stock_available where id_product=77")
         Conn.Execute("insert into ps_stock_available (id_product,id_product_attribute,id_shop,quantity) values (77,0,1,1)")
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of frmprestashoppanel)(
+        Aiuti.ConMaschera(Of frmprestashoppanel)(
             Sub() menu.InviaSuPrestashopToolStripMenuItem.PerformClick(),
             Sub(f)
                 f.TestoG1.Text = "update ps_stock_available set quantity=5 where id_product=77"

@@ -52,10 +52,6 @@ Public Class ServizioTests
         End Try
     End Sub
 
-    Private Shared Function Valore(sql As String) As Object
-        Return PrimoCampoPrimoRecord(sql)
-    End Function
-
     <Fact>
     Public Sub CopiaDiSicurezzaDallaBarraScriveIlDumpInCopiamag()
         If Directory.Exists(PercorsoCopimag) Then Directory.Delete(PercorsoCopimag, True)
@@ -166,7 +162,7 @@ Public Class ServizioTests
         Conn.Execute("insert into presenzetipo (descrizione) values ('Ordinarie')")
         Dim tipo = CStr(Valore("select max(id) from presenzetipo"))
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of frmpreenzedipendenti)(
+        Aiuti.ConMaschera(Of frmpreenzedipendenti)(
             Sub() menu.PresenzePersonaleToolStripMenuItem.PerformClick(),
             Sub(f)
                 f.anno.Text = "2026"
@@ -185,12 +181,12 @@ Public Class ServizioTests
         File.WriteAllText(mdb, "non è un archivio")
         Dim menu As New frmmenu
         Dim righe As Integer = -1
-        CassaAiuto.ConMaschera(Of frmQueryDatabase)(
+        Aiuti.ConMaschera(Of frmQueryDatabase)(
             Sub() menu.EseguiSelectToolStripMenuItem.PerformClick(),
             Sub(f)
                 f.nomedatabase.Text = mdb
                 f.query.Text = "select * from clienti"
-                CassaAiuto.ConMaschera(Of FrmElenco)(Sub() ConRisposte(Sub() f.btn_esegui.PerformClick()), Sub(el) righe = el.griglia.RowCount)
+                Aiuti.ConMaschera(Of FrmElenco)(Sub() ConRisposte(Sub() f.btn_esegui.PerformClick()), Sub(el) righe = el.griglia.RowCount)
             End Sub)
         menu.Dispose()
         Assert.Equal(0, righe)
@@ -212,7 +208,7 @@ Public Class ServizioTests
             wb.SaveAs(foglio)
         End Using
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of frmlistiniimport)(
+        Aiuti.ConMaschera(Of frmlistiniimport)(
             Sub() menu.ToolStripMenuItem28.PerformClick(),
             Sub(f)
                 f.nomefiletxt.Text = foglio
@@ -234,7 +230,7 @@ Public Class ServizioTests
         Conn.Execute("insert into categoria (codice,descrizione) values ('ACC','ACCODING PROVA')")
         Directory.CreateDirectory(Path.Combine(My.Application.Info.DirectoryPath, "assets"))
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of frmImportAccoding)(
+        Aiuti.ConMaschera(Of frmImportAccoding)(
             Sub() menu.ToolStripMenuItem74.PerformClick(),
             Sub(f)
                 f.Dallatabella.SelectedItem = "categoria"
@@ -256,7 +252,7 @@ Public Class ServizioTests
         Dim pdf = Path.Combine(Path.GetTempPath(), "servizio-appunti.pdf")
         File.Delete(pdf)
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of frmCreaPDFDaClipBoard)(
+        Aiuti.ConMaschera(Of frmCreaPDFDaClipBoard)(
             Sub() menu.ToolStripMenuItem90.PerformClick(),
             Sub(f)
                 f.nomefile.Text = pdf
@@ -272,7 +268,7 @@ Public Class ServizioTests
     Public Sub AttivazioneSoftwareConCodiceErratoRestaInProva()
         Dim chiave = ParametriObj.keycodeB
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of FrmProtez1)(
+        Aiuti.ConMaschera(Of FrmProtez1)(
             Sub() menu.ToolStripMenuItem30.PerformClick(),
             Sub(f)
                 f.codiceattivazione.Text = "12345"
@@ -317,7 +313,7 @@ Public Class ServizioTests
     Public Sub ListaSchemaMostraLoSchemaInUso()
         Dim schemi As New List(Of String)
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of FrmElenco)(
+        Aiuti.ConMaschera(Of FrmElenco)(
             Sub() menu.ListaSchemaToolStripMenuItem.PerformClick(),
             Sub(el) schemi.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value))))
         menu.Dispose()
@@ -330,7 +326,7 @@ Public Class ServizioTests
         Conn.Execute("insert into magazz (codice,descrizione,codicebarre) values ('BAR1','PRIMO','8000000000017'),('BAR2','SECONDO','8000000000017'),('BAR3','TERZO','8000000000024')")
         Dim codici As New List(Of String)
         Dim menu As New frmmenu
-        CassaAiuto.ConMaschera(Of FrmElenco)(
+        Aiuti.ConMaschera(Of FrmElenco)(
             Sub() menu.ToolStripMenuItem75.PerformClick(),
             Sub(el) codici.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("codice").Value))))
         menu.Dispose()

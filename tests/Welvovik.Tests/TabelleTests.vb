@@ -16,14 +16,6 @@ Public Class TabelleTests
         CaricaParametri()
     End Sub
 
-    Private Shared Function Valore(sql As String) As Object
-        Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return v
-    End Function
-
     ''' <summary>
     ''' Esegue l'azione rispondendo ai messaggi (MsgBox) che apre con la risposta data; restituisce
     ''' quanti messaggi sono stati chiusi.
@@ -300,34 +292,6 @@ Public Class TabelleTests
         Assert.Equal("welvovik", f.nomeutente.Text)
         f.Close()
     End Sub
-
-    ''' <summary>
-    ''' Esegue l'azione e chiude ogni maschera che apre, annotandone il tipo; frmlogin1 riceve la
-    ''' password di amministratore (vuota nel database di prova).
-    ''' </summary>
-    Private Shared Function MaschereAperte(azione As Action) As List(Of String)
-        Dim aperte As New List(Of String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.Cast(Of Form).ToList
-                                   If Not f.Modal Then Continue For
-                                   aperte.Add(f.GetType.Name)
-                                   If TypeOf f Is frmlogin1 Then
-                                       CType(f, frmlogin1).password.Text = ParametriObj.PasswordAmm & ""
-                                       CType(f, frmlogin1).btn_conferma.PerformClick()
-                                   Else
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            azione()
-        Finally
-            t.Dispose()
-        End Try
-        Return aperte
-    End Function
 
     <Fact>
     Public Sub MenuTabelleUtentiCausaliEAccessiApronoLeLoroMaschere()

@@ -30,10 +30,6 @@ Public Class VenditaTests
         Return CInt(PrimoCampoPrimoRecord("select id from magazz where codice='VENDTEST1'"))
     End Function
 
-    Private Shared Sub Clic(c As Control)
-        c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     ' Messages (MsgBox) shown during SuModale/SuMessaggio, closed as they show.
     Private Shared Messaggi As New List(Of String)
 

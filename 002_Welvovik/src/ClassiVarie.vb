@@ -106,6 +106,30 @@ Public Class ClassiVarie
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Elenco degli articoli il cui codice a barre è anche su un altro articolo; il doppio clic
+    ''' apre la scheda (Servizio > Ricerca anomalie bar-code, Inventario > Verifica multi-barcode doppi).
+    ''' </summary>
+    Public Sub ElencoCodiciBarreDoppi()
+        Dim ff As New FrmElenco
+        ff.Text = "Codici a barre doppi"
+        Dim rs As New ADODB.Recordset
+        rs.Open("select magazz.id,magazz.codice,magazz.codicebarre,magazz.descrizione from magazz where codicebarre in (select codicebarre from magazz where codicebarre<>'' group by codicebarre having count(*)>1) order by codicebarre,codice", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        ff.Flag = "anagraficaarticolo"
+        ff.griglia.Columns.Add("id", "Id")
+        ff.griglia.Columns.Add("codice", "Codice")
+        ff.griglia.Columns.Add("codicebarre", "Codice barre")
+        ff.griglia.Columns.Add("descrizione", "Descrizione")
+        ff.griglia.Columns("id").Visible = False
+        Do Until rs.EOF
+            ff.griglia.Rows.Add(rs.Fields("id").Value, rs.Fields("codice").Value, rs.Fields("codicebarre").Value, rs.Fields("descrizione").Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        ff.ShowDialog()
+        ff.Dispose()
+    End Sub
     Public Function InputBoxPassword(prompt As String, Optional title As String = "Password") As String
         Dim form As New Form() With {
             .Width = 300, ' Larghezza del box di input

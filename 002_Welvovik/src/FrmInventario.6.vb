@@ -213,23 +213,7 @@ Partial Public Class FrmInventario
 
     ' Codici a barre presenti in più di un articolo.
     Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
-        Dim ff As New FrmElenco
-        ff.Text = "Codici a barre doppi"
-        Dim rs As New ADODB.Recordset
-        rs.Open("select magazz.id,magazz.codice,magazz.codicebarre,magazz.descrizione from magazz where codicebarre in (select codicebarre from magazz where codicebarre<>'' group by codicebarre having count(*)>1) order by codicebarre", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-        ff.Flag = "anagraficaarticolo"
-        ff.griglia.Columns.Add("id", "Id")
-        ff.griglia.Columns.Add("codice", "Codice")
-        ff.griglia.Columns.Add("codicebarre", "Codice barre")
-        ff.griglia.Columns.Add("descrizione", "Descrizione")
-        ff.griglia.Columns("id").Visible = False
-        Do Until rs.EOF
-            ff.griglia.Rows.Add(rs.Fields("id").Value, rs.Fields("codice").Value, rs.Fields("codicebarre").Value, rs.Fields("descrizione").Value)
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        ff.ShowDialog()
-        ff.Dispose()
+        Call New ClassiVarie().ElencoCodiciBarreDoppi()
     End Sub
     ' Gli articoli filtrati vanno nella griglia di vendita di questa cassa, quantità 1 al prezzo 1.
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click

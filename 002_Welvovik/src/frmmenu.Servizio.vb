@@ -182,17 +182,10 @@ Partial Public Class frmmenu
     End Sub
 
     ''' <summary>
-    ''' Ricerca anomalie bar-code: gli articoli il cui codice a barre è anche su un altro articolo,
-    ''' in elenco come Lista schema.
+    ''' Ricerca anomalie bar-code: gli articoli il cui codice a barre è anche su un altro articolo.
     ''' </summary>
     Private Sub ToolStripMenuItem75_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem75.Click
-        Dim rs As New ADODB.Recordset
-        Dim f As New FrmElenco
-        rs.Open("select codicebarre,codice,descrizione from magazz where codicebarre<>'' and codicebarre in (select codicebarre from magazz group by codicebarre having count(*)>1) order by codicebarre,codice", Conn, 3, 3)
-        RiempiGrigliaFromRst(rs, f.griglia)
-        rs.Close()
-        f.ShowDialog()
-        f.Dispose()
+        Call New ClassiVarie().ElencoCodiciBarreDoppi()
     End Sub
 
     Private Sub ToolStripMenuItem51_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem51.Click

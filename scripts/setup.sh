@@ -6,7 +6,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 DB="${1:-welvovik}"
-PKGS="mono-complete xvfb xauth mariadb-server mariadb-client fonts-dejavu-core odbc-mdbtools unixodbc"
+PKGS="mono-complete xvfb xauth mariadb-server mariadb-client fonts-dejavu-core odbc-mdbtools unixodbc xdg-utils"
 missing=""
 for p in $PKGS; do dpkg -s "$p" >/dev/null 2>&1 || missing="$missing $p"; done
 if [ -n "$missing" ]; then
@@ -14,6 +14,9 @@ if [ -n "$missing" ]; then
   apt-get update -qq
   apt-get install -y -qq $missing >/dev/null
 fi
+# The program writes files on the user's desktop, as a Windows user always has one: make the folder
+# that Mono gives for SpecialFolder.Desktop (XDG_DESKTOP_DIR, else ~/Desktop) where it is missing.
+mkdir -p "$( . "${XDG_CONFIG_HOME:-$HOME/.config}/user-dirs.dirs" 2>/dev/null; echo "${XDG_DESKTOP_DIR:-$HOME/Desktop}")"
 # The program was written for MySQL 5.1 on Windows: lax mode ('' into numeric and date columns)
 # and table names in any case (it writes NomiUtenti and nomiutenti alike).
 CNF=/etc/mysql/mariadb.conf.d/99-welvovik.cnf

@@ -55,6 +55,7 @@ Public Class TabelleTests
         Assert.Equal("DITTA PROVA PARAMETRI", Valore("select ragionesoc from parametrigenerali order by id limit 1").ToString)
         Assert.True(CBool(Valore("select escuscita from parametrigenerali order by id limit 1")))
         Assert.Equal("9100", Valore("select portaecr from parametriperpc where identificativopc=" & IdentificativoPc).ToString)
+        Assert.StartsWith("{", Valore("select ParametriPerPCB from parametriperpc where identificativopc=" & IdentificativoPc).ToString)
         Assert.Contains("Mittente Prova", Valore("select ParametriB from parametrigenerali order by id limit 1").ToString)
         Assert.True(ParametriObjB.ChiudiTuttiIWelvovik)
 

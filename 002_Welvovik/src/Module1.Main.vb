@@ -66,6 +66,9 @@ Partial Module Module1
     Public Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
+        ' Un'eccezione sfuggita a un gestore mostra la finestra standard, come .NET: Mono la mostra
+        ' solo se Environment.UserInteractive, che lì è sempre False, e se no chiude le finestre.
+        AddHandler Application.ThreadException, Sub(s, e) Call New ThreadExceptionDialog(e.Exception).ShowDialog()
         ImpostaCaratteriPdf()
 
         ' Senza parametrimysql.txt si apre la maschera che lo scrive (e chiude il programma)

@@ -173,7 +173,7 @@ Partial Module Module1
             Frmvisualizza.Flag = "anagraficaarticolo"
             Frmvisualizza.griglia.Rows.Clear()
             Frmvisualizza.griglia.ColumnCount = 0
-            Frmvisualizza.griglia.Columns.Add("Id", "Id")
+            Frmvisualizza.griglia.Columns.Add("id", "Id")
             Frmvisualizza.griglia.Columns.Add("Codice", "Codice")
             Frmvisualizza.griglia.Columns.Add("Descrizione", "Descrizione")
             Frmvisualizza.griglia.Columns.Add("Costo prima", "Costo prima")

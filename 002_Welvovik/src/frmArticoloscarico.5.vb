@@ -37,13 +37,13 @@ Partial Class frmArticoloscarico
         mygriglia.griglia.ColumnCount = 0
         mygriglia.griglia.Columns.Add("id", "id")
         mygriglia.griglia.Columns.Add("codice", "codice")
-        mygriglia.griglia.Columns.Add("Descrizione", "Descrizione")
-        mygriglia.griglia.Columns.Add("Prezzo1", "Prezzo 1")
-        mygriglia.griglia.Columns.Add("Prezzo2", "Prezzo 2")
-        mygriglia.griglia.Columns.Add("Prezzo3", "Prezzo 3")
-        mygriglia.griglia.Columns.Add("Costo", "Costo")
-        mygriglia.griglia.Columns.Add("Fornitore", "Fornitore")
-        mygriglia.griglia.Columns.Add("UM", "UM")
+        mygriglia.griglia.Columns.Add("descrizione", "Descrizione")
+        mygriglia.griglia.Columns.Add("prezzo1", "Prezzo 1")
+        mygriglia.griglia.Columns.Add("prezzo2", "Prezzo 2")
+        mygriglia.griglia.Columns.Add("prezzo3", "Prezzo 3")
+        mygriglia.griglia.Columns.Add("costo", "Costo")
+        mygriglia.griglia.Columns.Add("fornitore", "Fornitore")
+        mygriglia.griglia.Columns.Add("um", "UM")
         mygriglia.griglia.Columns.Add("Quantità1", "Quantità 1")
         mygriglia.griglia.Columns.Add("Quantità2", "Quantità 2")
         mygriglia.griglia.Columns.Add("Quantità3", "Quantità 3")
@@ -58,7 +58,7 @@ Partial Class frmArticoloscarico
             mygriglia.griglia.Columns("prezzo3").Visible = False
         End If
 
-        mygriglia.griglia.Columns.Add("Scaffale", "Scaffale")
+        mygriglia.griglia.Columns.Add("scaffale", "Scaffale")
         mygriglia.griglia.Columns("documentofile").Visible = False
 
         ' Type 1 hides the cost, and any other type hides all prices. Only type 2 fills the cost,
@@ -89,9 +89,9 @@ Partial Class frmArticoloscarico
         mygriglia.griglia.Columns("prezzo2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         mygriglia.griglia.Columns("prezzo3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         mygriglia.griglia.Columns("costo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("quantità1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("quantità2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("quantità3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Quantità1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Quantità2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Quantità3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
         For Each riga In magazzs
             id += 1

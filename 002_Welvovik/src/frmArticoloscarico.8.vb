@@ -75,7 +75,7 @@ Partial Public Class frmArticoloscarico
                 griglia("PREZZOT", i).Value = Format(totaleconivacondizionato, SFormatoC)
             End If
 
-            If Nulloto0(.Fields("aliquota").Value) <> 0 Then griglia("ALIQUOTA", i).Value = .Fields("aliquota").Value
+            If Nulloto0(.Fields("aliquota").Value) <> 0 Then griglia("aliquota", i).Value = .Fields("aliquota").Value
             If Parametri.Fields("gestionetaglia").Value Then griglia("taglia", i).Value = .Fields("taglia").Value
             If Parametri.Fields("richiestacodfornitoreda").Value Then griglia("codfornitoreda", i).Value = zerotoVuoto(.Fields("codfornitoreda").Value)
             griglia("numeroseriale", i).Value = NullotoVuoto(.Fields("numeroseriale").Value)

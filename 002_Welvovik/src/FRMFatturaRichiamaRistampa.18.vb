@@ -123,10 +123,10 @@ Partial Public Class frmFatturaRichiamaRistampa
         elenco.griglia.RowCount = 0
         elenco.griglia.ColumnCount = 0
         elenco.griglia.Columns.Add("id", "id")
-        elenco.griglia.Columns.Add("datadoc", "Data doc")
-        elenco.griglia.Columns.Add("numdoc", "Numero")
-        elenco.griglia.Columns.Add("Anagrafica", "Anagrafica")
-        elenco.griglia.Columns.Add("Descrizione", "Descrizione")
+        elenco.griglia.Columns.Add("DataDoc", "Data doc")
+        elenco.griglia.Columns.Add("NumDoc", "Numero")
+        elenco.griglia.Columns.Add("anagrafica", "Anagrafica")
+        elenco.griglia.Columns.Add("descrizione", "Descrizione")
         elenco.griglia.Columns("id").Visible = False
 
 

@@ -109,16 +109,16 @@ Partial Public Class frmFatturaRichiamaRistampa
             i = i + 1
             frmElencoDoc.griglia.Rows.Add()
             frmElencoDoc.griglia("idnumber", i).Value = g.idnumber
-            frmElencoDoc.griglia("dizione", i).Value = g.dizione
+            frmElencoDoc.griglia("Dizione", i).Value = g.dizione
             If g.Datadoc.HasValue Then
-                frmElencoDoc.griglia("data", i).Value = g.Datadoc.Value.ToShortDateString
+                frmElencoDoc.griglia("Data", i).Value = g.Datadoc.Value.ToShortDateString
             End If
-            frmElencoDoc.griglia("numero", i).Value = g.nfattura_completo
-            frmElencoDoc.griglia("cliente", i).Value = g.Cliente?.RagioneRagione2
+            frmElencoDoc.griglia("Numero", i).Value = g.nfattura_completo
+            frmElencoDoc.griglia("Cliente", i).Value = g.Cliente?.RagioneRagione2
             ' A missing net amount shows as 0.00.
-            frmElencoDoc.griglia("totale", i).Value = g.NettoDaPagare.GetValueOrDefault.ToString("f2")
+            frmElencoDoc.griglia("Totale", i).Value = g.NettoDaPagare.GetValueOrDefault.ToString("f2")
             ' Null payment totals count as 0, as in the filter.
-            frmElencoDoc.griglia("partitario", i).Value = g.Partitarios.Sum(Function(x) x.Totale.GetValueOrDefault).ToString("f2")
+            frmElencoDoc.griglia("Partitario", i).Value = g.Partitarios.Sum(Function(x) x.Totale.GetValueOrDefault).ToString("f2")
             tTotale = tTotale + g.NettoDaPagare
         Next
         Me.Cursor = Cursors.Default

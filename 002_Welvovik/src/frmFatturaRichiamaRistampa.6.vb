@@ -122,8 +122,8 @@ Partial Public Class frmFatturaRichiamaRistampa
             frmrpt.griglia.Columns.Add("id", "id")
             frmrpt.griglia.Columns.Add("datadoc", "Data doc")
             frmrpt.griglia.Columns.Add("numdoc", "Numero")
-            frmrpt.griglia.Columns.Add("Anagrafica", "Anagrafica")
-            frmrpt.griglia.Columns.Add("Descrizione", "Descrizione")
+            frmrpt.griglia.Columns.Add("anagrafica", "Anagrafica")
+            frmrpt.griglia.Columns.Add("descrizione", "Descrizione")
             frmrpt.griglia.Columns("id").Visible = False
             mylibreria.LeggilarghezzaColonne(frmrpt.griglia)
 

@@ -40,12 +40,12 @@ Partial Public Class frmFatturaRichiamaRistampa
         griglia.Rows.Clear()
         ' Removing the columns first keeps repeated runs from adding a second set.
         griglia.ColumnCount = 0
-        griglia.Columns.Add("Ditta", "Ditta")
+        griglia.Columns.Add("ditta", "Ditta")
         griglia.Columns.Add("Data", "Data")
         griglia.Columns.Add("Numero", "Numero")
         griglia.Columns.Add("Anagrafica", "Anagrafica")
         griglia.Columns.Add("ImportoTotaleDocumento", "ImportoTotaleDocumento")
-        griglia.Columns.Add("Nomefile", "Nomefile")
+        griglia.Columns.Add("nomefile", "Nomefile")
         griglia.Columns.Add("errore", "Errore")
 
         griglia.Columns("ImportoTotaleDocumento").DefaultCellStyle.Alignment =

@@ -120,23 +120,23 @@ Public Class frmOrdineSelezionaArticoli
             .Columns.Clear()
 
             .Columns.Add("id", "id")
-            .Columns.Add("Quantita", "Quantità da ordinare")
+            .Columns.Add("QUANTITA", "Quantità da ordinare")
             .Columns.Add("codice", "Codice")
             .Columns.Add("codicebarre", "Codice a barre")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("costo", "Costo")
             .Columns.Add("prezzo1", "Prezzo U.")
-            .Columns.Add("Giacenza", "Giacenza")
+            .Columns.Add("giacenza", "Giacenza")
             .Columns.Add("scortaminima", "Scorta minima")
             .Columns.Add("codiceiva", "Codice iva")
-            .Columns.Add("cATEGORIA", "Categoria")
-            .Columns.Add("Fornitore", "Fornitore")
+            .Columns.Add("categoria", "Categoria")
+            .Columns.Add("fornitore", "Fornitore")
             .Columns("id").Visible = False
 
             ' Column lookups by name ignore case, so "quantita" finds the "Quantita" column.
-            .Columns("quantita").DefaultCellStyle.BackColor = Color.LightCyan
-            .Columns("quantita").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            .Columns("QUANTITA").DefaultCellStyle.BackColor = Color.LightCyan
+            .Columns("QUANTITA").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .Columns("um").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .Columns("giacenza").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("prezzo1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -145,7 +145,7 @@ Public Class frmOrdineSelezionaArticoli
             For cont As Integer = 0 To griglia.ColumnCount - 1
                 .Columns(cont).ReadOnly = True
             Next
-            .Columns("quantita").ReadOnly = False
+            .Columns("QUANTITA").ReadOnly = False
 
 
             ' Types 1 and 4 work on cost and hide the price. Every other type works on the price
@@ -295,7 +295,7 @@ Public Class frmOrdineSelezionaArticoli
 
     Private Sub griglia_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles griglia.CellEndEdit
         If griglia.Columns(e.ColumnIndex).Name.ToUpper = "QUANTITA" Then
-            Dim idarticolo As Int32 = CdblX(griglia.CurrentRow.Cells("ID").Value)
+            Dim idarticolo As Int32 = CdblX(griglia.CurrentRow.Cells("id").Value)
             Dim trovato As Boolean = False
             If mylistaArticoliInOrdine.Any(Function(x) x.idarticolo = idarticolo) = True Then
                 If MsgBox("Articolo già presente in ordine. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
@@ -308,7 +308,7 @@ Public Class frmOrdineSelezionaArticoli
             ' written back by index, or the list keeps the old quantity.
             For i As Integer = 0 To mylistaquantità.Count - 1
                 Dim qr As idarticoloquantita = mylistaquantità(i)
-                If qr.idarticolo = griglia.CurrentRow.Cells("ID").Value Then
+                If qr.idarticolo = griglia.CurrentRow.Cells("id").Value Then
                     qr.quantita = CdblX(griglia.CurrentRow.Cells("QUANTITA").Value)
                     mylistaquantità(i) = qr
                     trovato = True
@@ -318,7 +318,7 @@ Public Class frmOrdineSelezionaArticoli
             ' entry.
             If Not trovato Then
                 Dim reg As New idarticoloquantita
-                reg.idarticolo = griglia.CurrentRow.Cells("ID").Value
+                reg.idarticolo = griglia.CurrentRow.Cells("id").Value
                 reg.quantita = CdblX(griglia.CurrentRow.Cells("QUANTITA").Value)
                 mylistaquantità.Add(reg)
             End If
@@ -378,24 +378,24 @@ Public Class frmOrdineSelezionaArticoli
             .Columns.Clear()
             .Columns.Add("idpos", "idpos")
             .Columns.Add("codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("Quantità", "Quantita")
             .Columns.Add("prezzo_unitario", "Prezzo U.")
-            .Columns.Add("Sconto1", "Sconti")
-            .Columns.Add("Prezzot", "Prezzo tot.")
-            .Columns.Add("Aliquota", "codiceiva")
-            If Parametri!gestionetaglia Then .Columns.Add("Taglia", "Tg/Col")
+            .Columns.Add("sconto1", "Sconti")
+            .Columns.Add("prezzot", "Prezzo tot.")
+            .Columns.Add("aliquota", "codiceiva")
+            If Parametri!gestionetaglia Then .Columns.Add("taglia", "Tg/Col")
             .Columns.Add("lotto", "Lotto")
-            .Columns.Add("dataScadenza", "Scadenza")
-            .Columns.Add("Provv.", "Provv.")
+            .Columns.Add("datascadenza", "Scadenza")
+            .Columns.Add("provv.", "Provv.")
             .Columns.Add("Ricevuto", "Ricevuto")
             .Columns.Add("Da ricevere", "Da ricevere")
             .Columns.Add("Giacenza", "Giacenza")
             .Columns.Add("documentofile", "documentofile")
 
             .Columns("idpos").Visible = False
-            .Columns("Prezzot").ReadOnly = True
+            .Columns("prezzot").ReadOnly = True
             .Columns("Da ricevere").ReadOnly = True
             .Columns("Giacenza").ReadOnly = True
             .Columns("documentofile").Visible = False
@@ -426,7 +426,7 @@ Public Class frmOrdineSelezionaArticoli
                 .Item("descrizione", riga).Value = rec.Fields("Descrizione").Value
                 .Item("um", riga).Value = rec.Fields("UM").Value
                 ' A zero quantity or price leaves the cell empty instead of showing 0.
-                If rec.Fields("Quantità").Value <> 0 Then .Item("quantità", riga).Value = Format(rec.Fields("Quantità").Value, "0.#")
+                If rec.Fields("Quantità").Value <> 0 Then .Item("Quantità", riga).Value = Format(rec.Fields("Quantità").Value, "0.#")
                 If rec.Fields("prezzo_unitario").Value <> 0 Then .Item("prezzo_unitario", riga).Value = Format(rec.Fields("prezzo_unitario").Value, SFormatoL)
                 ' Discounts are shown as whole numbers joined by "+". Discounts of 10, 5 and 2.5
                 ' show as "10+5+2".
@@ -447,7 +447,7 @@ Public Class frmOrdineSelezionaArticoli
 
 
                 .Item("Ricevuto", riga).Value = Format(Nulloto0(rec.Fields("ricevuto").Value), "#.#")
-                .Item("da ricevere", riga).Value = NullotoVuoto(rec.Fields("Quantità").Value) - NullotoVuoto(rec.Fields("ricevuto").Value)
+                .Item("Da ricevere", riga).Value = NullotoVuoto(rec.Fields("Quantità").Value) - NullotoVuoto(rec.Fields("ricevuto").Value)
 
                 .Item("Giacenza", riga).Value = NullotoVuoto(rec.Fields("esistenza1").Value)
                 .Item("documentofile", riga).Value = rec.Fields("documentofile").Value
@@ -516,7 +516,7 @@ Public Class frmOrdineSelezionaArticoli
         ' the same articles again.
         For Each riga As DataGridViewRow In griglia.Rows
             If Not riga.IsNewRow Then
-                riga.Cells("quantita").Value = Nothing
+                riga.Cells("QUANTITA").Value = Nothing
             End If
         Next
         mylistaquantità = New List(Of idarticoloquantita)

@@ -23,8 +23,9 @@ Partial Module Module1
     ' Formati e decimali
     Public SFormatoF As String = "#,##0.00"
     Public SFormatoL As String = "#,##0.00"
-    Public NDecP As Integer = 2
-    Public NDecC As Integer = 2
+    ' Passo di arrotondamento (Arrot) di prezzi, costi, fattura e righe: 0,01 per due cifre
+    Public NDecP As Decimal = 0.01D
+    Public NDecC As Decimal = 0.01D
 
     ' Database
     Public ConnBuilder As MySqlConnector.MySqlConnectionStringBuilder
@@ -151,15 +152,18 @@ Partial Module Module1
             End If
         End Using
 
-        NDecP = IIf(ParametriObj.CifrePrezzo > 0, ParametriObj.CifrePrezzo, 2)
-        NDecC = IIf(ParametriObj.CifreCosto > 0, ParametriObj.CifreCosto, 2)
-        NDec = IIf(ParametriObj.DecimaliFattura > 0, ParametriObj.DecimaliFattura, 2)
+        Dim cifreP As Integer = IIf(ParametriObj.CifrePrezzo > 0, ParametriObj.CifrePrezzo, 2)
+        Dim cifreC As Integer = IIf(ParametriObj.CifreCosto > 0, ParametriObj.CifreCosto, 2)
+        Dim cifreF As Integer = IIf(ParametriObj.DecimaliFattura > 0, ParametriObj.DecimaliFattura, 2)
+        NDecP = CDec(10 ^ -cifreP)
+        NDecC = CDec(10 ^ -cifreC)
+        NDec = CDec(10 ^ -cifreF)
         NDecL = NDec
-        SFormato = "0." & StrDup(NDecP, "0")
+        SFormato = "0." & StrDup(cifreP, "0")
         SFormatop = SFormato
-        SFormatoC = "0." & StrDup(NDecC, "0")
-        SFormatoF = "#,##0." & StrDup(CInt(NDec), "0")
-        SFormatoL = "#,##0." & StrDup(NDecP, "0")
+        SFormatoC = "0." & StrDup(cifreC, "0")
+        SFormatoF = "#,##0." & StrDup(cifreF, "0")
+        SFormatoL = "#,##0." & StrDup(cifreP, "0")
         MyAnnoContabile = IIf(ParametriObj.annocontabile > 0, ParametriObj.annocontabile, Today.Year)
 
         PercorsoArchivio = My.Application.Info.DirectoryPath

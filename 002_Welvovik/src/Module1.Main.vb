@@ -150,6 +150,11 @@ Partial Module Module1
                 Conn.Execute("insert into parametriperpc (identificativopc) values (" & Cassan & ")")
                 ParametriPerPCObj = (From x In db.ParametriPerPCs Where x.identificativopc = Cassan).FirstOrDefault
             End If
+            ' Nessuna impostazione per pc salvata: l'oggetto vuoto che SendDataToEcr e Parametri leggono
+            If ParametriPerPCObj.ParametriPerPCB & "" = "" Then
+                ParametriPerPCObj.ParametriPerPCB = JsonConvert.SerializeObject(New Welvovik0.ParametriPerPCB)
+                db.SaveChanges()
+            End If
         End Using
 
         Dim cifreP As Integer = IIf(ParametriObj.CifrePrezzo > 0, ParametriObj.CifrePrezzo, 2)

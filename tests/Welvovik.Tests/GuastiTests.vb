@@ -42,4 +42,16 @@ Public Class GuastiTests
         menu.Dispose()
         Assert.Equal(1.98, CdblX(prezzo))
     End Sub
+
+    ' Punto 2: su un database nuovo parametriperpcB è vuoto; l'avvio vi mette le impostazioni vuote
+    ' e l'elenco articoli arriva al registratore.
+    <Fact>
+    Public Sub P2_TrasmettiElencoEcrSenzaImpostazioniPerPcSalvate()
+        Conn.Execute("delete from magazz where codice='ECR32'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('ECR32','PANE CASERECCIO',2.5)")
+        Dim menu As New frmmenu
+        Dim ricevuto = Aiuti.DalRegistratore(Sub() Aiuti.ConMessaggi(Sub() menu.TrasmettiElencoArticoliECRToolStripMenuItem.PerformClick(), DialogResult.Yes), ",parametriperpcb=''")
+        menu.Dispose()
+        Assert.Contains("IM,ECR32,'PANE CASERECCIO',0,0,1,250,0,0" & vbCrLf, ricevuto)
+    End Sub
 End Class

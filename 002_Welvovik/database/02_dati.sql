@@ -2,8 +2,12 @@
 SET NAMES utf8mb4;
 INSERT INTO `parametrigenerali` (`id`, `NumCopDoc`, `NumCopDocDDt`) VALUES (1, 1, 1);
 -- administrator: user admin, password admin, stored as frmUtenti stores it: mylibreria.RC4("admin", "Welvovik")
-INSERT INTO `nomiutenti` (`Id`, `NomeUTENTE`, `password`, `tipo`, `chiave`, `Ruolo`)
-VALUES (1, 'admin', 'Ì¼«¼g', 1, '111111111111111111111111', 'Admin');
+-- warehouse 1 and the default causals: sale 1, load 2
+INSERT INTO `nomiutenti` (`Id`, `NomeUTENTE`, `password`, `tipo`, `chiave`, `Ruolo`, `magazzino`, `idcausalevendita`, `idcausaleacquisto`)
+VALUES (1, 'admin', 'Ì¼«¼g', 1, '111111111111111111111111', 'Admin', 1, 1, 2);
+-- movement causals as the code numbers them (storico.tipomov 1 sale, 2 load): the sale unloads warehouse 1 and is a till sale (tipovendita), the load loads it
+INSERT INTO `causalimovimenti` (`Id`, `descrizione`, `tipomovimento`, `magazzino1`, `segno1`, `tipovendita`)
+VALUES (1, 'VENDITA', 'S', 1, -1, 1), (2, 'CARICO', 'C', 1, 1, 0);
 -- document numbering (Tabelle > Progressivi): one counter per document type the document form opens
 INSERT INTO `progressivi1` (`tipo`, `numero`, `lettera`, `magazzino`, `priorita`)
 VALUES ('IMMEDIATA', 0, '', 0, 0), ('DIFFERITA', 0, '', 0, 0), ('DDT', 0, '', 0, 0), ('BOLLETTA', 0, '', 0, 0), ('PREVENTIVO', 0, '', 0, 0), ('ORDINE', 0, '', 0, 0);

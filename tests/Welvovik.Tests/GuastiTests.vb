@@ -54,4 +54,38 @@ Public Class GuastiTests
         menu.Dispose()
         Assert.Contains("IM,ECR32,'PANE CASERECCIO',0,0,1,250,0,0" & vbCrLf, ricevuto)
     End Sub
+
+    ' Punto 3: sul database nuovo l'amministratore ha il magazzino 1 e le causali di vendita e di
+    ' carico; la prima vendita dalla lista si chiude con la causale proposta e scarica il magazzino 1.
+    <Fact>
+    Public Sub P3_PrimaVenditaDelDatabaseNuovoConLaCausaleDellUtente()
+        Using l As New frmLogin
+            Assert.True(l.Accedi("admin", "admin"))
+        End Using
+        Sottocassan = 1
+        SottocassaCn = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=1")
+        Conn.Execute("delete from storico where codice='VEN32'")
+        Conn.Execute("delete from magazz where codice='VEN32'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,prezzo1,costo) values ('VEN32','ACQUA MINERALE','PZ',10,0.5,0.2)")
+        Dim menu As New frmmenu
+        Dim causale As String = ""
+        Dim messaggi = Aiuti.ConMessaggi(Sub() Aiuti.ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l)
+                Using db As New Welvovik0.DBWelvovik
+                    l.ScaricoFlash.Checked = True
+                    l.Trovato(db.Magazzs.First(Function(x) x.Codice = "VEN32"), True, False, "", 0)
+                End Using
+                Aiuti.ConMaschera(Of FrmArticoloScaricoUscita)(Sub() Clic(l.btn_scarico),
+                    Sub(u)
+                        causale = u.codmovimento.Text
+                        Clic(u.btn_scarico)
+                    End Sub)
+            End Sub))
+        menu.Dispose()
+        Assert.Equal("1", causale)
+        Assert.DoesNotContain("Operazione non ammessa", messaggi)
+        Assert.Equal(9D, CDec(Valore("select esistenza1 from magazz where codice='VEN32'")))
+        Assert.Equal(-1, CInt(Valore("select segno from storico where codice='VEN32' and tipomov=1")))
+    End Sub
 End Class

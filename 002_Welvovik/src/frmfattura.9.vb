@@ -179,7 +179,7 @@ Partial Public Class frmfattura
             Return False
         End If
         If (FlagProvenienza = "IMMEDIATA" Or FlagProvenienza = "DIFFERITA" Or FlagProvenienza = "DDT") AndAlso
-            PrimoCampoPrimoRecord("select codice from clienti where codice=" & CdblX(idcliente.Text), Nothing) Is Nothing Then
+            NullotoVuoto(PrimoCampoPrimoRecord("select codice from clienti where codice=" & CdblX(idcliente.Text), Nothing)) = "" Then
             MsgBox("Cliente mancante", MsgBoxStyle.Critical)
             idcliente.Focus()
             Return False

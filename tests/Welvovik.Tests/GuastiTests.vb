@@ -88,4 +88,31 @@ Public Class GuastiTests
         Assert.Equal(9D, CDec(Valore("select esistenza1 from magazz where codice='VEN32'")))
         Assert.Equal(-1, CInt(Valore("select segno from storico where codice='VEN32' and tipomov=1")))
     End Sub
+
+    ' Punto 4: la fattura immediata dalla lista senza cliente non si salva.
+    <Fact>
+    Public Sub P4_FatturaSenzaClienteNonSiSalva()
+        Sottocassan = 1
+        TipoOperazioneV_A = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=1")
+        Conn.Execute("delete from magazz where codice='FAT32'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,prezzo1) values ('FAT32','CARTA A4','PZ',10,4)")
+        Dim prima = CLng(Valore("select count(*) from fatturedati"))
+        Dim menu As New frmmenu
+        Dim messaggi = Aiuti.ConMessaggi(Sub() Aiuti.ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l)
+                Using db As New Welvovik0.DBWelvovik
+                    l.ScaricoFlash.Checked = True
+                    l.Trovato(db.Magazzs.First(Function(x) x.Codice = "FAT32"), True, False, "", 0)
+                End Using
+                Aiuti.ConMaschera(Of frmfattura)(Sub() Clic(l.btn_fattura),
+                    Sub(f)
+                        f.idcliente.Text = ""
+                        Clic(f.btn_salvanonstampa)
+                    End Sub)
+            End Sub))
+        menu.Dispose()
+        Assert.Contains("Cliente mancante", messaggi)
+        Assert.Equal(prima, CLng(Valore("select count(*) from fatturedati")))
+    End Sub
 End Class

@@ -50,12 +50,12 @@ Public Class frmGestioneCassa
             Dim c As Integer = 2
             mydatareader.Open("Select * from gestionecassanewtipo order by id", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             Do While Not mydatareader.EOF
+                c = c + 1
                 .Columns.Add(mydatareader.Fields("descrizione").Value, mydatareader.Fields("descrizione").Value)
                 mytotale(c) = mydatareader.Fields("id").Value
                 Segno(c) = mydatareader.Fields("segno").Value
                 .Columns(mydatareader.Fields("descrizione").Value.ToString).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 mydatareader.MoveNext()
-                c = c + 1
             Loop
             mydatareader.Close()
             .Columns.Add("Tipo doc.", "Tipo doc.")

@@ -115,4 +115,34 @@ Public Class GuastiTests
         Assert.Contains("Cliente mancante", messaggi)
         Assert.Equal(prima, CLng(Valore("select count(*) from fatturedati")))
     End Sub
+
+    ' Punto 5: ogni movimento di cassa sta nella colonna del suo tipo e la rimanenza ne tiene il segno.
+    <Fact>
+    Public Sub P5_GestioneCassaMetteOgniTipoNellaSuaColonna()
+        Conn.Execute("delete from gestionecassanew")
+        Conn.Execute("delete from gestionecassanewtipo")
+        Conn.Execute("insert into gestionecassanewtipo (descrizione,segno) values ('Incasso contanti',1),('Uscita',-1)")
+        Dim menu As New frmmenu
+        Dim colonne As New List(Of String)
+        Dim rimanenza As String = ""
+        Aiuti.ConMaschera(Of frmGestioneCassa)(Sub() menu.GestioneCassaToolStripMenuItem.PerformClick(),
+            Sub(g)
+                g.Idtipo.SelectedIndex = 0
+                g.Importo.Text = "150"
+                g.Note.Text = "ENTRATA32"
+                g.btn_salva.PerformClick()
+                g.Idtipo.SelectedIndex = 1
+                g.Importo.Text = "40"
+                g.Note.Text = "USCITA32"
+                g.btn_salva.PerformClick()
+                For Each r As DataGridViewRow In g.Griglia.Rows
+                    Dim nota = Convert.ToString(r.Cells("Note").Value)
+                    If nota.EndsWith("32") Then colonne.Add(nota & " " & Convert.ToString(r.Cells("Incasso contanti").Value) & "|" & Convert.ToString(r.Cells("Uscita").Value))
+                Next
+                rimanenza = g.Rimanenza.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"ENTRATA32 " & Format(150D, SFormato) & "|", "USCITA32 |" & Format(40D, SFormato)}, colonne.ToArray)
+        Assert.Equal(Format(110D, SFormato), rimanenza)
+    End Sub
 End Class

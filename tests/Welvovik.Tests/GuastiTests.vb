@@ -1,0 +1,148 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Guasti visti provando i lavori dall'avvio (issue 32, punti 1-7), sul database di prova in
+''' modalità demo.
+''' </summary>
+Public Class GuastiTests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        TipoUtente = 1
+    End Sub
+
+    Private Shared Sub PerdeFuoco(c As Control)
+        c.GetType().GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ' Punto 1: i prezzi si arrotondano al centesimo (due cifre), non a multipli di 2.
+    <Fact>
+    Public Sub P1_NuovoArticoloCostoPiuRicaricoDaIlPrezzoAlCentesimo()
+        Conn.Execute("delete from tab_iva where codice=91")
+        Conn.Execute("insert into tab_iva (codice,descrizione,aliquota) values (91,'IVA 10',10)")
+        Dim menu As New frmmenu
+        Dim prezzo As String = ""
+        Aiuti.ConMaschera(Of FrmArticolo)(Sub() menu.NuovoArticoloToolStripMenuItem.PerformClick(),
+            Sub(a)
+                a.codiceIva.Text = "91"
+                a.Costo.Text = "1,20"
+                a.Ric1.Text = "50"
+                PerdeFuoco(a.Ric1)
+                prezzo = a.Prezzo1.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(1.98, CdblX(prezzo))
+    End Sub
+
+    ' Punto 2: su un database nuovo parametriperpcB è vuoto; l'avvio vi mette le impostazioni vuote
+    ' e l'elenco articoli arriva al registratore.
+    <Fact>
+    Public Sub P2_TrasmettiElencoEcrSenzaImpostazioniPerPcSalvate()
+        Conn.Execute("delete from magazz where codice='ECR32'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('ECR32','PANE CASERECCIO',2.5)")
+        Dim menu As New frmmenu
+        Dim ricevuto = Aiuti.DalRegistratore(Sub() Aiuti.ConMessaggi(Sub() menu.TrasmettiElencoArticoliECRToolStripMenuItem.PerformClick(), DialogResult.Yes), ",parametriperpcb=''")
+        menu.Dispose()
+        Assert.Contains("IM,ECR32,'PANE CASERECCIO',0,0,1,250,0,0" & vbCrLf, ricevuto)
+    End Sub
+
+    ' Punto 3: sul database nuovo l'amministratore ha il magazzino 1 e le causali di vendita e di
+    ' carico; la prima vendita dalla lista si chiude con la causale proposta e scarica il magazzino 1.
+    <Fact>
+    Public Sub P3_PrimaVenditaDelDatabaseNuovoConLaCausaleDellUtente()
+        Using l As New frmLogin
+            Assert.True(l.Accedi("admin", "admin"))
+        End Using
+        Sottocassan = 1
+        SottocassaCn = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=1")
+        Conn.Execute("delete from storico where codice='VEN32'")
+        Conn.Execute("delete from magazz where codice='VEN32'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,prezzo1,costo) values ('VEN32','ACQUA MINERALE','PZ',10,0.5,0.2)")
+        Dim menu As New frmmenu
+        Dim causale As String = ""
+        Dim messaggi = Aiuti.ConMessaggi(Sub() Aiuti.ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l)
+                Using db As New Welvovik0.DBWelvovik
+                    l.ScaricoFlash.Checked = True
+                    l.Trovato(db.Magazzs.First(Function(x) x.Codice = "VEN32"), True, False, "", 0)
+                End Using
+                Aiuti.ConMaschera(Of FrmArticoloScaricoUscita)(Sub() Clic(l.btn_scarico),
+                    Sub(u)
+                        causale = u.codmovimento.Text
+                        Clic(u.btn_scarico)
+                    End Sub)
+            End Sub))
+        menu.Dispose()
+        Assert.Equal("1", causale)
+        Assert.DoesNotContain("Operazione non ammessa", messaggi)
+        Assert.Equal(9D, CDec(Valore("select esistenza1 from magazz where codice='VEN32'")))
+        Assert.Equal(-1, CInt(Valore("select segno from storico where codice='VEN32' and tipomov=1")))
+    End Sub
+
+    ' Punto 4: la fattura immediata dalla lista senza cliente non si salva.
+    <Fact>
+    Public Sub P4_FatturaSenzaClienteNonSiSalva()
+        Sottocassan = 1
+        TipoOperazioneV_A = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=1")
+        Conn.Execute("delete from magazz where codice='FAT32'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,prezzo1) values ('FAT32','CARTA A4','PZ',10,4)")
+        Dim prima = CLng(Valore("select count(*) from fatturedati"))
+        Dim menu As New frmmenu
+        Dim messaggi = Aiuti.ConMessaggi(Sub() Aiuti.ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l)
+                Using db As New Welvovik0.DBWelvovik
+                    l.ScaricoFlash.Checked = True
+                    l.Trovato(db.Magazzs.First(Function(x) x.Codice = "FAT32"), True, False, "", 0)
+                End Using
+                Aiuti.ConMaschera(Of frmfattura)(Sub() Clic(l.btn_fattura),
+                    Sub(f)
+                        f.idcliente.Text = ""
+                        Clic(f.btn_salvanonstampa)
+                    End Sub)
+            End Sub))
+        menu.Dispose()
+        Assert.Contains("Cliente mancante", messaggi)
+        Assert.Equal(prima, CLng(Valore("select count(*) from fatturedati")))
+    End Sub
+
+    ' Punto 5: ogni movimento di cassa sta nella colonna del suo tipo e la rimanenza ne tiene il segno.
+    <Fact>
+    Public Sub P5_GestioneCassaMetteOgniTipoNellaSuaColonna()
+        Conn.Execute("delete from gestionecassanew")
+        Conn.Execute("delete from gestionecassanewtipo")
+        Conn.Execute("insert into gestionecassanewtipo (descrizione,segno) values ('Incasso contanti',1),('Uscita',-1)")
+        Dim menu As New frmmenu
+        Dim colonne As New List(Of String)
+        Dim rimanenza As String = ""
+        Aiuti.ConMaschera(Of frmGestioneCassa)(Sub() menu.GestioneCassaToolStripMenuItem.PerformClick(),
+            Sub(g)
+                g.Idtipo.SelectedIndex = 0
+                g.Importo.Text = "150"
+                g.Note.Text = "ENTRATA32"
+                g.btn_salva.PerformClick()
+                g.Idtipo.SelectedIndex = 1
+                g.Importo.Text = "40"
+                g.Note.Text = "USCITA32"
+                g.btn_salva.PerformClick()
+                For Each r As DataGridViewRow In g.Griglia.Rows
+                    Dim nota = Convert.ToString(r.Cells("Note").Value)
+                    If nota.EndsWith("32") Then colonne.Add(nota & " " & Convert.ToString(r.Cells("Incasso contanti").Value) & "|" & Convert.ToString(r.Cells("Uscita").Value))
+                Next
+                rimanenza = g.Rimanenza.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"ENTRATA32 " & Format(150D, SFormato) & "|", "USCITA32 |" & Format(40D, SFormato)}, colonne.ToArray)
+        Assert.Equal(Format(110D, SFormato), rimanenza)
+    End Sub
+End Class

@@ -324,6 +324,7 @@ Public Class FrmArticoloCaricoUscita
                                 End If
                                 If IsDate(datadoc.Text) Then
                                     cpcomp = cpcomp & ",ultimadtac = '" & DataToMySql(datadoc.Text) & "'"
+                                    art.numdocac = numerodoc.Text
                                 End If
                                 If nonaggiornarecostoinanagrafica.Checked = False Then
                                     If ParametriObj.NonAggiornareAnagraficadacarico = False Then

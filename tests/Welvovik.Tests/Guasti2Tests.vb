@@ -1,0 +1,47 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Guasti visti provando i lavori dall'avvio (issue 32, punti 8–14), sul database di prova in
+''' modalità demo: ogni prova apre la maschera come la apre il programma.
+''' </summary>
+Public Class Guasti2Tests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        TipoUtente = 1
+        Sottocassan = 1
+        SottocassaCn = 1
+    End Sub
+
+    ' Punto 8: il carico con numero documento lo scrive sull'articolo (magazz.numdocac).
+    <Fact>
+    Public Sub CaricoScriveIlNumeroDocumentoSullArticolo()
+        Conn.Execute("delete from magazz where codice='GUA8'")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, costo) values ('GUA8','ARTICOLO CARICO','PZ',0,5,3)")
+        Conn.Execute("delete from causalimovimenti where id=90802")
+        Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1) values (90802,'ACQUISTO','C',1,1)")
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, costo, taglia) values (2," & Cassan & "," & SottocassaCn & "," & CInt(Valore("select id from magazz where codice='GUA8'")) & ",'GUA8','ARTICOLO CARICO','PZ',5,4,3,'')")
+        Dim menu As New frmmenu
+        ConMaschera(Of frmArticoloscarico)(Sub() menu.CaricoToolStripMenuItem.PerformClick(),
+            Sub(l) ConMaschera(Of FrmArticoloCaricoUscita)(Sub() Clic(l.btn_scarico),
+                Sub(u)
+                    u.codmovimento.Text = "90802"
+                    u.chk_partita.Checked = False
+                    u.datadoc.Text = "10/12/2026"
+                    u.numerodoc.Text = "F100"
+                    ConMessaggi(Sub() Clic(u.btn_scarico))
+                End Sub))
+        menu.Dispose()
+        Assert.Equal(5D, CDec(Valore("select esistenza1 from magazz where codice='GUA8'")))
+        Assert.Equal("F100", Valore("select numdocac from magazz where codice='GUA8'"))
+    End Sub
+End Class

@@ -79,7 +79,8 @@ Public Class frmContPiano
             riga.Cells("id").Value = idt
             Caricamento = False
         End If
-        Dim valore As Object = riga.Cells(e.ColumnIndex).Value
+        ' Mono raises the event for the new row before the typed value reaches the cell.
+        Dim valore As Object = If(riga.IsNewRow, riga.Cells(e.ColumnIndex).EditedFormattedValue, riga.Cells(e.ColumnIndex).Value)
         If TypeOf valore Is Boolean Then
             valore = CBool(valore)
         Else

@@ -44,4 +44,26 @@ Public Class Guasti2Tests
         Assert.Equal(5D, CDec(Valore("select esistenza1 from magazz where codice='GUA8'")))
         Assert.Equal("F100", Valore("select numdocac from magazz where codice='GUA8'"))
     End Sub
+
+    ' Punto 9: il codice scritto per primo in una riga nuova del piano dei conti è salvato.
+    <Fact>
+    Public Sub PianoDeiContiSalvaIlCodiceDellaRigaNuova()
+        Conn.Execute("delete from contpiano where codice='9909001' or descrizione='CONTO GUASTI'")
+        Dim menu As New frmmenu
+        ConMaschera(Of frmcontricerca)(Sub() menu.PrimanotaPDToolStripMenuItem.PerformClick(),
+            Sub(g) ConMaschera(Of frmContPiano)(Sub() g.PianoDeiContiToolStripMenuItem.PerformClick(),
+                Sub(p)
+                    With p.Griglia
+                        .CurrentCell = .Rows(.NewRowIndex).Cells("codice")
+                        .BeginEdit(True)
+                        .EditingControl.Text = "9909001"
+                        .CurrentCell = .Rows(.CurrentCell.RowIndex).Cells("descrizione")
+                        .BeginEdit(True)
+                        .EditingControl.Text = "conto guasti"
+                        .EndEdit()
+                    End With
+                End Sub))
+        menu.Dispose()
+        Assert.Equal("9909001", Valore("select codice from contpiano where descrizione='CONTO GUASTI'"))
+    End Sub
 End Class

@@ -71,7 +71,7 @@ Public Class frmclientiriepilogo
                 selez = selez & " where true "
                 selez = selez & " and tipodocumento<>'DDT' "
                 ' The customer code is appended without quotes, so it is compared as a number.
-                selez = selez & " and FattureDati.codcliente=" & rs.Fields("Codice").Value
+                selez = selez & " and FattureDati.codcliente=" & rs.Fields("Codice").Value & " "
                 If IsDate(dalladata.Text) Then selez = selez & "and datadoc>=str_to_date('" & dalladata.Text & "','%d/%m/%Y') "
                 If IsDate(alladata.Text) Then selez = selez & "and datadoc<=str_to_date('" & alladata.Text & "','%d/%m/%Y') "
                 selez = selez & " and fatturearticoli.descrizione like '" & mylibreria.Rp(Articolo.Text) & "%'"

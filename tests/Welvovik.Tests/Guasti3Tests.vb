@@ -1,0 +1,57 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Guasti visti dall'avvio (issue 33): riepilogo contabile con le date, scelta della chiamata
+''' nell'intervento, numero dei fogli di viaggio.
+''' </summary>
+Public Class Guasti3Tests
+
+    ' Sotto 50000: i codici più alti non aggiornano la scheda intervento (idcliente_TextChanged).
+    Private Const CodiceCliente As Integer = 4933
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        Conn.Execute("delete from clienti where codice=" & CodiceCliente)
+        Conn.Execute("insert into clienti (codice,tipo,ragione,citta) values (" & CodiceCliente & ",'C','CLIENTE GUASTI','MILANO')")
+    End Sub
+
+    ' Il valore della colonna nella riga del cliente della lista FrmElenco.
+    Private Shared Function CellaCliente(e As FrmElenco, colonna As String) As Object
+        Return e.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) Convert.ToString(x.Cells("id").Value) = CStr(CodiceCliente)).Cells(colonna).Value
+    End Function
+
+    <Fact>
+    Public Sub RiepilogoContabileConLeDateDaDocumentiEDaMovimenti()
+        Conn.Execute("delete from magazz where codice='GUASTI3'")
+        Conn.Execute("insert into magazz (codice,descrizione,categoria) values ('GUASTI3','ARTICOLO GUASTI','GUASTICAT')")
+        Dim idArticolo = Valore("select max(id) from magazz where codice='GUASTI3'")
+        Conn.Execute("insert into fatturedati (codcliente,tipodocumento,datadoc) values (" & CodiceCliente & ",'FATTURA',curdate())")
+        Dim idFattura = Valore("select max(idnumber) from fatturedati where codcliente=" & CodiceCliente)
+        Conn.Execute("insert into fatturearticoli (numrecdati,codice,descrizione,`quantità`,prezzo_unitario) values (" & idFattura & ",'GUASTI3','ARTICOLO GUASTI',2,10)")
+        Conn.Execute("insert into storico (idarticolo,codice,descrizione,tipomov,codclifor,quantita,prezzou,segno,magazzino,data) values (" & idArticolo & ",'GUASTI3','ARTICOLO GUASTI',1," & CodiceCliente & ",3,4,-1,1,curdate())")
+
+        ' Anagrafica > Riepilogo contabile, dal giorno d'oggi a oggi, poi i due pulsanti
+        Dim oggi = Today.ToString("dd/MM/yyyy")
+        Dim documenti As String = "", movimenti As String = ""
+        Dim menu As New frmmenu
+        ConMaschera(Of frmclientiriepilogo)(Sub() menu.RiepilogoContabileToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.dalladata.Text = oggi
+                r.alladata.Text = oggi
+                ConMaschera(Of FrmElenco)(Sub() Clic(r.btn_dadocumentiemessi), Sub(e) documenti = CellaCliente(e, "totale") & "|" & CellaCliente(e, "GUASTICAT"))
+                ConMaschera(Of FrmElenco)(Sub() Clic(r.btn_ingrigliascarico), Sub(e) movimenti = CellaCliente(e, "totale") & "|" & CellaCliente(e, "GUASTICAT"))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(Format(20D, SFormato) & "|" & Format(20D, SFormato), documenti)
+        Assert.Equal(Format(12D, SFormato) & "|" & Format(12D, SFormato), movimenti)
+    End Sub
+End Class

@@ -64,7 +64,7 @@ Public Class FrmElenco
                 f.ShowDialog()
                 f.Dispose()
             Case "FRMCHIAMATE_ID"
-                MYFORM.idchiamata.Text = IdRiga(e.RowIndex, "id")
+                CType(MYFORM, Form).Controls.Find("idchiamata", True)(0).Text = IdRiga(e.RowIndex, "id")
                 Me.Close()
         End Select
     End Sub

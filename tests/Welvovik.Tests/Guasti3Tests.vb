@@ -54,4 +54,27 @@ Public Class Guasti3Tests
         Assert.Equal(Format(20D, SFormato) & "|" & Format(20D, SFormato), documenti)
         Assert.Equal(Format(12D, SFormato) & "|" & Format(12D, SFormato), movimenti)
     End Sub
+
+    <Fact>
+    Public Sub SchedaInterventoPrendeLaChiamataSceltaDallaLista()
+        Conn.Execute("delete from chiamate where motivo='Chiamata guasti'")
+        Conn.Execute("insert into chiamate (idcliente,datachiamata,dataappuntamento,orainizio,orafine,motivo) values (" & CodiceCliente & ",'2026-03-12',curdate(),'10:00','10:30','Chiamata guasti')")
+        Dim id = CInt(Valore("select max(id) from chiamate"))
+
+        ' Chiamate > home, Nuovo intervento, cliente, un tasto in Id chiamata, doppio clic sulla chiamata
+        Dim scelta As String = "", datachiamata As String = ""
+        Dim menu As New frmmenu
+        ConMaschera(Of frmchiamatehome)(Sub() menu.ToolStripMenuItem52.PerformClick(),
+            Sub(h) ConMaschera(Of frmchiamateintervento)(Sub() Clic(h.Controls.Find("Button5", True)(0)),
+                Sub(i)
+                    i.idcliente.Text = CodiceCliente
+                    ConMaschera(Of FrmElenco)(Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(i.idchiamata, {New KeyEventArgs(Keys.F2)}),
+                        Sub(e) GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(e.griglia, {New DataGridViewCellEventArgs(1, 0)}))
+                    scelta = i.idchiamata.Text
+                    datachiamata = i.datachiamata.Text
+                End Sub))
+        menu.Dispose()
+        Assert.Equal(CStr(id), scelta)
+        Assert.Equal(New Date(2026, 3, 12), CDate(datachiamata))
+    End Sub
 End Class

@@ -396,6 +396,7 @@ Public Class frmchiamatehome
                 i = i + 1
                 .Item("id", i).Value = rs.Fields("fogliviaggio_id").Value
                 .Item("Data", i).Value = mylibreria.FormatoData(rs.Fields("data").Value)
+                .Item("Numero", i).Value = rs.Fields("Numero").Value
                 .Item("Cliente", i).Value = rs.Fields("ragione").Value.ToString
                 rs.MoveNext()
             End While

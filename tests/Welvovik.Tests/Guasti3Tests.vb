@@ -77,4 +77,20 @@ Public Class Guasti3Tests
         Assert.Equal(CStr(id), scelta)
         Assert.Equal(New Date(2026, 3, 12), CDate(datachiamata))
     End Sub
+
+    <Fact>
+    Public Sub ListaFogliViaggioMostraIlNumero()
+        Conn.Execute("delete from fogliviaggio where Numero='FV-3304'")
+        Conn.Execute("insert into fogliviaggio (Numero,data,idcliente) values ('FV-3304',curdate()," & CodiceCliente & ")")
+        Dim id = CInt(Valore("select max(id) from fogliviaggio"))
+
+        ' Chiamate > home, Lista fogli viaggio
+        Dim numero As Object = Nothing
+        Dim menu As New frmmenu
+        ConMaschera(Of frmchiamatehome)(Sub() menu.ToolStripMenuItem52.PerformClick(),
+            Sub(h) ConMaschera(Of FrmElenco)(Sub() Clic(h.Controls.Find("Button12", True)(0)),
+                Sub(e) numero = e.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) CInt(x.Cells("id").Value) = id).Cells("Numero").Value))
+        menu.Dispose()
+        Assert.Equal("FV-3304", numero)
+    End Sub
 End Class

@@ -355,7 +355,7 @@ Partial Module mylibreria
         ' Any exception, including a name that cannot be resolved, counts as no connection. The
         ' call blocks until the ping answers or times out.
         Try
-            Return My.Computer.Network.Ping("www.google.com")
+            Return My.Computer.Network.Ping(My.Settings.HostControlloConnessione)
         Catch
             Return False
         End Try

@@ -44,6 +44,18 @@ Namespace My
                 Return CType(Me("UrlArchivioTabacchiExcel"), String)
             End Get
         End Property
+
+        ''' <summary>
+        ''' Host che HaveInternetConnection interroga con un ping per sapere se c'è connessione.
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("www.google.com")>  _
+        Public ReadOnly Property HostControlloConnessione() As String
+            Get
+                Return CType(Me("HostControlloConnessione"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _

@@ -82,7 +82,7 @@ namespace Calendar
         public DateTime GetTimeAt(int x, int y)
         {
             int day = Math.Max(0, Math.Min(DaysToShow - 1, (int)((x - HourLabelWidth) / DayWidth)));
-            int halves = Math.Max(0, (y - HeaderHeight) / Math.Max(1, HalfHourHeight));
+            int halves = Math.Max(0, Math.Min(47 - StartHour * 2, (y - HeaderHeight) / Math.Max(1, HalfHourHeight)));
             return startDate.AddDays(day).AddHours(StartHour).AddMinutes(30 * halves);
         }
 
@@ -103,7 +103,7 @@ namespace Calendar
             shown = args.Appointments ?? new List<Appointment>();
             using (var grid = new Pen(Color.LightGray))
             {
-                for (int h = 0; HeaderHeight + h * HalfHourHeight < Height; h++)
+                for (int h = 0; HeaderHeight + h * HalfHourHeight < Height && StartHour * 2 + h < 48; h++)
                 {
                     int y = HeaderHeight + h * HalfHourHeight;
                     g.DrawLine(grid, HourLabelWidth, y, Width, y);

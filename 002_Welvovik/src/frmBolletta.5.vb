@@ -2,7 +2,68 @@ Partial Public Class frmBolletta
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Salva/Stampa documento: checks the date and saves the delivery bill through memfattura.
+    ''' Opens a new bill on the first series of Progressivi1 for FlagProvenienza (number + 1), dated
+    ''' today, or the stored document idfatturaDaRistampa; then the customer's payment terms and the
+    ''' totals of the lines: VAT summary (one row a code, the last row the totals), net to pay, due
+    ''' dates.
+    ''' </summary>
+    Private Sub frmBolletta_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from Progressivi1 WHERE TIPO='" & Rp(FlagProvenienza) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, 3, 3)
+        If Not rs.BOF Then
+            lettera.Text = NullotoVuoto(rs!lettera.Value)
+            Nfattura.Text = Nulloto0(rs!numero.Value) + 1
+            dizione.Text = NullotoVuoto(rs!dicituradocumento.Value).Trim
+        End If
+        rs.Close()
+        datafattura.Text = Format(Today, "dd/MM/yyyy")
+        rs.Open("select * from fatturedati where idnumber=" & CdblX(idfatturaDaRistampa.Text), Conn, 3, 3)
+        If Not rs.BOF Then
+            lettera.Text = NullotoVuoto(rs!lettera.Value)
+            Nfattura.Text = NullotoVuoto(rs!numdoc.Value)
+            If IsDate(rs!datadoc.Value) Then datafattura.Text = Format(rs!datadoc.Value, "dd/MM/yyyy")
+            idcliente.Text = Nulloto0(rs!codcliente.Value)
+            idagente.Text = Nulloto0(rs!codagente.Value)
+        End If
+        rs.Close()
+        If dizione.Text = "" Then dizione.Text = FlagProvenienza
+        tipodocumento.Text = FlagProvenienza
+        Text = "Emissione documento " & FlagProvenienza
+        nfattura_completo.Text = Nfattura.Text & IIf(lettera.Text <> "", "/" & lettera.Text, "")
+        Noscontrinodopobolletta.Checked = Nulloto0(Parametri!Noscontrinodopobolletta.Value) <> 0
+        rs.Open("select * from clienti where codice=" & CdblX(idcliente.Text), Conn, 3, 3)
+        If Not rs.BOF Then
+            cliente_d.Text = NullotoVuoto(rs!ragione.Value)
+            idpagamento.Text = Nulloto0(rs!ModPag.Value)
+        End If
+        rs.Close()
+        modpag.Text = NullotoVuoto(PrimoCampoPrimoRecord("select descrizione from pagamento where codice=" & CdblX(idpagamento.Text), Nothing))
+
+        Dim totimp As Decimal = 0, totiva As Decimal = 0
+        grigliaiva.Rows.Clear()
+        For Each g In venditaDaGestires.GroupBy(Function(x) x.Aliquota.GetValueOrDefault)
+            Dim aliquota As Decimal = CercaCodiceIva(g.Key)
+            Dim imp As Decimal = g.Sum(Function(x) x.PrezzoTotale)
+            If Not dettaglioaprezziivaesclusa.Checked Then imp = imp / (1 + aliquota / 100)
+            imp = Math.Round(imp, 2)
+            Dim iva As Decimal = Math.Round(imp * aliquota / 100, 2)
+            grigliaiva.Rows.Add(g.Key, Format(imp, SFormato), aliquota, Format(iva, SFormato), "", Format(imp + iva, SFormato))
+            totimp += imp
+            totiva += iva
+        Next
+        grigliaiva.Rows.Add("", Format(totimp, SFormato), "", Format(totiva, SFormato), "", Format(totimp + totiva, SFormato))
+        totalemerce.Text = Format(venditaDaGestires.Sum(Function(x) x.PrezzoTotale), SFormato)
+        totalesconto.Text = Format(Math.Round(CdblX(totalemerce.Text) * CdblX(Sconto.Text) / 100, 2), SFormato)
+        totalefattura.Text = Format(totimp + totiva - CdblX(totalesconto.Text), SFormato)
+        nettodapagare.Text = totalefattura.Text
+        nettodapagare1.Text = nettodapagare.Text
+        If FlagScadenze Then CalcoloScadenze(datafattura.Text, CdblX(nettodapagare.Text), Val(idpagamento.Text), grigliascadenze)
+    End Sub
+
+    ''' <summary>
+    ''' Salva/Stampa documento: checks the date and saves the delivery bill through memfattura; a
+    ''' new bill (memfattura saves it only for an existing customer) moves its series in
+    ''' Progressivi1 on, so the next one does not take, and replace, the same number.
     ''' </summary>
     Private Sub btn_stampa_Click(sender As Object, e As EventArgs) Handles btn_stampa.Click
         If Not IsDate(datafattura.Text) Then
@@ -10,7 +71,19 @@ Partial Public Class frmBolletta
             datafattura.Focus()
             Exit Sub
         End If
-        If FlagMemorizzaDocumenti Then memfattura()
+        If Not FlagMemorizzaDocumenti Then Exit Sub
+        Dim nuovo As Boolean = CdblX(idfatturaDaRistampa.Text) = 0 AndAlso PrimoCampoPrimoRecord("select codice from clienti where codice=" & Val(idcliente.Text), Nothing) IsNot Nothing
+        memfattura()
+        If Not nuovo Then Exit Sub
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "update progressivi1 set numero=? where tipo=? and lettera=? and (magazzino=0 or magazzino=?) and numero<?"
+        cmd.Parameters.Append(cmd.CreateParameter("numero", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 8, CdblX(Nfattura.Text)))
+        cmd.Parameters.Append(cmd.CreateParameter("tipo", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(FlagProvenienza)), FlagProvenienza))
+        cmd.Parameters.Append(cmd.CreateParameter("lettera", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(lettera.Text)), lettera.Text))
+        cmd.Parameters.Append(cmd.CreateParameter("magazzino", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, MagazzinoMain))
+        cmd.Parameters.Append(cmd.CreateParameter("numero2", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 8, CdblX(Nfattura.Text)))
+        cmd.Execute()
     End Sub
 
     Private Sub btn_salvanonstampa_Click(sender As Object, e As EventArgs) Handles btn_salvanonstampa.Click

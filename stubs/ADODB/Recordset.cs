@@ -1,7 +1,8 @@
 // Stand-in for ADODB.Recordset / ADODB.RecordsetClass (msado15.dll COM interop): a client-side static
 // recordset. Open reads every row into memory; AddNew+Update inserts (the auto-increment key is set
 // at once), Update writes the current row back by its primary key, Delete removes it; on a join only
-// the columns of the base table (the one after FROM) are written.
+// the columns of the base table (the one after FROM) are written. A source that is not a statement
+// is read as a table (select * from it), as ADO does.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -79,8 +80,14 @@ namespace ADODB
             if (c == null) c = conn;
             if (c == null) throw new InvalidOperationException("The connection cannot be used to perform this operation. It is either closed or invalid in this context.");
             if (cmd != null) Load(c, cmd.CommandText, cmd.Parameters.Valori(null));
-            else Load(c, Convert.ToString(Source), null);
+            else Load(c, Tabella(Convert.ToString(Source)), null);
         }
+
+        private static readonly Regex Istruzione = new Regex(@"^\s*(\(|(select|show|with|call|desc|describe|explain|insert|update|delete|replace|create|drop|alter|set|exec|execute|transform)\b)", RegexOptions.IgnoreCase);
+
+        /// <summary>ADO runs a source that is not a statement as a table: "clienti limit 1" is read as "select * from clienti limit 1".</summary>
+        private static string Tabella(string sorgente) =>
+            string.IsNullOrWhiteSpace(sorgente) || Istruzione.IsMatch(sorgente) ? sorgente : "select * from " + sorgente;
 
         internal void Load(Connection c, string sql, IList<object> valori)
         {

@@ -1,0 +1,71 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Guasti visti dall'avvio, secondo giro (issue 35): bolletta, bolla elettronica, fidelity e
+''' scontrino dalla lista di vendita, righe e colonne dello schema, import listini. Articolo
+''' GUASTI4, cliente 90501, causale 90511 sul database di prova in modalità demo.
+''' </summary>
+Public Class Guasti4Tests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        MagazzinoMain = 1 ' come lo imposta il login
+        Sottocassan = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("delete from magazz where codice='GUASTI4'")
+        Conn.Execute("delete from clienti where codice=90501")
+        Conn.Execute("delete from tab_iva where codice=22")
+        Conn.Execute("delete from causalimovimenti where id=90511")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (22, 'IVA 22%', 22)")
+        Conn.Execute("insert into clienti (codice, ragione) values (90501, 'CLIENTE GUASTI')")
+        Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1) values (90511, 'VENDITA', 'S', 1, -1)")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, codiceiva) values ('GUASTI4', 'ARTICOLO GUASTI', 'PZ', 10, 6.1, 22)")
+    End Sub
+
+    ' Una riga nella lista di vendita di questa cassa (la riga si scrive con la finestra di riga, J14).
+    Private Shared Sub RigaVendita(quantita As Decimal, prezzo As Decimal)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, taglia) values (1," & Cassan & ",1," &
+                     CInt(Valore("select id from magazz where codice='GUASTI4'")) & ",'GUASTI4','ARTICOLO GUASTI','PZ'," & RValuta(quantita) & "," & RValuta(prezzo) & ",22,'')")
+    End Sub
+
+    ' Vendita > Scarico dal menu: la lista di vendita (modale) passa a fai.
+    Private Shared Sub DallaLista(fai As Action(Of frmArticoloscarico))
+        Dim menu As New frmmenu
+        Try
+            ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(), fai)
+        Finally
+            menu.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub P1_BollettaApreConDataNumeroETotaleESiSalva()
+        Conn.Execute("update progressivi1 set numero=4 where tipo='BOLLETTA'")
+        RigaVendita(2, 6.1D) ' 12,20 ivato al 22%: imponibile 10,00, iva 2,20
+        Dim data = "", numero = "", totale = "", imponibile = ""
+        DallaLista(Sub(l) ConMaschera(Of frmBolletta)(Sub() Clic(l.btn_bolletta),
+            Sub(b)
+                data = b.datafattura.Text : numero = b.Nfattura.Text : totale = b.totalefattura.Text
+                imponibile = b.grigliaiva("Imponibile", 0).Value
+                b.idcliente.Text = "90501"
+                ConMessaggi(Sub() Clic(b.btn_salvanonstampa), DialogResult.Cancel) ' niente scarico di magazzino
+            End Sub))
+        Assert.Equal(Format(Today, "dd/MM/yyyy"), data)
+        Assert.Equal("5", numero)
+        Assert.Equal("12,20", totale)
+        Assert.Equal("10,00", imponibile)
+        Dim id = CInt(Valore("select idnumber from fatturedati where tipodocumento='BOLLETTA' and numdoc='5' and codcliente=90501"))
+        Assert.Equal(10D, CDec(Valore("select imponibile1 from fatturedati where idnumber=" & id)))
+        Assert.Equal(1L, CLng(Valore("select count(*) from fatturearticoli where codice='GUASTI4' and numrecdati=" & id)))
+        Assert.Equal(5, CInt(Valore("select numero from progressivi1 where tipo='BOLLETTA'")))
+    End Sub
+
+End Class

@@ -6,4 +6,4 @@ INSERT INTO `nomiutenti` (`Id`, `NomeUTENTE`, `password`, `tipo`, `chiave`, `Ruo
 VALUES (1, 'admin', 'Ì¼«¼g', 1, '111111111111111111111111', 'Admin');
 -- document numbering (Tabelle > Progressivi): one counter per document type the document form opens
 INSERT INTO `progressivi1` (`tipo`, `numero`, `lettera`, `magazzino`, `priorita`)
-VALUES ('IMMEDIATA', 0, '', 0, 0), ('DIFFERITA', 0, '', 0, 0), ('DDT', 0, '', 0, 0), ('BOLLETTA', 0, '', 0, 0), ('PREVENTIVO', 0, '', 0, 0), ('ORDINE', 0, '', 0, 0);
+VALUES ('IMMEDIATA', 0, '', 0, 0), ('DIFFERITA', 0, '', 0, 0), ('DDT', 0, '', 0, 0), ('BOLLETTA', 0, '', 0, 0), ('PREVENTIVO', 0, '', 0, 0), ('ORDINE', 0, '', 0, 0), ('PRO-FORMA', 0, '', 0, 0), ('RICEVUTAFISCALE', 0, '', 0, 0);

@@ -123,8 +123,8 @@ Partial Public Class frmArticoloscarico
         Dim NonModificabileInserimentoArticolo As Boolean
     End Sub
 
-    Private Sub ToolStripMenuItem39_Click(sender As Object, e As EventArgs)
-
+    Private Sub ToolStripMenuItem39_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem39.Click
+        btn_fattura_Click(sender, e)
     End Sub
 
     Private Sub ToolStripMenuItem40_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem40.Click

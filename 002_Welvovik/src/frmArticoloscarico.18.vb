@@ -6,7 +6,7 @@ Imports System.Xml.Serialization
 Partial Public Class frmArticoloscarico
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripMenuItem46_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem46_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem46.Click
         Dim xlApp As Microsoft.Office.Interop.Excel.Application
         Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
         Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet
@@ -155,8 +155,28 @@ Partial Public Class frmArticoloscarico
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem47_Click(sender As Object, e As EventArgs)
-
+    ''' <summary>
+    ''' Copia lista con multi-barcode: the list on the clipboard as tab-separated text, one row for
+    ''' each barcode of the line's article (its own and those of articolibarre).
+    ''' </summary>
+    Private Sub ToolStripMenuItem47_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem47.Click
+        Dim testo As New StringBuilder
+        testo.AppendLine(String.Join(vbTab, "Codice", "Codice a barre", "Descrizione", "Quantità", "Prezzo"))
+        Using db As New Welvovik0.DBWelvovik
+            For Each v In RigheListaVendite(db)
+                Dim id As Integer = Nulloto0(v.IdArticolo)
+                Dim barre As New List(Of String)
+                Dim m = db.Magazzs.FirstOrDefault(Function(x) x.Id = id)
+                If m IsNot Nothing AndAlso NullotoVuoto(m.CodiceBarre) <> "" Then barre.Add(m.CodiceBarre)
+                barre.AddRange(db.ArticoloBarres.Where(Function(x) x.IdArticolo = id).Select(Function(x) x.CodiceBarre).ToList.Where(Function(x) NullotoVuoto(x) <> "" And Not barre.Contains(x)))
+                If barre.Count = 0 Then barre.Add("")
+                For Each b In barre
+                    testo.AppendLine(String.Join(vbTab, v.Codice, b, v.Descrizione, Format(v.Quantità, "0.###"), Format(v.Prezzo_Unitario, SFormatop)))
+                Next
+            Next
+        End Using
+        Clipboard.Clear()
+        Clipboard.SetText(testo.ToString)
     End Sub
 
     Private Sub FlowBottoni_Paint(sender As Object, e As PaintEventArgs) Handles FlowBottoni.Paint

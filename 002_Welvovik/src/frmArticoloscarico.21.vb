@@ -229,13 +229,15 @@ Partial Public Class frmArticoloscarico
         RiempiGrigliaVendite()
     End Sub
 
-    Private Sub btn_scarico_Click(sender As Object, e As EventArgs) Handles btn_scarico.Click
+    Private Sub btn_scarico_Click(sender As Object, e As EventArgs) Handles btn_scarico.Click, ToolStripMenuItem6.Click
         If griglia.RowCount = 0 Then Chiave.Focus() : Exit Sub
         If TipoOperazioneV_A = 1 Then
             If TipoUtente <> 1 And Mid(glchiaveutente, 20, 1) = "0" Then If ControlloMinimoPrezzo() Then Exit Sub
             Dim f As New FrmArticoloScaricoUscita
             f.myform = Me
             f.idanagrafica.Text = clienteattivo.Text
+            ' Scarico F11 and F12 unload without a receipt, as they do at the till.
+            f.NoScontrino = ScaricoDaKey = Keys.F11 Or ScaricoDaKey = Keys.F12
             f.ShowDialog()
             f.Dispose()
         Else

@@ -17,7 +17,7 @@ Partial Public Class frmArticoloscarico
     Public iddocumentofatturedati As Long = 0
     Private WithEvents myWebClient As New System.Net.WebClient
 
-    Public Sub btn_fattura_Click(sender As Object, e As EventArgs) Handles btn_fattura.Click
+    Public Sub btn_fattura_Click(sender As Object, e As EventArgs) Handles btn_fattura.Click, ToolStripMenuItem55.Click, ToolStripMenuItem18.Click, ToolStripMenuItem48.Click
         Using db As New DBWelvovik
             ' Users whose TipoUtente is not 1 leave silently when the fifth character of
             ' glchiaveutente is "0".
@@ -113,6 +113,9 @@ Partial Public Class frmArticoloscarico
             ' The grid is refreshed so that any service lines just added are shown.
             RiempiGrigliaVendite()
             FlagProvenienza = "IMMEDIATA"
+            ' Inserisci in fattura Pro-Forma and Stampa > Ricevuta issue the same document as their type.
+            If sender Is ToolStripMenuItem18 Or sender Is ToolStripMenuItem39 Then FlagProvenienza = "PRO-FORMA"
+            If sender Is ToolStripMenuItem48 Then FlagProvenienza = "RICEVUTAFISCALE"
             Dim f As New frmfattura
             f.myform = Me
 
@@ -158,7 +161,7 @@ Partial Public Class frmArticoloscarico
     ''' Bolletta and DDT: the lines of this till go to frmBolletta (tipo BOLLETTA) or to frmfattura
     ''' (tipo DDT), with the flags of the immediate invoice.
     ''' </summary>
-    Private Sub btn_bolletta_Click(sender As Object, e As EventArgs) Handles btn_bolletta.Click, btn_ddt.Click
+    Private Sub btn_bolletta_Click(sender As Object, e As EventArgs) Handles btn_bolletta.Click, btn_ddt.Click, ToolStripMenuItem56.Click, ToolStripMenuItem57.Click
         If Not TipoUtente = 1 And Mid(glchiaveutente, 5, 1) = "0" Then Exit Sub
         If Not TipoUtente = 1 And Mid(glchiaveutente, 20, 1) = "0" And TipoOperazioneV_A = 1 Then If ControlloMinimoPrezzo() Then Exit Sub
         Using db As New DBWelvovik
@@ -168,7 +171,7 @@ Partial Public Class frmArticoloscarico
                 jj.Magazz = db.Magazzs.FirstOrDefault(Function(x) x.Id = jj.IdArticolo)
                 jj.CodiceIva = db.CodiceIvas.FirstOrDefault(Function(x) x.Codice = jj.Aliquota)
             Next
-            If sender Is btn_bolletta Then
+            If sender Is btn_bolletta Or sender Is ToolStripMenuItem57 Then
                 FlagProvenienza = "BOLLETTA"
                 Dim f As New frmBolletta
                 f.myform = Me

@@ -117,7 +117,7 @@ Partial Public Class frmArticoloscarico
         End Try
     End Sub
 
-    Private Sub InPreventivoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InPreventivoToolStripMenuItem.Click
+    Private Sub InPreventivoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InPreventivoToolStripMenuItem.Click, ToolStripMenuItem8.Click
         Dim rs As Recordset
         rs = New Recordset
         ' An empty operator code, or one that matches no concatenation of the two operator code
@@ -139,8 +139,9 @@ Partial Public Class frmArticoloscarico
         Dim aForm As FrmOrdine = New FrmOrdine
         aForm.myform = Me
         aForm.OperatoreIns.Text = operatore.Text
-        ' Type 1 opens the document as type 3 and any other type as type 4.
-        If TipoOperazioneV_A = 1 Then
+        ' Type 1 opens the document as type 3 and any other type as type 4; Inserisci in ordine
+        ' always opens an order (type 4).
+        If TipoOperazioneV_A = 1 And sender IsNot ToolStripMenuItem8 Then
             aForm.tipo.Text = 3
             aForm.dettaglioaprezziivaesclusa.Checked = Parametri.Fields("trattamentoivaadebito").Value
         Else

@@ -10,4 +10,4 @@ INSERT INTO `causalimovimenti` (`Id`, `descrizione`, `tipomovimento`, `magazzino
 VALUES (1, 'VENDITA', 'S', 1, -1, 1), (2, 'CARICO', 'C', 1, 1, 0);
 -- document numbering (Tabelle > Progressivi): one counter per document type the document form opens
 INSERT INTO `progressivi1` (`tipo`, `numero`, `lettera`, `magazzino`, `priorita`)
-VALUES ('IMMEDIATA', 0, '', 0, 0), ('DIFFERITA', 0, '', 0, 0), ('DDT', 0, '', 0, 0), ('BOLLETTA', 0, '', 0, 0), ('PREVENTIVO', 0, '', 0, 0), ('ORDINE', 0, '', 0, 0);
+VALUES ('IMMEDIATA', 0, '', 0, 0), ('DIFFERITA', 0, '', 0, 0), ('DDT', 0, '', 0, 0), ('BOLLETTA', 0, '', 0, 0), ('PREVENTIVO', 0, '', 0, 0), ('ORDINE', 0, '', 0, 0), ('PRO-FORMA', 0, '', 0, 0), ('RICEVUTAFISCALE', 0, '', 0, 0);

@@ -159,6 +159,251 @@ Partial Public Class frmArticoloscarico
         MsgBox("Fatto", vbInformation)
     End Sub
 
+    ''' <summary>
+    ''' Runs one update on the lines of the list on screen (the till and sub-till of the other
+    ''' bulk commands), then realigns the document being edited and refills the grid like them.
+    ''' The update ends with "where" and gets the list's filter; valori fill its ? in order.
+    ''' </summary>
+    Private Sub AggiornaRigheLista(sql As String, valori As List(Of String), Optional messaggio As Boolean = True)
+        valori.AddRange({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)})
+        EseguiSqlParametri(sql & " vendite.tipooperazione=? and vendite.cassan=? and vendite.sottocassan=?", valori)
+        If FlagDaModificaArticoliDocumento Then
+            AllineaFatturearticolidamodifica()
+        End If
+        RiempiGrigliaVendite()
+        If messaggio Then MsgBox("Fatto", vbInformation)
+    End Sub
+
+    ' "a Prezzo 1/2/3": each line takes that sale price of its article (lines without one keep theirs).
+    Private Sub APrezzo1ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles APrezzo1ToolStripMenuItem.Click, APrezzo2ToolStripMenuItem.Click, APrezzo3ToolStripMenuItem.Click
+        Dim n As Integer = If(sender Is APrezzo3ToolStripMenuItem, 3, If(sender Is APrezzo2ToolStripMenuItem, 2, 1))
+        AggiornaRigheLista("update vendite inner join magazz on magazz.id=vendite.idarticolo set vendite.prezzo_unitario=magazz.prezzo" & n & " where", New List(Of String))
+    End Sub
+
+    ' The reverse of Scorpora iva: a net price becomes VAT-inclusive (10.00 at 22% gives 12.20).
+    Private Sub AumentaDellivaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AumentaDellivaToolStripMenuItem.Click
+        AggiornaRigheLista("update vendite inner join tab_iva on tab_iva.codice=vendite.aliquota set vendite.prezzo_unitario=vendite.prezzo_unitario*(1+tab_iva.aliquota/100) where", New List(Of String))
+    End Sub
+
+    ' Every price of the list grows by the percentage asked (a negative one lowers them).
+    Private Sub AumentaDiUnaPercentualeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AumentaDiUnaPercentualeToolStripMenuItem.Click
+        Dim perc As Double = CdblX(InputBox("Percentuale di aumento"))
+        If perc = 0 Then Exit Sub
+        AggiornaRigheLista("update vendite set prezzo_unitario=prezzo_unitario*(1+?/100) where", New List(Of String)({RValuta(perc)}))
+    End Sub
+
+    ' Each line takes the list price (prezzolistino) of its article.
+    Private Sub TrasformaPrezzoAlPrezzoDiListinoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TrasformaPrezzoAlPrezzoDiListinoToolStripMenuItem.Click
+        AggiornaRigheLista("update vendite inner join magazz on magazz.id=vendite.idarticolo set vendite.prezzo_unitario=magazz.prezzolistino where", New List(Of String))
+    End Sub
+
+    ' Lines in the article's second unit (um2) go to the first: the quantity times conver12, the
+    ' price divided by it (2 boxes of 12 at 24.00 become 24 pieces at 2.00).
+    Private Sub CovertiAllaPrimaUnitàDiMisuraToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CovertiAllaPrimaUnitàDiMisuraToolStripMenuItem.Click
+        AggiornaRigheLista("update vendite inner join magazz on magazz.id=vendite.idarticolo set vendite.`quantità`=vendite.`quantità`*magazz.conver12, vendite.prezzo_unitario=vendite.prezzo_unitario/magazz.conver12, vendite.um=magazz.um1 where magazz.conver12<>0 and vendite.um=magazz.um2 and magazz.um2<>magazz.um1 and", New List(Of String))
+    End Sub
+
+    ' Lines priced as the article's card (the price list in use, NPrezzo) leave the list, so only
+    ' the lines with a price of their own stay.
+    Private Sub EliminaRigheConPrezziUgualiAllanagraficaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaRigheConPrezziUgualiAllanagraficaToolStripMenuItem.Click
+        If MsgBox("Sei sicuro di voler procedere?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+        Dim n As Integer = CInt(CdblX(NPrezzo.Text))
+        If n < 1 Or n > 3 Then n = 1
+        AggiornaRigheLista("delete vendite from vendite inner join magazz on magazz.id=vendite.idarticolo where vendite.prezzo_unitario=magazz.prezzo" & n & " and", New List(Of String))
+    End Sub
+
+    ' "Porta anagrafica ... promozione": the articles of the list take that promotion type
+    ' (0 none, 1 green, 2 red, as the article card's Promozione 0/1/2); the chosen item is checked.
+    Private Sub PortaAPromozioneTipo0ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PortaAPromozioneTipo0ToolStripMenuItem.Click, PortaAPromozioneTipo1ToolStripMenuItem.Click, PortaAPromozioneTipo2ToolStripMenuItem.Click
+        Dim voci = {PortaAPromozioneTipo0ToolStripMenuItem, PortaAPromozioneTipo1ToolStripMenuItem, PortaAPromozioneTipo2ToolStripMenuItem}
+        Dim tipo As Integer = Array.IndexOf(voci, sender)
+        For Each v In voci
+            v.Checked = v Is sender
+        Next
+        AggiornaRigheLista("update magazz inner join vendite on vendite.idarticolo=magazz.id set magazz.tipopromozione=? where", New List(Of String)({CStr(tipo)}))
+    End Sub
+
+    ' The article of the current line passes to the next promotion colour (none, green, red).
+    Private Sub CambiaTipoPromozionecoloreToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CambiaTipoPromozionecoloreToolStripMenuItem.Click
+        If griglia.CurrentRow Is Nothing Then Exit Sub
+        Dim idart As Long = CLng(Val(griglia.CurrentRow.Cells("idarticolo").Value))
+        If idart = 0 Then Exit Sub
+        EseguiSqlParametri("update magazz set tipopromozione=(tipopromozione+1) mod 3 where id=?", New List(Of String)({CStr(idart)}))
+        MsgBox("Promozione tipo " & PrimoCampoPrimoRecord("select tipopromozione from magazz where id=" & idart), vbInformation)
+    End Sub
+
+    ' Lines of the same article at the same price become one, with the quantities summed.
+    Private Sub RaggruppaArticoliToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RaggruppaArticoliToolStripMenuItem.Click
+        Dim rs As Recordset = EseguiSqlParametri("select min(idpos) as primo, sum(`quantità`) as q, codice, prezzo_unitario from vendite where tipooperazione=? and cassan=? and sottocassan=? group by codice, prezzo_unitario having count(*) > 1",
+                                                 New List(Of String)({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)}))
+        Dim gruppi As New List(Of String())
+        Do Until rs.EOF
+            gruppi.Add({CStr(rs.Fields("primo").Value), RValuta(rs.Fields("q").Value), CStr(rs.Fields("codice").Value), RValuta(rs.Fields("prezzo_unitario").Value)})
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        For Each g In gruppi
+            EseguiSqlParametri("update vendite set `quantità`=? where idpos=?", New List(Of String)({g(1), g(0)}))
+            AggiornaRigheLista("delete from vendite where idpos<>? and codice=? and prezzo_unitario=? and", New List(Of String)({g(0), g(2), g(3)}), False)
+        Next
+        MsgBox("Fatto", vbInformation)
+    End Sub
+
+    ' The last line of the list is deleted as Elimina riga deletes a selected one.
+    Private Sub EliminaUltimaRigaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaUltimaRigaToolStripMenuItem.Click
+        Dim ultima = griglia.Rows.Cast(Of DataGridViewRow).LastOrDefault(Function(r) Not r.IsNewRow)
+        If ultima Is Nothing Then Exit Sub
+        griglia.ClearSelection()
+        ultima.Cells("idpos").Selected = True
+        EliminaRigaToolStripMenuItem_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Stores one of this PC's list settings (parametriperpc) as frmArticoloLista stores
+    ''' Listadiversoda0, so the choice holds at the next opening.
+    ''' </summary>
+    Private Sub SalvaImpostazioneLista(campo As String, valore As Integer)
+        EseguiSqlParametri("update parametriperpc set " & campo & "=? where identificativopc=?", New List(Of String)({CStr(valore), CStr(IdentificativoPc)}))
+    End Sub
+
+    ' The Impostazioni items are switches of this PC: each click turns it over and stores it.
+    Private Sub ListaArticoliStop_Click(sender As Object, e As EventArgs) Handles ListaArticoliStop.Click, ricaricamediavisibile.Click, inserisciconincolla.Click, mnuivati.Click, soloarticoligiamovimentati.Click, Listadiversoda0.Click
+        Dim voce As ToolStripMenuItem = sender
+        voce.Checked = Not voce.Checked
+        Dim campo As String = voce.Name
+        If voce Is ricaricamediavisibile Then campo = "ricaricamedia"
+        If voce Is mnuivati Then campo = "acquistoacostiivati"
+        SalvaImpostazioneLista(campo, If(voce.Checked, 1, 0))
+        Label13.Visible = ricaricamediavisibile.Checked
+        rendimento.Visible = ricaricamediavisibile.Checked
+    End Sub
+
+    ' The line window (FrmArticolovendita) reads this switch as the default value of this PC.
+    Private Sub CodiceABarreInGrigliaScarico_Click(sender As Object, e As EventArgs) Handles CodiceABarreInGrigliaScarico.Click
+        CodiceABarreInGrigliaScarico.Checked = Not CodiceABarreInGrigliaScarico.Checked
+        ScriviValoredefault("CodiceABarreInGrigliaScarico", If(CodiceABarreInGrigliaScarico.Checked, "SI", "NO"), IdentificativoPc)
+    End Sub
+
+    ' Switches kept in the general parameters (parametrigenerali, and its ParametriB for Giacenza 2).
+    Private Sub raggruppaVenditeStessoIdarticolo_Click(sender As Object, e As EventArgs) Handles raggruppaVenditeStessoIdarticolo.Click, PulsantiTipoPagamentoTool.Click, Giacenza2InGrigliaVendita.Click
+        Dim voce As ToolStripMenuItem = sender
+        voce.Checked = Not voce.Checked
+        If voce Is raggruppaVenditeStessoIdarticolo Then ParametriObj.raggruppavenditestessoidarticolo = voce.Checked
+        If voce Is PulsantiTipoPagamentoTool Then ParametriObj.PulsantiTipoPagamento = voce.Checked
+        If voce Is Giacenza2InGrigliaVendita Then
+            ParametriObjB.Giacenza2InGrigliaVendita = voce.Checked
+            ParametriObj.ParametriB = Newtonsoft.Json.JsonConvert.SerializeObject(ParametriObjB)
+        End If
+        EseguiSqlParametri("update parametrigenerali set raggruppavenditestessoidarticolo=?, pulsantitipopagamento=?, parametrib=? where id=?",
+                           New List(Of String)({If(ParametriObj.raggruppavenditestessoidarticolo, "1", "0"), If(ParametriObj.PulsantiTipoPagamento, "1", "0"), ParametriObj.ParametriB, CStr(ParametriObj.id)}))
+        RiempiGrigliaVendite()
+    End Sub
+
+    ' The terminal whose list Richiama lista da altro terminale recalls (parametriperpc).
+    Private Sub ImpostaNumeroAltroTerminaleDaVisualizzareToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ImpostaNumeroAltroTerminaleDaVisualizzareToolStripMenuItem1.Click
+        Dim numero As String = InputBox("Numero altro terminale da visualizzare", , CStr(PrimoCampoPrimoRecord("select IdentificativopcRichiamoListaVendite from parametriperpc where identificativopc=" & IdentificativoPc)))
+        If Not IsNumeric(numero) Then Exit Sub
+        SalvaImpostazioneLista("IdentificativopcRichiamoListaVendite", CInt(numero))
+    End Sub
+
+    ' Menus that only open their sub-items.
+    Private Sub AlCosto_Click(sender As Object, e As EventArgs) Handles AlCosto.Click, StampaToolStripMenuItem.Click, UtilityToolStripMenuItem.Click, TrasformaPrezziAlCostoToolStripMenuItem.Click, TrasformaPrezziAlPrezzo1ToolStripMenuItem.Click
+
+    End Sub
+
+    ' Chiudi colonna narrows the current column to 5, which LeggilarghezzaColonne reads as hidden;
+    ' Reset colonne shows every column again at the grid's width; both are stored for the list.
+    Private Sub ChiudiColonnaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChiudiColonnaToolStripMenuItem.Click
+        If griglia.CurrentCell Is Nothing Then Exit Sub
+        griglia.Columns(griglia.CurrentCell.ColumnIndex).Width = 5
+        griglia.Columns(griglia.CurrentCell.ColumnIndex).Visible = False
+        ScriviLarghezzaColonne(griglia)
+    End Sub
+
+    Private Sub ResetColonneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetColonneToolStripMenuItem.Click
+        For Each c As DataGridViewColumn In griglia.Columns
+            c.Width = 100
+            c.Visible = c.Name <> "magazz"
+        Next
+        ScriviLarghezzaColonne(griglia)
+    End Sub
+
+    ' The takings of the day: the sales (causali tipovendita) in storico today, as Gestione cassa sums them.
+    Private Sub TotaleDelGiornoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TotaleDelGiornoToolStripMenuItem.Click
+        Dim rs As Recordset = EseguiSqlParametri("select sum(prezzou*quantita) from storico left join causalimovimenti on causalimovimenti.id=storico.tipomov where data=curdate() and tipovendita", New List(Of String))
+        Dim totale As Decimal = Nulloto0(rs.Fields(0).Value)
+        rs.Close()
+        MsgBox("Totale del giorno " & Format(Today, "dd/MM/yyyy") & ": " & Format(totale, SFormato), vbInformation)
+    End Sub
+
+    ' The cost of the goods in the list: quantities times the articles' cost.
+    Private Sub CostoDegliArticoliInListaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CostoDegliArticoliInListaToolStripMenuItem.Click
+        Dim rs As Recordset = EseguiSqlParametri("select sum(vendite.`quantità`*magazz.costo) from vendite inner join magazz on magazz.id=vendite.idarticolo where vendite.tipooperazione=? and vendite.cassan=? and vendite.sottocassan=?",
+                                                 New List(Of String)({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)}))
+        Dim totale As Decimal = Nulloto0(rs.Fields(0).Value)
+        rs.Close()
+        MsgBox("Totale costo degli articoli in lista: " & Format(totale, SFormato), vbInformation)
+    End Sub
+
+    ' The list as a printable list (FrmElenco), as F8 does in the article list.
+    Private Sub ListaArticoliToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ListaArticoliToolStripMenuItem.Click
+        Dim f As New FrmElenco
+        f.Text = "Lista articoli"
+        DuplicaGriglia(griglia, f.griglia)
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ' The supplier orders (ordini tipo 1) still open for the articles of the list.
+    Private Sub ListaArticoliInOrdineToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ListaArticoliInOrdineToolStripMenuItem.Click
+        Dim f As New FrmElenco
+        f.Text = "Lista articoli in Ordine"
+        For Each c In {"Codice", "Descrizione", "Ordine", "Data", "Ordinato", "Ricevuto"}
+            f.griglia.Columns.Add(c, c)
+        Next
+        Dim rs As Recordset = EseguiSqlParametri("select distinct ordinidett.codice, ordinidett.descrizione, ordini.numero, ordini.data, ordinidett.`quantità`, ordinidett.ricevuto from vendite inner join ordinidett on ordinidett.idarticolo=vendite.idarticolo inner join ordini on ordini.id=ordinidett.idordine" &
+                                                 " where ordini.tipo=1 and ordinidett.`quantità`>ordinidett.ricevuto and vendite.tipooperazione=? and vendite.cassan=? and vendite.sottocassan=? order by ordinidett.codice, ordini.data",
+                                                 New List(Of String)({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)}))
+        Do Until rs.EOF
+            f.griglia.Rows.Add(rs.Fields(0).Value, rs.Fields(1).Value, rs.Fields(2).Value, NullotoVuoto(rs.Fields(3).Value), rs.Fields(4).Value, rs.Fields(5).Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ' The month-end invoicing of the delivery notes (the form of Stampa > Fattura DDT di fine
+    ' mese), for the customer of the list when one is set.
+    Private Sub FatturaDDTFineMeseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FatturaDDTFineMeseToolStripMenuItem.Click
+        Dim f As New frmfatturaddt
+        If CdblX(clienteattivo.Text) <> 0 Then f.idcliente.Text = clienteattivo.Text
+        f.ShowDialog()
+        f.Dispose()
+        RiempiGrigliaVendite()
+        Chiave.Focus()
+    End Sub
+
+    ' A new article card (as Magazzino > Nuovo articolo), its code proposed from the key typed.
+    Private Sub NuovaAnagraficaArticoloToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuovaAnagraficaArticoloToolStripMenuItem.Click
+        Dim f As New FrmArticolo
+        f.myformfrmArticoloscarico = Me
+        f.ShowDialog()
+        f.Dispose()
+        Chiave.Focus()
+    End Sub
+
+    ' Lines whose code has no article card get one (code, description, unit, price as cost, VAT
+    ' code); then every line is tied to its card by code.
+    Private Sub CreaAnagraficaDaListaCaricoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CreaAnagraficaDaListaCaricoToolStripMenuItem.Click
+        Dim filtro As New List(Of String)({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)})
+        Dim nuovi As Integer = CInt(Nulloto0(EseguiSqlParametri("select count(distinct codice) from vendite where tipooperazione=? and cassan=? and sottocassan=? and codice<>'' and codice not in (select codice from magazz)", filtro).Fields(0).Value))
+        If nuovi = 0 Then MsgBox("Nessun articolo da creare", vbInformation) : Exit Sub
+        If MsgBox("Verranno create n. " & nuovi & " anagrafiche. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
+        EseguiSqlParametri("insert into magazz (codice, descrizione, um1, costo, codiceiva) select codice, min(descrizione), min(um), min(prezzo_unitario), min(aliquota) from vendite where tipooperazione=? and cassan=? and sottocassan=? and codice<>'' and codice not in (select codice from magazz) group by codice", filtro)
+        AggiornaRigheLista("update vendite inner join magazz on magazz.codice=vendite.codice set vendite.idarticolo=magazz.id where", New List(Of String))
+    End Sub
+
     Private Sub Resto_Click(sender As Object, e As EventArgs) Handles Resto.Click
 
     End Sub
@@ -168,8 +413,11 @@ Partial Public Class frmArticoloscarico
     End Sub
 
 
-    Private Sub toolusacoloriingriglia_Click(sender As Object, e As EventArgs)
 
+    Private Sub toolusacoloriingriglia_Click(sender As Object, e As EventArgs) Handles toolusacoloriingriglia.Click
+        toolusacoloriingriglia.Checked = Not toolusacoloriingriglia.Checked
+        SalvaImpostazioneLista("usacoloriingriglia", If(toolusacoloriingriglia.Checked, 1, 0))
+        RiempiGrigliaVendite()
     End Sub
 
     Private Sub ToolStripMenuItem44_Click(sender As Object, e As EventArgs)

@@ -310,4 +310,52 @@ Partial Public Class frmArticoloscarico
 
     End Sub
 
+    ' Preconto: the bill of the list on screen printed on the register as a courtesy (non-fiscal)
+    ' text, in the layout of Scontrino di cortesia: header, the lines with quantity and amount, total.
+    Private Sub PrecontoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PrecontoToolStripMenuItem.Click
+        Dim num9 As Integer = CdblX(LeggiValoredefault("Numero caratteri descrizione scontrino di cortesia/preconto", 0))
+        If num9 = Nothing Then num9 = 16
+        Dim listascontrini As New List(Of String)
+        listascontrini.Add("j")
+        listascontrini.Add(Chr(34) & Parametri.Fields("Ragionesoc").Value & Chr(34) & "@")
+        listascontrini.Add(Chr(34) & "PRECONTO" & Chr(34) & "@")
+        listascontrini.Add(Chr(34) & Chr(34) & "@")
+        Using db As New DBWelvovik
+            Dim sc As Integer = SottocassaLista
+            For Each v In db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = sc).OrderBy(Function(x) x.IdPos).ToList()
+                listascontrini.Add(Chr(34) & GiustSX(v.Descrizione, num9) & " " & v.Quantità & " x " & Format(v.Prezzo_Unitario, SFormato) & " = " & Format(Arrot(v.PrezzoTotale, 0.01D), SFormato) & Chr(34) & "@")
+            Next
+        End Using
+        listascontrini.Add(Chr(34) & "Totale " & Totaleeuro.Text & Chr(34) & "@")
+        listascontrini.Add(Chr(34) & "Non valido come documento fiscale" & Chr(34) & "@")
+        listascontrini.Add("J")
+        SendDataToEcr(listascontrini)
+    End Sub
+
+    ' Dividi conto: the total of the list shared among the number of people asked.
+    Private Sub DividiContoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DividiContoToolStripMenuItem.Click
+        Dim persone As Integer = CInt(CdblX(InputBox("Numero di persone", "Dividi conto", "2")))
+        If persone <= 0 Then Exit Sub
+        MsgBox("Totale " & Totaleeuro.Text & " diviso " & persone & ": " & Format(Arrot(CDec(CdblX(Totaleeuro.Text)) / persone, 0.01D), SFormato) & " a persona", vbInformation)
+    End Sub
+
+    ' Comando Ecr programmata: the raw command stored under that name in the default values is
+    ' sent to the register, as the report and the drawer opening send theirs.
+    Private Sub ComandoEcrToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ComandoEcrToolStripMenuItem.Click
+        Dim comando As String = LeggiValoredefault("Comando Ecr programmata", 0)
+        If comando = "" Then
+            MsgBox("Chiave non specificata", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        SendDataToEcr(New List(Of String)({comando}))
+    End Sub
+
+    ' Tipo pagamento 1T/3T/7T: the register's payment keys. The payment of the list is set
+    ' (Contante, Carta elettronica, Credito in the tipopagamento box) and the sale is closed (F9).
+    Private Sub TipoPagamento1TContanteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TipoPagamento1TContanteToolStripMenuItem.Click, TipoPagamento3TCartaElettronicaToolStripMenuItem.Click, TipoPagamento7TCreditoToolStripMenuItem.Click
+        tipopagamento.SelectedIndex = If(sender Is TipoPagamento7TCreditoToolStripMenuItem, 6, If(sender Is TipoPagamento3TCartaElettronicaToolStripMenuItem, 2, 0))
+        PulsantiTipoPagamentoHaiScelto = True
+        btn_scarico_Click(btn_scarico, e)
+    End Sub
+
 End Class

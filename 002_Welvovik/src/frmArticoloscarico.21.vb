@@ -54,6 +54,8 @@ Partial Public Class frmArticoloscarico
             For Each c As DataGridViewColumn In griglia.Columns
                 If c.Name <> "ScontoStringa" And c.Name <> "Quantità" Then c.Name = c.Name.ToLower
             Next
+            ' The widths the list stored (ColumnWidthChanged, Chiudi colonna): 5 or less hides a column.
+            LeggilarghezzaColonne(griglia)
             If griglia.RowCount > 0 Then griglia.FirstDisplayedScrollingRowIndex = griglia.RowCount - 1
         End Using
         CalcolaVendite()

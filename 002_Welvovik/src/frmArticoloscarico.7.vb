@@ -299,6 +299,19 @@ Partial Public Class frmArticoloscarico
             mnuivati.Checked = If(parametriperui?.acquistoacostiivati, 0) <> 0
 
             chklistaridotta.Checked = If(parametriperui?.listaridottainvendita, False)
+            ' The switches of Impostazioni, as their clicks store them.
+            toolusacoloriingriglia.Checked = If(parametriperui?.usacoloriingriglia, 0) <> 0
+            ListaArticoliStop.Checked = If(parametriperui?.ListaArticoliStop, 0) <> 0
+            ricaricamediavisibile.Checked = If(parametriperui?.ricaricamedia, 0) <> 0
+            inserisciconincolla.Checked = If(parametriperui?.inserisciconincolla, 0) <> 0
+            soloarticoligiamovimentati.Checked = If(parametriperui?.soloarticoligiamovimentati, 0) <> 0
+            Listadiversoda0.Checked = If(parametriperui?.Listadiversoda0, False)
+            Label13.Visible = ricaricamediavisibile.Checked
+            rendimento.Visible = ricaricamediavisibile.Checked
+            CodiceABarreInGrigliaScarico.Checked = LeggiValoredefault("CodiceABarreInGrigliaScarico", IdentificativoPc) = "SI"
+            raggruppaVenditeStessoIdarticolo.Checked = ParametriObj.raggruppavenditestessoidarticolo
+            PulsantiTipoPagamentoTool.Checked = ParametriObj.PulsantiTipoPagamento
+            Giacenza2InGrigliaVendita.Checked = ParametriObjB.Giacenza2InGrigliaVendita
 
             If BloccoGlobal Then
                 ' This assumes the grid already has a row 0 after InitializeComponent.

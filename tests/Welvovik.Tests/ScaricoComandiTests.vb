@@ -1,0 +1,175 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Comandi dei menu della lista di scarico e carico (issue 26), dalla lista come la apre il
+''' programma: frmmenu → Scarico-Emissione doc. (o Carico) → frmArticoloscarico → comando.
+''' Articoli SCACOM*, causale 90011 (vendita), aliquota 90022.
+''' </summary>
+<Collection("Vendita")>
+Public Class ScaricoComandiTests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(Path.GetDirectoryName(GetType(frmLogin).Assembly.Location), "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        Sottocassan = 1
+        SottocassaCn = 1
+        TipoUtente = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("delete from storico where codice like 'SCACOM%'")
+        Conn.Execute("delete from magazz where codice like 'SCACOM%'")
+        Conn.Execute("delete from causalimovimenti where id=90011")
+        Conn.Execute("delete from tab_iva where codice=90022")
+        Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1, tipovendita) values (90011, 'VENDITA', 'S', 1, -1, 1)")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (90022, 'IVA 22', 22)")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, prezzo2, costo, codiceiva) values ('SCACOM1', 'ARTICOLO UNO', 'PZ', 10, 5, 4, 3, 90022), ('SCACOM2', 'ARTICOLO DUE', 'PZ', 10, 8, 7, 6, 90022)")
+    End Sub
+
+    Private Shared Function Id(codice As String) As Integer
+        Return CInt(Valore("select id from magazz where codice='" & codice & "'"))
+    End Function
+
+    Private Shared Sub Riga(tipo As Integer, codice As String, quantita As Decimal, prezzo As Decimal)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, taglia) values (" &
+                     tipo & "," & Cassan & ",1," & CInt(If(Valore("select id from magazz where codice='" & codice & "'"), 0)) & ",'" & codice & "','RIGA " & codice & "','PZ'," & RValuta(quantita) & "," & RValuta(prezzo) & ",90022,'')")
+    End Sub
+
+    ' Apre la lista dal menu del programma (Scarico-Emissione doc. o Carico) e vi esegue fai.
+    Private Shared Sub DallaLista(carico As Boolean, fai As Action(Of frmArticoloscarico))
+        Dim menu As New frmmenu
+        ConMaschera(Of frmArticoloscarico)(Sub() If carico Then menu.ToolStripButton2.PerformClick() Else menu.ToolStripButton4.PerformClick(), fai)
+        menu.Dispose()
+    End Sub
+
+    Private Shared Function Prezzo(codice As String) As Decimal
+        Return CDec(Valore("select prezzo_unitario from vendite where cassan=" & Cassan & " and codice='" & codice & "'"))
+    End Function
+
+    <Fact>
+    Public Sub TrasformaPrezzoAPrezzo2PoiAumentaDellIva()
+        Riga(1, "SCACOM1", 1, 9)
+        Riga(1, "SCACOM2", 1, 9)
+        DallaLista(False, Sub(f)
+                              ConMessaggi(Sub() f.APrezzo2ToolStripMenuItem.PerformClick())
+                              Assert.Equal(4D, Prezzo("SCACOM1"))
+                              Assert.Equal(7D, Prezzo("SCACOM2"))
+                              ConMessaggi(Sub() f.AumentaDellivaToolStripMenuItem.PerformClick())
+                              Assert.Equal(Format(4 * 1.22D + 7 * 1.22D, SFormato), f.Totaleeuro.Text)
+                          End Sub)
+        Assert.Equal(4.88D, Prezzo("SCACOM1"))
+    End Sub
+
+    <Fact>
+    Public Sub PromozioneRossaAgliArticoliDellaLista()
+        Riga(1, "SCACOM1", 1, 5)
+        DallaLista(False, Sub(f)
+                              ConMessaggi(Sub() f.PortaAPromozioneTipo2ToolStripMenuItem.PerformClick())
+                              Assert.True(f.PortaAPromozioneTipo2ToolStripMenuItem.Checked)
+                              Assert.False(f.PortaAPromozioneTipo0ToolStripMenuItem.Checked)
+                          End Sub)
+        Assert.Equal(2, CInt(Valore("select tipopromozione from magazz where codice='SCACOM1'")))
+        Assert.Equal(0, CInt(Valore("select tipopromozione from magazz where codice='SCACOM2'")))
+    End Sub
+
+    <Fact>
+    Public Sub RaggruppaPoiEliminaUltimaRiga()
+        Riga(1, "SCACOM1", 1, 5)
+        Riga(1, "SCACOM2", 1, 8)
+        Riga(1, "SCACOM1", 2, 5)
+        Riga(1, "SCACOM1", 1, 4)
+        DallaLista(False, Sub(f)
+                              ConMessaggi(Sub() f.RaggruppaArticoliToolStripMenuItem.PerformClick())
+                              Assert.Equal(3, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                              f.EliminaUltimaRigaToolStripMenuItem.PerformClick()
+                              Assert.Equal(2, f.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+                          End Sub)
+        ' SCACOM1 a 5: 1 + 2 in una riga; l'ultima (SCACOM1 a 4) è tolta
+        Assert.Equal(3D, CDec(Valore("select `quantità` from vendite where cassan=" & Cassan & " and codice='SCACOM1' and prezzo_unitario=5")))
+        Assert.Equal(2, CInt(Valore("select count(*) from vendite where cassan=" & Cassan)))
+    End Sub
+
+    <Fact>
+    Public Sub PagamentoConCartaChiudeLaVenditaEDaIlTotaleDelGiorno()
+        Dim prima As Decimal = CDec(Nulloto0(Valore("select sum(prezzou*quantita) from storico left join causalimovimenti on causalimovimenti.id=storico.tipomov where data=curdate() and tipovendita")))
+        Riga(1, "SCACOM1", 2, 5)
+        Dim testi As New List(Of String)
+        DallaLista(False, Sub(f)
+                              ConMaschera(Of FrmArticoloScaricoUscita)(Sub() f.TipoPagamento3TCartaElettronicaToolStripMenuItem.PerformClick(),
+                                  Sub(u)
+                                      u.codmovimento.Text = "90011"
+                                      ConMessaggi(Sub() Clic(u.btn_scarico))
+                                  End Sub)
+                              testi = ConMessaggi(Sub() f.TotaleDelGiornoToolStripMenuItem.PerformClick())
+                          End Sub)
+        Assert.Equal("Carta elettronica", CStr(Valore("select tipopagamento from storico where codice='SCACOM1'")))
+        Assert.Contains(Format(prima + 10D, SFormato), String.Join("|", testi))
+    End Sub
+
+    <Fact>
+    Public Sub PrecontoAlRegistratore()
+        Riga(1, "SCACOM1", 2, 5)
+        Dim inviato As String = ""
+        DallaLista(False, Sub(f) inviato = DalRegistratore(Sub() f.PrecontoToolStripMenuItem.PerformClick()))
+        Assert.Contains("PRECONTO", inviato)
+        Assert.Contains("RIGA SCACOM1", inviato)
+        Assert.Contains(Format(10D, SFormato), inviato)
+    End Sub
+
+    <Fact>
+    Public Sub ChiudiColonnaRestaChiusaFinoAResetColonne()
+        Riga(1, "SCACOM1", 1, 5)
+        DallaLista(False, Sub(f)
+                              f.griglia.CurrentCell = f.griglia.Rows(0).Cells("descrizione")
+                              f.ChiudiColonnaToolStripMenuItem.PerformClick()
+                          End Sub)
+        DallaLista(False, Sub(f)
+                              Assert.False(f.griglia.Columns("descrizione").Visible)
+                              f.ResetColonneToolStripMenuItem.PerformClick()
+                          End Sub)
+        DallaLista(False, Sub(f) Assert.True(f.griglia.Columns("descrizione").Visible))
+    End Sub
+
+    <Fact>
+    Public Sub CreaAnagraficaDaListaCarico()
+        Riga(2, "SCACOM9", 4, 2.5D)
+        DallaLista(True, Sub(f) ConMessaggi(Sub() f.CreaAnagraficaDaListaCaricoToolStripMenuItem.PerformClick(), DialogResult.Yes))
+        Assert.Equal(2.5D, CDec(Valore("select costo from magazz where codice='SCACOM9'")))
+        Assert.Equal(Id("SCACOM9"), CInt(Valore("select idarticolo from vendite where cassan=" & Cassan & " and codice='SCACOM9'")))
+    End Sub
+
+    <Fact>
+    Public Sub NuovaAnagraficaArticoloEFatturaDdtFineMese()
+        DallaLista(False, Sub(f)
+                              ConMaschera(Of FrmArticolo)(Sub() f.NuovaAnagraficaArticoloToolStripMenuItem.PerformClick(),
+                                  Sub(a)
+                                      a.Codice.Text = "SCACOM5"
+                                      a.Descrizione.Text = "ARTICOLO NUOVO"
+                                      a.btn_salva.PerformClick()
+                                  End Sub)
+                              f.clienteattivo.Text = "90201"
+                              Dim cliente As String = ""
+                              ConMaschera(Of frmfatturaddt)(Sub() f.FatturaDDTFineMeseToolStripMenuItem.PerformClick(), Sub(d) cliente = d.idcliente.Text)
+                              f.clienteattivo.Text = ""
+                              Assert.Equal("90201", cliente)
+                          End Sub)
+        Assert.Equal("ARTICOLO NUOVO", CStr(Valore("select descrizione from magazz where codice='SCACOM5'")))
+    End Sub
+
+    <Fact>
+    Public Sub ImpostazioniRestanoAllaRiapertura()
+        Conn.Execute("update parametriperpc set listaarticolistop=0, usacoloriingriglia=0 where identificativopc=" & IdentificativoPc)
+        DallaLista(False, Sub(f)
+                              f.ListaArticoliStop.PerformClick()
+                              f.toolusacoloriingriglia.PerformClick()
+                          End Sub)
+        Assert.Equal(1, CInt(Valore("select listaarticolistop from parametriperpc where identificativopc=" & IdentificativoPc)))
+        DallaLista(False, Sub(f)
+                              Assert.True(f.ListaArticoliStop.Checked)
+                              Assert.True(f.toolusacoloriingriglia.Checked)
+                          End Sub)
+        Conn.Execute("update parametriperpc set listaarticolistop=0, usacoloriingriglia=0 where identificativopc=" & IdentificativoPc)
+    End Sub
+End Class

@@ -18,7 +18,7 @@ Partial Public Class frmmenu
         TimerProcedureGionaliere.Start()
     End Sub
 
-    Private Sub frmmenu_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
+    Private Sub frmmenu_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove, DayView1.MouseMove
         If ParametriObjB.ControlloInattivita Then InactivityMonitor.ResetInactivityTime()
     End Sub
 
@@ -202,6 +202,66 @@ Partial Public Class frmmenu
 
     Private Sub Chart2_Click(sender As Object, e As EventArgs) Handles Chart2.Click
         Call CreaGrafico()
+    End Sub
+
+    Private Sub DayView1_Click(sender As Object, e As EventArgs) Handles DayView1.Click
+
+    End Sub
+
+    Private Sub DayView1_DoubleClick(sender As Object, e As EventArgs) Handles DayView1.DoubleClick
+
+    End Sub
+
+    ''' <summary>
+    ''' Un appuntamento scritto nel planning diventa una chiamata con quella data, ora e motivo.
+    ''' </summary>
+    Private Sub DayView1_NewAppointment(sender As Object, args As NewAppointmentEventArgs) Handles DayView1.NewAppointment
+        Using cn As New MySqlConnection(ConnBuilder.ConnectionString)
+            cn.Open()
+            Using cmd As New MySqlCommand("insert into chiamate (dataappuntamento, orainizio, orafine, motivo, datachiamata, orachiamata) values (@data, @inizio, @fine, @motivo, @oggi, @ora)", cn)
+                cmd.Parameters.AddWithValue("@data", args.StartDate.Date)
+                cmd.Parameters.AddWithValue("@inizio", FormatoOra(args.StartDate))
+                cmd.Parameters.AddWithValue("@fine", FormatoOra(args.EndDate))
+                cmd.Parameters.AddWithValue("@motivo", args.Title)
+                cmd.Parameters.AddWithValue("@oggi", Today)
+                cmd.Parameters.AddWithValue("@ora", FormatoOra(Now))
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        RiempiAppuntamenti()
+    End Sub
+
+    Private Sub grigliascadenze_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles grigliascadenze.CellContentClick
+
+    End Sub
+
+    Private Sub griglia_MouseClick(sender As Object, e As MouseEventArgs) Handles griglia.MouseClick
+
+    End Sub
+
+    Private Sub griglia_MouseDown(sender As Object, e As MouseEventArgs) Handles griglia.MouseDown
+
+    End Sub
+
+    Private Sub LabelTitolo_Click(sender As Object, e As EventArgs) Handles LabelTitolo.Click
+
+    End Sub
+
+    Private Sub lbl_dataora_Click(sender As Object, e As EventArgs) Handles lbl_dataora.Click
+
+    End Sub
+
+    Private Sub ProgressBar1_Click(sender As Object, e As EventArgs) Handles ProgressBar1.Click
+
+    End Sub
+
+    Private Sub frmmenu_Deactivate(sender As Object, e As EventArgs) Handles Me.Deactivate
+
+    End Sub
+
+    ' Voci che aprono solo il loro sottomenu.
+    Private Sub ServizioToolStrip_Click(sender As Object, e As EventArgs) Handles ServizioToolStrip.Click, ToolStripMenuItem10.Click, ToolStripMenuItem15.Click, ToolStripMenuItem34.Click, ToolStripMenuItem46.Click
+
     End Sub
 
 End Class

@@ -43,6 +43,14 @@ Partial Public Class frmmenu
         End With
     End Sub
 
+    Private Sub ToolStripMenuItem17_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem17.Click
+        If TipoUtente <> 1 And Mid(glchiaveutente, 22, 1) = "0" Then Exit Sub
+        With New frmParametrietichetta
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
     Private Sub BancheToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BancheToolStripMenuItem.Click
         If TipoUtente <> 1 And Mid(glchiaveutente, 22, 1) = "0" Then Exit Sub
         With New frmBanche

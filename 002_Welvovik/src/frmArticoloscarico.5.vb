@@ -52,10 +52,10 @@ Partial Class frmArticoloscarico
 
 
         If Not ParametriObj.GestionePrezzo2 Then
-            mygriglia.griglia.Columns("prezzo2").Visible = False
+            mygriglia.griglia.Columns("Prezzo2").Visible = False
         End If
         If Not ParametriObj.GestionePrezzo3 Then
-            mygriglia.griglia.Columns("prezzo3").Visible = False
+            mygriglia.griglia.Columns("Prezzo3").Visible = False
         End If
 
         mygriglia.griglia.Columns.Add("Scaffale", "Scaffale")
@@ -64,11 +64,11 @@ Partial Class frmArticoloscarico
         ' Type 1 hides the cost, and any other type hides all prices. Only type 2 fills the cost,
         ' so with other types neither prices nor cost show.
         If TipoOperazioneV_A = 1 Then
-            mygriglia.griglia.Columns("costo").Visible = False
+            mygriglia.griglia.Columns("Costo").Visible = False
         Else
-            mygriglia.griglia.Columns("prezzo1").Visible = False
-            mygriglia.griglia.Columns("prezzo2").Visible = False
-            mygriglia.griglia.Columns("prezzo3").Visible = False
+            mygriglia.griglia.Columns("Prezzo1").Visible = False
+            mygriglia.griglia.Columns("Prezzo2").Visible = False
+            mygriglia.griglia.Columns("Prezzo3").Visible = False
         End If
 
         If Not ParametriObj.Gestioneesistenza2e3 Then
@@ -85,13 +85,13 @@ Partial Class frmArticoloscarico
         ' exactly one.
         Dim id As Integer = -1
 
-        mygriglia.griglia.Columns("prezzo1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("prezzo2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("prezzo3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("costo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("quantità1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("quantità2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-        mygriglia.griglia.Columns("quantità3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Prezzo1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Prezzo2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Prezzo3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Costo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Quantità1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Quantità2").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        mygriglia.griglia.Columns("Quantità3").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
         For Each riga In magazzs
             id += 1
@@ -101,31 +101,31 @@ Partial Class frmArticoloscarico
             End If
             mygriglia.griglia.Item("id", id).Value = riga.Id
             mygriglia.griglia.Item("codice", id).Value = riga.Codice
-            mygriglia.griglia.Item("descrizione", id).Value = riga.Descrizione
+            mygriglia.griglia.Item("Descrizione", id).Value = riga.Descrizione
             If ParametriObj.TrattamentoIvaADebito Then
 
                 ' Removes VAT, taking the rate as a percentage. For example, 122 at a rate of 22
                 ' gives 122 / 1.22 = 100.
-                mygriglia.griglia.Item("prezzo1", id).Value = Format(riga.Prezzo1 / (CercaCodiceIva(riga.CodiceIva) / 100 + 1), SFormatoL)
-                mygriglia.griglia.Item("prezzo2", id).Value = Format(riga.Prezzo2 / (CercaCodiceIva(riga.CodiceIva) / 100 + 1), SFormatoL)
-                mygriglia.griglia.Item("prezzo3", id).Value = Format(riga.Prezzo3 / (CercaCodiceIva(riga.CodiceIva) / 100 + 1), SFormatoL)
+                mygriglia.griglia.Item("Prezzo1", id).Value = Format(riga.Prezzo1 / (CercaCodiceIva(riga.CodiceIva) / 100 + 1), SFormatoL)
+                mygriglia.griglia.Item("Prezzo2", id).Value = Format(riga.Prezzo2 / (CercaCodiceIva(riga.CodiceIva) / 100 + 1), SFormatoL)
+                mygriglia.griglia.Item("Prezzo3", id).Value = Format(riga.Prezzo3 / (CercaCodiceIva(riga.CodiceIva) / 100 + 1), SFormatoL)
             Else
-                mygriglia.griglia.Item("prezzo1", id).Value = Format(riga.Prezzo1, SFormatop)
-                mygriglia.griglia.Item("prezzo2", id).Value = Format(riga.Prezzo2, SFormatop)
-                mygriglia.griglia.Item("prezzo3", id).Value = Format(riga.Prezzo3, SFormatop)
+                mygriglia.griglia.Item("Prezzo1", id).Value = Format(riga.Prezzo1, SFormatop)
+                mygriglia.griglia.Item("Prezzo2", id).Value = Format(riga.Prezzo2, SFormatop)
+                mygriglia.griglia.Item("Prezzo3", id).Value = Format(riga.Prezzo3, SFormatop)
 
             End If
 
             If TipoOperazioneV_A = 2 Then
-                mygriglia.griglia.Item("costo", id).Value = Format(riga.Costo, SFormatoC)
+                mygriglia.griglia.Item("Costo", id).Value = Format(riga.Costo, SFormatoC)
             End If
             If ParametriObj.colonnafornitoreinlistavendita <> 0 Then
                 ' A missing cliente leaves the cell empty. The column stays visible even when this
                 ' setting is 0.
-                mygriglia.griglia.Item("fornitore", id).Value = riga.cliente?.RagioneRagione2
+                mygriglia.griglia.Item("Fornitore", id).Value = riga.cliente?.RagioneRagione2
             End If
-            mygriglia.griglia.Item("um", id).Value = riga.UM1
-            mygriglia.griglia.Item("scaffale", id).Value = riga.Scaffale
+            mygriglia.griglia.Item("UM", id).Value = riga.UM1
+            mygriglia.griglia.Item("Scaffale", id).Value = riga.Scaffale
 
             mygriglia.griglia.Item("Quantità1", id).Value = Format(riga.Esistenza1, "0.###")
             ' Quantities within 0.00001 of zero, on either side, show as a plain 0 instead of a

@@ -313,6 +313,79 @@ Partial Public Class frmArticoloscarico
     End Sub
 
     ''' <summary>
+    ''' Selezione articoli rapida: the pick list of every article shown in sale, as the search
+    ''' gives it for a description; the article picked enters the list.
+    ''' </summary>
+    Private Sub ToolStripMenuItem15_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem15.Click
+        Using db As New DBWelvovik
+            RiempiLista(db.Magazzs.AsNoTracking.Where(Function(x) Not x.NonVisibile).OrderBy(Function(x) x.Descrizione).ToList)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Etichetta anagrafica: one label of the selected line's article with its own data (barcode,
+    ''' description, price 1), laid out by the label parameter file as Etichette con barcode does.
+    ''' </summary>
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+        If griglia.CurrentRow Is Nothing Then Exit Sub
+        Dim id As Integer = CInt(CdblX(griglia.CurrentRow.Cells("idarticolo").Value))
+        Dim nomefile As String = My.Application.Info.DirectoryPath & "\assets\etichette.txt"
+        If Not IO.File.Exists(nomefile) Then
+            MsgBox("File parametri etichetta " & nomefile & " non trovato.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        Using db As New DBWelvovik
+            Dim m = db.Magazzs.FirstOrDefault(Function(x) x.Id = id)
+            If m Is Nothing Then Exit Sub
+            Dim etichette As New EtichetteStampa(nomefile)
+            Dim lista As New List(Of EtichetteStampa.RigaEtichetta) From {New EtichetteStampa.RigaEtichetta With {.Codice = If(NullotoVuoto(m.CodiceBarre) <> "", m.CodiceBarre, m.Codice),
+                .Rigas = New List(Of String) From {m.Descrizione}, .Prezzo = "€ " & Format(Nulloto0(m.Prezzo1), SFormato), .PrezzoBarrato = ""}}
+            Dim stampa As New Drawing.Printing.PrintDocument
+            If NullotoVuoto(Parametri("nomestampanteetichette").Value) <> "" Then stampa.PrinterSettings.PrinterName = Parametri("nomestampanteetichette").Value
+            AddHandler stampa.PrintPage, Sub(s, ev) etichette.StampaEtichette(lista, ev, 1, 1)
+            stampa.Print()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Listino con PFU iva esclusa / inclusa: each line's unit price and its tyre disposal fee
+    ''' (the article's PFU value, or price 1 of its PFU article, as the invoice takes it), VAT
+    ''' taken out or added as the menu says, in the list window that prints.
+    ''' </summary>
+    Private Sub ToolStripMenuItem24_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem24.Click, ToolStripMenuItem37.Click
+        Dim ivainclusa As Boolean = sender Is ToolStripMenuItem37
+        ' The list holds prices with VAT for a sale, unless VAT is charged on top.
+        Dim prezziivati As Boolean = TipoOperazioneV_A = 1 And Not ParametriObj.TrattamentoIvaADebito
+        Dim ff As New FrmElenco
+        ff.Text = "Listino con PFU iva " & If(ivainclusa, "inclusa", "esclusa")
+        ff.Flag = "anagraficaarticolo"
+        ff.griglia.Columns.Add("id", "Id")
+        ff.griglia.Columns.Add("codice", "Codice")
+        ff.griglia.Columns.Add("descrizione", "Descrizione")
+        ff.griglia.Columns.Add("prezzo", "Prezzo")
+        ff.griglia.Columns.Add("pfu", "PFU")
+        ff.griglia.Columns.Add("totale", "Prezzo con PFU")
+        ff.griglia.Columns("id").Visible = False
+        Using db As New DBWelvovik
+            For Each v In RigheListaVendite(db)
+                Dim id As Integer = Nulloto0(v.IdArticolo)
+                Dim m = db.Magazzs.FirstOrDefault(Function(x) x.Id = id)
+                Dim pfu As Decimal = 0
+                If m IsNot Nothing Then
+                    pfu = m.PFUVALORE
+                    If pfu = 0 And NullotoVuoto(m.pfu) <> "" Then pfu = Nulloto0(db.Magazzs.Where(Function(x) x.Codice = m.pfu).Select(Function(x) x.Prezzo1).FirstOrDefault)
+                End If
+                Dim fattore As Decimal = 1 + CercaCodiceIva(Nulloto0(v.Aliquota)) / 100
+                If prezziivati And Not ivainclusa Then fattore = 1 / fattore
+                If prezziivati = ivainclusa Then fattore = 1
+                ff.griglia.Rows.Add(id, v.Codice, v.Descrizione, Format(v.PrezzoScontato * fattore, SFormatop), Format(pfu * fattore, SFormatop), Format((v.PrezzoScontato + pfu) * fattore, SFormatop))
+            Next
+        End Using
+        ff.ShowDialog()
+        ff.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Ripara tabella vendite: the database's own repair of the table that holds the lists.
     ''' </summary>
     Private Sub ToolStripMenuItem53_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem53.Click

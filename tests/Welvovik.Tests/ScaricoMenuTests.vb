@@ -234,4 +234,16 @@ Public Class ScaricoMenuTests
         Assert.Equal(8D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='SCMTEST1'")))
         Assert.Equal(0, RigheInLista())
     End Sub
+
+    <Fact>
+    Public Sub SelezioneArticoliRapidaApreLaListaDegliArticoli()
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1) values ('SCMTEST2', 'ARTICOLO MENU DUE', 'PZ', 1, 7)")
+        Dim codici As New List(Of String)
+        DallaLista(Sub(f)
+                       ConMaschera(Of frmArticoloLista)(Sub() f.ToolStripMenuItem15.PerformClick(),
+                           Sub(l) codici = l.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells("codice").Value)).ToList)
+                   End Sub)
+        Assert.Contains("SCMTEST1", codici)
+        Assert.Contains("SCMTEST2", codici)
+    End Sub
 End Class

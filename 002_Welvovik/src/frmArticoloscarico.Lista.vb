@@ -233,7 +233,8 @@ Partial Public Class frmArticoloscarico
         Dim nuove As New List(Of Vendita)
         Using db As New DBWelvovik
             Dim oggi As Date = Today
-            Dim mag As Integer = MagazzinoMain
+            ' A user with no warehouse of his own works on warehouse 1.
+            Dim mag As Integer = If(MagazzinoMain = 0, 1, MagazzinoMain)
             For Each s In db.Storicos.Where(Function(x) x.NOperazione = n And x.data = oggi And x.magazzino = mag).OrderBy(Function(x) x.Idnum).ToList
                 nuove.Add(New Vendita With {.IdArticolo = s.IdArticolo, .Codice = s.codice, .Descrizione = s.descrizione, .UM = s.um, .Quantità = Nulloto0(s.quantita), .Quantità2 = Nulloto0(s.quantita2),
                     .Prezzo_Unitario = If(Nulloto0(s.prezzoNonScontato) <> 0, s.prezzoNonScontato, Nulloto0(s.prezzou)), .Sconto1 = Nulloto0(s.ScontoV1), .Sconto2 = Nulloto0(s.ScontoV2), .Sconto3 = Nulloto0(s.scontov3), .Sconto4 = Nulloto0(s.scontov4),

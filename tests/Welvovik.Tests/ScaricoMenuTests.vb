@@ -220,7 +220,7 @@ Public Class ScaricoMenuTests
     End Sub
 
     <Fact>
-    Public Sub ScaricoF12ScaricaLaListaSenzaScontrino()
+    Public Sub ScaricoF12SenzaScontrinoEImportDaNumeroOperazione()
         Dim senzaScontrino As Boolean
         DallaLista(Sub(f)
                        ConMaschera(Of FrmArticoloScaricoUscita)(Sub() f.ToolStripMenuItem7.PerformClick(),
@@ -233,6 +233,17 @@ Public Class ScaricoMenuTests
         Assert.True(senzaScontrino)
         Assert.Equal(8D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='SCMTEST1'")))
         Assert.Equal(0, RigheInLista())
+        ' Import da num. operazione: le righe dello scarico di oggi con quel numero tornano in lista
+        Dim numero = CInt(PrimoCampoPrimoRecord("select noperazione from storico where codice='SCMTEST1'"))
+        DallaLista(Sub(f) ConRisposta(CStr(numero), Sub() f.ToolStripMenuItem22.PerformClick()))
+        Assert.Equal(2D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1 and idarticolo=" & IdArticolo())))
+    End Sub
+
+    <Fact>
+    Public Sub TrasferisciListaInAcquisti()
+        DallaLista(Sub(f) ConRisposta("", Sub() f.ToolStripMenuItem17.PerformClick()))
+        Assert.Equal(0, RigheInLista())
+        Assert.Equal(2D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & SottocassaCn)))
     End Sub
 
     <Fact>

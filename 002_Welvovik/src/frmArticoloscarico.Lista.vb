@@ -267,10 +267,15 @@ Partial Public Class frmArticoloscarico
         Dim fornitore As Integer = CInt(CdblX(InputBox("Codice fornitore")))
         RiempiGrigliaVendite()
         If fornitore = 0 Then Exit Sub
-        griglia.CurrentCell = Nothing
+        Dim delfornitore = griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.DataBoundItem IsNot Nothing AndAlso CType(r.DataBoundItem, VenditaGrigliaViewModel).Magazz IsNot Nothing AndAlso Nulloto0(CType(r.DataBoundItem, VenditaGrigliaViewModel).Magazz.codfornitore) = fornitore).ToList
+        If delfornitore.Count = 0 Then
+            MsgBox("Nessuna riga del fornitore " & fornitore, MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        ' The current row cannot be hidden, so it moves to the first row that stays.
+        griglia.CurrentCell = delfornitore(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
         For Each r As DataGridViewRow In griglia.Rows
-            Dim v As VenditaGrigliaViewModel = r.DataBoundItem
-            r.Visible = v IsNot Nothing AndAlso v.Magazz IsNot Nothing AndAlso Nulloto0(v.Magazz.codfornitore) = fornitore
+            If Not r.IsNewRow Then r.Visible = delfornitore.Contains(r)
         Next
     End Sub
 

@@ -138,7 +138,7 @@ Partial Public Class frmArticoloscarico
 
     ''' <summary>
     ''' Leggi lista CSV: adds the rows of a file written by Salva lista CSV (codice first, heading
-    ''' line skipped); each line takes its article by code.
+    ''' line skipped); each line takes its article by code, a line with no code is a text line.
     ''' </summary>
     Private Sub ToolStripMenuItem59_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem59.Click
         OpenFileDialog1.Filter = "File CSV|*.csv;*.txt"
@@ -148,7 +148,7 @@ Partial Public Class frmArticoloscarico
         Dim nuove As New List(Of Vendita)
         For Each riga In IO.File.ReadAllLines(OpenFileDialog1.FileName).Skip(1)
             Dim c = riga.Split(";"c)
-            If c.Length < 4 OrElse c(0).Trim = "" Then Continue For
+            If c.Length < 4 OrElse (c(0).Trim = "" And c(1).Trim = "") Then Continue For
             nuove.Add(New Vendita With {.Codice = c(0).Trim, .Descrizione = c(1), .UM = c(2), .Quantità = CdblX(c(3)),
                 .Prezzo_Unitario = If(c.Length > 4, CdblX(c(4)), 0), .Sconto1 = If(c.Length > 5, CdblX(c(5)), 0), .Aliquota = If(c.Length > 6, CInt(CdblX(c(6))), 0),
                 .Taglia = "", .Lotto = "", .SubLotto = "", .NumeroSeriale = "", .OraScarico = "", .Note = ""})

@@ -138,7 +138,7 @@ Partial Public Class frmArticoloscarico
 
     ''' <summary>
     ''' Leggi lista CSV: adds the rows of a file written by Salva lista CSV (codice first, heading
-    ''' line skipped); each line takes its article by code.
+    ''' line skipped); each line takes its article by code, a line with no code is a text line.
     ''' </summary>
     Private Sub ToolStripMenuItem59_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem59.Click
         OpenFileDialog1.Filter = "File CSV|*.csv;*.txt"
@@ -148,7 +148,7 @@ Partial Public Class frmArticoloscarico
         Dim nuove As New List(Of Vendita)
         For Each riga In IO.File.ReadAllLines(OpenFileDialog1.FileName).Skip(1)
             Dim c = riga.Split(";"c)
-            If c.Length < 4 OrElse c(0).Trim = "" Then Continue For
+            If c.Length < 4 OrElse (c(0).Trim = "" And c(1).Trim = "") Then Continue For
             nuove.Add(New Vendita With {.Codice = c(0).Trim, .Descrizione = c(1), .UM = c(2), .Quantità = CdblX(c(3)),
                 .Prezzo_Unitario = If(c.Length > 4, CdblX(c(4)), 0), .Sconto1 = If(c.Length > 5, CdblX(c(5)), 0), .Aliquota = If(c.Length > 6, CInt(CdblX(c(6))), 0),
                 .Taglia = "", .Lotto = "", .SubLotto = "", .NumeroSeriale = "", .OraScarico = "", .Note = ""})
@@ -233,7 +233,8 @@ Partial Public Class frmArticoloscarico
         Dim nuove As New List(Of Vendita)
         Using db As New DBWelvovik
             Dim oggi As Date = Today
-            Dim mag As Integer = MagazzinoMain
+            ' A user with no warehouse of his own works on warehouse 1.
+            Dim mag As Integer = If(MagazzinoMain = 0, 1, MagazzinoMain)
             For Each s In db.Storicos.Where(Function(x) x.NOperazione = n And x.data = oggi And x.magazzino = mag).OrderBy(Function(x) x.Idnum).ToList
                 nuove.Add(New Vendita With {.IdArticolo = s.IdArticolo, .Codice = s.codice, .Descrizione = s.descrizione, .UM = s.um, .Quantità = Nulloto0(s.quantita), .Quantità2 = Nulloto0(s.quantita2),
                     .Prezzo_Unitario = If(Nulloto0(s.prezzoNonScontato) <> 0, s.prezzoNonScontato, Nulloto0(s.prezzou)), .Sconto1 = Nulloto0(s.ScontoV1), .Sconto2 = Nulloto0(s.ScontoV2), .Sconto3 = Nulloto0(s.scontov3), .Sconto4 = Nulloto0(s.scontov4),
@@ -266,10 +267,15 @@ Partial Public Class frmArticoloscarico
         Dim fornitore As Integer = CInt(CdblX(InputBox("Codice fornitore")))
         RiempiGrigliaVendite()
         If fornitore = 0 Then Exit Sub
-        griglia.CurrentCell = Nothing
+        Dim delfornitore = griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.DataBoundItem IsNot Nothing AndAlso CType(r.DataBoundItem, VenditaGrigliaViewModel).Magazz IsNot Nothing AndAlso Nulloto0(CType(r.DataBoundItem, VenditaGrigliaViewModel).Magazz.codfornitore) = fornitore).ToList
+        If delfornitore.Count = 0 Then
+            MsgBox("Nessuna riga del fornitore " & fornitore, MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        ' The current row cannot be hidden, so it moves to the first row that stays.
+        griglia.CurrentCell = delfornitore(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
         For Each r As DataGridViewRow In griglia.Rows
-            Dim v As VenditaGrigliaViewModel = r.DataBoundItem
-            r.Visible = v IsNot Nothing AndAlso v.Magazz IsNot Nothing AndAlso Nulloto0(v.Magazz.codfornitore) = fornitore
+            If Not r.IsNewRow Then r.Visible = delfornitore.Contains(r)
         Next
     End Sub
 
@@ -310,6 +316,79 @@ Partial Public Class frmArticoloscarico
         Next
         Clipboard.Clear()
         Clipboard.SetText(testo.ToString)
+    End Sub
+
+    ''' <summary>
+    ''' Selezione articoli rapida: the pick list of every article shown in sale, as the search
+    ''' gives it for a description; the article picked enters the list.
+    ''' </summary>
+    Private Sub ToolStripMenuItem15_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem15.Click
+        Using db As New DBWelvovik
+            RiempiLista(db.Magazzs.AsNoTracking.Where(Function(x) Not x.NonVisibile).OrderBy(Function(x) x.Descrizione).ToList)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Etichetta anagrafica: one label of the selected line's article with its own data (barcode,
+    ''' description, price 1), laid out by the label parameter file as Etichette con barcode does.
+    ''' </summary>
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
+        If griglia.CurrentRow Is Nothing Then Exit Sub
+        Dim id As Integer = CInt(CdblX(griglia.CurrentRow.Cells("idarticolo").Value))
+        Dim nomefile As String = My.Application.Info.DirectoryPath & "\assets\etichette.txt"
+        If Not IO.File.Exists(nomefile) Then
+            MsgBox("File parametri etichetta " & nomefile & " non trovato.", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        Using db As New DBWelvovik
+            Dim m = db.Magazzs.FirstOrDefault(Function(x) x.Id = id)
+            If m Is Nothing Then Exit Sub
+            Dim etichette As New EtichetteStampa(nomefile)
+            Dim lista As New List(Of EtichetteStampa.RigaEtichetta) From {New EtichetteStampa.RigaEtichetta With {.Codice = If(NullotoVuoto(m.CodiceBarre) <> "", m.CodiceBarre, m.Codice),
+                .Rigas = New List(Of String) From {m.Descrizione}, .Prezzo = "€ " & Format(Nulloto0(m.Prezzo1), SFormato), .PrezzoBarrato = ""}}
+            Dim stampa As New Drawing.Printing.PrintDocument
+            If NullotoVuoto(Parametri("nomestampanteetichette").Value) <> "" Then stampa.PrinterSettings.PrinterName = Parametri("nomestampanteetichette").Value
+            AddHandler stampa.PrintPage, Sub(s, ev) etichette.StampaEtichette(lista, ev, 1, 1)
+            stampa.Print()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Listino con PFU iva esclusa / inclusa: each line's unit price and its tyre disposal fee
+    ''' (the article's PFU value, or price 1 of its PFU article, as the invoice takes it), VAT
+    ''' taken out or added as the menu says, in the list window that prints.
+    ''' </summary>
+    Private Sub ToolStripMenuItem24_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem24.Click, ToolStripMenuItem37.Click
+        Dim ivainclusa As Boolean = sender Is ToolStripMenuItem37
+        ' The list holds prices with VAT for a sale, unless VAT is charged on top.
+        Dim prezziivati As Boolean = TipoOperazioneV_A = 1 And Not ParametriObj.TrattamentoIvaADebito
+        Dim ff As New FrmElenco
+        ff.Text = "Listino con PFU iva " & If(ivainclusa, "inclusa", "esclusa")
+        ff.Flag = "anagraficaarticolo"
+        ff.griglia.Columns.Add("id", "Id")
+        ff.griglia.Columns.Add("codice", "Codice")
+        ff.griglia.Columns.Add("descrizione", "Descrizione")
+        ff.griglia.Columns.Add("prezzo", "Prezzo")
+        ff.griglia.Columns.Add("pfu", "PFU")
+        ff.griglia.Columns.Add("totale", "Prezzo con PFU")
+        ff.griglia.Columns("id").Visible = False
+        Using db As New DBWelvovik
+            For Each v In RigheListaVendite(db)
+                Dim id As Integer = Nulloto0(v.IdArticolo)
+                Dim m = db.Magazzs.FirstOrDefault(Function(x) x.Id = id)
+                Dim pfu As Decimal = 0
+                If m IsNot Nothing Then
+                    pfu = m.PFUVALORE
+                    If pfu = 0 And NullotoVuoto(m.pfu) <> "" Then pfu = Nulloto0(db.Magazzs.Where(Function(x) x.Codice = m.pfu).Select(Function(x) x.Prezzo1).FirstOrDefault)
+                End If
+                Dim fattore As Decimal = 1 + CercaCodiceIva(Nulloto0(v.Aliquota)) / 100
+                If prezziivati And Not ivainclusa Then fattore = 1 / fattore
+                If prezziivati = ivainclusa Then fattore = 1
+                ff.griglia.Rows.Add(id, v.Codice, v.Descrizione, Format(v.PrezzoScontato * fattore, SFormatop), Format(pfu * fattore, SFormatop), Format((v.PrezzoScontato + pfu) * fattore, SFormatop))
+            Next
+        End Using
+        ff.ShowDialog()
+        ff.Dispose()
     End Sub
 
     ''' <summary>

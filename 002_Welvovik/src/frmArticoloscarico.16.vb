@@ -164,14 +164,18 @@ Partial Public Class frmArticoloscarico
     ''' bulk commands), then realigns the document being edited and refills the grid like them.
     ''' The update ends with "where" and gets the list's filter; valori fill its ? in order.
     ''' </summary>
-    Private Sub AggiornaRigheLista(sql As String, valori As List(Of String), Optional messaggio As Boolean = True)
+    Private Sub AggiornaRigheLista(sql As String, valori As List(Of String))
         valori.AddRange({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)})
         EseguiSqlParametri(sql & " vendite.tipooperazione=? and vendite.cassan=? and vendite.sottocassan=?", valori)
+        FineComandoLista()
+    End Sub
+
+    Private Sub FineComandoLista()
         If FlagDaModificaArticoliDocumento Then
             AllineaFatturearticolidamodifica()
         End If
         RiempiGrigliaVendite()
-        If messaggio Then MsgBox("Fatto", vbInformation)
+        MsgBox("Fatto", vbInformation)
     End Sub
 
     ' "a Prezzo 1/2/3": each line takes that sale price of its article (lines without one keep theirs).
@@ -232,21 +236,73 @@ Partial Public Class frmArticoloscarico
         MsgBox("Promozione tipo " & PrimoCampoPrimoRecord("select tipopromozione from magazz where id=" & idart), vbInformation)
     End Sub
 
-    ' Lines of the same article at the same price become one, with the quantities summed.
+    ' Lines of the same article (code and size) at the same price become one, with quantities,
+    ' second quantities and packages summed (ClassiVarie.RaggruppaArticoli).
     Private Sub RaggruppaArticoliToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RaggruppaArticoliToolStripMenuItem.Click
-        Dim rs As Recordset = EseguiSqlParametri("select min(idpos) as primo, sum(`quantità`) as q, codice, prezzo_unitario from vendite where tipooperazione=? and cassan=? and sottocassan=? group by codice, prezzo_unitario having count(*) > 1",
-                                                 New List(Of String)({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)}))
-        Dim gruppi As New List(Of String())
+        Using db As New Welvovik0.DBWelvovik
+            Dim sc As Integer = SottocassaLista
+            Dim righe = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = sc).OrderBy(Function(x) x.IdPos).ToList()
+            Dim tenute = New ClassiVarie().RaggruppaArticoli(righe)
+            db.Venditas.RemoveRange(righe.Except(tenute).ToList())
+            db.SaveChanges()
+        End Using
+        FineComandoLista()
+    End Sub
+
+    ' "Trasforma in componenti da distinta base": each line of a composed article is replaced by
+    ' the lines of its parts (ClassiVarie.TrasformaInComposti: quantities scaled, parts at cost).
+    Private Sub RegistroOlioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RegistroOlioToolStripMenuItem.Click
+        Using db As New Welvovik0.DBWelvovik
+            Dim sc As Integer = SottocassaLista
+            Dim composti = db.Compostos.Select(Function(x) x.IDARTICOLO).Distinct().ToList()
+            Dim righe = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = sc).OrderBy(Function(x) x.IdPos).ToList().Where(Function(x) composti.Contains(x.IdArticolo)).ToList()
+            If righe.Count = 0 Then MsgBox("Nessun articolo con distinta base nella lista", vbInformation) : Exit Sub
+            Dim parti = New ClassiVarie().TrasformaInComposti(righe)
+            For Each p As Welvovik0.Vendita In parti
+                p.TipoOperazione = TipoOperazioneV_A
+                p.Cassan = Cassan
+                p.SottoCassaN = sc
+            Next
+            db.Venditas.RemoveRange(righe)
+            db.Venditas.AddRange(parti)
+            db.SaveChanges()
+        End Using
+        FineComandoLista()
+    End Sub
+
+    ' Rapporto: the figures of the list (lines, total, net of VAT, cost, average markup "Ric.M.").
+    Private Sub RapportoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RapportoToolStripMenuItem.Click
+        CalcolaVendite()
+        MsgBox("Righe: " & nrighe.Text & vbCrLf & "Totale: " & Totaleeuro.Text & vbCrLf & "Totale iva esclusa: " & Totaleivaesclusa.Text & vbCrLf &
+               "Costo: " & Format(CostoLista, SFormato) & vbCrLf & "Ricarica media: " & rendimento.Text, vbInformation, "Rapporto")
+    End Sub
+
+    ' Richiama lista da archivio collegato Ver. 1.0: the list of this till and sub-till in the
+    ' archive of version 1.0 (Parametri: filearchiviowelvovik6, the Access file that the document
+    ' import reads the same way) is added to the list on screen.
+    Private Sub RichiamaListaDaArchivioCollegatoVer10ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RichiamaListaDaArchivioCollegatoVer10ToolStripMenuItem.Click
+        If Parametri!filearchiviowelvovik6.Value & "" = "" OrElse Not File.Exists(Parametri!filearchiviowelvovik6.Value) Then
+            MsgBox("Archivio collegato non trovato: " & Parametri!filearchiviowelvovik6.Value, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim ConnOrg As New ADODB.Connection
+        Dim rs As New Recordset
+        Dim rs1 As New Recordset
+        ConnOrg.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;" & "Data Source=" & Parametri!filearchiviowelvovik6.Value & ";Jet OLEDB:Database Password=123;Persist Security Info=False;"
+        ConnOrg.Open()
+        rs.Open("select * from vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & SottocassaLista & " order by idpos", ConnOrg, 3, 3)
+        rs1.Open("select * from vendite limit 1", Conn, 3, 3)
         Do Until rs.EOF
-            gruppi.Add({CStr(rs.Fields("primo").Value), RValuta(rs.Fields("q").Value), CStr(rs.Fields("codice").Value), RValuta(rs.Fields("prezzo_unitario").Value)})
+            rs1.AddNew()
+            CopiaRecord(rs, rs1)
+            rs1.Fields("SottoCassaN").Value = SottocassaLista
+            rs1.Update()
             rs.MoveNext()
         Loop
         rs.Close()
-        For Each g In gruppi
-            EseguiSqlParametri("update vendite set `quantità`=? where idpos=?", New List(Of String)({g(1), g(0)}))
-            AggiornaRigheLista("delete from vendite where idpos<>? and codice=? and prezzo_unitario=? and", New List(Of String)({g(0), g(2), g(3)}), False)
-        Next
-        MsgBox("Fatto", vbInformation)
+        rs1.Close()
+        ConnOrg.Close()
+        FineComandoLista()
     End Sub
 
     ' The last line of the list is deleted as Elimina riga deletes a selected one.
@@ -338,11 +394,8 @@ Partial Public Class frmArticoloscarico
 
     ' The cost of the goods in the list: quantities times the articles' cost.
     Private Sub CostoDegliArticoliInListaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CostoDegliArticoliInListaToolStripMenuItem.Click
-        Dim rs As Recordset = EseguiSqlParametri("select sum(vendite.`quantità`*magazz.costo) from vendite inner join magazz on magazz.id=vendite.idarticolo where vendite.tipooperazione=? and vendite.cassan=? and vendite.sottocassan=?",
-                                                 New List(Of String)({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)}))
-        Dim totale As Decimal = Nulloto0(rs.Fields(0).Value)
-        rs.Close()
-        MsgBox("Totale costo degli articoli in lista: " & Format(totale, SFormato), vbInformation)
+        CalcolaVendite()
+        MsgBox("Totale costo degli articoli in lista: " & Format(CostoLista, SFormato), vbInformation)
     End Sub
 
     ' The list as a printable list (FrmElenco), as F8 does in the article list.

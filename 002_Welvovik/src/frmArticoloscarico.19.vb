@@ -358,4 +358,26 @@ Partial Public Class frmArticoloscarico
         btn_scarico_Click(btn_scarico, e)
     End Sub
 
+    ' Assegnazione premio fidelity: the points of a prize are taken from the card on the sale.
+    ' The balance is read as the card reading shows it (punti less puntiutilizzati), and the
+    ' prize is written as a fidelity row of used points.
+    Private Sub FidelitySottrazionePuntiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FidelitySottrazionePuntiToolStripMenuItem.Click
+        If fidelity.Text = "" Then
+            MsgBox("Leggere prima la carta fidelity", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Using db As New DBWelvovik
+            Dim carta As String = fidelity.Text
+            Dim saldo As Integer = db.Fidelitys.AsNoTracking.Where(Function(x) x.barcode = carta).ToList().Sum(Function(x) x.punti - x.puntiutilizzati)
+            Dim punti As Integer = CInt(CdblX(InputBox("Punti del premio (disponibili " & saldo & ")", "Assegnazione premio fidelity")))
+            If punti <= 0 Then Exit Sub
+            If punti > saldo Then
+                MsgBox("Punti insufficienti: disponibili " & saldo, MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+            db.Database.ExecuteSqlCommand("insert into fidelity (data,barcode,importo,punti,noperazione,puntovendita,puntiutilizzati) values ({0},{1},0,0,0,{2},{3})", Today, carta, Parametri!puntovendita.Value & "", punti)
+            crai_label.Text = "Punti fidelity: " & saldo - punti
+        End Using
+    End Sub
+
 End Class

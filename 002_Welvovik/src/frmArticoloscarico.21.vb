@@ -108,13 +108,16 @@ Partial Public Class frmArticoloscarico
         CalcolaVendite()
     End Sub
 
+    ' Cost of the goods in the list, from the last CalcolaVendite.
+    Dim CostoLista As Decimal
+
     ''' <summary>
     ''' Totals of the list: lines, goods, discount (sconto is "n%" or an amount), total, change.
     ''' </summary>
     Public Sub CalcolaVendite()
         Using db As New DBWelvovik
             Dim sc As Integer = SottocassaLista
-            Dim righe = db.Venditas.Include(Function(x) x.CodiceIva).Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = sc).ToList()
+            Dim righe = db.Venditas.Include(Function(x) x.CodiceIva).Include(Function(x) x.Magazz).Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = sc).ToList()
             Dim totale As Decimal = 0
             Dim ivaesclusa As Decimal = 0
             For Each v As Vendita In righe
@@ -137,6 +140,10 @@ Partial Public Class frmArticoloscarico
             ScontoL.Text = Format(scontoimporto, SFormato)
             Totaleeuro.Text = Format(totale - scontoimporto, SFormato)
             Totaleivaesclusa.Text = Format(Arrot(ivaesclusa, 0.01D), SFormato)
+            ' Ric.M.: the average markup of the list over the articles' cost (rendimento, which the
+            ' bolletta stores with the document).
+            CostoLista = righe.Sum(Function(v) v.Quantità * If(v.Magazz?.Costo, 0D))
+            rendimento.Text = If(CostoLista = 0, "", Format((ivaesclusa - CostoLista) / CostoLista * 100, "0.00") & "%")
             If CdblX(Contanti.Text) <> 0 Then
                 Resto.Text = Format(CdblX(Contanti.Text) - (totale - scontoimporto), SFormato)
             Else

@@ -44,6 +44,27 @@ Public Class ScaricoComandiTests
         menu.Dispose()
     End Sub
 
+    ' Esegue l'azione rispondendo con testo alla finestra di InputBox che apre (e chiudendo i messaggi).
+    Private Shared Function ConRisposta(testo As String, azione As Action) As List(Of String)
+        Dim timer As New Timer With {.Interval = 150}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                       If Not f.Visible OrElse Not f.Modal OrElse f.GetType.Name.Contains("MessageBox") Then Continue For
+                                       Dim campo = f.Controls.OfType(Of TextBox).FirstOrDefault
+                                       Dim ok = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Contains("OK"))
+                                       If campo Is Nothing OrElse ok Is Nothing Then Continue For
+                                       campo.Text = testo
+                                       ok.PerformClick()
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            Return ConMessaggi(azione)
+        Finally
+            timer.Dispose()
+        End Try
+    End Function
+
     Private Shared Function Prezzo(codice As String) As Decimal
         Return CDec(Valore("select prezzo_unitario from vendite where cassan=" & Cassan & " and codice='" & codice & "'"))
     End Function
@@ -171,5 +192,45 @@ Public Class ScaricoComandiTests
                               Assert.True(f.toolusacoloriingriglia.Checked)
                           End Sub)
         Conn.Execute("update parametriperpc set listaarticolistop=0, usacoloriingriglia=0 where identificativopc=" & IdentificativoPc)
+    End Sub
+    <Fact>
+    Public Sub AumentaDiUnaPercentualeERapportoConLaRicaricaMedia()
+        ' SCACOM1 costa 3: a 6,10 iva 22% inclusa (5 netti) dopo +10% fa 6,71 (5,50 netti), ricarica 83,33%
+        Riga(1, "SCACOM1", 1, 6.1D)
+        Dim testi As New List(Of String)
+        DallaLista(False, Sub(f)
+                              ConRisposta("10", Sub() f.AumentaDiUnaPercentualeToolStripMenuItem.PerformClick())
+                              testi = ConMessaggi(Sub() f.RapportoToolStripMenuItem.PerformClick())
+                          End Sub)
+        Assert.Equal(6.71D, Prezzo("SCACOM1"))
+        Assert.Contains("83,33%", String.Join("|", testi))
+    End Sub
+
+    <Fact>
+    Public Sub TrasformaInComponentiDaDistintaBase()
+        Conn.Execute("delete from composti where idarticolo=" & Id("SCACOM1"))
+        Conn.Execute("insert into composti (idarticolo, idparte, `quantità`) values (" & Id("SCACOM1") & "," & Id("SCACOM2") & ",2)")
+        Riga(1, "SCACOM1", 3, 5)
+        DallaLista(False, Sub(f) ConMessaggi(Sub() f.RegistroOlioToolStripMenuItem.PerformClick()))
+        Conn.Execute("delete from composti where idarticolo=" & Id("SCACOM1"))
+        Assert.Equal(0, CInt(Valore("select count(*) from vendite where cassan=" & Cassan & " and codice='SCACOM1'")))
+        Assert.Equal(6D, CDec(Valore("select `quantità` from vendite where cassan=" & Cassan & " and codice='SCACOM2'")))
+    End Sub
+
+    <Fact>
+    Public Sub PremioFidelityTogliePuntiDallaCarta()
+        Conn.Execute("delete from fidelity where barcode='SCACOMFID'")
+        Conn.Execute("insert into fidelity (data, barcode, importo, punti, puntiutilizzati) values (curdate(), 'SCACOMFID', 50, 50, 0)")
+        Dim testi As New List(Of String)
+        DallaLista(False, Sub(f)
+                              f.fidelity.Text = "SCACOMFID"
+                              testi = ConRisposta("80", Sub() f.FidelitySottrazionePuntiToolStripMenuItem.PerformClick())
+                              ConRisposta("20", Sub() f.FidelitySottrazionePuntiToolStripMenuItem.PerformClick())
+                              Assert.Equal("Punti fidelity: 30", f.crai_label.Text)
+                              f.fidelity.Text = ""
+                          End Sub)
+        Assert.Contains("Punti insufficienti: disponibili 50", String.Join("|", testi))
+        Assert.Equal(20, CInt(Valore("select sum(puntiutilizzati) from fidelity where barcode='SCACOMFID'")))
+        Conn.Execute("delete from fidelity where barcode='SCACOMFID'")
     End Sub
 End Class

@@ -379,7 +379,7 @@ Partial Public Class frmArticoloscarico
     Private Sub ResetColonneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ResetColonneToolStripMenuItem.Click
         For Each c As DataGridViewColumn In griglia.Columns
             c.Width = 100
-            c.Visible = c.Name <> "magazz"
+            c.Visible = c.Name <> "magazz" And (c.Name <> "giacenza2" Or Giacenza2InGrigliaVendita.Checked)
         Next
         ScriviLarghezzaColonne(griglia)
     End Sub

@@ -354,7 +354,6 @@ Partial Public Class frmArticoloscarico
     ' (Contante, Carta elettronica, Credito in the tipopagamento box) and the sale is closed (F9).
     Private Sub TipoPagamento1TContanteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TipoPagamento1TContanteToolStripMenuItem.Click, TipoPagamento3TCartaElettronicaToolStripMenuItem.Click, TipoPagamento7TCreditoToolStripMenuItem.Click
         tipopagamento.SelectedIndex = If(sender Is TipoPagamento7TCreditoToolStripMenuItem, 6, If(sender Is TipoPagamento3TCartaElettronicaToolStripMenuItem, 2, 0))
-        PulsantiTipoPagamentoHaiScelto = True
         btn_scarico_Click(btn_scarico, e)
     End Sub
 

@@ -309,9 +309,9 @@ Partial Public Class frmArticoloscarico
             Label13.Visible = ricaricamediavisibile.Checked
             rendimento.Visible = ricaricamediavisibile.Checked
             CodiceABarreInGrigliaScarico.Checked = LeggiValoredefault("CodiceABarreInGrigliaScarico", IdentificativoPc) = "SI"
-            raggruppaVenditeStessoIdarticolo.Checked = ParametriObj.raggruppavenditestessoidarticolo
-            PulsantiTipoPagamentoTool.Checked = ParametriObj.PulsantiTipoPagamento
-            Giacenza2InGrigliaVendita.Checked = ParametriObjB.Giacenza2InGrigliaVendita
+            raggruppaVenditeStessoIdarticolo.Checked = If(ParametriObj?.raggruppavenditestessoidarticolo, False)
+            PulsantiTipoPagamentoTool.Checked = If(ParametriObj?.PulsantiTipoPagamento, False)
+            Giacenza2InGrigliaVendita.Checked = If(ParametriObjB?.Giacenza2InGrigliaVendita, False)
 
             If BloccoGlobal Then
                 ' This assumes the grid already has a row 0 after InitializeComponent.

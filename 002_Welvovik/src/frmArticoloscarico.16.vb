@@ -207,13 +207,14 @@ Partial Public Class frmArticoloscarico
         AggiornaRigheLista("update vendite inner join magazz on magazz.id=vendite.idarticolo set vendite.`quantità`=vendite.`quantità`*magazz.conver12, vendite.prezzo_unitario=vendite.prezzo_unitario/magazz.conver12, vendite.um=magazz.um1 where magazz.conver12<>0 and vendite.um=magazz.um2 and magazz.um2<>magazz.um1 and", New List(Of String))
     End Sub
 
-    ' Lines priced as the article's card (the price list in use, NPrezzo) leave the list, so only
-    ' the lines with a price of their own stay.
+    ' Lines priced as the article's card (a sale at the price list in use, NPrezzo; a load at the
+    ' cost) leave the list, so only the lines with a price of their own stay.
     Private Sub EliminaRigheConPrezziUgualiAllanagraficaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaRigheConPrezziUgualiAllanagraficaToolStripMenuItem.Click
         If MsgBox("Sei sicuro di voler procedere?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
         Dim n As Integer = CInt(CdblX(NPrezzo.Text))
         If n < 1 Or n > 3 Then n = 1
-        AggiornaRigheLista("delete vendite from vendite inner join magazz on magazz.id=vendite.idarticolo where vendite.prezzo_unitario=magazz.prezzo" & n & " and", New List(Of String))
+        Dim campo As String = If(TipoOperazioneV_A = 1, "magazz.prezzo" & n, "magazz.costo")
+        AggiornaRigheLista("delete vendite from vendite inner join magazz on magazz.id=vendite.idarticolo where vendite.prezzo_unitario=" & campo & " and", New List(Of String))
     End Sub
 
     ' "Porta anagrafica ... promozione": the articles of the list take that promotion type

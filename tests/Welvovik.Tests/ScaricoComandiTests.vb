@@ -233,4 +233,12 @@ Public Class ScaricoComandiTests
         Assert.Equal(20, CInt(Valore("select sum(puntiutilizzati) from fidelity where barcode='SCACOMFID'")))
         Conn.Execute("delete from fidelity where barcode='SCACOMFID'")
     End Sub
+    <Fact>
+    Public Sub CaricoTieneSoloLeRigheConCostoDiversoDallAnagrafica()
+        ' SCACOM1 costa 3 e arriva a 3, SCACOM2 costa 6 e arriva a 9
+        Riga(2, "SCACOM1", 1, 3)
+        Riga(2, "SCACOM2", 1, 9)
+        DallaLista(True, Sub(f) ConMessaggi(Sub() f.EliminaRigheConPrezziUgualiAllanagraficaToolStripMenuItem.PerformClick(), DialogResult.Yes))
+        Assert.Equal("SCACOM2", CStr(Valore("select group_concat(codice) from vendite where cassan=" & Cassan)))
+    End Sub
 End Class

@@ -148,8 +148,8 @@ Partial Public Class Frmpartitariogriglia
                             griglia.Rows.Item(griglia.CurrentRow.Index + 1).Cells("idnum").Value = IDDocumento
                             griglia.Rows.Item(griglia.CurrentRow.Index + 1).Cells("idpagamento").Value = Pag.id
                             griglia.Rows.Item(griglia.CurrentRow.Index + 1).Cells("codcliente").Value = TT.codcliente
-                            griglia.Rows.Item(griglia.CurrentRow.Index + 1).Cells("scadenza").Value = Pag.data.Value.ToShortDateString
-                            griglia.Rows.Item(griglia.CurrentRow.Index + 1).Cells("pagato").Value = Format(Pag.importo, SFormato)
+                            griglia.Rows.Item(griglia.CurrentRow.Index + 1).Cells("Scadenza").Value = Pag.data.Value.ToShortDateString
+                            griglia.Rows.Item(griglia.CurrentRow.Index + 1).Cells("Pagato").Value = Format(Pag.importo, SFormato)
                             griglia.Rows.Item(griglia.CurrentRow.Index + 1).Cells("note").Value = Pag.note
                             griglia.Rows.Item(griglia.CurrentRow.Index + 1).DefaultCellStyle.BackColor = Color.LightYellow
                         End If
@@ -157,7 +157,7 @@ Partial Public Class Frmpartitariogriglia
                         ' just saved.
                         Dim Z = (From x In Conn0.Partitarios Where x.Idnum = IDDocumento).SelectMany(Function(x) x.PartitarioPags).Sum(Function(x) x.importo)
 
-                        griglia.Rows(rigasel).Cells("RESTO").Value = Format(TT.Totale - Z.GetValueOrDefault, SFormato)
+                        griglia.Rows(rigasel).Cells("resto").Value = Format(TT.Totale - Z.GetValueOrDefault, SFormato)
                         ' aggiorna le altre righe
 
                         Dim IdPartite As New List(Of Integer)

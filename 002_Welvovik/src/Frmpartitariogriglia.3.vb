@@ -234,12 +234,12 @@ Partial Public Class Frmpartitariogriglia
             .ColumnCount = 0
             .Columns.Add("idpos", "idpos")
             .Columns.Add("codice", "codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("Quantità", "Quantità")
             .Columns.Add("prezzo_unitario", "Prezzo U.")
-            .Columns.Add("Sconto1", "Sconto 1")
-            .Columns.Add("Sconto2", "Sconto 2")
+            .Columns.Add("sconto1", "Sconto 1")
+            .Columns.Add("sconto2", "Sconto 2")
             .Columns.Add("Prezzo tot.", "Prezzo tot.")
             .Columns.Add("aliquota", "Iva")
             .Columns("idpos").Visible = False

@@ -35,15 +35,15 @@ Partial Public Class Frmpartitariogriglia
         Dim colori() As Color = {Color.LightGreen, Color.LightSkyBlue, Color.Khaki, Color.LightPink, Color.Plum, Color.PaleTurquoise, Color.SandyBrown, Color.Thistle}
         Dim conteggio As New Dictionary(Of String, Integer)
         For Each riga As DataGridViewRow In griglia.Rows
-            Dim nota = Trim(riga.Cells("Note").Value & "")
+            Dim nota = Trim(riga.Cells("note").Value & "")
             If nota <> "" Then conteggio(nota) = If(conteggio.ContainsKey(nota), conteggio(nota), 0) + 1
         Next
         Dim assegnati As New Dictionary(Of String, Color)
         For Each riga As DataGridViewRow In griglia.Rows
-            Dim nota = Trim(riga.Cells("Note").Value & "")
+            Dim nota = Trim(riga.Cells("note").Value & "")
             If nota <> "" AndAlso conteggio(nota) > 1 Then
                 If Not assegnati.ContainsKey(nota) Then assegnati(nota) = colori(assegnati.Count Mod colori.Length)
-                riga.Cells("Note").Style.BackColor = assegnati(nota)
+                riga.Cells("note").Style.BackColor = assegnati(nota)
             End If
         Next
     End Sub

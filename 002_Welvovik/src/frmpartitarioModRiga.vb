@@ -332,13 +332,13 @@ Public Class frmpartitarioModRiga
 
             .Columns.Add("idpos", "idpos")
             .Columns.Add("codice", "codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("Quantità", "Quantità")
             .Columns.Add("prezzo_unitario", "Prezzo U.")
 
-            .Columns.Add("Sconto1", "Sconto 1")
-            .Columns.Add("Sconto2", "Sconto 2")
+            .Columns.Add("sconto1", "Sconto 1")
+            .Columns.Add("sconto2", "Sconto 2")
 
             .Columns.Add("Prezzo tot.", "Prezzo tot.")
             .Columns.Add("aliquota", "Iva")
@@ -615,13 +615,13 @@ Public Class frmpartitarioModRiga
 
             .Columns.Add("idnum", "idnum")
             .Columns.Add("codice", "codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("Quantità", "Quantità")
             .Columns.Add("prezzo_unitario", "Prezzo U.")
 
-            .Columns.Add("Sconto1", "Sconto 1")
-            .Columns.Add("Sconto2", "Sconto 2")
+            .Columns.Add("sconto1", "Sconto 1")
+            .Columns.Add("sconto2", "Sconto 2")
 
             .Columns.Add("Prezzo tot.", "Prezzo tot.")
             .Columns.Add("aliquota", "Iva")

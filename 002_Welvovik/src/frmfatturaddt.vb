@@ -109,8 +109,8 @@ Public Class frmfatturaddt
             griglia.Rows.Clear()
             griglia.ColumnCount = 0
             griglia.Columns.Add("idnumber", "id")
-            griglia.Columns.Add("Fatturato", "Fatturato")
-            griglia.Columns.Add("TipoDocumento", "Tipo doc.")
+            griglia.Columns.Add("fatturato", "Fatturato")
+            griglia.Columns.Add("tipodocumento", "Tipo doc.")
             griglia.Columns.Add("DataDoc", "Data")
             griglia.Columns.Add("NumDoc", "Numero")
             griglia.Columns.Add("Cliente", "Cliente")
@@ -139,9 +139,9 @@ Public Class frmfatturaddt
                         i += 1
                         griglia.Rows.Add()
                         griglia.Rows(i).DefaultCellStyle.BackColor = Color.Lavender   'piu chiario
-                        griglia.Item("datadoc", i).Value = xFattureArticoli.Fields("um").Value
-                        griglia.Item("numdoc", i).Value = xFattureArticoli.Fields("quantità").Value
-                        griglia.Item("cliente", i).Value = xFattureArticoli.Fields("descrizione").Value
+                        griglia.Item("DataDoc", i).Value = xFattureArticoli.Fields("um").Value
+                        griglia.Item("NumDoc", i).Value = xFattureArticoli.Fields("quantità").Value
+                        griglia.Item("Cliente", i).Value = xFattureArticoli.Fields("descrizione").Value
                         griglia.Item("NettoDaPagare", i).Value = Format(xFattureArticoli.Fields("prezzo_unitario").Value, SFormatop)
                         xFattureArticoli.MoveNext()
                     Loop
@@ -165,12 +165,12 @@ Public Class frmfatturaddt
             .ColumnCount = 0
             .Columns.Add("idpos", "idpos")
             .Columns.Add("codice", "codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM", "UM")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um", "UM")
             .Columns.Add("Quantità", "Quantità")
             .Columns.Add("prezzo_unitario", "Prezzo U.")
-            .Columns.Add("Sconto1", "Sconto 1")
-            .Columns.Add("Sconto2", "Sconto 2")
+            .Columns.Add("sconto1", "Sconto 1")
+            .Columns.Add("sconto2", "Sconto 2")
             .Columns.Add("Prezzo tot.", "Prezzo tot.")
             .Columns.Add("aliquota", "Iva")
             .Columns("idpos").Visible = False

@@ -183,13 +183,13 @@ Public Class Frmriparazionelista
         With frm.griglia
             .RowCount = 0
             .ColumnCount = 0
-            .Columns.Add("Articolo", "Articolo")
-            .Columns.Add("Cliente/Fornitore", "Cliente/Fornitore")
-            .Columns.Add("Data", "Data")
-            .Columns.Add("N.Ordine", "N.Ordine")
-            .Columns.Add("Quantità", "Quantità")
-            .Columns.Add("Ricevuto", "Ricevuto")
-            .Columns.Add("Prezzo", "Prezzo")
+            .Columns.Add("articolo", "Articolo")
+            .Columns.Add("cliente/fornitore", "Cliente/Fornitore")
+            .Columns.Add("data", "Data")
+            .Columns.Add("n.ordine", "N.Ordine")
+            .Columns.Add("quantità", "Quantità")
+            .Columns.Add("ricevuto", "Ricevuto")
+            .Columns.Add("prezzo", "Prezzo")
 
 
             Me.Cursor = Cursors.WaitCursor

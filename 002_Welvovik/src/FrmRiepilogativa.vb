@@ -378,12 +378,12 @@ Public Class FrmRiepilogativa
             While TS.EOF = False
                 Gt += 1
                 .Rows.Add()
-                .Rows(Gt).Cells("codice a barre").Value = TS!Barcode
-                .Rows(Gt).Cells("totale spesa").Value = Format(TS!timporto, SFormato)
+                .Rows(Gt).Cells("Codice a barre").Value = TS!Barcode
+                .Rows(Gt).Cells("Totale spesa").Value = Format(TS!timporto, SFormato)
                 .Rows(Gt).Cells("Totale punti maturati").Value = TS!Tpunti
                 .Rows(Gt).Cells("Totale punti utilizzati").Value = TS!Tpuntiutilizzati
                 ' Point balance is earned − used, e.g. 120 − 50 = 70.
-                .Rows(Gt).Cells("saldo punti").Value = TS!Tpunti - TS!Tpuntiutilizzati
+                .Rows(Gt).Cells("Saldo punti").Value = TS!Tpunti - TS!Tpuntiutilizzati
                 tot_importo += TS!timporto
                 tot_punti += TS!Tpunti
                 tot_puntiutilizzati += TS!Tpuntiutilizzati
@@ -394,10 +394,10 @@ Public Class FrmRiepilogativa
             ' grand totals.
             Gt += 1 : .Rows.Add()
             Gt += 1 : .Rows.Add()
-            .Rows(Gt).Cells("totale spesa").Value = Format(tot_importo, SFormato)
-            .Rows(Gt).Cells("totale punti maturati").Value = tot_punti
-            .Rows(Gt).Cells("totale punti utilizzati").Value = tot_puntiutilizzati
-            .Rows(Gt).Cells("saldo punti").Value = tot_punti - tot_puntiutilizzati
+            .Rows(Gt).Cells("Totale spesa").Value = Format(tot_importo, SFormato)
+            .Rows(Gt).Cells("Totale punti maturati").Value = tot_punti
+            .Rows(Gt).Cells("Totale punti utilizzati").Value = tot_puntiutilizzati
+            .Rows(Gt).Cells("Saldo punti").Value = tot_punti - tot_puntiutilizzati
         End With
 
         Frm.ShowDialog()

@@ -189,12 +189,12 @@ Public Class Frmarticoliselezione
             ' Columns are rebuilt on every fill. Their names must match fields of magazz, because
             ' only columns that have a field with the same name get a value; the rest stay empty.
             .ColumnCount = 0
-            .Columns.Add("Id", "Id")
-            .Columns.Add("Codice", "Codice")
-            .Columns.Add("Descrizione", "Descrizione")
-            .Columns.Add("UM1", "UM")
+            .Columns.Add("id", "Id")
+            .Columns.Add("codice", "Codice")
+            .Columns.Add("descrizione", "Descrizione")
+            .Columns.Add("um1", "UM")
             If TipoOperazioneV_A = 1 Then
-                .Columns.Add("Prezzo1", "Prezzo")
+                .Columns.Add("prezzo1", "Prezzo")
                 ' Column lookups by name ignore case, so "prezzo1" finds the "Prezzo1" column.
                 .Columns("prezzo1").ReadOnly = True
                 .Columns("prezzo1").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

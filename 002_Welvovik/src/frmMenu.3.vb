@@ -347,9 +347,9 @@ Partial Public Class frmmenu
         griglia.Rows.Clear()
         griglia.ColumnCount = 0
         griglia.Columns.Add("id", "id")
-        griglia.Columns.Add("Codice", "Codice")
-        griglia.Columns.Add("Descrizione", "Descrizione")
-        griglia.Columns.Add("Giacenza", "Giacenza")
+        griglia.Columns.Add("codice", "Codice")
+        griglia.Columns.Add("descrizione", "Descrizione")
+        griglia.Columns.Add("giacenza", "Giacenza")
         griglia.Columns.Add("Scorta", "Scorta")
         griglia.Columns("id").Visible = False
         griglia.Columns("giacenza").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -364,7 +364,7 @@ Partial Public Class frmmenu
             griglia("codice", i).Value = rsScorta!codice.Value
             griglia("descrizione", i).Value = rsScorta!descrizione.Value
             griglia("giacenza", i).Value = rsScorta!esistenza1.Value
-            griglia("scorta", i).Value = rsScorta!scortaminima.Value
+            griglia("Scorta", i).Value = rsScorta!scortaminima.Value
             rsScorta.MoveNext()
         Loop
         rsScorta.Close()

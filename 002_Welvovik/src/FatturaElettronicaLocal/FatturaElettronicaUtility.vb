@@ -21,10 +21,10 @@ Public Class FatturaElettronicaUtility
         frmNew.griglia.RowCount = 0
         frmNew.griglia.ColumnCount = 0
         frmNew.griglia.Columns.Add("id", "id")
-        frmNew.griglia.Columns.Add("datadoc", "Data doc")
-        frmNew.griglia.Columns.Add("numdoc", "Numero")
-        frmNew.griglia.Columns.Add("Anagrafica", "Anagrafica")
-        frmNew.griglia.Columns.Add("Descrizione", "Descrizione")
+        frmNew.griglia.Columns.Add("DataDoc", "Data doc")
+        frmNew.griglia.Columns.Add("NumDoc", "Numero")
+        frmNew.griglia.Columns.Add("anagrafica", "Anagrafica")
+        frmNew.griglia.Columns.Add("descrizione", "Descrizione")
         frmNew.griglia.Columns("id").Visible = False
         LeggilarghezzaColonne(frmNew.griglia)
         Dim I As Integer = -1

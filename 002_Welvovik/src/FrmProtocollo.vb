@@ -452,7 +452,7 @@ L0:
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
             .RowTemplate.DefaultCellStyle.WrapMode = DataGridViewTriState.True
             .Columns.Add("id", "id")
-            .Columns.Add("Descrizione", "Descrizione")
+            .Columns.Add("descrizione", "Descrizione")
             .Columns.Add("documentofile", "File")
             .Columns("id").Visible = False
             .Columns("documentofile").ReadOnly = True

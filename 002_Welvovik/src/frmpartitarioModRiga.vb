@@ -494,7 +494,7 @@ Public Class frmpartitarioModRiga
             .RowTemplate.DefaultCellStyle.WrapMode = DataGridViewTriState.True
 
             .Columns.Add("id", "id")
-            .Columns.Add("Descrizione", "Descrizione")
+            .Columns.Add("descrizione", "Descrizione")
             .Columns.Add("documentofile", "File")
             .Columns("id").Visible = False
             .Columns("documentofile").ReadOnly = True

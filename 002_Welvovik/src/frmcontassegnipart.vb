@@ -154,9 +154,9 @@ Public Class frmcontassegnipart
                 contarighe += 1
                 ' Aperto dallo Scadenzario (senza registrazione) il versamento si scrive soltanto.
                 If myform Is Nothing Then Continue For
-                myform.TableLayoutPanel1.Controls("importoavere_" + giust(contarighe, "0", 2)).Text = r.Cells("importo").Value
+                myform.TableLayoutPanel1.Controls("importoavere_" + giust(contarighe, "0", 2)).Text = r.Cells("Importo").Value
                 myform.TableLayoutPanel1.Controls("codice_" + giust(contarighe, "0", 2)).Text = myform.TableLayoutPanel1.Controls("codice_01").Text
-                importoavere += (CdblX(r.Cells("importo").Value))
+                importoavere += (CdblX(r.Cells("Importo").Value))
 
             End If
         Next
@@ -257,7 +257,7 @@ Public Class frmcontassegnipart
         For Each r As DataGridViewRow In griglia.SelectedRows
             ' Subtotals and blank rows are ignored, so selecting a whole group doesn't count its
             ' amount twice.
-            If CdblX(r.Cells("idpagamento").Value) > 0 Then totale += (CdblX(r.Cells("importo").Value))
+            If CdblX(r.Cells("idpagamento").Value) > 0 Then totale += (CdblX(r.Cells("Importo").Value))
         Next
         Me.totale.Text = Format(totale, SFormato)
     End Sub

@@ -2148,7 +2148,7 @@ Partial Class frmfattura
         'nrata
         '
         Me.nrata.HeaderText = "N. rata"
-        Me.nrata.Name = "nrata"
+        Me.nrata.Name = "NRata"
         Me.nrata.ReadOnly = True
         Me.nrata.Width = 50
         '

@@ -329,7 +329,7 @@ salta:
         Frm.griglia.Columns(14).HeaderText = "Prog. vendita"
         Frm.griglia.Columns(15).HeaderText = "Note"
         Frm.griglia.Columns.Add("lotto", "Lotto")
-        Frm.griglia.Columns.Add("Scadenza", "Scadenza")
+        Frm.griglia.Columns.Add("scadenza", "Scadenza")
         Frm.griglia.Columns(0).Visible = False
         Frm.griglia.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         Frm.griglia.Columns(8).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

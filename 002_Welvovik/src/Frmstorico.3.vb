@@ -236,8 +236,8 @@ Partial Public Class Frmstorico
                 Dim node = xmlDoc.SelectSingleNode("//SPEDIZIONE")
                 .ColumnCount = 0
                 .Rows.Clear()
-                .Columns.Add("Nome campo", "Nome campo")
-                .Columns.Add("Valore", "Valore")
+                .Columns.Add("nome campo", "Nome campo")
+                .Columns.Add("valore", "Valore")
 
                 Dim i As Integer
                 i = -1

@@ -511,17 +511,17 @@ Partial Module Module1
 
         f.Lista.ColumnCount = 0
         f.Lista.RowCount = 0
-        f.Lista.Columns.Add("Codice", "Codice")
-        f.Lista.Columns.Add("Descrizione", "Descrizione")
-        f.Lista.Columns.Add("Fornitore", "Fornitore")
+        f.Lista.Columns.Add("codice", "Codice")
+        f.Lista.Columns.Add("descrizione", "Descrizione")
+        f.Lista.Columns.Add("fornitore", "Fornitore")
         f.Lista.Columns("codice").HeaderText = "Codice"
         f.Lista.Columns("descrizione").HeaderText = "Descrizione"
         f.Lista.Columns("fornitore").HeaderText = "Fornitore"
 
         f.Lista.Columns("codice").Width = 100
         f.Lista.Columns("descrizione").Width = FrmListaGen.Lista.Width
-        f.Lista.Columns("Codice").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
-        f.Lista.Columns("Descrizione").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+        f.Lista.Columns("codice").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+        f.Lista.Columns("descrizione").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         Dim I As Short
         I = -1
 

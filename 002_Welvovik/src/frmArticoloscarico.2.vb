@@ -68,7 +68,7 @@ Partial Public Class frmArticoloscarico
                             If q.Length > 3 Then
                                 ss = ss & "sconto4= " & RValuta(CdblX(q(3))) & ","
                             End If
-                        Case "DataScadenza"
+                        Case "datascadenza"
                             ss = ss & "datascadenza= " & str_to_date(CStr(griglia.CurrentCell.Value)) & ","
                         Case "aliquota"
                             ss = ss & "aliquota= " & RValuta(CdblX(griglia.CurrentCell.Value)) & ","
@@ -184,7 +184,7 @@ Partial Public Class frmArticoloscarico
                                         s1 = s1 & "sconto4 =" & RValuta(CdblX(q(3))) & ","
                                     End If
                                 Else
-                                    If griglia.Columns(e.ColumnIndex).Name = "Aliquota" Then
+                                    If griglia.Columns(e.ColumnIndex).Name = "aliquota" Then
                                         s1 = s1 & "aliquota =" & RValuta(CdblX(griglia.CurrentCell.Value)) & ","
                                     Else
                                         s1 = s1 & griglia.Columns(e.ColumnIndex).Name & " = '" & Rp(griglia.CurrentCell.Value.ToString().ToString().Replace(",", ".")) & "',"

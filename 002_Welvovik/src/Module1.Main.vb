@@ -68,7 +68,8 @@ Partial Module Module1
         Application.SetCompatibleTextRenderingDefault(False)
         ' Un'eccezione sfuggita a un gestore mostra la finestra standard, come .NET: Mono la mostra
         ' solo se Environment.UserInteractive, che lì è sempre False, e se no chiude le finestre.
-        AddHandler Application.ThreadException, Sub(s, e) Call New ThreadExceptionDialog(e.Exception).ShowDialog()
+        ' Come .NET, Interrompi chiude il programma (l'Application.Exit di Mono lo lascia vivo).
+        AddHandler Application.ThreadException, Sub(s, e) If New ThreadExceptionDialog(e.Exception).ShowDialog() = DialogResult.Abort Then End
         ImpostaCaratteriPdf()
 
         ' Senza parametrimysql.txt si apre la maschera che lo scrive (e chiude il programma)

@@ -87,7 +87,7 @@ Public Class frmstoricomodifica
 
             Try
                 For i = 0 To Myform.griglia.RowCount - 1
-                    If Myform.griglia.Rows(i).Cells("idnum").Value = idcollegato Then
+                    If Myform.griglia.Rows(i).Cells("IdNum").Value = idcollegato Then
                         Dim z As Welvovik0.StoricoViewModel = Me.Myform.griglia.Rows(i).DataBoundItem
                         Me.Myform._entityStoricos.Remove(z)
                         Exit For

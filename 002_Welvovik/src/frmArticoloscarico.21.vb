@@ -88,7 +88,7 @@ Partial Public Class frmArticoloscarico
     Public Sub RiempiGrigliaAcquisti()
         griglia.DataSource = Nothing
         griglia.Columns.Clear()
-        For Each c As String In {"id", "idarticolo", "codice", "descrizione", "um", "quantità", "quantità2", "prezzo_unitario", "SCONTO1", "PREZZOT", "aliquota", "taglia", "codfornitoreda", "numeroseriale", "scaffale", "lotto", "datascadenza", "pfu valore", "esistenza1"}
+        For Each c As String In {"id", "idarticolo", "codice", "descrizione", "um", "Quantità", "quantità2", "prezzo_unitario", "SCONTO1", "PREZZOT", "aliquota", "taglia", "codfornitoreda", "numeroseriale", "scaffale", "lotto", "datascadenza", "pfu valore", "esistenza1"}
             griglia.Columns.Add(c, c)
         Next
         griglia.Columns("taglia").Visible = Parametri.Fields("gestionetaglia").Value

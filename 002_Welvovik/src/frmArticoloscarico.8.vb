@@ -44,7 +44,7 @@ Partial Public Class frmArticoloscarico
 
 
             griglia("um", i).Value = .Fields("UM").Value
-            If .Fields("Quantità").Value <> 0 Then griglia("quantità", i).Value = Format(.Fields("Quantità").Value, "0.####")
+            If .Fields("Quantità").Value <> 0 Then griglia("Quantità", i).Value = Format(.Fields("Quantità").Value, "0.####")
             If .Fields("Quantità2").Value <> 0 Then griglia("quantità2", i).Value = Format(.Fields("Quantità2").Value, "0.####")
 
             totrigaconivacondizionato = 0

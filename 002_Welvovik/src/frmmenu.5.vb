@@ -254,7 +254,7 @@ Partial Public Class frmmenu
     ''' Runs only after frmlogin1 sets LoginSucceeded. Despite the menu name it adds fidelity rows
     ''' and deletes no articles.
     ''' </summary>
-    Private Sub EliminaArticoliA0ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaArticoliA0ToolStripMenuItem.Click
+    Private Sub EliminaArticoliA0ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaArticoliA0ToolStripMenuItem.Click, ToolStripMenuItem27.Click
 
         Dim f As New frmlogin1
         f.ShowDialog()

@@ -97,4 +97,102 @@ Public Class MenuComandiTests
         Assert.Equal(CInt(30 * 2.834645572662354), p.Barcode_w)
         Assert.Equal(CInt(12 * 2.834645572662354), p.x_prezzoBarrato)
     End Sub
+
+    ' Punta l'impostazione del programma (My.Settings) a un indirizzo di questa macchina.
+    Private Shared Sub Impostazione(nome As String, valore As String)
+        Dim s = CType(GetType(frmmenu).Assembly.GetType("Welvovik.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        s(nome) = valore
+    End Sub
+
+    ' Un servizio HTTP su 127.0.0.1 che risponde con il testo dato; restituisce il suo indirizzo e
+    ' mette in richiesta la prima riga della domanda.
+    Private Shared Function ServizioHttp(testo As String, richiesta As Text.StringBuilder) As String
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Threading.Tasks.Task.Run(Sub()
+                           Using c = ascolto.AcceptTcpClient(), flusso = c.GetStream(), r As New StreamReader(flusso)
+                               richiesta.Append(r.ReadLine())
+                               Do While r.ReadLine() <> ""
+                               Loop
+                               Dim corpo = Text.Encoding.UTF8.GetBytes(testo)
+                               Dim testa = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & corpo.Length & vbCrLf & vbCrLf)
+                               flusso.Write(testa, 0, testa.Length)
+                               flusso.Write(corpo, 0, corpo.Length)
+                           End Using
+                           ascolto.Stop()
+                       End Sub)
+        Return "http://127.0.0.1:" & CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port & "/"
+    End Function
+
+    <Fact>
+    Public Sub DownloadLibraryScaricaIlReportFatturaDoveLoLeggeIlProgramma()
+        Dim nomefile = My.Application.Info.DirectoryPath & "\assets\reportfattura.rdlc"
+        File.Delete(nomefile)
+        Dim richiesta As New Text.StringBuilder
+        Impostazione("UrlDownloadLibrary", ServizioHttp("<Report/>", richiesta) & "library/")
+        Dim menu As New frmmenu
+        Dim testi = ConMessaggi(Sub() menu.ReportFatturaToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal("GET /library/reportfattura.rdlc HTTP/1.1", richiesta.ToString)
+        Assert.Equal("<Report/>", File.ReadAllText(nomefile))
+        File.Delete(nomefile)
+        Assert.StartsWith("File scaricato", testi.Single)
+    End Sub
+
+    <Fact>
+    Public Sub IpPubblicoEPrivatoDalServizioDiQuestaMacchina()
+        Dim richiesta As New Text.StringBuilder
+        Impostazione("UrlIpPubblico", ServizioHttp("203.0.113.7" & vbLf, richiesta) & "ip")
+        Dim menu As New frmmenu
+        Dim testi = ConMessaggi(Sub() menu.ToolStripMenuItem39.PerformClick())
+        menu.Dispose()
+        Assert.Contains("Ip pubblico: 203.0.113.7", testi.Single)
+        Assert.Contains("Ip privato: ", testi.Single)
+    End Sub
+
+    <Fact>
+    Public Sub AllineaSegnoInStoricoDallaCausale()
+        Conn.Execute("delete from causalimovimenti where descrizione='CAUSALE CMD'")
+        Conn.Execute("insert into causalimovimenti (descrizione, segno1) values ('CAUSALE CMD',-1)")
+        Dim idcausale = CLng(Valore("select max(id) from causalimovimenti"))
+        Conn.Execute("insert into storico (codice, tipomov, segno, quantita) values ('CMDTEST1'," & idcausale & ",1,2)")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem49.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal(-1, CInt(Valore("select segno from storico where codice='CMDTEST1' and tipomov=" & idcausale)))
+    End Sub
+
+    <Fact>
+    Public Sub AllineaNumeriFatturaAlFormatoZeri()
+        Conn.Execute("delete from fatturedati where codcliente=91001")
+        Conn.Execute("insert into fatturedati (codcliente, numdoc, lettera, nfattura_completo) values (91001,'12','A/','12/A/')")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem85.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal("A0000012", Valore("select nfattura_completo from fatturedati where codcliente=91001").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub AdeguaRicaricheFisseAlleRicaricheAttuali()
+        Conn.Execute("delete from tab_iva where codice=922")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (922,'IVA 22',22)")
+        Conn.Execute("update magazz set codiceiva=922, costo=10, prezzo1=15.25, prezzo2=14.64, prezzo3=0 where codice='CMDTEST1'")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem96.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal(25, CInt(Valore("select ricaricafissa1 from magazz where codice='CMDTEST1'")))
+        Assert.Equal(20, CInt(Valore("select ricaricafissa2 from magazz where codice='CMDTEST1'")))
+        Assert.Equal(-100, CInt(Valore("select ricaricafissa3 from magazz where codice='CMDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub AzzeraAppuntamentiTogliDataEOreAlleChiamate()
+        Conn.Execute("delete from chiamate where motivo like 'CMDTEST%'")
+        Conn.Execute("insert into chiamate (dataappuntamento, orainizio, orafine, motivo) values (curdate(),'09:00','10:00','CMDTEST AZZERA')")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.AzzeraAppuntamentiToolStripMenuItem.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal(0, CInt(Valore("select count(*) from chiamate where motivo='CMDTEST AZZERA' and (dataappuntamento is not null or orainizio<>'')")))
+        Assert.Equal(1, CInt(Valore("select count(*) from chiamate where motivo='CMDTEST AZZERA'")))
+    End Sub
 End Class

@@ -44,6 +44,30 @@ Namespace My
                 Return CType(Me("UrlArchivioTabacchiExcel"), String)
             End Get
         End Property
+
+        ''' <summary>
+        ''' Indirizzo della cartella da cui i comandi di Servizio > Download library scaricano i loro file.
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8089/library/")>  _
+        Public ReadOnly Property UrlDownloadLibrary() As String
+            Get
+                Return CType(Me("UrlDownloadLibrary"), String)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Indirizzo del servizio che risponde con l'IP pubblico (Servizio > Ip pubblico/privato).
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8089/ip")>  _
+        Public ReadOnly Property UrlIpPubblico() As String
+            Get
+                Return CType(Me("UrlIpPubblico"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _

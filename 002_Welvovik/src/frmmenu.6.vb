@@ -48,7 +48,18 @@ Partial Public Class frmmenu
             Exit Sub
         End If
 
+        ImportaTabacchiExcel(Path)
+    End Sub
 
+    ''' <summary>
+    ''' Import del foglio aggt.xlsx (codice in B, descrizione in C, prezzo in E, dati dalla riga 4),
+    ''' da Via FTP Excel dopo il download e da Via File Excel con il file scelto.
+    ''' </summary>
+    Private Sub ImportaTabacchiExcel(Path As String)
+        Dim objexcel As Microsoft.Office.Interop.Excel.Application
+        Dim objwb As Microsoft.Office.Interop.Excel.Workbook
+        Dim ws As Microsoft.Office.Interop.Excel.Worksheet
+        Dim rs = New ADODB.Recordset
         objexcel = New Microsoft.Office.Interop.Excel.Application
         objwb = objexcel.Workbooks.Open(Path)
         objexcel.Visible = False
@@ -144,6 +155,17 @@ Partial Public Class frmmenu
         objexcel.Quit()
         Cursor = Cursors.Default
         MsgBox("Operazione completata:" & vbCrLf & "Anagrafiche create: " & aggiunti & vbCrLf & "Anagrafiche già esistenti: " & aggiornati & vbCrLf & "Prezzi aggiornati: " & prezzi, vbInformation)
+    End Sub
+
+    Private Sub ViaFileToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViaFileToolStripMenuItem.Click
+        If TipoUtente <> 1 Then Exit Sub
+        OpenFileDialog1.Filter = "File XLSX|*.xlsx"
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.ShowDialog()
+        If Not IO.File.Exists(OpenFileDialog1.FileName) Then Exit Sub
+        If MsgBox("Confermi l'aggiornamento dell'archivio articoli dal file " & OpenFileDialog1.FileName & "?", vbYesNo + vbQuestion) = vbNo Then Exit Sub
+        Cursor = Cursors.WaitCursor
+        ImportaTabacchiExcel(OpenFileDialog1.FileName)
     End Sub
 
 #Region "TABACCHI"

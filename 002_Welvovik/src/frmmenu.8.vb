@@ -16,6 +16,11 @@ Partial Public Class frmmenu
 
         TimerProcedureGionaliere.Interval = 60000
         TimerProcedureGionaliere.Start()
+
+        If ParametriPerPCObj IsNot Nothing AndAlso ParametriPerPCObj.AbilitaTCPListener <> 0 AndAlso IsNumeric(ParametriObj.PortaServerJson) Then
+            BackgroundWorkerTCPListner.WorkerSupportsCancellation = True
+            BackgroundWorkerTCPListner.RunWorkerAsync(CInt(ParametriObj.PortaServerJson))
+        End If
     End Sub
 
     Private Sub frmmenu_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove, DayView1.MouseMove

@@ -101,6 +101,33 @@ Partial Public Class frmmenu
         RiempiAppuntamenti()
     End Sub
 
+    ''' <summary>Gli articoli senza codice a barre ne ricevono uno libero (PrimoCodiceaBarredisponibile).</summary>
+    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem22.Click
+        If MsgBox("Confermi questa operazione?", vbYesNo + vbQuestion) = vbNo Then Exit Sub
+        Dim rs As New ADODB.Recordset
+        Dim n As Integer = 0
+        Cursor = Cursors.WaitCursor
+        rs.Open("select id from magazz where ifnull(codicebarre,'')=''", Conn, 3, 3)
+        Do Until rs.EOF
+            Dim cmd As New ADODB.Command
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = "update magazz set codicebarre=? where id=?"
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 13, PrimoCodiceaBarredisponibile()))
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, rs.Fields("id").Value))
+            cmd.Execute()
+            n += 1
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Cursor = Cursors.Default
+        MsgBox("Codici assegnati: " & n, vbInformation)
+    End Sub
+
+    ''' <summary>Nelle liste di vendita le quantità oltre il limite della vendita (999999) tornano 1.</summary>
+    Private Sub ToolStripMenuItem47_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem47.Click
+        EseguiMacroArchivi("update vendite set `quantità`=1 where abs(`quantità`)>999999")
+    End Sub
+
     Private Sub XxxxxToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles XxxxxToolStripMenuItem.Click
 
     End Sub

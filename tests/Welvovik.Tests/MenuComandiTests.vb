@@ -155,7 +155,7 @@ Public Class MenuComandiTests
         Conn.Execute("delete from causalimovimenti where descrizione='CAUSALE CMD'")
         Conn.Execute("insert into causalimovimenti (descrizione, segno1) values ('CAUSALE CMD',-1)")
         Dim idcausale = CLng(Valore("select max(id) from causalimovimenti"))
-        Conn.Execute("insert into storico (codice, tipomov, segno, quantita) values ('CMDTEST1'," & idcausale & ",1,2)")
+        Conn.Execute("insert into storico (codice, data, tipomov, segno, quantita) values ('CMDTEST1',curdate()," & idcausale & ",1,2)")
         Dim menu As New frmmenu
         ConMessaggi(Sub() menu.ToolStripMenuItem49.PerformClick(), DialogResult.Yes)
         menu.Dispose()
@@ -194,5 +194,134 @@ Public Class MenuComandiTests
         menu.Dispose()
         Assert.Equal(0, CInt(Valore("select count(*) from chiamate where motivo='CMDTEST AZZERA' and (dataappuntamento is not null or orainizio<>'')")))
         Assert.Equal(1, CInt(Valore("select count(*) from chiamate where motivo='CMDTEST AZZERA'")))
+    End Sub
+
+    ' Mostra la finestra di scelta file e la chiude con il file dato, mentre gira azione.
+    Private Shared Sub ConFile(dialogo As FileDialog, file As String, azione As Action)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Assembly Is GetType(Form).Assembly AndAlso Not x.GetType().Name.Contains("MessageBox"))
+                               If d Is Nothing Then Exit Sub
+                               t.Stop()
+                               dialogo.FileName = file
+                               d.DialogResult = DialogResult.OK
+                               d.Close()
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExportAnagraficaInExcelEInCsv()
+        Dim xlsx = Path.Combine(Path.GetTempPath, "cmdtest-anagrafica.xlsx")
+        Dim csv = Path.Combine(Path.GetTempPath, "cmdtest-anagrafica.csv")
+        File.Delete(xlsx)
+        File.Delete(csv)
+        Conn.Execute("update magazz set descrizione='ZAPPA ""CMD""' where codice='CMDTEST1'")
+        Dim menu As New frmmenu
+        ConFile(menu.SaveFileDialog1, xlsx, Sub() ConMessaggi(Sub() menu.ToolStripMenuItem82.PerformClick()))
+        ConFile(menu.SaveFileDialog1, csv, Sub() ConMessaggi(Sub() menu.ExportAnagraficaArticoloToolStripMenuItem.PerformClick()))
+        menu.Dispose()
+        Using wb As New ClosedXML.Excel.XLWorkbook(xlsx)
+            Dim ws = wb.Worksheet(1)
+            Dim colonna = ws.Row(1).CellsUsed.First(Function(c) c.GetString.ToLower = "codice").Address.ColumnNumber
+            Assert.Contains("CMDTEST1", ws.Column(colonna).CellsUsed.Select(Function(c) c.GetString))
+        End Using
+        Dim riga = File.ReadAllLines(csv).Single(Function(r) r.Contains("""CMDTEST1"""))
+        Assert.Contains(""";""ZAPPA """"CMD""""""", riga)
+    End Sub
+
+    <Fact>
+    Public Sub AggiornaTabacchiViaFileExcel()
+        Dim xlsx = Path.Combine(Path.GetTempPath, "cmdtest-aggt.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("aggt")
+            ws.Cell(4, 1).Value = "1"
+            ws.Cell(4, 2).Value = "CMDTEST9"
+            ws.Cell(4, 3).Value = "sigarette cmd"
+            ws.Cell(4, 5).Value = 5.5
+            wb.SaveAs(xlsx)
+        End Using
+        Dim menu As New frmmenu
+        ConFile(menu.OpenFileDialog1, xlsx, Sub() ConMessaggi(Sub() menu.ViaFileToolStripMenuItem.PerformClick(), DialogResult.Yes))
+        menu.Dispose()
+        Assert.Equal("SIGARETTE CMD", Valore("select descrizione from magazz where codice='CMDTEST9'").ToString)
+        Assert.Equal(5.5D, CDec(Valore("select prezzo1 from magazz where codice='CMDTEST9'")))
+    End Sub
+
+    <Fact>
+    Public Sub AssegnaBarcodeAgliArticoliSenza()
+        Conn.Execute("update magazz set codicebarre='' where codice='CMDTEST1'")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem22.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Dim codice = Valore("select codicebarre from magazz where codice='CMDTEST1'").ToString
+        Assert.Equal(13, codice.Length)
+        Assert.Equal(CheckBar(codice.Substring(0, 12)), codice.Substring(12))
+    End Sub
+
+    <Fact>
+    Public Sub PortaAUnoLeQuantitaFuoriLimite()
+        Conn.Execute("delete from vendite where codice like 'CMDTEST%'")
+        Conn.Execute("insert into vendite (codice, `quantità`) values ('CMDTEST1', 4006381333931),('CMDTEST2', 3)")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem47.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal(1D, CDec(Valore("select `quantità` from vendite where codice='CMDTEST1'")))
+        Assert.Equal(3D, CDec(Valore("select `quantità` from vendite where codice='CMDTEST2'")))
+    End Sub
+
+    ' Il lavoro che frmmenu_Load avvia con Abilita TCP listener (la schermata iniziale intera non si
+    ' apre nei test): sulla porta del server Json ogni collegamento riceve l'anagrafica.
+    <Fact>
+    Public Sub AscoltoTcpDelPdaServeLAnagraficaInJson()
+        Dim libera As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        libera.Start()
+        Dim porta = CType(libera.LocalEndpoint, Net.IPEndPoint).Port
+        libera.Stop()
+        Dim menu As New frmmenu
+        menu.BackgroundWorkerTCPListner.WorkerSupportsCancellation = True
+        menu.BackgroundWorkerTCPListner.RunWorkerAsync(porta)
+        Dim testo As String = ""
+        Try
+            For tentativo = 1 To 50
+                Try
+                    Using c As New Net.Sockets.TcpClient()
+                        c.Connect("127.0.0.1", porta)
+                        testo = New StreamReader(c.GetStream()).ReadToEnd()
+                    End Using
+                    Exit For
+                Catch ex As Net.Sockets.SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+        Finally
+            menu.BackgroundWorkerTCPListner.CancelAsync()
+            menu.Dispose()
+        End Try
+        Assert.Contains("""codice"":""CMDTEST1""", testo)
+    End Sub
+
+    <Fact>
+    Public Sub UploadArchivioSuCloudCopiaOgniTabellaInBackground()
+        Conn.Execute("update parametrigenerali set ParametriB=JSON_SET(ifnull(nullif(ParametriB,''),'{}'),'$.ParametriProfimaxCloud','" &
+                     Newtonsoft.Json.JsonConvert.SerializeObject(New ParametriProfimaxCloud With {.ConnectionString = "server=127.0.0.1;port=3306;database=welvovik_test;user=welvovik;password=welvovik"}).Replace("'", "''") & "')")
+        CaricaParametri()
+        Dim tabelle = CInt(Valore("select count(*) from information_schema.tables where table_schema=database() and table_type='BASE TABLE'"))
+        Dim menu As New frmmenu
+        Dim testi = ConMessaggi(Sub()
+                                    menu.UploadArchivioSuCloudToolStripMenuItem.PerformClick()
+                                    Do While menu.BackgroundWorkerArchivioSuCloud.IsBusy
+                                        Application.DoEvents()
+                                    Loop
+                                    Application.DoEvents()
+                                End Sub, DialogResult.Yes)
+        menu.Dispose()
+        Assert.Contains("Archivio copiato sul cloud: tabelle " & tabelle, testi)
+        Assert.Equal(1, CInt(Valore("select count(*) from magazz where codice='CMDTEST1'")))
     End Sub
 End Class

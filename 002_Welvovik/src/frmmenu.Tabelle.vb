@@ -51,6 +51,14 @@ Partial Public Class frmmenu
         End With
     End Sub
 
+    Private Sub FascieArrotondamentiPrezzoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FascieArrotondamentiPrezzoToolStripMenuItem.Click
+        If TipoUtente <> 1 And Mid(glchiaveutente, 22, 1) = "0" Then Exit Sub
+        With New frmFasceArrotondamenti
+            .ShowDialog()
+            .Dispose()
+        End With
+    End Sub
+
     Private Sub BancheToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BancheToolStripMenuItem.Click
         If TipoUtente <> 1 And Mid(glchiaveutente, 22, 1) = "0" Then Exit Sub
         With New frmBanche

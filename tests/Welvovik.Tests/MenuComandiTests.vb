@@ -324,4 +324,21 @@ Public Class MenuComandiTests
         Assert.Contains("Archivio copiato sul cloud: tabelle " & tabelle, testi)
         Assert.Equal(1, CInt(Valore("select count(*) from magazz where codice='CMDTEST1'")))
     End Sub
+
+    <Fact>
+    Public Sub FasceArrotondamentiPrezziArrotondanoIlPrezzoRicalcolato()
+        Dim menu As New frmmenu
+        ConMaschera(Of frmFasceArrotondamenti)(Sub() menu.FascieArrotondamentiPrezzoToolStripMenuItem.PerformClick(),
+            Sub(f)
+                f.griglia.Rows.Add("0", "100", "0,5", "")
+                Clic(f.btn_salva)
+            End Sub)
+        menu.Dispose()
+        Dim salvate = Valore("select RicaricheFisseRange from parametrigenerali where id=" & ParametriObj.id).ToString
+        CaricaParametri()
+        Assert.Equal(salvate, ParametriObj.RicaricheFisseRange)
+        Dim art As New Welvovik0.Magazz With {.Costo = 10, .Prezzo1 = 13, .RicaricaFissa1 = 30}
+        ' 12 * 1,30 = 15,60, arrotondato al mezzo euro superiore
+        Assert.Equal(16D, Welvovik0.Magazz.CalcolaPrezziConRicaricaBloccata(art, 12, ParametriObj.RicaricheFisseRange).Item1)
+    End Sub
 End Class

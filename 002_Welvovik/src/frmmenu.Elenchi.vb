@@ -21,7 +21,6 @@ Partial Public Class frmmenu
         Dim ff As New FrmElenco
         ff.Text = "Listino " & rs1.Fields("ragione").Value & IIf(idlis > 0, " (Listino: " & idlis & ")", "")
         ff.Flag = "anagraficaarticolo"
-        ff.myNomefilecampione = "listino.xlsx"
         ff.griglia.Columns.Add("id", "Id")
         ff.griglia.Columns.Add("codice", "Codice")
         ff.griglia.Columns.Add("descrizione", "Descrizione")
@@ -52,13 +51,12 @@ Partial Public Class frmmenu
 
     ''' <summary>
     ''' Piano di lavoro: le chiamate con appuntamento nei giorni dal al, del tecnico dato (0 = tutti),
-    ''' per ora; il doppio clic apre la chiamata, Stampa usa il modello pianodilavoro.xlsx.
+    ''' per ora; il doppio clic apre la chiamata.
     ''' </summary>
     Private Sub PianoDiLavoro(dal As Date, al As Date, idtecnico As Long)
         Dim ff As New FrmElenco
         ff.Text = "Piano di lavoro dal " & dal.ToShortDateString & " al " & al.ToShortDateString
         ff.Flag = "FRMCHIAMATE"
-        ff.myNomefilecampione = "pianodilavoro.xlsx"
         For Each c In {"id", "Data", "Dalle", "Alle", "Cliente", "Motivo", "Tecnico"}
             ff.griglia.Columns.Add(c, c)
         Next

@@ -17,6 +17,13 @@ Partial Public Class frmmenu
         TimerProcedureGionaliere.Interval = 60000
         TimerProcedureGionaliere.Start()
 
+        ' Con la chat in home la griglia mostra i messaggi, riletti dal chatTimer.
+        If ParametriObjB.VisualizzaChatHome Then
+            RiempiChatHome()
+            chatTimer.Interval = 60000
+            chatTimer.Start()
+        End If
+
         If ParametriPerPCObj IsNot Nothing AndAlso ParametriPerPCObj.AbilitaTCPListener <> 0 AndAlso IsNumeric(ParametriObj.PortaServerJson) Then
             BackgroundWorkerTCPListner.WorkerSupportsCancellation = True
             BackgroundWorkerTCPListner.RunWorkerAsync(CInt(ParametriObj.PortaServerJson))

@@ -341,4 +341,37 @@ Public Class MenuComandiTests
         ' 12 * 1,30 = 15,60, arrotondato al mezzo euro superiore
         Assert.Equal(16D, Welvovik0.Magazz.CalcolaPrezziConRicaricaBloccata(art, 12, ParametriObj.RicaricheFisseRange).Item1)
     End Sub
+
+    ' Risponde alle InputBox che l'azione apre, nell'ordine, con i testi dati.
+    Private Shared Sub ConRisposteInput(azione As Action, ParamArray risposte() As String)
+        Dim n As Integer = 0
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                   If Not f.Visible OrElse Not f.Modal Then Continue For
+                                   Dim testo = f.Controls.OfType(Of TextBox).FirstOrDefault
+                                   If testo Is Nothing OrElse n >= risposte.Length Then Continue For
+                                   testo.Text = risposte(n)
+                                   n += 1
+                                   f.AcceptButton.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChatScriveIlMessaggioPerLaPostazione()
+        Conn.Execute("delete from chathome where testo like 'CMDTEST%'")
+        Dim menu As New frmmenu
+        ConRisposteInput(Sub() menu.ToolStripMenuItem43.PerformClick(), "CMDTEST consegna pronta", "7")
+        Dim righe = menu.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells(0).Value)).ToList
+        menu.Dispose()
+        Assert.Equal(7, CInt(Valore("select a from chathome where testo='CMDTEST consegna pronta' and da=" & Cassan)))
+        Assert.DoesNotContain("CMDTEST consegna pronta", righe)
+    End Sub
 End Class

@@ -374,4 +374,15 @@ Public Class MenuComandiTests
         Assert.Equal(7, CInt(Valore("select a from chathome where testo='CMDTEST consegna pronta' and da=" & Cassan)))
         Assert.DoesNotContain("CMDTEST consegna pronta", righe)
     End Sub
+
+    <Fact>
+    Public Sub MontaSchemaCaricaLaCopiaScelta()
+        Dim copia = Path.Combine(Path.GetTempPath, "cmdtest-copia.sql")
+        File.WriteAllText(copia, "insert into magazz (codice, descrizione) values ('CMDTEST5','DALLA COPIA');" & vbLf)
+        Dim menu As New frmmenu
+        Dim testi = ConMessaggi(Sub() ConFile(menu.OpenFileDialog1, copia, Sub() menu.MontaSchemaToolStripMenuItem.PerformClick()), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal("DALLA COPIA", Valore("select descrizione from magazz where codice='CMDTEST5'").ToString)
+        Assert.StartsWith("Copia caricata", testi.Last)
+    End Sub
 End Class

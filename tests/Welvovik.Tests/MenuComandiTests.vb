@@ -97,4 +97,292 @@ Public Class MenuComandiTests
         Assert.Equal(CInt(30 * 2.834645572662354), p.Barcode_w)
         Assert.Equal(CInt(12 * 2.834645572662354), p.x_prezzoBarrato)
     End Sub
+
+    ' Punta l'impostazione del programma (My.Settings) a un indirizzo di questa macchina.
+    Private Shared Sub Impostazione(nome As String, valore As String)
+        Dim s = CType(GetType(frmmenu).Assembly.GetType("Welvovik.My.MySettings").GetProperty("Default").GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        s(nome) = valore
+    End Sub
+
+    ' Un servizio HTTP su 127.0.0.1 che risponde con il testo dato; restituisce il suo indirizzo e
+    ' mette in richiesta la prima riga della domanda.
+    Private Shared Function ServizioHttp(testo As String, richiesta As Text.StringBuilder) As String
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Threading.Tasks.Task.Run(Sub()
+                           Using c = ascolto.AcceptTcpClient(), flusso = c.GetStream(), r As New StreamReader(flusso)
+                               richiesta.Append(r.ReadLine())
+                               Do While r.ReadLine() <> ""
+                               Loop
+                               Dim corpo = Text.Encoding.UTF8.GetBytes(testo)
+                               Dim testa = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & corpo.Length & vbCrLf & vbCrLf)
+                               flusso.Write(testa, 0, testa.Length)
+                               flusso.Write(corpo, 0, corpo.Length)
+                           End Using
+                           ascolto.Stop()
+                       End Sub)
+        Return "http://127.0.0.1:" & CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port & "/"
+    End Function
+
+    <Fact>
+    Public Sub DownloadLibraryScaricaIlReportFatturaDoveLoLeggeIlProgramma()
+        Dim nomefile = My.Application.Info.DirectoryPath & "\assets\reportfattura.rdlc"
+        File.Delete(nomefile)
+        Dim richiesta As New Text.StringBuilder
+        Impostazione("UrlDownloadLibrary", ServizioHttp("<Report/>", richiesta) & "library/")
+        Dim menu As New frmmenu
+        Dim testi = ConMessaggi(Sub() menu.ReportFatturaToolStripMenuItem.PerformClick())
+        menu.Dispose()
+        Assert.Equal("GET /library/reportfattura.rdlc HTTP/1.1", richiesta.ToString)
+        Assert.Equal("<Report/>", File.ReadAllText(nomefile))
+        File.Delete(nomefile)
+        Assert.StartsWith("File scaricato", testi.Single)
+    End Sub
+
+    <Fact>
+    Public Sub IpPubblicoEPrivatoDalServizioDiQuestaMacchina()
+        Dim richiesta As New Text.StringBuilder
+        Impostazione("UrlIpPubblico", ServizioHttp("203.0.113.7" & vbLf, richiesta) & "ip")
+        Dim menu As New frmmenu
+        Dim testi = ConMessaggi(Sub() menu.ToolStripMenuItem39.PerformClick())
+        menu.Dispose()
+        Assert.Contains("Ip pubblico: 203.0.113.7", testi.Single)
+        Assert.Contains("Ip privato: ", testi.Single)
+    End Sub
+
+    <Fact>
+    Public Sub AllineaSegnoInStoricoDallaCausale()
+        Conn.Execute("delete from causalimovimenti where descrizione='CAUSALE CMD'")
+        Conn.Execute("insert into causalimovimenti (descrizione, segno1) values ('CAUSALE CMD',-1)")
+        Dim idcausale = CLng(Valore("select max(id) from causalimovimenti"))
+        Conn.Execute("insert into storico (codice, data, tipomov, segno, quantita) values ('CMDTEST1',curdate()," & idcausale & ",1,2)")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem49.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal(-1, CInt(Valore("select segno from storico where codice='CMDTEST1' and tipomov=" & idcausale)))
+    End Sub
+
+    <Fact>
+    Public Sub AllineaNumeriFatturaAlFormatoZeri()
+        Conn.Execute("delete from fatturedati where codcliente=91001")
+        Conn.Execute("insert into fatturedati (codcliente, numdoc, lettera, nfattura_completo) values (91001,'12','A/','12/A/')")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem85.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal("A0000012", Valore("select nfattura_completo from fatturedati where codcliente=91001").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub AdeguaRicaricheFisseAlleRicaricheAttuali()
+        Conn.Execute("delete from tab_iva where codice=922")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (922,'IVA 22',22)")
+        Conn.Execute("update magazz set codiceiva=922, costo=10, prezzo1=15.25, prezzo2=14.64, prezzo3=0 where codice='CMDTEST1'")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem96.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal(25, CInt(Valore("select ricaricafissa1 from magazz where codice='CMDTEST1'")))
+        Assert.Equal(20, CInt(Valore("select ricaricafissa2 from magazz where codice='CMDTEST1'")))
+        Assert.Equal(-100, CInt(Valore("select ricaricafissa3 from magazz where codice='CMDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub AzzeraAppuntamentiTogliDataEOreAlleChiamate()
+        Conn.Execute("delete from chiamate where motivo like 'CMDTEST%'")
+        Conn.Execute("insert into chiamate (dataappuntamento, orainizio, orafine, motivo) values (curdate(),'09:00','10:00','CMDTEST AZZERA')")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.AzzeraAppuntamentiToolStripMenuItem.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal(0, CInt(Valore("select count(*) from chiamate where motivo='CMDTEST AZZERA' and (dataappuntamento is not null or orainizio<>'')")))
+        Assert.Equal(1, CInt(Valore("select count(*) from chiamate where motivo='CMDTEST AZZERA'")))
+    End Sub
+
+    ' Mostra la finestra di scelta file e la chiude con il file dato, mentre gira azione.
+    Private Shared Sub ConFile(dialogo As FileDialog, file As String, azione As Action)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Assembly Is GetType(Form).Assembly AndAlso Not x.GetType().Name.Contains("MessageBox"))
+                               If d Is Nothing Then Exit Sub
+                               t.Stop()
+                               dialogo.FileName = file
+                               d.DialogResult = DialogResult.OK
+                               d.Close()
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExportAnagraficaInExcelEInCsv()
+        Dim xlsx = Path.Combine(Path.GetTempPath, "cmdtest-anagrafica.xlsx")
+        Dim csv = Path.Combine(Path.GetTempPath, "cmdtest-anagrafica.csv")
+        File.Delete(xlsx)
+        File.Delete(csv)
+        Conn.Execute("update magazz set descrizione='ZAPPA ""CMD""' where codice='CMDTEST1'")
+        Dim menu As New frmmenu
+        ConFile(menu.SaveFileDialog1, xlsx, Sub() ConMessaggi(Sub() menu.ToolStripMenuItem82.PerformClick()))
+        ConFile(menu.SaveFileDialog1, csv, Sub() ConMessaggi(Sub() menu.ExportAnagraficaArticoloToolStripMenuItem.PerformClick()))
+        menu.Dispose()
+        Using wb As New ClosedXML.Excel.XLWorkbook(xlsx)
+            Dim ws = wb.Worksheet(1)
+            Dim colonna = ws.Row(1).CellsUsed.First(Function(c) c.GetString.ToLower = "codice").Address.ColumnNumber
+            Assert.Contains("CMDTEST1", ws.Column(colonna).CellsUsed.Select(Function(c) c.GetString))
+        End Using
+        Dim riga = File.ReadAllLines(csv).Single(Function(r) r.Contains("""CMDTEST1"""))
+        Assert.Contains(""";""ZAPPA """"CMD""""""", riga)
+    End Sub
+
+    <Fact>
+    Public Sub AggiornaTabacchiViaFileExcel()
+        Dim xlsx = Path.Combine(Path.GetTempPath, "cmdtest-aggt.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("aggt")
+            ws.Cell(4, 1).Value = "1"
+            ws.Cell(4, 2).Value = "CMDTEST9"
+            ws.Cell(4, 3).Value = "sigarette cmd"
+            ws.Cell(4, 5).Value = 5.5
+            wb.SaveAs(xlsx)
+        End Using
+        Dim menu As New frmmenu
+        ConFile(menu.OpenFileDialog1, xlsx, Sub() ConMessaggi(Sub() menu.ViaFileToolStripMenuItem.PerformClick(), DialogResult.Yes))
+        menu.Dispose()
+        Assert.Equal("SIGARETTE CMD", Valore("select descrizione from magazz where codice='CMDTEST9'").ToString)
+        Assert.Equal(5.5D, CDec(Valore("select prezzo1 from magazz where codice='CMDTEST9'")))
+    End Sub
+
+    <Fact>
+    Public Sub AssegnaBarcodeAgliArticoliSenza()
+        Conn.Execute("update magazz set codicebarre='' where codice='CMDTEST1'")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem22.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Dim codice = Valore("select codicebarre from magazz where codice='CMDTEST1'").ToString
+        Assert.Equal(13, codice.Length)
+        Assert.Equal(CheckBar(codice.Substring(0, 12)), codice.Substring(12))
+    End Sub
+
+    <Fact>
+    Public Sub PortaAUnoLeQuantitaFuoriLimite()
+        Conn.Execute("delete from vendite where codice like 'CMDTEST%'")
+        Conn.Execute("insert into vendite (codice, `quantità`) values ('CMDTEST1', 4006381333931),('CMDTEST2', 3)")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem47.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal(1D, CDec(Valore("select `quantità` from vendite where codice='CMDTEST1'")))
+        Assert.Equal(3D, CDec(Valore("select `quantità` from vendite where codice='CMDTEST2'")))
+    End Sub
+
+    ' Il lavoro che frmmenu_Load avvia con Abilita TCP listener (la schermata iniziale intera non si
+    ' apre nei test): sulla porta del server Json ogni collegamento riceve l'anagrafica.
+    <Fact>
+    Public Sub AscoltoTcpDelPdaServeLAnagraficaInJson()
+        Dim libera As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        libera.Start()
+        Dim porta = CType(libera.LocalEndpoint, Net.IPEndPoint).Port
+        libera.Stop()
+        Dim menu As New frmmenu
+        menu.BackgroundWorkerTCPListner.WorkerSupportsCancellation = True
+        menu.BackgroundWorkerTCPListner.RunWorkerAsync(porta)
+        Dim testo As String = ""
+        Try
+            For tentativo = 1 To 50
+                Try
+                    Using c As New Net.Sockets.TcpClient()
+                        c.Connect("127.0.0.1", porta)
+                        testo = New StreamReader(c.GetStream()).ReadToEnd()
+                    End Using
+                    Exit For
+                Catch ex As Net.Sockets.SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+        Finally
+            menu.BackgroundWorkerTCPListner.CancelAsync()
+            menu.Dispose()
+        End Try
+        Assert.Contains("""codice"":""CMDTEST1""", testo)
+    End Sub
+
+    <Fact>
+    Public Sub UploadArchivioSuCloudCopiaOgniTabellaInBackground()
+        Conn.Execute("update parametrigenerali set ParametriB=JSON_SET(ifnull(nullif(ParametriB,''),'{}'),'$.ParametriProfimaxCloud','" &
+                     Newtonsoft.Json.JsonConvert.SerializeObject(New ParametriProfimaxCloud With {.ConnectionString = "server=127.0.0.1;port=3306;database=welvovik_test;user=welvovik;password=welvovik"}).Replace("'", "''") & "')")
+        CaricaParametri()
+        Dim tabelle = CInt(Valore("select count(*) from information_schema.tables where table_schema=database() and table_type='BASE TABLE'"))
+        Dim menu As New frmmenu
+        Dim testi = ConMessaggi(Sub()
+                                    menu.UploadArchivioSuCloudToolStripMenuItem.PerformClick()
+                                    Do While menu.BackgroundWorkerArchivioSuCloud.IsBusy
+                                        Application.DoEvents()
+                                    Loop
+                                    Application.DoEvents()
+                                End Sub, DialogResult.Yes)
+        menu.Dispose()
+        Assert.Contains("Archivio copiato sul cloud: tabelle " & tabelle, testi)
+        Assert.Equal(1, CInt(Valore("select count(*) from magazz where codice='CMDTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub FasceArrotondamentiPrezziArrotondanoIlPrezzoRicalcolato()
+        Dim menu As New frmmenu
+        ConMaschera(Of frmFasceArrotondamenti)(Sub() menu.FascieArrotondamentiPrezzoToolStripMenuItem.PerformClick(),
+            Sub(f)
+                f.griglia.Rows.Add("0", "100", "0,5", "")
+                Clic(f.btn_salva)
+            End Sub)
+        menu.Dispose()
+        Dim salvate = Valore("select RicaricheFisseRange from parametrigenerali where id=" & ParametriObj.id).ToString
+        CaricaParametri()
+        Assert.Equal(salvate, ParametriObj.RicaricheFisseRange)
+        Dim art As New Welvovik0.Magazz With {.Costo = 10, .Prezzo1 = 13, .RicaricaFissa1 = 30}
+        ' 12 * 1,30 = 15,60, arrotondato al mezzo euro superiore
+        Assert.Equal(16D, Welvovik0.Magazz.CalcolaPrezziConRicaricaBloccata(art, 12, ParametriObj.RicaricheFisseRange).Item1)
+    End Sub
+
+    ' Risponde alle InputBox che l'azione apre, nell'ordine, con i testi dati.
+    Private Shared Sub ConRisposteInput(azione As Action, ParamArray risposte() As String)
+        Dim n As Integer = 0
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form).ToList
+                                   If Not f.Visible OrElse Not f.Modal Then Continue For
+                                   Dim testo = f.Controls.OfType(Of TextBox).FirstOrDefault
+                                   If testo Is Nothing OrElse n >= risposte.Length Then Continue For
+                                   testo.Text = risposte(n)
+                                   n += 1
+                                   f.AcceptButton.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChatScriveIlMessaggioPerLaPostazione()
+        Conn.Execute("delete from chathome where testo like 'CMDTEST%'")
+        Dim menu As New frmmenu
+        ConRisposteInput(Sub() menu.ToolStripMenuItem43.PerformClick(), "CMDTEST consegna pronta", "7")
+        Dim righe = menu.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells(0).Value)).ToList
+        menu.Dispose()
+        Assert.Equal(7, CInt(Valore("select a from chathome where testo='CMDTEST consegna pronta' and da=" & Cassan)))
+        Assert.DoesNotContain("CMDTEST consegna pronta", righe)
+    End Sub
+
+    <Fact>
+    Public Sub MontaSchemaCaricaLaCopiaScelta()
+        Dim copia = Path.Combine(Path.GetTempPath, "cmdtest-copia.sql")
+        File.WriteAllText(copia, "insert into magazz (codice, descrizione) values ('CMDTEST5','DALLA COPIA');" & vbLf)
+        Dim menu As New frmmenu
+        Dim testi = ConMessaggi(Sub() ConFile(menu.OpenFileDialog1, copia, Sub() menu.MontaSchemaToolStripMenuItem.PerformClick()), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal("DALLA COPIA", Valore("select descrizione from magazz where codice='CMDTEST5'").ToString)
+        Assert.StartsWith("Copia caricata", testi.Last)
+    End Sub
 End Class

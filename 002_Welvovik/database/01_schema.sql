@@ -999,7 +999,6 @@ CREATE TABLE `magazz` (
   `LinkDocumento2PDF` varchar(255) DEFAULT '',
   `idnum` int DEFAULT 0,
   `codCliente` int DEFAULT 0,
-  `data` date NULL DEFAULT NULL,
   `numdoc` varchar(255) DEFAULT '',
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;

@@ -145,4 +145,23 @@ Public Class GuastiTests
         Assert.Equal({"ENTRATA32 " & Format(150D, SFormato) & "|", "USCITA32 |" & Format(40D, SFormato)}, colonne.ToArray)
         Assert.Equal(Format(110D, SFormato), rimanenza)
     End Sub
+
+    ' Punto 6: Controllo prezzi modificati con la data iniziale elenca le variazioni da quel giorno.
+    <Fact>
+    Public Sub P6_ControlloPrezziModificatiDallaData()
+        Conn.Execute("delete from magazz where codice='PRZ32'")
+        Conn.Execute("insert into magazz (codice,descrizione) values ('PRZ32','BURRO')")
+        Conn.Execute("insert into magazzprezzimodificati (idarticolo,data,prezzoprima,prezzodopo) select id,curdate(),2,2.3 from magazz where codice='PRZ32'")
+        Conn.Execute("insert into magazzprezzimodificati (idarticolo,data,prezzoprima,prezzodopo) select id,curdate()-interval 10 day,1.8,2 from magazz where codice='PRZ32'")
+        Dim menu As New frmmenu
+        Dim righe As New List(Of String)
+        Aiuti.ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+            Sub(st)
+                st.dalladata.Text = Today.AddDays(-1).ToString("dd/MM/yyyy")
+                Aiuti.ConMaschera(Of FrmElenco)(Sub() st.ControlloPrezziModificatiToolStripMenuItem.PerformClick(),
+                    Sub(el) righe.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) Convert.ToString(r.Cells("codice").Value) = "PRZ32").Select(Function(r) CStr(r.Cells("prezzo prima").Value & " " & r.Cells("prezzo dopo").Value))))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({Format(2D, SFormato) & " " & Format(2.3D, SFormatop)}, righe.ToArray)
+    End Sub
 End Class

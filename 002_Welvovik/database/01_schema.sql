@@ -1044,6 +1044,19 @@ CREATE TABLE `magazzprezzimodificati` (
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- Controllo prezzi modificati reads this table and no code of the program writes it: a change of
+-- the price (Prezzo1) on the card, in Variazione prezzi in lista or by any update of magazz leaves
+-- the price before and after, and the article's datamodificaprezzo.
+DELIMITER //
+CREATE TRIGGER `magazz_prezzimodificati` BEFORE UPDATE ON `magazz` FOR EACH ROW
+BEGIN
+  IF NOT (NEW.`Prezzo1` <=> OLD.`Prezzo1`) THEN
+    INSERT INTO `magazzprezzimodificati` (`idarticolo`, `data`, `prezzoprima`, `prezzodopo`) VALUES (OLD.`Id`, CURDATE(), OLD.`Prezzo1`, NEW.`Prezzo1`);
+    SET NEW.`datamodificaprezzo` = NOW();
+  END IF;
+END//
+DELIMITER ;
+
 CREATE TABLE `magazztaglie` (
   `id` int NOT NULL AUTO_INCREMENT,
   `idarticolo` int DEFAULT 0,

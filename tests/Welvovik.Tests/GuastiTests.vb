@@ -164,4 +164,27 @@ Public Class GuastiTests
         menu.Dispose()
         Assert.Equal({Format(2D, SFormato) & " " & Format(2.3D, SFormatop)}, righe.ToArray)
     End Sub
+
+    ' Punto 7: il prezzo cambiato sulla scheda (J13) resta in magazzprezzimodificati, che Controllo
+    ' prezzi modificati legge, e nella data di modifica prezzo dell'articolo.
+    <Fact>
+    Public Sub P7_PrezzoCambiatoSullaSchedaResta()
+        Conn.Execute("delete from magazz where codice='MOD32'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('MOD32','FARINA DI GRANO','1')")
+        Dim menu As New frmmenu
+        Aiuti.ConMessaggi(Sub() Aiuti.ConMaschera(Of frmarticoloricerca)(Sub() menu.ModificaSchedaArticoloToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.ricerca.Text = "FARINA DI GRANO"
+                r.btn_cerca.PerformClick()
+                Aiuti.ConMaschera(Of FrmArticolo)(Sub() r.btn_scheda.PerformClick(),
+                    Sub(a)
+                        a.Prezzo1.Text = "1,15"
+                        a.btn_salva.PerformClick()
+                    End Sub)
+            End Sub))
+        menu.Dispose()
+        Dim id = Valore("select id from magazz where codice='MOD32'")
+        Assert.Equal("1,0000|1,1500", CStr(Valore("select concat(prezzoprima,'|',prezzodopo) from magazzprezzimodificati where data=curdate() and idarticolo=" & id)).Replace(".", ","))
+        Assert.Equal(Today, CDate(Valore("select datamodificaprezzo from magazz where id=" & id)).Date)
+    End Sub
 End Class

@@ -245,6 +245,7 @@ Public Class ArticoliTests
 
     <Fact>
     Public Sub J24_ControlloPrezziModificatiDalloStoricoElencaPrimaEDopo()
+        Conn.Execute("delete from magazzprezzimodificati")
         Conn.Execute("delete from magazz where codice='PRZ24'")
         Conn.Execute("insert into magazz (codice,descrizione) values ('PRZ24','LATTE INTERO')")
         Conn.Execute("insert into magazzprezzimodificati (idarticolo,data,prezzoprima,prezzodopo) select id,curdate(),1.2,1.35 from magazz where codice='PRZ24'")

@@ -30,7 +30,8 @@ Partial Public Class Frmstorico
 
     End Sub
 
-    Private Sub Button7_Click(sender As Object, e As EventArgs)
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        MostraStatistica("Statistica acquisti mensile", "select year(storico.data) as Anno,month(storico.data) as Mese,sum(storico.quantita) as `Quantità`,sum(storico.quantita*storico.costou) as Importo from " & CreaWhere() & " and storico.segno=1 group by year(storico.data),month(storico.data) order by Anno,Mese")
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs)

@@ -43,6 +43,10 @@ Partial Public Class Frmstorico
         If e.KeyCode = Keys.F2 Then TabellaAnagrafica(sender, "F")
     End Sub
 
+    Private Sub codfornitorearticolo_TextChanged(sender As Object, e As EventArgs) Handles codfornitorearticolo.TextChanged
+        IdClienteModifica(sender, anagraficaforn_desc)
+    End Sub
+
     Private Sub Categoria_KeyDown(sender As Object, e As KeyEventArgs) Handles Categoria.KeyDown
         If e.KeyCode = Keys.F2 Then TabellaCategorie(sender)
     End Sub
@@ -70,6 +74,11 @@ Partial Public Class Frmstorico
 
     Private Sub Operatore_KeyDown(sender As Object, e As KeyEventArgs) Handles Operatore.KeyDown, lotto.KeyDown, tipodocumento.KeyDown, cassanstorico.KeyDown
         If e.KeyCode = Keys.F2 Then TabellaDistinct(sender, "storico", "", True, "", "")
+    End Sub
+
+    ' Questi campi non hanno una descrizione accanto: come Taglia e Nome utente, nulla da riempire.
+    Private Sub Marca_TextChanged(sender As Object, e As EventArgs) Handles Marca.TextChanged, Scaffale.TextChanged, Stagione.TextChanged, zona.TextChanged, Operatore.TextChanged, lotto.TextChanged, tipodocumento.TextChanged, cassanstorico.TextChanged
+
     End Sub
 
     Private Sub btn_chiudi_Click(sender As Object, e As EventArgs) Handles btn_chiudi.Click

@@ -56,6 +56,18 @@ Namespace My
                 Return CType(Me("HostControlloConnessione"), String)
             End Get
         End Property
+
+        ''' <summary>
+        ''' Indirizzo del servizio punti Promoshop di Storico > Invia transazioni Promoshop.
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1/assegna_punti.asp")>  _
+        Public ReadOnly Property UrlPromoshop() As String
+            Get
+                Return CType(Me("UrlPromoshop"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _

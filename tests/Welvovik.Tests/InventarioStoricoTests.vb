@@ -1,0 +1,76 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Storico movimenti, inventario e ricerca contabile (issue 30): i comandi aperti dal menu come
+''' fa il programma, sul database di prova in modalità demo.
+''' </summary>
+Public Class InventarioStoricoTests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        TipoUtente = 1
+        MagazzinoMain = 1
+        Conn.Execute("delete from storico where descrizione like 'STATTEST%'")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou,fidelity,noperazione,cassanstorico) values ('ST30A','STATTEST VITE','2026-03-05',1,2,-1,5,3,'CARTA30',7,1)")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou,fidelity,noperazione,cassanstorico) values ('ST30A','STATTEST VITE','2026-03-20',1,3,-1,5,3,'',8,1)")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou) values ('ST30A','STATTEST VITE','2026-03-02',2,10,1,0,3)")
+    End Sub
+
+    ' Apre lo storico dal pulsante del menu e passa la maschera ad azione.
+    Private Shared Sub DalloStorico(azione As Action(Of Frmstorico))
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+            Sub(st)
+                st.descrizioneiniziale.Text = "STATTEST"
+                azione(st)
+            End Sub)
+        menu.Dispose()
+    End Sub
+
+    Private Shared Function Righe(el As FrmElenco) As String()
+        Return el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value)))).ToArray
+    End Function
+
+    ' J23: le statistiche mensili contano gli scarichi al prezzo e i carichi al costo, ciascuno a sé.
+    <Fact>
+    Public Sub StatisticheMensiliDelloStorico()
+        Dim vendite As String() = Nothing, acquisti As String() = Nothing
+        DalloStorico(Sub(st)
+                         Aiuti.ConMaschera(Of FrmElenco)(Sub() Clic(st.Button10), Sub(el) vendite = Righe(el))
+                         Aiuti.ConMaschera(Of FrmElenco)(Sub() Clic(st.Button7), Sub(el) acquisti = Righe(el))
+                     End Sub)
+        Assert.Equal({"2026 3 " & Format(5, SFormato) & " " & Format(25, SFormato) & " " & Format(15, SFormato)}, vendite)
+        Assert.Equal({"2026 3 " & Format(10, SFormato) & " " & Format(30, SFormato)}, acquisti)
+    End Sub
+
+    ' J23: In griglia scarico porta i movimenti filtrati nella griglia di scarico della cassa, sommati con Raggruppa.
+    <Fact>
+    Public Sub InGrigliaScaricoRaggruppaIMovimenti()
+        Conn.Execute("delete from vendite where descrizione like 'STATTEST%'")
+        DalloStorico(Sub(st)
+                         st.codmovimento.Text = "1"
+                         st.chkreggruppa.Checked = True
+                         Aiuti.ConMessaggi(Sub() Clic(st.btn_ingrigliascarico))
+                     End Sub)
+        Assert.Equal("1 5", Valore("select concat(tipooperazione,' ',round(sum(`quantità`))) from vendite where descrizione like 'STATTEST%' and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " group by tipooperazione"))
+    End Sub
+
+    ' J23: Elimina movimenti toglie solo i movimenti filtrati, dopo la password dell'amministratore.
+    <Fact>
+    Public Sub EliminaMovimentiTogleSoloIFiltrati()
+        DalloStorico(Sub(st)
+                         st.codmovimento.Text = "2"
+                         Aiuti.ConMessaggi(Sub() Clic(st.Button2), DialogResult.Yes)
+                     End Sub)
+        Assert.Equal(0L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=2")))
+        Assert.Equal(2L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=1")))
+    End Sub
+End Class

@@ -233,7 +233,7 @@ Partial Public Class FrmInventario
     End Sub
 
     ' Crea o aggiorna le schede articoli dal file Excel (prima colonna Codice), come dalla lista di scarico.
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click, ToolStripMenuItem5.Click, ImportAnagrtaficaDiBaseToolStripMenuItem.Click
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click, ToolStripMenuItem5.Click, ImportAnagrtaficaDiBaseToolStripMenuItem.Click, ToolStripMenuItem2.Click
         OpenFileDialog1.Filter = "File Excel|*.xlsx;*.xls"
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.ShowDialog()
@@ -245,7 +245,7 @@ Partial Public Class FrmInventario
 
     ' Costo ed esistenza, codici a barre o quantità dal file Excel: le colonne riconosciute si
     ' scrivono nell'articolo con lo stesso codice (prima colonna Codice).
-    Private Sub ImportCostoEdEsistenzaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportCostoEdEsistenzaToolStripMenuItem.Click, ImportCodiciABarreToolStripMenuItem.Click, ImportaQuantitàDaFileCSVToolStripMenuItem.Click
+    Private Sub ImportCostoEdEsistenzaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportCostoEdEsistenzaToolStripMenuItem.Click, ImportCodiciABarreToolStripMenuItem.Click, ImportaQuantitàDaFileCSVToolStripMenuItem.Click, Button_inventarioda.Click
         OpenFileDialog1.Filter = "File Excel|*.xlsx;*.xls"
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.ShowDialog()

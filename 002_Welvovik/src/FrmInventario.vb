@@ -4,7 +4,7 @@ Imports Welvovik.Welvovik0
 Partial Public Class FrmInventario
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click, Button8.Click
         Dim rs1 As New ADODB.Recordset
         Dim rs2 As New ADODB.Recordset
         Dim rs3 As New ADODB.Recordset

@@ -73,4 +73,46 @@ Public Class InventarioStoricoTests
         Assert.Equal(0L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=2")))
         Assert.Equal(2L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=1")))
     End Sub
+    ' Mostra la finestra di scelta file e la chiude con il file dato, mentre gira azione.
+    Private Shared Sub ConFile(dialogo As FileDialog, file As String, azione As Action)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Assembly Is GetType(Form).Assembly AndAlso Not x.GetType().Name.Contains("MessageBox"))
+                               If d Is Nothing Then Exit Sub
+                               dialogo.FileName = file
+                               d.DialogResult = DialogResult.OK
+                               d.Close()
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    ' J34: Import/Export anagrafiche da CSV: l'export scrive gli articoli filtrati, l'import
+    ' aggiorna per codice i campi del file e crea gli articoli nuovi.
+    <Fact>
+    Public Sub ImportExportAnagraficheDaFileCSV()
+        Conn.Execute("delete from magazz where codice like 'INV30%'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,prezzo1) values ('INV30A','INV30 VITE','PZ',2)")
+        Dim file = Path.Combine(Path.GetTempPath(), "inv30.csv")
+        IO.File.WriteAllLines(file, {"Codice;Descrizione;Prezzo1", "INV30A;INV30 VITE;7,5", "INV30B;INV30 DADO;3"})
+        Dim esportato As String() = Nothing
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of FrmInventario)(Sub() menu.InventarioToolStripMenuItem.PerformClick(),
+            Sub(f)
+                f.Articolo.Text = "INV30"
+                Aiuti.ConMessaggi(Sub() f.ImportDaFileCSVToolStripMenuItem.PerformClick(), DialogResult.No)
+                esportato = IO.File.ReadAllLines(Path.Combine(My.Application.Info.DirectoryPath, "assets", "articoli.csv"))
+                Aiuti.ConMessaggi(Sub() ConFile(f.OpenFileDialog1, file, Sub() f.ImportDaFileCSVToolStripMenuItem.PerformClick()), DialogResult.Yes)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(2, esportato.Length)
+        Assert.StartsWith("CODICE;CODICEBARRE;DESCRIZIONE;UM1;", esportato(0))
+        Assert.StartsWith("INV30A;;INV30 VITE;PZ;", esportato(1))
+        Assert.Equal(7.5D, CDec(Valore("select prezzo1 from magazz where codice='INV30A'")))
+        Assert.Equal("INV30 DADO", Valore("select descrizione from magazz where codice='INV30B'"))
+    End Sub
 End Class

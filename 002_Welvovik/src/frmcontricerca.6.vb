@@ -18,7 +18,7 @@ Partial Public Class frmcontricerca
                 Dim id As Double = Val(row.Cells(0).Value)
 
                 If id > 0 Then
-                    Dim contreg = db.ContRegistraziones.FirstOrDefault(Function(x) x.ID = id)
+                    Dim contreg = db.ContRegistraziones.Include("ContRegistrazioneDetts").FirstOrDefault(Function(x) x.ID = id)
                     If contreg IsNot Nothing Then
                         ' Only detail lines whose Codice matches the code box count, each as dare
                         ' minus avere.

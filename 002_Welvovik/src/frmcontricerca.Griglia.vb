@@ -82,6 +82,7 @@ Partial Public Class frmcontricerca
         End If
         If MovimentiDare.Checked And Not MovimentiAvere.Checked Then where &= " and importodare<>0"
         If MovimentiAvere.Checked And Not MovimentiDare.Checked Then where &= " and importoavere<>0"
+        If EscludiFattureChiuse.Checked Then where &= " and giallo=0"
         If CdblX(IdCentro.Text) <> 0 Then
             where &= " and idcentro=?"
             valori.Add(CInt(CdblX(IdCentro.Text)))
@@ -254,7 +255,7 @@ Partial Public Class frmcontricerca
         If e.KeyCode = Keys.F2 Then TabellaIdDescrizione(sender, "contcausali", sender.Text)
     End Sub
 
-    Private Sub OpzionePaginaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpzionePaginaToolStripMenuItem.Click
+    Private Sub OpzionePaginaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpzionePaginaToolStripMenuItem.Click, OpzioniPaginaToolStripMenuItem.Click
         mylibreria.ResetColonne(griglia)
     End Sub
 

@@ -115,4 +115,39 @@ Public Class InventarioStoricoTests
         Assert.Equal(7.5D, CDec(Valore("select prezzo1 from magazz where codice='INV30A'")))
         Assert.Equal("INV30 DADO", Valore("select descrizione from magazz where codice='INV30B'"))
     End Sub
+
+    ' J73: Chiudi fatture salda sul conto le registrazioni selezionate contro il conto della
+    ' causale di chiusura e le segna chiuse; Escludi chiuse le toglie dal giornale.
+    <Fact>
+    Public Sub ChiudiFattureSaldaESegnaChiuse()
+        Conn.Execute("delete from contregistrazionidett where codice in ('CLI30','RIC30','CASSA30')")
+        Conn.Execute("delete from contregistrazioni where numerodocumento='FT30' or idcausale=9130")
+        Conn.Execute("delete from contcausalidett where idcausale=9130")
+        Conn.Execute("delete from contcausali where id=9130")
+        Conn.Execute("insert into contcausali (id,descrizione) values (9130,'INCASSO30')")
+        Conn.Execute("insert into contcausalidett (idcausale,codice) values (9130,'CASSA30')")
+        Conn.Execute("insert into contregistrazioni (dataregistrazione,numerodocumento) values (curdate(),'FT30')")
+        Dim idft = CInt(Valore("select max(id) from contregistrazioni where numerodocumento='FT30'"))
+        Conn.Execute("insert into contregistrazionidett (idregistrazione,codice,importodare) values (" & idft & ",'CLI30',100)")
+        Conn.Execute("insert into contregistrazionidett (idregistrazione,codice,importoavere) values (" & idft & ",'RIC30',100)")
+        Dim righeDopo As Integer = -1
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of frmcontricerca)(Sub() menu.PrimanotaPDToolStripMenuItem.PerformClick(),
+            Sub(g)
+                g.codice.Text = "CLI30"
+                Clic(g.Aggiorna)
+                g.griglia.ClearSelection()
+                g.griglia.Rows(0).Selected = True
+                g.IdCausaleChiusura.Text = "9130"
+                Aiuti.ConMessaggi(Sub() Clic(g.Button6), DialogResult.Yes)
+                g.EscludiFattureChiuse.Checked = True
+                righeDopo = g.griglia.Rows.Count
+            End Sub)
+        menu.Dispose()
+        Assert.True(CBool(Valore("select giallo from contregistrazioni where id=" & idft)))
+        Dim idch = CInt(Valore("select id from contregistrazioni where idcausale=9130 and giallo=1"))
+        Assert.Equal(100D, CDec(Valore("select importoavere from contregistrazionidett where idregistrazione=" & idch & " and codice='CLI30'")))
+        Assert.Equal(100D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idch & " and codice='CASSA30'")))
+        Assert.Equal(0, righeDopo)
+    End Sub
 End Class

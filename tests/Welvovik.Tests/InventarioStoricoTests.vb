@@ -150,4 +150,35 @@ Public Class InventarioStoricoTests
         Assert.Equal(100D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idch & " and codice='CASSA30'")))
         Assert.Equal(0, righeDopo)
     End Sub
+
+    ' J73: Import registrazione da fatture elettroniche zip: la fattura del fornitore crea la sua
+    ' anagrafica e la registrazione (totale in avere al fornitore, imponibile e iva in dare).
+    <Fact>
+    Public Sub ImportRegistrazioneDaFattureElettronicheZip()
+        Conn.Execute("delete from contregistrazionidett where idregistrazione in (select id from contregistrazioni where numerodocumento='FE30')")
+        Conn.Execute("delete from contregistrazioni where numerodocumento='FE30'")
+        Conn.Execute("delete from clienti where partitaiva='01234567897'")
+        Dim xml = "<?xml version=""1.0"" encoding=""UTF-8""?><p:FatturaElettronica versione=""FPR12"" xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><DatiTrasmissione><IdTrasmittente><IdPaese>IT</IdPaese><IdCodice>01234567897</IdCodice></IdTrasmittente><ProgressivoInvio>1</ProgressivoInvio><FormatoTrasmissione>FPR12</FormatoTrasmissione><CodiceDestinatario>0000000</CodiceDestinatario></DatiTrasmissione>" &
+            "<CedentePrestatore><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>01234567897</IdCodice></IdFiscaleIVA><CodiceFiscale>01234567897</CodiceFiscale><Anagrafica><Denominazione>FORNITORE FE30</Denominazione></Anagrafica><RegimeFiscale>RF01</RegimeFiscale></DatiAnagrafici><Sede><Indirizzo>VIA ROMA</Indirizzo><NumeroCivico>1</NumeroCivico><CAP>00100</CAP><Comune>ROMA</Comune><Provincia>RM</Provincia><Nazione>IT</Nazione></Sede></CedentePrestatore>" &
+            "<CessionarioCommittente><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>09876543217</IdCodice></IdFiscaleIVA><Anagrafica><Denominazione>NOI</Denominazione></Anagrafica></DatiAnagrafici><Sede><Indirizzo>VIA MILANO</Indirizzo><CAP>20100</CAP><Comune>MILANO</Comune><Nazione>IT</Nazione></Sede></CessionarioCommittente></FatturaElettronicaHeader>" &
+            "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><TipoDocumento>TD01</TipoDocumento><Divisa>EUR</Divisa><Data>2026-03-10</Data><Numero>FE30</Numero><ImportoTotaleDocumento>122.00</ImportoTotaleDocumento></DatiGeneraliDocumento></DatiGenerali>" &
+            "<DatiBeniServizi><DettaglioLinee><NumeroLinea>1</NumeroLinea><Descrizione>MERCE</Descrizione><PrezzoUnitario>100.00</PrezzoUnitario><PrezzoTotale>100.00</PrezzoTotale><AliquotaIVA>22.00</AliquotaIVA></DettaglioLinee><DatiRiepilogo><AliquotaIVA>22.00</AliquotaIVA><ImponibileImporto>100.00</ImponibileImporto><Imposta>22.00</Imposta></DatiRiepilogo></DatiBeniServizi></FatturaElettronicaBody></p:FatturaElettronica>"
+        Dim zip = Path.Combine(Path.GetTempPath(), "fe30.zip")
+        IO.File.Delete(zip)
+        Using z = IO.Compression.ZipFile.Open(zip, IO.Compression.ZipArchiveMode.Create)
+            Using w As New StreamWriter(z.CreateEntry("IT01234567897_00001.xml").Open())
+                w.Write(xml)
+            End Using
+        End Using
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of frmcontricerca)(Sub() menu.PrimanotaPDToolStripMenuItem.PerformClick(),
+            Sub(g) Aiuti.ConMessaggi(Sub() ConFile(g.OpenFileDialog1, zip, Sub() g.ImportRegistrazioneDaFattureElettronicheZipToolStripMenuItem.PerformClick())))
+        menu.Dispose()
+        Dim fornitore = CInt(Valore("select codice from clienti where partitaiva='01234567897'"))
+        Dim idreg = CInt(Valore("select id from contregistrazioni where numerodocumento='FE30'"))
+        Assert.Equal(122D, CDec(Valore("select importoavere from contregistrazionidett where idregistrazione=" & idreg & " and sottoconto=" & fornitore)))
+        Assert.Equal(100D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idreg & " and codice='0301001'")))
+        Assert.Equal(22D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idreg & " and codice='0116002'")))
+    End Sub
 End Class

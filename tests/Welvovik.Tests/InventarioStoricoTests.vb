@@ -181,4 +181,28 @@ Public Class InventarioStoricoTests
         Assert.Equal(100D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idreg & " and codice='0301001'")))
         Assert.Equal(22D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idreg & " and codice='0116002'")))
     End Sub
+
+    ' J23: Invia transazioni Promoshop manda ogni scontrino filtrato con carta fidelity al servizio
+    ' punti all'indirizzo dell'impostazione UrlPromoshop (qui un ascolto su 127.0.0.1).
+    <Fact>
+    Public Sub InviaTransazioniPromoshop()
+        Directory.CreateDirectory(Path.Combine(My.Application.Info.DirectoryPath, "assets"))
+        IO.File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "assets", "promoshop.ini"), {"az_http=AZ30", "password_http=PW30"})
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim impostazioni = CType(GetType(frmmenu).Assembly.GetType("Welvovik.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        impostazioni("UrlPromoshop") = "http://127.0.0.1:" & CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port & "/assegna_punti.asp"
+        Dim richiesta As String = ""
+        Dim t = Tasks.Task.Run(Sub()
+                                   Using c = ascolto.AcceptTcpClient(), r As New StreamReader(c.GetStream()), w As New StreamWriter(c.GetStream())
+                                       richiesta = r.ReadLine()
+                                       w.Write("HTTP/1.0 200 OK" & vbCrLf & vbCrLf & "{""match"":""OK""}")
+                                   End Using
+                               End Sub)
+        Dim testi As List(Of String) = Nothing
+        DalloStorico(Sub(st) testi = Aiuti.ConMessaggi(Sub() st.InviaTransazioniToolStripMenuItem.PerformClick()))
+        ascolto.Stop()
+        Assert.Equal({"Transazioni inviate: 1 di 1"}, testi.ToArray)
+        Assert.Contains("az=AZ30&card=CARTA30&data_ora=2026-03-05%2000:00:00&cassa=1&scontrino=7&importo=10&sec=", richiesta)
+    End Sub
 End Class

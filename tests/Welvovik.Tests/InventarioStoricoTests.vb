@@ -1,0 +1,208 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Storico movimenti, inventario e ricerca contabile (issue 30): i comandi aperti dal menu come
+''' fa il programma, sul database di prova in modalità demo.
+''' </summary>
+Public Class InventarioStoricoTests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        TipoUtente = 1
+        MagazzinoMain = 1
+        Conn.Execute("delete from storico where descrizione like 'STATTEST%'")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou,fidelity,noperazione,cassanstorico) values ('ST30A','STATTEST VITE','2026-03-05',1,2,-1,5,3,'CARTA30',7,1)")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou,fidelity,noperazione,cassanstorico) values ('ST30A','STATTEST VITE','2026-03-20',1,3,-1,5,3,'',8,1)")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou) values ('ST30A','STATTEST VITE','2026-03-02',2,10,1,0,3)")
+    End Sub
+
+    ' Apre lo storico dal pulsante del menu e passa la maschera ad azione.
+    Private Shared Sub DalloStorico(azione As Action(Of Frmstorico))
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+            Sub(st)
+                st.descrizioneiniziale.Text = "STATTEST"
+                azione(st)
+            End Sub)
+        menu.Dispose()
+    End Sub
+
+    Private Shared Function Righe(el As FrmElenco) As String()
+        Return el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value)))).ToArray
+    End Function
+
+    ' J23: le statistiche mensili contano gli scarichi al prezzo e i carichi al costo, ciascuno a sé.
+    <Fact>
+    Public Sub StatisticheMensiliDelloStorico()
+        Dim vendite As String() = Nothing, acquisti As String() = Nothing
+        DalloStorico(Sub(st)
+                         Aiuti.ConMaschera(Of FrmElenco)(Sub() Clic(st.Button10), Sub(el) vendite = Righe(el))
+                         Aiuti.ConMaschera(Of FrmElenco)(Sub() Clic(st.Button7), Sub(el) acquisti = Righe(el))
+                     End Sub)
+        Assert.Equal({"2026 3 " & Format(5, SFormato) & " " & Format(25, SFormato) & " " & Format(15, SFormato)}, vendite)
+        Assert.Equal({"2026 3 " & Format(10, SFormato) & " " & Format(30, SFormato)}, acquisti)
+    End Sub
+
+    ' J23: In griglia scarico porta i movimenti filtrati nella griglia di scarico della cassa, sommati con Raggruppa.
+    <Fact>
+    Public Sub InGrigliaScaricoRaggruppaIMovimenti()
+        Conn.Execute("delete from vendite where descrizione like 'STATTEST%'")
+        DalloStorico(Sub(st)
+                         st.codmovimento.Text = "1"
+                         st.chkreggruppa.Checked = True
+                         Aiuti.ConMessaggi(Sub() Clic(st.btn_ingrigliascarico))
+                     End Sub)
+        Assert.Equal("1 5", Valore("select concat(tipooperazione,' ',round(sum(`quantità`))) from vendite where descrizione like 'STATTEST%' and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " group by tipooperazione"))
+    End Sub
+
+    ' J23: Elimina movimenti toglie solo i movimenti filtrati, dopo la password dell'amministratore.
+    <Fact>
+    Public Sub EliminaMovimentiTogleSoloIFiltrati()
+        DalloStorico(Sub(st)
+                         st.codmovimento.Text = "2"
+                         Aiuti.ConMessaggi(Sub() Clic(st.Button2), DialogResult.Yes)
+                     End Sub)
+        Assert.Equal(0L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=2")))
+        Assert.Equal(2L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=1")))
+    End Sub
+    ' Mostra la finestra di scelta file e la chiude con il file dato, mentre gira azione.
+    Private Shared Sub ConFile(dialogo As FileDialog, file As String, azione As Action)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Assembly Is GetType(Form).Assembly AndAlso Not x.GetType().Name.Contains("MessageBox"))
+                               If d Is Nothing Then Exit Sub
+                               dialogo.FileName = file
+                               d.DialogResult = DialogResult.OK
+                               d.Close()
+                           End Sub
+        t.Start()
+        Try
+            azione()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    ' J34: Import/Export anagrafiche da CSV: l'export scrive gli articoli filtrati, l'import
+    ' aggiorna per codice i campi del file e crea gli articoli nuovi.
+    <Fact>
+    Public Sub ImportExportAnagraficheDaFileCSV()
+        Conn.Execute("delete from magazz where codice like 'INV30%'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,prezzo1) values ('INV30A','INV30 VITE','PZ',2)")
+        Dim file = Path.Combine(Path.GetTempPath(), "inv30.csv")
+        IO.File.WriteAllLines(file, {"Codice;Descrizione;Prezzo1", "INV30A;INV30 VITE;7,5", "INV30B;INV30 DADO;3"})
+        Dim esportato As String() = Nothing
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of FrmInventario)(Sub() menu.InventarioToolStripMenuItem.PerformClick(),
+            Sub(f)
+                f.Articolo.Text = "INV30"
+                Aiuti.ConMessaggi(Sub() f.ImportDaFileCSVToolStripMenuItem.PerformClick(), DialogResult.No)
+                esportato = IO.File.ReadAllLines(Path.Combine(My.Application.Info.DirectoryPath, "assets", "articoli.csv"))
+                Aiuti.ConMessaggi(Sub() ConFile(f.OpenFileDialog1, file, Sub() f.ImportDaFileCSVToolStripMenuItem.PerformClick()), DialogResult.Yes)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(2, esportato.Length)
+        Assert.StartsWith("CODICE;CODICEBARRE;DESCRIZIONE;UM1;", esportato(0))
+        Assert.StartsWith("INV30A;;INV30 VITE;PZ;", esportato(1))
+        Assert.Equal(7.5D, CDec(Valore("select prezzo1 from magazz where codice='INV30A'")))
+        Assert.Equal("INV30 DADO", Valore("select descrizione from magazz where codice='INV30B'"))
+    End Sub
+
+    ' J73: Chiudi fatture salda sul conto le registrazioni selezionate contro il conto della
+    ' causale di chiusura e le segna chiuse; Escludi chiuse le toglie dal giornale.
+    <Fact>
+    Public Sub ChiudiFattureSaldaESegnaChiuse()
+        Conn.Execute("delete from contregistrazionidett where codice in ('CLI30','RIC30','CASSA30')")
+        Conn.Execute("delete from contregistrazioni where numerodocumento='FT30' or idcausale=9130")
+        Conn.Execute("delete from contcausalidett where idcausale=9130")
+        Conn.Execute("delete from contcausali where id=9130")
+        Conn.Execute("insert into contcausali (id,descrizione) values (9130,'INCASSO30')")
+        Conn.Execute("insert into contcausalidett (idcausale,codice) values (9130,'CASSA30')")
+        Conn.Execute("insert into contregistrazioni (dataregistrazione,numerodocumento) values (curdate(),'FT30')")
+        Dim idft = CInt(Valore("select max(id) from contregistrazioni where numerodocumento='FT30'"))
+        Conn.Execute("insert into contregistrazionidett (idregistrazione,codice,importodare) values (" & idft & ",'CLI30',100)")
+        Conn.Execute("insert into contregistrazionidett (idregistrazione,codice,importoavere) values (" & idft & ",'RIC30',100)")
+        Dim righeDopo As Integer = -1
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of frmcontricerca)(Sub() menu.PrimanotaPDToolStripMenuItem.PerformClick(),
+            Sub(g)
+                g.codice.Text = "CLI30"
+                Clic(g.Aggiorna)
+                g.griglia.ClearSelection()
+                g.griglia.Rows(0).Selected = True
+                g.IdCausaleChiusura.Text = "9130"
+                Aiuti.ConMessaggi(Sub() Clic(g.Button6), DialogResult.Yes)
+                g.EscludiFattureChiuse.Checked = True
+                righeDopo = g.griglia.Rows.Count
+            End Sub)
+        menu.Dispose()
+        Assert.True(CBool(Valore("select giallo from contregistrazioni where id=" & idft)))
+        Dim idch = CInt(Valore("select id from contregistrazioni where idcausale=9130 and giallo=1"))
+        Assert.Equal(100D, CDec(Valore("select importoavere from contregistrazionidett where idregistrazione=" & idch & " and codice='CLI30'")))
+        Assert.Equal(100D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idch & " and codice='CASSA30'")))
+        Assert.Equal(0, righeDopo)
+    End Sub
+
+    ' J73: Import registrazione da fatture elettroniche zip: la fattura del fornitore crea la sua
+    ' anagrafica e la registrazione (totale in avere al fornitore, imponibile e iva in dare).
+    <Fact>
+    Public Sub ImportRegistrazioneDaFattureElettronicheZip()
+        Conn.Execute("delete from contregistrazionidett where idregistrazione in (select id from contregistrazioni where numerodocumento='FE30')")
+        Conn.Execute("delete from contregistrazioni where numerodocumento='FE30'")
+        Conn.Execute("delete from clienti where partitaiva='01234567897'")
+        Dim xml = "<?xml version=""1.0"" encoding=""UTF-8""?><p:FatturaElettronica versione=""FPR12"" xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><DatiTrasmissione><IdTrasmittente><IdPaese>IT</IdPaese><IdCodice>01234567897</IdCodice></IdTrasmittente><ProgressivoInvio>1</ProgressivoInvio><FormatoTrasmissione>FPR12</FormatoTrasmissione><CodiceDestinatario>0000000</CodiceDestinatario></DatiTrasmissione>" &
+            "<CedentePrestatore><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>01234567897</IdCodice></IdFiscaleIVA><CodiceFiscale>01234567897</CodiceFiscale><Anagrafica><Denominazione>FORNITORE FE30</Denominazione></Anagrafica><RegimeFiscale>RF01</RegimeFiscale></DatiAnagrafici><Sede><Indirizzo>VIA ROMA</Indirizzo><NumeroCivico>1</NumeroCivico><CAP>00100</CAP><Comune>ROMA</Comune><Provincia>RM</Provincia><Nazione>IT</Nazione></Sede></CedentePrestatore>" &
+            "<CessionarioCommittente><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>09876543217</IdCodice></IdFiscaleIVA><Anagrafica><Denominazione>NOI</Denominazione></Anagrafica></DatiAnagrafici><Sede><Indirizzo>VIA MILANO</Indirizzo><CAP>20100</CAP><Comune>MILANO</Comune><Nazione>IT</Nazione></Sede></CessionarioCommittente></FatturaElettronicaHeader>" &
+            "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><TipoDocumento>TD01</TipoDocumento><Divisa>EUR</Divisa><Data>2026-03-10</Data><Numero>FE30</Numero><ImportoTotaleDocumento>122.00</ImportoTotaleDocumento></DatiGeneraliDocumento></DatiGenerali>" &
+            "<DatiBeniServizi><DettaglioLinee><NumeroLinea>1</NumeroLinea><Descrizione>MERCE</Descrizione><PrezzoUnitario>100.00</PrezzoUnitario><PrezzoTotale>100.00</PrezzoTotale><AliquotaIVA>22.00</AliquotaIVA></DettaglioLinee><DatiRiepilogo><AliquotaIVA>22.00</AliquotaIVA><ImponibileImporto>100.00</ImponibileImporto><Imposta>22.00</Imposta></DatiRiepilogo></DatiBeniServizi></FatturaElettronicaBody></p:FatturaElettronica>"
+        Dim zip = Path.Combine(Path.GetTempPath(), "fe30.zip")
+        IO.File.Delete(zip)
+        Using z = IO.Compression.ZipFile.Open(zip, IO.Compression.ZipArchiveMode.Create)
+            Using w As New StreamWriter(z.CreateEntry("IT01234567897_00001.xml").Open())
+                w.Write(xml)
+            End Using
+        End Using
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of frmcontricerca)(Sub() menu.PrimanotaPDToolStripMenuItem.PerformClick(),
+            Sub(g) Aiuti.ConMessaggi(Sub() ConFile(g.OpenFileDialog1, zip, Sub() g.ImportRegistrazioneDaFattureElettronicheZipToolStripMenuItem.PerformClick())))
+        menu.Dispose()
+        Dim fornitore = CInt(Valore("select codice from clienti where partitaiva='01234567897'"))
+        Dim idreg = CInt(Valore("select id from contregistrazioni where numerodocumento='FE30'"))
+        Assert.Equal(122D, CDec(Valore("select importoavere from contregistrazionidett where idregistrazione=" & idreg & " and sottoconto=" & fornitore)))
+        Assert.Equal(100D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idreg & " and codice='0301001'")))
+        Assert.Equal(22D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idreg & " and codice='0116002'")))
+    End Sub
+
+    ' J23: Invia transazioni Promoshop manda ogni scontrino filtrato con carta fidelity al servizio
+    ' punti all'indirizzo dell'impostazione UrlPromoshop (qui un ascolto su 127.0.0.1).
+    <Fact>
+    Public Sub InviaTransazioniPromoshop()
+        Directory.CreateDirectory(Path.Combine(My.Application.Info.DirectoryPath, "assets"))
+        IO.File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "assets", "promoshop.ini"), {"az_http=AZ30", "password_http=PW30"})
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim impostazioni = CType(GetType(frmmenu).Assembly.GetType("Welvovik.My.MySettings").GetProperty("Default", Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        impostazioni("UrlPromoshop") = "http://127.0.0.1:" & CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port & "/assegna_punti.asp"
+        Dim richiesta As String = ""
+        Dim t = Tasks.Task.Run(Sub()
+                                   Using c = ascolto.AcceptTcpClient(), r As New StreamReader(c.GetStream()), w As New StreamWriter(c.GetStream())
+                                       richiesta = r.ReadLine()
+                                       w.Write("HTTP/1.0 200 OK" & vbCrLf & vbCrLf & "{""match"":""OK""}")
+                                   End Using
+                               End Sub)
+        Dim testi As List(Of String) = Nothing
+        DalloStorico(Sub(st) testi = Aiuti.ConMessaggi(Sub() st.InviaTransazioniToolStripMenuItem.PerformClick()))
+        ascolto.Stop()
+        Assert.Equal({"Transazioni inviate: 1 di 1"}, testi.ToArray)
+        Assert.Contains("az=AZ30&card=CARTA30&data_ora=2026-03-05%2000:00:00&cassa=1&scontrino=7&importo=10&sec=", richiesta)
+    End Sub
+End Class

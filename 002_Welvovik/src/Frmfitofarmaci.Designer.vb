@@ -229,7 +229,7 @@ Partial Class Frmfitofarmaci
         Me.tipomov.Name = "tipomov"
         Me.tipomov.Size = New System.Drawing.Size(100, 20)
         Me.tipomov.TabIndex = 51
-        Me.tipomov.Tipo = Welvovik.TestoG.Data
+        Me.tipomov.Tipo = Welvovik.TestoG.Stringa
         '
         'idarticolo
         '

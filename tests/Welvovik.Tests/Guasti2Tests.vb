@@ -66,4 +66,28 @@ Public Class Guasti2Tests
         menu.Dispose()
         Assert.Equal("9909001", Valore("select codice from contpiano where descrizione='CONTO GUASTI'"))
     End Sub
+
+    ' Punto 10: la scheda fitofarmaci riaperta dal registro si salva dopo aver scritto il tipo movimento.
+    <Fact>
+    Public Sub FitofarmaciSalvaLaSchedaRiaperta()
+        Conn.Execute("delete from magazz where codice='GUA10'")
+        Conn.Execute("insert into magazz (codice, descrizione) values ('GUA10','RAMEICO')")
+        Conn.Execute("delete from registrocaricoscaricofitofarmaci")
+        Conn.Execute("insert into registrocaricoscaricofitofarmaci (idarticolo, datacaricoscarico, tipomov, quantitacarico) select id, curdate(), '2', 3 from magazz where codice='GUA10'")
+        Dim menu As New frmmenu
+        Dim messaggi As New List(Of String)
+        ConMaschera(Of frmFitosanitariregistro)(Sub() menu.ToolStripMenuItem69.PerformClick(),
+            Sub(r) ConMaschera(Of Frmfitofarmaci)(
+                Sub() r.griglia.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r.griglia, {New DataGridViewCellEventArgs(1, 0)}),
+                Sub(f)
+                    f.tipomov.Focus()
+                    f.tipomov.Text = "1"
+                    f.btn_salva.Focus()
+                    messaggi = ConMessaggi(Sub() Clic(f.btn_salva))
+                End Sub))
+        menu.Dispose()
+        Assert.Empty(messaggi)
+        Assert.Equal("1", Valore("select tipomov from registrocaricoscaricofitofarmaci"))
+        Assert.Equal(Today, CDate(Valore("select datacaricoscarico from registrocaricoscaricofitofarmaci")))
+    End Sub
 End Class

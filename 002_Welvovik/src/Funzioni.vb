@@ -211,7 +211,7 @@ Public Module Funzioni
                 Dim nomeControl As String = UCase(ctl.Name)
                 If nomeProprieta = nomeControl Then
                     Dim myControl As Control = ctl
-                    If proprieta.PropertyType.Name = "Boolean" Then
+                    If proprieta.PropertyType.FullName.Contains("System.Boolean") Then
                         Dim myCheck As New CheckBox
                         myCheck = myControl
                         myCheck.Checked = proprieta.GetValue(oggetto)

@@ -90,4 +90,22 @@ Public Class Guasti2Tests
         Assert.Equal("1", Valore("select tipomov from registrocaricoscaricofitofarmaci"))
         Assert.Equal(Today, CDate(Valore("select datacaricoscarico from registrocaricoscaricofitofarmaci")))
     End Sub
+
+    ' Punto 11: il documento riaperto con Ristampa mostra le caselle spuntate, non "True" come testo.
+    <Fact>
+    Public Sub RistampaMostraLeCaselleDelDocumento()
+        Conn.Execute("delete from fatturedati where numdoc='GUA11'")
+        Conn.Execute("insert into fatturedati (numdoc, datadoc, codcliente, tipodocumento, dizione, tipomovimento, flagdatiddt, soggettoemittente) values ('GUA11', curdate(), 0, 'ORDINE', 'ORDINE', 0, 1, 1)")
+        Dim id = CInt(Valore("select idnumber from fatturedati where numdoc='GUA11'"))
+        Dim menu As New frmmenu
+        Dim caselle As String = ""
+        ConMaschera(Of frmFatturaRichiamaRistampa)(Sub() menu.RistampaDocumentiToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.idfattura.Text = id
+                ConMaschera(Of frmfattura)(Sub() Clic(r.btn_ristampa),
+                    Sub(f) caselle = f.flagdatiddt.Text & "=" & f.flagdatiddt.Checked & "|" & f.soggettoemittente.Text & "=" & f.soggettoemittente.Checked)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("Stampa dati accompagnatori=True|Soggetto emittente FE=True", caselle)
+    End Sub
 End Class

@@ -31,6 +31,18 @@ Partial Public Class FrmArticolovendita
             If cli IsNot Nothing AndAlso cli.Listino = 3 Then pr = art.Prezzo3
             If ParametriObj.TrattamentoIvaADebito Then pr = pr / (1 + CercaCodiceIva(art.CodiceIva) / 100)
             prezzo.Text = Format(pr, SFormatop)
+            prezzo1.Text = Format(art.Prezzo1, SFormatop)
+            prezzo2.Text = Format(art.Prezzo2, SFormatop)
+            prezzo3.Text = Format(art.Prezzo3, SFormatop)
+            If art.ultimadtve.HasValue Then DataUltima.Text = Format(art.ultimadtve.Value, "dd/MM/yyyy")
+            ' The customer's last sale of the article (causal 1), as FrmInventario reads it.
+            Dim st = db.Storicos.Where(Function(x) x.Tipomov = 1).Where(Function(x) x.IdArticolo = id).Where(Function(x) x.CodCliFor = cod).OrderByDescending(Function(x) x.data).FirstOrDefault
+            If st IsNot Nothing Then
+                PrezzoUltimo.Text = Format(Nulloto0(st.prezzou), SFormatop)
+                sconto1ultimo.Text = Nulloto0(st.ScontoV1)
+                sconto2ultimo.Text = Nulloto0(st.ScontoV2)
+                lbl_ultimoscaricocliente.Text = "Ultimo scarico cliente" & vbCrLf & Format(st.data, "dd/MM/yyyy") & "  " & Format(Nulloto0(st.quantita), "0.###") & " x " & Format(Nulloto0(st.prezzou), SFormatop)
+            End If
         End Using
     End Sub
 

@@ -14,6 +14,9 @@ if [ -n "$missing" ]; then
   apt-get update -qq
   apt-get install -y -qq $missing >/dev/null
 fi
+# Stampaxlsx prints only where Excel's ProgId is registered, as an Office install does on
+# Windows; here the Office stand-in serves it, so its key goes in Mono's machine registry.
+mkdir -p /etc/mono/registry/ClassesRoot/excel.application
 # The program was written for MySQL 5.1 on Windows: lax mode ('' into numeric and date columns)
 # and table names in any case (it writes NomiUtenti and nomiutenti alike).
 CNF=/etc/mysql/mariadb.conf.d/99-welvovik.cnf

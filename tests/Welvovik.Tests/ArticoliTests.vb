@@ -261,18 +261,23 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J24_RegistroHaccpSenzaModelloLoDiceEFinisce()
+    Public Sub J24_RegistroHaccpScriveIlPdfDalModello()
         Dim testi As New List(Of String)
+        Dim pdf = Path.Combine(My.Application.Info.DirectoryPath, "assets", "haccpallegato1b.pdf")
+        File.Delete(pdf)
         Modale(Of Frmstorico)(Sub()
                                   Dim st As New Frmstorico
                                   st.ShowDialog()
                                   st.Dispose()
                               End Sub,
-            Sub(st) st.RegistroHACCPToolStripMenuItem.PerformClick(), testi:=testi)
-        Assert.Equal(2, testi.Count)
-        Assert.Contains("haccpallegato1b", testi(0))
-        Assert.Contains("non trovato", testi(0))
-        Assert.Equal("Stampa completata", testi(1))
+            Sub(st)
+                Try
+                    st.RegistroHACCPToolStripMenuItem.PerformClick()
+                Catch ex As System.ComponentModel.Win32Exception ' nessun programma per aprire il PDF
+                End Try
+            End Sub, testi:=testi)
+        Assert.DoesNotContain(testi, Function(t) t.Contains("non trovato"))
+        Assert.StartsWith("%PDF", File.ReadAllText(pdf).Substring(0, 4))
     End Sub
 
     <Fact>

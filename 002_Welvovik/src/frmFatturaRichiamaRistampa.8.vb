@@ -152,7 +152,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         settings.PrinterName = nomeStampante
         settings.DefaultPageSettings.Landscape = True
     End Sub
-    Private Sub WebBrowser1_PrintDocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs)
+    Private Sub WebBrowser1_PrintDocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         Console.WriteLine("La stampa è stata completata.")
     End Sub
     Private Sub ResetColonneToolStripMenuItem_Click(sender As Object, e As EventArgs)

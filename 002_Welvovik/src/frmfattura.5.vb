@@ -24,7 +24,7 @@ Partial Public Class frmfattura
         calcoli()
     End Sub
 
-    Private Sub chkricalcolatotali_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkricalcolatotali_CheckedChanged(sender As Object, e As EventArgs) Handles chkricalcolatotali.CheckedChanged
         calcoli()
     End Sub
 End Class

@@ -83,18 +83,18 @@ Partial Public Class frmfattura
         f.Dispose()
     End Sub
 
-    Private Sub grigliatipodocumento_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Sub grigliatipodocumento_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles grigliatipodocumento.ColumnWidthChanged
 
         ScriviLarghezzaColonne(grigliatipodocumento)
     End Sub
 
-    Private Sub grigliatipodocumento_SelectionChanged(sender As Object, e As EventArgs)
+    Private Sub grigliatipodocumento_SelectionChanged(sender As Object, e As EventArgs) Handles grigliatipodocumento.SelectionChanged
         If Not IsNothing(grigliatipodocumento.CurrentRow) Then
             tipodocumentofe.Text = grigliatipodocumento.CurrentRow.Cells("codice").Value
         End If
     End Sub
 
-    Private Sub tipodocumentofe_TextChanged(sender As Object, e As EventArgs)
+    Private Sub tipodocumentofe_TextChanged(sender As Object, e As EventArgs) Handles tipodocumentofe.TextChanged
         Dim rs As New ADODB.Recordset
 
         ' The heading comes from fe_tipodocumento only for DIFFERITA and IMMEDIATA. Single quotes
@@ -195,7 +195,7 @@ Partial Public Class frmfattura
         calcoli()
     End Sub
 
-    Private Sub aliquotaritenuta_TextChanged_1(sender As Object, e As EventArgs)
+    Private Sub aliquotaritenuta_TextChanged_1(sender As Object, e As EventArgs) Handles aliquotaritenuta.TextChanged
         calcoli()
     End Sub
 
@@ -203,7 +203,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub importoritenuta_TextChanged(sender As Object, e As EventArgs)
+    Private Sub importoritenuta_TextChanged(sender As Object, e As EventArgs) Handles importoritenuta.TextChanged
         calcoli()
     End Sub
 
@@ -222,7 +222,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub nordine_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub nordine_KeyDown(sender As Object, e As KeyEventArgs) Handles nordine.KeyDown
         Dim rs As New ADODB.Recordset
         If e.KeyCode = Keys.F2 Then
             ' F2 offers the customer's stored order number, the same way as for the CIG.
@@ -252,7 +252,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub codicecup_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub codicecup_KeyDown(sender As Object, e As KeyEventArgs) Handles codicecup.KeyDown
         Dim rs As New ADODB.Recordset
         If e.KeyCode = Keys.F2 Then
             ' Limits the distinct CUP values to those of the current customer.
@@ -396,7 +396,7 @@ Partial Public Class frmfattura
 
     End Sub
 
-    Private Sub IdDocumentoCollegato_TextChanged(sender As Object, e As EventArgs)
+    Private Sub IdDocumentoCollegato_TextChanged(sender As Object, e As EventArgs) Handles IdDocumentoCollegato.TextChanged
         Using ndb = New Welvovik0.DBWelvovik
             ' Only a matching invoice fills the linked date and number. If none matches, the
             ' fields keep their previous values.
@@ -410,7 +410,7 @@ Partial Public Class frmfattura
         End Using
     End Sub
 
-    Private Sub chkSTampologhiaggiuntivi_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkSTampologhiaggiuntivi_CheckedChanged(sender As Object, e As EventArgs) Handles chkSTampologhiaggiuntivi.CheckedChanged
         ' Stores the checkbox state as a default for this PC, identified by IdentificativoPc.
         ScriviValoredefault("chkSTampologhiaggiuntivi", chkSTampologhiaggiuntivi.Checked, IdentificativoPc)
 

@@ -7,7 +7,7 @@ Partial Public Class frmfatturamodulo
     ''' <summary>
     ''' Load runs the form's whole life: load the logo, print, then close.
     ''' </summary>
-    Private Sub frmSchedaMolitura_Load(sender As Object, e As EventArgs)
+    Private Sub frmSchedaMolitura_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' The logo is optional. If logo.png is missing from assets beside the executable, PicLogo
         ' keeps its design-time image and printing still goes ahead.

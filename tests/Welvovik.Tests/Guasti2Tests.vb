@@ -129,4 +129,26 @@ Public Class Guasti2Tests
         menu.Dispose()
         Assert.Equal("5,00|4,50|4,00|20/11/2026|4,80|10", letto)
     End Sub
+
+    ' Punto 14: il tipo documento FE scelto sulla fattura ne cambia la dicitura (tipodocumentofe
+    ' di nuovo unito al suo TextChanged).
+    <Fact>
+    Public Sub FatturaTipoDocumentoFeCambiaLaDicitura()
+        Conn.Execute("delete from fe_tipodocumento where codice='TD04'")
+        Conn.Execute("insert into fe_tipodocumento (codice, descrizione) values ('TD04','NOTA DI CREDITO')")
+        Conn.Execute("delete from magazz where codice='GUA14'")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1) values ('GUA14','ARTICOLO FATTURA','PZ',10,5)")
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, taglia) values (1," & Cassan & ",1," & CInt(Valore("select id from magazz where codice='GUA14'")) & ",'GUA14','ARTICOLO FATTURA','PZ',1,5,'')")
+        Dim menu As New frmmenu
+        Dim dicitura As String = ""
+        ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l) ConMaschera(Of frmfattura)(Sub() ConMessaggi(Sub() Clic(l.btn_fattura)),
+                Sub(f)
+                    f.tipodocumentofe.Text = "TD04"
+                    dicitura = f.dizione.Text
+                End Sub))
+        menu.Dispose()
+        Assert.Equal("NOTA DI CREDITO", dicitura)
+    End Sub
 End Class

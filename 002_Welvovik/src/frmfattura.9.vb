@@ -31,6 +31,8 @@ Partial Public Class frmfattura
             datafattura.Text = Format(fattura.Datadoc, "dd/MM/yyyy")
             idcliente.Text = fattura.codcliente
             idagente.Text = fattura.CodAgente
+            ' tipodocumentofe.TextChanged, set by ObjectToForm after the heading, rewrites it; a reprint keeps the stored one.
+            dizione.Text = fattura.dizione
         Else
             If Not rs.BOF Then
                 lettera.Text = NullotoVuoto(rs!lettera.Value)

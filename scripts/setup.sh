@@ -17,6 +17,9 @@ fi
 # The program writes files on the user's desktop, as a Windows user always has one: make the folder
 # that Mono gives for SpecialFolder.Desktop (XDG_DESKTOP_DIR, else ~/Desktop) where it is missing.
 mkdir -p "$( . "${XDG_CONFIG_HOME:-$HOME/.config}/user-dirs.dirs" 2>/dev/null; echo "${XDG_DESKTOP_DIR:-$HOME/Desktop}")"
+# Stampaxlsx prints only where Excel's ProgId is registered, as an Office install does on
+# Windows; here the Office stand-in serves it, so its key goes in Mono's machine registry.
+mkdir -p /etc/mono/registry/ClassesRoot/excel.application
 # The program was written for MySQL 5.1 on Windows: lax mode ('' into numeric and date columns)
 # and table names in any case (it writes NomiUtenti and nomiutenti alike).
 CNF=/etc/mysql/mariadb.conf.d/99-welvovik.cnf

@@ -66,4 +66,89 @@ Public Class Guasti2Tests
         menu.Dispose()
         Assert.Equal("9909001", Valore("select codice from contpiano where descrizione='CONTO GUASTI'"))
     End Sub
+
+    ' Punto 10: la scheda fitofarmaci riaperta dal registro si salva dopo aver scritto il tipo movimento.
+    <Fact>
+    Public Sub FitofarmaciSalvaLaSchedaRiaperta()
+        Conn.Execute("delete from magazz where codice='GUA10'")
+        Conn.Execute("insert into magazz (codice, descrizione) values ('GUA10','RAMEICO')")
+        Conn.Execute("delete from registrocaricoscaricofitofarmaci")
+        Conn.Execute("insert into registrocaricoscaricofitofarmaci (idarticolo, datacaricoscarico, tipomov, quantitacarico) select id, curdate(), '2', 3 from magazz where codice='GUA10'")
+        Dim menu As New frmmenu
+        Dim messaggi As New List(Of String)
+        ConMaschera(Of frmFitosanitariregistro)(Sub() menu.ToolStripMenuItem69.PerformClick(),
+            Sub(r) ConMaschera(Of Frmfitofarmaci)(
+                Sub() r.griglia.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r.griglia, {New DataGridViewCellEventArgs(1, 0)}),
+                Sub(f)
+                    f.tipomov.Focus()
+                    f.tipomov.Text = "1"
+                    f.btn_salva.Focus()
+                    messaggi = ConMessaggi(Sub() Clic(f.btn_salva))
+                End Sub))
+        menu.Dispose()
+        Assert.Empty(messaggi)
+        Assert.Equal("1", Valore("select tipomov from registrocaricoscaricofitofarmaci"))
+        Assert.Equal(Today, CDate(Valore("select datacaricoscarico from registrocaricoscaricofitofarmaci")))
+    End Sub
+
+    ' Punto 11: il documento riaperto con Ristampa mostra le caselle spuntate, non "True" come testo.
+    <Fact>
+    Public Sub RistampaMostraLeCaselleDelDocumento()
+        Conn.Execute("delete from fatturedati where numdoc='GUA11'")
+        Conn.Execute("insert into fatturedati (numdoc, datadoc, codcliente, tipodocumento, dizione, tipomovimento, flagdatiddt, soggettoemittente) values ('GUA11', curdate(), 0, 'ORDINE', 'ORDINE', 0, 1, 1)")
+        Dim id = CInt(Valore("select idnumber from fatturedati where numdoc='GUA11'"))
+        Dim menu As New frmmenu
+        Dim caselle As String = ""
+        ConMaschera(Of frmFatturaRichiamaRistampa)(Sub() menu.RistampaDocumentiToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.idfattura.Text = id
+                ConMaschera(Of frmfattura)(Sub() Clic(r.btn_ristampa),
+                    Sub(f) caselle = f.flagdatiddt.Text & "=" & f.flagdatiddt.Checked & "|" & f.soggettoemittente.Text & "=" & f.soggettoemittente.Checked)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("Stampa dati accompagnatori=True|Soggetto emittente FE=True", caselle)
+    End Sub
+
+    ' Punto 12: la finestra di riga di vendita mostra i prezzi 1-3, la data dell'ultimo scarico e
+    ' l'ultimo scarico al cliente.
+    <Fact>
+    Public Sub RigaDiVenditaMostraPrezziEUltimoScarico()
+        Conn.Execute("delete from magazz where codice='GUA12'")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, prezzo2, prezzo3, ultimadtve) values ('GUA12','ARTICOLO RIGA','PZ',10,5,4.5,4,'2026-11-20')")
+        Dim id = CInt(Valore("select id from magazz where codice='GUA12'"))
+        Conn.Execute("insert into storico (idarticolo, codice, descrizione, data, quantita, prezzou, scontov1, tipomov, segno, codclifor) values (" & id & ",'GUA12','ARTICOLO RIGA','2026-11-20',2,4.8,10,1,-1,0)")
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Dim menu As New frmmenu
+        Dim letto As String = ""
+        ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l)
+                l.Chiave.Text = "GUA12"
+                ConMaschera(Of FrmArticolovendita)(Sub() Clic(l.ricerca),
+                    Sub(v) letto = String.Join("|", CDec(v.prezzo1.Text), CDec(v.prezzo2.Text), CDec(v.prezzo3.Text), v.DataUltima.Text, CDec(v.PrezzoUltimo.Text), v.sconto1ultimo.Text))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("5,00|4,50|4,00|20/11/2026|4,80|10", letto)
+    End Sub
+
+    ' Punto 14: il tipo documento FE scelto sulla fattura ne cambia la dicitura (tipodocumentofe
+    ' di nuovo unito al suo TextChanged).
+    <Fact>
+    Public Sub FatturaTipoDocumentoFeCambiaLaDicitura()
+        Conn.Execute("delete from fe_tipodocumento where codice='TD04'")
+        Conn.Execute("insert into fe_tipodocumento (codice, descrizione) values ('TD04','NOTA DI CREDITO')")
+        Conn.Execute("delete from magazz where codice='GUA14'")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1) values ('GUA14','ARTICOLO FATTURA','PZ',10,5)")
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, taglia) values (1," & Cassan & ",1," & CInt(Valore("select id from magazz where codice='GUA14'")) & ",'GUA14','ARTICOLO FATTURA','PZ',1,5,'')")
+        Dim menu As New frmmenu
+        Dim dicitura As String = ""
+        ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l) ConMaschera(Of frmfattura)(Sub() ConMessaggi(Sub() Clic(l.btn_fattura)),
+                Sub(f)
+                    f.tipodocumentofe.Text = "TD04"
+                    dicitura = f.dizione.Text
+                End Sub))
+        menu.Dispose()
+        Assert.Equal("NOTA DI CREDITO", dicitura)
+    End Sub
 End Class

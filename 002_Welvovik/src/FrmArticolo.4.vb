@@ -67,6 +67,10 @@ Partial Public Class FrmArticolo
         Codice.Focus()
     End Sub
 
+    Private Sub FrmArticolo_Enter(sender As Object, e As EventArgs) Handles Me.Enter
+
+    End Sub
+
     ' Un tasto premuto sulla scheda (KeyPress) la segna modificata: chiudendo senza salvare si chiede conferma.
     Private Sub FrmArticolo_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If FlagModifica Then

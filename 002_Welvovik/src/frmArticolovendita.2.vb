@@ -1,4 +1,4 @@
-Imports ADODB
+﻿Imports ADODB
 Imports System.Math
 Imports Welvovik.mylibreria
 Imports Newtonsoft.Json
@@ -606,5 +606,271 @@ Partial Public Class FrmArticolovendita
 
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Ultime vendite / Ultimi carichi: the article's latest movements of that sign (storico, -1
+    ''' sales, +1 loads) in FrmElenco; a double click there opens the movement (Flag "storico").
+    ''' </summary>
+    Private Sub ElencoMovimentiArticolo(segno As Integer, titolo As String)
+        Dim f As New FrmElenco
+        f.Flag = "storico"
+        f.Text = titolo & " " & CODICE.Text & " " & descrizione.Text
+        f.griglia.ColumnCount = 8
+        Dim intestazioni() As String = {"Id", "Data", "Documento", "Numero", "Cliente/Fornitore", "Quantità", "Prezzo", "Costo"}
+        For i As Integer = 0 To 7
+            f.griglia.Columns(i).HeaderText = intestazioni(i)
+        Next
+        f.griglia.Columns(0).Visible = False
+        Dim rs As New ADODB.Recordset
+        rs.Open("select storico.idnum, storico.data, storico.tipodocumento, storico.numerodoc, clienti.ragione, storico.quantita, storico.prezzou, storico.costou from storico left join clienti on clienti.codice=storico.codclifor where storico.idarticolo=" & CdblX(idarticolo.Text) & " and storico.segno=" & segno & " order by storico.data desc, storico.idnum desc limit 50", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        Do Until rs.EOF
+            f.griglia.Rows.Add(rs.Fields("idnum").Value, Format(rs.Fields("data").Value, "d"), NullotoVuoto(rs.Fields("tipodocumento").Value), NullotoVuoto(rs.Fields("numerodoc").Value), NullotoVuoto(rs.Fields("ragione").Value), Format(Nulloto0(rs.Fields("quantita").Value), "0.###"), Format(Nulloto0(rs.Fields("prezzou").Value), SFormatop), Format(Nulloto0(rs.Fields("costou").Value), SFormatop))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ElencoMovimentiArticolo(-1, "Ultime vendite")
+    End Sub
+
+    Private Sub Btn_ultimiacquisti_Click(sender As Object, e As EventArgs) Handles Btn_ultimiacquisti.Click
+        ElencoMovimentiArticolo(1, "Ultimi carichi")
+    End Sub
+
+    ''' <summary>"C" beside the four discounts clears them.</summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        sconto1.Text = ""
+        sconto2.Text = ""
+        sconto3.Text = ""
+        sconto4.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' The article's lots that still hold stock (loads minus sales in storico), the earliest
+    ''' expiry first.
+    ''' </summary>
+    Private Function LottiDisponibili() As ADODB.Recordset
+        Dim rs As New ADODB.Recordset
+        rs.Open("select lotto, max(datascadenza) as scadenza, sum(quantita*segno) as quantita from storico where idarticolo=" & CdblX(idarticolo.Text) & " and lotto<>'' group by lotto having sum(quantita*segno)>0 order by max(datascadenza), lotto", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        Return rs
+    End Function
+
+    ''' <summary>Lotti: shows the lots with stock in the grid beside the sizes; a double click takes one.</summary>
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        griglialotti.Rows.Clear()
+        griglialotti.ColumnCount = 3
+        griglialotti.Columns(0).Name = "lotto"
+        griglialotti.Columns(1).Name = "scadenza"
+        griglialotti.Columns(2).Name = "quantita"
+        griglialotti.Columns(0).HeaderText = "Lotto"
+        griglialotti.Columns(1).HeaderText = "Scadenza"
+        griglialotti.Columns(2).HeaderText = "Quantità"
+        Dim rs = LottiDisponibili()
+        Do Until rs.EOF
+            griglialotti.Rows.Add(rs.Fields("lotto").Value, If(IsDBNull(rs.Fields("scadenza").Value), "", Format(rs.Fields("scadenza").Value, "d")), Format(Nulloto0(rs.Fields("quantita").Value), "0.###"))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        griglialotti.Visible = True
+        LeggilarghezzaColonne(griglialotti)
+    End Sub
+
+    ''' <summary>The button beside the article data takes the first lot with stock (earliest expiry).</summary>
+    Private Sub btn_primodisponibile_Click(sender As Object, e As EventArgs) Handles btn_primodisponibile.Click
+        Dim rs = LottiDisponibili()
+        If Not rs.EOF Then
+            lotto.Text = rs.Fields("lotto").Value
+            If Not IsDBNull(rs.Fields("scadenza").Value) Then Scadenza.Text = Format(rs.Fields("scadenza").Value, "d")
+        End If
+        rs.Close()
+    End Sub
+
+    Private Sub griglialotti_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles griglialotti.CellDoubleClick, griglialotti.CellContentClick
+        If e.RowIndex < 0 Then Exit Sub
+        lotto.Text = Convert.ToString(griglialotti.Rows(e.RowIndex).Cells("lotto").Value)
+        Scadenza.Text = Convert.ToString(griglialotti.Rows(e.RowIndex).Cells("scadenza").Value)
+    End Sub
+
+    Private Sub griglialotti_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles griglialotti.CellMouseDown
+
+    End Sub
+
+    Private Sub griglialotti_MouseDown(sender As Object, e As MouseEventArgs) Handles griglialotti.MouseDown
+
+    End Sub
+
+    Private Sub griglie_ColumnWidthChanged(sender As Object, e As DataGridViewColumnEventArgs) Handles griglialotti.ColumnWidthChanged, griglianumeroseriale.ColumnWidthChanged, grigliataglie.ColumnWidthChanged
+        ' Only the widths the user gives, not those set while the grid is filled.
+        If Me.Visible Then ScriviLarghezzaColonne(sender)
+    End Sub
+
+    Private Sub CODICE_Click(sender As Object, e As EventArgs) Handles CODICE.Click, idarticolo.Click, disponibilità.Click, scaffale.Click, lblcodicebarre.Click, PictureBox1.Click
+
+    End Sub
+
+    Private Sub CODICE_TextChanged(sender As Object, e As EventArgs) Handles CODICE.TextChanged, disponibilità.TextChanged, prezzo.TextChanged, prezzo3IE.TextChanged, quantità.TextChanged, Numeroseriale.TextChanged
+
+    End Sub
+
+    Private Sub GroupBoxPrezzi_Enter(sender As Object, e As EventArgs) Handles GroupBoxPrezzi.Enter, grigliataglie.Enter
+
+    End Sub
+
+    Private Sub scaffale_LostFocus(sender As Object, e As EventArgs) Handles scaffale.LostFocus, codicebarre.LostFocus
+
+    End Sub
+
+    Private Sub lblcodicebarre_DoubleClick(sender As Object, e As EventArgs) Handles lblcodicebarre.DoubleClick
+
+    End Sub
+
+    Private Sub griglianumeroseriale_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles griglianumeroseriale.CellContentClick, grigliataglie.CellContentClick
+
+    End Sub
+
+    ''' <summary>
+    ''' Numero seriale (F2), or a double click: the serials loaded for this article (storico, +1),
+    ''' in the program's list of values.
+    ''' </summary>
+    Private Sub Numeroseriale_KeyDown(sender As Object, e As KeyEventArgs) Handles Numeroseriale.KeyDown
+        If e.KeyCode = Keys.F2 Then TabellaDistinct(sender, "storico", "numeroseriale", True, " and idarticolo=" & CdblX(idarticolo.Text) & " and segno=1 and numeroseriale<>''", "")
+    End Sub
+
+    Private Sub Numeroseriale_DoubleClick(sender As Object, e As EventArgs) Handles Numeroseriale.DoubleClick
+        Numeroseriale_KeyDown(sender, New KeyEventArgs(Keys.F2))
+    End Sub
+
+    ''' <summary>A serial typed in the list of serials sets the quantity to the serials given.</summary>
+    Private Sub griglianumeroseriale_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles griglianumeroseriale.CellEndEdit
+        Dim n As Integer = griglianumeroseriale.Rows.Cast(Of DataGridViewRow).Count(Function(r) Convert.ToString(r.Cells(0).Value).Trim <> "" And Convert.ToString(r.Cells(0).Value).Trim <> Numeroseriale.Text)
+        If Numeroseriale.Text <> "" Then n += 1
+        If n > 0 Then quantità.Text = n
+    End Sub
+
+    ''' <summary>A size chosen in the grid of sizes goes into Colore/Taglia.</summary>
+    Private Sub grigliataglie_SelectionChanged(sender As Object, e As EventArgs) Handles grigliataglie.SelectionChanged, grigliataglie.Click
+        If grigliataglie.CurrentRow Is Nothing Or Not grigliataglie.Columns.Contains("taglia") Then Exit Sub
+        taglia.Text = Convert.ToString(grigliataglie.CurrentRow.Cells("taglia").Value)
+    End Sub
+
+    ''' <summary>"/" beside the price: the amount typed is the line's total, divided by the quantity.</summary>
+    Private Sub btn_dividi_Click(sender As Object, e As EventArgs) Handles btn_dividi.Click
+        If CdblX(quantità.Text) = 0 Then Exit Sub
+        prezzo.Text = Format(CdblX(prezzo.Text) / CdblX(quantità.Text), SFormatop)
+    End Sub
+
+    ''' <summary>Da ordinare: puts the article, with the quantity of the line, in the reorder list.</summary>
+    Private Sub btn_inserisciinordine_Click(sender As Object, e As EventArgs) Handles btn_inserisciinordine.Click
+        Dim r As Tuple(Of Boolean, String) = InserisciinDaOrdinare(CInt(CdblX(idarticolo.Text)), CDec(If(CdblX(quantità.Text) = 0, 1, CdblX(quantità.Text))))
+        MsgBox(r.Item2, If(r.Item1, MsgBoxStyle.Information, MsgBoxStyle.Critical))
+    End Sub
+
+    ''' <summary>Scheda articolo (F4): the article's card.</summary>
+    Private Sub btn_schedaarticolo_Click(sender As Object, e As EventArgs) Handles btn_schedaarticolo.Click
+        Dim f As New FrmArticolo
+        f.id.Text = CdblX(idarticolo.Text)
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ''' <summary>Cod. fornitore da: the supplier's name beside it, as the customer codes of the program.</summary>
+    Private Sub codfornitoreda_TextChanged(sender As Object, e As EventArgs) Handles codfornitoreda.TextChanged
+        IdClienteModifica(sender, ragioneCli)
+    End Sub
+
+    ''' <summary>The barcode drawn under the article's buttons.</summary>
+    Private Sub codicebarre_TextChanged(sender As Object, e As EventArgs) Handles codicebarre.TextChanged
+        If Pic_codicebarre Is Nothing Then Exit Sub
+        Pic_codicebarre.Image = Nothing
+        If codicebarre.Text.Trim = "" Then Exit Sub
+        Try
+            Dim w As New ZXing.BarcodeWriter With {.Format = ZXing.BarcodeFormat.CODE_128}
+            w.Options = New ZXing.Common.EncodingOptions With {.Width = Pic_codicebarre.Width, .Height = Pic_codicebarre.Height, .PureBarcode = True}
+            Pic_codicebarre.Image = New Bitmap(w.Write(codicebarre.Text.Trim))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>A double click on the picture opens the article's document (docum folder), as the card does.</summary>
+    Private Sub PictureBox1_DoubleClick(sender As Object, e As EventArgs) Handles PictureBox1.DoubleClick
+        Dim rs As New ADODB.Recordset
+        rs.Open("select documentofile from magazz where id=" & CdblX(idarticolo.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        If Not rs.EOF Then
+            Dim percorso As String = PercorsoArchivio & "\docum\" & NullotoVuoto(rs.Fields("documentofile").Value)
+            If NullotoVuoto(rs.Fields("documentofile").Value) <> "" AndAlso IO.File.Exists(percorso) Then Process.Start(percorso)
+        End If
+        rs.Close()
+    End Sub
+
+    ''' <summary>The price level "1", "2", "3": a click takes the next one (F3-Cambio prezzo).</summary>
+    Private Sub nPREZZO_Click(sender As Object, e As EventArgs) Handles nPREZZO.Click
+        nPREZZO.Text = CStr(CInt(CdblX(nPREZZO.Text)) Mod 3 + 1)
+    End Sub
+
+    ''' <summary>
+    ''' The price level chosen puts its price (Prezzo 1/2/3) in the line's price, net of VAT when VAT
+    ''' is charged on top, as the article's price is shown; a level with no price leaves it.
+    ''' </summary>
+    Private Sub nPREZZO_TextChanged(sender As Object, e As EventArgs) Handles nPREZZO.TextChanged
+        Dim campo As TestoG = Nothing
+        Select Case CInt(CdblX(nPREZZO.Text))
+            Case 1 : campo = prezzo1
+            Case 2 : campo = prezzo2
+            Case 3 : campo = prezzo3
+        End Select
+        If campo Is Nothing OrElse CdblX(campo.Text) = 0 Then Exit Sub
+        prezzo.Text = Format(PrezzoIvaEsclusa(CdblX(campo.Text)), SFormatop)
+    End Sub
+
+    Private Function PrezzoIvaEsclusa(pr As Decimal) As Decimal
+        If Not ParametriObj.TrattamentoIvaADebito Then Return pr
+        Dim rs As New ADODB.Recordset
+        rs.Open("select codiceiva from magazz where id=" & CdblX(idarticolo.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        If Not rs.EOF Then pr = pr / (1 + CercaCodiceIva(Nulloto0(rs.Fields("codiceiva").Value)) / 100)
+        rs.Close()
+        Return pr
+    End Function
+
+    ''' <summary>Prezzo 1/2/3 shown again VAT excluded ("i.e.") beside each.</summary>
+    Private Sub prezzo1_TextChanged(sender As Object, e As EventArgs) Handles prezzo1.TextChanged, prezzo2.TextChanged, prezzo3.TextChanged
+        Dim ie As TestoG = If(sender Is prezzo1, prezzo1IE, If(sender Is prezzo2, prezzo2IE, prezzo3IE))
+        If ie Is Nothing Then Exit Sub
+        ie.Text = If(CdblX(sender.Text) = 0, "", Format(PrezzoIvaEsclusa(CdblX(sender.Text)), SFormatop))
+    End Sub
+
+    ''' <summary>"+" beside the PFU levy adds it to the line's price (the sale takes it out again as its own line).</summary>
+    Private Sub pfu_btn_Click(sender As Object, e As EventArgs) Handles pfu_btn.Click
+        prezzo.Text = Format(CdblX(prezzo.Text) + CdblX(pfu_valore.Text), SFormatop)
+    End Sub
+
+    ''' <summary>The keys of the form's foot line, from the quantity: F3 price level, F4 article card, F6 cost.</summary>
+    Private Sub quantità_KeyDown(sender As Object, e As KeyEventArgs) Handles quantità.KeyDown
+        Select Case e.KeyCode
+            Case Keys.F3 : nPREZZO_Click(nPREZZO, e)
+            Case Keys.F4 : btn_schedaarticolo_Click(btn_schedaarticolo, e)
+            Case Keys.F6 : MsgBox("Costo articolo: " & Format(mycosto, SFormatop), MsgBoxStyle.Information)
+        End Select
+    End Sub
+
+    Private Sub quantità_KeyPress(sender As Object, e As KeyPressEventArgs) Handles quantità.KeyPress
+
+    End Sub
+
+    ''' <summary>
+    ''' Leaving the quantity: the highest price level whose quantity (the small field beside Prezzo
+    ''' 1/2/3) the quantity reaches becomes the line's price level.
+    ''' </summary>
+    Private Sub quantità_LostFocus(sender As Object, e As EventArgs) Handles quantità.LostFocus
+        Dim soglie() As TestoG = {prezzoquantita1, prezzoquantita2, prezzoquantita3}
+        For n As Integer = 3 To 1 Step -1
+            If CdblX(soglie(n - 1).Text) > 0 And CdblX(quantità.Text) >= CdblX(soglie(n - 1).Text) Then
+                nPREZZO.Text = n
+                Exit For
+            End If
+        Next
     End Sub
 End Class

@@ -1,0 +1,195 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' La finestra di riga (FrmArticolovendita) e la chiusura della vendita (FrmArticoloScaricoUscita),
+''' issue 28, aperte come fa il programma: frmmenu, Scarico-Emissione doc., la lista, il codice e
+''' Ricerca (la riga) o Scarico F9 (la chiusura). Articolo VRTEST1, clienti 92801 e 92802.
+''' </summary>
+Public Class VenditaRigaTests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(Path.GetDirectoryName(GetType(frmLogin).Assembly.Location), "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        TipoUtente = 1
+        Sottocassan = 1
+        SottocassaCn = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("delete from storico where codice like 'VRTEST%'")
+        Conn.Execute("delete from ordinidett where codice like 'VRTEST%'")
+        Conn.Execute("delete from magazz where codice like 'VRTEST%'")
+        Conn.Execute("delete from clienti where codice in (92801, 92802)")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, prezzo2, prezzo3, costo, codiceiva) values ('VRTEST1', 'ARTICOLO RIGA', 'PZ', 20, 10, 8, 6, 4, 0)")
+        Conn.Execute("insert into clienti (codice, ragione, indirizzo, cap, citta, provincia, telefono, indirizzoemail) values (92801, 'ROSSI MARIO', 'VIA ROMA 1', '00100', 'ROMA', 'RM', '061234', 'rossi@prova.it'), (92802, 'FORNITORE RIGA', '', '', '', '', '', '')")
+    End Sub
+
+    Private Shared Function IdArticolo() As Integer
+        Return CInt(Valore("select id from magazz where codice='VRTEST1'"))
+    End Function
+
+    ' Apre la lista dal pulsante Scarico-Emissione doc. di frmmenu (modale), vi esegue fai, poi la chiude.
+    Private Shared Sub DallaLista(fai As Action(Of frmArticoloscarico))
+        Dim menu As New frmmenu
+        Dim errore As Exception = Nothing
+        Dim fatto As Boolean = False
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               If fatto Then Exit Sub
+                               Dim f = Application.OpenForms.OfType(Of frmArticoloscarico).FirstOrDefault(Function(x) x.Visible)
+                               If f Is Nothing Then Exit Sub
+                               fatto = True
+                               Try
+                                   fai(f)
+                               Catch ex As Exception
+                                   errore = ex
+                               End Try
+                               f.Close()
+                           End Sub
+        t.Start()
+        menu.ToolStripButton4.PerformClick()
+        t.Dispose()
+        menu.Dispose()
+        If errore IsNot Nothing Then Throw New Exception(errore.ToString())
+        Assert.True(fatto)
+    End Sub
+
+    ' La finestra di riga dell'articolo VRTEST1 (codice in Chiave e Ricerca), su cui esegue fai.
+    Private Shared Sub Riga(fai As Action(Of FrmArticolovendita))
+        DallaLista(Sub(f)
+                       f.Chiave.Text = "VRTEST1"
+                       ConMaschera(Of FrmArticolovendita)(Sub() Clic(f.ricerca), fai)
+                   End Sub)
+    End Sub
+
+    ' Le righe di FrmElenco aperto dall'azione, colonna per colonna.
+    Private Shared Function RigheElenco(azione As Action) As List(Of String)
+        Dim righe As New List(Of String)
+        ConMaschera(Of FrmElenco)(azione, Sub(f) righe = f.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value)))).ToList)
+        Return righe
+    End Function
+
+    ' Le voci dell'elenco dei valori (FrmListaGen) aperto dall'azione.
+    Private Shared Function VociElenco(azione As Action) As List(Of String)
+        Dim voci As New List(Of String)
+        ConMaschera(Of FrmListaGen)(azione, Sub(l) voci = l.Lista.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells(0).Value)).ToList)
+        Return voci
+    End Function
+
+    ' Un evento del controllo come lo dà l'utente (tasto, uscita, doppio clic su una cella).
+    Private Shared Sub Evento(c As Control, metodo As String, argomento As Object)
+        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {argomento.GetType()}, Nothing).Invoke(c, {argomento})
+    End Sub
+
+    <Fact>
+    Public Sub UltimeVenditeEUltimiCarichiElencanoIMovimentiDellArticolo()
+        Dim id = IdArticolo()
+        Conn.Execute("insert into storico (idarticolo, codice, descrizione, data, segno, quantita, prezzou, costou, codclifor, tipodocumento, numerodoc, magazzino, tipomov) values (" &
+                     id & ",'VRTEST1','ARTICOLO RIGA',curdate(),-1,2,10,4,92801,'FATTURA','7',1,1), (" & id & ",'VRTEST1','ARTICOLO RIGA',curdate(),1,5,4,4,92802,'DDT','3',1,2)")
+        Dim vendite As New List(Of String), carichi As New List(Of String)
+        Riga(Sub(v)
+                 vendite = RigheElenco(Sub() Clic(v.Button1))
+                 carichi = RigheElenco(Sub() Clic(v.Btn_ultimiacquisti))
+             End Sub)
+        Assert.Single(vendite)
+        Assert.Contains("|FATTURA|7|ROSSI MARIO|2|", vendite(0))
+        Assert.Single(carichi)
+        Assert.Contains("|DDT|3|FORNITORE RIGA|5|", carichi(0))
+    End Sub
+
+    <Fact>
+    Public Sub LottiConGiacenzaEPrimoDisponibileVannoNellaRiga()
+        Dim id = IdArticolo()
+        Conn.Execute("insert into storico (idarticolo, codice, data, segno, quantita, lotto, datascadenza, magazzino) values (" &
+                     id & ",'VRTEST1',curdate(),1,5,'L1','2027-01-01',1), (" & id & ",'VRTEST1',curdate(),-1,5,'L1','2027-01-01',1), (" &
+                     id & ",'VRTEST1',curdate(),1,3,'L2','2027-06-30',1), (" & id & ",'VRTEST1',curdate(),1,2,'L3','2026-12-31',1)")
+        Dim lotti As New List(Of String), primo As String = ""
+        Riga(Sub(v)
+                 Clic(v.Button3)
+                 Assert.True(v.griglialotti.Visible)
+                 lotti = v.griglialotti.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells("lotto").Value) & "=" & Convert.ToString(r.Cells("quantita").Value)).ToList
+                 Clic(v.btn_primodisponibile)
+                 primo = v.lotto.Text
+                 Evento(v.griglialotti, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, 1))
+                 v.quantità.Text = "1"
+                 ConMessaggi(Sub() Clic(v.btn_ok))
+             End Sub)
+        Assert.Equal({"L3=2", "L2=3"}, lotti)
+        Assert.Equal("L3", primo)
+        Assert.Equal("L2", Valore("select lotto from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='VRTEST1'"))
+    End Sub
+
+    <Fact>
+    Public Sub PrezzoDellaRigaDalLivelloDallaQuantitaEDalTotale()
+        Dim prezzi As New List(Of Double)
+        Dim sconto As String = "x"
+        Riga(Sub(v)
+                 v.prezzo2.Text = "8"
+                 v.prezzo3.Text = "6"
+                 ' "1" accanto al prezzo passa al prezzo 2; F3 dalla quantità al 3
+                 Clic(v.nPREZZO)
+                 prezzi.Add(CdblX(v.prezzo.Text))
+                 Evento(v.quantità, "OnKeyDown", New KeyEventArgs(Keys.F3))
+                 prezzi.Add(CdblX(v.prezzo.Text))
+                 ' da 5 pezzi vale il prezzo 2
+                 v.prezzoquantita2.Text = "5"
+                 v.quantità.Text = "6"
+                 Evento(v.quantità, "OnLostFocus", EventArgs.Empty)
+                 prezzi.Add(CdblX(v.prezzo.Text))
+                 ' "/" divide il totale scritto per la quantità; "C" toglie gli sconti
+                 v.quantità.Text = "3"
+                 v.prezzo.Text = "30"
+                 Clic(v.btn_dividi)
+                 v.sconto1.Text = "10"
+                 Clic(v.Button2)
+                 sconto = v.sconto1.Text
+                 ConMessaggi(Sub() Clic(v.btn_ok))
+             End Sub)
+        Assert.Equal({8.0, 6.0, 8.0}, prezzi)
+        Assert.Equal("", sconto)
+        Assert.Equal(10D, CDec(Valore("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='VRTEST1'")))
+        Assert.Equal(3D, CDec(Valore("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='VRTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub DaOrdinareMetteLArticoloNellOrdineDiRiordino()
+        Dim messaggi As New List(Of String)
+        Riga(Sub(v) messaggi = ConMessaggi(Sub() Clic(v.btn_inserisciinordine)))
+        Assert.Single(messaggi)
+        Assert.Equal(1, CInt(Valore("select count(*) from ordinidett where codice='VRTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub SchedaArticoloApreLaSchedaDellArticoloDellaRiga()
+        Dim codice As String = ""
+        Riga(Sub(v) ConMaschera(Of FrmArticolo)(Sub() Clic(v.btn_schedaarticolo), Sub(a) codice = a.Codice.Text))
+        Assert.Equal("VRTEST1", codice)
+    End Sub
+
+    <Fact>
+    Public Sub NumeroSerialeF2ElencaISerialiCaricatiDellArticolo()
+        Conn.Execute("insert into storico (idarticolo, codice, data, segno, quantita, numeroseriale, magazzino) values (" & IdArticolo() & ",'VRTEST1',curdate(),1,1,'SN-VR1',1), (" & IdArticolo() + 100000 & ",'VRTEST9',curdate(),1,1,'SN-VR9',1)")
+        Dim voci As New List(Of String)
+        Riga(Sub(v) voci = VociElenco(Sub() Evento(v.Numeroseriale, "OnKeyDown", New KeyEventArgs(Keys.F2))))
+        Assert.Contains("SN-VR1", voci)
+        Assert.DoesNotContain("SN-VR9", voci)
+    End Sub
+
+    <Fact>
+    Public Sub FornitoreECodiceABarreDellaRiga()
+        Dim fornitore As String = "", barre As Boolean
+        Riga(Sub(v)
+                 v.codfornitoreda.Text = "92802"
+                 fornitore = v.ragioneCli.Text
+                 v.codicebarre.Text = "8001234567890"
+                 barre = v.Pic_codicebarre.Image IsNot Nothing
+                 ConMessaggi(Sub() Clic(v.btn_ok))
+             End Sub)
+        Assert.Contains("FORNITORE RIGA", fornitore)
+        Assert.True(barre)
+        Assert.Equal(92802, CInt(Valore("select codfornitoreda from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='VRTEST1'")))
+    End Sub
+End Class

@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports Welvovik
@@ -30,6 +32,11 @@ Public Class VenditaRigaTests
     Private Shared Function IdArticolo() As Integer
         Return CInt(Valore("select id from magazz where codice='VRTEST1'"))
     End Function
+
+    ' Una riga della lista di vendita (2 pezzi a 10), come la lascia la finestra di riga.
+    Private Shared Sub RigaInLista()
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, costo, colli, taglia, lotto) values (1," & Cassan & ",1," & IdArticolo() & ",'VRTEST1','ARTICOLO RIGA','PZ',2,10,0,4,1,'','')")
+    End Sub
 
     ' Apre la lista dal pulsante Scarico-Emissione doc. di frmmenu (modale), vi esegue fai, poi la chiude.
     Private Shared Sub DallaLista(fai As Action(Of frmArticoloscarico))
@@ -63,6 +70,16 @@ Public Class VenditaRigaTests
                        f.Chiave.Text = "VRTEST1"
                        ConMaschera(Of FrmArticolovendita)(Sub() Clic(f.ricerca), fai)
                    End Sub)
+    End Sub
+
+    ' La chiusura della vendita (Scarico F9) della lista con una riga, col cliente 92801.
+    Private Shared Sub Chiusura(fai As Action(Of FrmArticoloScaricoUscita))
+        RigaInLista()
+        DallaLista(Sub(f) ConMaschera(Of FrmArticoloScaricoUscita)(Sub() Clic(f.btn_scarico),
+                       Sub(u)
+                           u.idanagrafica.Text = "92801"
+                           fai(u)
+                       End Sub))
     End Sub
 
     ' Le righe di FrmElenco aperto dall'azione, colonna per colonna.
@@ -191,5 +208,75 @@ Public Class VenditaRigaTests
         Assert.Contains("FORNITORE RIGA", fornitore)
         Assert.True(barre)
         Assert.Equal(92802, CInt(Valore("select codfornitoreda from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='VRTEST1'")))
+    End Sub
+
+    <Fact>
+    Public Sub ExportCorriereScriveETogleLaSpedizioneDalFileDelCorriere()
+        Dim nome = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "Spedizioni", "GLS.csv")
+        If File.Exists(nome) Then File.Delete(nome)
+        Dim visibile As Boolean, dopoExport As String() = {}, dopoDueExport As Integer, dopoMeno As Integer, dopoMenoT As Boolean
+        Chiusura(Sub(u)
+                     u.Vettore.Text = "GLS"
+                     visibile = u.fendavio.Visible
+                     u.numerospedizione.Text = "SP123"
+                     ConMessaggi(Sub() Clic(u.Button4))
+                     dopoExport = File.ReadAllLines(nome)
+                     ConMessaggi(Sub() Clic(u.Button4))
+                     dopoDueExport = File.ReadAllLines(nome).Length
+                     Clic(u.Button8)
+                     dopoMeno = File.ReadAllLines(nome).Length
+                     ConMessaggi(Sub() Clic(u.Button15), DialogResult.Yes)
+                     dopoMenoT = File.Exists(nome)
+                 End Sub)
+        Assert.True(visibile)
+        Assert.Equal(2, dopoExport.Length)
+        Assert.StartsWith("riferimento;data;destinatario;indirizzo;cap;citta;provincia", dopoExport(0))
+        Assert.Contains(";ROSSI MARIO;VIA ROMA 1;00100;ROMA;RM;061234;rossi@prova.it;1;2;" & Format(20D, SFormato) & ";GLS;SP123;", dopoExport(1))
+        Assert.EndsWith(";NO", dopoExport(1))
+        Assert.Equal(2, dopoDueExport)
+        Assert.Equal(1, dopoMeno)
+        Assert.False(dopoMenoT)
+        ' Chiusa senza Scarico, la lista resta
+        Assert.Equal(1, CInt(Valore("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1")))
+    End Sub
+
+    <Fact>
+    Public Sub RiepilogoArticoliElencaLeRigheColTotale()
+        Dim righe As New List(Of String)
+        Chiusura(Sub(u) righe = RigheElenco(Sub() Clic(u.Button3)))
+        Assert.Equal(2, righe.Count)
+        Assert.EndsWith("|VRTEST1|ARTICOLO RIGA|2|" & Format(10D, SFormato) & "|" & Format(20D, SFormato), righe(0))
+        Assert.EndsWith("|Totale|||" & Format(20D, SFormato), righe(1))
+    End Sub
+
+    <Fact>
+    Public Sub InvioEmailMandaIlRiepilogoAlCliente()
+        Dim ascolto As New TcpListener(IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim porta = CType(ascolto.LocalEndpoint, IPEndPoint).Port
+        Dim ricevuto = Threading.Tasks.Task.Run(Function() RiceviMessaggio(ascolto))
+        Dim credenziali As New Welvovik0.MailCredenziali With {.Mittente = "negozio@prova.it", .Password = "segreta", .SmtpClient = "127.0.0.1", .Port = porta, .EnableSsl = False}
+        Conn.Execute("update parametrigenerali set MailCredenziali='" & mylibreria.Rp(Newtonsoft.Json.JsonConvert.SerializeObject(credenziali)) & "'")
+        CaricaParametri()
+        Chiusura(Sub(u)
+                     u.Vettore.Text = "BRT"
+                     ConMessaggi(Sub() Clic(u.Button1))
+                 End Sub)
+        Assert.True(ricevuto.Wait(10000))
+        ascolto.Stop()
+        Assert.Contains("RCPT TO:<rossi@prova.it>", ricevuto.Result)
+        Assert.Contains("VRTEST1 ARTICOLO RIGA", ricevuto.Result)
+        Assert.Contains("Vettore: BRT", ricevuto.Result)
+    End Sub
+
+    <Fact>
+    Public Sub VettoreF2ElencaIVettoriGiaUsati()
+        Conn.Execute("insert into storico (idarticolo, codice, data, segno, quantita, vettore, magazzino) values (" & IdArticolo() & ",'VRTEST1',curdate(),-1,1,'VRVETTORE',1)")
+        Dim voci As New List(Of String)
+        Chiusura(Sub(u)
+                     u.Vettore.Text = "VRV"
+                     voci = VociElenco(Sub() Evento(u.Vettore, "OnKeyDown", New KeyEventArgs(Keys.F2)))
+                 End Sub)
+        Assert.Equal({"VRVETTORE"}, voci)
     End Sub
 End Class

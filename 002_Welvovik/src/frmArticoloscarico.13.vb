@@ -25,6 +25,7 @@ Partial Public Class frmArticoloscarico
         Dim linesletti() As String
         If (System.IO.File.Exists(nomefile) = True) Then
             linesletti = System.IO.File.ReadAllLines(nomefile)
+            griglia.DataSource = Nothing
             griglia.ColumnCount = 0
             griglia.Rows.Clear()
             Dim parser As New FileIO.TextFieldParser(nomefile)
@@ -198,6 +199,7 @@ Partial Public Class frmArticoloscarico
         Dim linesletti() As String
         If (System.IO.File.Exists(nomefile) = True) Then
             linesletti = System.IO.File.ReadAllLines(nomefile)
+            griglia.DataSource = Nothing
             griglia.ColumnCount = 0
             griglia.Rows.Clear()
             Dim parser As New FileIO.TextFieldParser(nomefile)

@@ -1,5 +1,6 @@
 Imports System.Globalization
 Imports System.IO
+Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 Imports Welvovik
@@ -46,6 +47,32 @@ Public Class Guasti4Tests
         End Try
     End Sub
 
+    ' Esegue azione, che apre il dialogo file (Mono): scelta prende i nomi elencati nel dialogo e
+    ' restituisce quello da aprire ("" annulla); i messaggi mostrati intanto hanno risposta e sono
+    ' restituiti.
+    Private Shared Function ConFile(dialogo As FileDialog, scelta As Func(Of List(Of String), String), azione As Action, Optional risposta As DialogResult = DialogResult.OK) As List(Of String)
+        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)
+        Dim bottone = CType(campo("openSaveButton"), Button)
+        Dim nome = CType(campo("fileNameComboBox"), ComboBox)
+        Dim elenco = CType(campo("mwfFileView"), ListView)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 300}
+        Dim visto As Integer = 0
+        AddHandler timer.Tick, Sub()
+                                   If bottone.FindForm() Is Nothing OrElse Not bottone.FindForm().Visible Then Exit Sub
+                                   visto += 1
+                                   If visto < 3 Then Exit Sub ' l'elenco si filtra dopo che il dialogo si mostra
+                                   timer.Stop()
+                                   nome.Text = scelta(elenco.Items.Cast(Of ListViewItem).Select(Function(x) x.Text).ToList)
+                                   If nome.Text = "" Then CType(campo("cancelButton"), Button).PerformClick() Else bottone.PerformClick()
+                               End Sub
+        timer.Start()
+        Try
+            Return ConMessaggi(azione, risposta)
+        Finally
+            timer.Dispose()
+        End Try
+    End Function
+
     <Fact>
     Public Sub P1_BollettaApreConDataNumeroETotaleESiSalva()
         Conn.Execute("update progressivi1 set numero=4 where tipo='BOLLETTA'")
@@ -66,6 +93,22 @@ Public Class Guasti4Tests
         Assert.Equal(10D, CDec(Valore("select imponibile1 from fatturedati where idnumber=" & id)))
         Assert.Equal(1L, CLng(Valore("select count(*) from fatturearticoli where codice='GUASTI4' and numrecdati=" & id)))
         Assert.Equal(5, CInt(Valore("select numero from progressivi1 where tipo='BOLLETTA'")))
+    End Sub
+
+    <Fact>
+    Public Sub P2_LeggiBollaElettronicaAMostraIlFileNellaLista()
+        RigaVendita(1, 6.1D)
+        Dim csv = Path.Combine(Path.GetTempPath(), "guasti4-bolla.csv")
+        File.WriteAllLines(csv, {"8000000000040;X;42;;;N;SCARPA GUASTI;1250;8000000000041;CAT;3"})
+        Dim messaggi As List(Of String) = Nothing
+        Dim righe As Integer
+        DallaLista(Sub(l)
+                       messaggi = ConFile(l.OpenFileDialog1, Function(x) csv, Sub() l.ToolStripMenuItem35.PerformClick(), DialogResult.No)
+                       righe = l.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                   End Sub)
+        ' Il file letto nella griglia chiede se continuare; No riporta la lista della vendita
+        Assert.Equal({"Continuare con l'elabotazione del file CSV?"}, messaggi)
+        Assert.Equal(1, righe)
     End Sub
 
 End Class

@@ -10,7 +10,7 @@ Imports ADODB
 Partial Public Class frmArticoloscarico
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents quaredor_label As Label
+    Friend WithEvents quaredor_label As New Label With {.AutoSize = True, .Location = New Point(275, 169), .Anchor = AnchorStyles.Bottom Or AnchorStyles.Left}
 
     Private Sub ToolStripMenuItem44_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem44.Click
 

@@ -26,6 +26,7 @@ Partial Public Class frmArticoloscarico
         End If
         RiempiGrigliaVendite()
         coloreSottocassa()
+        panel_basso.Controls.Add(quaredor_label) ' fidelity points beside crai_label (frmArticoloscarico.17)
     End Sub
 
     ''' <summary>

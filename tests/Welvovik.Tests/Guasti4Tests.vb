@@ -111,4 +111,24 @@ Public Class Guasti4Tests
         Assert.Equal(1, righe)
     End Sub
 
+    <Fact>
+    Public Sub P3_CartaFidelityScrittaNellaListaResta()
+        Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='29', puntiassegnati=10")
+        Conn.Execute("delete from fidelityanagrafica where barcode='2900000000013'")
+        Conn.Execute("insert into fidelityanagrafica (barcode, telefono) values ('2900000000013', '3330000000')")
+        Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
+        CaricaParametri()
+        Dim carta = "", punti = ""
+        DallaLista(Sub(l)
+                       l.Chiave.Text = "2900000000013"
+                       Clic(l.ricerca)
+                       carta = l.fidelity.Text
+                       punti = l.crai_label.Text
+                   End Sub)
+        Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='', puntiassegnati=0")
+        Assert.Equal("2900000000013", carta)
+        Assert.Equal("Punti fidelity: 0", punti)
+        Assert.Equal("2900000000013", Valore("select fidelity from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan))
+    End Sub
+
 End Class

@@ -7,7 +7,7 @@ Imports ADODB
 ''' </summary>
 Public Class frmlistiniimport
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        OpenFileDialog1.Filter = "File XSLX|*.XSLX"
+        OpenFileDialog1.Filter = "File XLSX|*.xlsx"
         OpenFileDialog1.ShowDialog()
         Dim nomecompletofile As String = OpenFileDialog1.FileName
         Dim nomefile As String = OpenFileDialog1.SafeFileName

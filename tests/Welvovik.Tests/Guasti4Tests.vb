@@ -131,4 +131,29 @@ Public Class Guasti4Tests
         Assert.Equal("2900000000013", Valore("select fidelity from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan))
     End Sub
 
+    <Fact>
+    Public Sub P7_ImportListiniElencaIFileXlsx()
+        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-listini")
+        Directory.CreateDirectory(cartella)
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            wb.AddWorksheet("Listino").Cell(1, 1).Value = "Codice"
+            wb.SaveAs(Path.Combine(cartella, "listino.xlsx"))
+        End Using
+        Dim elencati As New List(Of String)
+        Dim scelto = ""
+        Dim menu As New frmmenu
+        ConMaschera(Of frmlistiniimport)(Sub() menu.ToolStripMenuItem28.PerformClick(),
+            Sub(f)
+                f.OpenFileDialog1.InitialDirectory = cartella
+                ConFile(f.OpenFileDialog1, Function(x)
+                                               elencati = x
+                                               Return If(x.FirstOrDefault(Function(n) n.StartsWith("listino")), "")
+                                           End Function, Sub() f.Button1.PerformClick())
+                scelto = f.nomefiletxt.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Contains(elencati, Function(n) n.StartsWith("listino"))
+        Assert.Equal(Path.Combine(cartella, "listino.xlsx"), scelto)
+    End Sub
+
 End Class

@@ -6,7 +6,8 @@ Partial Public Class FrmArticoloScaricoUscita
     ''' <summary>
     ''' Unloads the sale list of this till and sub-till: moves the stock of each line by the
     ''' warehouses and signs of the movement code, writes one storico row a warehouse (unless
-    ''' chk_scaricasenzastorico), then parks the list at sub-till 99 as the carico does.
+    ''' chk_scaricasenzastorico), then parks the list at sub-till 99 as the carico does. The receipt
+    ''' goes first, so a register that fails leaves the stock as it was.
     ''' </summary>
     Public Sub btn_scarico_Click(sender As Object, e As EventArgs) Handles btn_scarico.Click
         Dim mystr As String = ""
@@ -35,6 +36,8 @@ Partial Public Class FrmArticoloScaricoUscita
 
                 Dim Lista = mydb.Venditas.Where(Function(x) x.TipoOperazione = 1 And x.Cassan = Cassan And x.SottoCassaN = Sottocassan).OrderBy(Function(x) x.IdPos).ToList
                 If Lista.Count = 0 Then Me.Close() : Exit Sub
+                ' Scarico (F9) gives the receipt, F12 none (as at the till), nor a bill that asks for none.
+                If Not NoScontrino AndAlso myform IsNot Nothing AndAlso myform.ScaricoDaKey <> Keys.F12 Then Scontrino()
                 ProgressBar1.Value = 0
                 ProgressBar1.Maximum = Lista.Count
                 For Each myrowpos As Vendita In Lista
@@ -106,6 +109,26 @@ Partial Public Class FrmArticoloScaricoUscita
                 MsgBox(ex.Message & vbNewLine & mystr, MsgBoxStyle.Critical)
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The receipt of the list to the cash register this PC is set for (parametriperpc): Ditron
+    ''' (its command file, with the fidelity points), XON/XOFF plus (file and register), Custom VB6
+    ''' (the serial register of the parameters). Any other register, or none: no receipt here.
+    ''' </summary>
+    Private Sub Scontrino()
+        Dim pc As New ADODB.Recordset
+        pc.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        If pc.BOF Then Exit Sub
+        Dim ditron As Boolean = Nulloto0(pc!ditron.Value) <> 0, xonxoffplus As Boolean = Nulloto0(pc!xonxoffplus.Value) <> 0, customvb6 As Boolean = Nulloto0(pc!customvb6.Value) <> 0
+        pc.Close()
+        If ditron Then
+            StampaScontrinoDitron()
+        ElseIf xonxoffplus Then
+            StampaScontrinoXonXoffPlus()
+        ElseIf customvb6 Then
+            StampaScontrino()
+        End If
     End Sub
 
 End Class

@@ -25,6 +25,7 @@ Public Class Guasti4Tests
         Conn.Execute("delete from clienti where codice=90501")
         Conn.Execute("delete from tab_iva where codice=22")
         Conn.Execute("delete from causalimovimenti where id=90511")
+        Conn.Execute("update parametriperpc set ditron=0, xonxoffplus=0, customvb6=0 where identificativopc=" & IdentificativoPc)
         Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (22, 'IVA 22%', 22)")
         Conn.Execute("insert into clienti (codice, ragione) values (90501, 'CLIENTE GUASTI')")
         Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1) values (90511, 'VENDITA', 'S', 1, -1)")
@@ -129,6 +130,55 @@ Public Class Guasti4Tests
         Assert.Equal("2900000000013", carta)
         Assert.Equal("Punti fidelity: 0", punti)
         Assert.Equal("2900000000013", Valore("select fidelity from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan))
+    End Sub
+
+    ' La vendita della lista chiusa come la chiude il cassiere: Scarico (F9), nella chiusura la
+    ' causale 90511 e Scarico; carta è la fidelity scritta prima nella lista.
+    Private Shared Sub VenditaChiusa(Optional carta As String = "")
+        DallaLista(Sub(l)
+                       If carta <> "" Then l.Chiave.Text = carta : Clic(l.ricerca)
+                       ConMaschera(Of FrmArticoloScaricoUscita)(Sub() Clic(l.btn_scarico),
+                           Sub(u)
+                               u.codmovimento.Text = "90511"
+                               Clic(u.btn_scarico)
+                           End Sub)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub P4_ScaricoDallaListaMandaLoScontrinoAlRegistratore()
+        RigaVendita(2, 6.1D)
+        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-scontrini")
+        Directory.CreateDirectory(cartella)
+        ' registratore XON/XOFF plus di questo pc, in rete su 127.0.0.1
+        Dim ricevuto = DalRegistratore(Sub() VenditaChiusa(), ",xonxoffplus=1,percorsoscontrini='" & cartella & "'")
+        Assert.Contains("3/S/ARTICOLO GUASTI//2/6.10/", ricevuto)
+        Assert.Equal(8D, CDec(Valore("select esistenza1 from magazz where codice='GUASTI4'")))
+    End Sub
+
+    <Fact>
+    Public Sub P4_ScontrinoDitronScriveIPuntiDellaCartaFidelity()
+        Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='29', puntiassegnati=5, fidelityspesaminima=0")
+        Conn.Execute("delete from fidelity where barcode='2900000000013'")
+        Conn.Execute("delete from fidelityanagrafica where barcode='2900000000013'")
+        Conn.Execute("insert into fidelityanagrafica (barcode, telefono) values ('2900000000013', '3330000000')")
+        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-ditron")
+        Directory.CreateDirectory(cartella)
+        Conn.Execute("update parametriperpc set ditron=1, percorsoscontrini='" & cartella & "' where identificativopc=" & IdentificativoPc)
+        ApriArchivio() ' i parametri come li legge l'avvio
+        CaricaParametri()
+        RigaVendita(2, 6.1D)
+        Try
+            VenditaChiusa("2900000000013")
+        Finally
+            Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='', puntiassegnati=0")
+            Conn.Execute("update parametriperpc set ditron=0 where identificativopc=" & IdentificativoPc)
+        End Try
+        ' 12,20 di spesa a 5 euro il punto: 2 punti, scritti in fidelity e sullo scontrino
+        Assert.Equal(2, CInt(Valore("select sum(punti) from fidelity where barcode='2900000000013'")))
+        Dim scontrino = File.ReadAllText(Path.Combine(cartella, "scontrino.txt"))
+        Assert.Contains("DES='ARTICOLO GUASTI',QTY=2", scontrino)
+        Assert.Contains("ALLEG RIGA='Punti assegnati.: 2'", scontrino)
     End Sub
 
     <Fact>

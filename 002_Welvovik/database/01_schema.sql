@@ -507,6 +507,10 @@ CREATE TABLE `contregistrazionidett` (
   PRIMARY KEY (`ID`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- The lines of an accounting entry go with it (Chiusura contabile deletes the entries only).
+CREATE TRIGGER `contregistrazioni_righe` AFTER DELETE ON `contregistrazioni` FOR EACH ROW
+  DELETE FROM `contregistrazionidett` WHERE `IdRegistrazione` = OLD.`ID`;
+
 CREATE TABLE `documentiallegati` (
   `id` int NOT NULL AUTO_INCREMENT,
   `idprimario` int DEFAULT 0,
@@ -726,6 +730,59 @@ CREATE TABLE `fatturedati` (
   `id` int DEFAULT 0,
   PRIMARY KEY (`idnumber`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- A save that leaves a numeric column NULL (Entity Framework writes Nothing as NULL) gets its
+-- default 0, which the code compares and adds as a number (Crea bolla elettronica, totals).
+CREATE TRIGGER `fatturedati_zero_insert` BEFORE INSERT ON `fatturedati` FOR EACH ROW SET
+  NEW.`codcliente` = IFNULL(NEW.`codcliente`, 0), NEW.`CodAgente` = IFNULL(NEW.`CodAgente`, 0), NEW.`IdDocumentoCollegato` = IFNULL(NEW.`IdDocumentoCollegato`, 0),
+  NEW.`TipoDas` = IFNULL(NEW.`TipoDas`, 0), NEW.`idpagamento` = IFNULL(NEW.`idpagamento`, 0), NEW.`Trasporto` = IFNULL(NEW.`Trasporto`, 0),
+  NEW.`Imballo` = IFNULL(NEW.`Imballo`, 0), NEW.`Spese` = IFNULL(NEW.`Spese`, 0), NEW.`PagSuFatt` = IFNULL(NEW.`PagSuFatt`, 0),
+  NEW.`Arrotondamento` = IFNULL(NEW.`Arrotondamento`, 0), NEW.`NettoDaPagare` = IFNULL(NEW.`NettoDaPagare`, 0), NEW.`Fatturato` = IFNULL(NEW.`Fatturato`, 0),
+  NEW.`TrasportoACura` = IFNULL(NEW.`TrasportoACura`, 0), NEW.`Aliquota1` = IFNULL(NEW.`Aliquota1`, 0), NEW.`Imponibile1` = IFNULL(NEW.`Imponibile1`, 0),
+  NEW.`Iva1` = IFNULL(NEW.`Iva1`, 0), NEW.`Aliquota2` = IFNULL(NEW.`Aliquota2`, 0), NEW.`Imponibile2` = IFNULL(NEW.`Imponibile2`, 0),
+  NEW.`Iva2` = IFNULL(NEW.`Iva2`, 0), NEW.`Aliquota3` = IFNULL(NEW.`Aliquota3`, 0), NEW.`Imponibile3` = IFNULL(NEW.`Imponibile3`, 0),
+  NEW.`Iva3` = IFNULL(NEW.`Iva3`, 0), NEW.`Aliquota4` = IFNULL(NEW.`Aliquota4`, 0), NEW.`Imponibile4` = IFNULL(NEW.`Imponibile4`, 0),
+  NEW.`Iva4` = IFNULL(NEW.`Iva4`, 0), NEW.`TipoNumerazione` = IFNULL(NEW.`TipoNumerazione`, 0), NEW.`totalefattura` = IFNULL(NEW.`totalefattura`, 0),
+  NEW.`ritenutadacconto` = IFNULL(NEW.`ritenutadacconto`, 0), NEW.`importoscadenza1` = IFNULL(NEW.`importoscadenza1`, 0), NEW.`importoscadenza2` = IFNULL(NEW.`importoscadenza2`, 0),
+  NEW.`importoscadenza3` = IFNULL(NEW.`importoscadenza3`, 0), NEW.`importoscadenza4` = IFNULL(NEW.`importoscadenza4`, 0), NEW.`importoscadenza5` = IFNULL(NEW.`importoscadenza5`, 0),
+  NEW.`fatturatoidfattura` = IFNULL(NEW.`fatturatoidfattura`, 0), NEW.`accontoimporto` = IFNULL(NEW.`accontoimporto`, 0), NEW.`FlagDatiDDT` = IFNULL(NEW.`FlagDatiDDT`, 0),
+  NEW.`tipomovimento` = IFNULL(NEW.`tipomovimento`, 0), NEW.`SegueFattura` = IFNULL(NEW.`SegueFattura`, 0), NEW.`MemorizzaInPartitario` = IFNULL(NEW.`MemorizzaInPartitario`, 0),
+  NEW.`StampaCodiciArticolo` = IFNULL(NEW.`StampaCodiciArticolo`, 0), NEW.`PrezziInBolla` = IFNULL(NEW.`PrezziInBolla`, 0), NEW.`Prezziivainclusa` = IFNULL(NEW.`Prezziivainclusa`, 0),
+  NEW.`speseripartite` = IFNULL(NEW.`speseripartite`, 0), NEW.`totalesconto` = IFNULL(NEW.`totalesconto`, 0), NEW.`totalescontoconiva` = IFNULL(NEW.`totalescontoconiva`, 0),
+  NEW.`TerminaleN` = IFNULL(NEW.`TerminaleN`, 0), NEW.`splitpayment` = IFNULL(NEW.`splitpayment`, 0), NEW.`notacredito` = IFNULL(NEW.`notacredito`, 0),
+  NEW.`impostadibollo` = IFNULL(NEW.`impostadibollo`, 0), NEW.`accontifatturati` = IFNULL(NEW.`accontifatturati`, 0), NEW.`totalemerce` = IFNULL(NEW.`totalemerce`, 0),
+  NEW.`DettaglioAPrezziIvaEsclusa` = IFNULL(NEW.`DettaglioAPrezziIvaEsclusa`, 0), NEW.`rendimento` = IFNULL(NEW.`rendimento`, 0), NEW.`notadebito` = IFNULL(NEW.`notadebito`, 0),
+  NEW.`importoritenuta` = IFNULL(NEW.`importoritenuta`, 0), NEW.`aliquotaritenuta` = IFNULL(NEW.`aliquotaritenuta`, 0), NEW.`baseimponibileritenutapeRc` = IFNULL(NEW.`baseimponibileritenutapeRc`, 0),
+  NEW.`arrotlire` = IFNULL(NEW.`arrotlire`, 0), NEW.`CodiceIva1` = IFNULL(NEW.`CodiceIva1`, 0), NEW.`CodiceIva2` = IFNULL(NEW.`CodiceIva2`, 0),
+  NEW.`CodiceIva3` = IFNULL(NEW.`CodiceIva3`, 0), NEW.`CodiceIva4` = IFNULL(NEW.`CodiceIva4`, 0), NEW.`SoggettoEmittente` = IFNULL(NEW.`SoggettoEmittente`, 0),
+  NEW.`aliquotaivamax` = IFNULL(NEW.`aliquotaivamax`, 0), NEW.`colore` = IFNULL(NEW.`colore`, 0), NEW.`idPartitarioPerCorpoDocumento` = IFNULL(NEW.`idPartitarioPerCorpoDocumento`, 0),
+  NEW.`importoritenuta1` = IFNULL(NEW.`importoritenuta1`, 0), NEW.`aliquotaritenuta1` = IFNULL(NEW.`aliquotaritenuta1`, 0), NEW.`baseimponibileritenutapeRc1` = IFNULL(NEW.`baseimponibileritenutapeRc1`, 0),
+  NEW.`Modificato` = IFNULL(NEW.`Modificato`, 0), NEW.`totaledoc` = IFNULL(NEW.`totaledoc`, 0), NEW.`id` = IFNULL(NEW.`id`, 0);
+CREATE TRIGGER `fatturedati_zero_update` BEFORE UPDATE ON `fatturedati` FOR EACH ROW SET
+  NEW.`codcliente` = IFNULL(NEW.`codcliente`, 0), NEW.`CodAgente` = IFNULL(NEW.`CodAgente`, 0), NEW.`IdDocumentoCollegato` = IFNULL(NEW.`IdDocumentoCollegato`, 0),
+  NEW.`TipoDas` = IFNULL(NEW.`TipoDas`, 0), NEW.`idpagamento` = IFNULL(NEW.`idpagamento`, 0), NEW.`Trasporto` = IFNULL(NEW.`Trasporto`, 0),
+  NEW.`Imballo` = IFNULL(NEW.`Imballo`, 0), NEW.`Spese` = IFNULL(NEW.`Spese`, 0), NEW.`PagSuFatt` = IFNULL(NEW.`PagSuFatt`, 0),
+  NEW.`Arrotondamento` = IFNULL(NEW.`Arrotondamento`, 0), NEW.`NettoDaPagare` = IFNULL(NEW.`NettoDaPagare`, 0), NEW.`Fatturato` = IFNULL(NEW.`Fatturato`, 0),
+  NEW.`TrasportoACura` = IFNULL(NEW.`TrasportoACura`, 0), NEW.`Aliquota1` = IFNULL(NEW.`Aliquota1`, 0), NEW.`Imponibile1` = IFNULL(NEW.`Imponibile1`, 0),
+  NEW.`Iva1` = IFNULL(NEW.`Iva1`, 0), NEW.`Aliquota2` = IFNULL(NEW.`Aliquota2`, 0), NEW.`Imponibile2` = IFNULL(NEW.`Imponibile2`, 0),
+  NEW.`Iva2` = IFNULL(NEW.`Iva2`, 0), NEW.`Aliquota3` = IFNULL(NEW.`Aliquota3`, 0), NEW.`Imponibile3` = IFNULL(NEW.`Imponibile3`, 0),
+  NEW.`Iva3` = IFNULL(NEW.`Iva3`, 0), NEW.`Aliquota4` = IFNULL(NEW.`Aliquota4`, 0), NEW.`Imponibile4` = IFNULL(NEW.`Imponibile4`, 0),
+  NEW.`Iva4` = IFNULL(NEW.`Iva4`, 0), NEW.`TipoNumerazione` = IFNULL(NEW.`TipoNumerazione`, 0), NEW.`totalefattura` = IFNULL(NEW.`totalefattura`, 0),
+  NEW.`ritenutadacconto` = IFNULL(NEW.`ritenutadacconto`, 0), NEW.`importoscadenza1` = IFNULL(NEW.`importoscadenza1`, 0), NEW.`importoscadenza2` = IFNULL(NEW.`importoscadenza2`, 0),
+  NEW.`importoscadenza3` = IFNULL(NEW.`importoscadenza3`, 0), NEW.`importoscadenza4` = IFNULL(NEW.`importoscadenza4`, 0), NEW.`importoscadenza5` = IFNULL(NEW.`importoscadenza5`, 0),
+  NEW.`fatturatoidfattura` = IFNULL(NEW.`fatturatoidfattura`, 0), NEW.`accontoimporto` = IFNULL(NEW.`accontoimporto`, 0), NEW.`FlagDatiDDT` = IFNULL(NEW.`FlagDatiDDT`, 0),
+  NEW.`tipomovimento` = IFNULL(NEW.`tipomovimento`, 0), NEW.`SegueFattura` = IFNULL(NEW.`SegueFattura`, 0), NEW.`MemorizzaInPartitario` = IFNULL(NEW.`MemorizzaInPartitario`, 0),
+  NEW.`StampaCodiciArticolo` = IFNULL(NEW.`StampaCodiciArticolo`, 0), NEW.`PrezziInBolla` = IFNULL(NEW.`PrezziInBolla`, 0), NEW.`Prezziivainclusa` = IFNULL(NEW.`Prezziivainclusa`, 0),
+  NEW.`speseripartite` = IFNULL(NEW.`speseripartite`, 0), NEW.`totalesconto` = IFNULL(NEW.`totalesconto`, 0), NEW.`totalescontoconiva` = IFNULL(NEW.`totalescontoconiva`, 0),
+  NEW.`TerminaleN` = IFNULL(NEW.`TerminaleN`, 0), NEW.`splitpayment` = IFNULL(NEW.`splitpayment`, 0), NEW.`notacredito` = IFNULL(NEW.`notacredito`, 0),
+  NEW.`impostadibollo` = IFNULL(NEW.`impostadibollo`, 0), NEW.`accontifatturati` = IFNULL(NEW.`accontifatturati`, 0), NEW.`totalemerce` = IFNULL(NEW.`totalemerce`, 0),
+  NEW.`DettaglioAPrezziIvaEsclusa` = IFNULL(NEW.`DettaglioAPrezziIvaEsclusa`, 0), NEW.`rendimento` = IFNULL(NEW.`rendimento`, 0), NEW.`notadebito` = IFNULL(NEW.`notadebito`, 0),
+  NEW.`importoritenuta` = IFNULL(NEW.`importoritenuta`, 0), NEW.`aliquotaritenuta` = IFNULL(NEW.`aliquotaritenuta`, 0), NEW.`baseimponibileritenutapeRc` = IFNULL(NEW.`baseimponibileritenutapeRc`, 0),
+  NEW.`arrotlire` = IFNULL(NEW.`arrotlire`, 0), NEW.`CodiceIva1` = IFNULL(NEW.`CodiceIva1`, 0), NEW.`CodiceIva2` = IFNULL(NEW.`CodiceIva2`, 0),
+  NEW.`CodiceIva3` = IFNULL(NEW.`CodiceIva3`, 0), NEW.`CodiceIva4` = IFNULL(NEW.`CodiceIva4`, 0), NEW.`SoggettoEmittente` = IFNULL(NEW.`SoggettoEmittente`, 0),
+  NEW.`aliquotaivamax` = IFNULL(NEW.`aliquotaivamax`, 0), NEW.`colore` = IFNULL(NEW.`colore`, 0), NEW.`idPartitarioPerCorpoDocumento` = IFNULL(NEW.`idPartitarioPerCorpoDocumento`, 0),
+  NEW.`importoritenuta1` = IFNULL(NEW.`importoritenuta1`, 0), NEW.`aliquotaritenuta1` = IFNULL(NEW.`aliquotaritenuta1`, 0), NEW.`baseimponibileritenutapeRc1` = IFNULL(NEW.`baseimponibileritenutapeRc1`, 0),
+  NEW.`Modificato` = IFNULL(NEW.`Modificato`, 0), NEW.`totaledoc` = IFNULL(NEW.`totaledoc`, 0), NEW.`id` = IFNULL(NEW.`id`, 0);
 
 CREATE TABLE `fatturedett` (
   `idpos` int NOT NULL AUTO_INCREMENT,
@@ -1768,6 +1825,7 @@ CREATE TABLE `protocollo` (
   `Nomefile` varchar(255) DEFAULT '',
   `Idavvocato` int DEFAULT 0,
   `EmailInviata` tinyint(1) DEFAULT 0,
+  `note` text DEFAULT '',
   PRIMARY KEY (`id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

@@ -132,6 +132,36 @@ Public Class Guasti4Tests
         Assert.Equal("2900000000013", Valore("select fidelity from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan))
     End Sub
 
+    <Fact>
+    Public Sub P5_DdtSalvatoDallaListaDiventaBollaElettronica()
+        Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where codcliente=90501)")
+        Conn.Execute("delete from fatturedati where codcliente=90501")
+        RigaVendita(2, 6.1D)
+        ' DDT dalla lista (frmfattura), salvato senza stampa e senza scarico di magazzino
+        DallaLista(Sub(l) ConMaschera(Of frmfattura)(Sub() Clic(l.btn_ddt),
+            Sub(d)
+                d.idcliente.Text = "90501"
+                ConMessaggi(Sub() Clic(d.btn_salvanonstampa), DialogResult.Cancel)
+            End Sub))
+        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Dim messaggi As List(Of String) = Nothing
+        Dim menu As New frmmenu
+        ' Stampa > Ristampa documenti, la riga del DDT, Utility > Crea bolla elettronica
+        ConMaschera(Of frmFatturaRichiamaRistampa)(Sub() menu.RistampaDocumentiToolStripMenuItem.PerformClick(),
+            Sub(a)
+                a.dalladata.Text = Format(Today, "dd/MM/yyyy")
+                a.idcliente.Text = "90501"
+                Clic(a.btn_ok)
+                a.griglia.ClearSelection()
+                a.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow).Selected = True
+                messaggi = ConMessaggi(Sub() a.ToolStripMenuItem14.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"Operazione completata"}, messaggi)
+        Assert.Contains("ARTICOLO GUASTI", File.ReadAllText(Assert.Single(Directory.GetFiles(cartella, "*.xml"))))
+    End Sub
+
     ' La vendita della lista chiusa come la chiude il cassiere: Scarico (F9), nella chiusura la
     ' causale 90511 e Scarico; carta è la fidelity scritta prima nella lista.
     Private Shared Sub VenditaChiusa(Optional carta As String = "")

@@ -12,7 +12,7 @@ Class Lista
     ''' If treats as False. A positive id fetches that single document.
     ''' </summary>
     Public Shared Sub Issued_documents(token As String, companyId As Integer, Optional document_id As Integer? = 0)
-        Dim url = "https://api-v2.fattureincloud.it/c/" + companyId.ToString + "/issued_documents" + If(document_id > 0, "/" & document_id.ToString, "")
+        Dim url = My.Settings.UrlFattureInCloudApi & "/c/" + companyId.ToString + "/issued_documents" + If(document_id > 0, "/" & document_id.ToString, "")
         Dim client As RestClient = New RestClient(url)
         Dim request As RestRequest = New RestRequest("", Method.Get)
         request.AddQueryParameter("type", "invoice")
@@ -24,7 +24,7 @@ Class Lista
     End Sub
 
     Public Shared Sub Payment_accounts(token As String, companyId As Integer)
-        Dim url = "https://api-v2.fattureincloud.it/c/" + companyId.ToString + "/info/payment_accounts"
+        Dim url = My.Settings.UrlFattureInCloudApi & "/c/" + companyId.ToString + "/info/payment_accounts"
         Dim client As RestClient = New RestClient(url)
         Dim request As RestRequest = New RestRequest("", Method.Get)
         request.AddHeader("authorization", "Bearer " + token)
@@ -38,7 +38,7 @@ Class Lista
     Public Shared Function Vat_types(token As String, companyId As Integer) As Vat_type_Data
 
         Dim client = New HttpClient()
-        Dim url = "https://api-v2.fattureincloud.it/c/" + companyId.ToString + "/info/vat_types"
+        Dim url = My.Settings.UrlFattureInCloudApi & "/c/" + companyId.ToString + "/info/vat_types"
 
         client.DefaultRequestHeaders.Add("authorization", "Bearer " + token)
 
@@ -76,7 +76,7 @@ Class Lista
     ''' members get filled.
     ''' </summary>
     Public Shared Function Clienti(token As String, companyId As Integer) As Vat_type_Data
-        Dim url = "https://api-v2.fattureincloud.it/c/" + companyId.ToString + "/entities/clients"
+        Dim url = My.Settings.UrlFattureInCloudApi & "/c/" + companyId.ToString + "/entities/clients"
         Dim client As RestClient = New RestClient(url)
         Dim request As RestRequest = New RestRequest("", Method.Get)
         request.AddHeader("authorization", "Bearer " + token)
@@ -89,7 +89,7 @@ Class Lista
     ''' No As clause, so the return type is Object. The client id in the URL is fixed.
     ''' </summary>
     Public Shared Function ClienteScheda(token As String, companyId As Integer)
-        Dim url = "https://api-v2.fattureincloud.it/c/" + companyId.ToString + "/entities/clients/59872641"
+        Dim url = My.Settings.UrlFattureInCloudApi & "/c/" + companyId.ToString + "/entities/clients/59872641"
         Dim client As RestClient = New RestClient(url)
         Dim request As RestRequest = New RestRequest("", Method.Get)
         request.AddHeader("authorization", "Bearer " + token)
@@ -101,7 +101,7 @@ Class Lista
     Public Shared Function InvioFatturaElettronica(token As String, companyId As Integer, document_id As Long) As Boolean
         Dim client = New HttpClient()
 
-        Dim url = "https://api-v2.fattureincloud.it/c/" & companyId & "/issued_documents/" & document_id.ToString & "/e_invoice/send"
+        Dim url = My.Settings.UrlFattureInCloudApi & "/c/" & companyId & "/issued_documents/" & document_id.ToString & "/e_invoice/send"
 
         client.DefaultRequestHeaders.Add("authorization", "Bearer " + token)
 
@@ -135,7 +135,7 @@ Class Lista
     ''' cannot be passed to this call.
     ''' </summary>
     Public Shared Function RiceviXMLFatturaElettronica(token As String, companyId As Integer, document_id As Integer) As String
-        Dim url = "https://api-v2.fattureincloud.it/c/" + companyId.ToString + "/issued_documents/" + document_id.ToString + "/e_invoice/xml"
+        Dim url = My.Settings.UrlFattureInCloudApi & "/c/" + companyId.ToString + "/issued_documents/" + document_id.ToString + "/e_invoice/xml"
         Dim client As RestClient = New RestClient(url)
         Dim request As RestRequest = New RestRequest("", Method.Get)
         request.AddHeader("authorization", "Bearer " + token)

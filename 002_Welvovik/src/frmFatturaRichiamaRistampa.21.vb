@@ -128,7 +128,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         If MsgBox("Trovate n. " & fattureJson.Invoices.Count & " fatture da inviare. Continuare?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             Dim chiamataManualeEsito As Boolean = True
             Dim config = New It.FattureInCloud.Sdk.Client.Configuration()
-            config.BasePath = "https://api-v2.fattureincloud.it"
+            config.BasePath = My.Settings.UrlFattureInCloudApi
             'I token non scadono https://github.com/fattureincloud/fattureincloud-csharp-sdk/blob/master/README.md#authentication
             config.AccessToken = ParametriObj.fattureincloud_api_key
 
@@ -150,6 +150,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' Uploads use the token and company from the JSON file, not the key from ParametriObj
             ' that was used for the user check above.
             Dim config2 = New It.FattureInCloud.Sdk.Client.Configuration()
+            config2.BasePath = My.Settings.UrlFattureInCloudApi
             config2.AccessToken = fattureJson.Token
             Dim api_IssuedDocuments_Obj = New It.FattureInCloud.Sdk.Api.IssuedDocumentsApi(config2)
             Dim companyId As Integer = fattureJson.CompanyID

@@ -116,6 +116,7 @@ Partial Public Class frmcontricerca
             messaggio.Body += "<img src='cid:immagineID'/>"
 
             messaggio.IsBodyHtml = True
+            messaggio.Attachments = New List(Of String)
             messaggio.Attachments.Add(My.Application.Info.DirectoryPath & "\assets\logo.png")
 
             Dim esito = Funzioni.InviaEmailConLibero(messaggio)

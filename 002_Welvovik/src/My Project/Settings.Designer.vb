@@ -44,6 +44,18 @@ Namespace My
                 Return CType(Me("UrlArchivioTabacchiExcel"), String)
             End Get
         End Property
+
+        ''' <summary>
+        ''' Indirizzo delle API v2 di FattureInCloud (Invio a FattureInCloud Auth2).
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://api-v2.fattureincloud.it")>  _
+        Public ReadOnly Property UrlFattureInCloudApi() As String
+            Get
+                Return CType(Me("UrlFattureInCloudApi"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _

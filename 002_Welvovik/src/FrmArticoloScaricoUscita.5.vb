@@ -118,7 +118,11 @@ Partial Public Class FrmArticoloScaricoUscita
     ''' </summary>
     Private Sub Scontrino()
         Dim pc As New ADODB.Recordset
-        pc.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select * from parametriperpc where identificativopc=?"
+        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adEmpty, ADODB.ParameterDirectionEnum.adParamInput, 0, IdentificativoPc))
+        pc.Open(cmd, , 3, 3)
         If pc.BOF Then Exit Sub
         Dim ditron As Boolean = Nulloto0(pc!ditron.Value) <> 0, xonxoffplus As Boolean = Nulloto0(pc!xonxoffplus.Value) <> 0, customvb6 As Boolean = Nulloto0(pc!customvb6.Value) <> 0
         pc.Close()

@@ -9,7 +9,7 @@ Partial Public Class frmBolletta
     ''' </summary>
     Private Sub frmBolletta_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from Progressivi1 WHERE TIPO='" & Rp(FlagProvenienza) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, 3, 3)
+        rs.Open(ComandoParametri("select * from Progressivi1 WHERE TIPO=? and (magazzino=0 or magazzino=?) order by lettera", FlagProvenienza, MagazzinoMain), , 3, 3)
         If Not rs.BOF Then
             lettera.Text = NullotoVuoto(rs!lettera.Value)
             Nfattura.Text = Nulloto0(rs!numero.Value) + 1
@@ -17,7 +17,7 @@ Partial Public Class frmBolletta
         End If
         rs.Close()
         datafattura.Text = Format(Today, "dd/MM/yyyy")
-        rs.Open("select * from fatturedati where idnumber=" & CdblX(idfatturaDaRistampa.Text), Conn, 3, 3)
+        rs.Open(ComandoParametri("select * from fatturedati where idnumber=?", CdblX(idfatturaDaRistampa.Text)), , 3, 3)
         If Not rs.BOF Then
             lettera.Text = NullotoVuoto(rs!lettera.Value)
             Nfattura.Text = NullotoVuoto(rs!numdoc.Value)
@@ -31,13 +31,15 @@ Partial Public Class frmBolletta
         Text = "Emissione documento " & FlagProvenienza
         nfattura_completo.Text = Nfattura.Text & IIf(lettera.Text <> "", "/" & lettera.Text, "")
         Noscontrinodopobolletta.Checked = Nulloto0(Parametri!Noscontrinodopobolletta.Value) <> 0
-        rs.Open("select * from clienti where codice=" & CdblX(idcliente.Text), Conn, 3, 3)
+        rs.Open(ComandoParametri("select * from clienti where codice=?", CdblX(idcliente.Text)), , 3, 3)
         If Not rs.BOF Then
             cliente_d.Text = NullotoVuoto(rs!ragione.Value)
             idpagamento.Text = Nulloto0(rs!ModPag.Value)
         End If
         rs.Close()
-        modpag.Text = NullotoVuoto(PrimoCampoPrimoRecord("select descrizione from pagamento where codice=" & CdblX(idpagamento.Text), Nothing))
+        rs.Open(ComandoParametri("select descrizione from pagamento where codice=?", CdblX(idpagamento.Text)), , 3, 3)
+        If Not rs.BOF Then modpag.Text = NullotoVuoto(rs!descrizione.Value)
+        rs.Close()
 
         Dim totimp As Decimal = 0, totiva As Decimal = 0
         grigliaiva.Rows.Clear()
@@ -72,19 +74,23 @@ Partial Public Class frmBolletta
             Exit Sub
         End If
         If Not FlagMemorizzaDocumenti Then Exit Sub
-        Dim nuovo As Boolean = CdblX(idfatturaDaRistampa.Text) = 0 AndAlso PrimoCampoPrimoRecord("select codice from clienti where codice=" & Val(idcliente.Text), Nothing) IsNot Nothing
+        Dim cliente As New ADODB.Recordset
+        cliente.Open(ComandoParametri("select codice from clienti where codice=?", Val(idcliente.Text)), , 3, 3)
+        Dim nuovo As Boolean = CdblX(idfatturaDaRistampa.Text) = 0 AndAlso Not cliente.BOF
+        cliente.Close()
         memfattura()
-        If Not nuovo Then Exit Sub
+        If nuovo Then ComandoParametri("update progressivi1 set numero=? where tipo=? and lettera=? and (magazzino=0 or magazzino=?) and numero<?", CdblX(Nfattura.Text), FlagProvenienza, lettera.Text, MagazzinoMain, CdblX(Nfattura.Text)).Execute()
+    End Sub
+
+    Private Function ComandoParametri(sql As String, ParamArray valori() As Object) As ADODB.Command
         Dim cmd As New ADODB.Command
         cmd.ActiveConnection = Conn
-        cmd.CommandText = "update progressivi1 set numero=? where tipo=? and lettera=? and (magazzino=0 or magazzino=?) and numero<?"
-        cmd.Parameters.Append(cmd.CreateParameter("numero", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 8, CdblX(Nfattura.Text)))
-        cmd.Parameters.Append(cmd.CreateParameter("tipo", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(FlagProvenienza)), FlagProvenienza))
-        cmd.Parameters.Append(cmd.CreateParameter("lettera", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, Len(lettera.Text)), lettera.Text))
-        cmd.Parameters.Append(cmd.CreateParameter("magazzino", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 4, MagazzinoMain))
-        cmd.Parameters.Append(cmd.CreateParameter("numero2", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 8, CdblX(Nfattura.Text)))
-        cmd.Execute()
-    End Sub
+        cmd.CommandText = sql
+        For Each v As Object In valori
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adEmpty, ADODB.ParameterDirectionEnum.adParamInput, 0, v))
+        Next
+        Return cmd
+    End Function
 
     Private Sub btn_salvanonstampa_Click(sender As Object, e As EventArgs) Handles btn_salvanonstampa.Click
         SalvaNonStampa = True

@@ -1,5 +1,6 @@
 Imports System.Globalization
 Imports System.IO
+Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 Imports Welvovik
@@ -24,6 +25,7 @@ Public Class Guasti4Tests
         Conn.Execute("delete from clienti where codice=90501")
         Conn.Execute("delete from tab_iva where codice=22")
         Conn.Execute("delete from causalimovimenti where id=90511")
+        Conn.Execute("update parametriperpc set ditron=0, xonxoffplus=0, customvb6=0 where identificativopc=" & IdentificativoPc)
         Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (22, 'IVA 22%', 22)")
         Conn.Execute("insert into clienti (codice, ragione) values (90501, 'CLIENTE GUASTI')")
         Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1) values (90511, 'VENDITA', 'S', 1, -1)")
@@ -46,6 +48,32 @@ Public Class Guasti4Tests
         End Try
     End Sub
 
+    ' Esegue azione, che apre il dialogo file (Mono): scelta prende i nomi elencati nel dialogo e
+    ' restituisce quello da aprire ("" annulla); i messaggi mostrati intanto hanno risposta e sono
+    ' restituiti.
+    Private Shared Function ConFile(dialogo As FileDialog, scelta As Func(Of List(Of String), String), azione As Action, Optional risposta As DialogResult = DialogResult.OK) As List(Of String)
+        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)
+        Dim bottone = CType(campo("openSaveButton"), Button)
+        Dim nome = CType(campo("fileNameComboBox"), ComboBox)
+        Dim elenco = CType(campo("mwfFileView"), ListView)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 300}
+        Dim visto As Integer = 0
+        AddHandler timer.Tick, Sub()
+                                   If bottone.FindForm() Is Nothing OrElse Not bottone.FindForm().Visible Then Exit Sub
+                                   visto += 1
+                                   If visto < 3 Then Exit Sub ' l'elenco si filtra dopo che il dialogo si mostra
+                                   timer.Stop()
+                                   nome.Text = scelta(elenco.Items.Cast(Of ListViewItem).Select(Function(x) x.Text).ToList)
+                                   If nome.Text = "" Then CType(campo("cancelButton"), Button).PerformClick() Else bottone.PerformClick()
+                               End Sub
+        timer.Start()
+        Try
+            Return ConMessaggi(azione, risposta)
+        Finally
+            timer.Dispose()
+        End Try
+    End Function
+
     <Fact>
     Public Sub P1_BollettaApreConDataNumeroETotaleESiSalva()
         Conn.Execute("update progressivi1 set numero=4 where tipo='BOLLETTA'")
@@ -66,6 +94,146 @@ Public Class Guasti4Tests
         Assert.Equal(10D, CDec(Valore("select imponibile1 from fatturedati where idnumber=" & id)))
         Assert.Equal(1L, CLng(Valore("select count(*) from fatturearticoli where codice='GUASTI4' and numrecdati=" & id)))
         Assert.Equal(5, CInt(Valore("select numero from progressivi1 where tipo='BOLLETTA'")))
+    End Sub
+
+    <Fact>
+    Public Sub P2_LeggiBollaElettronicaAMostraIlFileNellaLista()
+        RigaVendita(1, 6.1D)
+        Dim csv = Path.Combine(Path.GetTempPath(), "guasti4-bolla.csv")
+        File.WriteAllLines(csv, {"8000000000040;X;42;;;N;SCARPA GUASTI;1250;8000000000041;CAT;3"})
+        Dim messaggi As List(Of String) = Nothing
+        Dim righe As Integer
+        DallaLista(Sub(l)
+                       messaggi = ConFile(l.OpenFileDialog1, Function(x) csv, Sub() l.ToolStripMenuItem35.PerformClick(), DialogResult.No)
+                       righe = l.griglia.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                   End Sub)
+        ' Il file letto nella griglia chiede se continuare; No riporta la lista della vendita
+        Assert.Equal({"Continuare con l'elabotazione del file CSV?"}, messaggi)
+        Assert.Equal(1, righe)
+    End Sub
+
+    <Fact>
+    Public Sub P3_CartaFidelityScrittaNellaListaResta()
+        Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='29', puntiassegnati=10")
+        Conn.Execute("delete from fidelityanagrafica where barcode='2900000000013'")
+        Conn.Execute("insert into fidelityanagrafica (barcode, telefono) values ('2900000000013', '3330000000')")
+        Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
+        CaricaParametri()
+        Dim carta = "", punti = ""
+        DallaLista(Sub(l)
+                       l.Chiave.Text = "2900000000013"
+                       Clic(l.ricerca)
+                       carta = l.fidelity.Text
+                       punti = l.crai_label.Text
+                   End Sub)
+        Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='', puntiassegnati=0")
+        Assert.Equal("2900000000013", carta)
+        Assert.Equal("Punti fidelity: 0", punti)
+        Assert.Equal("2900000000013", Valore("select fidelity from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan))
+    End Sub
+
+    <Fact>
+    Public Sub P5_DdtSalvatoDallaListaDiventaBollaElettronica()
+        Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where codcliente=90501)")
+        Conn.Execute("delete from fatturedati where codcliente=90501")
+        RigaVendita(2, 6.1D)
+        ' DDT dalla lista (frmfattura), salvato senza stampa e senza scarico di magazzino
+        DallaLista(Sub(l) ConMaschera(Of frmfattura)(Sub() Clic(l.btn_ddt),
+            Sub(d)
+                d.idcliente.Text = "90501"
+                ConMessaggi(Sub() Clic(d.btn_salvanonstampa), DialogResult.Cancel)
+            End Sub))
+        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Dim messaggi As List(Of String) = Nothing
+        Dim menu As New frmmenu
+        ' Stampa > Ristampa documenti, la riga del DDT, Utility > Crea bolla elettronica
+        ConMaschera(Of frmFatturaRichiamaRistampa)(Sub() menu.RistampaDocumentiToolStripMenuItem.PerformClick(),
+            Sub(a)
+                a.dalladata.Text = Format(Today, "dd/MM/yyyy")
+                a.idcliente.Text = "90501"
+                Clic(a.btn_ok)
+                a.griglia.ClearSelection()
+                a.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow).Selected = True
+                messaggi = ConMessaggi(Sub() a.ToolStripMenuItem14.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"Operazione completata"}, messaggi)
+        Assert.Contains("ARTICOLO GUASTI", File.ReadAllText(Assert.Single(Directory.GetFiles(cartella, "*.xml"))))
+    End Sub
+
+    ' La vendita della lista chiusa come la chiude il cassiere: Scarico (F9), nella chiusura la
+    ' causale 90511 e Scarico; carta è la fidelity scritta prima nella lista.
+    Private Shared Sub VenditaChiusa(Optional carta As String = "")
+        DallaLista(Sub(l)
+                       If carta <> "" Then l.Chiave.Text = carta : Clic(l.ricerca)
+                       ConMaschera(Of FrmArticoloScaricoUscita)(Sub() Clic(l.btn_scarico),
+                           Sub(u)
+                               u.codmovimento.Text = "90511"
+                               Clic(u.btn_scarico)
+                           End Sub)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub P4_ScaricoDallaListaMandaLoScontrinoAlRegistratore()
+        RigaVendita(2, 6.1D)
+        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-scontrini")
+        Directory.CreateDirectory(cartella)
+        ' registratore XON/XOFF plus di questo pc, in rete su 127.0.0.1
+        Dim ricevuto = DalRegistratore(Sub() VenditaChiusa(), ",xonxoffplus=1,percorsoscontrini='" & cartella & "'")
+        Assert.Contains("3/S/ARTICOLO GUASTI//2/6.10/", ricevuto)
+        Assert.Equal(8D, CDec(Valore("select esistenza1 from magazz where codice='GUASTI4'")))
+    End Sub
+
+    <Fact>
+    Public Sub P4_ScontrinoDitronScriveIPuntiDellaCartaFidelity()
+        Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='29', puntiassegnati=5, fidelityspesaminima=0")
+        Conn.Execute("delete from fidelity where barcode='2900000000013'")
+        Conn.Execute("delete from fidelityanagrafica where barcode='2900000000013'")
+        Conn.Execute("insert into fidelityanagrafica (barcode, telefono) values ('2900000000013', '3330000000')")
+        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-ditron")
+        Directory.CreateDirectory(cartella)
+        Conn.Execute("update parametriperpc set ditron=1, percorsoscontrini='" & cartella & "' where identificativopc=" & IdentificativoPc)
+        ApriArchivio() ' i parametri come li legge l'avvio
+        CaricaParametri()
+        RigaVendita(2, 6.1D)
+        Try
+            VenditaChiusa("2900000000013")
+        Finally
+            Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='', puntiassegnati=0")
+            Conn.Execute("update parametriperpc set ditron=0 where identificativopc=" & IdentificativoPc)
+        End Try
+        ' 12,20 di spesa a 5 euro il punto: 2 punti, scritti in fidelity e sullo scontrino
+        Assert.Equal(2, CInt(Valore("select sum(punti) from fidelity where barcode='2900000000013'")))
+        Dim scontrino = File.ReadAllText(Path.Combine(cartella, "scontrino.txt"))
+        Assert.Contains("DES='ARTICOLO GUASTI',QTY=2", scontrino)
+        Assert.Contains("ALLEG RIGA='Punti assegnati.: 2'", scontrino)
+    End Sub
+
+    <Fact>
+    Public Sub P7_ImportListiniElencaIFileXlsx()
+        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-listini")
+        Directory.CreateDirectory(cartella)
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            wb.AddWorksheet("Listino").Cell(1, 1).Value = "Codice"
+            wb.SaveAs(Path.Combine(cartella, "listino.xlsx"))
+        End Using
+        Dim elencati As New List(Of String)
+        Dim scelto = ""
+        Dim menu As New frmmenu
+        ConMaschera(Of frmlistiniimport)(Sub() menu.ToolStripMenuItem28.PerformClick(),
+            Sub(f)
+                f.OpenFileDialog1.InitialDirectory = cartella
+                ConFile(f.OpenFileDialog1, Function(x)
+                                               elencati = x
+                                               Return If(x.FirstOrDefault(Function(n) n.StartsWith("listino")), "")
+                                           End Function, Sub() f.Button1.PerformClick())
+                scelto = f.nomefiletxt.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Contains(elencati, Function(n) n.StartsWith("listino"))
+        Assert.Equal(Path.Combine(cartella, "listino.xlsx"), scelto)
     End Sub
 
 End Class

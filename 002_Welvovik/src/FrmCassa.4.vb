@@ -41,7 +41,7 @@ Partial Public Class FrmCassa
     ''' <summary>
     ''' Change owed: cash given less the grand total.
     ''' </summary>
-    Private Sub contanti_TextChanged(sender As Object, e As EventArgs) Handles contanti.TextChanged
+    Private Sub contanti_TextChanged(sender As Object, e As EventArgs) Handles contanti.TextChanged, GranTotale.TextChanged
         If CdblX(contanti.Text) = 0 Then
             Resto.Text = ""
         Else
@@ -189,6 +189,83 @@ Partial Public Class FrmCassa
             y += 15
         Next
         e.Graphics.DrawString("Totale " & GranTotale.Text, New Font("Arial", 11, FontStyle.Bold), Brushes.Black, 10, y + 10)
+    End Sub
+
+    Private Sub FlowAlti_Paint(sender As Object, e As PaintEventArgs) Handles FlowAlti.Paint
+
+    End Sub
+
+    Private Sub FlowCategorie_Paint(sender As Object, e As PaintEventArgs) Handles FlowCategorie.Paint
+
+    End Sub
+
+    Private Sub GranTotale_Click(sender As Object, e As EventArgs) Handles GranTotale.Click
+
+    End Sub
+
+    Private Sub Griglia_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles Griglia.CellContentClick
+
+    End Sub
+
+    Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
+
+    End Sub
+
+    ' Modifica riga: a double click on a line of the sale asks its quantity again (0 takes the
+    ' line off); the discount and offer rows have no id and are left as they are.
+    Private Sub Griglia_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
+        Dim id As Long = CLng(CdblX(Griglia.Item(0, e.RowIndex).Value))
+        If id = 0 Then Exit Sub
+        Dim risposta As String = InputBox("Quantità", , CStr(Griglia.Item(1, e.RowIndex).Value))
+        If risposta = "" OrElse Not IsNumeric(risposta) Then RicercaText.Focus() : Exit Sub
+        Dim rs As New ADODB.Recordset
+        rs.Open("select * from cassa where id=" & id, Conn, 3, 3)
+        If Not rs.BOF Then
+            If CdblX(risposta) = 0 Then
+                rs.Delete()
+            Else
+                rs("quantità").Value = CdblX(risposta)
+                rs.Update()
+            End If
+        End If
+        rs.Close()
+        RiempiGrigliaVendite()
+        RicercaText.Focus()
+    End Sub
+
+    ' The article of the code being typed, shown under the keypad before Invio.
+    Private Sub RicercaText_TextChanged(sender As Object, e As EventArgs) Handles RicercaText.TextChanged
+        lblArt.Text = ""
+        If RicercaText.Text.Trim = "" Then Exit Sub
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select descrizione from magazz where codice=? or codicebarre=?"
+        For i As Integer = 1 To 2
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, RicercaText.Text.Trim.Length, RicercaText.Text.Trim))
+        Next
+        Dim rs As ADODB.Recordset = cmd.Execute()
+        If Not rs.EOF Then lblArt.Text = rs("descrizione").Value.ToString
+        rs.Close()
+    End Sub
+
+    ' N. card: a card number dragged (as text) onto the label becomes the card of the sale.
+    Private Sub lblLabelTarget_DragEnter(sender As Object, e As DragEventArgs) Handles lblLabelTarget.DragEnter
+        If e.Data.GetDataPresent(DataFormats.Text) Then e.Effect = DragDropEffects.Copy Else e.Effect = DragDropEffects.None
+    End Sub
+
+    Private Sub lblLabelTarget_DragDrop(sender As Object, e As DragEventArgs) Handles lblLabelTarget.DragDrop
+        ncard.Text = e.Data.GetData(DataFormats.Text).ToString.Trim
+        RicercaText.Focus()
+    End Sub
+
+    ' The customer's slip of the sale: the list, the total, the tax code and the card with its points.
+    Private Sub PrintDocument2_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+        PrintDocument1_PrintPage(sender, e)
+        Dim f As New Font("Arial", 9)
+        Dim y As Single = 20 + Griglia.RowCount * 15 + 40
+        If mycodicefiscale.Text <> "" Then e.Graphics.DrawString("Codice fiscale " & mycodicefiscale.Text, f, Brushes.Black, 10, y) : y += 15
+        If ncard.Text <> "" Then e.Graphics.DrawString("Card " & ncard.Text & "  punti " & punti.Text & "  totale punti " & puntic.Text, f, Brushes.Black, 10, y)
     End Sub
 
 End Class

@@ -250,6 +250,42 @@ Partial Public Class frmArticoloscarico
         PictureBox1.Visible = False
     End Sub
 
+    ' The picture of the article of the current line (its card's file in docum), as the article
+    ' list shows it; a line without one hides the box.
+    Private Sub griglia_SelectionChanged(sender As Object, e As EventArgs) Handles griglia.SelectionChanged
+        PictureBox1.Visible = False
+        If griglia.CurrentRow Is Nothing OrElse Not griglia.Columns.Contains("magazz") Then Exit Sub
+        Dim art As Welvovik0.Magazz = TryCast(griglia.CurrentRow.Cells("magazz").Value, Welvovik0.Magazz)
+        If art Is Nothing OrElse NullotoVuoto(art.documentofile) = "" Then Exit Sub
+        If Not {"JPG", "BMP", "PNG", "GIF"}.Contains(Microsoft.VisualBasic.Right(art.documentofile, 3).ToUpper) Then Exit Sub
+        Dim percorso As String = PercorsoArchivio & "\docum\" & art.documentofile
+        If Not System.IO.File.Exists(percorso) Then Exit Sub
+        Using fs As New System.IO.FileStream(percorso, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            PictureBox1.Image = New Bitmap(System.Drawing.Image.FromStream(fs))
+        End Using
+        PictureBox1.Visible = True
+    End Sub
+
+    ' A click on the picture puts it away.
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+        PictureBox1.Visible = False
+        Chiave.Focus()
+    End Sub
+
+    Private Sub griglia_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles griglia.CellContentClick
+
+    End Sub
+
+    ' The list keeps the order of its lines (the sorts are in the menu).
+    Private Sub griglia_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles griglia.ColumnHeaderMouseClick
+
+    End Sub
+
+    ' Cancelling suppresses the grid's default error dialog; the cell stays in edit for a valid value.
+    Private Sub griglia_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles griglia.DataError
+        e.Cancel = True
+    End Sub
+
 
     Private Sub PrezzoDiVenditaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PrezzoDiVenditaToolStripMenuItem.Click
         Dim magazz As Recordset = New Recordset

@@ -299,6 +299,32 @@ Partial Public Class frmArticoloscarico
         RiempiGrigliaVendite()
     End Sub
 
+    ' Scarico flash: a scanned article goes straight into the list without the line window; the
+    ' switch is kept for this PC like Codice a barre in griglia.
+    Private Sub ScaricoFlash_Click(sender As Object, e As EventArgs) Handles ScaricoFlash.Click
+        ScaricoFlash.Checked = Not ScaricoFlash.Checked
+        ScriviValoredefault("ScaricoFlash", If(ScaricoFlash.Checked, "SI", "NO"), IdentificativoPc)
+    End Sub
+
+    ' Pannello touch: the touch-screen till (FrmCassa) over the list; its sales go to the
+    ' warehouse and the cash register, its "In griglia vendite" brings them into the list.
+    Private Sub PanellTouch_Click(sender As Object, e As EventArgs) Handles PanellTouch.Click
+        Dim f As New FrmCassa
+        f.ShowDialog()
+        f.Dispose()
+        RiempiGrigliaVendite()
+        Chiave.Focus()
+    End Sub
+
+    ' Lista veloce is kept for this PC, as the switches of Impostazioni.
+    Private Sub chklistaridotta_CheckedChanged(sender As Object, e As EventArgs) Handles chklistaridotta.CheckedChanged
+        SalvaImpostazioneLista("listaridottainvendita", If(chklistaridotta.Checked, 1, 0))
+    End Sub
+
+    Private Sub chklistaridotta_Click(sender As Object, e As EventArgs) Handles chklistaridotta.Click
+
+    End Sub
+
     ' The terminal whose list Richiama lista da altro terminale recalls (parametriperpc).
     Private Sub ImpostaNumeroAltroTerminaleDaVisualizzareToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ImpostaNumeroAltroTerminaleDaVisualizzareToolStripMenuItem1.Click
         Dim numero As String = InputBox("Numero altro terminale da visualizzare", , CStr(PrimoCampoPrimoRecord("select IdentificativopcRichiamoListaVendite from parametriperpc where identificativopc=" & IdentificativoPc)))
@@ -385,7 +411,7 @@ Partial Public Class frmArticoloscarico
     End Sub
 
     ' A new article card (as Magazzino > Nuovo articolo), its code proposed from the key typed.
-    Private Sub NuovaAnagraficaArticoloToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuovaAnagraficaArticoloToolStripMenuItem.Click
+    Private Sub NuovaAnagraficaArticoloToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuovaAnagraficaArticoloToolStripMenuItem.Click, Button2.Click
         Dim f As New FrmArticolo
         f.myformfrmArticoloscarico = Me
         f.ShowDialog()
@@ -410,6 +436,58 @@ Partial Public Class frmArticoloscarico
 
     Private Sub Contanti_Click(sender As Object, e As EventArgs) Handles Contanti.Click
 
+    End Sub
+
+    Private Sub ScontoL_Click(sender As Object, e As EventArgs) Handles ScontoL.Click
+
+    End Sub
+
+    Private Sub ScontoL_TextChanged(sender As Object, e As EventArgs) Handles ScontoL.TextChanged
+
+    End Sub
+
+    Private Sub sconto_Click(sender As Object, e As EventArgs) Handles sconto.Click
+
+    End Sub
+
+    Private Sub nav_Click(sender As Object, e As EventArgs) Handles nav.Click
+
+    End Sub
+
+    ' Listino: a click passes to the next price list (1, 2, 3).
+    Private Sub NPrezzo_Click(sender As Object, e As EventArgs) Handles NPrezzo.Click
+        NPrezzo.Text = CStr(CInt(CdblX(NPrezzo.Text)) Mod 3 + 1)
+    End Sub
+
+    ' The price list of the till is kept with its active customer (venditeclienteattivo).
+    Private Sub NPrezzo_TextChanged(sender As Object, e As EventArgs) Handles NPrezzo.TextChanged
+        SalvaClienteAttivo("nprezzo", CStr(CInt(CdblX(NPrezzo.Text))))
+    End Sub
+
+    ''' <summary>
+    ''' Stores one field of the till's active customer row (venditeclienteattivo), updated when
+    ''' present and inserted otherwise, as the customer and the fidelity card are stored.
+    ''' </summary>
+    Private Sub SalvaClienteAttivo(campo As String, valore As String)
+        Dim valori As New List(Of String)({valore, CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)})
+        Dim rs As Recordset = EseguiSqlParametri("select count(*) from venditeclienteattivo where tipooperazione=? and cassan=? and sottocassan=?", valori.Skip(1).ToList)
+        Dim presente As Boolean = Nulloto0(rs.Fields(0).Value) > 0
+        rs.Close()
+        If presente Then
+            EseguiSqlParametri("update venditeclienteattivo set " & campo & "=? where tipooperazione=? and cassan=? and sottocassan=?", valori)
+        Else
+            EseguiSqlParametri("insert into venditeclienteattivo (" & campo & ",tipooperazione,cassan,sottocassan) values (?,?,?,?)", valori)
+        End If
+    End Sub
+
+    ' Ric.M.: the average markup of the list, the goods without VAT over their cost.
+    Private Sub Label13_Click(sender As Object, e As EventArgs) Handles Label13.Click, Label13.DoubleClick
+        Dim rs As Recordset = EseguiSqlParametri("select sum(`quantità`*costo) from vendite where tipooperazione=? and cassan=? and sottocassan=?",
+                                                 New List(Of String)({CStr(TipoOperazioneV_A), CStr(Cassan), CStr(SottocassaLista)}))
+        Dim costo As Decimal = Nulloto0(rs.Fields(0).Value)
+        rs.Close()
+        If costo = 0 Then rendimento.Text = "" : Exit Sub
+        rendimento.Text = Format((CdblX(Totaleivaesclusa.Text) - costo) / costo * 100, "0.00") & "%"
     End Sub
 
 

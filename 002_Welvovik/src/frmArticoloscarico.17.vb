@@ -10,7 +10,8 @@ Imports ADODB
 Partial Public Class frmArticoloscarico
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents quaredor_label As Label
+    ' Never placed by the Designer: created here, so setting the fidelity card does not fail on it.
+    Friend WithEvents quaredor_label As New Label
 
     Private Sub ToolStripMenuItem44_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem44.Click
 

@@ -263,6 +263,65 @@ Partial Public Class frmArticoloscarico
         Me.Close()
     End Sub
 
+    Dim Giavenuto As Boolean = False
+
+    ' The first activation puts the cursor on Chiave, where the sale starts (as the cards do).
+    Private Sub frmArticoloscarico_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        If Giavenuto Then Exit Sub
+        Giavenuto = True
+        Chiave.Focus()
+    End Sub
+
+    ' The devices and buttons of this PC (parametriperpc): the serial barcode reader, when a port
+    ' is set, and the recall buttons of the other terminals set for this PC.
+    Private Sub frmArticoloscarico_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Using db As New DBWelvovik
+            Dim ppc = db.ParametriPerPCs.Where(Function(x) x.identificativopc = IdentificativoPc).FirstOrDefault()
+            If ppc Is Nothing Then Exit Sub
+            btn_lista_altro_terminale1.Visible = ppc.IdentificativopcRichiamoListaVendite <> 0
+            btn_lista_altro_terminale2.Visible = ppc.identificativopcRichiamoListaVenditeB <> 0
+            If Trim(ppc.SerialportLetturascanner) = "" Then Exit Sub
+            Try
+                SerialPortLetturaScanner.PortName = Trim(ppc.SerialportLetturascanner)
+                SerialPortLetturaScanner.Open()
+            Catch ex As Exception
+                MsgBox("Lettore codici a barre su " & ppc.SerialportLetturascanner & " non disponibile: " & ex.Message, vbExclamation)
+            End Try
+        End Using
+    End Sub
+
+    ' A character typed or scanned while the cursor is on a button or a box (not in a field, not
+    ' on the list, whose cells take keys) goes into Chiave, searched at Invio as if typed there.
+    Private Sub frmArticoloscarico_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+        If Char.IsControl(e.KeyChar) Then Exit Sub
+        If TypeOf ActiveControl Is TextBoxBase Or TypeOf ActiveControl Is ComboBox Or TypeOf ActiveControl Is DataGridView Then Exit Sub
+        Chiave.Focus()
+        Chiave.Text &= e.KeyChar
+        Chiave.SelectionStart = Chiave.Text.Length
+        e.Handled = True
+    End Sub
+
+    Private Sub frmArticoloscarico_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
+
+    End Sub
+
+    Dim LetturaScanner As String = ""
+
+    ' The serial reader sends each code ended by CR or LF: the code goes into Chiave and is
+    ' searched as a typed one (Ricerca), on the form's thread.
+    Private Sub SerialPortLetturaScanner_DataReceived(sender As Object, e As IO.Ports.SerialDataReceivedEventArgs) Handles SerialPortLetturaScanner.DataReceived
+        LetturaScanner &= SerialPortLetturaScanner.ReadExisting()
+        Do While LetturaScanner.IndexOfAny({ChrW(13), ChrW(10)}) >= 0
+            Dim fine As Integer = LetturaScanner.IndexOfAny({ChrW(13), ChrW(10)})
+            Dim codice As String = LetturaScanner.Substring(0, fine).Trim
+            LetturaScanner = LetturaScanner.Substring(fine + 1)
+            If codice <> "" Then BeginInvoke(Sub()
+                                                   Chiave.Text = codice
+                                                   ricerca_Click(ricerca, EventArgs.Empty)
+                                               End Sub)
+        Loop
+    End Sub
+
     Private Sub sconto_TextChanged(sender As Object, e As EventArgs) Handles sconto.TextChanged, Contanti.TextChanged
         CalcolaVendite()
     End Sub

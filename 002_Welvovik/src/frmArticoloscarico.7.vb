@@ -312,6 +312,7 @@ Partial Public Class frmArticoloscarico
             Label13.Visible = ricaricamediavisibile.Checked
             rendimento.Visible = ricaricamediavisibile.Checked
             CodiceABarreInGrigliaScarico.Checked = LeggiValoredefault("CodiceABarreInGrigliaScarico", IdentificativoPc) = "SI"
+            ScaricoFlash.Checked = LeggiValoredefault("ScaricoFlash", IdentificativoPc) = "SI"
             raggruppaVenditeStessoIdarticolo.Checked = ParametriObj.raggruppavenditestessoidarticolo
             PulsantiTipoPagamentoTool.Checked = ParametriObj.PulsantiTipoPagamento
             Giacenza2InGrigliaVendita.Checked = ParametriObjB.Giacenza2InGrigliaVendita

@@ -180,4 +180,44 @@ Partial Public Class frmArticoloscarico
 
     End Sub
 
+    ' The buttons 1 and 2 copy into this list the list of the other terminal set for this PC
+    ' (Imposta numero altro terminale da visualizzare; Parametri for the second), its sub-till 1,
+    ' as "@terminale/sottocassa" typed in Chiave does.
+    Private Sub btn_lista_altro_terminale1_Click(sender As Object, e As EventArgs) Handles btn_lista_altro_terminale1.Click, btn_lista_altro_terminale2.Click
+        Dim campo As String = If(sender Is btn_lista_altro_terminale2, "identificativopcRichiamoListaVenditeB", "IdentificativopcRichiamoListaVendite")
+        Dim terminale As Integer = CInt(Nulloto0(PrimoCampoPrimoRecord("select " & campo & " from parametriperpc where identificativopc=" & IdentificativoPc)))
+        If terminale = 0 Then Chiave.Focus() : Exit Sub
+        Chiave.Text = "@" & terminale & "/1"
+        ricerca_Click(ricerca, e)
+        Chiave.Focus()
+    End Sub
+
+    ' The number of the list's sub-till: a double click passes the list to another sub-till
+    ' (1 to 98; 99 keeps the list last cleared).
+    Private Sub lbl_Prog_n_DoubleClick(sender As Object, e As EventArgs) Handles lbl_Prog_n.DoubleClick
+        Dim numero As String = InputBox("Numero sottocassa", , CStr(SottocassaLista))
+        If Not IsNumeric(numero) OrElse CInt(numero) < 1 OrElse CInt(numero) > 98 Then Exit Sub
+        If TipoOperazioneV_A = 1 Then Sottocassan = CInt(numero) Else SottocassaCn = CInt(numero)
+        RiempiGrigliaVendite()
+        coloreSottocassa()
+        Chiave.Focus()
+    End Sub
+
+    Private Sub lbl_Prog_n_Click(sender As Object, e As EventArgs) Handles lbl_Prog_n.Click
+
+    End Sub
+
+    ' "Doppio click per espandere": the grid of the tills opens to show its rows, and closes again.
+    Private Sub grigliacasse_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grigliacasse.CellDoubleClick
+        grigliacasse.Height = If(grigliacasse.Height > 26, 26, 26 + grigliacasse.RowCount * grigliacasse.RowTemplate.Height)
+    End Sub
+
+    Private Sub grigliacasse_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles grigliacasse.CellClick
+
+    End Sub
+
+    Private Sub grigliacasse_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles grigliacasse.CellContentClick
+
+    End Sub
+
 End Class

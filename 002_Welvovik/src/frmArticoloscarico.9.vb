@@ -32,11 +32,74 @@ Partial Public Class frmArticoloscarico
         End If
     End Sub
 
-    Private Sub cliente_desc_DoubleClick(sender As Object, e As EventArgs) Handles cliente_desc.DoubleClick
+    Private Sub cliente_desc_DoubleClick(sender As Object, e As EventArgs) Handles cliente_desc.DoubleClick, Button1.Click
         Dim aForm As FrmAnagrafica = New FrmAnagrafica
         aForm.codice.Text = CdblX(clienteattivo.Text)
         aForm.ShowDialog()
         aForm.Dispose()
+    End Sub
+
+    Private Sub cliente_desc_Click(sender As Object, e As EventArgs) Handles cliente_desc.Click
+
+    End Sub
+
+    Private Sub codicefiscale_Click(sender As Object, e As EventArgs) Handles codicefiscale.Click
+
+    End Sub
+
+    ' The tax code read with "\" stays with the till's active customer, for the receipt.
+    Private Sub codicefiscale_TextChanged(sender As Object, e As EventArgs) Handles codicefiscale.TextChanged
+        SalvaClienteAttivo("codicefiscale", codicefiscale.Text)
+    End Sub
+
+    ' The operator code is checked where the sale is closed (Fattura, Fattura differita).
+    Private Sub operatore_TextChanged(sender As Object, e As EventArgs) Handles operatore.TextChanged
+
+    End Sub
+
+    ' A double click takes the fidelity card off the sale (its field is stored empty).
+    Private Sub fidelity_DoubleClick(sender As Object, e As EventArgs) Handles fidelity.DoubleClick
+        fidelity.Text = ""
+        fidelity.Visible = False
+        Chiave.Focus()
+    End Sub
+
+    ' The documents issued (as Anagrafica > Elenco documenti emessi), of the active customer when
+    ' one is set; a document recalled for editing comes back into the list.
+    Private Sub btn_modificadocumentiemessi_Click(sender As Object, e As EventArgs) Handles btn_modificadocumentiemessi.Click
+        If TipoUtente <> 1 And Mid(glchiaveutente, 21, 1) = "0" Then Exit Sub
+        Dim f As New frmFatturaRichiamaRistampa
+        If CdblX(clienteattivo.Text) <> 0 Then f.idcliente.Text = clienteattivo.Text
+        f.ShowDialog()
+        f.Dispose()
+        RiempiGrigliaVendite()
+        Chiave.Focus()
+    End Sub
+
+    ' Ultime vendite: the last sales (causali of sale) of the article of the current line, to the
+    ' active customer when one is set, newest first, in the printable list.
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        If griglia.CurrentRow Is Nothing Then Chiave.Focus() : Exit Sub
+        Dim idart As Long = CLng(CdblX(griglia.CurrentRow.Cells("idarticolo").Value))
+        If idart = 0 Then Chiave.Focus() : Exit Sub
+        Dim sql As String = "select storico.data, storico.noperazione, clienti.ragione, storico.quantita, storico.prezzou from (storico left join clienti on storico.codclifor=clienti.codice)" &
+            " left join causalimovimenti on CAST(storico.tipomov AS UNSIGNED)=causalimovimenti.id where causalimovimenti.tipomovimento='S' and tipovendita and storico.idarticolo=?"
+        Dim valori As New List(Of String)({CStr(idart)})
+        If CdblX(clienteattivo.Text) <> 0 Then sql &= " and storico.codclifor=?" : valori.Add(CStr(CdblX(clienteattivo.Text)))
+        Dim f As New FrmElenco
+        f.Text = "Ultime vendite " & griglia.CurrentRow.Cells("descrizione").Value
+        For Each c In {"Data", "N. op.", "Cliente", "Quantità", "Prezzo"}
+            f.griglia.Columns.Add(c, c)
+        Next
+        Dim rs As Recordset = EseguiSqlParametri(sql & " order by storico.data desc, storico.idnum desc limit 50", valori)
+        Do Until rs.EOF
+            f.griglia.Rows.Add(NullotoVuoto(rs.Fields(0).Value), rs.Fields(1).Value, NullotoVuoto(rs.Fields(2).Value), Format(Nulloto0(rs.Fields(3).Value), "0.###"), Format(Nulloto0(rs.Fields(4).Value), SFormato))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        f.ShowDialog()
+        f.Dispose()
+        Chiave.Focus()
     End Sub
 
     Private Sub ListaEtichetteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ListaEtichetteToolStripMenuItem.Click

@@ -461,6 +461,8 @@ Partial Public Class frmArticoloscarico
 
     ' The price list of the till is kept with its active customer (venditeclienteattivo).
     Private Sub NPrezzo_TextChanged(sender As Object, e As EventArgs) Handles NPrezzo.TextChanged
+        ' The 1 that New sets comes before the caller sets TipoOperazioneV_A: nothing to store.
+        If Not Visible Then Exit Sub
         SalvaClienteAttivo("nprezzo", CStr(CInt(CdblX(NPrezzo.Text))))
     End Sub
 

@@ -297,7 +297,8 @@ Partial Public Class frmArticoloscarico
         If TypeOf ActiveControl Is TextBoxBase Or TypeOf ActiveControl Is ComboBox Or TypeOf ActiveControl Is DataGridView Then Exit Sub
         Chiave.Focus()
         Chiave.Text &= e.KeyChar
-        Chiave.SelectionStart = Chiave.Text.Length
+        ' After the selection that Chiave makes when it gets the focus (TestoG, deferred).
+        BeginInvoke(Sub() Chiave.Select(Chiave.Text.Length, 0))
         e.Handled = True
     End Sub
 

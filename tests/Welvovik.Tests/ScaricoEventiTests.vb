@@ -177,6 +177,7 @@ Public Class ScaricoEventiTests
         Assert.Equal(2, CInt(Valore("select nprezzo" & filtro)))
         Assert.Equal("RSSMRA80A01H501U", CStr(Valore("select codicefiscale" & filtro)))
         Assert.Equal("", CStr(Valore("select fidelity" & filtro)))
+        Assert.Equal(1, CInt(Valore("select count(*) from venditeclienteattivo where cassan=" & Cassan)))
     End Sub
 
     <Fact>

@@ -234,9 +234,11 @@ Partial Public Class FrmCassa
         RicercaText.Focus()
     End Sub
 
-    ' The article of the code being typed, shown under the keypad before Invio.
+    ' The article of the code being typed, shown before Invio. lblArt lies under the grand total in
+    ' the Designer: it comes over it only while it names an article.
     Private Sub RicercaText_TextChanged(sender As Object, e As EventArgs) Handles RicercaText.TextChanged
         lblArt.Text = ""
+        lblArt.SendToBack()
         If RicercaText.Text.Trim = "" Then Exit Sub
         Dim cmd As New ADODB.Command
         cmd.ActiveConnection = Conn
@@ -245,7 +247,7 @@ Partial Public Class FrmCassa
             cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, RicercaText.Text.Trim.Length, RicercaText.Text.Trim))
         Next
         Dim rs As ADODB.Recordset = cmd.Execute()
-        If Not rs.EOF Then lblArt.Text = rs("descrizione").Value.ToString
+        If Not rs.EOF Then lblArt.Text = rs("descrizione").Value.ToString : lblArt.BringToFront()
         rs.Close()
     End Sub
 

@@ -309,7 +309,8 @@ Partial Class FrmCassa
         Me.GranTotale.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right),System.Windows.Forms.AnchorStyles)
         Me.GranTotale.BackColor = System.Drawing.Color.FromArgb(CType(CType(192,Byte),Integer), CType(CType(255,Byte),Integer), CType(CType(255,Byte),Integer))
         Me.GranTotale.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.GranTotale.Font = New System.Drawing.Font("Microsoft Sans Serif", 48!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic),System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0,Byte))
+        ' 40 points: Mono's Label draws no text taller than the label (48 points did not show).
+        Me.GranTotale.Font = New System.Drawing.Font("Microsoft Sans Serif", 40!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic),System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0,Byte))
         Me.GranTotale.ForeColor = System.Drawing.Color.Red
         Me.GranTotale.Location = New System.Drawing.Point(715, 471)
         Me.GranTotale.Name = "GranTotale"

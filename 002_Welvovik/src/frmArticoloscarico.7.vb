@@ -312,6 +312,7 @@ Partial Public Class frmArticoloscarico
             Label13.Visible = ricaricamediavisibile.Checked
             rendimento.Visible = ricaricamediavisibile.Checked
             CodiceABarreInGrigliaScarico.Checked = LeggiValoredefault("CodiceABarreInGrigliaScarico", IdentificativoPc) = "SI"
+            ScaricoFlash.Checked = LeggiValoredefault("ScaricoFlash", IdentificativoPc) = "SI"
             raggruppaVenditeStessoIdarticolo.Checked = If(ParametriObj?.raggruppavenditestessoidarticolo, False)
             PulsantiTipoPagamentoTool.Checked = If(ParametriObj?.PulsantiTipoPagamento, False)
             Giacenza2InGrigliaVendita.Checked = If(ParametriObjB?.Giacenza2InGrigliaVendita, False)

@@ -38,10 +38,11 @@ mysql -uroot <<SQL
 CREATE USER IF NOT EXISTS 'welvovik'@'localhost' IDENTIFIED BY 'welvovik';
 CREATE USER IF NOT EXISTS 'welvovik'@'127.0.0.1' IDENTIFIED BY 'welvovik';
 SQL
-if ! mysql -uroot -e "USE \`$DB\`" 2>/dev/null; then
-  mysql -uroot -e "CREATE DATABASE \`$DB\` CHARACTER SET utf8mb4"
+mysql -uroot -e "CREATE DATABASE IF NOT EXISTS \`$DB\` CHARACTER SET utf8mb4; GRANT ALL PRIVILEGES ON \`$DB\`.* TO 'welvovik'@'localhost'; GRANT ALL PRIVILEGES ON \`$DB\`.* TO 'welvovik'@'127.0.0.1'; FLUSH PRIVILEGES;"
+# Loaded as the program's own user, so the schema's triggers are defined by the user that the
+# program's copies (mysqldump/mysql) run as.
+if [ "$(mysql -uroot -N -e "select count(*) from information_schema.tables where table_schema='$DB'")" = 0 ]; then
   for f in 002_Welvovik/database/*.sql; do
-    [ -e "$f" ] && mysql -uroot "$DB" < "$f"
+    [ -e "$f" ] && MYSQL_PWD=welvovik mysql -h127.0.0.1 -uwelvovik "$DB" < "$f"
   done
 fi
-mysql -uroot -e "GRANT ALL PRIVILEGES ON \`$DB\`.* TO 'welvovik'@'localhost'; GRANT ALL PRIVILEGES ON \`$DB\`.* TO 'welvovik'@'127.0.0.1'; FLUSH PRIVILEGES;"

@@ -124,9 +124,9 @@ Partial Public Class frmBolletta
         ' below), so only the rows before it fill the numbered slots. The decimal comma becomes a
         ' point for SQL, so 1234,5 is written as 1234.5.
         For i = 0 To grigliaiva.RowCount - 2
-            SQL = SQL & " imponibile" & i + 1 & " =" & CdblX(grigliaiva("Imponibile", i).Value).ToString.Replace(",", ".") & ","
-            SQL = SQL & " iva" & i + 1 & " =" & CdblX(grigliaiva("Imposta", i).Value).ToString.Replace(",", ".") & ","
-            SQL = SQL & " aliquota" & i + 1 & " =" & CdblX(grigliaiva("Aliquota", i).Value).ToString.Replace(",", ".") & ","
+            SQL = SQL & " imponibile" & i + 1 & " =" & CdblX(grigliaiva("imponibile", i).Value).ToString.Replace(",", ".") & ","
+            SQL = SQL & " iva" & i + 1 & " =" & CdblX(grigliaiva("imposta", i).Value).ToString.Replace(",", ".") & ","
+            SQL = SQL & " aliquota" & i + 1 & " =" & CdblX(grigliaiva("aliquota", i).Value).ToString.Replace(",", ".") & ","
         Next
 
         ' Zeroes the unused slots up to number 4. With 3 grid rows (two rates plus totals), the
@@ -296,7 +296,7 @@ Partial Public Class frmBolletta
                         SQL = SQL & ",NumDoc='" & TestoSql(nfattura_completo.Text) & "'"
                         SQL = SQL & ",importofattura=" & RValuta(CdblX(nettodapagare.Text))
                         SQL = SQL & ",Importo=" & RValuta(totaleprovv)
-                        SQL = SQL & ",importosiva=" & RValuta(CdblX(grigliaiva.Rows(grigliaiva.RowCount - 1).Cells("Imponibile").Value))
+                        SQL = SQL & ",importosiva=" & RValuta(CdblX(grigliaiva.Rows(grigliaiva.RowCount - 1).Cells("imponibile").Value))
                         SQL = SQL & ",TipoDoc='" & Rp(dizione.Text) & "'"
                         SQL = SQL & ",pagato1=0"
                         SQL = SQL & ",pagato2=0"

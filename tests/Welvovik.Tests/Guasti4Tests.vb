@@ -82,7 +82,7 @@ Public Class Guasti4Tests
         DallaLista(Sub(l) ConMaschera(Of frmBolletta)(Sub() Clic(l.btn_bolletta),
             Sub(b)
                 data = b.datafattura.Text : numero = b.Nfattura.Text : totale = b.totalefattura.Text
-                imponibile = b.grigliaiva("Imponibile", 0).Value
+                imponibile = b.grigliaiva("imponibile", 0).Value
                 b.idcliente.Text = "90501"
                 ConMessaggi(Sub() Clic(b.btn_salvanonstampa), DialogResult.Cancel) ' niente scarico di magazzino
             End Sub))

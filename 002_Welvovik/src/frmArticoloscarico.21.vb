@@ -47,6 +47,9 @@ Partial Public Class frmArticoloscarico
             griglia.DataSource = Nothing
             griglia.Columns.Clear()
             myBindingSource.DataSource = lista
+            ' Lines come from the article search, not from a grid new row: Mono's grid adds to the
+            ' list on entering that row and leaves the add pending, which breaks the next reload.
+            myBindingSource.AllowNew = False
             griglia.DataSource = myBindingSource
             If griglia.Columns.Contains("Magazz") Then griglia.Columns("Magazz").Visible = False
             If griglia.Columns.Contains("Giacenza2") Then griglia.Columns("Giacenza2").Visible = Giacenza2InGrigliaVendita.Checked

@@ -158,6 +158,9 @@ Partial Public Class frmArticoloscarico
     Private Sub EliminaRigaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaRigaToolStripMenuItem.Click
         Using db As DBWelvovik = New DBWelvovik
             Dim aa As Vendita
+            ' A cell edit still open is closed while its line exists: closed by the removal,
+            ' CellEndEdit no longer finds the line and writes an empty one in vendite.
+            griglia.EndEdit()
             If griglia.SelectedCells.Count > 0 Then
                 Cursor = Cursors.WaitCursor
                 Dim l As New List(Of Vendita)

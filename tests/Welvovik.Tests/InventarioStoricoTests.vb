@@ -73,24 +73,6 @@ Public Class InventarioStoricoTests
         Assert.Equal(0L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=2")))
         Assert.Equal(2L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=1")))
     End Sub
-    ' Mostra la finestra di scelta file e la chiude con il file dato, mentre gira azione.
-    Private Shared Sub ConFile(dialogo As FileDialog, file As String, azione As Action)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Assembly Is GetType(Form).Assembly AndAlso Not x.GetType().Name.Contains("MessageBox"))
-                               If d Is Nothing Then Exit Sub
-                               dialogo.FileName = file
-                               d.DialogResult = DialogResult.OK
-                               d.Close()
-                           End Sub
-        t.Start()
-        Try
-            azione()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
-
     ' J34: Import/Export anagrafiche da CSV: l'export scrive gli articoli filtrati, l'import
     ' aggiorna per codice i campi del file e crea gli articoli nuovi.
     <Fact>

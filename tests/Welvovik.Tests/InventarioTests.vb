@@ -44,25 +44,6 @@ Public Class InventarioTests
         Assert.Contains("INVTEST VITE", righe)
         Assert.DoesNotContain("INVTEST DADO", righe)
     End Sub
-    ' Mostra la finestra di scelta file di dialogo e la chiude con il file dato, mentre gira azione.
-    Private Shared Sub ConFile(dialogo As FileDialog, file As String, azione As Action)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Assembly Is GetType(Form).Assembly AndAlso Not x.GetType().Name.Contains("MessageBox"))
-                               If d Is Nothing Then Exit Sub
-                               t.Stop()
-                               dialogo.FileName = file
-                               d.DialogResult = DialogResult.OK
-                               d.Close()
-                           End Sub
-        t.Start()
-        Try
-            azione()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
-
     ' Come Aiuti.ConMaschera, ma attende che la maschera sia visibile (quella che si riempie
     ' prima di ShowDialog è già tra le OpenForms).
     Private Shared Sub ConMaschera(Of T As Form)(azione As Action, leggi As Action(Of T))

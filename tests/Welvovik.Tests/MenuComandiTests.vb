@@ -196,25 +196,6 @@ Public Class MenuComandiTests
         Assert.Equal(1, CInt(Valore("select count(*) from chiamate where motivo='CMDTEST AZZERA'")))
     End Sub
 
-    ' Mostra la finestra di scelta file e la chiude con il file dato, mentre gira azione.
-    Private Shared Sub ConFile(dialogo As FileDialog, file As String, azione As Action)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.GetType().Assembly Is GetType(Form).Assembly AndAlso Not x.GetType().Name.Contains("MessageBox"))
-                               If d Is Nothing Then Exit Sub
-                               t.Stop()
-                               dialogo.FileName = file
-                               d.DialogResult = DialogResult.OK
-                               d.Close()
-                           End Sub
-        t.Start()
-        Try
-            azione()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
-
     <Fact>
     Public Sub ExportAnagraficaInExcelEInCsv()
         Dim xlsx = Path.Combine(Path.GetTempPath, "cmdtest-anagrafica.xlsx")

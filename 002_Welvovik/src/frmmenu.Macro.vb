@@ -13,6 +13,14 @@ Partial Public Class frmmenu
     End Sub
 
     ''' <summary>
+    ''' Gli sconti dei movimenti di storico nati da una riga di documento tornano quelli della riga
+    ''' (fatturearticoli), col prezzo scontato che la modifica della riga scrive in prezzou.
+    ''' </summary>
+    Private Sub ToolStripMenuItem41_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem41.Click
+        EseguiMacroArchivi("update storico inner join fatturearticoli on fatturearticoli.idpos=storico.idfatturearticoli and fatturearticoli.numrecdati=storico.idnumberfattura set storico.scontov1=fatturearticoli.sconto1,storico.scontov2=fatturearticoli.sconto2,storico.scontov3=fatturearticoli.sconto3,storico.scontov4=fatturearticoli.sconto4,storico.prezzou=fatturearticoli.prezzo_unitario*(1-fatturearticoli.sconto1/100)*(1-fatturearticoli.sconto2/100)*(1-fatturearticoli.sconto3/100)*(1-fatturearticoli.sconto4/100)")
+    End Sub
+
+    ''' <summary>
     ''' Il numero completo di ogni documento nel formato con gli zeri, quello che AdeguaNumeroCompleto
     ''' scrive con giustificanumerifattura: lettera senza barre e numero su sette cifre.
     ''' </summary>

@@ -163,6 +163,19 @@ Public Class MenuComandiTests
     End Sub
 
     <Fact>
+    Public Sub AllineaScontoInStoricoDallaRigaDelDocumento()
+        Conn.Execute("delete from fatturearticoli where codcliente=91001")
+        Conn.Execute("insert into fatturearticoli (numrecdati, codcliente, prezzo_unitario, sconto1, sconto2) values (99001,91001,100,10,5)")
+        Dim idpos = CLng(Valore("select max(idpos) from fatturearticoli"))
+        Conn.Execute("delete from storico where codice='CMDTEST1'")
+        Conn.Execute("insert into storico (codice, data, quantita, prezzou, scontov1, idnumberfattura, idfatturearticoli) values ('CMDTEST1',curdate(),1,100,0,99001," & idpos & ")")
+        Dim menu As New frmmenu
+        ConMessaggi(Sub() menu.ToolStripMenuItem41.PerformClick(), DialogResult.Yes)
+        menu.Dispose()
+        Assert.Equal("10|5|85.5000", Valore("select concat(scontov1,'|',scontov2,'|',prezzou) from storico where codice='CMDTEST1'").ToString)
+    End Sub
+
+    <Fact>
     Public Sub AllineaNumeriFatturaAlFormatoZeri()
         Conn.Execute("delete from fatturedati where codcliente=91001")
         Conn.Execute("insert into fatturedati (codcliente, numdoc, lettera, nfattura_completo) values (91001,'12','A/','12/A/')")

@@ -28,6 +28,11 @@ Partial Public Class frmmenu
             BackgroundWorkerTCPListner.WorkerSupportsCancellation = True
             BackgroundWorkerTCPListner.RunWorkerAsync(CInt(ParametriObj.PortaServerJson))
         End If
+
+        ' Gestione Prestashop dinamica: il negozio riceve prezzi e quantità, col campo prezzo del pannello.
+        If ParametriObj.gestioneprestashopdinamica <> 0 AndAlso LeggiValoredefault("campoprezzo", 0) <> "" Then
+            BackgroundWorkerUploadPrestashop.RunWorkerAsync(LeggiValoredefault("campoprezzo", 0))
+        End If
     End Sub
 
     Private Sub frmmenu_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove, DayView1.MouseMove

@@ -131,6 +131,31 @@ Partial Public Class frmmenu
     End Sub
 
     ''' <summary>
+    ''' Con la gestione Prestashop dinamica (avviato da frmmenu_Load) porta sul negozio prezzo e
+    ''' quantità degli articoli già inviati, con la scheda FRMprestashop come l'aggiornamento del
+    ''' pannello: il prezzo è il campo scelto nel pannello (e.Argument), senza iva.
+    ''' </summary>
+    Private Sub BackgroundWorkerUploadPrestashop_DoWork(sender As Object, e As ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerUploadPrestashop.DoWork
+        Dim scheda As New FRMprestashop
+        If scheda.connect = "KO" Then Exit Sub
+        Dim cn As New ADODB.Connection
+        cn.CursorLocation = 3
+        cn.Open(StringaConnessione)
+        Dim rec As New ADODB.Recordset
+        rec.Open("select magazz.*,ifnull(tab_iva.aliquota,0) as aliquotaprestashop from magazz left join tab_iva on tab_iva.codice=magazz.codiceiva where idprodottoprestashop<>0", cn, 3, 3)
+        Do While Not rec.EOF
+            scheda.idprodotto.Text = rec.Fields("idprodottoprestashop").Value
+            scheda.quantitaweb.Text = rec.Fields("esistenza1").Value
+            scheda.prezzoweb.Text = rec.Fields(e.Argument).Value / (rec.Fields("aliquotaprestashop").Value / 100 + 1)
+            scheda.btn_aggiornaquantita_Click(sender, e)
+            rec.MoveNext()
+        Loop
+        rec.Close()
+        cn.Close()
+        scheda.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Apre la maschera di attivazione: la chiave la dà il fornitore, qui non se ne crea alcuna.
     ''' </summary>
     Private Sub ToolStripMenuItem30_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem30.Click

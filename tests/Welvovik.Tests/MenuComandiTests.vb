@@ -319,6 +319,32 @@ Public Class MenuComandiTests
         Assert.Contains("""codice"":""CMDTEST1""", testo)
     End Sub
 
+    ' Il lavoro che frmmenu_Load avvia con la gestione Prestashop dinamica: prezzo senza iva (campo
+    ' del pannello) e quantità degli articoli già sul negozio (assets\prestashop.ini, qui welvovik_test).
+    <Fact>
+    Public Sub UploadPrestashopAggiornaPrezzoEQuantitaInBackground()
+        Dim dir = My.Application.Info.DirectoryPath
+        Directory.CreateDirectory(Path.Combine(dir, "assets"))
+        File.WriteAllLines(dir & "\assets\prestashop.ini", {"server_mysql=127.0.0.1", "DatabaseName_mysql=welvovik_test", "userName_mysql=welvovik", "password_mysql=welvovik"})
+        Conn.Execute("create table if not exists ps_product (id_product int auto_increment primary key, id_category_default int, reference varchar(64), ean13 varchar(13), price decimal(20,6), quantity int, active int, date_add datetime)")
+        Conn.Execute("create table if not exists ps_product_shop (id_product int, id_shop int, id_category_default int, price decimal(20,6), active int, date_add datetime)")
+        Conn.Execute("create table if not exists ps_stock_available (id_product int, id_product_attribute int, id_shop int, quantity int)")
+        Conn.Execute("insert into ps_product (reference, price, quantity) values ('CMDTEST1',1,1)")
+        Dim idps = CLng(Valore("select max(id_product) from ps_product"))
+        Conn.Execute("insert into ps_stock_available values (" & idps & ",0,1,1)")
+        Conn.Execute("delete from tab_iva where codice=91")
+        Conn.Execute("insert into tab_iva (codice, aliquota) values (91,22)")
+        Conn.Execute("update magazz set idprodottoprestashop=" & idps & ", esistenza1=6, codiceiva=91, prezzo2=24.4 where codice='CMDTEST1'")
+        Dim menu As New frmmenu
+        menu.BackgroundWorkerUploadPrestashop.RunWorkerAsync("prezzo2")
+        Do While menu.BackgroundWorkerUploadPrestashop.IsBusy
+            Application.DoEvents()
+        Loop
+        menu.Dispose()
+        Assert.Equal("20.000000|6", Valore("select concat(price,'|',quantity) from ps_product where id_product=" & idps).ToString)
+        Assert.Equal(6, CInt(Valore("select quantity from ps_stock_available where id_product=" & idps)))
+    End Sub
+
     <Fact>
     Public Sub UploadArchivioSuCloudCopiaOgniTabellaInBackground()
         Conn.Execute("update parametrigenerali set ParametriB=JSON_SET(ifnull(nullif(ParametriB,''),'{}'),'$.ParametriProfimaxCloud','" &

@@ -216,6 +216,75 @@ Partial Public Class frmArticoloscarico
         Chiave.Focus()
     End Sub
 
+    ''' <summary>
+    ''' Aggiungi a bolletta esistente: the lines of this till join the bolletta of the number asked
+    ''' (of this year), copied into its lines as a new bolletta copies them, and unloaded as a new
+    ''' bolletta unloads hers; then the bolletta opens as the archive reopens it, with every line,
+    ''' and its save writes the new totals, ledger and due dates.
+    ''' </summary>
+    Private Sub AggiungiABollettaEsistenteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AggiungiABollettaEsistenteToolStripMenuItem.Click
+        If Not TipoUtente = 1 And Mid(glchiaveutente, 5, 1) = "0" Then Exit Sub
+        Dim numero As String = InputBox("Numero bolletta esistente").Trim
+        If numero = "" Then Exit Sub
+        Dim rs As Recordset = EseguiSqlParametri("select idnumber, numdoc, lettera, datadoc, codcliente, causaletrasporto from fatturedati where tipodocumento='BOLLETTA' and tipomovimento=0 and numdoc=? and year(datadoc)=? order by idnumber desc", New List(Of String)({numero, CStr(Year(Today))}))
+        If rs.EOF Then
+            rs.Close()
+            MsgBox("Bolletta non trovata", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Dim idnumber As Integer = CInt(rs!idnumber.Value)
+        Dim sc As New FrmArticoloScaricoUscita
+        sc.numerodoc.Text = NullotoVuoto(rs!numdoc.Value) & IIf(NullotoVuoto(rs!lettera.Value) <> "", "/" & NullotoVuoto(rs!lettera.Value), "")
+        sc.datadoc.Text = Format(rs!datadoc.Value, "dd/MM/yyyy")
+        sc.data.Text = sc.datadoc.Text
+        sc.codmovimento.Text = NullotoVuoto(rs!causaletrasporto.Value)
+        sc.idanagrafica.Text = CStr(Nulloto0(rs!codcliente.Value))
+        rs.Close()
+        FlagProvenienza = "BOLLETTA"
+        Using db As New DBWelvovik
+            Dim righe = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = Sottocassan).OrderBy(Function(x) x.IdPos).ToList()
+            If righe.Count = 0 Then Exit Sub
+            For Each v1 In righe
+                Dim IdRecordArticolo = RecordVuotoMysql("FattureArticoli", Conn, "idpos", 0)
+                CopiaRecordMySql("vendite", "fatturearticoli", Conn, "idpos", v1.IdPos, IdRecordArticolo, "idpos", Nothing)
+                v1.Idfatturearticoli = IdRecordArticolo
+                EseguiSqlParametri("update fatturearticoli set numrecdati=? where idpos=?", New List(Of String)({CStr(idnumber), CStr(IdRecordArticolo)}))
+            Next
+            db.SaveChanges()
+        End Using
+        If (TipoUtente <> 1 And Mid(glchiaveutente, 24, 1) = "1") OrElse CBool(Parametri("NessunaDomandaInFatturazione").Value) OrElse MsgBox("Effettuare lo scarico di magazzino?", vbQuestion + vbOKCancel) = vbOK Then
+            sc.myform = Me
+            sc.tipodocumento.Text = FlagProvenienza
+            sc.IdNumberFattura.Text = CStr(idnumber)
+            sc.NoScontrino = Nulloto0(Parametri!Noscontrinodopobolletta.Value) <> 0
+            ScaricoDaKey = Keys.F9
+            sc.btn_scarico_Click(sc.btn_scarico, New EventArgs)
+        End If
+        sc.Dispose()
+        Using db As New DBWelvovik
+            Dim f As New frmBolletta
+            f.myform = Me
+            f.idfatturaDaRistampa.Text = CStr(idnumber)
+            f.venditaDaGestires = Funzioni.CreateDeepCopy(Of List(Of Vendita))(db.FatturaDetts.Where(Function(x) x.NumRecdati = idnumber).OrderBy(Function(x) x.Idpos).ToList)
+            For Each vend In f.venditaDaGestires
+                vend.Magazz = db.Magazzs.FirstOrDefault(Function(x) x.Id = vend.IdArticolo)
+                vend.CodiceIva = db.CodiceIvas.FirstOrDefault(Function(x) x.Codice = vend.Aliquota)
+            Next
+            f.FlagMemorizzaDocumenti = True
+            f.FlagMemorizzaPartitario = True
+            f.FlagScaricoMagazzino = True
+            f.FlagScadenze = True
+            f.FlagLuogodidestinazione = True
+            f.FlagDatiDDT = True
+            f.FlagContabileBassa = True
+            f.dettaglioaprezziivaesclusa.Checked = CBool(Parametri!TrattAMENTOIvaADebITO)
+            f.ShowDialog()
+            f.Dispose()
+        End Using
+        RiempiGrigliaVendite()
+        Chiave.Focus()
+    End Sub
+
     Private Sub TraslaVenditeAlla77()
         Dim v1 As New Recordset, v2 As New Recordset
         ' Sub-till 77 is emptied for this till first, so the copy replaces it rather than adding

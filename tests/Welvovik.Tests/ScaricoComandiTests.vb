@@ -241,4 +241,39 @@ Public Class ScaricoComandiTests
         DallaLista(True, Sub(f) ConMessaggi(Sub() f.EliminaRigheConPrezziUgualiAllanagraficaToolStripMenuItem.PerformClick(), DialogResult.Yes))
         Assert.Equal("SCACOM2", CStr(Valore("select group_concat(codice) from vendite where cassan=" & Cassan)))
     End Sub
+
+    <Fact>
+    Public Sub AggiungiABollettaEsistenteNeRifaITotali()
+        Conn.Execute("delete from clienti where codice=90514")
+        Conn.Execute("insert into clienti (codice, ragione) values (90514, 'CLIENTE SCACOM')")
+        Conn.Execute("delete from partitarioclienti where codcliente=90514")
+        Conn.Execute("update progressivi1 set numero=40 where tipo='BOLLETTA'")
+        Conn.Execute("delete from fatturedati where tipodocumento='BOLLETTA' and numdoc='41' and year(datadoc)=year(curdate())")
+        Riga(1, "SCACOM1", 1, 6.1D)
+        Dim righe As Integer, totale As String = ""
+        DallaLista(False, Sub(f)
+                              ConMaschera(Of frmBolletta)(Sub() Clic(f.btn_bolletta),
+                                  Sub(b)
+                                      b.idcliente.Text = "90514"
+                                      b.idcausale.Text = "90011"
+                                      ConMessaggi(Sub() Clic(b.btn_salvanonstampa))
+                                  End Sub)
+                              Riga(1, "SCACOM2", 2, 6.1D)
+                              ConRisposta("41", Sub() ConMaschera(Of frmBolletta)(Sub() f.AggiungiABollettaEsistenteToolStripMenuItem.PerformClick(),
+                                  Sub(b)
+                                      righe = b.venditaDaGestires.Count
+                                      totale = b.totalefattura.Text
+                                      ConMessaggi(Sub() Clic(b.btn_salvanonstampa))
+                                  End Sub))
+                          End Sub)
+        Dim id = CInt(Valore("select idnumber from fatturedati where tipodocumento='BOLLETTA' and numdoc='41' and codcliente=90514"))
+        Assert.Equal(2, righe)
+        Assert.Equal("18,30", totale)
+        ' 18,30 ivato al 22%: imponibile 15,00 (era 5,00 con la sola prima riga)
+        Assert.Equal(15D, CDec(Valore("select imponibile1 from fatturedati where idnumber=" & id)))
+        Assert.Equal(2L, CLng(Valore("select count(*) from fatturearticoli where numrecdati=" & id)))
+        Assert.Equal(8D, CDec(Valore("select esistenza1 from magazz where codice='SCACOM2'")))
+        Assert.Equal(1L, CLng(Valore("select count(*) from storico where codice='SCACOM2' and idnumberfattura=" & id)))
+        Assert.Equal(0L, CLng(Valore("select count(*) from vendite where cassan=" & Cassan & " and sottocassan=1")))
+    End Sub
 End Class

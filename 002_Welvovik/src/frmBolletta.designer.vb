@@ -1045,14 +1045,14 @@ Partial Class frmBolletta
         DataGridViewCellStyle20.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         Me.Imponibile.DefaultCellStyle = DataGridViewCellStyle20
         Me.Imponibile.HeaderText = "Imponibile"
-        Me.Imponibile.Name = "Imponibile"
+        Me.Imponibile.Name = "imponibile"
         '
         'Aliquota
         '
         DataGridViewCellStyle21.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         Me.Aliquota.DefaultCellStyle = DataGridViewCellStyle21
         Me.Aliquota.HeaderText = "Aliquota"
-        Me.Aliquota.Name = "Aliquota"
+        Me.Aliquota.Name = "aliquota"
         Me.Aliquota.ReadOnly = True
         Me.Aliquota.Width = 50
         '
@@ -1061,7 +1061,7 @@ Partial Class frmBolletta
         DataGridViewCellStyle22.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
         Me.Imposta.DefaultCellStyle = DataGridViewCellStyle22
         Me.Imposta.HeaderText = "Imposta"
-        Me.Imposta.Name = "Imposta"
+        Me.Imposta.Name = "imposta"
         '
         'Descrizione
         '

@@ -1,0 +1,41 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Guasti visti dall'avvio ancora aperti (issue 35 e 32): descrizione dell'allegato del
+''' protocollo, sul database di prova in modalità demo.
+''' </summary>
+Public Class Guasti5Tests
+
+    Public Sub New()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        CaricaParametri()
+        TipoUtente = 1
+        Sottocassan = 1
+    End Sub
+
+    ' Issue 35 punto 5: la descrizione scritta in una riga nuova degli allegati del protocollo è salvata.
+    <Fact>
+    Public Sub ProtocolloSalvaLaDescrizioneDellAllegato()
+        Conn.Execute("delete from documentiallegati where descrizione='ALLEGATO GUASTI'")
+        Dim menu As New frmmenu
+        ConMaschera(Of frmProtocolloRicerca)(Sub() menu.ToolStripMenuItem79.PerformClick(),
+            Sub(r) ConMaschera(Of FrmProtocollo)(Sub() r.Button2.PerformClick(),
+                Sub(p)
+                    With p.elencoaccount
+                        .CurrentCell = .Rows(.NewRowIndex).Cells("descrizione")
+                        .BeginEdit(True)
+                        .EditingControl.Text = "ALLEGATO GUASTI"
+                        .EndEdit()
+                    End With
+                End Sub))
+        menu.Dispose()
+        Assert.Equal("ALLEGATO GUASTI", Valore("select Descrizione from documentiallegati where descrizione='ALLEGATO GUASTI'"))
+    End Sub
+End Class

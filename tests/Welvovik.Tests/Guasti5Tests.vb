@@ -38,4 +38,19 @@ Public Class Guasti5Tests
         menu.Dispose()
         Assert.Equal("ALLEGATO GUASTI", Valore("select Descrizione from documentiallegati where descrizione='ALLEGATO GUASTI'"))
     End Sub
+
+    ' Frmtentatavendita (J45): Stampa con il magazzino vuoto, come la maschera si apre su un
+    ' database nuovo, dice che il magazzino è errato e non chiude il programma.
+    <Fact>
+    Public Sub DdtTentataVenditaSenzaMagazzino()
+        Dim menu As New frmmenu
+        Dim messaggi As New List(Of String)
+        ConMaschera(Of Frmtentatavendita)(Sub() menu.ToolStripMenuItem67.PerformClick(),
+            Sub(t)
+                t.magazzino.Text = ""
+                messaggi = ConMessaggi(Sub() t.Button6.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"Magazzino indicato errato"}, messaggi)
+    End Sub
 End Class

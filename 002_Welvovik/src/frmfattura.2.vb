@@ -611,7 +611,8 @@ saltapartitario:
 
                 f.myform = myform
                 f.numerodoc.Text = nfattura_completo.Text
-                f.codmovimento.Text = idcausale.Text
+                ' An invoice that names no movement causal unloads with the user's sale causal (set by New).
+                If CdblX(idcausale.Text) <> 0 Then f.codmovimento.Text = idcausale.Text
                 f.data.Text = datafattura.Text
                 f.datadoc.Text = datafattura.Text
                 f.idanagrafica.Text = idcliente.Text

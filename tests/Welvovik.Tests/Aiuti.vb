@@ -179,4 +179,30 @@ Friend Module Aiuti
         End Try
     End Sub
 
+    ' Apre la lista dal pulsante Scarico-Emissione doc. di frmmenu (modale), vi esegue fai, poi la chiude.
+    Sub DallaLista(fai As Action(Of frmArticoloscarico))
+        Dim menu As New frmmenu
+        Dim errore As Exception = Nothing
+        Dim fatto As Boolean = False
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               If fatto Then Exit Sub
+                               Dim f = Application.OpenForms.OfType(Of frmArticoloscarico).FirstOrDefault(Function(x) x.Visible)
+                               If f Is Nothing Then Exit Sub
+                               fatto = True
+                               Try
+                                   fai(f)
+                               Catch ex As Exception
+                                   errore = ex
+                               End Try
+                               f.Close()
+                           End Sub
+        t.Start()
+        menu.ToolStripButton4.PerformClick()
+        t.Dispose()
+        menu.Dispose()
+        If errore IsNot Nothing Then Throw New Exception(errore.ToString())
+        Assert.True(fatto)
+    End Sub
+
 End Module

@@ -35,32 +35,6 @@ Public Class ScaricoMenuTests
         Return CInt(PrimoCampoPrimoRecord("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1"))
     End Function
 
-    ' Apre la lista dal pulsante Scarico-Emissione doc. di frmmenu (modale), vi esegue fai, poi la chiude.
-    Private Shared Sub DallaLista(fai As Action(Of frmArticoloscarico))
-        Dim menu As New frmmenu
-        Dim errore As Exception = Nothing
-        Dim fatto As Boolean = False
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               If fatto Then Exit Sub
-                               Dim f = Application.OpenForms.OfType(Of frmArticoloscarico).FirstOrDefault(Function(x) x.Visible)
-                               If f Is Nothing Then Exit Sub
-                               fatto = True
-                               Try
-                                   fai(f)
-                               Catch ex As Exception
-                                   errore = ex
-                               End Try
-                               f.Close()
-                           End Sub
-        t.Start()
-        menu.ToolStripButton4.PerformClick()
-        t.Dispose()
-        menu.Dispose()
-        If errore IsNot Nothing Then Throw New Exception(errore.ToString())
-        Assert.True(fatto)
-    End Sub
-
     ' Esegue l'azione rispondendo a InputBox con testo e ai messaggi con Sì/OK.
     Private Shared Sub ConRisposta(testo As String, azione As Action)
         Dim t As New Timer With {.Interval = 150}

@@ -38,32 +38,6 @@ Public Class VenditaRigaTests
         Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, costo, colli, taglia, lotto) values (1," & Cassan & ",1," & IdArticolo() & ",'VRTEST1','ARTICOLO RIGA','PZ',2,10,0,4,1,'','')")
     End Sub
 
-    ' Apre la lista dal pulsante Scarico-Emissione doc. di frmmenu (modale), vi esegue fai, poi la chiude.
-    Private Shared Sub DallaLista(fai As Action(Of frmArticoloscarico))
-        Dim menu As New frmmenu
-        Dim errore As Exception = Nothing
-        Dim fatto As Boolean = False
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               If fatto Then Exit Sub
-                               Dim f = Application.OpenForms.OfType(Of frmArticoloscarico).FirstOrDefault(Function(x) x.Visible)
-                               If f Is Nothing Then Exit Sub
-                               fatto = True
-                               Try
-                                   fai(f)
-                               Catch ex As Exception
-                                   errore = ex
-                               End Try
-                               f.Close()
-                           End Sub
-        t.Start()
-        menu.ToolStripButton4.PerformClick()
-        t.Dispose()
-        menu.Dispose()
-        If errore IsNot Nothing Then Throw New Exception(errore.ToString())
-        Assert.True(fatto)
-    End Sub
-
     ' La finestra di riga dell'articolo VRTEST1 (codice in Chiave e Ricerca), su cui esegue fai.
     Private Shared Sub Riga(fai As Action(Of FrmArticolovendita))
         DallaLista(Sub(f)

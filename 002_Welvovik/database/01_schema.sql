@@ -1220,6 +1220,7 @@ CREATE TABLE `ordinidett` (
   `Taglia` varchar(255) DEFAULT '',
   `OraScarico` varchar(255) DEFAULT '',
   `Pfuvalore` decimal(19,4) DEFAULT 0,
+  `Provvigione` float DEFAULT 0,
   PRIMARY KEY (`IdPos`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

@@ -37,6 +37,7 @@ Partial Class FrmOrdine
         Me.griglia = New System.Windows.Forms.DataGridView()
         Me.btn_salva = New System.Windows.Forms.Button()
         Me.btn_annulla = New System.Windows.Forms.Button()
+        Me.btn_articoli = New System.Windows.Forms.Button()
         Label1 = New System.Windows.Forms.Label()
         Label2 = New System.Windows.Forms.Label()
         Label3 = New System.Windows.Forms.Label()
@@ -140,6 +141,15 @@ Partial Class FrmOrdine
         Me.btn_annulla.Text = "Annulla"
         Me.btn_annulla.UseVisualStyleBackColor = True
         '
+        'btn_articoli
+        '
+        Me.btn_articoli.Location = New System.Drawing.Point(571, 156)
+        Me.btn_articoli.Name = "btn_articoli"
+        Me.btn_articoli.Size = New System.Drawing.Size(117, 29)
+        Me.btn_articoli.TabIndex = 10
+        Me.btn_articoli.Text = "Articoli"
+        Me.btn_articoli.UseVisualStyleBackColor = True
+        '
         'Label1
         '
         Label1.AutoSize = True
@@ -198,6 +208,7 @@ Partial Class FrmOrdine
         Me.Controls.Add(Me.griglia)
         Me.Controls.Add(Me.btn_salva)
         Me.Controls.Add(Me.btn_annulla)
+        Me.Controls.Add(Me.btn_articoli)
         Me.Controls.Add(Label1)
         Me.Controls.Add(Label2)
         Me.Controls.Add(Label3)
@@ -225,4 +236,5 @@ Partial Class FrmOrdine
     Friend WithEvents griglia As System.Windows.Forms.DataGridView
     Friend WithEvents btn_salva As System.Windows.Forms.Button
     Friend WithEvents btn_annulla As System.Windows.Forms.Button
+    Friend WithEvents btn_articoli As System.Windows.Forms.Button
 End Class

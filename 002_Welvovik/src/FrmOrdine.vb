@@ -2,12 +2,16 @@ Imports Welvovik.Welvovik0
 
 ''' <summary>
 ''' Quote (tipo 3) or order (tipo 4) made from the list of frmArticoloscarico ("Inserisci in
-''' preventivo"): shows the lines of the list and stores them in ordini / ordinidett.
+''' preventivo"): shows the lines of the list and stores them in ordini / ordinidett. From the
+''' toolbar it is new, or the saved one whose number is typed (this year's); "Articoli" adds lines
+''' through frmOrdineSelezionaArticoli.
 ''' </summary>
 Partial Public Class FrmOrdine
     Inherits System.Windows.Forms.Form
 
     Public myform As frmArticoloscarico
+    ' The saved ordini.id shown; 0 until the header is saved.
+    Public id As Integer
 
     Private Function RigheLista(db As DBWelvovik) As List(Of Vendita)
         Dim sc As Integer = IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn)
@@ -26,9 +30,50 @@ Partial Public Class FrmOrdine
                 griglia.Columns.Add(c, c)
             Next
             If myform Is Nothing Then Exit Sub
-            For Each v As Vendita In RigheLista(db)
-                griglia.Rows.Add(v.Codice, v.Descrizione, Format(v.Quantità, "0.###"), Format(v.Prezzo_Unitario, SFormatop), v.ScontoStringa)
-            Next
+            RiempiGriglia(RigheLista(db))
+        End Using
+    End Sub
+
+    ' Lines of the list (Vendita) or of the order (OrdineDett, whose Codice hides the base one).
+    Private Sub RiempiGriglia(righe As IEnumerable)
+        griglia.Rows.Clear()
+        For Each v As Object In righe
+            griglia.Rows.Add(v.Codice, v.Descrizione, Format(v.Quantità, "0.###"), Format(v.Prezzo_Unitario, SFormatop), v.ScontoStringa)
+        Next
+    End Sub
+
+    Private Function RigheOrdine(db As DBWelvovik) As List(Of OrdineDett)
+        Return db.OrdineDetts.Where(Function(x) x.IdOrdine = id).OrderBy(Function(x) x.IdPos).ToList()
+    End Function
+
+    ' A number typed from the toolbar recalls the saved quote/order of that type and year.
+    Private Sub numero_LostFocus(sender As Object, e As EventArgs) Handles numero.LostFocus
+        If myform IsNot Nothing Or Not IsDate(data.Text) Then Exit Sub
+        Using db As New DBWelvovik
+            Dim t As Integer = CInt(CdblX(tipo.Text)), n As Integer = CInt(CdblX(numero.Text)), anno As String = CDate(data.Text).Year.ToString
+            Dim o = db.Ordines.FirstOrDefault(Function(x) x.tipo = t And x.numero = n And x.Anno = anno)
+            If o Is Nothing Then Exit Sub
+            id = o.id
+            data.Text = o.Data.ToShortDateString
+            codcli.Text = If(Nulloto0(o.CodCli) = 0, "", o.CodCli.ToString)
+            OperatoreIns.Text = o.operatore
+            Note.Text = o.Note
+            dettaglioaprezziivaesclusa.Checked = o.DettaglioAPrezziIvaEsclusa.GetValueOrDefault
+            RiempiGriglia(RigheOrdine(db))
+        End Using
+    End Sub
+
+    Private Sub btn_articoli_Click(sender As Object, e As EventArgs) Handles btn_articoli.Click
+        If id = 0 AndAlso Not Salva() Then Exit Sub
+        With New frmOrdineSelezionaArticoli
+            .Mytabella = "ordinidett"
+            .IDordine = id
+            .tipo = CInt(CdblX(tipo.Text))
+            .ShowDialog()
+            .Dispose()
+        End With
+        Using db As New DBWelvovik
+            RiempiGriglia(RigheOrdine(db))
         End Using
     End Sub
 
@@ -37,9 +82,15 @@ Partial Public Class FrmOrdine
     End Sub
 
     Private Sub btn_salva_Click(sender As Object, e As EventArgs) Handles btn_salva.Click
-        If Not IsDate(data.Text) Then data.Focus() : Exit Sub
+        If Salva() Then Me.Close()
+    End Sub
+
+    ' Writes the header (new, or the one recalled); a new one made from the list takes its lines.
+    Private Function Salva() As Boolean
+        If Not IsDate(data.Text) Then data.Focus() : Return False
         Using db As New DBWelvovik
-            Dim o As New Ordine
+            Dim nuovo As Boolean = id = 0
+            Dim o As Ordine = If(nuovo, New Ordine, db.Ordines.FirstOrDefault(Function(x) x.id = id))
             o.tipo = CInt(CdblX(tipo.Text))
             o.Data = CDate(data.Text)
             o.Anno = o.Data.Year.ToString
@@ -49,9 +100,10 @@ Partial Public Class FrmOrdine
             o.operatore = OperatoreIns.Text
             o.Note = Note.Text
             o.DettaglioAPrezziIvaEsclusa = dettaglioaprezziivaesclusa.Checked
-            db.Ordines.Add(o)
+            If nuovo Then db.Ordines.Add(o)
             db.SaveChanges()
-            If myform IsNot Nothing Then
+            id = o.id
+            If myform IsNot Nothing And nuovo Then
                 For Each v As Vendita In RigheLista(db)
                     Dim d As New OrdineDett
                     d.IdOrdine = o.id
@@ -72,8 +124,8 @@ Partial Public Class FrmOrdine
                 db.SaveChanges()
             End If
         End Using
-        Me.Close()
-    End Sub
+        Return True
+    End Function
 
     Private Sub btn_annulla_Click(sender As Object, e As EventArgs) Handles btn_annulla.Click
         Me.Close()

@@ -2034,6 +2034,7 @@ CREATE TABLE `utfprogressivi` (
   `Id` int NOT NULL AUTO_INCREMENT,
   `Data` date NULL DEFAULT NULL,
   `progressivo` smallint DEFAULT 0,
+  `idstorico` int DEFAULT 0,
   PRIMARY KEY (`Id`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 

@@ -105,7 +105,7 @@ Partial Public Class Frmstorico
                 .griglia.Rows(i).Cells("descrizione").Value = rs!descrizione
                 ' Supplier cell holds the company name and the carrier on two lines.
                 .griglia.Rows(i).Cells("fornitore").Value = rs!ragione.ToString & vbLf & rs!dittatrasportatrice
-                If IsDate(rs!datascadenza) Then
+                If IsDate(rs!datascadenza.Value) Then
                     .griglia.Rows(i).Cells("scadenza").Value = Format(rs!datascadenza, "d")
                 End If
 

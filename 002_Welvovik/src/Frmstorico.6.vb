@@ -170,7 +170,7 @@ Partial Public Class Frmstorico
         Do Until rs.EOF
             Dim carta As String = rs!fidelity
             Dim quando As Date = CDate(rs!data).Date
-            If IsDate(rs!orario) Then quando = quando.Add(CDate(rs!orario).TimeOfDay)
+            If IsDate(rs!orario.Value) Then quando = quando.Add(CDate(rs!orario).TimeOfDay)
             Dim hash As String
             Using md5Hash As MD5 = MD5.Create()
                 hash = GetMd5Hash(md5Hash, azienda & quando.ToShortDateString & password & carta)

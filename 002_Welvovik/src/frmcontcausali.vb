@@ -356,17 +356,20 @@ Public Class frmcontcausali
     ''' </summary>
     Private Sub grigliadett_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grigliadett.CellValueChanged
         Dim idt As Long = mylibreria.CdblX(grigliadett.CurrentRow.Cells("id").Value)
+        ' Mono raises the event for the new row before it becomes a row, and a cell of the new row
+        ' gives no value there: a copy of the cell, outside the grid, gives what was typed.
+        Dim valore As Object = If(grigliadett.CurrentRow.IsNewRow, CType(grigliadett.CurrentCell.Clone, DataGridViewCell).Value, grigliadett.CurrentCell.Value)
         ' Column 1 is Codice, because column 0 is the hidden id.
         If e.ColumnIndex = 1 Then
             Dim Rs_T As New ADODB.Recordset
             ' Emptying the code deletes the line from the database and from the grid.
-            If grigliadett.CurrentCell.Value = "" Then
+            If valore = "" Then
                 Conn.Execute("delete from  contcausalidett where  id=" & idt)
                 grigliadett.Rows.Remove(grigliadett.CurrentRow)
                 Exit Sub
             End If
             grigliadett.CurrentRow.Cells("descrizione").Value = ""
-            Rs_T.Open(ComandoTesto("select * from contpiano where codice=?", CStr(grigliadett.CurrentCell.Value)), Type.Missing, 3, 3)
+            Rs_T.Open(ComandoTesto("select * from contpiano where codice=?", CStr(valore)), Type.Missing, 3, 3)
             If Not Rs_T.BOF Then
                 grigliadett.CurrentRow.Cells("descrizione").Value = Rs_T.Fields("descrizione").Value
             End If
@@ -380,14 +383,14 @@ Public Class frmcontcausali
 
 
         End If
-        If IsNothing(grigliadett.CurrentCell.Value) Then Exit Sub
+        If IsNothing(valore) Then Exit Sub
         Dim mysql = ""
         ' IDCAUSALE is written on every edit, tying the line to the cause currently shown.
         mysql = mysql & " IDCAUSALE=" & mylibreria.CdblX(idcausale.Text) & ","
         ' The grid column name is used as the field name, so detail column names must match the
         ' fields of contcausalidett.
         mysql = mysql & " " & grigliadett.Columns(grigliadett.CurrentCell.ColumnIndex).Name & "=?"
-        ComandoTesto("update contcausalidett set " & mysql & " where id=" & idt, grigliadett.CurrentCell.Value.ToString.ToUpper).Execute()
+        ComandoTesto("update contcausalidett set " & mysql & " where id=" & idt, valore.ToString.ToUpper).Execute()
     End Sub
 
 

@@ -19,7 +19,7 @@ Public Class InventarioStoricoTests
         TipoUtente = 1
         MagazzinoMain = 1
         Conn.Execute("delete from storico where descrizione like 'STATTEST%'")
-        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou,fidelity,noperazione,cassanstorico) values ('ST30A','STATTEST VITE','2026-03-05',1,2,-1,5,3,'CARTA30',7,1)")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou,fidelity,noperazione,cassanstorico,orario) values ('ST30A','STATTEST VITE','2026-03-05',1,2,-1,5,3,'CARTA30',7,1,'2026-03-05 10:15:00')")
         Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou,fidelity,noperazione,cassanstorico) values ('ST30A','STATTEST VITE','2026-03-20',1,3,-1,5,3,'',8,1)")
         Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,prezzou,costou) values ('ST30A','STATTEST VITE','2026-03-02',2,10,1,0,3)")
     End Sub
@@ -165,7 +165,8 @@ Public Class InventarioStoricoTests
     End Sub
 
     ' J23: Invia transazioni Promoshop manda ogni scontrino filtrato con carta fidelity al servizio
-    ' punti all'indirizzo dell'impostazione UrlPromoshop (qui un ascolto su 127.0.0.1).
+    ' punti all'indirizzo dell'impostazione UrlPromoshop (qui un ascolto su 127.0.0.1), con l'ora
+    ' della vendita.
     <Fact>
     Public Sub InviaTransazioniPromoshop()
         Directory.CreateDirectory(Path.Combine(My.Application.Info.DirectoryPath, "assets"))
@@ -185,6 +186,6 @@ Public Class InventarioStoricoTests
         DalloStorico(Sub(st) testi = Aiuti.ConMessaggi(Sub() st.InviaTransazioniToolStripMenuItem.PerformClick()))
         ascolto.Stop()
         Assert.Equal({"Transazioni inviate: 1 di 1"}, testi.ToArray)
-        Assert.Contains("az=AZ30&card=CARTA30&data_ora=2026-03-05%2000:00:00&cassa=1&scontrino=7&importo=10&sec=", richiesta)
+        Assert.Contains("az=AZ30&card=CARTA30&data_ora=2026-03-05%2010:15:00&cassa=1&scontrino=7&importo=10&sec=", richiesta)
     End Sub
 End Class

@@ -10,5 +10,9 @@ Public Class UtfProgressivo
     ''' Int16 caps the counter at 32767; larger values overflow.
     ''' </summary>
     Public Property progressivo As Int16
+    ''' <summary>
+    ''' L'ultimo movimento (storico.Idnum) stampato da questa stampa.
+    ''' </summary>
+    Public Property idstorico As Integer
 End Class
 End Namespace

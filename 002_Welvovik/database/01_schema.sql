@@ -2097,6 +2097,10 @@ CREATE TABLE `vendite` (
   PRIMARY KEY (`IdPos`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
 
+-- The customvb6 receipt (StampaScontrino) orders the sale's lines by sgn(...), the Access/VB name
+-- of the sign function.
+CREATE FUNCTION `sgn`(x DOUBLE) RETURNS INT DETERMINISTIC RETURN SIGN(x);
+
 CREATE TABLE `venditeclienteattivo` (
   `id` int NOT NULL AUTO_INCREMENT,
   `idcliente` int DEFAULT 0,

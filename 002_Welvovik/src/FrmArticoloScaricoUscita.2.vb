@@ -278,6 +278,10 @@ Partial Public Class FrmArticoloScaricoUscita
             MsgBox("Indirizzo email del cliente mancante", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
+        If ParametriObj.MailCredenziali = "" Then
+            MsgBox("Parametri server email mancanti", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         Dim oggetto As String = ParametriObj.RagioneSoc & " - " & If(numerodoc.Text <> "", tipodocumento.Text & " n. " & numerodoc.Text & " del " & datadoc.Text, "Vendita del " & data.Text)
         Dim messaggio As String = oggetto & vbCrLf & vbCrLf & TestoRiepilogo()
         If Vettore.Text <> "" Then messaggio &= vbCrLf & "Vettore: " & Vettore.Text

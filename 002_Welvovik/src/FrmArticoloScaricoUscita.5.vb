@@ -28,7 +28,7 @@ Partial Public Class FrmArticoloScaricoUscita
                 Arem(1) = Nulloto0(rs!segno1.Value)
                 Arem(2) = Nulloto0(rs!segno2.Value)
                 rs.Close()
-                If IsDate(pdata(data.Text)) = False Then
+                If IsDate(data.Text) = False Then
                     MsgBox("Data obbligatoria", 16)
                     data.Focus()
                     Exit Sub
@@ -114,7 +114,8 @@ Partial Public Class FrmArticoloScaricoUscita
     ''' <summary>
     ''' The receipt of the list to the cash register this PC is set for (parametriperpc): Ditron
     ''' (its command file, with the fidelity points), XON/XOFF plus (file and register), Custom VB6
-    ''' (the serial register of the parameters). Any other register, or none: no receipt here.
+    ''' (the serial register of the parameters), XON/XOFF and Custom (file and register, the
+    ''' commands the till sends), Vita (its command file). Any other register, or none: no receipt here.
     ''' </summary>
     Private Sub Scontrino()
         Dim pc As New ADODB.Recordset
@@ -125,6 +126,7 @@ Partial Public Class FrmArticoloScaricoUscita
         pc.Open(cmd, , 3, 3)
         If pc.BOF Then Exit Sub
         Dim ditron As Boolean = Nulloto0(pc!ditron.Value) <> 0, xonxoffplus As Boolean = Nulloto0(pc!xonxoffplus.Value) <> 0, customvb6 As Boolean = Nulloto0(pc!customvb6.Value) <> 0
+        Dim xonxoff As Boolean = Nulloto0(pc!xonxoff.Value) <> 0, custom As Boolean = Nulloto0(pc!custom.Value) <> 0, vita As Boolean = Nulloto0(pc!vita.Value) <> 0
         pc.Close()
         If ditron Then
             StampaScontrinoDitron()
@@ -132,6 +134,10 @@ Partial Public Class FrmArticoloScaricoUscita
             StampaScontrinoXonXoffPlus()
         ElseIf customvb6 Then
             StampaScontrino()
+        ElseIf xonxoff Or custom Then
+            StampaScontrinoXonXoffPlus("xonxoff")
+        ElseIf vita Then
+            StampaScontrinoSpisa()
         End If
     End Sub
 

@@ -5,7 +5,12 @@ Imports Welvovik.ECR
 Partial Public Class FrmArticoloScaricoUscita
     Inherits System.Windows.Forms.Form
 
-    Public Sub StampaScontrinoXonXoffPlus()
+    ''' <summary>
+    ''' The receipt in the commands of XON/XOFF plus, or with cartella "xonxoff" in those of XON/XOFF
+    ''' as the till sends them, written to that folder of percorsoscontrini (where Stampa ultimo
+    ''' scontrino reads it) and sent to the register.
+    ''' </summary>
+    Public Sub StampaScontrinoXonXoffPlus(Optional cartella As String = "xonxoffplus")
 
         Dim sp As String
         Dim prt As New ADODB.Recordset
@@ -59,15 +64,16 @@ Partial Public Class FrmArticoloScaricoUscita
 
         If Not Directory.Exists(sp) Then sp = "c:\scontrini"
         If Not Directory.Exists(sp) Then Directory.CreateDirectory(sp)
-        If Not Directory.Exists(sp & "\xonxoffplus") Then Directory.CreateDirectory(sp & "\xonxoffplus")
+        If Not Directory.Exists(sp & "\" & cartella) Then Directory.CreateDirectory(sp & "\" & cartella)
         Dim myscontrino = New List(Of String)
 
-        myscontrino = ecrStampa.StampaScontrinoXonXoffPlus()
+        myscontrino = If(cartella = "xonxoff", ecrStampa.StampaScontrinoXonXoff(), ecrStampa.StampaScontrinoXonXoffPlus())
+        ' XON/XOFF gives no list when every line is VAT-exempt: no receipt.
+        If myscontrino Is Nothing Then Exit Sub
 
-
-        IO.File.WriteAllLines(sp & "\xonxoffplus\scontrino.tmp", myscontrino.ToArray)
-        If File.Exists(sp & "\xonxoffplus\scontrino.txt") Then File.Delete(sp & "\xonxoffplus\scontrino.txt")
-        Rename(sp & "\xonxoffplus\scontrino.tmp", sp & "\xonxoffplus\scontrino.txt")
+        IO.File.WriteAllLines(sp & "\" & cartella & "\scontrino.tmp", myscontrino.ToArray)
+        If File.Exists(sp & "\" & cartella & "\scontrino.txt") Then File.Delete(sp & "\" & cartella & "\scontrino.txt")
+        Rename(sp & "\" & cartella & "\scontrino.tmp", sp & "\" & cartella & "\scontrino.txt")
         ecrStampa.SendDataToEcr(myscontrino)
 
     End Sub
@@ -125,8 +131,9 @@ Partial Public Class FrmArticoloScaricoUscita
                     End If
 
 
+                    ' A whole quantity goes in thousandths (4 gives 4000), not as the column's 4,0000 & "000".
                     If myreord!quantità.Value = Int(myreord!quantità.Value) Then
-                        prezzopos = Math.Abs(myreord!quantità.Value) & "000"
+                        prezzopos = Math.Abs(CLng(myreord!quantità.Value)) & "000"
                     Else
                         prezzopos = Math.Abs(myreord!quantità.Value)
                     End If

@@ -35,6 +35,19 @@ Partial Public Class FrmArticolovendita
             prezzo2.Text = Format(art.Prezzo2, SFormatop)
             prezzo3.Text = Format(art.Prezzo3, SFormatop)
             If art.ultimadtve.HasValue Then DataUltima.Text = Format(art.ultimadtve.Value, "dd/MM/yyyy")
+            ' The last load sets the article's supplier and date (FrmArticoloCaricoUscita).
+            If art.ultimadtac.HasValue Then dataultimocarico.Text = Format(art.ultimadtac.Value, "dd/MM/yyyy")
+            Dim codforn As Integer = If(art.codfornitore, 0)
+            Dim forn = db.Clientes.FirstOrDefault(Function(x) x.codice = codforn)
+            If forn IsNot Nothing Then ultimofornitore.Text = forn.codice & " - " & forn.ragione
+            codicebarre.Text = art.CodiceBarre
+            aliquotaiva.Text = Format(CercaCodiceIva(If(art.CodiceIva, 0)), "0.##")
+            scaffale.Text = art.Scaffale
+            Note.Text = art.Note
+            Note.Visible = NullotoVuoto(art.Note) <> ""
+            prezzoquantita1.Text = art.prezzoquantita1
+            prezzoquantita2.Text = art.prezzoquantita2
+            prezzoquantita3.Text = art.prezzoquantita3
             ' The customer's last sale of the article (causal 1), as FrmInventario reads it.
             Dim st = db.Storicos.Where(Function(x) x.Tipomov = 1).Where(Function(x) x.IdArticolo = id).Where(Function(x) x.CodCliFor = cod).OrderByDescending(Function(x) x.data).FirstOrDefault
             If st IsNot Nothing Then

@@ -95,6 +95,14 @@ Partial Public Class FrmCassa
             Case "S"
                 RicercaText.Focus()
                 SendKeys.Send("S")
+            Case "C"
+                ' Contanti: the amount typed is the cash given; the change shows in Resto.
+                contanti.Text = Format(CdblX(RicercaText.Text), SFormato)
+                RicercaText.Text = ""
+                RicercaText.Focus()
+            Case "M"
+                ' Modifica riga: the current line, as a double click on it.
+                If Griglia.CurrentRow IsNot Nothing Then Griglia_CellDoubleClick(Griglia, New DataGridViewCellEventArgs(1, Griglia.CurrentRow.Index))
             Case "F9", "F11", "F12"
                 ' All three flags are reset before each checkout, so a previous key's choices
                 ' never carry over. F9 uses the defaults, F12 skips the receipt, and F11 skips it

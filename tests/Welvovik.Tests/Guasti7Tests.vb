@@ -1,0 +1,139 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Welvovik
+
+''' <summary>
+''' Guasti visti dall'avvio, terzo giro (issue 39, punti 1-5): finestra di riga, chiusura della
+''' vendita e suo scontrino, cassa al banco, invio email. Articolo G7TEST1 (aliquota 93922),
+''' fornitore 93901, cliente 93902.
+''' </summary>
+<Collection("Vendita")>
+Public Class Guasti7Tests
+
+    Public Sub New()
+        File.WriteAllLines(Path.Combine(Path.GetDirectoryName(GetType(frmLogin).Assembly.Location), "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+        Conn.Execute("update parametrigenerali set MailCredenziali=''")
+        CaricaParametri()
+        TipoUtente = 1
+        Sottocassan = 1
+        SottocassaCn = 1
+        MagazzinoMain = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("delete from cassa where cassan=" & Cassan)
+        Conn.Execute("delete from storico where codice like 'G7TEST%'")
+        Conn.Execute("delete from magazz where codice like 'G7TEST%'")
+        Conn.Execute("delete from clienti where codice in (93901, 93902)")
+        Conn.Execute("delete from tab_iva where codice=93922")
+        Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (93922, 'IVA 22', 22)")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, prezzo2, prezzo3, costo, codiceiva, codicebarre, scaffale, note, codfornitore, ultimadtac, prezzoquantita2, prezzoquantita3) values ('G7TEST1', 'ARTICOLO GUASTI', 'PZ', 100, 10, 9, 8, 5, 93922, '8009990000017', 'S12', 'FRAGILE', 93901, '2026-03-02', 10, 50)")
+        Conn.Execute("insert into clienti (codice, ragione, indirizzoemail) values (93901, 'FORNITORE GUASTI', ''), (93902, 'CLIENTE GUASTI', 'cliente@prova.it')")
+    End Sub
+
+    ' Una riga della lista di vendita: 2 pezzi di G7TEST1 a 10.
+    Private Shared Sub RigaInLista()
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, costo, taglia, lotto) values (1," & Cassan & ",1," & CInt(Valore("select id from magazz where codice='G7TEST1'")) & ",'G7TEST1','ARTICOLO GUASTI','PZ',2,10,93922,5,'','')")
+    End Sub
+
+    ' La chiusura della vendita (Scarico F9 della lista aperta da frmmenu), col cliente 93902.
+    Private Shared Sub Chiusura(fai As Action(Of FrmArticoloScaricoUscita))
+        RigaInLista()
+        DallaLista(Sub(f) ConMaschera(Of FrmArticoloScaricoUscita)(Sub() Clic(f.btn_scarico),
+                       Sub(u)
+                           u.codmovimento.Text = "1"
+                           u.idanagrafica.Text = "93902"
+                           fai(u)
+                       End Sub))
+    End Sub
+
+    ' Punto 1: la finestra di riga mostra fornitore, codice a barre, iva, scaffale, note, ultimo
+    ' carico, e la quantità 60 (soglie 10 e 50) porta al prezzo 3.
+    <Fact>
+    Public Sub RigaMostraLArticoloEPrendeIlPrezzoDellaQuantita()
+        Dim letti As String = "", barre As Boolean, livello As String = "", prezzo As Double
+        DallaLista(Sub(f)
+                       f.Chiave.Text = "G7TEST1"
+                       ConMaschera(Of FrmArticolovendita)(Sub() Clic(f.ricerca),
+                           Sub(v)
+                               letti = String.Join("|", v.ultimofornitore.Text, v.codicebarre.Text, v.aliquotaiva.Text, v.scaffale.Text, v.Note.Text, v.dataultimocarico.Text)
+                               barre = v.Pic_codicebarre.Image IsNot Nothing
+                               v.quantità.Text = "60"
+                               v.quantità.GetType().GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.quantità, {EventArgs.Empty})
+                               livello = v.nPREZZO.Text
+                               prezzo = CdblX(v.prezzo.Text)
+                           End Sub)
+                   End Sub)
+        Assert.Equal("93901 - FORNITORE GUASTI|8009990000017|22|S12|FRAGILE|02/03/2026", letti)
+        Assert.True(barre)
+        Assert.Equal("3", livello)
+        Assert.Equal(If(ParametriObj.TrattamentoIvaADebito, 8 / 1.22, 8.0), prezzo, 2)
+    End Sub
+
+    ' Punto 2: una data scritta 15122026 (non una data) ferma la chiusura prima dello scontrino.
+    <Fact>
+    Public Sub DataErrataNonMandaLoScontrinoENonScarica()
+        Dim messaggi As New List(Of String), ricevuto As String = ""
+        Chiusura(Sub(u)
+                     u.data.Text = "15122026"
+                     ricevuto = DalRegistratore(Sub() messaggi = ConMessaggi(Sub() Clic(u.btn_scarico)), ",xonxoffplus=1,percorsoscontrini='" & Path.GetTempPath() & "'")
+                 End Sub)
+        Conn.Execute("update parametriperpc set xonxoffplus=0 where identificativopc=" & IdentificativoPc)
+        Assert.Equal({"Data obbligatoria"}, messaggi)
+        Assert.Equal("", ricevuto)
+        Assert.Equal(0L, CLng(Valore("select count(*) from storico where codice='G7TEST1'")))
+        Assert.Equal(100.0, CDbl(Valore("select esistenza1 from magazz where codice='G7TEST1'")))
+    End Sub
+
+    ' Punto 3: col registratore XON/XOFF la chiusura manda lo scontrino come la cassa e lo scrive
+    ' in xonxoff\scontrino.txt, che Stampa ultimo scontrino rilegge.
+    <Fact>
+    Public Sub XonXoffMandaLoScontrinoELoScriveNellaCartella()
+        Dim cartella = Path.Combine(Path.GetTempPath(), "welvovik-guasti7")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Directory.CreateDirectory(cartella)
+        Dim ricevuto = DalRegistratore(Sub() Chiusura(Sub(u) ConMessaggi(Sub() Clic(u.btn_scarico))), ",xonxoff=1,percorsoscontrini='" & cartella & "'")
+        Assert.Contains("""ARTICOLO GUASTI""2*1000H1", ricevuto)
+        Assert.Contains("""ARTICOLO GUASTI""2*1000H1", File.ReadAllText(Path.Combine(cartella, "xonxoff", "scontrino.txt")))
+        Assert.Equal(98.0, CDbl(Valore("select esistenza1 from magazz where codice='G7TEST1'")))
+    End Sub
+
+    ' Punto 4: alla cassa "C" prende l'importo scritto come contanti e dà il resto; "Modifica
+    ' riga" chiede la quantità della riga corrente come il doppio clic.
+    <Fact>
+    Public Sub CassaContantiDannoIlRestoEModificaRigaCambiaLaQuantita()
+        Dim resto As String = "", totale As String = ""
+        DallaLista(Sub(l) ConMaschera(Of FrmCassa)(Sub() l.PanellTouch.PerformClick(),
+            Sub(f)
+                f.RicercaText.Text = "G7TEST1"
+                f.btn_invio.PerformClick()
+                f.btn_n2.PerformClick()
+                f.btn_n0.PerformClick()
+                CType(f.FlowAlti.Controls("BottoniAlti_C"), Button).PerformClick()
+                resto = f.Resto.Text
+                f.Griglia.CurrentCell = f.Griglia.Rows(0).Cells(1)
+                Dim t As New Timer With {.Interval = 150}
+                AddHandler t.Tick, Sub()
+                                       Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso x.GetType.Assembly IsNot GetType(FrmCassa).Assembly AndAlso x.Controls.OfType(Of TextBox).Any)
+                                       If d Is Nothing Then Exit Sub
+                                       d.Controls.OfType(Of TextBox).First.Text = "3"
+                                       d.Controls.OfType(Of Button).First(Function(b) b.Text.Contains("OK")).PerformClick()
+                                   End Sub
+                t.Start()
+                CType(f.FlowAlti.Controls("BottoniAlti_M"), Button).PerformClick()
+                t.Dispose()
+                totale = f.GranTotale.Text
+            End Sub))
+        Assert.Equal("10,00", resto)
+        Assert.Equal("30,00", totale)
+        Assert.Equal(3D, CDec(Valore("select `quantità` from cassa where cassan=" & Cassan & " and sottocassan=1")))
+    End Sub
+
+    ' Punto 5: Invio email senza i parametri del server di posta lo dice e non manda nulla.
+    <Fact>
+    Public Sub InvioEmailSenzaParametriDiPostaLoDice()
+        Dim messaggi As New List(Of String)
+        Chiusura(Sub(u) messaggi = ConMessaggi(Sub() Clic(u.Button1)))
+        Assert.Equal({"Parametri server email mancanti"}, messaggi)
+    End Sub
+End Class

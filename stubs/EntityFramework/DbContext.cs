@@ -112,7 +112,7 @@ namespace System.Data.Entity
                         break;
                     }
             }
-            var e = Activator.CreateInstance(map.Type);
+            var e = Proxies.Create(map.Type, this);
             for (int i = 0; i < r.FieldCount; i++)
             {
                 var c = map.ColumnOf(r.GetName(i));
@@ -163,6 +163,12 @@ namespace System.Data.Entity
         }
 
         public virtual int SaveChanges()
+        {
+            Proxies.Off++; // reading the navigations here loads nothing
+            try { return Save(); } finally { Proxies.Off--; }
+        }
+
+        int Save()
         {
             if (Configuration.AutoDetectChangesEnabled) DetectChanges();
             int n = 0;
@@ -267,6 +273,7 @@ namespace System.Data.Entity
         {
             var tm = EntityMap.Of(nav.Target);
             var found = new List<object>();
+            foreach (var e in entities) Proxies.Loaded(e, nav.Property.Name);
             if (nav.Fk == null || entities.Count == 0) return found;
             var col = nav.IsCollection ? nav.Fk : tm.Key;
             var keys = entities.Select(e => nav.IsCollection ? owner.Key.Get(e) : nav.Fk.Get(e)).Where(k => !EntityMap.IsDefaultKey(k))

@@ -1,7 +1,8 @@
 // Stand-in for Entity Framework 6 (System.Data.Entity.DbSet<T>, DbQuery<T>, QueryableExtensions,
 // System.Data.Entity.Migrations.DbSetMigrationsExtensions): LINQ over the rows of the entity's table.
 // A query loads its table's rows (narrowed in SQL by the simple conditions of a predicate applied
-// straight to the set), the navigations it names or Includes, then runs as LINQ to Objects.
+// straight to the set), the navigations it names or Includes, then runs as LINQ to Objects with
+// the database's rules for comparisons (SqlRules).
 using System.Collections;
 using System.Collections.Generic;
 using System.Data.Entity.Infrastructure;
@@ -55,7 +56,7 @@ namespace System.Data.Entity.Infrastructure
         public object Run(Expression e)
         {
             new Scan(this).Visit(e);
-            var body = Visit(e);
+            var body = new SqlRules().Visit(Visit(e));
             LoadNavigations();
             return Expression.Lambda(body).Compile().DynamicInvoke();
         }
@@ -165,6 +166,60 @@ namespace System.Data.Entity.Infrastructure
                     more = true;
                 }
             }
+        }
+    }
+
+    // A predicate runs in memory as MariaDB runs it under EF6: a comparison with NULL is NULL and a
+    // NULL condition is false (VB's nullable comparisons would throw), a comparison with the Nothing
+    // literal is IS [NOT] NULL, text compares without regard to case (the tables' collation; Nothing
+    // stays equal to "" as in VB) and StartsWith/EndsWith/Contains on NULL are false, as LIKE is.
+    internal sealed class SqlRules : ExpressionVisitor
+    {
+        static readonly MethodInfo compare = typeof(SqlRules).GetMethod(nameof(Compare), BindingFlags.NonPublic | BindingFlags.Static);
+        static readonly MethodInfo like = typeof(SqlRules).GetMethod(nameof(Like), BindingFlags.NonPublic | BindingFlags.Static);
+
+        static int Compare(string a, string b) => string.Compare(a ?? "", b ?? "", StringComparison.OrdinalIgnoreCase);
+
+        static bool Like(string a, string b, string how) =>
+            a != null && b != null && (how == "StartsWith" ? a.StartsWith(b, StringComparison.OrdinalIgnoreCase)
+                : how == "EndsWith" ? a.EndsWith(b, StringComparison.OrdinalIgnoreCase) : a.IndexOf(b, StringComparison.OrdinalIgnoreCase) >= 0);
+
+        static bool IsNull(Expression e)
+        {
+            while (e.NodeType == ExpressionType.Convert) e = ((UnaryExpression)e).Operand;
+            return e is ConstantExpression c && c.Value == null;
+        }
+
+        protected override Expression VisitUnary(UnaryExpression u)
+        {
+            if (u.NodeType == ExpressionType.Convert && u.Type == typeof(bool) && u.Operand.Type == typeof(bool?))
+                return Expression.Coalesce(Visit(u.Operand), Expression.Constant(false));
+            return base.VisitUnary(u);
+        }
+
+        protected override Expression VisitBinary(BinaryExpression b)
+        {
+            if ((b.NodeType == ExpressionType.Equal || b.NodeType == ExpressionType.NotEqual) && b.IsLiftedToNull && (IsNull(b.Left) || IsNull(b.Right)))
+                return Expression.Convert(Expression.MakeBinary(b.NodeType, Visit(b.Left), Visit(b.Right), false, b.Method), b.Type);
+            return base.VisitBinary(b);
+        }
+
+        protected override Expression VisitMethodCall(MethodCallExpression m)
+        {
+            var a = m.Arguments;
+            if (m.Method.Name == "CompareString" && m.Method.DeclaringType.FullName == "Microsoft.VisualBasic.CompilerServices.Operators" ||
+                m.Method.DeclaringType == typeof(string) && m.Method.Name == "Compare" && a.Count == 2)
+                return Expression.Call(compare, Visit(a[0]), Visit(a[1]));
+            if (m.Method.DeclaringType == typeof(string) && a.Count == 1 && a[0].Type == typeof(string) && m.Object != null)
+            {
+                if (m.Method.Name == "CompareTo") return Expression.Call(compare, Visit(m.Object), Visit(a[0]));
+                if (m.Method.Name == "Equals") return Expression.Equal(Expression.Call(compare, Visit(m.Object), Visit(a[0])), Expression.Constant(0));
+                if (m.Method.Name == "StartsWith" || m.Method.Name == "EndsWith" || m.Method.Name == "Contains")
+                    return Expression.Call(like, Visit(m.Object), Visit(a[0]), Expression.Constant(m.Method.Name));
+            }
+            if (m.Method.DeclaringType == typeof(string) && m.Method.Name == "Equals" && m.Object == null && a.Count == 2)
+                return Expression.Equal(Expression.Call(compare, Visit(a[0]), Visit(a[1])), Expression.Constant(0));
+            return base.VisitMethodCall(m);
         }
     }
 

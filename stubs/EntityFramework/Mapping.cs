@@ -1,10 +1,13 @@
 // Stand-in for Entity Framework 6 (System.Data.Entity): how an entity class maps to its table,
-// by [Table]/[Key]/[Column]/[NotMapped]/[ForeignKey]/[DatabaseGenerated] and EF's naming conventions.
+// by [Table]/[Key]/[Column]/[NotMapped]/[ForeignKey]/[DatabaseGenerated] and EF's naming conventions;
+// the proxies that load Overridable navigations when they are read (lazy loading).
 using System.Collections.Generic;
 using System.ComponentModel.DataAnnotations;
 using System.ComponentModel.DataAnnotations.Schema;
 using System.Linq;
 using System.Reflection;
+using System.Reflection.Emit;
+using System.Runtime.CompilerServices;
 
 namespace System.Data.Entity.Infrastructure
 {
@@ -64,6 +67,7 @@ namespace System.Data.Entity.Infrastructure
 
         public static EntityMap Of(Type t)
         {
+            if (t.Namespace == Proxies.Namespace) t = t.BaseType;
             lock (cache)
             {
                 if (cache.TryGetValue(t, out var m)) return m;
@@ -162,5 +166,74 @@ namespace System.Data.Entity.Infrastructure
 
         public static bool IsDefaultKey(object k) =>
             k == null || (k is string s && s.Length == 0) || (k is IConvertible && !(k is string) && !(k is DateTime) && Convert.ToDecimal(k) == 0);
+    }
+
+    // Lazy loading as EF6's proxies do it: an entity whose class has Overridable navigations is
+    // materialised as a subclass whose navigation getters load the navigation on its first read.
+    internal static class Proxies
+    {
+        public const string Namespace = "System.Data.Entity.DynamicProxies";
+        static readonly ModuleBuilder module = AssemblyBuilder.DefineDynamicAssembly(new AssemblyName(Namespace), AssemblyBuilderAccess.Run).DefineDynamicModule(Namespace);
+        static readonly Dictionary<Type, Type> types = new Dictionary<Type, Type>();
+        static readonly ConditionalWeakTable<object, Lazy> lazy = new ConditionalWeakTable<object, Lazy>();
+        [ThreadStatic] public static int Off; // the stand-in's own reads of navigations (SaveChanges) load nothing
+
+        sealed class Lazy { public DbContext Ctx; public readonly HashSet<string> Done = new HashSet<string>(); }
+
+        public static object Create(Type t, DbContext ctx)
+        {
+            var e = Activator.CreateInstance(For(t));
+            if (e.GetType() != t) lazy.Add(e, new Lazy { Ctx = ctx });
+            return e;
+        }
+
+        // a navigation filled by a query loads no more when read
+        public static void Loaded(object e, string nav) { if (lazy.TryGetValue(e, out var l)) l.Done.Add(nav); }
+
+        static Type For(Type t)
+        {
+            lock (types)
+            {
+                if (types.TryGetValue(t, out var p)) return p;
+                p = t;
+                var navs = t.IsSealed || !t.IsVisible || t.GetConstructor(Type.EmptyTypes) == null ? new List<NavMap>()
+                    : EntityMap.Of(t).Navigations.Where(n => n.Property.GetGetMethod() is MethodInfo g && g.IsVirtual && !g.IsFinal).ToList();
+                if (navs.Count > 0)
+                {
+                    var tb = module.DefineType(Namespace + "." + t.Name + "_" + types.Count, TypeAttributes.Public | TypeAttributes.Sealed, t);
+                    tb.DefineDefaultConstructor(MethodAttributes.Public);
+                    var hook = tb.DefineField("Touch", typeof(Action<object, string>), FieldAttributes.Public | FieldAttributes.Static);
+                    foreach (var n in navs)
+                    {
+                        // get_X() { Touch(this, "X"); return base.get_X(); }
+                        var g = n.Property.GetGetMethod();
+                        var m = tb.DefineMethod(g.Name, MethodAttributes.Public | MethodAttributes.Virtual | MethodAttributes.HideBySig, g.ReturnType, Type.EmptyTypes);
+                        var il = m.GetILGenerator();
+                        il.Emit(OpCodes.Ldsfld, hook); il.Emit(OpCodes.Ldarg_0); il.Emit(OpCodes.Ldstr, n.Property.Name);
+                        il.Emit(OpCodes.Callvirt, typeof(Action<object, string>).GetMethod("Invoke"));
+                        il.Emit(OpCodes.Ldarg_0); il.Emit(OpCodes.Call, g); il.Emit(OpCodes.Ret);
+                        tb.DefineMethodOverride(m, g);
+                    }
+                    p = tb.CreateType();
+                    p.GetField("Touch").SetValue(null, new Action<object, string>(Touch));
+                }
+                types[t] = p;
+                return p;
+            }
+        }
+
+        static void Touch(object e, string name)
+        {
+            if (Off > 0 || !lazy.TryGetValue(e, out var l) || !l.Done.Add(name)) return;
+            Off++;
+            try
+            {
+                var map = EntityMap.Of(e.GetType());
+                var nav = map.Navigations.First(n => n.Property.Name == name);
+                if (nav.IsCollection || nav.Property.GetValue(e, null) == null)
+                    l.Ctx.LoadNavigation(nav, map, new List<object> { e }, l.Ctx.Find(e) != null);
+            }
+            finally { Off--; }
+        }
     }
 }

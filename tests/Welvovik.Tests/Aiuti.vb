@@ -179,8 +179,8 @@ Friend Module Aiuti
         End Try
     End Sub
 
-    ' Apre la lista dal pulsante Scarico-Emissione doc. di frmmenu (modale), vi esegue fai, poi la chiude.
-    Sub DallaLista(fai As Action(Of frmArticoloscarico))
+    ' Apre la lista dal pulsante Scarico-Emissione doc. (o Carico) di frmmenu (modale), vi esegue fai, poi la chiude.
+    Sub DallaLista(fai As Action(Of frmArticoloscarico), Optional carico As Boolean = False)
         Dim menu As New frmmenu
         Dim errore As Exception = Nothing
         Dim fatto As Boolean = False
@@ -198,7 +198,7 @@ Friend Module Aiuti
                                f.Close()
                            End Sub
         t.Start()
-        menu.ToolStripButton4.PerformClick()
+        If carico Then menu.ToolStripButton2.PerformClick() Else menu.ToolStripButton4.PerformClick()
         t.Dispose()
         menu.Dispose()
         If errore IsNot Nothing Then Throw New Exception(errore.ToString())

@@ -588,8 +588,16 @@ CREATE TABLE `fatturearticoli` (
   `quantita2` decimal(19,4) DEFAULT 0,
   `quantita` decimal(19,4) DEFAULT 0,
   `prezzo` decimal(19,4) DEFAULT 0,
+  `codiceiva` int DEFAULT 0,
   PRIMARY KEY (`Idpos`)
 ) ENGINE=InnoDB DEFAULT CHARSET=utf8mb4;
+
+-- Invio a FattureInCloud API reads each line's quantity, price and VAT code as quantita, prezzo
+-- and codiceiva; the saves write them as Quantità, Prezzo_Unitario and Aliquota.
+CREATE TRIGGER `fatturearticoli_api_insert` BEFORE INSERT ON `fatturearticoli` FOR EACH ROW SET
+  NEW.`quantita` = NEW.`Quantità`, NEW.`prezzo` = NEW.`Prezzo_Unitario`, NEW.`codiceiva` = NEW.`Aliquota`;
+CREATE TRIGGER `fatturearticoli_api_update` BEFORE UPDATE ON `fatturearticoli` FOR EACH ROW SET
+  NEW.`quantita` = NEW.`Quantità`, NEW.`prezzo` = NEW.`Prezzo_Unitario`, NEW.`codiceiva` = NEW.`Aliquota`;
 
 CREATE TABLE `fatturedati` (
   `idnumber` int NOT NULL AUTO_INCREMENT,

@@ -133,7 +133,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 		Next
 		griglia.Columns("Fatturato").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
-		StrSql = "SELECT fatturedati.nettodapagare,clienti.codice,clienti.ragione,"
+		StrSql = "SELECT clienti.codice,clienti.ragione,"
 		' zz runs 0, -1, -2, and the alias suffix is zz+2. The current year becomes Anno_2 and two
 		' years ago becomes Anno_0. Mese_2_03 is March of the current year.
 		For zz As Integer = 0 To -2 Step -1

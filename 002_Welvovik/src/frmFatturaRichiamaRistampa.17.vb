@@ -214,7 +214,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 If InStr(result, "success") = 0 Then
                     MsgBox(result, MsgBoxStyle.Critical)
                 Else
-                    Conn.Execute("Update fatture1 set nomefilexml='Esportata' where id=" & d)
+                    Conn.Execute("Update fatturedati set nomefilexml='Esportata' where idnumber=" & d)
                 End If
 
                 ' These recordsets are reopened for the next invoice, so they must be closed

@@ -25,6 +25,9 @@ Partial Public Class frmFatturaRichiamaRistampa
         End If
         ' Documents with tipomovimento 1 are never reprinted from this form.
         If Rs("tipomovimento").Value = 1 Then Exit Sub
+        ' The document reopens as the type it was stored with: the forms take their title, heading,
+        ' numbering and save from FlagProvenienza.
+        FlagProvenienza = Rs("tipodocumento").Value.ToString
         Dim stampatoinmodulo As Boolean = False
         Dim rs_b As New ADODB.Recordset
         ' A settings row with magazzino 0 applies to every warehouse, otherwise it must match the

@@ -52,7 +52,7 @@ Partial Public Class frmfattura
         End If
         tipodocumento.Text = FlagProvenienza
         Text = "Emissione documento " & FlagProvenienza
-        If dizione.Text = "" Then dizione.Text = IIf(Not rs.BOF AndAlso NullotoVuoto(rs!dicituradocumento.Value).Trim <> "", NullotoVuoto(rs!dicituradocumento.Value).Trim, FlagProvenienza)
+        If dizione.Text = "" Then dizione.Text = If(Not rs.BOF AndAlso NullotoVuoto(rs!dicituradocumento.Value).Trim <> "", NullotoVuoto(rs!dicituradocumento.Value).Trim, FlagProvenienza)
         TipoMod = My.Application.Info.DirectoryPath & "\assets\parammod.bia"
         If Not rs.BOF AndAlso NullotoVuoto(rs!nomefilemodulo.Value).Trim <> "" Then TipoMod = NullotoVuoto(rs!nomefilemodulo.Value).Trim
         rs.Close()

@@ -179,6 +179,8 @@ Public Class ArchivioTests
 
     <Fact>
     Public Sub J55_RiepilogoPerFatturatoCliente()
+        ' due fatture del cliente: il fatturato è la loro somma (issue 40.4)
+        FatturaElettronicaTests.FatturaSalvata()
         FatturaElettronicaTests.FatturaSalvata()
         Dim f As New frmFatturaRichiamaRistampa
         f.Show()
@@ -197,6 +199,6 @@ Public Class ArchivioTests
         chiudi.Dispose()
         f.Close()
         f.Dispose()
-        Assert.Equal("90301|CLIENTE FE|" & Format(35.4, SFormato), riga)
+        Assert.Equal("90301|CLIENTE FE|" & Format(70.8, SFormato), riga)
     End Sub
 End Class

@@ -131,11 +131,9 @@ Public Class Guasti2Tests
     End Sub
 
     ' Punto 14: il tipo documento FE scelto sulla fattura ne cambia la dicitura (tipodocumentofe
-    ' di nuovo unito al suo TextChanged).
+    ' di nuovo unito al suo TextChanged), letta dai tipi documento forniti con il database (issue 40.1).
     <Fact>
     Public Sub FatturaTipoDocumentoFeCambiaLaDicitura()
-        Conn.Execute("delete from fe_tipodocumento where codice='TD04'")
-        Conn.Execute("insert into fe_tipodocumento (codice, descrizione) values ('TD04','NOTA DI CREDITO')")
         Conn.Execute("delete from magazz where codice='GUA14'")
         Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1) values ('GUA14','ARTICOLO FATTURA','PZ',10,5)")
         Conn.Execute("delete from vendite where cassan=" & Cassan)
@@ -149,6 +147,6 @@ Public Class Guasti2Tests
                     dicitura = f.dizione.Text
                 End Sub))
         menu.Dispose()
-        Assert.Equal("NOTA DI CREDITO", dicitura)
+        Assert.Equal("Nota di credito", dicitura)
     End Sub
 End Class

@@ -330,7 +330,6 @@ CREATE TABLE `clienti` (
   `Fatturazioneaprezzidifferenziatisultrattamentoiva` tinyint(1) DEFAULT 0,
   `fidogiorni` int DEFAULT 0,
   `CausaliConRiepiloghiArticoli` tinyint(1) DEFAULT 0,
-  `città` text DEFAULT '',
   `ragione1` text DEFAULT '',
   `statoditta` text DEFAULT '',
   `nominativo` text DEFAULT '',

@@ -80,7 +80,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 s &= """nome"": """ & rsclienti!ragione.Value & " " & rsclienti!ragione1.Value & ""","
                 s &= """indirizzo_via"": """ & rsclienti!indirizzo.Value & ""","
                 s &= """indirizzo_cap"": """ & rsclienti!cap.Value & ""","
-                s &= """indirizzo_citta"": """ & rsclienti!città.Value & ""","
+                s &= """indirizzo_citta"": """ & rsclienti!citta.Value & ""","
                 s &= """indirizzo_provincia"": """ & rsclienti!provincia.Value & ""","
                 s &= """paese"": ""Italia"","
                 ' The first two characters of statoditta are used as the ISO country. A value
@@ -135,6 +135,8 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' Quantity goes through Int16 first, so fractional quantities are rounded to
                     ' whole units before pricing. Quantities over 32767 throw.
                     Dim imp As Decimal = Arrot(System.Convert.ToInt16(rsarticoli!quantita.Value) * rsarticoli!prezzo_unitario.Value, 0.01D, CdblX(iva))
+                    rsiva.Close() ' the rate of this line's VAT code
+                    rsiva.Open("select * from tab_iva where codice=" & rsarticoli!aliquota.Value, Conn, 3, 3)
                     ' This adds VAT to the line net. For example, 100.00 at a 22 rate gives
                     ' 122.00. The running total ivan becomes the payment amount.
                     Dim iv As Decimal = Arrot(imp * (1 + (rsiva!aliquota.Value / 100)), 0.01D, CdblX(imponibile))

@@ -100,5 +100,8 @@ Public Class Guasti9Tests
         Assert.Contains("""cod_iva"": 922,", corpo)
         Assert.Contains("""quantita"": 1.0000,", corpo)
         Assert.Contains("""cod_iva"": 910,", corpo)
+        ' la città della scheda e il pagamento con l'iva di ciascuna riga (24,40 al 22 % + 11,00 al 10 %)
+        Assert.Contains("""indirizzo_citta"": ""ROMA"",", corpo)
+        Assert.Contains("""importo"": 41.87,", corpo)
     End Sub
 End Class

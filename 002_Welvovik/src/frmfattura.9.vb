@@ -13,6 +13,10 @@ Partial Public Class frmfattura
     ''' </summary>
     Private Sub frmfattura_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         RiempiStampanti(cmbstampanti)
+        ' the e-invoice types to pick from; filling the grid selects its first row, so the type already set is put back
+        Dim tipofe As String = tipodocumentofe.Text
+        grigliatipodocumento.DataSource = GetData("select codice, descrizione from fe_tipodocumento order by codice")
+        tipodocumentofe.Text = tipofe
         If Flag_Stampa_DDT_NomeStampante <> "" Then cmbstampanti.Text = Flag_Stampa_DDT_NomeStampante
         Dim namet As String = FlagProvenienza
         If namet = "IMMEDIATA" And Parametri!NumerazioneFattureunica.Value Then namet = "DIFFERITA"

@@ -143,10 +143,12 @@ Public Class Guasti2Tests
         ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
             Sub(l) ConMaschera(Of frmfattura)(Sub() ConMessaggi(Sub() Clic(l.btn_fattura)),
                 Sub(f)
-                    f.tipodocumentofe.Text = "TD04"
-                    dicitura = f.dizione.Text
+                    ' la fattura immediata resta TD01; il tipo si sceglie nella griglia dei tipi
+                    dicitura = f.tipodocumentofe.Text
+                    f.grigliatipodocumento.CurrentCell = f.grigliatipodocumento.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("codice").Value = "TD04").Cells(1)
+                    dicitura &= " " & f.tipodocumentofe.Text & " " & f.dizione.Text
                 End Sub))
         menu.Dispose()
-        Assert.Equal("Nota di credito", dicitura)
+        Assert.Equal("TD01 TD04 Nota di credito", dicitura)
     End Sub
 End Class

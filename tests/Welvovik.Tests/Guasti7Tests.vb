@@ -93,7 +93,7 @@ Public Class Guasti7Tests
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
         Directory.CreateDirectory(cartella)
         Dim ricevuto = DalRegistratore(Sub() Chiusura(Sub(u) ConMessaggi(Sub() Clic(u.btn_scarico))), ",xonxoff=1,percorsoscontrini='" & cartella & "'")
-        Assert.Contains("""ARTICOLO GUASTI""2*1000H1", ricevuto)
+        Assert.Contains("""ARTICOLO GUASTI""2*1000H1=1T", ricevuto) ' pagato in contanti (1T), il tipo che la lista propone
         Assert.Contains("""ARTICOLO GUASTI""2*1000H1", File.ReadAllText(Path.Combine(cartella, "xonxoff", "scontrino.txt")))
         Assert.Equal(98.0, CDbl(Valore("select esistenza1 from magazz where codice='G7TEST1'")))
     End Sub

@@ -27,6 +27,7 @@ Partial Public Class frmfattura
             Using ctx As New DBWelvovik
                 Dim id As Integer = CInt(CdblX(idfatturaDaRistampa.Text))
                 fattura = ctx.Fatturas.Where(Function(x) x.idnumber = id).FirstOrDefault
+                If fattura IsNot Nothing Then cliente_d.Text = fattura.Cliente?.ragione ' the customer's name, as a new document shows it
             End Using
         End If
         If fattura IsNot Nothing Then

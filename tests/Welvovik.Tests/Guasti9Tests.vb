@@ -27,7 +27,7 @@ Public Class Guasti9Tests
     End Sub
 
     ' Punto 2: una differita riaperta dall'archivio (all'avvio nessun documento è stato emesso)
-    ' tiene tipo e titolo, e il suo salvataggio non ne cancella il tipo.
+    ' tiene tipo, titolo e il nome del cliente, e il suo salvataggio non ne cancella il tipo.
     <Fact>
     Public Sub RistampaTieneIlTipoDelDocumento()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
@@ -35,10 +35,10 @@ Public Class Guasti9Tests
         FlagProvenienza = ""
         Dim letto As String = ""
         Ristampa(id, Sub(f)
-                         letto = f.Text & "|" & f.tipodocumento.Text & "|" & f.dizione.Text
+                         letto = f.Text & "|" & f.tipodocumento.Text & "|" & f.dizione.Text & "|" & f.cliente_d.Text
                          ConMessaggi(Sub() Clic(f.btn_salvanonstampa))
                      End Sub)
-        Assert.Equal("Emissione documento DIFFERITA|DIFFERITA|FATTURA|DIFFERITA", letto & "|" & Valore("select tipodocumento from fatturedati where idnumber=" & id).ToString)
+        Assert.Equal("Emissione documento DIFFERITA|DIFFERITA|FATTURA|CLIENTE FE|DIFFERITA", letto & "|" & Valore("select tipodocumento from fatturedati where idnumber=" & id).ToString)
     End Sub
 
     ' Punto 3: un documento senza dicitura, del tipo vuoto che il guasto del punto 2 salvava (senza

@@ -421,9 +421,7 @@ L0:
 
         ' A cleared cell leaves the edited field as it was, but idprimario and tabellacollegata
         ' are still written.
-        ' Mono raises the event for the new row before it becomes a row, and a cell of the new row
-        ' gives no value there: a copy of the cell, outside the grid, gives what was typed.
-        Dim valore As Object = If(elencoaccount.CurrentRow.IsNewRow, CType(elencoaccount.CurrentCell.Clone, DataGridViewCell).Value, elencoaccount.CurrentCell.Value)
+        Dim valore As Object = ValoreCellaCorrente(elencoaccount) ' what was typed, also in the new row under Mono
         If Not IsNothing(valore) Then
             ' Every edited value has dots turned into commas, so for example "1.5" is stored as
             ' "1,5".

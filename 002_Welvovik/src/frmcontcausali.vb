@@ -356,9 +356,7 @@ Public Class frmcontcausali
     ''' </summary>
     Private Sub grigliadett_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grigliadett.CellValueChanged
         Dim idt As Long = mylibreria.CdblX(grigliadett.CurrentRow.Cells("id").Value)
-        ' Mono raises the event for the new row before it becomes a row, and a cell of the new row
-        ' gives no value there: a copy of the cell, outside the grid, gives what was typed.
-        Dim valore As Object = If(grigliadett.CurrentRow.IsNewRow, CType(grigliadett.CurrentCell.Clone, DataGridViewCell).Value, grigliadett.CurrentCell.Value)
+        Dim valore As Object = ValoreCellaCorrente(grigliadett) ' what was typed, also in the new row under Mono
         ' Column 1 is Codice, because column 0 is the hidden id.
         If e.ColumnIndex = 1 Then
             Dim Rs_T As New ADODB.Recordset

@@ -17,6 +17,14 @@ Friend Module Aiuti
         Return v
     End Function
 
+    ' parametrimysql.txt come lo scrive frmparametriMySql, verso il database di prova, nella cartella
+    ' dove il programma lo legge (My.Application.Info.DirectoryPath di Welvovik); poi la connessione.
+    Sub ApriArchivioDiProva()
+        File.WriteAllLines(Path.Combine(Path.GetDirectoryName(GetType(frmLogin).Assembly.Location), "parametrimysql.txt"),
+            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
+        ApriArchivio()
+    End Sub
+
     ' Il clic su un controllo come lo fa l'utente (anche se il controllo non è visibile).
     Sub Clic(c As Control)
         c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})

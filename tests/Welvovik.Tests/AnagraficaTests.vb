@@ -12,9 +12,7 @@ Imports Welvovik
 Public Class AnagraficaTests
 
     Public Sub New()
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         Conn.Execute("delete from clienti where codice between 90001 and 90099")
     End Sub

@@ -11,9 +11,7 @@ Public Class CassaTests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         MagazzinoMain = 1 ' come lo imposta il login (magazzino dell'utente)
         Conn.Execute("delete from cassa where cassan=" & Cassan)

@@ -15,9 +15,7 @@ Public Class ChiamateTests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         Conn.Execute("delete from clienti where codice=" & CodiceCliente)
         Conn.Execute("insert into clienti (codice,ragione) values (" & CodiceCliente & ",'CLIENTE CHIAMATE')")

@@ -13,9 +13,7 @@ Public Class ContabilitaTests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         ' Causale 901 di prova: cassa in dare, ricavi in avere.
         Conn.Execute("delete from contcausali where id=901")

@@ -13,9 +13,7 @@ Public Class DocumentiTests
 
     Public Sub New()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         Conn.Execute("delete from clienti where codice=90201")
         Conn.Execute("insert into clienti (codice, tipo, ragione, citta) values (90201,'C','CLIENTE DOCUMENTI','MILANO')")

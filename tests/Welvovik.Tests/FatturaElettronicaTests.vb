@@ -18,9 +18,7 @@ Public Class FatturaElettronicaTests
     ' Database di prova, tracciato del cedente, cliente, pagamento e codici iva.
     Friend Shared Sub Prepara()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         ParametriObj.traccia_fe = "<TracciaFE><IdCodice>01234567897</IdCodice><IdPaese>IT</IdPaese><IdTrasmittente>01234567897</IdTrasmittente>" &
             "<Denominazione>WELVOVIK SRL</Denominazione><CodiceFiscale>01234567897</CodiceFiscale><Indirizzo>VIA ROMA 1</Indirizzo><CAP>20100</CAP>" &

@@ -12,9 +12,7 @@ Public Class Guasti10Tests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         TipoUtente = 1
         MagazzinoMain = 1

@@ -16,9 +16,7 @@ Public Class Guasti3Tests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         Conn.Execute("delete from clienti where codice=" & CodiceCliente)
         Conn.Execute("insert into clienti (codice,tipo,ragione,citta) values (" & CodiceCliente & ",'C','CLIENTE GUASTI','MILANO')")

@@ -13,9 +13,7 @@ Public Class PartitarioTests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-        File.WriteAllLines(Path.Combine(My.Application.Info.DirectoryPath, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         Conn.Execute("delete from partitarioclientipag where idpartita in (select idnum from partitarioclienti where codcliente between 91601 and 91609)")
         Conn.Execute("delete from partitarioclienti where codcliente between 91601 and 91609")

@@ -14,9 +14,7 @@ Public Class PrestashopTests
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
         Dim dir = My.Application.Info.DirectoryPath
-        File.WriteAllLines(Path.Combine(dir, "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         If PercorsoArchivio = "" Then PercorsoArchivio = dir
         Dim ini = {"server_mysql=127.0.0.1", "DatabaseName_mysql=welvovik_test", "userName_mysql=welvovik", "password_mysql=welvovik"}

@@ -10,9 +10,7 @@ Imports Welvovik
 Public Class ScaricoMenuTests
 
     Public Sub New()
-        File.WriteAllLines(Path.Combine(Path.GetDirectoryName(GetType(frmLogin).Assembly.Location), "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
         TipoUtente = 1
         Sottocassan = 1

@@ -8,11 +8,7 @@ Imports Welvovik
 Public Class StartTests
 
     Public Sub New()
-        ' parametrimysql.txt come lo scrive frmparametriMySql, verso il database di prova, nella
-        ' cartella dove il programma lo legge (My.Application.Info.DirectoryPath di Welvovik)
-        File.WriteAllLines(Path.Combine(Path.GetDirectoryName(GetType(frmLogin).Assembly.Location), "parametrimysql.txt"),
-            {"driver={MySQL ODBC 5.1 Driver}", "server=127.0.0.1", "database=welvovik_test", "user=welvovik", "password=welvovik", "Port=3306", "Option=3"})
-        ApriArchivio()
+        ApriArchivioDiProva()
         CaricaParametri()
     End Sub
 

@@ -1636,7 +1636,7 @@ CREATE TABLE `parametrigenerali` (
   `anteprima` tinyint(1) DEFAULT 0,
   `EstrazionescaricogiornalieroMaxNumero` int DEFAULT 0,
   `percorsoprotocollo` text DEFAULT '',
-  `PortaEcr` text DEFAULT '',
+  `PortaEcr` int DEFAULT 0,
   `prezzooradipendente` decimal(19,4) DEFAULT 0,
   `StringaEcr` text DEFAULT '',
   `Ebayerremmepoint` tinyint(1) DEFAULT 0,

@@ -116,6 +116,23 @@ Public Class CassaTests
         Assert.Equal(1L, CLng(Valore("select count(*) from storico where codice='CASSA01' and tasto='F9'")))
     End Sub
 
+    ' Il contante dato (C) va al registratore in centesimi, come le righe: 20,50 per 1,50.
+    <Fact>
+    Public Sub ContantiVannoAlRegistratoreInCentesimi()
+        Dim ricevuto = Aiuti.DalRegistratore(Sub()
+                                                 Dim f As New FrmCassa
+                                                 f.Show()
+                                                 f.RicercaText.Text = "CASSA01"
+                                                 f.btn_invio.PerformClick()
+                                                 f.RicercaText.Text = "20,50"
+                                                 CType(f.FlowAlti.Controls("BottoniAlti_C"), Button).PerformClick()
+                                                 CType(f.FlowAlti.Controls("BottoniAlti_F9"), Button).PerformClick()
+                                                 f.Close()
+                                                 f.Dispose()
+                                             End Sub)
+        Assert.Contains("150H1=2050H1T", ricevuto.Replace(vbCr, "").Replace(vbLf, ""))
+    End Sub
+
     <Fact>
     Public Sub GestioneCassaDalMenuSalvaUnIncasso()
         Conn.Execute("delete from gestionecassanew where note='PROVA CASSA'")

@@ -96,6 +96,18 @@ Public Class Guasti7Tests
         Assert.Equal(98.0, CDbl(Valore("select esistenza1 from magazz where codice='G7TEST1'")))
     End Sub
 
+    ' Col registratore Custom VB6 su un archivio nuovo (PortaEcr 0, la COM1) la chiusura scarica.
+    <Fact>
+    Public Sub CustomVb6SuArchivioNuovoScarica()
+        Conn.Execute("update parametriperpc set customvb6=1 where identificativopc=" & IdentificativoPc)
+        Try
+            Chiusura(Sub(u) ConMessaggi(Sub() Clic(u.btn_scarico)))
+        Finally
+            Conn.Execute("update parametriperpc set customvb6=0 where identificativopc=" & IdentificativoPc)
+        End Try
+        Assert.Equal(98.0, CDbl(Valore("select esistenza1 from magazz where codice='G7TEST1'")))
+    End Sub
+
     ' Punto 4: alla cassa "C" prende l'importo scritto come contanti e dà il resto; "Modifica
     ' riga" chiede la quantità della riga corrente come il doppio clic.
     <Fact>

@@ -687,9 +687,9 @@ Public Class ECR
         End If
         ' Cash is sent only when it is positive and above the total. Otherwise the payment command
         ' alone closes the receipt.
-        If CdblV(Replace(Replace(Contanti, ".", ""), ",", "")) > CdblX(Replace(Replace(TotaleScontrino(), ".", ""), ",", "")) Then
-            If CdblX(Replace(Replace(Contanti, ".", ""), ",", "")) > 0 Then
-                Dim Contanti2 As String = Replace(Replace(Contanti, ".", ""), ",", "")
+        If CdblV(Replace(Replace(Format(Contanti, SFormato), ".", ""), ",", "")) > CdblX(Replace(Replace(Format(TotaleScontrino(), SFormato), ".", ""), ",", "")) Then
+            If CdblX(Replace(Replace(Format(Contanti, SFormato), ".", ""), ",", "")) > 0 Then
+                Dim Contanti2 As String = Replace(Replace(Format(Contanti, SFormato), ".", ""), ",", "")
                 x = ""
                 x = x & Contanti2 & "H"
                 Collezione.Add(x)

@@ -3,9 +3,9 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti provando i lavori dall'avvio (issue 40, punti 2, 3 e 5; il punto 1 è provato da
-''' Guasti2Tests, il 4 da ArchivioTests): documenti riaperti dall'archivio, sulla fattura salvata
-''' del test della fattura elettronica (cliente 90301).
+''' Guasti visti provando i lavori dall'avvio (issue 40, punti 2, 3 e 5, e issue 44 punto 2; il
+''' punto 1 è provato da Guasti2Tests, il 4 da ArchivioTests): documenti riaperti dall'archivio,
+''' sulla fattura salvata del test della fattura elettronica (cliente 90301).
 ''' </summary>
 <Collection("Documenti")>
 Public Class Guasti9Tests
@@ -50,6 +50,20 @@ Public Class Guasti9Tests
         Dim letto As String = Nothing
         Ristampa(id, Sub(f) letto = f.Nfattura.Text & "|" & f.dizione.Text)
         Assert.Equal("42|", letto)
+    End Sub
+
+    ' Issue 44 punto 2: un DDT riaperto dall'archivio mostra causale, vettore e trasporto a cura
+    ' (salvati con altri nomi) e il suo salvataggio li tiene: resta tra i DDT da fatturare (causale 1).
+    <Fact>
+    Public Sub RistampaTieneCausaleEVettore()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("update fatturedati set tipodocumento='DDT', causaletrasporto='1', vettore1='BRT SPA', trasportoacura=3 where idnumber=" & id)
+        Dim letto As String = ""
+        Ristampa(id, Sub(f)
+                         letto = f.idcausale.Text & "|" & f.dativettore.Text & "|" & f.opt_vettore.Checked
+                         ConMessaggi(Sub() Clic(f.btn_salvanonstampa))
+                     End Sub)
+        Assert.Equal("1|BRT SPA|True|1|BRT SPA|3", letto & "|" & Valore("select concat(causaletrasporto,'|',vettore1,'|',trasportoacura) from fatturedati where idnumber=" & id).ToString)
     End Sub
 
     ' Punto 5: Invio a FattureInCloud API manda quantità, prezzo e codice iva di ogni riga

@@ -46,13 +46,15 @@ Partial Public Class FrmOrdine
         Return db.OrdineDetts.Where(Function(x) x.IdOrdine = id).OrderBy(Function(x) x.IdPos).ToList()
     End Function
 
-    ' A number typed from the toolbar recalls the saved quote/order of that type and year.
+    ' A number typed from the toolbar recalls the saved quote/order of that type and year; one
+    ' with none saved, after a recalled one, starts a new one (empty, no lines) that Salva inserts.
     Private Sub numero_LostFocus(sender As Object, e As EventArgs) Handles numero.LostFocus
         If myform IsNot Nothing Or Not IsDate(data.Text) Then Exit Sub
         Using db As New DBWelvovik
             Dim t As Integer = CInt(CdblX(tipo.Text)), n As Integer = CInt(CdblX(numero.Text)), anno As String = CDate(data.Text).Year.ToString
             Dim o = db.Ordines.FirstOrDefault(Function(x) x.tipo = t And x.numero = n And x.Anno = anno)
-            If o Is Nothing Then Exit Sub
+            If o Is Nothing And id = 0 Then Exit Sub
+            If o Is Nothing Then o = New Ordine With {.Data = Today}
             id = o.id
             data.Text = o.Data.ToShortDateString
             codcli.Text = If(Nulloto0(o.CodCli) = 0, "", o.CodCli.ToString)
@@ -107,7 +109,8 @@ Partial Public Class FrmOrdine
                 For Each v As Vendita In RigheLista(db)
                     Dim d As New OrdineDett
                     d.IdOrdine = o.id
-                    d.IdArticolo = v.IdArticolo
+                    ' A text line (no article) goes in with IdArticolo 0, as frmOrdineSelezionaArticoli reads .Value.
+                    d.IdArticolo = If(v.IdArticolo, 0)
                     d.Codice = v.Codice
                     d.Descrizione = v.Descrizione
                     d.UM = v.UM

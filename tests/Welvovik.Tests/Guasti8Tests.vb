@@ -56,4 +56,52 @@ Public Class Guasti8Tests
         menu.Dispose()
         Assert.Equal({"G8ORD1 2", "G8ORD1 2", "G8PREV"}, righe)
     End Sub
+
+    ' Gestione ordini: richiamato un ordine salvato (901, con una riga), un numero senza ordine
+    ' salvato (902) ne avvia uno nuovo senza righe, e Salva lo inserisce lasciando com'era il 901.
+    <Fact>
+    Public Sub NumeroSenzaOrdineSalvatoNeAvviaUnoNuovo()
+        Conn.Execute("delete from ordini where tipo=4 and numero in (901, 902)")
+        Conn.Execute("insert into ordini (tipo, data, anno, numero, note) values (4, curdate(), year(curdate()), 901, 'G8ORD901')")
+        Conn.Execute("insert into ordinidett (idordine, idarticolo, codice, descrizione, `quantità`) select id, 0, 'G8X', 'RIGA 901', 1 from ordini where note='G8ORD901'")
+        Dim menu As New frmmenu
+        Dim visto As String = ""
+        ConMaschera(Of FrmOrdine)(Sub() menu.ToolStripButton11.PerformClick(),
+            Sub(o)
+                For Each n In {"901", "902"}
+                    o.numero.Text = n
+                    GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o.numero, {EventArgs.Empty})
+                Next
+                visto = o.griglia.Rows.Count & "|" & o.Note.Text
+                Clic(o.btn_salva)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("0|", visto)
+        Assert.Equal("901 G8ORD901,902 ", CStr(Valore("select group_concat(numero, ' ', note order by numero) from ordini where tipo=4 and numero in (901, 902)")))
+    End Sub
+
+    ' Una riga di testo della lista (Inserisci riga, senza articolo) mandata con "Inserisci in
+    ' preventivo": il preventivo richiamato apre "Articoli" e vi mostra la riga.
+    <Fact>
+    Public Sub RigaDiTestoDallaListaNelPreventivoApreArticoli()
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, aliquota) values (1, " & Cassan & ", 1, null, '', 'G8 RIGA DI TESTO', '', 0, 0)")
+        DallaLista(Sub(l) ConMaschera(Of FrmOrdine)(Sub() l.InPreventivoToolStripMenuItem.PerformClick(),
+            Sub(o)
+                o.Note.Text = "G8TESTO"
+                Clic(o.btn_salva)
+            End Sub))
+        Dim numero = CStr(Valore("select numero from ordini where note='G8TESTO' and tipo=3"))
+        Dim menu As New frmmenu
+        Dim righe As New List(Of String)
+        ConMaschera(Of FrmOrdine)(Sub() menu.ToolStripButton1.PerformClick(),
+            Sub(o)
+                o.numero.Text = numero
+                GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o.numero, {EventArgs.Empty})
+                ConMaschera(Of frmOrdineSelezionaArticoli)(Sub() Clic(o.btn_articoli),
+                    Sub(p) righe.AddRange(p.grigliaOrdine.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("descrizione").Value))))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"G8 RIGA DI TESTO"}, righe)
+    End Sub
 End Class

@@ -36,12 +36,15 @@ Partial Public Class frmfattura
             datafattura.Text = Format(fattura.Datadoc, "dd/MM/yyyy")
             idcliente.Text = fattura.codcliente
             idagente.Text = fattura.CodAgente
-            ' the transport fields RiempiFatturaOggetto saves under other names
+            ' the fields RiempiFatturaOggetto saves under other names
             idcausale.Text = fattura.CausaleTrasporto
             dativettore.Text = fattura.vettore1
             opt_mittente.Checked = Nulloto0(fattura.TrasportoACura) = 1
             opt_destinatario.Checked = Nulloto0(fattura.TrasportoACura) = 2
             opt_vettore.Checked = Nulloto0(fattura.TrasportoACura) = 3
+            Chk_SplitPayment.Checked = fattura.splitpayment.GetValueOrDefault
+            rb_promozione1.Checked = Nulloto0(fattura.colore) = 1
+            rb_promozione2.Checked = Nulloto0(fattura.colore) = 2
             ' tipodocumentofe.TextChanged, set by ObjectToForm after the heading, rewrites it; a reprint keeps the stored one.
             dizione.Text = fattura.dizione
         Else

@@ -52,18 +52,19 @@ Public Class Guasti9Tests
         Assert.Equal("42|", letto)
     End Sub
 
-    ' Issue 44 punto 2: un DDT riaperto dall'archivio mostra causale, vettore e trasporto a cura
-    ' (salvati con altri nomi) e il suo salvataggio li tiene: resta tra i DDT da fatturare (causale 1).
+    ' Issue 44 punto 2: un DDT riaperto dall'archivio mostra causale, vettore, trasporto a cura,
+    ' scissione dei pagamenti e colore (salvati con altri nomi) e il suo salvataggio li tiene:
+    ' resta tra i DDT da fatturare (causale 1).
     <Fact>
     Public Sub RistampaTieneCausaleEVettore()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
-        Conn.Execute("update fatturedati set tipodocumento='DDT', causaletrasporto='1', vettore1='BRT SPA', trasportoacura=3 where idnumber=" & id)
+        Conn.Execute("update fatturedati set tipodocumento='DDT', causaletrasporto='1', vettore1='BRT SPA', trasportoacura=3, splitpayment=1, colore=2 where idnumber=" & id)
         Dim letto As String = ""
         Ristampa(id, Sub(f)
-                         letto = f.idcausale.Text & "|" & f.dativettore.Text & "|" & f.opt_vettore.Checked
+                         letto = f.idcausale.Text & "|" & f.dativettore.Text & "|" & f.opt_vettore.Checked & "|" & f.Chk_SplitPayment.Checked & "|" & f.rb_promozione2.Checked
                          ConMessaggi(Sub() Clic(f.btn_salvanonstampa))
                      End Sub)
-        Assert.Equal("1|BRT SPA|True|1|BRT SPA|3", letto & "|" & Valore("select concat(causaletrasporto,'|',vettore1,'|',trasportoacura) from fatturedati where idnumber=" & id).ToString)
+        Assert.Equal("1|BRT SPA|True|True|True|1|BRT SPA|3|1|2", letto & "|" & Valore("select concat(causaletrasporto,'|',vettore1,'|',trasportoacura,'|',splitpayment,'|',colore) from fatturedati where idnumber=" & id).ToString)
     End Sub
 
     ' Punto 5: Invio a FattureInCloud API manda quantità, prezzo e codice iva di ogni riga

@@ -68,6 +68,32 @@ Public Class Guasti7Tests
         Assert.Equal(If(ParametriObj.TrattamentoIvaADebito, 8 / 1.22, 8.0), prezzo, 2)
     End Sub
 
+    ' Issue 44 punto 3: 12 pezzi prendono il prezzo 2, poi 5 (sotto la soglia 10) il prezzo 1; Ok
+    ' scrive 5 a prezzo 1.
+    <Fact>
+    Public Sub QuantitaSottoLaSogliaTornaAlPrezzo1()
+        Dim livelli As String = "", prezzi As New List(Of Double)
+        DallaLista(Sub(f)
+                       f.Chiave.Text = "G7TEST1"
+                       ConMaschera(Of FrmArticolovendita)(Sub() Clic(f.ricerca),
+                           Sub(v)
+                               For Each q In {"12", "5"}
+                                   v.quantità.Text = q
+                                   v.quantità.GetType().GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.quantità, {EventArgs.Empty})
+                                   livelli &= v.nPREZZO.Text
+                                   prezzi.Add(CdblX(v.prezzo.Text))
+                               Next
+                               ConMessaggi(Sub() Clic(v.btn_ok))
+                           End Sub)
+                   End Sub)
+        Dim iva As Double = If(ParametriObj.TrattamentoIvaADebito, 1.22, 1)
+        Assert.Equal("21", livelli)
+        Assert.Equal(9 / iva, prezzi(0), 2)
+        Assert.Equal(10 / iva, prezzi(1), 2)
+        Assert.Equal(5D, CDec(Valore("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='G7TEST1'")))
+        Assert.Equal(10 / iva, CDbl(Valore("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='G7TEST1'")), 2)
+    End Sub
+
     ' Punto 2: una data scritta 15122026 (non una data) ferma la chiusura prima dello scontrino.
     <Fact>
     Public Sub DataErrataNonMandaLoScontrinoENonScarica()

@@ -59,7 +59,7 @@ Partial Public Class frmfattura
                 cliente_d.Text = NullotoVuoto(cli!ragione.Value)
                 idpagamento.Text = Nulloto0(cli!ModPag.Value)
                 iban.Text = NullotoVuoto(cli!iban.Value)
-                Chk_SplitPayment.Checked = Nulloto0(cli!splitpayment.Value) <> 0
+                Chk_SplitPayment.Checked = Not IsDBNull(cli!splitpayment.Value) AndAlso CBool(cli!splitpayment.Value)
             End If
             cli.Close()
             If tipodocumentofe.Text = "" Then tipodocumentofe.Text = "TD01"

@@ -78,16 +78,16 @@ Public Class DocumentiTests
 
     <Fact>
     Public Sub Totali_ScontoPagatoESplitPayment()
+        Conn.Execute("update clienti set splitpayment=1 where codice=90201")
         Dim f = Documento("IMMEDIATA")
+        Assert.True(f.Chk_SplitPayment.Checked) ' dal cliente
         Assert.Equal(Format(35.4, SFormato), f.totalefattura.Text)
         f.Sconto.Text = "10"
         f.PagSuFatt.Text = "5"
-        ' 35,40 - 10% di 35,40 (3,54) = 31,86; meno il pagato 5 = 26,86
-        Assert.Equal(Format(31.86, SFormato), f.totalefattura.Text)
-        Assert.Equal(Format(26.86, SFormato), f.nettodapagare.Text)
-        f.Chk_SplitPayment.Checked = True
         f.Arrotondamento.Text = "0"
-        ' con lo split payment l'iva (5,40) resta fuori dal netto
+        ' 35,40 - 10% di 35,40 (3,54) = 31,86; l'iva (5,40) dello split payment e il pagato 5
+        ' restano fuori dal netto: 21,46
+        Assert.Equal(Format(31.86, SFormato), f.totalefattura.Text)
         Assert.Equal(Format(21.46, SFormato), f.nettodapagare.Text)
         f.Close()
     End Sub

@@ -112,14 +112,16 @@ Public Class FrmElenco
         If Me.Visible Then ScriviLarghezzaColonne(griglia)
     End Sub
 
-    ' Il modello (elenco.xlsx) ha una riga di segnaposto <<griglia_00>>…<<griglia_11>> e Stampaxlsx
-    ' riempie solo quelli delle colonne che la griglia ha, senza intestazioni: si stampa una copia
-    ' dell'elenco con le colonne visibili, le intestazioni come prima riga e almeno 12 colonne.
+    ' Il modello (elenco.xlsx) ha un segnaposto per colonna dell'elenco più largo (Storico movimenti,
+    ' 43 colonne): <<griglia_00>>…<<griglia_25>> in A…Z del primo foglio, <<griglia_26>>…<<griglia_42>>
+    ' nel secondo (Stampaxlsx legge una sola lettera di colonna). Stampaxlsx riempie solo quelli delle
+    ' colonne che la griglia ha, senza intestazioni: si stampa una copia dell'elenco con le colonne
+    ' visibili, le intestazioni come prima riga e almeno 43 colonne.
     Private Sub btn_stampa_Click(sender As Object, e As EventArgs) Handles btn_stampa.Click
         Dim colonne = griglia.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).ToList
         Using copia As New FrmElenco With {.Text = Text}
             copia.RigaBassa.Text = RigaBassa.Text
-            copia.griglia.ColumnCount = Math.Max(12, colonne.Count)
+            copia.griglia.ColumnCount = Math.Max(43, colonne.Count)
             copia.griglia.Rows.Add(colonne.Select(Function(c) CObj(c.HeaderText)).ToArray)
             For Each r As DataGridViewRow In griglia.Rows
                 If Not r.IsNewRow Then copia.griglia.Rows.Add(colonne.Select(Function(c) r.Cells(c.Index).Value).ToArray)

@@ -109,4 +109,27 @@ Public Class Guasti10Tests
         Assert.Contains("Motivo", testo)
         Assert.DoesNotContain("<<", testo)
     End Sub
+
+    ' Punto 5: lo Storico movimenti stampato (43 colonne) ha anche NumDoc, Quantità, CostoU e PrezzoU.
+    <Fact>
+    Public Sub StoricoStampatoConTutteLeColonne()
+        Dim cartella = Path.Combine(Path.GetTempPath, "guasti10-stampante")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", cartella)
+        Conn.Execute("delete from storico where descrizione like 'GUASTI10%'")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,numerodoc,costou,prezzou) values ('G10','GUASTI10 STAMPA',curdate(),1,7,-1,'ND4455',3.25,8.75)")
+        Dim menu As New frmmenu
+        ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+            Sub(st)
+                st.descrizioneiniziale.Text = "GUASTI10 STAMPA"
+                ConMaschera(Of FrmElenco)(Sub() st.Button1.PerformClick(), Sub(el) Clic(el.btn_stampa))
+            End Sub)
+        menu.Dispose()
+        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", Nothing)
+        Dim testo = TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single)
+        For Each atteso In {"NumDoc", "Quantità", "CostoU", "PrezzoU", "ND4455", "3,25", "8,75", "GUASTI10STAMPA"}
+            Assert.Contains(atteso, testo)
+        Next
+        Assert.DoesNotContain("<<", testo)
+    End Sub
 End Class

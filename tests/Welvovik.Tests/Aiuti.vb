@@ -25,6 +25,15 @@ Friend Module Aiuti
         ApriArchivio()
     End Sub
 
+    ' Il testo delle pagine di un PDF, una per riga; compatto: senza spazi né a capo (le celle
+    ' strette spezzano le parole).
+    Function TestoPdf(percorso As String, Optional compatto As Boolean = False) As String
+        Using pdf As New iText.Kernel.Pdf.PdfDocument(New iText.Kernel.Pdf.PdfReader(percorso))
+            Dim testo = String.Join(vbLf, Enumerable.Range(1, pdf.GetNumberOfPages()).Select(Function(i) iText.Kernel.Pdf.Canvas.Parser.PdfTextExtractor.GetTextFromPage(pdf.GetPage(i), New iText.Kernel.Pdf.Canvas.Parser.Listener.SimpleTextExtractionStrategy())))
+            Return If(compatto, testo.Replace(vbLf, "").Replace(" ", ""), testo)
+        End Using
+    End Function
+
     ' Il clic su un controllo come lo fa l'utente (anche se il controllo non è visibile).
     Sub Clic(c As Control)
         c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})

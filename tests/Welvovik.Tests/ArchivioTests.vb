@@ -34,12 +34,7 @@ Public Class ArchivioTests
     <Fact>
     Public Sub J60_XmlSoloSelezionateRifiutatoSenzaAttivazione()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         ' Fattura elettronica > Crea fattura elettronica XML solo selezionate, e OOP: senza codice
         ' di attivazione (database di prova, modo demo) il controllo ferma la creazione
@@ -57,12 +52,7 @@ Public Class ArchivioTests
         Conn.Execute("update fatturedati set tipodocumento='DDT', dizione='DDT' where idnumber=" & id)
         Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         f.griglia.ClearSelection()
         f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
         f.Hide()
@@ -78,12 +68,7 @@ Public Class ArchivioTests
     <Fact>
     Public Sub J55_RiepilogoArticoliDeiDocumenti()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         ' Utility > Riepilogo articoli dei documenti: una riga per articolo e il totale
         Dim righe As New List(Of String)
@@ -99,12 +84,7 @@ Public Class ArchivioTests
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Conn.Execute("delete from progressivi1 where tipo='IMMEDIATA'")
         Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('IMMEDIATA',42,'T',0,1)")
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         ' Utility > Crea nota di credito da documento precedente; conferma e avviso sono chiusi
         Dim chiudi As New Timer With {.Interval = 300}
@@ -134,12 +114,7 @@ Public Class ArchivioTests
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "Fatturapdf")
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         ' Utility > Crea PDF documenti sul desktop: ogni documento della griglia è ristampato in PDF
         Dim chiudi As New Timer With {.Interval = 300}
         AddHandler chiudi.Tick, Sub()
@@ -162,12 +137,7 @@ Public Class ArchivioTests
         FatturaElettronicaTests.FatturaSalvata()
         Dim dat = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "MBPC0001.DAT")
         If File.Exists(dat) Then File.Delete(dat)
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         f.Hide()
         ' Utility > Crea file export MBPCXXXX.DAT: testata della ditta, un record per documento
         Assert.Equal("Operazione completata", AnagraficaTests.LeggiMessaggio(Sub() f.CreaFileExportToolStripMenuItem.PerformClick()))

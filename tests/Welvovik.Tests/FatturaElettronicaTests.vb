@@ -46,6 +46,17 @@ Public Class FatturaElettronicaTests
         Return id
     End Function
 
+    ' Archivio documenti (Richiama e ristampa) cercato sui documenti del cliente 90301 dal 2024.
+    Friend Shared Function ArchivioDelCliente() As frmFatturaRichiamaRistampa
+            Dim f As New frmFatturaRichiamaRistampa
+            f.Show()
+            f.dalladata.Text = "01/01/2024"
+            f.idcliente.Text = "90301"
+            Clic(f.btn_ok)
+            Application.DoEvents()
+        Return f
+    End Function
+
     Private Shared Function V(e As XElement, percorso As String) As String
         For Each nome In percorso.Split("/"c)
             e = e.Element(nome)
@@ -126,12 +137,7 @@ Public Class FatturaElettronicaTests
         Dim html = Path.Combine(Path.GetTempPath(), "IT01234567897_J62.html")
         If File.Exists(html) Then File.Delete(html)
         ' Archivio documenti, riga della fattura, Utility > Leggi fattura da riga selezionata
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = ArchivioDelCliente()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         DocumentiTests.DalMenu(Of FrmBrowser)(Sub() f.ToolStripMenuItem19.PerformClick(), Sub(b) Exit Sub)
         f.Close()
@@ -191,12 +197,7 @@ Public Class FatturaElettronicaTests
         Dim porta = CType(server.LocalEndpoint, Net.IPEndPoint).Port
         Dim ascolto = Threading.Tasks.Task.Run(Function() RiceviMessaggio(server))
         ParametriObj.MailCredenziali = "{""Mittente"":""ditta@prova.it"",""Password"":""x"",""SmtpClient"":""127.0.0.1"",""Port"":" & porta & ",""From"":""WELVOVIK SRL"",""EnableSsl"":false}"
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = ArchivioDelCliente()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         ' Utility > Invia fattura elettronica via email; conferma e avviso finale sono chiusi
         Dim chiudi As New Timer With {.Interval = 200}

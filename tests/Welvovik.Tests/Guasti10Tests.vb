@@ -18,13 +18,6 @@ Public Class Guasti10Tests
         MagazzinoMain = 1
     End Sub
 
-    ' Il testo del PDF senza spazi né a capo (le celle strette spezzano le parole).
-    Private Shared Function TestoPdf(percorso As String) As String
-        Using pdf As New iText.Kernel.Pdf.PdfDocument(New iText.Kernel.Pdf.PdfReader(percorso))
-            Return String.Join(vbLf, Enumerable.Range(1, pdf.GetNumberOfPages()).Select(Function(i) iText.Kernel.Pdf.Canvas.Parser.PdfTextExtractor.GetTextFromPage(pdf.GetPage(i), New iText.Kernel.Pdf.Canvas.Parser.Listener.SimpleTextExtractionStrategy()))).Replace(vbLf, "").Replace(" ", "")
-        End Using
-    End Function
-
     ' Punto 1: il registro HACCP 1B stampa la scadenza del carico.
     <Fact>
     Public Sub RegistroHaccpStampaLaScadenza()
@@ -44,7 +37,7 @@ Public Class Guasti10Tests
                             End Sub)
             End Sub)
         menu.Dispose()
-        Assert.Contains("14/07/2031", TestoPdf(pdf))
+        Assert.Contains("14/07/2031", TestoPdf(pdf, True))
     End Sub
 
     ' Punto 2: un movimento del giorno dell'ultima stampa, inserito dopo, va nella stampa seguente.
@@ -104,7 +97,7 @@ Public Class Guasti10Tests
         ConMaschera(Of FrmElenco)(Sub() menu.PianoDiLavoroGiornalieroToolStripMenuItem.PerformClick(), Sub(el) Clic(el.btn_stampa))
         menu.Dispose()
         Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", Nothing)
-        Dim testo = TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single)
+        Dim testo = TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single, True)
         Assert.Contains("GUASTI10CALDAIA", testo)
         Assert.Contains("Motivo", testo)
         Assert.DoesNotContain("<<", testo)
@@ -126,7 +119,7 @@ Public Class Guasti10Tests
             End Sub)
         menu.Dispose()
         Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", Nothing)
-        Dim testo = TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single)
+        Dim testo = TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single, True)
         For Each atteso In {"NumDoc", "Quantità", "CostoU", "PrezzoU", "ND4455", "3,25", "8,75", "GUASTI10STAMPA"}
             Assert.Contains(atteso, testo)
         Next

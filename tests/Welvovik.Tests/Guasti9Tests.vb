@@ -95,12 +95,7 @@ Public Class Guasti9Tests
                                              c.Response.OutputStream.Write(risposta, 0, risposta.Length)
                                              c.Response.Close()
                                          End Sub)
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
-        f.dalladata.Text = "01/01/2024"
-        f.idcliente.Text = "90301"
-        Clic(f.btn_ok)
-        Application.DoEvents()
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         f.griglia.ClearSelection()
         f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
         ' Fattura elettronica > Invio a FattureInCloud API: conferma, poi fine

@@ -15,32 +15,6 @@ Public Class OutputTests
         CaricaParametri()
     End Sub
 
-    ''' <summary>Esegue l'azione rispondendo con la risposta data a ogni MsgBox che apre.</summary>
-    Private Shared Sub ConMessaggi(azione As Action, risposta As DialogResult)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.Cast(Of Form).ToList
-                                   If f.Modal AndAlso f.GetType.Name.Contains("MessageBox") Then f.DialogResult = risposta
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            azione()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
-
-    Private Shared Function TestoPdf(percorso As String) As String
-        Dim testo As String = ""
-        Using pdf As New iText.Kernel.Pdf.PdfDocument(New iText.Kernel.Pdf.PdfReader(percorso))
-            For i = 1 To pdf.GetNumberOfPages()
-                testo &= iText.Kernel.Pdf.Canvas.Parser.PdfTextExtractor.GetTextFromPage(pdf.GetPage(i), New iText.Kernel.Pdf.Canvas.Parser.Listener.SimpleTextExtractionStrategy()) & vbLf
-            Next
-        End Using
-        Return testo
-    End Function
-
     <Fact>
     Public Sub EtichettaPdfScritta()
         Dim percorso = Path.Combine(Path.GetTempPath(), "etichetta-" & Guid.NewGuid().ToString("N") & ".pdf")

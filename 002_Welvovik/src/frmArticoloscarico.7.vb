@@ -159,7 +159,8 @@ Partial Public Class frmArticoloscarico
 
     ''' <summary>
     ''' Bolletta and DDT: the lines of this till go to frmBolletta (tipo BOLLETTA) or to frmfattura
-    ''' (tipo DDT), with the flags of the immediate invoice.
+    ''' (tipo DDT), with the flags the archive gives each (a DDT in the ledger only with ddtinpartitario,
+    ''' and with no due dates).
     ''' </summary>
     Private Sub btn_bolletta_Click(sender As Object, e As EventArgs) Handles btn_bolletta.Click, btn_ddt.Click, ToolStripMenuItem56.Click, ToolStripMenuItem57.Click
         If Not TipoUtente = 1 And Mid(glchiaveutente, 5, 1) = "0" Then Exit Sub
@@ -197,12 +198,12 @@ Partial Public Class frmArticoloscarico
                 f.venditaDaGestires = righe
                 f.Sconto.Text = sconto.Text
                 f.FlagMemorizzaDocumenti = True
-                f.FlagMemorizzaPartitario = True
+                f.FlagMemorizzaPartitario = CBool(Parametri("ddtinpartitario").Value)
                 f.FlagScaricoMagazzino = True
-                f.FlagScadenze = True
+                f.FlagScadenze = False
                 f.FlagLuogodidestinazione = True
                 f.flagdatiddt.Checked = True
-                f.FlagContabileBassa = True
+                f.FlagContabileBassa = False
                 f.operatore.Text = operatore.Text
                 f.TerminaleN.Text = CStr(Cassan)
                 f.dettaglioaprezziivaesclusa.Checked = CBool(Parametri!TrattAMENTOIvaADebITO)

@@ -11,7 +11,7 @@ Partial Public Class FrmArticolovendita
 
     ''' <summary>
     ''' Shows the article whose id the list sets: code, description, unit, stock and the price of
-    ''' the active customer's price list (net of VAT when VAT is charged on top), as the flash sale
+    ''' the list's price list in use (net of VAT when VAT is charged on top), as the flash sale
     ''' of frmArticoloscarico.Trovato takes it.
     ''' </summary>
     Private Sub idarticolo_TextChanged(sender As Object, e As EventArgs) Handles idarticolo.TextChanged
@@ -25,15 +25,16 @@ Partial Public Class FrmArticolovendita
             esistenza1.Text = Format(art.Esistenza1, "0.###")
             mycosto = art.Costo
             Dim cod As Integer = CInt(CdblX(myformfrmArticoloscarico?.clienteattivo.Text))
-            Dim cli = db.Clientes.FirstOrDefault(Function(x) x.codice = cod)
-            Dim pr As Decimal = art.Prezzo1
-            If cli IsNot Nothing AndAlso cli.Listino = 2 Then pr = art.Prezzo2
-            If cli IsNot Nothing AndAlso cli.Listino = 3 Then pr = art.Prezzo3
+            ' The list's price list in use (NPrezzo, which the customer's listino sets) gives the price
+            ' and the level box.
+            Dim livello As String = If(myformfrmArticoloscarico?.NPrezzo.Text, nPREZZO.Text)
+            Dim pr As Decimal = If(livello = "3", art.Prezzo3, If(livello = "2", art.Prezzo2, art.Prezzo1))
             If ParametriObj.TrattamentoIvaADebito Then pr = pr / (1 + CercaCodiceIva(art.CodiceIva) / 100)
             prezzo.Text = Format(pr, SFormatop)
             prezzo1.Text = Format(art.Prezzo1, SFormatop)
             prezzo2.Text = Format(art.Prezzo2, SFormatop)
             prezzo3.Text = Format(art.Prezzo3, SFormatop)
+            nPREZZO.Text = livello
             If art.ultimadtve.HasValue Then DataUltima.Text = Format(art.ultimadtve.Value, "dd/MM/yyyy")
             ' The last load sets the article's supplier and date (FrmArticoloCaricoUscita).
             If art.ultimadtac.HasValue Then dataultimocarico.Text = Format(art.ultimadtac.Value, "dd/MM/yyyy")

@@ -130,17 +130,37 @@ Public Class Guasti4Tests
         Assert.Equal("2900000000013", Valore("select fidelity from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan))
     End Sub
 
-    <Fact>
-    Public Sub P5_DdtSalvatoDallaListaDiventaBollaElettronica()
+    ' Un DDT di 2 GUASTI4 dalla lista (frmfattura) al suo cliente 90501, salvato senza stampa e
+    ' senza scarico di magazzino.
+    Private Shared Sub DdtDallaLista()
+        Conn.Execute("delete from partitarioclienti where codcliente=90501")
         Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where codcliente=90501)")
         Conn.Execute("delete from fatturedati where codcliente=90501")
         RigaVendita(2, 6.1D)
-        ' DDT dalla lista (frmfattura), salvato senza stampa e senza scarico di magazzino
-        DallaLista(Sub(l) ConMaschera(Of frmfattura)(Sub() Clic(l.btn_ddt),
-            Sub(d)
-                d.idcliente.Text = "90501"
-                ConMessaggi(Sub() Clic(d.btn_salvanonstampa), DialogResult.Cancel)
-            End Sub))
+        DallaLista(Sub(l)
+                       l.clienteattivo.Text = "90501"
+                       ConMaschera(Of frmfattura)(Sub() Clic(l.btn_ddt), Sub(d) ConMessaggi(Sub() Clic(d.btn_salvanonstampa), DialogResult.Cancel))
+                   End Sub)
+        Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
+    End Sub
+
+    ' Issue 47 punto 1: con ddtinpartitario spento il DDT della lista non va nel partitario e non ha
+    ' scadenze, come il DDT che l'archivio riapre.
+    <Fact>
+    Public Sub DdtDallaListaFuoriDalPartitarioESenzaScadenze()
+        Conn.Execute("update parametrigenerali set ddtinpartitario=0")
+        CaricaParametri()
+        Conn.Execute("delete from pagamento where codice=90502")
+        Conn.Execute("insert into pagamento (codice, descrizione, nrate, tiposcadenza1, scadenzagg, decorrenza, frequenza, contanti) values (90502,'RIMESSA',1,0,0,0,0,0)")
+        Conn.Execute("update clienti set modpag=90502 where codice=90501")
+        DdtDallaLista()
+        Assert.Equal(0L, CLng(Valore("select count(*) from partitarioclienti where codcliente=90501")))
+        Assert.IsType(Of DBNull)(Valore("select scadenza1 from fatturedati where tipodocumento='DDT' and codcliente=90501"))
+    End Sub
+
+    <Fact>
+    Public Sub P5_DdtSalvatoDallaListaDiventaBollaElettronica()
+        DdtDallaLista()
         Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
         Dim messaggi As List(Of String) = Nothing

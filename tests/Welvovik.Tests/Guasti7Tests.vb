@@ -94,6 +94,28 @@ Public Class Guasti7Tests
         Assert.Equal(10 / iva, CDbl(Valore("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='G7TEST1'")), 2)
     End Sub
 
+    ' Issue 47 punto 2: col cliente a listino 2 la finestra apre sul prezzo 2 (9); 5 pezzi, sotto la
+    ' soglia 10, tornano al prezzo 1 come nella vendita veloce.
+    <Fact>
+    Public Sub RigaApreSulListinoDelCliente()
+        Conn.Execute("update clienti set listino=2 where codice=93902")
+        Dim letti As New List(Of String)
+        DallaLista(Sub(f)
+                       f.clienteattivo.Text = "93902"
+                       f.Chiave.Text = "G7TEST1"
+                       ConMaschera(Of FrmArticolovendita)(Sub() Clic(f.ricerca),
+                           Sub(v)
+                               letti.Add(v.nPREZZO.Text & " " & v.prezzo.Text)
+                               v.quantità.Text = "5"
+                               v.quantità.GetType().GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.quantità, {EventArgs.Empty})
+                               letti.Add(v.nPREZZO.Text & " " & v.prezzo.Text)
+                           End Sub)
+                   End Sub)
+        Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
+        Dim iva As Double = If(ParametriObj.TrattamentoIvaADebito, 1.22, 1)
+        Assert.Equal({"2 " & Format(9 / iva, SFormatop), "1 " & Format(10 / iva, SFormatop)}, letti)
+    End Sub
+
     ' Punto 2: una data scritta 15122026 (non una data) ferma la chiusura prima dello scontrino.
     <Fact>
     Public Sub DataErrataNonMandaLoScontrinoENonScarica()

@@ -889,12 +889,12 @@ Partial Public Class FrmArticolovendita
     ''' <summary>
     ''' Leaving the quantity: the highest price level whose quantity (the small field beside Prezzo
     ''' 1/2/3) the quantity reaches becomes the line's price level; below them, level 1 where the
-    ''' article has any (an article with none keeps the level picked).
+    ''' article has any (an article with none, or no quantity typed yet, keeps the level picked).
     ''' </summary>
     Private Sub quantità_LostFocus(sender As Object, e As EventArgs) Handles quantità.LostFocus
         Dim soglie() As TestoG = {prezzoquantita1, prezzoquantita2, prezzoquantita3}
         For n As Integer = 3 To 1 Step -1
-            If CdblX(soglie(n - 1).Text) > 0 And CdblX(quantità.Text) >= CdblX(soglie(n - 1).Text) Or n = 1 And CdblX(prezzoquantita1.Text) + CdblX(prezzoquantita2.Text) + CdblX(prezzoquantita3.Text) > 0 Then
+            If CdblX(soglie(n - 1).Text) > 0 And CdblX(quantità.Text) >= CdblX(soglie(n - 1).Text) Or n = 1 And quantità.Text <> "" And CdblX(prezzoquantita1.Text) + CdblX(prezzoquantita2.Text) + CdblX(prezzoquantita3.Text) > 0 Then
                 nPREZZO.Text = n
                 Exit For
             End If

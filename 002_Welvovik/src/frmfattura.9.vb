@@ -177,7 +177,8 @@ Partial Public Class frmfattura
         txt_splitpayment.Text = IIf(Chk_SplitPayment.Checked, Format(totiva, SFormato), "")
         nettodapagare.Text = Format(totdoc - CdblX(PagSuFatt.Text) - CdblX(importoritenuta.Text) - CdblX(importoritenuta1.Text) - IIf(Chk_SplitPayment.Checked, totiva, 0), SFormato)
         nettodapagare1.Text = nettodapagare.Text
-        If FlagScadenze And IsDate(datafattura.Text) Then CalcoloScadenze(datafattura.Text, CdblX(nettodapagare.Text), Val(idpagamento.Text), grigliascadenze)
+        ' The instalments give the due dates and the ledger's rows (a DDT has them only for the ledger).
+        If (FlagScadenze Or FlagMemorizzaPartitario) And IsDate(datafattura.Text) Then CalcoloScadenze(datafattura.Text, CdblX(nettodapagare.Text), Val(idpagamento.Text), grigliascadenze)
     End Sub
 
     ''' <summary>

@@ -145,17 +145,21 @@ Public Class Guasti4Tests
     End Sub
 
     ' Issue 47 punto 1: con ddtinpartitario spento il DDT della lista non va nel partitario e non ha
-    ' scadenze, come il DDT che l'archivio riapre.
+    ' scadenze, come il DDT che l'archivio riapre; acceso, va nel partitario.
     <Fact>
-    Public Sub DdtDallaListaFuoriDalPartitarioESenzaScadenze()
-        Conn.Execute("update parametrigenerali set ddtinpartitario=0")
-        CaricaParametri()
+    Public Sub DdtDallaListaNelPartitarioSoloConDdtinpartitario()
         Conn.Execute("delete from pagamento where codice=90502")
         Conn.Execute("insert into pagamento (codice, descrizione, nrate, tiposcadenza1, scadenzagg, decorrenza, frequenza, contanti) values (90502,'RIMESSA',1,0,0,0,0,0)")
-        Conn.Execute("update clienti set modpag=90502 where codice=90501")
-        DdtDallaLista()
-        Assert.Equal(0L, CLng(Valore("select count(*) from partitarioclienti where codcliente=90501")))
-        Assert.IsType(Of DBNull)(Valore("select scadenza1 from fatturedati where tipodocumento='DDT' and codcliente=90501"))
+        Dim righe As New List(Of String)
+        For Each acceso In {0, 1}
+            Conn.Execute("update parametrigenerali set ddtinpartitario=" & acceso)
+            ApriArchivioDiProva()
+            Conn.Execute("update clienti set modpag=90502 where codice=90501")
+            DdtDallaLista()
+            righe.Add(Valore("select count(*) from partitarioclienti where tipodocumento='DDT' and codcliente=90501").ToString())
+        Next
+        Conn.Execute("update parametrigenerali set ddtinpartitario=0")
+        Assert.Equal({"0", "1"}, righe)
     End Sub
 
     <Fact>

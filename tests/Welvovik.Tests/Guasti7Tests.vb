@@ -94,8 +94,9 @@ Public Class Guasti7Tests
         Assert.Equal(10 / iva, CDbl(Valore("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='G7TEST1'")), 2)
     End Sub
 
-    ' Issue 47 punto 2: col cliente a listino 2 la finestra apre sul prezzo 2 (9); 5 pezzi, sotto la
-    ' soglia 10, tornano al prezzo 1 come nella vendita veloce.
+    ' Issue 47 punto 2: col cliente a listino 2 la finestra apre sul prezzo 2 (9), anche quando la
+    ' quantità ancora vuota perde il fuoco (Mono all'apertura); 5 pezzi, sotto la soglia 10,
+    ' tornano al prezzo 1 come nella vendita veloce.
     <Fact>
     Public Sub RigaApreSulListinoDelCliente()
         Conn.Execute("update clienti set listino=2 where codice=93902")
@@ -105,10 +106,11 @@ Public Class Guasti7Tests
                        f.Chiave.Text = "G7TEST1"
                        ConMaschera(Of FrmArticolovendita)(Sub() Clic(f.ricerca),
                            Sub(v)
-                               letti.Add(v.nPREZZO.Text & " " & v.prezzo.Text)
-                               v.quantità.Text = "5"
-                               v.quantità.GetType().GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.quantità, {EventArgs.Empty})
-                               letti.Add(v.nPREZZO.Text & " " & v.prezzo.Text)
+                               For Each q In {"", "5"}
+                                   v.quantità.Text = q
+                                   v.quantità.GetType().GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.quantità, {EventArgs.Empty})
+                                   letti.Add(v.nPREZZO.Text & " " & v.prezzo.Text)
+                               Next
                            End Sub)
                    End Sub)
         Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)

@@ -39,6 +39,11 @@ Friend Module Aiuti
         c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ' L'uscita da un controllo come quando l'utente passa a un altro (LostFocus).
+    Sub PerdeFuoco(c As Control)
+        c.GetType().GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     ' Punta il registratore di cassa di questo pc (parametriperpc, in rete) a un ascolto TCP su
     ' 127.0.0.1, esegue l'azione e restituisce quel che il programma ha mandato.
     Function DalRegistratore(azione As Action, Optional altriCampi As String = "") As String

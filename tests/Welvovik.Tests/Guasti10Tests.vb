@@ -84,20 +84,25 @@ Public Class Guasti10Tests
         Assert.Equal("9910001", Valore("select codice from contcausalidett where idcausale=910"))
     End Sub
 
-    ' Punto 4: l'elenco stampato (Piano di lavoro, 7 colonne) ha le intestazioni e nessun segnaposto.
-    <Fact>
-    Public Sub ElencoStampatoSenzaSegnaposto()
+    ' Il testo compatto del PDF che stampa manda alla stampante (la cartella WELVOVIK_STAMPANTE).
+    Private Shared Function Stampato(stampa As Action) As String
         Dim cartella = Path.Combine(Path.GetTempPath, "guasti10-stampante")
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
         Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", cartella)
+        stampa()
+        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", Nothing)
+        Return TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single, True)
+    End Function
+
+    ' Punto 4: l'elenco stampato (Piano di lavoro, 7 colonne) ha le intestazioni e nessun segnaposto.
+    <Fact>
+    Public Sub ElencoStampatoSenzaSegnaposto()
         Conn.Execute("delete from chiamate where motivo like 'GUASTI10%'")
         Conn.Execute("insert into chiamate (dataappuntamento, orainizio, orafine, motivo) values (curdate(),'09:00','10:00','GUASTI10 CALDAIA')")
         Dim menu As New frmmenu
         menu.MonthCalendar1.SetDate(Today)
-        ConMaschera(Of FrmElenco)(Sub() menu.PianoDiLavoroGiornalieroToolStripMenuItem.PerformClick(), Sub(el) Clic(el.btn_stampa))
+        Dim testo = Stampato(Sub() ConMaschera(Of FrmElenco)(Sub() menu.PianoDiLavoroGiornalieroToolStripMenuItem.PerformClick(), Sub(el) Clic(el.btn_stampa)))
         menu.Dispose()
-        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", Nothing)
-        Dim testo = TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single, True)
         Assert.Contains("GUASTI10CALDAIA", testo)
         Assert.Contains("Motivo", testo)
         Assert.DoesNotContain("<<", testo)
@@ -106,20 +111,15 @@ Public Class Guasti10Tests
     ' Punto 5: lo Storico movimenti stampato (43 colonne) ha anche NumDoc, Quantità, CostoU e PrezzoU.
     <Fact>
     Public Sub StoricoStampatoConTutteLeColonne()
-        Dim cartella = Path.Combine(Path.GetTempPath, "guasti10-stampante")
-        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
-        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", cartella)
         Conn.Execute("delete from storico where descrizione like 'GUASTI10%'")
         Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,numerodoc,costou,prezzou) values ('G10','GUASTI10 STAMPA',curdate(),1,7,-1,'ND4455',3.25,8.75)")
         Dim menu As New frmmenu
-        ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+        Dim testo = Stampato(Sub() ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
             Sub(st)
                 st.descrizioneiniziale.Text = "GUASTI10 STAMPA"
                 ConMaschera(Of FrmElenco)(Sub() st.Button1.PerformClick(), Sub(el) Clic(el.btn_stampa))
-            End Sub)
+            End Sub))
         menu.Dispose()
-        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", Nothing)
-        Dim testo = TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single, True)
         For Each atteso In {"NumDoc", "Quantità", "CostoU", "PrezzoU", "ND4455", "3,25", "8,75", "GUASTI10STAMPA"}
             Assert.Contains(atteso, testo)
         Next

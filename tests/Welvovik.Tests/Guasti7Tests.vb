@@ -57,7 +57,7 @@ Public Class Guasti7Tests
                                letti = String.Join("|", v.ultimofornitore.Text, v.codicebarre.Text, v.aliquotaiva.Text, v.scaffale.Text, v.Note.Text, v.dataultimocarico.Text)
                                barre = v.Pic_codicebarre.Image IsNot Nothing
                                v.quantità.Text = "60"
-                               v.quantità.GetType().GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.quantità, {EventArgs.Empty})
+                               PerdeFuoco(v.quantità)
                                livello = v.nPREZZO.Text
                                prezzo = CdblX(v.prezzo.Text)
                            End Sub)
@@ -79,7 +79,7 @@ Public Class Guasti7Tests
                            Sub(v)
                                For Each q In {"12", "5"}
                                    v.quantità.Text = q
-                                   v.quantità.GetType().GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.quantità, {EventArgs.Empty})
+                                   PerdeFuoco(v.quantità)
                                    livelli &= v.nPREZZO.Text
                                    prezzi.Add(CdblX(v.prezzo.Text))
                                Next
@@ -108,7 +108,7 @@ Public Class Guasti7Tests
                            Sub(v)
                                For Each q In {"", "5"}
                                    v.quantità.Text = q
-                                   v.quantità.GetType().GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.quantità, {EventArgs.Empty})
+                                   PerdeFuoco(v.quantità)
                                    letti.Add(v.nPREZZO.Text & " " & v.prezzo.Text)
                                Next
                            End Sub)

@@ -1,6 +1,5 @@
 Imports System.Globalization
 Imports System.IO
-Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 Imports Welvovik
@@ -49,7 +48,7 @@ Public Class Guasti8Tests
         ConMaschera(Of FrmOrdine)(Sub() menu.ToolStripButton1.PerformClick(),
             Sub(o)
                 o.numero.Text = numero
-                GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o.numero, {EventArgs.Empty})
+                PerdeFuoco(o.numero)
                 leggi(o)
                 righe.Add(o.Note.Text)
             End Sub)
@@ -70,7 +69,7 @@ Public Class Guasti8Tests
             Sub(o)
                 For Each n In {"901", "902"}
                     o.numero.Text = n
-                    GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o.numero, {EventArgs.Empty})
+                    PerdeFuoco(o.numero)
                 Next
                 visto = o.griglia.Rows.Count & "|" & o.Note.Text
                 Clic(o.btn_salva)
@@ -97,7 +96,7 @@ Public Class Guasti8Tests
         ConMaschera(Of FrmOrdine)(Sub() menu.ToolStripButton1.PerformClick(),
             Sub(o)
                 o.numero.Text = numero
-                GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o.numero, {EventArgs.Empty})
+                PerdeFuoco(o.numero)
                 ConMaschera(Of frmOrdineSelezionaArticoli)(Sub() Clic(o.btn_articoli),
                     Sub(p) righe.AddRange(p.grigliaOrdine.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("descrizione").Value))))
             End Sub)

@@ -1,6 +1,5 @@
 Imports System.Globalization
 Imports System.IO
-Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 Imports Welvovik
@@ -16,10 +15,6 @@ Public Class GuastiTests
         ApriArchivioDiProva()
         CaricaParametri()
         TipoUtente = 1
-    End Sub
-
-    Private Shared Sub PerdeFuoco(c As Control)
-        c.GetType().GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
     ' Punto 1: i prezzi si arrotondano al centesimo (due cifre), non a multipli di 2.

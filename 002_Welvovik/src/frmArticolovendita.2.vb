@@ -10,6 +10,12 @@ Partial Public Class FrmArticolovendita
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' The price level that Ok gives back to the list: the one the dialog opened on, or one picked
+    ''' by hand; a level that the quantity thresholds give is for this line only.
+    ''' </summary>
+    Private livelloLista As String
+
+    ''' <summary>
     ''' Shows the article whose id the list sets: code, description, unit, stock and the price of
     ''' the list's price list in use (net of VAT when VAT is charged on top), as the flash sale
     ''' of frmArticoloscarico.Trovato takes it.
@@ -35,6 +41,7 @@ Partial Public Class FrmArticolovendita
             prezzo2.Text = Format(art.Prezzo2, SFormatop)
             prezzo3.Text = Format(art.Prezzo3, SFormatop)
             nPREZZO.Text = livello
+            livelloLista = livello
             If art.ultimadtve.HasValue Then DataUltima.Text = Format(art.ultimadtve.Value, "dd/MM/yyyy")
             ' The last load sets the article's supplier and date (FrmArticoloCaricoUscita).
             If art.ultimadtac.HasValue Then dataultimocarico.Text = Format(art.ultimadtac.Value, "dd/MM/yyyy")
@@ -628,7 +635,7 @@ Partial Public Class FrmArticolovendita
 
             rsArticolo.Close()
             Me.Close()
-            myformfrmArticoloscarico.NPrezzo.Text = CdblX(nPREZZO.Text)
+            myformfrmArticoloscarico.NPrezzo.Text = CdblX(livelloLista)
 
         End If
 
@@ -835,6 +842,7 @@ Partial Public Class FrmArticolovendita
     ''' <summary>The price level "1", "2", "3": a click takes the next one (F3-Cambio prezzo).</summary>
     Private Sub nPREZZO_Click(sender As Object, e As EventArgs) Handles nPREZZO.Click
         nPREZZO.Text = CStr(CInt(CdblX(nPREZZO.Text)) Mod 3 + 1)
+        livelloLista = nPREZZO.Text
     End Sub
 
     ''' <summary>

@@ -130,6 +130,21 @@ Public Class Guasti4Tests
         Assert.Equal("2900000000013", Valore("select fidelity from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan))
     End Sub
 
+    ' Issue 50 punto 2: 1,03 ivato al 22% fa imponibile 0,84 e iva 0,19, presa dall'imponibile non
+    ' arrotondato come nel riepilogo della fattura elettronica: 1,03 sulla bolletta e sul DDT.
+    <Fact>
+    Public Sub IvaDelRiepilogoDallImponibileNonArrotondato()
+        RigaVendita(1, 1.03D)
+        Dim totali As New List(Of String)
+        DallaLista(Sub(l)
+                       l.clienteattivo.Text = "90501"
+                       ConMaschera(Of frmBolletta)(Sub() Clic(l.btn_bolletta), Sub(b) totali.Add(b.totalefattura.Text))
+                       ConMaschera(Of frmfattura)(Sub() Clic(l.btn_ddt), Sub(d) totali.Add(d.totalefattura.Text))
+                   End Sub)
+        Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
+        Assert.Equal({"1,03", "1,03"}, totali)
+    End Sub
+
     ' Un DDT di 2 GUASTI4 dalla lista (frmfattura) al suo cliente 90501, salvato senza stampa e
     ' senza scarico di magazzino.
     Private Shared Sub DdtDallaLista()

@@ -118,6 +118,30 @@ Public Class Guasti7Tests
         Assert.Equal({"2 " & Format(9 / iva, SFormatop), "1 " & Format(10 / iva, SFormatop)}, letti)
     End Sub
 
+    ' Issue 50 punto 1: il prezzo 2 che le soglie danno a 12 pezzi vale per la riga, la lista resta
+    ' sul listino del cliente (1); il prezzo 3 scelto a mano (clic sul riquadro) torna alla lista.
+    <Fact>
+    Public Sub LivelloDelleSoglieNonCambiaIlListinoDellaLista()
+        Conn.Execute("update clienti set listino=1 where codice=93902")
+        Dim livelli As New List(Of String)
+        DallaLista(Sub(f)
+                       f.clienteattivo.Text = "93902"
+                       For Each aMano In {False, True}
+                           f.Chiave.Text = "G7TEST1"
+                           ConMaschera(Of FrmArticolovendita)(Sub() Clic(f.ricerca),
+                               Sub(v)
+                                   v.quantità.Text = "12"
+                                   PerdeFuoco(v.quantità)
+                                   If aMano Then Clic(v.nPREZZO)
+                                   ConMessaggi(Sub() Clic(v.btn_ok))
+                               End Sub)
+                           livelli.Add(f.NPrezzo.Text)
+                       Next
+                   End Sub)
+        Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
+        Assert.Equal({"1", "3"}, livelli)
+    End Sub
+
     ' Punto 2: una data scritta 15122026 (non una data) ferma la chiusura prima dello scontrino.
     <Fact>
     Public Sub DataErrataNonMandaLoScontrinoENonScarica()

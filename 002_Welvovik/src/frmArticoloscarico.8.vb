@@ -97,7 +97,10 @@ Partial Public Class frmArticoloscarico
                 ' the grid row is removed.
                 Conn.Execute("delete from vendite where idpos=" & CdblX(griglia.CurrentRow.Cells("idpos").Value))
 
-                griglia.Rows.Remove(griglia.CurrentRow)
+                ' The line goes from the list that the grid shows (Mono's Rows.Remove of a bound row
+                ' took another one), and the totals follow, as Elimina riga does.
+                myBindingSource.Remove(griglia.CurrentRow.DataBoundItem)
+                CalcolaVendite()
             End If
         End If
 

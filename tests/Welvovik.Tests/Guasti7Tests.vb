@@ -142,6 +142,25 @@ Public Class Guasti7Tests
         Assert.Equal({"1", "3"}, livelli)
     End Sub
 
+    ' Canc su una riga della lista la toglie dall'archivio e dalla griglia (quella, non un'altra) e
+    ' il totale la segue: restano 3 G7TEST1 a 10.
+    <Fact>
+    Public Sub CancSullaRigaLaTogliePropriaEIlTotale()
+        RigaInLista()
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, taglia) select 1, cassan, 1, idarticolo, codice, descrizione, um, 3, 10, aliquota, '' from vendite where cassan=" & Cassan)
+        Dim letti As New List(Of String)
+        DallaLista(Sub(f)
+                       f.griglia.CurrentCell = f.griglia("codice", 0)
+                       Dim tasto = f.GetType().GetMethod("griglia_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       ConMessaggi(Sub() tasto.Invoke(f, {f.griglia, New KeyEventArgs(Keys.Delete)}), DialogResult.Yes)
+                       For Each r As DataGridViewRow In f.griglia.Rows
+                           letti.Add(r.Cells("quantità").Value.ToString() & " " & f.Totaleeuro.Text)
+                       Next
+                   End Sub)
+        Assert.Equal({"3,0000 30,00"}, letti)
+        Assert.Equal(3D, CDec(Valore("select sum(`quantità`) from vendite where cassan=" & Cassan)))
+    End Sub
+
     ' Punto 2: una data scritta 15122026 (non una data) ferma la chiusura prima dello scontrino.
     <Fact>
     Public Sub DataErrataNonMandaLoScontrinoENonScarica()

@@ -123,6 +123,14 @@ Partial Module Module1
         rr.Close()
     End Function
 
+    ''' <summary>
+    ''' A rate's VAT in a document's summary (DDT/invoice, Bolletta), as the e-invoice's summary
+    ''' takes it: from the unrounded taxable, to the cent, midpoints away from zero.
+    ''' </summary>
+    Public Function ImpostaRiepilogo(imponibile As Decimal, aliquota As Decimal) As Decimal
+        Return Math.Round(imponibile * aliquota / 100, 2, MidpointRounding.AwayFromZero)
+    End Function
+
     Public Sub IdClienteModifica(sender As Control, Optional destinazione As Control = Nothing)
         Using db As New DBWelvovik
             'sender = controllo da modificare, di solito una textbox

@@ -47,8 +47,7 @@ Partial Public Class frmBolletta
             Dim aliquota As Decimal = CercaCodiceIva(g.Key)
             Dim imp As Decimal = g.Sum(Function(x) x.PrezzoTotale)
             If Not dettaglioaprezziivaesclusa.Checked Then imp = imp / (1 + aliquota / 100)
-            ' The rate's VAT from the unrounded taxable, midpoints away from zero, as the e-invoice's summary.
-            Dim iva As Decimal = Math.Round(imp * aliquota / 100, 2, MidpointRounding.AwayFromZero)
+            Dim iva As Decimal = ImpostaRiepilogo(imp, aliquota)
             imp = Math.Round(imp, 2)
             grigliaiva.Rows.Add(g.Key, Format(imp, SFormato), aliquota, Format(iva, SFormato), "", Format(imp + iva, SFormato))
             totimp += imp

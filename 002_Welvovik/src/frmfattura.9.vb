@@ -162,8 +162,7 @@ Partial Public Class frmfattura
         For j = 1 To NIva
             Dim imp As Double = IIf(dettaglioaprezziivaesclusa.Checked, ImpIva(j), ImpIva(j) / (1 + aliquote(j) / 100))
             If j = alta Then imp += IIf(Parametri!TrattAMENTOIvaADebITO.Value, speseacc, speseacc / (1 + aliquote(j) / 100))
-            ' The rate's VAT from the unrounded taxable in Decimal, midpoints away from zero, as the e-invoice's summary.
-            Dim iva As Double = Math.Round(CDec(imp) * CDec(aliquote(j)) / 100, 2, MidpointRounding.AwayFromZero)
+            Dim iva As Double = ImpostaRiepilogo(CDec(imp), CDec(aliquote(j)))
             imp = Math.Round(imp, 2)
             Dim desc As String = ""
             If aliquote(j) = 0 Then desc = NullotoVuoto(PrimoCampoPrimoRecord("select descrizione from tab_iva where codice=" & CInt(IvaIva(j)), Nothing))

@@ -835,9 +835,10 @@ namespace Elreren
                 {
                     string fieldName = rd.GetName(i);
 
-                    if (members.Any(m => string.Equals(m.Name, fieldName, StringComparison.OrdinalIgnoreCase)))
+                    var member = members.FirstOrDefault(m => string.Equals(m.Name, fieldName, StringComparison.OrdinalIgnoreCase));
+                    if (member != null)
                     {
-                        accessor[t, fieldName] = rd.GetValue(i);
+                        accessor[t, member.Name] = rd.GetValue(i);
                     }
                 }
             }

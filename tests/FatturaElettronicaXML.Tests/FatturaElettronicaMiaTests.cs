@@ -151,6 +151,22 @@ namespace FatturaElettronicaXML.Tests
         }
 
         [Fact]
+        public void RiempiFatturaOrdinariaGit_PubblicaAmministrazioneSenzaPartitaIva_FormatoPAConPartitaIvaDelCedente()
+        {
+            var fattura = DueRighe();
+            fattura.CessionarioCommittente.AnagraficaPubblicaAmministrazione = true;
+            fattura.CessionarioCommittente.PartitaIva = "";
+            fattura.CessionarioCommittente.CodiceDestinatario = "UFABC1";
+            var git = new FatturaElettronicaGit.FatturaElettronicaGit();
+            git.RiempiFatturaOrdinariaGit(fattura);
+
+            var header = XDocument.Parse(git.CreaXMLGit()).Root.Element("FatturaElettronicaHeader");
+
+            Assert.Equal("FPA12", V(header, "DatiTrasmissione/FormatoTrasmissione"));
+            Assert.Equal("01234567897", V(header, "CedentePrestatore/DatiAnagrafici/IdFiscaleIVA/IdCodice"));
+        }
+
+        [Fact]
         public void CreaXMLs_ImportiOltreMille_PuntoDecimaleSenzaSeparatoreMigliaia()
         {
             var cultura = System.Threading.Thread.CurrentThread.CurrentCulture;

@@ -36,7 +36,7 @@ namespace FatturaElettronicaGit
 
         public bool RiempiFatturaOrdinariaGit(FatturaElettronicaXML.Fattura fattura)
         {
-            if (fattura.CedentePrestatore.AnagraficaPubblicaAmministrazione)
+            if ((fattura.SoggettoEmittente == true ? fattura.CedentePrestatore : fattura.CessionarioCommittente).AnagraficaPubblicaAmministrazione)
             {
                 FatturaGit = FatturaOrdinaria.CreateInstance(Instance.PubblicaAmministrazione);
             }
@@ -65,8 +65,7 @@ namespace FatturaElettronicaGit
             FatturaElettronicaXML.Anagrafica Cedente = fattura.CedentePrestatore;
             FatturaElettronicaXML.Anagrafica Cessionario = fattura.CessionarioCommittente;
             // When SoggettoEmittente is true the two parties swap roles. Cedente and Cessionario
-            // are used from here on, but some fields below still read fattura.CedentePrestatore or
-            // fattura.CessionarioCommittente directly.
+            // are used from here on; the issuer block below still reads fattura.CedentePrestatore.
             if (fattura.SoggettoEmittente == true)
             {
                 Cedente = fattura.CessionarioCommittente;
@@ -77,7 +76,7 @@ namespace FatturaElettronicaGit
             if (string.IsNullOrEmpty(fattura.CessionarioCommittente.CodiceDestinatario) & !string.IsNullOrEmpty(fattura.CessionarioCommittente.PEC))
                 fattura.CessionarioCommittente.CodiceDestinatario = "0000000";
             // This assignment replaces the value set from ProgressivoInvio above.
-            header.DatiTrasmissione.CodiceDestinatario = fattura.CessionarioCommittente.CodiceDestinatario;
+            header.DatiTrasmissione.CodiceDestinatario = Cessionario.CodiceDestinatario;
 
             if (!string.IsNullOrEmpty(Cessionario.PEC))
                 header.DatiTrasmissione.PECDestinatario = Cessionario.PEC.Trim().ToLower();
@@ -96,9 +95,9 @@ namespace FatturaElettronicaGit
                 Paese = Cedente.PartitaIva.ToString().ToUpper().Substring(0, 2).Trim();
                 Piva = Cedente.PartitaIva.ToString().Trim().Substring(2);
             }
-            // The seller's IdFiscaleIVA is written only when the buyer (Cessionario) has a VAT
-            // number, not the seller.
-            if (!string.IsNullOrEmpty(Cessionario.PartitaIva))
+            // The seller's IdFiscaleIVA is written only when the seller (Cedente) has a VAT
+            // number.
+            if (!string.IsNullOrEmpty(Cedente.PartitaIva))
             {
                 header.CedentePrestatore.DatiAnagrafici.IdFiscaleIVA.IdPaese = Paese;
                 header.CedentePrestatore.DatiAnagrafici.IdFiscaleIVA.IdCodice = Piva;
@@ -127,17 +126,17 @@ namespace FatturaElettronicaGit
 
             // sede
             if (!string.IsNullOrEmpty(Cedente.Indirizzo))
-                header.CedentePrestatore.Sede.Indirizzo = fattura.CedentePrestatore.Indirizzo;
+                header.CedentePrestatore.Sede.Indirizzo = Cedente.Indirizzo;
             if (!string.IsNullOrEmpty(Cedente.NumeroCivico))
-                header.CedentePrestatore.Sede.NumeroCivico = fattura.CedentePrestatore.NumeroCivico;
+                header.CedentePrestatore.Sede.NumeroCivico = Cedente.NumeroCivico;
             if (!string.IsNullOrEmpty(Cedente.CAP))
-                header.CedentePrestatore.Sede.CAP = fattura.CedentePrestatore.CAP;
+                header.CedentePrestatore.Sede.CAP = Cedente.CAP;
             if (!string.IsNullOrEmpty(Cedente.Citta))
-                header.CedentePrestatore.Sede.Comune = fattura.CedentePrestatore.Citta;
+                header.CedentePrestatore.Sede.Comune = Cedente.Citta;
             if (!string.IsNullOrEmpty(Cedente.Provincia))
-                header.CedentePrestatore.Sede.Provincia = fattura.CedentePrestatore.Provincia;
+                header.CedentePrestatore.Sede.Provincia = Cedente.Provincia;
             if (!string.IsNullOrEmpty(Cedente.Nazione))
-                header.CedentePrestatore.Sede.Nazione = fattura.CedentePrestatore.Nazione;
+                header.CedentePrestatore.Sede.Nazione = Cedente.Nazione;
             // rea
             if (!string.IsNullOrEmpty(Cedente.Ufficio))
             {
@@ -365,7 +364,7 @@ namespace FatturaElettronicaGit
             }
 
             // FT in note di credito
-            if (!string.IsNullOrEmpty(fattura.DatiConvenzioneIdDocuemnto) && fattura.DatiConvenzioneIdDocuemnto.IsDateW())
+            if (!string.IsNullOrEmpty(fattura.DatiFattureCollegateIdDocumento) && fattura.DatiFattureCollegateData.IsDateW())
             {
                 // serve a mettere obbligatoriamente il campo
                 var datiFattureCollegate = new DatiFattureCollegate();

@@ -133,6 +133,18 @@ namespace FatturaElettronicaXML.Tests
         }
 
         [Fact]
+        public void CreaXMLs_CausaleAggiuntivaSuPiuRighe_UnaCausalePerRigaSenzaACapo()
+        {
+            var fattura = DueRighe();
+            fattura.CausaleAggiuntivaFE = "Consegna al magazzino\r\nOrdine 15";
+
+            var body = Crea(fattura).Element("FatturaElettronicaBody");
+
+            Assert.Equal(new[] { "Vendita", "Consegna al magazzino", "Ordine 15" },
+                body.Element("DatiGenerali").Element("DatiGeneraliDocumento").Elements("Causale").Select(c => c.Value).ToArray());
+        }
+
+        [Fact]
         public void RiempiFatturaOrdinariaGit_DueRighe_CreaXMLGitScriveLaStessaFattura()
         {
             var git = new FatturaElettronicaGit.FatturaElettronicaGit();

@@ -467,7 +467,7 @@ namespace  FatturaElettronicaXML
 				w.WriteElementString("Causale", fattura.Causale_d);
 
 
-				fattura.CausaleAggiuntivaFE.Replace("\n", "");
+				fattura.CausaleAggiuntivaFE = fattura.CausaleAggiuntivaFE?.Replace("\n", "");
 
 				if (!string.IsNullOrEmpty(fattura.CausaleAggiuntivaFE))
 				{
@@ -692,13 +692,13 @@ namespace  FatturaElettronicaXML
 					w.WriteEndElement();
 					// per la sezione imponibile
 					var lTrovato = false;
-					// Groups lines by VAT rate into slots 1..mNRigheAliquote; slot 0 of each array
+					// Groups lines by VAT rate and Natura into slots 1..mNRigheAliquote; slot 0 of each array
 					// is never used. Example: lines of 100 and 50 at 22 give one summary with
-					// Imponibile 150 and Imposta 33. Natura and the normative reference for a rate
-					// come only from the first line with that rate.
+					// Imponibile 150 and Imposta 33. The normative reference for a group
+					// comes only from its first line.
 					for (int i = 1, loopTo = mNRigheAliquote; i <= loopTo; i++)
 					{
-						if ((float)mIva[i] == oItem.AliquotaIva)
+						if ((float)mIva[i] == oItem.AliquotaIva && (mNatura[i] ?? "") == (Natura ?? ""))
 						{
 							mTotaleImpIva[i] += oItem.PrezzoTotale;
 							mTotaleIva[i] += (oItem.PrezzoTotale * Aliquota) / 100;
@@ -736,9 +736,9 @@ namespace  FatturaElettronicaXML
 					InvoiceArticle.Category = "";
 					InvoiceArticle.netPrice = PrezzoPerUnita;
 					InvoiceArticle.VarID = oItem.AliquotaIva;
-					// The cloud discount is Sconto1 scaled by the other three percentages.
-					// Example: Sconto1 10, Sconto2 5, Sconto3 0, Sconto4 0 gives 10 × 1.05 = 10.5.
-					InvoiceArticle.Discount = oItem.Sconto1 * (1 + oItem.Sconto2 / 100) * (1 + oItem.Sconto3 / 100) * (1 + oItem.Sconto4 / 100);
+					// The cloud discount combines the four percentages in cascade.
+					// Example: Sconto1 10, Sconto2 5, Sconto3 0, Sconto4 0 gives 100 - 90 × 0.95 = 14.5.
+					InvoiceArticle.Discount = 100 - 100 * (1 - oItem.Sconto1 / 100) * (1 - oItem.Sconto2 / 100) * (1 - oItem.Sconto3 / 100) * (1 - oItem.Sconto4 / 100);
 					InvoiceArticle.Measure = oItem.UM;
 
 
@@ -1011,6 +1011,7 @@ namespace  FatturaElettronicaXML
 					myErrore.NumDoc = item.NumeroCompleto;
 					myErrore.Descrizione = "Anagrafica cliente assente";
 					myReturn.Add(myErrore);
+					continue;
 				}
 
 				if (string.IsNullOrEmpty(item.CessionarioCommittente.Cognome) &
@@ -1187,7 +1188,7 @@ namespace  FatturaElettronicaXML
 				{
 					if (!string.IsNullOrEmpty(item.TipoRitenuta))
 					{
-						if (item.AliquotaRitenuta != 0)
+						if (item.AliquotaRitenuta != null && item.AliquotaRitenuta != 0)
 						{
 							if (!string.IsNullOrEmpty(item.CausalePagamentoRitenuta))
 							{ continue; }

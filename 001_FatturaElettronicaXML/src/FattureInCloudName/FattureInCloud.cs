@@ -87,8 +87,10 @@ namespace FattureInCloudName
             var request = new RestSharp.RestRequest(RestSharp.Method.POST);
             request.AddHeader("authorization", "Bearer " + token);
 
-            // The response is discarded, so a rejected send goes unreported to the caller.
+            // A rejected or failed send is reported to the caller as an exception.
             IRestResponse response = client.Execute(request);
+            if (!response.IsSuccessful)
+                throw new InvalidOperationException("E-invoice send failed: " + (int)response.StatusCode + " " + response.Content, response.ErrorException);
         }
 
         public static string RiceviXMLFatturaElettronica(string token, int companyId, int document_id)

@@ -373,8 +373,9 @@ Public Module Funzioni
             If rd.IsDBNull(i) Then Continue For
 
             Dim name As String = rd.GetName(i)
-            If members.Any(Function(m) String.Equals(m.Name, name, StringComparison.OrdinalIgnoreCase)) Then
-                accessor(normalizedData, name) = rd.GetValue(i)
+            Dim member = members.FirstOrDefault(Function(m) String.Equals(m.Name, name, StringComparison.OrdinalIgnoreCase))
+            If member IsNot Nothing Then
+                accessor(normalizedData, member.Name) = rd.GetValue(i)
             End If
         Next
 

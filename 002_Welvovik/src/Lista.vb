@@ -125,7 +125,7 @@ Class Lista
         Else
 
             Console.WriteLine("Errore nella chiamata all'API. Codice di stato: " & response.StatusCode)
-            Return True
+            Return False
         End If
 
     End Function

@@ -1304,7 +1304,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                             Articolo0.Category = ""
                             Articolo0.netPrice = prezzounitario2
                             Articolo0.VarID = rsDescr!aliquota.Value
-                            Articolo0.Discount = rsDescr!sconto1.Value * (1 + rsDescr!sconto2.Value / 100) * (1 + rsDescr!sconto3.Value / 100) * (1 + rsDescr!sconto4.Value / 100)
+                            Articolo0.Discount = 100 - 100 * (1 - rsDescr!sconto1.Value / 100) * (1 - rsDescr!sconto2.Value / 100) * (1 - rsDescr!sconto3.Value / 100) * (1 - rsDescr!sconto4.Value / 100)
                             Articolo0.Measure = rsDescr!um.Value
                             inputFor.Articoli.Add(Articolo0)
                         End If

@@ -658,7 +658,7 @@ Public Class FatturaElettronicaUtility
                 .DatiGenerali.DatiGeneraliDocumento.Causale.Add(fattura.causale_d)
 
                 'eventuale causale aggiuntiva
-                fattura.causaleaggiuntivafe = fattura.causaleaggiuntivafe.Replace(vbLf, "")
+                fattura.causaleaggiuntivafe = fattura.causaleaggiuntivafe?.Replace(vbLf, "")
                 If Not String.IsNullOrEmpty(fattura.causaleaggiuntivafe) Then
                     For Each causale As String In fattura.causaleaggiuntivafe.Split(vbCrLf)
                         Dim lunga As Integer = causale.Length

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Le maschere dei comandi di frmmenu (frmMenu.3/.4/.5) scritte per il menu, sul database di prova.
+''' Le maschere dei comandi di frmmenu (frmmenu.ComandiPrincipali/.AggiornaAnagrafica/.CatalogoWeb) scritte per il menu, sul database di prova.
 ''' </summary>
 <Collection("Menu")>
 Public Class MenuTests

@@ -1,5 +1,5 @@
 // Stand-in for MadMilkman.Ini: an INI file read into sections and keys and written back in the same
-// order (comments and blank lines kept); the members frmfattura.6 uses.
+// order (comments and blank lines kept); the members frmfattura.CreaPdf.vb uses.
 using System;
 using System.Collections.Generic;
 using System.IO;

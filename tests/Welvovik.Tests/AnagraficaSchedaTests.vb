@@ -15,7 +15,7 @@ Public Class AnagraficaSchedaTests
     End Sub
 
     <Fact>
-    Public Sub J4_SchedaNuovaSalvataERiaperta()
+    Public Sub SchedaNuovaSalvataERiaperta()
         Dim f As New FrmAnagrafica
         f.codice.Text = "90001"
         f.Show()
@@ -40,7 +40,7 @@ Public Class AnagraficaSchedaTests
     End Sub
 
     <Fact>
-    Public Sub J4_SchedaSenzaRagioneNonSiSalva()
+    Public Sub SchedaSenzaRagioneNonSiSalva()
         Dim f As New FrmAnagrafica
         f.codice.Text = "90002"
         f.Show()
@@ -52,7 +52,7 @@ Public Class AnagraficaSchedaTests
     End Sub
 
     <Fact>
-    Public Sub J5_RicercaTrovaEApreLaScheda()
+    Public Sub RicercaTrovaEApreLaScheda()
         AnagraficaTests.NuovaScheda(90003, "C", "VERDI GIUSEPPE")
         Dim f As New frmanagraficaricerca
         f.Show()
@@ -66,7 +66,7 @@ Public Class AnagraficaSchedaTests
     End Sub
 
     <Fact>
-    Public Sub J6_ElencoSchedeFiltraPerTipo()
+    Public Sub ElencoSchedeFiltraPerTipo()
         AnagraficaTests.NuovaScheda(90004, "C", "CLIENTE ELENCO")
         AnagraficaTests.NuovaScheda(90005, "F", "FORNITORE ELENCO")
         Dim f As New FrmClientiLista

@@ -45,7 +45,7 @@ Public Class AnagraficaTests
     End Function
 
     <Fact>
-    Public Sub J7_RiepilogoDaDocumentiEmessi()
+    Public Sub RiepilogoDaDocumentiEmessi()
         NuovaScheda(90006, "C", "CLIENTE RIEPILOGO")
         Conn.Execute("delete from magazz where codice='ANAGTEST1'")
         Conn.Execute("insert into magazz (codice, categoria) values ('ANAGTEST1','ANAGCAT')")
@@ -64,7 +64,7 @@ Public Class AnagraficaTests
     End Sub
 
     <Fact>
-    Public Sub J9_RiepilogoAgentiSommaLeProvvigioni()
+    Public Sub RiepilogoAgentiSommaLeProvvigioni()
         NuovaScheda(90007, "A", "AGENTE UNO")
         Conn.Execute("delete from partitarioagenti where idagente=90007")
         Conn.Execute("insert into partitarioagenti (idagente, idcliente, datadoc, numdoc, tipodoc, importofattura, importosiva, importo) values (90007, 90007, '2026-03-10', '1/A', 'FATTURA', 122, 100, 5)")
@@ -81,7 +81,7 @@ Public Class AnagraficaTests
     End Sub
 
     <Fact>
-    Public Sub J10_CodiceFiscaleGeneratoEVerificato()
+    Public Sub CodiceFiscaleGeneratoEVerificato()
         Assert.Equal("RSSMRA80A01H501U", FormCF_genera.CalcolaCodiceFiscale("Rossi", "Mario", #1/1/1980#, "M", "H501"))
         ' donna: giorno + 40; nome con più di tre consonanti: prima, terza e quarta
         Assert.Equal("BNCFNC75E55L219C", FormCF_genera.CalcolaCodiceFiscale("Bianchi", "Francesca", #5/15/1975#, "F", "L219"))
@@ -138,7 +138,7 @@ Public Class AnagraficaTests
     End Function
 
     <Fact>
-    Public Sub J11_ControlloPartitaIvaViesDalServizioImpostato()
+    Public Sub ControlloPartitaIvaViesDalServizioImpostato()
         ' un VIES finto su questa macchina, indirizzato dall'impostazione del programma
         Dim porta As Integer = 18000 + New Random().Next(1000)
         Dim url As String = "http://127.0.0.1:" & porta & "/vies/"

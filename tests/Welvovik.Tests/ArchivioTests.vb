@@ -14,7 +14,7 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
-    Public Sub J52_ArchivioMostraIDocumentiEFiltra()
+    Public Sub ArchivioMostraIDocumentiEFiltra()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Dim f As New frmFatturaRichiamaRistampa
         f.Show()
@@ -32,7 +32,7 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
-    Public Sub J60_XmlSoloSelezionateRifiutatoSenzaAttivazione()
+    Public Sub XmlSoloSelezionateRifiutatoSenzaAttivazione()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
@@ -47,7 +47,7 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
-    Public Sub J61_BollaElettronicaDallaRigaSelezionata()
+    Public Sub BollaElettronicaDallaRigaSelezionata()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Conn.Execute("update fatturedati set tipodocumento='DDT', dizione='DDT' where idnumber=" & id)
         Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
@@ -66,7 +66,7 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
-    Public Sub J55_RiepilogoArticoliDeiDocumenti()
+    Public Sub RiepilogoArticoliDeiDocumenti()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Dim f = FatturaElettronicaTests.ArchivioDelCliente()
         f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
@@ -80,7 +80,7 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
-    Public Sub J53_NotaDiCreditoDaDocumentoPrecedente()
+    Public Sub NotaDiCreditoDaDocumentoPrecedente()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Conn.Execute("delete from progressivi1 where tipo='IMMEDIATA'")
         Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('IMMEDIATA',42,'T',0,1)")
@@ -110,7 +110,7 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
-    Public Sub J54_PdfDeiDocumentiSulDesktop()
+    Public Sub PdfDeiDocumentiSulDesktop()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "Fatturapdf")
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
@@ -133,7 +133,7 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
-    Public Sub J57_FileExportMBPC()
+    Public Sub FileExportMBPC()
         FatturaElettronicaTests.FatturaSalvata()
         Dim dat = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "MBPC0001.DAT")
         If File.Exists(dat) Then File.Delete(dat)
@@ -148,7 +148,7 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
-    Public Sub J55_RiepilogoPerFatturatoCliente()
+    Public Sub RiepilogoPerFatturatoCliente()
         ' due fatture del cliente: il fatturato è la loro somma (issue 40.4)
         FatturaElettronicaTests.FatturaSalvata()
         FatturaElettronicaTests.FatturaSalvata()

@@ -146,7 +146,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J25_VariazionePrezziInListaScriveIlPrezzoInMagazz()
+    Public Sub VariazionePrezziInListaScriveIlPrezzoInMagazz()
         Conn.Execute("delete from magazz where codice='PRZ25'")
         Conn.Execute("insert into magazz (codice,descrizione,esistenza1,prezzo1) values ('PRZ25','PREZZO IN LISTA',3,2)")
         Dim menu As New frmmenu
@@ -163,7 +163,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J28_NuovaSchedaRiparazioneSiSalvaEAppareInLista()
+    Public Sub NuovaSchedaRiparazioneSiSalvaEAppareInLista()
         Conn.Execute("delete from riparazioni where riferimento='RIP28'")
         Dim menu As New frmmenu
         Dim inLista As Boolean
@@ -183,7 +183,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J29_AttivaPromozioneCraiPortaIlPrezzoPromozionale()
+    Public Sub AttivaPromozioneCraiPortaIlPrezzoPromozionale()
         Conn.Execute("update magazz set datainiziopromozione=null,datafinepromozione=null")
         Conn.Execute("delete from magazz where codice='CRAI29'")
         Conn.Execute("insert into magazz (codice,descrizione,prezzo1,prezzopromozione,prezzofinepromozione,datainiziopromozione,datafinepromozione) values ('CRAI29','BISCOTTI',2.5,1.99,2.6,curdate(),curdate()+interval 7 day)")
@@ -200,7 +200,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J31_GestioneRecordMostraEdEliminaGliArticoliFiltrati()
+    Public Sub GestioneRecordMostraEdEliminaGliArticoliFiltrati()
         Conn.Execute("delete from magazz where descrizione like 'GESTTEST%'")
         Conn.Execute("insert into magazz (codice,descrizione,esistenza1,scortaminima,costo,prezzo1) values ('GEST31A','GESTTEST UNO',2,5,1.5,3),('GEST31B','GESTTEST DUE',0,0,1,2)")
         Dim menu As New frmmenu
@@ -219,7 +219,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J13_ModificaSchedaDallaRicercaSalvaIlNuovoPrezzo()
+    Public Sub ModificaSchedaDallaRicercaSalvaIlNuovoPrezzo()
         Conn.Execute("delete from magazz where codice='ART13'")
         Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('ART13','ZUCCHERO SEMOLATO',1)")
         TipoUtente = 1
@@ -242,7 +242,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J24_ControlloPrezziModificatiDalloStoricoElencaPrimaEDopo()
+    Public Sub ControlloPrezziModificatiDalloStoricoElencaPrimaEDopo()
         Conn.Execute("delete from magazzprezzimodificati")
         Conn.Execute("delete from magazz where codice='PRZ24'")
         Conn.Execute("insert into magazz (codice,descrizione) values ('PRZ24','LATTE INTERO')")
@@ -260,7 +260,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J24_RegistroHaccpScriveIlPdfDalModello()
+    Public Sub RegistroHaccpScriveIlPdfDalModello()
         Dim testi As New List(Of String)
         Dim pdf = Path.Combine(My.Application.Info.DirectoryPath, "assets", "haccpallegato1b.pdf")
         File.Delete(pdf)
@@ -280,7 +280,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J26_VolantinoCreaIlPdfDegliArticoliCercati()
+    Public Sub VolantinoCreaIlPdfDegliArticoliCercati()
         Conn.Execute("delete from magazz where codice='VOL26'")
         Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('VOL26','PASTA DI SEMOLA',0.89)")
         Dim pdf = Path.Combine(Path.GetTempPath, "volantino-prova.pdf")
@@ -302,7 +302,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J27_RegistroFitofarmaciDalMenuMostraIMovimentiDellAnno()
+    Public Sub RegistroFitofarmaciDalMenuMostraIMovimentiDellAnno()
         Conn.Execute("delete from magazz where codice='FITO27'")
         Conn.Execute("insert into magazz (codice,descrizione,numeroregistrazione) values ('FITO27','POLTIGLIA BORDOLESE','12345')")
         Conn.Execute("delete from registrocaricoscaricofitofarmaci where numerodocumento in ('FT27','FT26')")
@@ -317,7 +317,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J32_EtichetteConBarcodeDellaListaUnaPerPezzoSuFogliDa24()
+    Public Sub EtichetteConBarcodeDellaListaUnaPerPezzoSuFogliDa24()
         TipoOperazioneV_A = 1
         Sottocassan = 7
         Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=7")
@@ -371,7 +371,7 @@ Public Class ArticoliTests
     End Sub
 
     <Fact>
-    Public Sub J32_EtichetteCraiRiempionoIlModelloPRTRPD41PerOgniRiga()
+    Public Sub EtichetteCraiRiempionoIlModelloPRTRPD41PerOgniRiga()
         FlagProvenienza = ""
         TipoOperazioneV_A = 1
         Sottocassan = 8

@@ -44,7 +44,7 @@ Public Class DocumentiTests
     End Function
 
     <Fact>
-    Public Sub J47_FatturaImmediataSalvata()
+    Public Sub FatturaImmediataSalvata()
         Dim f = Documento("IMMEDIATA")
         Assert.Equal("42", f.Nfattura.Text)
         Clic(f.btn_salvanonstampa)
@@ -60,7 +60,7 @@ Public Class DocumentiTests
     End Sub
 
     <Fact>
-    Public Sub J48_FatturaDifferitaRiepilogoIva()
+    Public Sub FatturaDifferitaRiepilogoIva()
         Dim f = Documento("DIFFERITA")
         Assert.Equal("8", f.Nfattura.Text)
         Clic(f.btn_salvanonstampa)
@@ -105,7 +105,7 @@ Public Class DocumentiTests
     End Sub
 
     <Fact>
-    Public Sub J51_FatturaDDTFineMeseDiProva()
+    Public Sub FatturaDDTFineMeseDiProva()
         Conn.Execute("insert into fatturedati (codcliente, tipodocumento, tipomovimento, causaletrasporto, fatturato, numdoc, nfattura_completo, datadoc) values (90201,'DDT',0,'1',0,'5','5',curdate())")
         Dim idddt = PrimoCampoPrimoRecord("select max(idnumber) from fatturedati where codcliente=90201 and tipodocumento='DDT'")
         Conn.Execute("insert into fatturearticoli (numrecdati, codice, descrizione, `quantità`, prezzo_unitario, aliquota) values (" & idddt & ",'DOC1','ARTICOLO 22',1,12.2,922)")
@@ -146,7 +146,7 @@ Public Class DocumentiTests
     End Sub
 
     <Fact>
-    Public Sub J49_PdfDelDocumentoSulDesktop()
+    Public Sub PdfDelDocumentoSulDesktop()
         Dim f = Documento("IMMEDIATA")
         ' PDF Anteprima col salvataggio su desktop (flagDaCreaPDF): il PDF è impaginato da assets\parammod.bia
         flagDaCreaPDF = True
@@ -199,7 +199,7 @@ Public Class DocumentiTests
     End Sub
 
     <Fact>
-    Public Sub J58_ModuloFatturaDalMenu()
+    Public Sub ModuloFatturaDalMenu()
         Dim letto As String = Nothing
         Dim menu As New frmmenu
         DalMenu(Of frmparametriModuli)(Sub() menu.ModuloFatturaToolStripMenuItem.PerformClick(), Sub(d) letto = d.TextBox1.Text)

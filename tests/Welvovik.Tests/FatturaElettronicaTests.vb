@@ -65,7 +65,7 @@ Public Class FatturaElettronicaTests
     End Function
 
     <Fact>
-    Public Sub J60_XmlDaFatturaSalvata()
+    Public Sub XmlDaFatturaSalvata()
         Dim fattura = New FatturaElettronicaLocal.FatturaElettronicaUtility().CreaFatturaObj(FatturaSalvata())
         Dim fe As New FatturaElettronicaXML.FatturaElettronicaMia
         fe.Fatturas.Add(fattura)
@@ -108,7 +108,7 @@ Public Class FatturaElettronicaTests
     End Sub
 
     <Fact>
-    Public Sub J64_ParametriFatturaElettronicaDalMenu()
+    Public Sub ParametriFatturaElettronicaDalMenu()
         Dim menu As New frmmenu
         DocumentiTests.DalMenu(Of frmParametrifatturaelettronica)(Sub() menu.ToolStripMenuItem83.PerformClick(),
             Sub(d)
@@ -121,7 +121,7 @@ Public Class FatturaElettronicaTests
     End Sub
 
     <Fact>
-    Public Sub J62_LeggiFatturaDaRigaSelezionata()
+    Public Sub LeggiFatturaDaRigaSelezionata()
         Dim id = FatturaSalvata()
         Dim fattura = New FatturaElettronicaLocal.FatturaElettronicaUtility().CreaFatturaObj(id)
         Dim fe As New FatturaElettronicaXML.FatturaElettronicaMia
@@ -149,7 +149,7 @@ Public Class FatturaElettronicaTests
     End Sub
 
     <Fact>
-    Public Sub J63_InvioPecAlSdiArrivaAlServerImpostato()
+    Public Sub InvioPecAlSdiArrivaAlServerImpostato()
         ' un server SMTP finto su questa macchina, che non offre STARTTLS
         Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         server.Start()
@@ -177,7 +177,7 @@ Public Class FatturaElettronicaTests
     End Sub
 
     <Fact>
-    Public Sub J63_InvioFatturaElettronicaViaEmail()
+    Public Sub InvioFatturaElettronicaViaEmail()
         Dim id = FatturaSalvata()
         Dim fattura = New FatturaElettronicaLocal.FatturaElettronicaUtility().CreaFatturaObj(id)
         Dim fe As New FatturaElettronicaXML.FatturaElettronicaMia

@@ -73,7 +73,7 @@ Public Class Guasti4Tests
     End Function
 
     <Fact>
-    Public Sub P1_BollettaApreConDataNumeroETotaleESiSalva()
+    Public Sub BollettaApreConDataNumeroETotaleESiSalva()
         Conn.Execute("update progressivi1 set numero=4 where tipo='BOLLETTA'")
         RigaVendita(2, 6.1D) ' 12,20 ivato al 22%: imponibile 10,00, iva 2,20
         Dim data = "", numero = "", totale = "", imponibile = ""
@@ -95,7 +95,7 @@ Public Class Guasti4Tests
     End Sub
 
     <Fact>
-    Public Sub P2_LeggiBollaElettronicaAMostraIlFileNellaLista()
+    Public Sub LeggiBollaElettronicaAMostraIlFileNellaLista()
         RigaVendita(1, 6.1D)
         Dim csv = Path.Combine(Path.GetTempPath(), "guasti4-bolla.csv")
         File.WriteAllLines(csv, {"8000000000040;X;42;;;N;SCARPA GUASTI;1250;8000000000041;CAT;3"})
@@ -111,7 +111,7 @@ Public Class Guasti4Tests
     End Sub
 
     <Fact>
-    Public Sub P3_CartaFidelityScrittaNellaListaResta()
+    Public Sub CartaFidelityScrittaNellaListaResta()
         Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='29', puntiassegnati=10")
         Conn.Execute("delete from fidelityanagrafica where barcode='2900000000013'")
         Conn.Execute("insert into fidelityanagrafica (barcode, telefono) values ('2900000000013', '3330000000')")
@@ -178,7 +178,7 @@ Public Class Guasti4Tests
     End Sub
 
     <Fact>
-    Public Sub P5_DdtSalvatoDallaListaDiventaBollaElettronica()
+    Public Sub DdtSalvatoDallaListaDiventaBollaElettronica()
         DdtDallaLista()
         Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
@@ -213,7 +213,7 @@ Public Class Guasti4Tests
     End Sub
 
     <Fact>
-    Public Sub P4_ScaricoDallaListaMandaLoScontrinoAlRegistratore()
+    Public Sub ScaricoDallaListaMandaLoScontrinoAlRegistratore()
         RigaVendita(2, 6.1D)
         Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-scontrini")
         Directory.CreateDirectory(cartella)
@@ -224,7 +224,7 @@ Public Class Guasti4Tests
     End Sub
 
     <Fact>
-    Public Sub P4_ScontrinoDitronScriveIPuntiDellaCartaFidelity()
+    Public Sub ScontrinoDitronScriveIPuntiDellaCartaFidelity()
         Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='29', puntiassegnati=5, fidelityspesaminima=0")
         Conn.Execute("delete from fidelity where barcode='2900000000013'")
         Conn.Execute("delete from fidelityanagrafica where barcode='2900000000013'")
@@ -249,7 +249,7 @@ Public Class Guasti4Tests
     End Sub
 
     <Fact>
-    Public Sub P7_ImportListiniElencaIFileXlsx()
+    Public Sub ImportListiniElencaIFileXlsx()
         Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-listini")
         Directory.CreateDirectory(cartella)
         Using wb As New ClosedXML.Excel.XLWorkbook()

@@ -19,7 +19,7 @@ Public Class GuastiTests
 
     ' Punto 1: i prezzi si arrotondano al centesimo (due cifre), non a multipli di 2.
     <Fact>
-    Public Sub P1_NuovoArticoloCostoPiuRicaricoDaIlPrezzoAlCentesimo()
+    Public Sub NuovoArticoloCostoPiuRicaricoDaIlPrezzoAlCentesimo()
         Conn.Execute("delete from tab_iva where codice=91")
         Conn.Execute("insert into tab_iva (codice,descrizione,aliquota) values (91,'IVA 10',10)")
         Dim menu As New frmmenu
@@ -39,7 +39,7 @@ Public Class GuastiTests
     ' Punto 2: su un database nuovo parametriperpcB è vuoto; l'avvio vi mette le impostazioni vuote
     ' e l'elenco articoli arriva al registratore.
     <Fact>
-    Public Sub P2_TrasmettiElencoEcrSenzaImpostazioniPerPcSalvate()
+    Public Sub TrasmettiElencoEcrSenzaImpostazioniPerPcSalvate()
         Conn.Execute("delete from magazz where codice='ECR32'")
         Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('ECR32','PANE CASERECCIO',2.5)")
         Dim menu As New frmmenu
@@ -51,7 +51,7 @@ Public Class GuastiTests
     ' Punto 3: sul database nuovo l'amministratore ha il magazzino 1 e le causali di vendita e di
     ' carico; la prima vendita dalla lista si chiude con la causale proposta e scarica il magazzino 1.
     <Fact>
-    Public Sub P3_PrimaVenditaDelDatabaseNuovoConLaCausaleDellUtente()
+    Public Sub PrimaVenditaDelDatabaseNuovoConLaCausaleDellUtente()
         Using l As New frmLogin
             Assert.True(l.Accedi("admin", "admin"))
         End Using
@@ -84,7 +84,7 @@ Public Class GuastiTests
 
     ' Punto 4: la fattura immediata dalla lista senza cliente non si salva.
     <Fact>
-    Public Sub P4_FatturaSenzaClienteNonSiSalva()
+    Public Sub FatturaSenzaClienteNonSiSalva()
         Sottocassan = 1
         TipoOperazioneV_A = 1
         Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=1")
@@ -111,7 +111,7 @@ Public Class GuastiTests
 
     ' Punto 5: ogni movimento di cassa sta nella colonna del suo tipo e la rimanenza ne tiene il segno.
     <Fact>
-    Public Sub P5_GestioneCassaMetteOgniTipoNellaSuaColonna()
+    Public Sub GestioneCassaMetteOgniTipoNellaSuaColonna()
         Conn.Execute("delete from gestionecassanew")
         Conn.Execute("delete from gestionecassanewtipo")
         Conn.Execute("insert into gestionecassanewtipo (descrizione,segno) values ('Incasso contanti',1),('Uscita',-1)")
@@ -141,7 +141,7 @@ Public Class GuastiTests
 
     ' Punto 6: Controllo prezzi modificati con la data iniziale elenca le variazioni da quel giorno.
     <Fact>
-    Public Sub P6_ControlloPrezziModificatiDallaData()
+    Public Sub ControlloPrezziModificatiDallaData()
         Conn.Execute("delete from magazz where codice='PRZ32'")
         Conn.Execute("insert into magazz (codice,descrizione) values ('PRZ32','BURRO')")
         Conn.Execute("insert into magazzprezzimodificati (idarticolo,data,prezzoprima,prezzodopo) select id,curdate(),2,2.3 from magazz where codice='PRZ32'")
@@ -161,7 +161,7 @@ Public Class GuastiTests
     ' Punto 7: il prezzo cambiato sulla scheda (J13) resta in magazzprezzimodificati, che Controllo
     ' prezzi modificati legge, e nella data di modifica prezzo dell'articolo.
     <Fact>
-    Public Sub P7_PrezzoCambiatoSullaSchedaResta()
+    Public Sub PrezzoCambiatoSullaSchedaResta()
         Conn.Execute("delete from magazz where codice='MOD32'")
         Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('MOD32','FARINA DI GRANO','1')")
         Dim menu As New frmmenu

@@ -32,7 +32,7 @@ Public Class MenuComandiTests
     End Function
 
     <Fact>
-    Public Sub J8_ListinoClientiAlPrezzoDelListinoDelCliente()
+    Public Sub ListinoClientiAlPrezzoDelListinoDelCliente()
         Conn.Execute("insert into clienti (codice, ragione, tipo, listino) values (91001,'CLIENTE LISTINO DUE','C',2)")
         Dim menu As New frmmenu
         Dim righe = RigheElenco(Sub() ConMaschera(Of FrmListaGen)(Sub() menu.ListinoToolStripMenuItem.PerformClick(), Sub(l) Scegli(l, 91001)))
@@ -41,7 +41,7 @@ Public Class MenuComandiTests
     End Sub
 
     <Fact>
-    Public Sub J30_PianoDiLavoroDelGiornoEDelTecnico()
+    Public Sub PianoDiLavoroDelGiornoEDelTecnico()
         Conn.Execute("delete from chiamate where motivo like 'CMDTEST%'")
         Conn.Execute("delete from tecnici where nominativo='TECNICO CMD'")
         Conn.Execute("insert into tecnici (nominativo) values ('TECNICO CMD')")
@@ -63,7 +63,7 @@ Public Class MenuComandiTests
     End Sub
 
     <Fact>
-    Public Sub J72_MigliorPrezzoDiAcquistoConIlSuoFornitore()
+    Public Sub MigliorPrezzoDiAcquistoConIlSuoFornitore()
         Conn.Execute("insert into clienti (codice, ragione, tipo) values (91002,'FORNITORE CARO','F'),(91003,'FORNITORE ECONOMICO','F')")
         Dim id = CLng(Valore("select id from magazz where codice='CMDTEST1'"))
         Conn.Execute("insert into storico (idarticolo, tipomov, codice, data, quantita, costou, codclifor) values (" & id & ",2,'CMDTEST1','2026-01-10',5,3.5,91002),(" & id & ",2,'CMDTEST1','2026-02-10',5,2.75,91003),(" & id & ",1,'CMDTEST1','2026-02-11',1,1,91002)")

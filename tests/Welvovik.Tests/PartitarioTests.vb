@@ -78,7 +78,7 @@ Public Class PartitarioTests
     End Function
 
     <Fact>
-    Public Sub J66_ConsultazioneMostraIlResto()
+    Public Sub ConsultazioneMostraIlResto()
         Dim id = NuovaPartita(100, "P/1", 40)
         Dim menu As New frmmenu
         Dim resto = Modale(Of Frmpartitario)(Sub() menu.PartitarioConsultazioneToolStripMenuItem.PerformClick(),
@@ -91,7 +91,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J66_PartiteChiuseEscluseSenzaFiltro()
+    Public Sub PartiteChiuseEscluseSenzaFiltro()
         NuovaPartita(50, "P/2", 50)
         Dim f = Partitario()
         Dim aperta = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(), Function(g) True)
@@ -103,7 +103,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J67_NuovaVoceCreaUnaRigaPerRata()
+    Public Sub NuovaVoceCreaUnaRigaPerRata()
         Conn.Execute("insert into pagamento (codice, descrizione, nrate, scadenzagg, decorrenza, frequenza, tiposcadenza1) values (916,'RATE PROVA',3,30,60,30,0)")
         Dim menu As New frmmenu
         Modale(Of frmPartitarioDati)(Sub() menu.PartitarioNuovaVoceToolStripMenuItem1.PerformClick(),
@@ -121,7 +121,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J67_CodiceInesistenteNonSalva()
+    Public Sub CodiceInesistenteNonSalva()
         Messaggi.Clear()
         Dim d As New frmPartitarioDati
         d.Show()
@@ -133,7 +133,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J68_F3ChiudeLaPartitaConUnPagamento()
+    Public Sub F3ChiudeLaPartitaConUnPagamento()
         Dim id = NuovaPartita(80, "P/3", 30)
         Dim f = Partitario()
         Dim resto = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
@@ -148,7 +148,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J69_ModificaScadenzaDalDoppioClic()
+    Public Sub ModificaScadenzaDalDoppioClic()
         Dim id = NuovaPartita(70, "P/4")
         Dim f = Partitario()
         Dim nota = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
@@ -169,7 +169,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J70_SollecitoElencaLePartiteEFaIlPdf()
+    Public Sub SollecitoElencaLePartiteEFaIlPdf()
         Dim id = NuovaPartita(90, "P/5")
         Dim pdf = Path.Combine(Path.GetTempPath(), "sollecito_prova.pdf")
         If File.Exists(pdf) Then File.Delete(pdf)
@@ -190,7 +190,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J71_ScadenzarioAssegniESchedaAssegno()
+    Public Sub ScadenzarioAssegniESchedaAssegno()
         Dim id = NuovaPartita(60, "P/6")
         Conn.Execute("insert into partitarioclientipag (idpartita, data, importo, assegno, datascadenza) values (" & id & ",'2026-03-20',60,1,'2026-04-30')")
         Dim idpag = CInt(Valore("select max(id) from partitarioclientipag where idpartita=" & id))
@@ -213,7 +213,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J66_RiassuntivoMostraIlRestoDelCliente()
+    Public Sub RiassuntivoMostraIlRestoDelCliente()
         NuovaPartita(100, "P/7", 40)
         Dim f = Partitario()
         Dim resto = Modale(Of FrmElenco)(Sub() f.Button2.PerformClick(), Function(e) Trim(e.griglia("Resto", 0).Value) & "|" & e.griglia("codice", 0).Value)
@@ -222,7 +222,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J71_AssegniDalPartitarioConfermaVersamento()
+    Public Sub AssegniDalPartitarioConfermaVersamento()
         Dim id = NuovaPartita(55, "P/8")
         Conn.Execute("insert into partitarioclientipag (idpartita, data, importo, assegno, datascadenza) values (" & id & ",'2026-03-21',55,1,'2026-05-31')")
         Dim idpag = CInt(Valore("select max(id) from partitarioclientipag where idpartita=" & id))
@@ -241,7 +241,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J70_ListaEmailInviateDelCliente()
+    Public Sub ListaEmailInviateDelCliente()
         Conn.Execute("insert into emailinviate (data, codcliente, indirizzoemail, subject, esito) values ('2026-03-22',91601,'cliente@prova.it','SOLLECITO PROVA',1)")
         Dim f = Partitario()
         Dim righe = Modale(Of FrmElenco)(Sub() f.ListaEmailInviateToolStripMenuItem.PerformClick(),
@@ -263,7 +263,7 @@ Public Class PartitarioTests
     End Function
 
     <Fact>
-    Public Sub J70_SollecitoPerTuttiInviaLEmailACliente()
+    Public Sub SollecitoPerTuttiInviaLEmailACliente()
         Dim id = NuovaPartita(75, "P/9")
         Conn.Execute("update clienti set indirizzoemail='cliente@prova.it' where codice=91601")
         Dim porta As Integer
@@ -282,7 +282,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J66_EstrattoContoDareAvereESaldo()
+    Public Sub EstrattoContoDareAvereESaldo()
         NuovaPartita(100, "P/10", 40)
         Dim f = Partitario()
         Dim saldo = Modale(Of FrmElenco)(Sub() f.Button5.PerformClick(),
@@ -292,7 +292,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J66_RegistroIvaTotali()
+    Public Sub RegistroIvaTotali()
         Conn.Execute("delete from registroiva where codclifor=91601")
         Conn.Execute("insert into registroiva (codclifor, tipo, data, numero, lettera, civa, imponibile, imposta) values (91601,'C','2026-03-10','7','A','22',100,22)")
         Dim f = Partitario()
@@ -303,7 +303,7 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
-    Public Sub J71_ScadenzeDellaHomeApronoIlPartitario()
+    Public Sub ScadenzeDellaHomeApronoIlPartitario()
         Conn.Execute("insert into partitarioclienti (codcliente, tipo, data, scadenza, numdoc, tipodocumento, totaledoc, totale, nrata, note) values (91601,'C',curdate(),curdate(),'P/11','FATTURA',30,30,'1','')")
         Dim menu As New frmmenu
         ParametriPerPCObj.listascadenza = True

@@ -106,7 +106,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J14_ScaricoDaListaTogliEGiacenzaEScriveStorico()
+    Public Sub ScaricoDaListaTogliEGiacenzaEScriveStorico()
         Dim f = ListaAperta(1)
         Dim db As New Welvovik0.DBWelvovik
         Dim art = db.Magazzs.First(Function(x) x.Codice = "VENDTEST1")
@@ -130,7 +130,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J15_RigaDiCaricoEntraNellaListaDiCarico()
+    Public Sub RigaDiCaricoEntraNellaListaDiCarico()
         Dim f = ListaAperta(2)
         ' Carico: la riga di carico (FrmArticolocarico) con 5 pezzi al costo di 4
         SuModale(Of FrmArticolocarico)(Sub() f.Trovato(New Welvovik0.DBWelvovik().Magazzs.First(Function(x) x.Codice = "VENDTEST1"), False, False, "", 5),
@@ -145,7 +145,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J14_BollettaEDdtApronoIlDocumentoConLeRigheDellaLista()
+    Public Sub BollettaEDdtApronoIlDocumentoConLeRigheDellaLista()
         RigaVendita(Cassan, 1, 2, 5)
         Dim f = ListaAperta(1)
         Dim righeBolletta, righeDdt As Integer
@@ -162,7 +162,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J15_ChiusuraCaricoAggiungeGiacenzaECosto()
+    Public Sub ChiusuraCaricoAggiungeGiacenzaECosto()
         RigaVendita(Cassan, 2, 5, 4)
         Dim f = ListaAperta(2)
         SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
@@ -178,7 +178,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J14_RigaDiVenditaDallaFinestraDiRiga()
+    Public Sub RigaDiVenditaDallaFinestraDiRiga()
         Dim f = ListaAperta(1)
         ' Codice in Chiave e Ricerca (Invio), senza scarico flash: la finestra di riga mostra
         ' l'articolo col prezzo 1
@@ -197,7 +197,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J18_ImportaFileExcelCreaSchedeEListaDiCarico()
+    Public Sub ImportaFileExcelCreaSchedeEListaDiCarico()
         Dim file = Path.Combine(Path.GetTempPath(), "vendtest_articoli.xlsx")
         If IO.File.Exists(file) Then IO.File.Delete(file)
         Dim app As New Microsoft.Office.Interop.Excel.Application
@@ -215,7 +215,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J18_CreaSchedaAnagraficaDaRiga()
+    Public Sub CreaSchedaAnagraficaDaRiga()
         Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, taglia) values (1," & Cassan & ",1,0,'VENDTEST9','ARTICOLO NUOVO','PZ',1,7,0,'')")
         Dim f = ListaAperta(1)
         f.griglia.CurrentCell = f.griglia.Rows(0).Cells("codice")
@@ -226,7 +226,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J19_PrezzoDiVenditaDallaListaAllAnagrafica()
+    Public Sub PrezzoDiVenditaDallaListaAllAnagrafica()
         RigaVendita(Cassan, 1, 1, 6.5D)
         Dim f = ListaAperta(1)
         SuMessaggio(Sub() f.PrezzoDiVenditaToolStripMenuItem.PerformClick())
@@ -235,7 +235,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J20_ScorporaIvaDallaLista()
+    Public Sub ScorporaIvaDallaLista()
         Conn.Execute("delete from tab_iva where codice=90")
         Conn.Execute("insert into tab_iva (codice, descrizione, aliquota) values (90, 'IVA 22', 22)")
         RigaVendita(Cassan, 1, 1, 12.2D)
@@ -248,7 +248,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J16_LeggiBollaElettronicaCNellaListaDiCarico()
+    Public Sub LeggiBollaElettronicaCNellaListaDiCarico()
         Dim file = Path.Combine(Path.GetTempPath(), "vendtest_bolla.txt")
         Dim b = "B" & Space(7) & "VENDTEST2".PadRight(15) & "8000000000002" & Space(9) & "0000000" & "00000000004" & "0000000001220" & "22" & Space(14) & "ARTICOLO DA BOLLA".PadRight(40)
         IO.File.WriteAllLines(file, {"A testata", b, "Z fine"})
@@ -261,7 +261,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J17_LeggiXmlFatturaElettronicaNellaLista()
+    Public Sub LeggiXmlFatturaElettronicaNellaLista()
         Dim file = Path.Combine(Path.GetTempPath(), "vendtest_fattura.xml")
         IO.File.WriteAllText(file, "<?xml version=""1.0"" encoding=""UTF-8""?><p:FatturaElettronica xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
             "<FatturaElettronicaHeader><CedentePrestatore><DatiAnagrafici><Anagrafica><Denominazione>FORNITORE</Denominazione></Anagrafica></DatiAnagrafici></CedentePrestatore>" &
@@ -278,7 +278,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J15_DalMenuIlPulsanteCaricoApreLaListaDiCarico()
+    Public Sub DalMenuIlPulsanteCaricoApreLaListaDiCarico()
         Dim menu As New frmmenu
         TipoUtente = 1
         Dim titolo As String = ""
@@ -289,7 +289,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J21_GestionePreventiviDalMenuScriveUnPreventivo()
+    Public Sub GestionePreventiviDalMenuScriveUnPreventivo()
         Conn.Execute("delete from ordini where note='VENDTEST'")
         Dim menu As New frmmenu
         SuModale(Of FrmOrdine)(Sub() menu.ToolStripButton1.PerformClick(),
@@ -303,7 +303,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J21_RigaDaOrdinareAlFornitore()
+    Public Sub RigaDaOrdinareAlFornitore()
         Conn.Execute("delete ordinidett.* from ordinidett inner join magazz on magazz.id=ordinidett.idarticolo where magazz.codice='VENDTEST1'")
         RigaVendita(Cassan, 1, 1, 5)
         Dim f = ListaAperta(1)
@@ -315,7 +315,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J21_InserisciInPreventivoScriveOrdineConLeRighe()
+    Public Sub InserisciInPreventivoScriveOrdineConLeRighe()
         RigaVendita(Cassan, 1, 3, 5)
         Dim f = ListaAperta(1)
         Conn.Execute("delete from ordini where note='VENDTEST'")
@@ -332,7 +332,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J22_RichiamaUltimoScarico()
+    Public Sub RichiamaUltimoScarico()
         RigaVendita(Cassan, 1, 2, 5)
         Conn.Execute("update vendite set sottocassan=99 where cassan=" & Cassan)
         Dim f = ListaAperta(1)
@@ -343,7 +343,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J22_ImportDaStoricoScaricoFornitore()
+    Public Sub ImportDaStoricoScaricoFornitore()
         Conn.Execute("insert into storico (tipomov, bollettato, codfornitoreda, idarticolo, codice, descrizione, um, quantita, quantita2, prezzou, costou, aliquotaiva, segno, magazzino, data) values (1, 0, 90201, " & IdArticolo() & ", 'VENDTEST1', 'ARTICOLO VENDITA', 'PZ', 2, 0, 5, 3, 0, -1, 1, curdate())")
         Dim f = ListaAperta(1)
         f.clienteattivo.Text = "90201"
@@ -355,7 +355,7 @@ Public Class VenditaTests
     End Sub
 
     <Fact>
-    Public Sub J22_RichiamaListaDaAltroTerminale()
+    Public Sub RichiamaListaDaAltroTerminale()
         RigaVendita(Cassan + 1, 1, 4, 5)
         Dim f = ListaAperta(1)
         SuModale(Of frmarticolorichiamalista)(Sub() f.RichiamaListaArticoliDaAltroTerminaleToolStripMenuItem.PerformClick(),

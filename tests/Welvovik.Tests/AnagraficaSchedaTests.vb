@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Anagrafica (issue 8): la scheda FrmAnagrafica (J4), la ricerca (J5) e l'elenco (J6).
+''' Anagrafica: la scheda FrmAnagrafica, la ricerca e l'elenco.
 ''' </summary>
 <Collection("Anagrafica")>
 Public Class AnagraficaSchedaTests

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Anagrafica clienti/fornitori (issue 8, J4–J11): le schede sul database di prova, codici da 90001.
+''' Anagrafica clienti/fornitori: le schede sul database di prova, codici da 90001.
 ''' </summary>
 <Collection("Anagrafica")>
 Public Class AnagraficaTests

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Archivio documenti (issue 14, J52): frmFatturaRichiamaRistampa come la apre il menu Ristampa
+''' Archivio documenti: frmFatturaRichiamaRistampa come la apre il menu Ristampa
 ''' documenti, sulla fattura salvata dal test della fattura elettronica (cliente 90301).
 ''' </summary>
 <Collection("Documenti")>
@@ -149,7 +149,7 @@ Public Class ArchivioTests
 
     <Fact>
     Public Sub RiepilogoPerFatturatoCliente()
-        ' due fatture del cliente: il fatturato è la loro somma (issue 40.4)
+        ' due fatture del cliente: il fatturato è la loro somma
         FatturaElettronicaTests.FatturaSalvata()
         FatturaElettronicaTests.FatturaSalvata()
         Dim f As New frmFatturaRichiamaRistampa

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Articoli, storico movimenti, etichette (issue 9) sul database di prova in modalità demo.
+''' Articoli, storico movimenti, etichette sul database di prova in modalità demo.
 ''' </summary>
 Public Class ArticoliTests
 

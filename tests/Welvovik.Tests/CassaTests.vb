@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Cassa al banco, gestione cassa, registratore di cassa (ECR), tentata vendita e fidelity (issue 12, J40–J46) sul database di prova in modalità demo.
+''' Cassa al banco, gestione cassa, registratore di cassa (ECR), tentata vendita e fidelity sul database di prova in modalità demo.
 ''' </summary>
 Public Class CassaTests
 

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Chiamate e assistenza tecnica (issue 18, J81–J86) sul database di prova in modalità demo.
+''' Chiamate e assistenza tecnica sul database di prova in modalità demo.
 ''' </summary>
 Public Class ChiamateTests
 

@@ -1,7 +1,7 @@
 Imports Welvovik
 
 ''' <summary>
-''' Classi proprie mancanti (owncode.md B4): controllo IBAN e CIN italiano.
+''' Classi proprie mancanti: controllo IBAN e CIN italiano.
 ''' </summary>
 Public Class ClassiTests
 

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Colonne delle griglie cercate per nome (issue 31): Mono le trova solo con le maiuscole esatte.
+''' Colonne delle griglie cercate per nome: Mono le trova solo con le maiuscole esatte.
 ''' Articoli COLTEST* sul database di prova.
 ''' </summary>
 Public Class ColonneTests

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Contabilità (issue 17, J73–J80): giornale, registrazioni, causali, piano dei conti, mastrino,
+''' Contabilità: giornale, registrazioni, causali, piano dei conti, mastrino,
 ''' riepiloghi, saldi, primanota semplice e protocollo sul database di prova in modalità demo.
 ''' </summary>
 <Collection("Contabilita")>
@@ -60,7 +60,7 @@ Public Class ContabilitaTests
         Return id
     End Function
 
-    ' J73, J76, J77, J79, J80: i comandi del menu e del giornale aprono le loro maschere.
+    ' I comandi del menu e del giornale aprono le loro maschere.
     <Fact>
     Public Sub MenuEGiornaleApronoLeMaschereDellaContabilita()
         Assert.True(New frmLogin().Accedi("admin", "admin"))
@@ -83,7 +83,7 @@ Public Class ContabilitaTests
         g.Close()
     End Sub
 
-    ' J74: la causale riempie i conti delle righe, il salvataggio scrive testata e righe.
+    ' La causale riempie i conti delle righe, il salvataggio scrive testata e righe.
     <Fact>
     Public Sub RegistrazioneSalvaTestataERigheDallaCausale()
         Dim f As New FrmContRegistrazione
@@ -104,7 +104,7 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
-    ' J74: riaperta per id, la registrazione mostra le sue righe; risalvata non le duplica.
+    ' Riaperta per id, la registrazione mostra le sue righe; risalvata non le duplica.
     <Fact>
     Public Sub RegistrazioneRiapertaERisalvataNonDuplicaLeRighe()
         Dim id = Registra("16/03/" & Today.Year, 50)
@@ -120,7 +120,7 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
-    ' J74: senza causale non si salva nulla.
+    ' Senza causale non si salva nulla.
     <Fact>
     Public Sub RegistrazioneSenzaCausaleNonSalva()
         Dim prima = CInt(Valore("select count(*) from contregistrazioni"))
@@ -132,7 +132,7 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
-    ' J73: il giornale mostra le righe filtrate per conto con il saldo progressivo.
+    ' Il giornale mostra le righe filtrate per conto con il saldo progressivo.
     <Fact>
     Public Sub GiornaleFiltraPerContoConSaldoProgressivo()
         Registra("10/02/" & Today.Year, 30)
@@ -149,7 +149,7 @@ Public Class ContabilitaTests
         f.Close()
     End Sub
 
-    ' J75: la causale salvata dal suo archivio.
+    ' La causale salvata dal suo archivio.
     <Fact>
     Public Sub CausaleSalvaDescrizioneERegistro()
         Conn.Execute("delete from contcausali where id=902")
@@ -164,7 +164,7 @@ Public Class ContabilitaTests
         Conn.Execute("delete from contcausali where id=902")
     End Sub
 
-    ' J76: piano dei conti modificato in griglia, riepilogo di verifica e mastrino.
+    ' Piano dei conti modificato in griglia, riepilogo di verifica e mastrino.
     <Fact>
     Public Sub PianoRiepilogoEMastrino()
         Dim p As New frmContPiano
@@ -197,7 +197,7 @@ Public Class ContabilitaTests
         m.Close()
     End Sub
 
-    ' J77: la ricostruzione saldi riporta sul piano dei conti i totali dell'anno contabile.
+    ' La ricostruzione saldi riporta sul piano dei conti i totali dell'anno contabile.
     <Fact>
     Public Sub RicostruzioneSaldiAggiornaIlPiano()
         Registra("06/05/" & MyAnnoContabile, 40)
@@ -209,7 +209,7 @@ Public Class ContabilitaTests
         f.Close()
     End Sub
 
-    ' J78: l'estratto conto via email chiede un sottoconto.
+    ' L'estratto conto via email chiede un sottoconto.
     <Fact>
     Public Sub EmailEstrattoContoSenzaSottocontoAvvisa()
         Dim f As New frmcontricerca
@@ -219,7 +219,7 @@ Public Class ContabilitaTests
         f.Close()
     End Sub
 
-    ' J79: la primanota semplice salvata compare nella ricerca.
+    ' La primanota semplice salvata compare nella ricerca.
     <Fact>
     Public Sub PrimanotaSempliceSalvaECompareInRicerca()
         Conn.Execute("delete from contabilità where conto='BANCA PROVA'")
@@ -240,7 +240,7 @@ Public Class ContabilitaTests
         r.Close()
     End Sub
 
-    ' J80: il protocollo salvato prende il progressivo dell'anno e compare nella ricerca.
+    ' Il protocollo salvato prende il progressivo dell'anno e compare nella ricerca.
     <Fact>
     Public Sub ProtocolloSalvaEdECercabile()
         Conn.Execute("delete from protocollo where oggetto='OGGETTO PROVA CONTABILITA'")
@@ -258,7 +258,7 @@ Public Class ContabilitaTests
         r.Close()
     End Sub
 
-    ' J74: Assegni riempie le righe con i versamenti confermati; Partitario apre il sottoconto.
+    ' Assegni riempie le righe con i versamenti confermati; Partitario apre il sottoconto.
     <Fact>
     Public Sub RegistrazioneAssegniEPartitarioDelSottoconto()
         Conn.Execute("delete from partitarioclientipag where idpartita in (select idnum from partitarioclienti where codcliente=91701)")
@@ -320,7 +320,7 @@ Public Class ContabilitaTests
         Return letto
     End Function
 
-    ' J76: Conteggio Iva somma i conti iva, il Bilancino i mastri (codice …000) dello stato patrimoniale.
+    ' Conteggio Iva somma i conti iva, il Bilancino i mastri (codice …000) dello stato patrimoniale.
     <Fact>
     Public Sub ConteggioIvaEBilancino()
         Conn.Execute("update contpiano set contoiva=1 where codice='9901001'")

@@ -5,7 +5,7 @@ Imports Welvovik
 Imports Welvovik.Welvovik0
 
 ''' <summary>
-''' Documenti (issue 13, J47–J51): fatture e note dal form frmfattura sul database di prova,
+''' Documenti: fatture e note dal form frmfattura sul database di prova,
 ''' cliente 90201, codici iva 922 (22%) e 910 (10%), serie "T".
 ''' </summary>
 <Collection("Documenti")>

@@ -5,7 +5,7 @@ Imports Welvovik
 Imports Welvovik.Welvovik0
 
 ''' <summary>
-''' Fattura elettronica (issue 15, J60): l'XML costruito da CreaFatturaObj e CreaXMLs su fatture
+''' Fattura elettronica: l'XML costruito da CreaFatturaObj e CreaXMLs su fatture
 ''' registrate come le salva frmfattura, cliente 90301, codici iva 922 (22%) e 910 (10%), serie "T".
 ''' </summary>
 <Collection("Documenti")>

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio, terzo giro (issue 41): scadenza del registro HACCP, registro UTF,
+''' Guasti visti dall'avvio, terzo giro: scadenza del registro HACCP, registro UTF,
 ''' righe delle causali contabili, elenchi stampati; sul database di prova in modalità demo.
 ''' </summary>
 Public Class Guasti10Tests
@@ -18,7 +18,7 @@ Public Class Guasti10Tests
         MagazzinoMain = 1
     End Sub
 
-    ' Punto 1: il registro HACCP 1B stampa la scadenza del carico.
+    ' Il registro HACCP 1B stampa la scadenza del carico.
     <Fact>
     Public Sub RegistroHaccpStampaLaScadenza()
         Conn.Execute("delete from storico where descrizione like 'GUASTI10%'")
@@ -40,7 +40,7 @@ Public Class Guasti10Tests
         Assert.Contains("14/07/2031", TestoPdf(pdf, True))
     End Sub
 
-    ' Punto 2: un movimento del giorno dell'ultima stampa, inserito dopo, va nella stampa seguente.
+    ' Un movimento del giorno dell'ultima stampa, inserito dopo, va nella stampa seguente.
     <Fact>
     Public Sub RegistroUtfStampaIlMovimentoInseritoDopoLaStampa()
         Conn.Execute("delete from utfprogressivi")
@@ -62,7 +62,7 @@ Public Class Guasti10Tests
         Assert.Equal({"GUASTI10 DOPO"}, seconda.ToArray)
     End Sub
 
-    ' Punto 3: il conto scritto nella riga nuova di una causale contabile è salvato.
+    ' Il conto scritto nella riga nuova di una causale contabile è salvato.
     <Fact>
     Public Sub CausaleContabileSalvaLaRigaNuova()
         Conn.Execute("delete from contcausali where id=910")
@@ -94,7 +94,7 @@ Public Class Guasti10Tests
         Return TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single, True)
     End Function
 
-    ' Punto 4: l'elenco stampato (Piano di lavoro, 7 colonne) ha le intestazioni e nessun segnaposto.
+    ' L'elenco stampato (Piano di lavoro, 7 colonne) ha le intestazioni e nessun segnaposto.
     <Fact>
     Public Sub ElencoStampatoSenzaSegnaposto()
         Conn.Execute("delete from chiamate where motivo like 'GUASTI10%'")
@@ -108,7 +108,7 @@ Public Class Guasti10Tests
         Assert.DoesNotContain("<<", testo)
     End Sub
 
-    ' Punto 5: lo Storico movimenti stampato (43 colonne) ha anche NumDoc, Quantità, CostoU e PrezzoU.
+    ' Lo Storico movimenti stampato (43 colonne) ha anche NumDoc, Quantità, CostoU e PrezzoU.
     <Fact>
     Public Sub StoricoStampatoConTutteLeColonne()
         Conn.Execute("delete from storico where descrizione like 'GUASTI10%'")

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti provando i lavori dall'avvio (issue 32, punti 8–14), sul database di prova in
+''' Guasti visti provando i lavori dall'avvio, sul database di prova in
 ''' modalità demo: ogni prova apre la maschera come la apre il programma.
 ''' </summary>
 Public Class Guasti2Tests
@@ -19,7 +19,7 @@ Public Class Guasti2Tests
         SottocassaCn = 1
     End Sub
 
-    ' Punto 8: il carico con numero documento lo scrive sull'articolo (magazz.numdocac).
+    ' Il carico con numero documento lo scrive sull'articolo (magazz.numdocac).
     <Fact>
     Public Sub CaricoScriveIlNumeroDocumentoSullArticolo()
         Conn.Execute("delete from magazz where codice='GUA8'")
@@ -43,7 +43,7 @@ Public Class Guasti2Tests
         Assert.Equal("F100", Valore("select numdocac from magazz where codice='GUA8'"))
     End Sub
 
-    ' Punto 9: il codice scritto per primo in una riga nuova del piano dei conti è salvato.
+    ' Il codice scritto per primo in una riga nuova del piano dei conti è salvato.
     <Fact>
     Public Sub PianoDeiContiSalvaIlCodiceDellaRigaNuova()
         Conn.Execute("delete from contpiano where codice='9909001' or descrizione='CONTO GUASTI'")
@@ -65,7 +65,7 @@ Public Class Guasti2Tests
         Assert.Equal("9909001", Valore("select codice from contpiano where descrizione='CONTO GUASTI'"))
     End Sub
 
-    ' Punto 10: la scheda fitofarmaci riaperta dal registro si salva dopo aver scritto il tipo movimento.
+    ' La scheda fitofarmaci riaperta dal registro si salva dopo aver scritto il tipo movimento.
     <Fact>
     Public Sub FitofarmaciSalvaLaSchedaRiaperta()
         Conn.Execute("delete from magazz where codice='GUA10'")
@@ -89,7 +89,7 @@ Public Class Guasti2Tests
         Assert.Equal(Today, CDate(Valore("select datacaricoscarico from registrocaricoscaricofitofarmaci")))
     End Sub
 
-    ' Punto 11: il documento riaperto con Ristampa mostra le caselle spuntate, non "True" come testo.
+    ' Il documento riaperto con Ristampa mostra le caselle spuntate, non "True" come testo.
     <Fact>
     Public Sub RistampaMostraLeCaselleDelDocumento()
         Conn.Execute("delete from fatturedati where numdoc='GUA11'")
@@ -107,7 +107,7 @@ Public Class Guasti2Tests
         Assert.Equal("Stampa dati accompagnatori=True|Soggetto emittente FE=True", caselle)
     End Sub
 
-    ' Punto 12: la finestra di riga di vendita mostra i prezzi 1-3, la data dell'ultimo scarico e
+    ' La finestra di riga di vendita mostra i prezzi 1-3, la data dell'ultimo scarico e
     ' l'ultimo scarico al cliente.
     <Fact>
     Public Sub RigaDiVenditaMostraPrezziEUltimoScarico()
@@ -128,8 +128,8 @@ Public Class Guasti2Tests
         Assert.Equal("5,00|4,50|4,00|20/11/2026|4,80|10", letto)
     End Sub
 
-    ' Punto 14: il tipo documento FE scelto sulla fattura ne cambia la dicitura (tipodocumentofe
-    ' di nuovo unito al suo TextChanged), letta dai tipi documento forniti con il database (issue 40.1).
+    ' Il tipo documento FE scelto sulla fattura ne cambia la dicitura (tipodocumentofe
+    ' di nuovo unito al suo TextChanged), letta dai tipi documento forniti con il database.
     <Fact>
     Public Sub FatturaTipoDocumentoFeCambiaLaDicitura()
         Conn.Execute("delete from magazz where codice='GUA14'")

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio (issue 33): riepilogo contabile con le date, scelta della chiamata
+''' Guasti visti dall'avvio: riepilogo contabile con le date, scelta della chiamata
 ''' nell'intervento, numero dei fogli di viaggio.
 ''' </summary>
 Public Class Guasti3Tests

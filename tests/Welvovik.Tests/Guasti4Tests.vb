@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio, secondo giro (issue 35): bolletta, bolla elettronica, fidelity e
+''' Guasti visti dall'avvio, secondo giro: bolletta, bolla elettronica, fidelity e
 ''' scontrino dalla lista di vendita, righe e colonne dello schema, import listini. Articolo
 ''' GUASTI4, cliente 90501, causale 90511 sul database di prova in modalità demo.
 ''' </summary>
@@ -30,7 +30,7 @@ Public Class Guasti4Tests
         Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, codiceiva) values ('GUASTI4', 'ARTICOLO GUASTI', 'PZ', 10, 6.1, 22)")
     End Sub
 
-    ' Una riga nella lista di vendita di questa cassa (la riga si scrive con la finestra di riga, J14).
+    ' Una riga nella lista di vendita di questa cassa (la riga si scrive con la finestra di riga).
     Private Shared Sub RigaVendita(quantita As Decimal, prezzo As Decimal)
         Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, aliquota, taglia) values (1," & Cassan & ",1," &
                      CInt(Valore("select id from magazz where codice='GUASTI4'")) & ",'GUASTI4','ARTICOLO GUASTI','PZ'," & RValuta(quantita) & "," & RValuta(prezzo) & ",22,'')")
@@ -130,7 +130,7 @@ Public Class Guasti4Tests
         Assert.Equal("2900000000013", Valore("select fidelity from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan))
     End Sub
 
-    ' Issue 50 punto 2: 1,03 ivato al 22% fa imponibile 0,84 e iva 0,19, presa dall'imponibile non
+    ' 1,03 ivato al 22% fa imponibile 0,84 e iva 0,19, presa dall'imponibile non
     ' arrotondato come nel riepilogo della fattura elettronica: 1,03 sulla bolletta e sul DDT.
     <Fact>
     Public Sub IvaDelRiepilogoDallImponibileNonArrotondato()
@@ -159,7 +159,7 @@ Public Class Guasti4Tests
         Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
     End Sub
 
-    ' Issue 47 punto 1: con ddtinpartitario spento il DDT della lista non va nel partitario e non ha
+    ' Con ddtinpartitario spento il DDT della lista non va nel partitario e non ha
     ' scadenze, come il DDT che l'archivio riapre; acceso, va nel partitario.
     <Fact>
     Public Sub DdtDallaListaNelPartitarioSoloConDdtinpartitario()

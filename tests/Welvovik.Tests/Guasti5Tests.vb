@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio ancora aperti (issue 35 e 32): descrizione dell'allegato del
+''' Guasti visti dall'avvio ancora aperti: descrizione dell'allegato del
 ''' protocollo, sul database di prova in modalità demo.
 ''' </summary>
 Public Class Guasti5Tests
@@ -18,7 +18,7 @@ Public Class Guasti5Tests
         Sottocassan = 1
     End Sub
 
-    ' Issue 35 punto 5: la descrizione scritta in una riga nuova degli allegati del protocollo è salvata.
+    ' La descrizione scritta in una riga nuova degli allegati del protocollo è salvata.
     <Fact>
     Public Sub ProtocolloSalvaLaDescrizioneDellAllegato()
         Conn.Execute("delete from documentiallegati where descrizione='ALLEGATO GUASTI'")
@@ -37,7 +37,7 @@ Public Class Guasti5Tests
         Assert.Equal("ALLEGATO GUASTI", Valore("select Descrizione from documentiallegati where descrizione='ALLEGATO GUASTI'"))
     End Sub
 
-    ' Frmtentatavendita (J45): Stampa con il magazzino vuoto, come la maschera si apre su un
+    ' Frmtentatavendita: Stampa con il magazzino vuoto, come la maschera si apre su un
     ' database nuovo, dice che il magazzino è errato e non chiude il programma.
     <Fact>
     Public Sub DdtTentataVenditaSenzaMagazzino()

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Welvovik
 
 ''' <summary>
-''' Issue 38: le query del programma come le esegue EF6 su MariaDB (stubs/EntityFramework):
+''' Le query del programma come le esegue EF6 su MariaDB (stubs/EntityFramework):
 ''' confronti con NULL falsi, testi senza distinzione di maiuscole, navigazioni Overridable lette
 ''' al bisogno. Articoli G6TEST1-3, aliquota 922.
 ''' </summary>
@@ -34,7 +34,7 @@ Public Class Guasti6Tests
         Return codice
     End Function
 
-    ' Punto 1: una vendita con una riga di testo lascia nello storico un movimento senza articolo;
+    ' Una vendita con una riga di testo lascia nello storico un movimento senza articolo;
     ' poi la finestra di riga di un articolo si apre.
     <Fact>
     Public Sub DopoUnaVenditaConRigaDiTestoLaRigaDellArticoloSiApre()
@@ -42,14 +42,14 @@ Public Class Guasti6Tests
         Assert.Equal("G6TEST1", RigaAperta("G6TEST1"))
     End Sub
 
-    ' Punto 2: la ricerca della lista trova codice e descrizione scritti in minuscolo.
+    ' La ricerca della lista trova codice e descrizione scritti in minuscolo.
     <Fact>
     Public Sub LaRicercaDellaListaNonDistingueLeMaiuscole()
         Assert.Equal("G6TEST2", RigaAperta("g6test2"))
         Assert.Equal("G6TEST2", RigaAperta("pastag6"))
     End Sub
 
-    ' Punto 3: il carico con ricarica bloccata ricalcola i prezzi sul costo ivato (IVA 22, ricariche
+    ' Il carico con ricarica bloccata ricalcola i prezzi sul costo ivato (IVA 22, ricariche
     ' 30/20/10 dai prezzi, fascia 0-1000 arrotondata a 1): costo 12 dà 20/18/17.
     <Fact>
     Public Sub CaricoConRicaricaBloccataTieneContoDellIva()

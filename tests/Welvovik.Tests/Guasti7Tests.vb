@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio, terzo giro (issue 39, punti 1-5): finestra di riga, chiusura della
+''' Guasti visti dall'avvio, terzo giro: finestra di riga, chiusura della
 ''' vendita e suo scontrino, cassa al banco, invio email. Articolo G7TEST1 (aliquota 93922),
 ''' fornitore 93901, cliente 93902.
 ''' </summary>
@@ -45,7 +45,7 @@ Public Class Guasti7Tests
                        End Sub))
     End Sub
 
-    ' Punto 1: la finestra di riga mostra fornitore, codice a barre, iva, scaffale, note, ultimo
+    ' La finestra di riga mostra fornitore, codice a barre, iva, scaffale, note, ultimo
     ' carico, e la quantità 60 (soglie 10 e 50) porta al prezzo 3.
     <Fact>
     Public Sub RigaMostraLArticoloEPrendeIlPrezzoDellaQuantita()
@@ -68,7 +68,7 @@ Public Class Guasti7Tests
         Assert.Equal(If(ParametriObj.TrattamentoIvaADebito, 8 / 1.22, 8.0), prezzo, 2)
     End Sub
 
-    ' Issue 44 punto 3: 12 pezzi prendono il prezzo 2, poi 5 (sotto la soglia 10) il prezzo 1; Ok
+    ' 12 pezzi prendono il prezzo 2, poi 5 (sotto la soglia 10) il prezzo 1; Ok
     ' scrive 5 a prezzo 1.
     <Fact>
     Public Sub QuantitaSottoLaSogliaTornaAlPrezzo1()
@@ -94,7 +94,7 @@ Public Class Guasti7Tests
         Assert.Equal(10 / iva, CDbl(Valore("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='G7TEST1'")), 2)
     End Sub
 
-    ' Issue 47 punto 2: col cliente a listino 2 la finestra apre sul prezzo 2 (9), anche quando la
+    ' Col cliente a listino 2 la finestra apre sul prezzo 2 (9), anche quando la
     ' quantità ancora vuota perde il fuoco (Mono all'apertura); 5 pezzi, sotto la soglia 10,
     ' tornano al prezzo 1 come nella vendita veloce.
     <Fact>
@@ -118,7 +118,7 @@ Public Class Guasti7Tests
         Assert.Equal({"2 " & Format(9 / iva, SFormatop), "1 " & Format(10 / iva, SFormatop)}, letti)
     End Sub
 
-    ' Issue 50 punto 1: il prezzo 2 che le soglie danno a 12 pezzi vale per la riga, la lista resta
+    ' Il prezzo 2 che le soglie danno a 12 pezzi vale per la riga, la lista resta
     ' sul listino del cliente (1); il prezzo 3 scelto a mano (clic sul riquadro) torna alla lista.
     <Fact>
     Public Sub LivelloDelleSoglieNonCambiaIlListinoDellaLista()
@@ -161,7 +161,7 @@ Public Class Guasti7Tests
         Assert.Equal(3D, CDec(Valore("select sum(`quantità`) from vendite where cassan=" & Cassan)))
     End Sub
 
-    ' Punto 2: una data scritta 15122026 (non una data) ferma la chiusura prima dello scontrino.
+    ' Una data scritta 15122026 (non una data) ferma la chiusura prima dello scontrino.
     <Fact>
     Public Sub DataErrataNonMandaLoScontrinoENonScarica()
         Dim messaggi As New List(Of String), ricevuto As String = ""
@@ -176,7 +176,7 @@ Public Class Guasti7Tests
         Assert.Equal(100.0, CDbl(Valore("select esistenza1 from magazz where codice='G7TEST1'")))
     End Sub
 
-    ' Punto 3: col registratore XON/XOFF la chiusura manda lo scontrino come la cassa e lo scrive
+    ' Col registratore XON/XOFF la chiusura manda lo scontrino come la cassa e lo scrive
     ' in xonxoff\scontrino.txt, che Stampa ultimo scontrino rilegge.
     <Fact>
     Public Sub XonXoffMandaLoScontrinoELoScriveNellaCartella()
@@ -201,7 +201,7 @@ Public Class Guasti7Tests
         Assert.Equal(98.0, CDbl(Valore("select esistenza1 from magazz where codice='G7TEST1'")))
     End Sub
 
-    ' Punto 4: alla cassa "C" prende l'importo scritto come contanti e dà il resto; "Modifica
+    ' Alla cassa "C" prende l'importo scritto come contanti e dà il resto; "Modifica
     ' riga" chiede la quantità della riga corrente come il doppio clic.
     <Fact>
     Public Sub CassaContantiDannoIlRestoEModificaRigaCambiaLaQuantita()
@@ -232,7 +232,7 @@ Public Class Guasti7Tests
         Assert.Equal(3D, CDec(Valore("select `quantità` from cassa where cassan=" & Cassan & " and sottocassan=1")))
     End Sub
 
-    ' Punto 5: Invio email senza i parametri del server di posta lo dice e non manda nulla.
+    ' Invio email senza i parametri del server di posta lo dice e non manda nulla.
     <Fact>
     Public Sub InvioEmailSenzaParametriDiPostaLoDice()
         Dim messaggi As New List(Of String)

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio (issue 39 punto 6): preventivi e ordini dalla barra di frmmenu, sul
+''' Guasti visti dall'avvio: preventivi e ordini dalla barra di frmmenu, sul
 ''' database di prova in modalità demo.
 ''' </summary>
 Public Class Guasti8Tests

@@ -3,9 +3,8 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti provando i lavori dall'avvio (issue 40, punti 2, 3 e 5, e issue 44 punto 2; il
-''' punto 1 è provato da Guasti2Tests, il 4 da ArchivioTests): documenti riaperti dall'archivio,
-''' sulla fattura salvata del test della fattura elettronica (cliente 90301).
+''' Guasti visti provando i lavori dall'avvio: documenti riaperti dall'archivio, sulla fattura
+''' salvata del test della fattura elettronica (cliente 90301).
 ''' </summary>
 <Collection("Documenti")>
 Public Class Guasti9Tests
@@ -26,7 +25,7 @@ Public Class Guasti9Tests
         menu.Dispose()
     End Sub
 
-    ' Punto 2: una differita riaperta dall'archivio (all'avvio nessun documento è stato emesso)
+    ' Una differita riaperta dall'archivio (all'avvio nessun documento è stato emesso)
     ' tiene tipo, titolo e il nome del cliente, e il suo salvataggio non ne cancella il tipo.
     <Fact>
     Public Sub RistampaTieneIlTipoDelDocumento()
@@ -41,8 +40,8 @@ Public Class Guasti9Tests
         Assert.Equal("Emissione documento DIFFERITA|DIFFERITA|FATTURA|CLIENTE FE|DIFFERITA", letto & "|" & Valore("select tipodocumento from fatturedati where idnumber=" & id).ToString)
     End Sub
 
-    ' Punto 3: un documento senza dicitura, del tipo vuoto che il guasto del punto 2 salvava (senza
-    ' progressivo), si riapre invece di fermarsi su "Either BOF or EOF is True".
+    ' Un documento senza dicitura, del tipo vuoto che il guasto della differita riaperta
+    ' salvava (senza progressivo), si riapre invece di fermarsi su "Either BOF or EOF is True".
     <Fact>
     Public Sub RistampaDiDocumentoSenzaDicitura()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
@@ -52,7 +51,7 @@ Public Class Guasti9Tests
         Assert.Equal("42|", letto)
     End Sub
 
-    ' Issue 44 punto 2: un DDT riaperto dall'archivio mostra causale, vettore, trasporto a cura,
+    ' Un DDT riaperto dall'archivio mostra causale, vettore, trasporto a cura,
     ' scissione dei pagamenti e colore (salvati con altri nomi) e il suo salvataggio li tiene:
     ' resta tra i DDT da fatturare (causale 1).
     <Fact>
@@ -67,7 +66,7 @@ Public Class Guasti9Tests
         Assert.Equal("1|BRT SPA|True|True|True|1|BRT SPA|3|1|2", letto & "|" & Valore("select concat(causaletrasporto,'|',vettore1,'|',trasportoacura,'|',splitpayment,'|',colore) from fatturedati where idnumber=" & id).ToString)
     End Sub
 
-    ' Punto 5: Invio a FattureInCloud API manda quantità, prezzo e codice iva di ogni riga
+    ' Invio a FattureInCloud API manda quantità, prezzo e codice iva di ogni riga
     ' all'indirizzo dei parametri (qui un ascolto su questa macchina) e, accettata, segna la
     ' fattura come esportata.
     <Fact>

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti provando i lavori dall'avvio (issue 32, punti 1-7), sul database di prova in
+''' Guasti visti provando i lavori dall'avvio, sul database di prova in
 ''' modalità demo.
 ''' </summary>
 Public Class GuastiTests
@@ -17,7 +17,7 @@ Public Class GuastiTests
         TipoUtente = 1
     End Sub
 
-    ' Punto 1: i prezzi si arrotondano al centesimo (due cifre), non a multipli di 2.
+    ' I prezzi si arrotondano al centesimo (due cifre), non a multipli di 2.
     <Fact>
     Public Sub NuovoArticoloCostoPiuRicaricoDaIlPrezzoAlCentesimo()
         Conn.Execute("delete from tab_iva where codice=91")
@@ -36,7 +36,7 @@ Public Class GuastiTests
         Assert.Equal(1.98, CdblX(prezzo))
     End Sub
 
-    ' Punto 2: su un database nuovo parametriperpcB è vuoto; l'avvio vi mette le impostazioni vuote
+    ' Su un database nuovo parametriperpcB è vuoto; l'avvio vi mette le impostazioni vuote
     ' e l'elenco articoli arriva al registratore.
     <Fact>
     Public Sub TrasmettiElencoEcrSenzaImpostazioniPerPcSalvate()
@@ -48,7 +48,7 @@ Public Class GuastiTests
         Assert.Contains("IM,ECR32,'PANE CASERECCIO',0,0,1,250,0,0" & vbCrLf, ricevuto)
     End Sub
 
-    ' Punto 3: sul database nuovo l'amministratore ha il magazzino 1 e le causali di vendita e di
+    ' Sul database nuovo l'amministratore ha il magazzino 1 e le causali di vendita e di
     ' carico; la prima vendita dalla lista si chiude con la causale proposta e scarica il magazzino 1.
     <Fact>
     Public Sub PrimaVenditaDelDatabaseNuovoConLaCausaleDellUtente()
@@ -82,7 +82,7 @@ Public Class GuastiTests
         Assert.Equal(-1, CInt(Valore("select segno from storico where codice='VEN32' and tipomov=1")))
     End Sub
 
-    ' Punto 4: la fattura immediata dalla lista senza cliente non si salva.
+    ' La fattura immediata dalla lista senza cliente non si salva.
     <Fact>
     Public Sub FatturaSenzaClienteNonSiSalva()
         Sottocassan = 1
@@ -109,7 +109,7 @@ Public Class GuastiTests
         Assert.Equal(prima, CLng(Valore("select count(*) from fatturedati")))
     End Sub
 
-    ' Punto 5: ogni movimento di cassa sta nella colonna del suo tipo e la rimanenza ne tiene il segno.
+    ' Ogni movimento di cassa sta nella colonna del suo tipo e la rimanenza ne tiene il segno.
     <Fact>
     Public Sub GestioneCassaMetteOgniTipoNellaSuaColonna()
         Conn.Execute("delete from gestionecassanew")
@@ -139,7 +139,7 @@ Public Class GuastiTests
         Assert.Equal(Format(110D, SFormato), rimanenza)
     End Sub
 
-    ' Punto 6: Controllo prezzi modificati con la data iniziale elenca le variazioni da quel giorno.
+    ' Controllo prezzi modificati con la data iniziale elenca le variazioni da quel giorno.
     <Fact>
     Public Sub ControlloPrezziModificatiDallaData()
         Conn.Execute("delete from magazz where codice='PRZ32'")
@@ -158,7 +158,7 @@ Public Class GuastiTests
         Assert.Equal({Format(2D, SFormato) & " " & Format(2.3D, SFormatop)}, righe.ToArray)
     End Sub
 
-    ' Punto 7: il prezzo cambiato sulla scheda (J13) resta in magazzprezzimodificati, che Controllo
+    ' Il prezzo cambiato sulla scheda resta in magazzprezzimodificati, che Controllo
     ' prezzi modificati legge, e nella data di modifica prezzo dell'articolo.
     <Fact>
     Public Sub PrezzoCambiatoSullaSchedaResta()

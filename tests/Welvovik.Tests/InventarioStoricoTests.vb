@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Storico movimenti, inventario e ricerca contabile (issue 30): i comandi aperti dal menu come
+''' Storico movimenti, inventario e ricerca contabile: i comandi aperti dal menu come
 ''' fa il programma, sul database di prova in modalità demo.
 ''' </summary>
 Public Class InventarioStoricoTests
@@ -37,7 +37,7 @@ Public Class InventarioStoricoTests
         Return el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) Convert.ToString(c.Value)))).ToArray
     End Function
 
-    ' J23: le statistiche mensili contano gli scarichi al prezzo e i carichi al costo, ciascuno a sé.
+    ' Le statistiche mensili contano gli scarichi al prezzo e i carichi al costo, ciascuno a sé.
     <Fact>
     Public Sub StatisticheMensiliDelloStorico()
         Dim vendite As String() = Nothing, acquisti As String() = Nothing
@@ -49,7 +49,7 @@ Public Class InventarioStoricoTests
         Assert.Equal({"2026 3 " & Format(10, SFormato) & " " & Format(30, SFormato)}, acquisti)
     End Sub
 
-    ' J23: In griglia scarico porta i movimenti filtrati nella griglia di scarico della cassa, sommati con Raggruppa.
+    ' In griglia scarico porta i movimenti filtrati nella griglia di scarico della cassa, sommati con Raggruppa.
     <Fact>
     Public Sub InGrigliaScaricoRaggruppaIMovimenti()
         Conn.Execute("delete from vendite where descrizione like 'STATTEST%'")
@@ -61,7 +61,7 @@ Public Class InventarioStoricoTests
         Assert.Equal("1 5", Valore("select concat(tipooperazione,' ',round(sum(`quantità`))) from vendite where descrizione like 'STATTEST%' and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " group by tipooperazione"))
     End Sub
 
-    ' J23: Elimina movimenti toglie solo i movimenti filtrati, dopo la password dell'amministratore.
+    ' Elimina movimenti toglie solo i movimenti filtrati, dopo la password dell'amministratore.
     <Fact>
     Public Sub EliminaMovimentiTogleSoloIFiltrati()
         DalloStorico(Sub(st)
@@ -71,7 +71,7 @@ Public Class InventarioStoricoTests
         Assert.Equal(0L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=2")))
         Assert.Equal(2L, CLng(Valore("select count(*) from storico where descrizione like 'STATTEST%' and tipomov=1")))
     End Sub
-    ' J34: Import/Export anagrafiche da CSV: l'export scrive gli articoli filtrati, l'import
+    ' Import/Export anagrafiche da CSV: l'export scrive gli articoli filtrati, l'import
     ' aggiorna per codice i campi del file e crea gli articoli nuovi.
     <Fact>
     Public Sub ImportExportAnagraficheDaFileCSV()
@@ -96,7 +96,7 @@ Public Class InventarioStoricoTests
         Assert.Equal("INV30 DADO", Valore("select descrizione from magazz where codice='INV30B'"))
     End Sub
 
-    ' J73: Chiudi fatture salda sul conto le registrazioni selezionate contro il conto della
+    ' Chiudi fatture salda sul conto le registrazioni selezionate contro il conto della
     ' causale di chiusura e le segna chiuse; Escludi chiuse le toglie dal giornale.
     <Fact>
     Public Sub ChiudiFattureSaldaESegnaChiuse()
@@ -131,7 +131,7 @@ Public Class InventarioStoricoTests
         Assert.Equal(0, righeDopo)
     End Sub
 
-    ' J73: Import registrazione da fatture elettroniche zip: la fattura del fornitore crea la sua
+    ' Import registrazione da fatture elettroniche zip: la fattura del fornitore crea la sua
     ' anagrafica e la registrazione (totale in avere al fornitore, imponibile e iva in dare).
     <Fact>
     Public Sub ImportRegistrazioneDaFattureElettronicheZip()
@@ -162,7 +162,7 @@ Public Class InventarioStoricoTests
         Assert.Equal(22D, CDec(Valore("select importodare from contregistrazionidett where idregistrazione=" & idreg & " and codice='0116002'")))
     End Sub
 
-    ' J23: Invia transazioni Promoshop manda ogni scontrino filtrato con carta fidelity al servizio
+    ' Invia transazioni Promoshop manda ogni scontrino filtrato con carta fidelity al servizio
     ' punti all'indirizzo dell'impostazione UrlPromoshop (qui un ascolto su 127.0.0.1), con l'ora
     ' della vendita.
     <Fact>

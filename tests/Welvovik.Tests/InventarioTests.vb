@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Inventario e listini (issue 11) sul database di prova.
+''' Inventario e listini sul database di prova.
 ''' </summary>
 Public Class InventarioTests
 
@@ -20,7 +20,7 @@ Public Class InventarioTests
         Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,costo,prezzo1) values ('INVTEST2','INVTEST DADO','PZ',0,1,2)")
     End Sub
 
-    ' J33: Ok mostra in FrmElenco gli articoli filtrati, con quantità e giacenza.
+    ' Ok mostra in FrmElenco gli articoli filtrati, con quantità e giacenza.
     <Fact>
     Public Sub OkMostraLInventarioInElenco()
         Dim f As New FrmInventario
@@ -64,7 +64,7 @@ Public Class InventarioTests
         End Try
     End Sub
 
-    ' J33, riempimento rapido: le colonne si trovano con il nome della proprietà e il fornitore viene dall'anagrafica.
+    ' Riempimento rapido: le colonne si trovano con il nome della proprietà e il fornitore viene dall'anagrafica.
     <Fact>
     Public Sub RiempimentoRapidoMostraIlFornitore()
         Conn.Execute("delete from clienti where codice=99011")
@@ -88,7 +88,7 @@ Public Class InventarioTests
         Assert.Equal(3, fornitori.Count) ' due articoli e la riga del totale
     End Sub
 
-    ' J34: Importa solo prezzi da un file Excel aggiorna il prezzo per codice.
+    ' Importa solo prezzi da un file Excel aggiorna il prezzo per codice.
     <Fact>
     Public Sub ImportaSoloPrezziDaExcel()
         Dim file = Path.Combine(Path.GetTempPath(), "invtest-prezzi.xlsx")
@@ -108,7 +108,7 @@ Public Class InventarioTests
         Assert.Equal(2D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST2'")))
     End Sub
 
-    ' J35: Stampa > Stampa riepilogativa apre il riepilogo; Ok elenca gli articoli con esistenza.
+    ' Stampa > Stampa riepilogativa apre il riepilogo; Ok elenca gli articoli con esistenza.
     <Fact>
     Public Sub StampaRiepilogativaDalMenu()
         Dim id = CInt(Valore("select id from magazz where codice='INVTEST1'"))
@@ -133,7 +133,7 @@ Public Class InventarioTests
         Assert.False(esistenze.ContainsKey("INVTEST2")) ' senza scarichi
     End Sub
 
-    ' J37: Stampa > Regitro UTF elenca carichi e scarichi numerati e salva il progressivo.
+    ' Stampa > Regitro UTF elenca carichi e scarichi numerati e salva il progressivo.
     <Fact>
     Public Sub RegistroUtfNumeraIMovimenti()
         Conn.Execute("delete from utfprogressivi")
@@ -156,7 +156,7 @@ Public Class InventarioTests
         Assert.Equal(2, CInt(Valore("select progressivo from utfprogressivi")))
     End Sub
 
-    ' J38: Macro su archivi > Chiusura contabile di magazzino scrive giacenza e costo iniziali.
+    ' Macro su archivi > Chiusura contabile di magazzino scrive giacenza e costo iniziali.
     <Fact>
     Public Sub ChiusuraContabileDiMagazzino()
         Dim id = CInt(Valore("select id from magazz where codice='INVTEST1'"))
@@ -172,7 +172,7 @@ Public Class InventarioTests
         Assert.Equal(New Date(Today.Year, 1, 1), CDate(Valore("select datagiacenzainiziale from magazz where id=" & id)))
     End Sub
 
-    ' J39: Funzione Replace sostituisce il testo nella descrizione degli articoli filtrati.
+    ' Funzione Replace sostituisce il testo nella descrizione degli articoli filtrati.
     <Fact>
     Public Sub FunzioneReplaceSostituisceIlTesto()
         Dim f As New FrmInventario
@@ -190,7 +190,7 @@ Public Class InventarioTests
         Assert.Equal("INVTEST BULLONE", Valore("select descrizione from magazz where codice='INVTEST1'"))
         Assert.Equal("INVTEST DADO", Valore("select descrizione from magazz where codice='INVTEST2'"))
     End Sub
-    ' J36: Stampa > Catalogo Web scrive catalogohtml\index.html dal modello, con l'immagine dell'articolo.
+    ' Stampa > Catalogo Web scrive catalogohtml\index.html dal modello, con l'immagine dell'articolo.
     <Fact>
     Public Sub CatalogoWebScriveLaPagina()
         Dim cartella = My.Application.Info.DirectoryPath
@@ -310,7 +310,7 @@ Public Class InventarioTests
         Assert.Equal("INVTEST BULLONE", Valore("select descrizione from magazz where codice='INVTEST3'"))
         Assert.Equal(3.5D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST3'")))
     End Sub
-    ' J33, riepilogo per categoria: valore della giacenza a prezzo 1 per categoria, con il totale.
+    ' Riepilogo per categoria: valore della giacenza a prezzo 1 per categoria, con il totale.
     <Fact>
     Public Sub RiepilogoPerCategoria()
         Conn.Execute("update magazz set categoria='INVT' where codice like 'INVTEST%'")

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Righe della lista di carico (issue 32), dalla lista come la apre il programma:
+''' Righe della lista di carico, dalla lista come la apre il programma:
 ''' frmmenu → Carico → frmArticoloscarico. Articolo LISTARIGHE1.
 ''' </summary>
 <Collection("Vendita")>

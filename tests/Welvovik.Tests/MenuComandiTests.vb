@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' I comandi di frmmenu dell'issue 29 (listino clienti, planning, miglior prezzo di acquisto,
+''' I comandi di frmmenu (listino clienti, planning, miglior prezzo di acquisto,
 ''' parametri etichette, esportazioni e servizi), dal menu come li apre il programma.
 ''' </summary>
 <Collection("Menu")>

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Partitario, scadenzario e solleciti (issue 16, J66–J71) sul database di prova: anagrafiche 91601–91609.
+''' Partitario, scadenzario e solleciti sul database di prova: anagrafiche 91601–91609.
 ''' </summary>
 <Collection("Partitario")>
 Public Class PartitarioTests

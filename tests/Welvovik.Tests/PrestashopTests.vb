@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Prestashop (issue 20, J107): il database del negozio è indicato da assets\prestashop.ini; qui le sue
+''' Prestashop: il database del negozio è indicato da assets\prestashop.ini; qui le sue
 ''' tabelle ps_* stanno nel database di prova welvovik_test su 127.0.0.1.
 ''' </summary>
 Public Class PrestashopTests

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Comandi dei menu della lista di scarico e carico (issue 26), dalla lista come la apre il
+''' Comandi dei menu della lista di scarico e carico, dalla lista come la apre il
 ''' programma: frmmenu → Scarico-Emissione doc. (o Carico) → frmArticoloscarico → comando.
 ''' Articoli SCACOM*, causale 90011 (vendita), aliquota 90022.
 ''' </summary>

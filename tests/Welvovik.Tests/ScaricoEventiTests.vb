@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Eventi della lista di scarico e della cassa touch (issue 27), dalla lista come la apre il
+''' Eventi della lista di scarico e della cassa touch, dalla lista come la apre il
 ''' programma: frmmenu → Scarico-Emissione doc. → frmArticoloscarico → comando. Articoli SCEV*,
 ''' aliquota 90022, causale di vendita 1 (quella del database nuovo).
 ''' </summary>

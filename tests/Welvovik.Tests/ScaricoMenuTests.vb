@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Comandi di menu della lista di scarico (issue 25), aperta come fa il programma: frmmenu,
+''' Comandi di menu della lista di scarico, aperta come fa il programma: frmmenu,
 ''' Scarico-Emissione doc., la lista, il comando. Articolo SCMTEST1, causale 90011.
 ''' </summary>
 Public Class ScaricoMenuTests

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Servizio (issue 20): copie di sicurezza, adegua archivi, elimina null, macro su archivi,
+''' Servizio: copie di sicurezza, adegua archivi, elimina null, macro su archivi,
 ''' azzeramenti, invio email e presenze personale, dai comandi di frmmenu sul database di prova.
 ''' </summary>
 Public Class ServizioTests

@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Le maschere comuni (issue 6): l'elenco dei risultati, la scelta con F2 e la casella TestoG.
+''' Le maschere comuni: l'elenco dei risultati, la scelta con F2 e la casella TestoG.
 ''' </summary>
 Public Class SharedFormsTests
 

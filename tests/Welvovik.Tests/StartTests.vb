@@ -2,7 +2,7 @@ Imports System.IO
 Imports Welvovik
 
 ''' <summary>
-''' L'avvio (issue 5): connessione da parametrimysql.txt, parametri, accesso e controlli di licenza,
+''' L'avvio: connessione da parametrimysql.txt, parametri, accesso e controlli di licenza,
 ''' sul database di prova in modalità demo.
 ''' </summary>
 Public Class StartTests

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Tabelle, parametri, utenti e accessi (issue 19, J87–J97) sul database di prova in modalità demo.
+''' Tabelle, parametri, utenti e accessi sul database di prova in modalità demo.
 ''' </summary>
 Public Class TabelleTests
 

@@ -7,7 +7,7 @@ Imports Welvovik
 
 ''' <summary>
 ''' La finestra di riga (FrmArticolovendita) e la chiusura della vendita (FrmArticoloScaricoUscita),
-''' issue 28, aperte come fa il programma: frmmenu, Scarico-Emissione doc., la lista, il codice e
+''' aperte come fa il programma: frmmenu, Scarico-Emissione doc., la lista, il codice e
 ''' Ricerca (la riga) o Scarico F9 (la chiusura). Articolo VRTEST1, clienti 92801 e 92802.
 ''' </summary>
 Public Class VenditaRigaTests

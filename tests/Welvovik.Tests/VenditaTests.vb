@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Lista di scarico e carico frmArticoloscarico (issue 10, J14–J22) sul database di prova:
+''' Lista di scarico e carico frmArticoloscarico sul database di prova:
 ''' articoli VENDTEST*, causali 90001 (scarico) e 90002 (carico), fornitore 90201.
 ''' </summary>
 <Collection("Vendita")>

@@ -1,5 +1,5 @@
-// Stand-in for Microsoft.Office.Interop.Excel (the Excel COM host): the members Welvovik calls
-// (scope/deps.md §3), reading and writing real .xlsx files through ClosedXML and .xls files through
+// Stand-in for Microsoft.Office.Interop.Excel (the Excel COM host): the members Welvovik calls,
+// reading and writing real .xlsx files through ClosedXML and .xls files through
 // ExcelDataReader. ExportAsFixedFormat writes the used cells as a PDF table; PrintOutEx hands that
 // PDF to the printer stand-in (Stampante).
 using System;

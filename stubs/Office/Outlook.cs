@@ -1,5 +1,5 @@
-// Stand-in for Microsoft.Office.Interop.Outlook (the Outlook COM host): the members Welvovik calls
-// (scope/deps.md §3). A mail item is sent through System.Net.Mail with the SMTP settings of the
+// Stand-in for Microsoft.Office.Interop.Outlook (the Outlook COM host): the members Welvovik calls.
+// A mail item is sent through System.Net.Mail with the SMTP settings of the
 // program's configuration (system.net/mailSettings of the .config file); the one account of the
 // session is the sender address found there.
 using System;

@@ -1,5 +1,5 @@
-// Stand-in for Microsoft.Office.Interop.Word (the Word COM host): the members Welvovik calls
-// (scope/deps.md §3). A document is a .docx edited in memory through DocumentFormat.OpenXml:
+// Stand-in for Microsoft.Office.Interop.Word (the Word COM host): the members Welvovik calls.
+// A document is a .docx edited in memory through DocumentFormat.OpenXml:
 // find/replace over the body, tables and cells, SaveAs, PDF export of its text, print to the
 // printer stand-in.
 using System;

@@ -1,3 +1,3 @@
-' Avviso mostrato da AvviaAnteprima (Module1.6) su un thread a parte mentre parte il programma di anteprima.
+' Avviso mostrato da AvviaAnteprima (Module1.MastrinoFifo) su un thread a parte mentre parte il programma di anteprima.
 Public Class FrmAnteprima
 End Class

@@ -26,7 +26,7 @@ Partial Public Class frmArticoloscarico
         End If
         RiempiGrigliaVendite()
         coloreSottocassa()
-        panel_basso.Controls.Add(quaredor_label) ' fidelity points beside crai_label (frmArticoloscarico.17)
+        panel_basso.Controls.Add(quaredor_label) ' fidelity points beside crai_label (frmArticoloscarico.BolleFidelity)
         tipopagamento.SelectedIndex = 0 ' Contante (register key 1T, the sale's tipopagamento) until another is chosen
     End Sub
 

@@ -28,7 +28,7 @@ Public Class DocumentiTests
                      "(1," & Cassan & ",91,'DOC1','ARTICOLO 22',2,12.20,922),(1," & Cassan & ",91,'DOC2','ARTICOLO 10',1,11,910)")
     End Sub
 
-    ' frmfattura come lo aprono Fattura immediata / Fattura diff. della lista (frmArticoloscarico.7/.8)
+    ' frmfattura come lo aprono Fattura immediata / Fattura diff. della lista (frmArticoloscarico.FatturaBolletta/.FatturaDifferita)
     Private Function Documento(provenienza As String) As frmfattura
         FlagProvenienza = provenienza
         Dim db As New DBWelvovik

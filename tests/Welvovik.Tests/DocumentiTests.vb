@@ -23,6 +23,7 @@ Public Class DocumentiTests
         Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('IMMEDIATA',41,'T',0,1),('DIFFERITA',7,'T',0,1)")
         Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where codcliente=90201)")
         Conn.Execute("delete from fatturedati where codcliente=90201")
+        Conn.Execute("delete from partitarioclienti where codcliente=90201")
         Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=91")
         Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, codice, descrizione, `quantità`, prezzo_unitario, aliquota) values " &
                      "(1," & Cassan & ",91,'DOC1','ARTICOLO 22',2,12.20,922),(1," & Cassan & ",91,'DOC2','ARTICOLO 10',1,11,910)")

@@ -113,6 +113,7 @@ Public Class Guasti4Tests
     <Fact>
     Public Sub CartaFidelityScrittaNellaListaResta()
         Conn.Execute("update parametrigenerali set prefissocodicebarrefidelity='29', puntiassegnati=10")
+        Conn.Execute("delete from fidelity where barcode='2900000000013'")
         Conn.Execute("delete from fidelityanagrafica where barcode='2900000000013'")
         Conn.Execute("insert into fidelityanagrafica (barcode, telefono) values ('2900000000013', '3330000000')")
         Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)

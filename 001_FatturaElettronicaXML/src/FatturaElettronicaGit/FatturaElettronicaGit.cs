@@ -36,7 +36,16 @@ namespace FatturaElettronicaGit
 
         public bool RiempiFatturaOrdinariaGit(FatturaElettronicaXML.Fattura fattura)
         {
-            if ((fattura.SoggettoEmittente == true ? fattura.CedentePrestatore : fattura.CessionarioCommittente).AnagraficaPubblicaAmministrazione)
+            FatturaElettronicaXML.Anagrafica Cedente = fattura.CedentePrestatore;
+            FatturaElettronicaXML.Anagrafica Cessionario = fattura.CessionarioCommittente;
+            // When SoggettoEmittente is true the two parties swap roles. Cedente and Cessionario
+            // are used from here on; the issuer block below still reads fattura.CedentePrestatore.
+            if (fattura.SoggettoEmittente == true)
+            {
+                Cedente = fattura.CessionarioCommittente;
+                Cessionario = fattura.CedentePrestatore;
+            }
+            if (Cessionario.AnagraficaPubblicaAmministrazione)
             {
                 FatturaGit = FatturaOrdinaria.CreateInstance(Instance.PubblicaAmministrazione);
             }
@@ -62,15 +71,6 @@ namespace FatturaElettronicaGit
 
             header.DatiTrasmissione.ProgressivoInvio = fattura.ProgressivoInvio.ToString();
             header.DatiTrasmissione.CodiceDestinatario = fattura.ProgressivoInvio.ToString();
-            FatturaElettronicaXML.Anagrafica Cedente = fattura.CedentePrestatore;
-            FatturaElettronicaXML.Anagrafica Cessionario = fattura.CessionarioCommittente;
-            // When SoggettoEmittente is true the two parties swap roles. Cedente and Cessionario
-            // are used from here on; the issuer block below still reads fattura.CedentePrestatore.
-            if (fattura.SoggettoEmittente == true)
-            {
-                Cedente = fattura.CessionarioCommittente;
-                Cessionario = fattura.CedentePrestatore;
-            }
             // A missing recipient code with a PEC address present becomes "0000000". This value is
             // written back into the caller's object, so the input fattura is changed by this call.
             if (string.IsNullOrEmpty(fattura.CessionarioCommittente.CodiceDestinatario) & !string.IsNullOrEmpty(fattura.CessionarioCommittente.PEC))

@@ -165,7 +165,6 @@ Public Class DocumentiTests
 
     <Fact>
     Public Sub Scadenze_RateNelPartitario()
-        Conn.Execute("delete from partitarioclienti where codcliente=90201")
         Conn.Execute("delete from pagamento where codice=9201")
         Conn.Execute("insert into pagamento (codice, descrizione, nrate, tiposcadenza1, scadenzagg, decorrenza, frequenza, contanti) values (9201,'DUE RATE',2,0,30,60,30,0)")
         Conn.Execute("update clienti set modpag=9201 where codice=90201")

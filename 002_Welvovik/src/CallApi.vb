@@ -81,10 +81,12 @@ Public Class CallApi
         smtp.EnableSsl = True
         smtp.Port = parametriMail.PortaUscita
         smtp.Host = parametriMail.ServerUscita
-        smtp.Send(mail)
-
-        ' Disposing the message also releases the open handle on the attached file.
-        mail.Dispose() : smtp.Dispose()
+        Try
+            smtp.Send(mail)
+        Finally
+            ' Disposing the message also releases the open handle on the attached file.
+            mail.Dispose() : smtp.Dispose()
+        End Try
 
     End Sub
 End Class

@@ -21,6 +21,7 @@ Public Class CausaleMovimento
             Me.segno1 = 0
             Me.magazzino2 = 0
             Me.segno2 = 0
+            Rs.Close()
             Exit Sub
         End If
         Me.tipomovimento = Rs.Fields("Tipomovimento").Value

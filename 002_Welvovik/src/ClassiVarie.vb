@@ -39,9 +39,15 @@ Public Class ClassiVarie
         Dim rs2 As ADODB.Recordset = New ADODB.Recordset
         Using DB As New Welvovik0.DBWelvovik
             Dim LIdDelete As New List(Of Integer)
+            Dim LCodiciVisti As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             rs.Open("select * from magazz", Conn, 3, 3)
             Do Until rs.EOF
-                If Trim(rs("codicebarre").Value.ToString) <> "" Then
+                ' The static snapshot still shows a code that an earlier row has already cleared
+                ' from this one, so a code seen before is treated as blank.
+                Dim CodiceRiga As String = rs("codicebarre").Value.ToString
+                If LCodiciVisti.Contains(Trim(CodiceRiga)) Then CodiceRiga = ""
+                If Trim(CodiceRiga) <> "" Then
+                    LCodiciVisti.Add(Trim(CodiceRiga))
                     Conn.Execute("update magazz set codicebarre='' where codicebarre='" & Rp(rs("codicebarre").Value) & "' and id<>" & rs("id").Value)
                     rs2.Open("select * from articolibarre where idarticolo=" & rs("id").Value & " and codicebarre='" & Rp(rs("codicebarre").Value) & "'", Conn, 3, 3)
                     ' A freshly opened recordset at BOF is empty, so the article has no row for
@@ -61,7 +67,7 @@ Public Class ClassiVarie
                 End If
                 ' This runs for blank barcodes too. Only the first row of another article with the
                 ' same code is queued here; the grouped pass below handles any further duplicates.
-                rs2.Open("Select * from articolibarre where idarticolo<>" & rs("id").Value & " and codicebarre='" & Rp(rs("codicebarre").Value) & "'", Conn, 3, 3)
+                rs2.Open("Select * from articolibarre where idarticolo<>" & rs("id").Value & " and codicebarre='" & Rp(CodiceRiga) & "'", Conn, 3, 3)
                 If Not rs2.EOF Then
                     LIdDelete.Add(rs2("id").Value)
                 End If
@@ -266,9 +272,12 @@ Public Class ClassiVarie
 
     Public Sub EsportaExcel(dgv As DataGridView, NomeFile As String)
         Dim oXL As Excel.Application = New Excel.Application()
+        Dim oWB As Excel.Workbook = Nothing
+        Dim oSheet As Excel.Worksheet = Nothing
+        Try
         oXL.Visible = False
-        Dim oWB As Excel.Workbook = oXL.Workbooks.Add
-        Dim oSheet As Excel.Worksheet = oWB.Sheets(1)
+        oWB = oXL.Workbooks.Add
+        oSheet = oWB.Sheets(1)
         ' Excel cells are 1-based; row 1 holds the headers and grid rows start at row 2.
         For c As Integer = 0 To dgv.Columns.Count - 1
             oSheet.Cells(1, c + 1) = dgv.Columns(c).HeaderText
@@ -285,7 +294,8 @@ Public Class ClassiVarie
         oWB.SaveAs(My.Application.Info.DirectoryPath & "\temp.xlsx")
         FileCopy(My.Application.Info.DirectoryPath & "\temp.xlsx", NomeFile)
 
-        oWB.Close(False)
+        Finally
+        If oWB IsNot Nothing Then oWB.Close(False)
         oXL.Quit()
 
         ' Rilascia le risorse COM esplicitamente
@@ -293,6 +303,7 @@ Public Class ClassiVarie
         ' Objects are released innermost first, after Quit.
         ReleaseObject(oWB)
         ReleaseObject(oXL)
+        End Try
     End Sub
     Private Sub ReleaseObject(ByVal obj As Object)
         Try
@@ -522,9 +533,9 @@ Public Class ClassiVarie
                         If vend.Magazz IsNot Nothing Then storico.costou = vend.Magazz.Costo
                     End If
 
-                    ' This is the cost that ends up in costou. Only with CostoMedioStorico,
+                    ' With CostoMedioStorico this is the cost that ends up in costou. Only with
                     ' TipoCodiceBarre 0 and a code other than 00000 is it the FIFO cost, or the
-                    ' article cost when that is 0; in every other case it is 0.
+                    ' article cost when that is 0; otherwise it is 0.
                     Dim costouStoricoDad = 0D
                     If vend.Magazz IsNot Nothing AndAlso vend.Magazz.Codice <> "00000" Then
                         Dim costouStoricoDa As Decimal = 0D
@@ -537,7 +548,7 @@ Public Class ClassiVarie
                             costouStoricoDad = costouStoricoDa
                         End If
                     End If
-                    storico.costou = costouStoricoDad
+                    If ParametriObj.CostoMedioStorico Then storico.costou = costouStoricoDad
                     DB.Storicos.Add(storico)
                     ' Each line is saved on its own, so an exception on a later line leaves the
                     ' earlier lines' stock and history written.

@@ -1,4 +1,5 @@
 Imports Newtonsoft.Json
+Imports System.Text.RegularExpressions
 
 Namespace Desktop
 Public Class ServiziTCP
@@ -9,7 +10,7 @@ Public Class ServiziTCP
         Dim risultato As String = ""
         Try
 
-            SendKeys.SendWait(filtro.CodiceBarre & "{ENTER}")
+            SendKeys.SendWait(EscapeSendKeys(filtro.CodiceBarre) & "{ENTER}")
 
             Dim numero As Integer = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = Sottocassan).Count()
             risultato = numero
@@ -17,11 +18,17 @@ Public Class ServiziTCP
             Return risultato
         Catch ex As Exception
             Dim err As String = ex.Message
+            Throw
         End Try
 
 
     End Function
 
+
+    Private Function EscapeSendKeys(ByVal testo As String) As String
+        If testo Is Nothing Then Return testo
+        Return Regex.Replace(testo, "[+^%~(){}\[\]]", "{$0}")
+    End Function
 
     Public Function NumeroRigheVendita(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
 
@@ -34,6 +41,7 @@ Public Class ServiziTCP
             Return risultato
         Catch ex As Exception
             Dim err As String = ex.Message
+            Throw
         End Try
 
 

@@ -38,10 +38,10 @@ Public Class Vendita
             ' The fixed discount comes off first, then the percentages compound: 100 less 10, then
             ' 10% and 5%, gives 90 × 0.9 × 0.95 = 76.95.
             Tot = Me.Prezzo - Me.ScontoValore
-            Tot = Tot * (1 - Me.Sconto1 / 100)
-            Tot = Tot * (1 - Me.Sconto2 / 100)
-            Tot = Tot * (1 - Me.Sconto3 / 100)
-            Tot = Tot * (1 - Me.Sconto4 / 100)
+            Tot = Tot * (1 - CDec(Me.Sconto1) / 100)
+            Tot = Tot * (1 - CDec(Me.Sconto2) / 100)
+            Tot = Tot * (1 - CDec(Me.Sconto3) / 100)
+            Tot = Tot * (1 - CDec(Me.Sconto4) / 100)
             ' Halves round away from zero, so 2.345 gives 2.35, not 2.34.
             Return Math.Round(Tot, 2, MidpointRounding.AwayFromZero)
         End Get

@@ -49,7 +49,7 @@ Public Class ECRPrinter
             Dim response(1023) As Byte
             ' Blocks until the register sends data or closes the connection.
             Dim bytesRead As Integer = Stream.Read(response, 0, response.Length)
-            Dim receivedSignal As Byte = XON
+            Dim receivedSignal As Byte = If(bytesRead > 0, response(0), CByte(0))
 
             If receivedSignal = XON Then
                 Console.WriteLine("Registratore pronto (XON ricevuto).")

@@ -61,6 +61,7 @@ Public Class EtichettaPDF
         Dim writer As New PdfWriter(pathOutput)
         Dim pdfDoc As New PdfDocument(writer)
         Dim doc As New Document(pdfDoc, PageSize.A4)
+        Try
         Dim font As PdfFont = PdfFontFactory.CreateFont("Helvetica")
         Dim fontBold As PdfFont = PdfFontFactory.CreateFont("Helvetica-Bold")
         Dim canvas As New PdfCanvas(pdfDoc.AddNewPage())
@@ -141,9 +142,11 @@ Public Class EtichettaPDF
         End If
 
 
+        Finally
         ' Closing the document writes the PDF and closes the output file. Without it, the file is
         ' left incomplete.
         doc.Close()
+        End Try
 
     End Sub
 

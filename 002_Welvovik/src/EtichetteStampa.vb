@@ -130,10 +130,12 @@ Public Class EtichetteStampa
                         ' Thirteen characters get an EAN-13 image 20 points high. Any other length
                         ' falls back to Code 128C.
                         If Lista(x).Codice.ToString.Length = 13 Then
-                            If Not IsNothing(mylibreria.Barcodeean13(Lista(x).Codice)) Then
+                            Using imgEan As Image = mylibreria.Barcodeean13(Lista(x).Codice)
+                            If Not IsNothing(imgEan) Then
 
-                                e.Graphics.DrawImage(mylibreria.Barcodeean13(Lista(x).Codice), x_col, y_col, _parametri.Larghezza, 20)
+                                e.Graphics.DrawImage(imgEan, x_col, y_col, _parametri.Larghezza, 20)
                             End If
+                            End Using
                             y_col = y_col + 20
                         Else
 
@@ -193,6 +195,7 @@ Public Class EtichetteStampa
 
 
                     e.Graphics.DrawString(txt, MyFont, System.Drawing.Brushes.Black, New Rectangle(x_col, y_col, CInt((_parametri.DistanzaColonne - 5) * dimrect), CInt(hrighe)))
+                    MyFont.Dispose()
                     y_col = CInt(y_col + hrighe)
                 End If
             Next
@@ -218,6 +221,7 @@ Public Class EtichetteStampa
                 ' the price is drawn after them.
                 e.Graphics.FillRectangle(Brushes.White, rect)
                 e.Graphics.DrawString(txt, MyFont, System.Drawing.Brushes.Black, r, sFormato)
+                MyFont.Dispose()
 
             End If
 
@@ -237,6 +241,7 @@ Public Class EtichetteStampa
 
                 e.Graphics.FillRectangle(Brushes.White, rect)
                 e.Graphics.DrawString(txt, MyFont, System.Drawing.Brushes.Black, r, sFormato)
+                MyFont.Dispose()
 
             End If
 
@@ -250,6 +255,7 @@ Public Class EtichetteStampa
                     Dim r As New RectangleF(CInt(b_col + _parametri.Logo_x), CInt(b_riga + _parametri.Logo_y), _parametri.Logo_w, CSng(img1.Size.Height * _parametri.Logo_w / img1.Size.Width))
 
                     e.Graphics.DrawImage(img1, r)
+                    img1.Dispose()
                 End If
 
             End If
@@ -279,6 +285,7 @@ Public Class EtichetteStampa
         If Not IO.File.Exists(nomefile) Then Exit Sub
         dimrect = 2.834645572662354
         FileOpen(file1, nomefile, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+        Try
         Input(file1, in1)
         ' Margins and distances are stored unscaled and scaled at print time. Positions further
         ' down are scaled here.
@@ -381,7 +388,9 @@ Public Class EtichetteStampa
             Input(file1, in1)
             _parametri.d_prezzoBarrato = CInt(CdblX(in1))
         End If
+        Finally
         FileClose(file1)
+        End Try
 
 
 

@@ -250,7 +250,9 @@ Partial Public Class frmFatturaRichiamaRistampa
                 elenco.griglia.Item("id", numcolonna).Value = recCausale!idnumber
                 elenco.griglia.Item("DataDoc", numcolonna).Value = Format(recCausale!DataDoc, "d")
                 elenco.griglia.Item("NumDoc", numcolonna).Value = recCausale!nfattura_completo
-                elenco.griglia.Item("anagrafica", numcolonna).Value = recClienti!ragione & " " & recClienti!ragione2
+                If Not recClienti.BOF Then
+                    elenco.griglia.Item("anagrafica", numcolonna).Value = recClienti!ragione & " " & recClienti!ragione2
+                End If
                 elenco.griglia.Item("descrizione", numcolonna).Value = "Documento con articoli modificati. Eseguire Salva Documento in Ristampa"
             Else
                 ' BOF on a freshly opened recordset means no client row matched codcliente.

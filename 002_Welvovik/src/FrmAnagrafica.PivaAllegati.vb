@@ -51,13 +51,18 @@ Partial Public Class FrmAnagrafica
             Dim barcodebitmap0 As Bitmap = ibanB.Write(iban.Text)
             ' The QR image is copied into a new Bitmap before being shown.
             Dim barcodebitmap As Bitmap = New Bitmap(barcodebitmap0)
+            barcodebitmap0.Dispose()
 
             Dim NewWidth As Integer = CInt(barcodebitmap.Width * 0.8)
             Dim NewHeight As Integer = CInt(barcodebitmap.Height * 0.8)
             Dim resizedBitmap As New Bitmap(NewWidth, NewHeight)
             Dim resizedGraphics = Graphics.FromImage(resizedBitmap)
+            resizedGraphics.Dispose()
+            resizedBitmap.Dispose()
 
+            Dim previousImage As Image = Me.ibanimage.Image
             Me.ibanimage.Image = barcodebitmap
+            If previousImage IsNot Nothing Then previousImage.Dispose()
         End If
     End Sub
 
@@ -113,7 +118,14 @@ Partial Public Class FrmAnagrafica
         Dim address As String = String.Empty
         ' The first two characters go as the country and the rest as the number. valid, nome and
         ' address are read afterwards as the results.
-        Dim returnDate As Date = clientEU.checkVat(Mid(PIVA, 1, 2), Mid(PIVA, 3), valid, nome, address)
+        Dim returnDate As Date
+        Try
+            returnDate = clientEU.checkVat(Mid(PIVA, 1, 2), Mid(PIVA, 3), valid, nome, address)
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, vbExclamation)
+            Return
+        End Try
         Me.Cursor = Cursors.Default
         If valid = True Then
             MsgBox(nome & vbNewLine & address, vbInformation)
@@ -194,7 +206,7 @@ Partial Public Class FrmAnagrafica
     End Sub
     Private Sub Elencoaccount_KeyDown(ByVal sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles elencoaccount.KeyDown
         If e.KeyCode = vbKeyDelete Then
-            If Not IsNothing(elencoaccount.CurrentRow) Then
+            If Not IsNothing(elencoaccount.CurrentRow) AndAlso Not elencoaccount.CurrentRow.IsNewRow Then
 
                 If MsgBox("Eliminare la riga corrente?", vbYesNo + vbQuestion) = vbYes Then
                     ' The delete is limited to this table, because ids of attachments linked to
@@ -229,9 +241,11 @@ Partial Public Class FrmAnagrafica
         Rs1.Fields("tabellacollegata").Value = MyTabella
 
         If Not IsNothing(elencoaccount.CurrentCell.Value) Then
-            ' Only the edited column is written. Every dot in the value becomes a comma, in text
-            ' as well as numbers.
-            Rs1.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = elencoaccount.CurrentCell.Value.ToString.Replace(".", ",")
+            ' Only the edited column is written. Every dot in the value becomes a comma, except in
+            ' the description text.
+            Dim valore As String = elencoaccount.CurrentCell.Value.ToString
+            If elencoaccount.Columns(e.ColumnIndex).Name.ToUpper <> "DESCRIZIONE" Then valore = valore.Replace(".", ",")
+            Rs1.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = valore
         End If
         Rs1.Update()
         Rs1.Close()
@@ -322,7 +336,7 @@ Partial Public Class FrmAnagrafica
                 End If
             Else
                 'Help Salva File
-                OpenFileDialog1.ShowDialog()
+                If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 Dim filesel As String = OpenFileDialog1.FileName
                 Dim nomefile As String = OpenFileDialog1.SafeFileName
                 ' The method stops unless the chosen path names an existing file.
@@ -352,6 +366,7 @@ Partial Public Class FrmAnagrafica
         ' Each dropped file gets its own new record, and the record's id is then used in the
         ' copied file name.
         For Each File As String In MyDroppedFiles
+            If Not System.IO.File.Exists(File) Then Continue For
             Dim rs1 As New ADODB.Recordset
             rs1.Open("select * from documentiallegati", Conn, 3, 3)
             Dim trovato As Boolean = True
@@ -365,7 +380,7 @@ Partial Public Class FrmAnagrafica
             rs1.Update()
             rs1.Close()
 
-            rs1.Open("select * from documentiallegati order by id desc limit 1", Conn, 3, 3)
+            rs1.Open("select last_insert_id() as id", Conn, 3, 3)
             Dim iddocumentiallegati As Object = rs1.Fields("id").Value
             rs1.Close()
 
@@ -402,17 +417,17 @@ Partial Public Class FrmAnagrafica
         Dim elenco = New List(Of String)
 
         ' Only a 10-character entry is tried. A digit 0-9 is inserted before each of the 10
-        ' characters, giving 100 candidates.
+        ' characters or appended after the last, giving 110 candidates.
         If partitaiva.Text.Length = 10 Then
             Dim ripetizione As Int32
             Dim cifra As Int32
 
-            For ripetizione = 1 To 10
+            For ripetizione = 1 To 11
                 For cifra = 0 To 9
                     Dim partivastring As String = Microsoft.VisualBasic.Left(partitaiva.Text, ripetizione - 1) & cifra & Mid(partitaiva.Text, ripetizione)
                     ' Inserting a digit next to an equal digit gives the same string twice, and
-                    ' both copies are added.
-                    If CON_CF_PI(partivastring) = True Then
+                    ' only one copy is added.
+                    If CON_CF_PI(partivastring) = True AndAlso Not elenco.Contains(partivastring) Then
                         elenco.Add(partivastring)
                     End If
                 Next

@@ -176,6 +176,7 @@ Partial Public Class FrmAnagrafica
         adoRs.Open("Select * from clienti where codice=" & CdblX(codice.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If adoRs.BOF Then
             MsgBox("Salvare la scheda prima di inserire le destinazioni", vbInformation)
+            adoRs.Close()
             Exit Sub
         End If
         adoRs.Close()
@@ -198,6 +199,7 @@ Partial Public Class FrmAnagrafica
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        If grigliaDestinazioni.CurrentRow Is Nothing Then Exit Sub
         If MsgBox("Eliminare la riga corrente?", CType(vbYesNo + vbQuestion, MsgBoxStyle)) = vbNo Then
             Exit Sub
         End If
@@ -230,6 +232,7 @@ Partial Public Class FrmAnagrafica
         If Not adoRs.BOF Then
             riga1.Text = adoRs.Fields("Riga1").Value
         End If
+        adoRs.Close()
 
 
     End Sub
@@ -394,7 +397,6 @@ Partial Public Class FrmAnagrafica
         adoRs.Fields("Operatore").Value = Operatore.Text
         adoRs.Update()
         adoRs.Close()
-        idintervento.Text = 1
         idintervento.Text = ""
         ' With idintervento empty, the next save inserts a new intervention.
         data.Text = ""
@@ -466,6 +468,7 @@ Partial Public Class FrmAnagrafica
             adoRs.Close()
         Else
             ' An id with no record clears the fields on the interventions tab.
+            adoRs.Close()
             puliscicampi(TabPage4)
         End If
     End Sub

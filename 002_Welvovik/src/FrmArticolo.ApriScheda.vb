@@ -25,6 +25,7 @@ Partial Public Class FrmArticolo
         Dim rstiva As New ADODB.Recordset
         rstiva.Open("Select * from tab_iva where codice=" & CdblX(codiceIva.Text), Conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         If rstiva.EOF = False Then descrIva.Text = rstiva("Descrizione").Value
+        rstiva.Close()
     End Sub
 
     Private Sub Scaffale_GotFocus(sender As System.Object, e As System.EventArgs) Handles Scaffale.GotFocus
@@ -45,6 +46,7 @@ Partial Public Class FrmArticolo
             customSource.Add(NullotoVuoto(MyRs(MystrCodice).Value))
             MyRs.MoveNext()
         Loop
+        MyRs.Close()
         MyTextbox.AutoCompleteCustomSource = customSource
 
     End Sub
@@ -173,7 +175,7 @@ Partial Public Class FrmArticolo
                 .Item("descrizione", i).Value = rsg("descrizione").Value
                 .Item("quantità", i).Value = Format(rsg("quantità").Value, "0.#######")
                 ' The "Costo" column is quantity times unit cost; for example, 2.5 * 4 = 10.
-                .Item("prezzo", i).Value = Format(rsg("quantità").Value * rsg("costo").Value, Sformato)
+                .Item("prezzo", i).Value = Format(rsg("quantità").Value * Nulloto0(rsg("costo").Value), Sformato)
                 .Item("um", i).Value = rsg("um1").Value
                 rsg.MoveNext()
             End With
@@ -211,7 +213,7 @@ Partial Public Class FrmArticolo
             .Columns("descrizione").DefaultCellStyle.BackColor = Color.LightGray
             .Columns("um").DefaultCellStyle.BackColor = Color.LightGray
             .Columns("prezzo").DefaultCellStyle.BackColor = Color.LightGray
-            grigliaricettedett.ReadOnly = True
+            GrigliaRicetteDi.ReadOnly = True
             LeggilarghezzaColonne(GrigliaRicetteDi)
         End With
         ' Where-used list: rows are the articles whose bill of materials contains this article as
@@ -393,7 +395,9 @@ Partial Public Class FrmArticolo
                         On Error Resume Next
                         Using fs As System.IO.FileStream =
                            New System.IO.FileStream(PercorsoArchivio & "\docum\" & documentofile.Text, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                            PictureBox1.Image = System.Drawing.Bitmap.FromStream(fs)
+                            Using img As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+                                PictureBox1.Image = New System.Drawing.Bitmap(img)
+                            End Using
                         End Using
                         On Error GoTo 0
                     End If

@@ -158,6 +158,7 @@ Partial Public Class FrmArticolo
             End If
 
         End If
+        rs.Close()
 
     End Sub
 
@@ -206,6 +207,7 @@ Partial Public Class FrmArticolo
         If Not rs.EOF Then
             categoria_desc.Text = rs!Descrizione
         End If
+        rs.Close()
     End Sub
 
 

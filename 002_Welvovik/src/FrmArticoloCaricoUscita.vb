@@ -45,8 +45,8 @@ Public Class FrmArticoloCaricoUscita
         r.Open("select * from clienti where codice=" & CdblX(idanagrafica.Text), Conn, 3, 3)
         If r.BOF = False Then
             Dim fr As New FrmAnagrafica
-            fr.ShowDialog()
             fr.codice.Text = idanagrafica.Text
+            fr.ShowDialog()
             fr.Dispose()
         Else
             Dim fr As New FrmAnagrafica
@@ -103,6 +103,7 @@ Public Class FrmArticoloCaricoUscita
         Else
             DescrizioneMovimento.Text = ""
         End If
+        r.Close()
     End Sub
 
 
@@ -251,6 +252,8 @@ Public Class FrmArticoloCaricoUscita
                 For Each myrowpos As Vendita In Lista
                     ProgressBar1.Value += 1
                     mystr = myrowpos.Descrizione
+                    razien(1) = 0
+                    razien(2) = 0
                     ' Runs once for each warehouse set on the movement code. Each pass updates the
                     ' article, adds its own invoice detail row and, when enabled, its own history
                     ' row. A second warehouse of 0 skips the second pass.
@@ -264,14 +267,15 @@ Public Class FrmArticoloCaricoUscita
                             ' proportion to each line's unit cost. For example, 122 to spread at
                             ' 22% gives 100 net; with 1000 goods excluding VAT that is 0.1 per
                             ' unit of cost, so a line costing 50 gets 5 and ends at 55.
-                            importoriparto = (CdblX(speseripartite.Text) / (1 + (Parametri!codiceivadefault.Value / 100))) / CdblX(myform.Totaleivaesclusa.Text) * costounitarioIniziale
+                            importoriparto = (CdblX(speseripartite.Text) / (1 + (CercaCodiceIva(Parametri!codiceivadefault.Value) / 100))) / CdblX(myform.Totaleivaesclusa.Text) * costounitarioIniziale
                             'costo unitario con ripartizione
                             costounitarioFinale = Arrot(costounitarioIniziale + importoriparto, NDecC, 0)
                         Else
                             ' With no goods total excluding VAT on the calling form, nothing is
                             ' spread and this is the final cost. Spreading here would divide by
                             ' zero.
-                            costounitarioFinale = (myrowpos.Prezzo_Unitario - myrowpos.Pfuvalore) * (1 - (myrowpos.Sconto1 / 100)) * (1 - (myrowpos.Sconto2 / 100)) * (1 - (Nulloto0(myrowpos.Sconto3) / 100)) * (1 - (Nulloto0(myrowpos.Sconto4) / 100)) + Nulloto0(myrowpos.Pfuvalore)
+                            costounitarioIniziale = (myrowpos.Prezzo_Unitario - myrowpos.Pfuvalore) * (1 - (myrowpos.Sconto1 / 100)) * (1 - (myrowpos.Sconto2 / 100)) * (1 - (Nulloto0(myrowpos.Sconto3) / 100)) * (1 - (Nulloto0(myrowpos.Sconto4) / 100)) + Nulloto0(myrowpos.Pfuvalore)
+                            costounitarioFinale = costounitarioIniziale
                         End If
 
 
@@ -478,7 +482,11 @@ Public Class FrmArticoloCaricoUscita
                             If lotto.Text <> "" Then
                                 st.Lotto = lotto.Text
                                 st.SubLotto = SubLotto.Text
-                                st.datascadenza = IIf(IsDate(DataScadenza.Text), Convert.ToDateTime(DataScadenza.Text), Nothing)
+                                If IsDate(DataScadenza.Text) Then
+                                    st.datascadenza = Convert.ToDateTime(DataScadenza.Text)
+                                Else
+                                    st.datascadenza = Nothing
+                                End If
                             End If
                             st.lottoesaurito = 0
                             st.dittatrasportatrice = dittatrasportatrice.Text
@@ -631,7 +639,6 @@ Public Class FrmArticoloCaricoUscita
                                 End If
                             Next
                             fc.TableLayoutPanel1.Controls("ImportoAvere_" & IDRIGAFORNITORI.ToString.PadLeft(2, "0")).Text = CdblX(totaledocumento.Text)
-                            fc.TableLayoutPanel1.Controls("Importoavere_01").Text = CdblX(totaledocumento.Text)
                             fc.note.Text = Note.Text
                             fc.ChiudiDopoSalva = True
                             If Parametri!ApriSchedaContabilitaDopoFattura.Value Then
@@ -895,6 +902,8 @@ Public Class FrmArticoloCaricoUscita
         ' file droppati
         myfile = DirectCast(e.Data.GetData(DataFormats.FileDrop), String())
         For Each myf In myfile
+            ' A missing file or a folder is skipped before any row is added for it.
+            If Not IO.File.Exists(myf) Then Continue For
             Dim mynew As Boolean = False
             Dim rs As New ADODB.Recordset
             Dim wav As Object
@@ -915,8 +924,6 @@ Public Class FrmArticoloCaricoUscita
             Dim x As String = mytabella
             Dim myfile1 As String = myf
             Dim myfileNomeOnly As String = System.IO.Path.GetFileName(myfile1)
-            ' A missing file ends the whole drop, so later files and the grid refresh are skipped.
-            If Not IO.File.Exists(myfile1) Then Exit Sub
             Dim y1 As String = x & "_" & giust(wav, "0", 5) & "_" & myfileNomeOnly
             If My.Computer.FileSystem.FileExists(PercorsoArchivio & "\docum\" & y1) Then
                 My.Computer.FileSystem.DeleteFile(PercorsoArchivio & "\docum\" & y1)

@@ -7,6 +7,7 @@ Partial Public Class FrmArticoloScaricoUscita
 
         Dim rs As New ADODB.Recordset
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         If CdblX(myform.Totaleeuro.Text) <= 0 Then Exit Sub
 
@@ -45,7 +46,7 @@ Partial Public Class FrmArticoloScaricoUscita
                     Case "E" : SerialPort1.Parity = System.IO.Ports.Parity.Even
                 End Select
                 SerialPort1.DataBits = mydati(2)
-                SerialPort1.ReceivedBytesThreshold = mydati(3)
+                SerialPort1.StopBits = CType(CInt(mydati(3)), System.IO.Ports.StopBits)
                 Try
                     SerialPort1.Open()
                 Catch ex As Exception
@@ -94,12 +95,12 @@ Partial Public Class FrmArticoloScaricoUscita
             End If
             If rs!quantità.Value > 0 And rs!scontoriga.Value = 0 Then
                 ' This is the per-unit gap between full and charged price. For example, 10.00 and
-                ' 8.50 gives 150GE.
+                ' 8.50 on a single unit gives 150GE.
                 Dim differenza = rs!PrezzoIntero.Value - rs!PrezzoU.Value
                 If differenza > 0 Then
                     cmd = PercorsoEcr$ & "- "
                     Invia100(cmd)
-                    differenza = rs!PrezzoIntero.Value - rs!PrezzoU.Value
+                    differenza = (rs!PrezzoIntero.Value - rs!PrezzoU.Value) * rs!quantità.Value
 
                     cmd = PercorsoEcr$ & Replace(Replace(Format(differenza, SFormato), ",", ""), ".", "") & "GE"
                     Invia100(cmd)
@@ -127,8 +128,11 @@ Partial Public Class FrmArticoloScaricoUscita
         End If
         cmd = PercorsoEcr$ & ValoreContanti & "T1"
         Invia100(cmd)
-        SerialPort1.Close()
-        Me.Cursor = Cursors.Default
+        Finally
+            If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
+            If SerialPort1.IsOpen Then SerialPort1.Close()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
     Sub StampaScontrinoDitron()
 
@@ -216,6 +220,7 @@ Partial Public Class FrmArticoloScaricoUscita
             m.ShowDialog()
             m.Dispose()
         End If
+        rs.Close()
     End Sub
 
     Private Sub btn_annulla_Click(sender As Object, e As EventArgs) Handles btn_annulla.Click
@@ -469,6 +474,7 @@ Partial Public Class FrmArticoloScaricoUscita
                     rs.MoveNext()
                 Loop
             End If
+            rs.Close()
             m.ShowDialog()
             m.Dispose()
         End If
@@ -487,8 +493,9 @@ Partial Public Class FrmArticoloScaricoUscita
         ' The description is cleared first, so an unknown code leaves it blank.
         DescrizioneMovimento.Text = ""
         rs.Open("select * from cAUSALImovimenti where id=" & CdblX(codmovimento.Text), Conn, 3, 3)
-        If rs.BOF Then Exit Sub
+        If rs.BOF Then rs.Close() : Exit Sub
         DescrizioneMovimento.Text = rs!Descrizione.Value
+        rs.Close()
     End Sub
 
 End Class

@@ -8,6 +8,8 @@ namespace ADODB
 
     public enum CursorLocationEnum { adUseNone = 1, adUseServer = 2, adUseClient = 3 }
 
+    public enum ObjectStateEnum { adStateClosed = 0, adStateOpen = 1 }
+
     public enum CommandTypeEnum { adCmdUnspecified = -1, adCmdText = 1 }
 
     public enum ParameterDirectionEnum { adParamUnknown = 0, adParamInput = 1 }

@@ -64,6 +64,8 @@ namespace ADODB
         public bool BOF => righe.Count == 0 || pos < 0;
         public bool EOF => righe.Count == 0 || pos >= righe.Count;
         public int RecordCount => aperto ? righe.Count : -1;
+        /// <summary>0 = closed, 1 = open (ADO's adStateClosed / adStateOpen).</summary>
+        public int State => aperto ? 1 : 0;
 
         public void Open(object Source = null, object ActiveConnection = null, CursorTypeEnum CursorType = CursorTypeEnum.adOpenUnspecified, LockTypeEnum LockType = LockTypeEnum.adLockUnspecified, int Options = -1)
         {

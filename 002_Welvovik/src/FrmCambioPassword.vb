@@ -3,10 +3,11 @@ Imports System.Data.Entity.Migrations
 Public Class FrmCambioPassword
     Private Sub Aggiorna_Click(sender As Object, e As EventArgs) Handles Aggiorna.Click
         Dim act As String
-        Dim db As New Welvovik0.DBWelvovik, c As Welvovik0.NomiUtenti
+        Dim c As Welvovik0.NomiUtenti
+        Using db As New Welvovik0.DBWelvovik
         If Trim(Nuovapassword.Text) = "" Then MsgBox("Nuova password errata", MsgBoxStyle.Critical) : Exit Sub
 
-        If ((Trim(Nuovapassword.Text)) <> (Trim(confermapassword.Text))) Then MsgBox("Nuova password errata", MsgBoxStyle.Critical) : Exit Sub
+        If (Nuovapassword.Text <> confermapassword.Text) Then MsgBox("Nuova password errata", MsgBoxStyle.Critical) : Exit Sub
 
         act = mylibreria.RC4(Vecchiapassword.Text, "Welvovik")
         c = db.NomiUtentis.Where(Function(x) x.NomeUTENTE = nomeutente AndAlso x.password = act).FirstOrDefault
@@ -19,6 +20,7 @@ Public Class FrmCambioPassword
         Else
             MsgBox("Password errata", MsgBoxStyle.Critical)
         End If
+        End Using
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

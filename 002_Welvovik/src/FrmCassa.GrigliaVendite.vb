@@ -80,6 +80,7 @@ Partial Public Class FrmCassa
                 If Not rs.BOF Then
                     rs.Delete()
                 End If
+                rs.Close()
                 RiempiGrigliaVendite()
             End If
             RicercaText.Focus()
@@ -199,6 +200,7 @@ Partial Public Class FrmCassa
 
         Dim x As Object
         Dim i As Integer = -1
+        Dim iRiga As Integer
         Dim myrow As DataGridViewRow
 
         Griglia.Rows.Clear()
@@ -214,6 +216,7 @@ Partial Public Class FrmCassa
                 End If
 
                 i = i + 1
+                iRiga = i
                 Griglia.Rows.Add()
 
                 Griglia.Item(0, i).Value = rs("ID").Value
@@ -246,6 +249,7 @@ Partial Public Class FrmCassa
                             ' 1 piece carries over.
                             If Int(listaQty(x) / rs("Prendi").Value) >= 1 Then
                                 i += 1
+                                Griglia.Rows.Add()
                                 Griglia.Item(2, i).Value = "Sconto " & rs("Prendi").Value & "x" & rs("paghi").Value
                                 Griglia.Item(3, i).Value = "-" & Format((rs("Prendi").Value - rs("paghi").Value) * Int(listaQty(x) / rs("Prendi").Value) * rs("Prezzo").Value, SFormato)
                                 Griglia.Item(5, i).Value = rs("Reparto").Value
@@ -262,6 +266,7 @@ Partial Public Class FrmCassa
                 If Nulloto0(rs("Sconto").Value) <> 0 Then
 
                     i += 1
+                    Griglia.Rows.Add()
                     Griglia.Item(1, i).Value = rs("Quantità").Value
                     Griglia.Item(2, i).Value = "Sconto"
                     ' Sconto is an amount per unit, so the line discount is quantity times Sconto.
@@ -270,7 +275,9 @@ Partial Public Class FrmCassa
                     Griglia.Item(5, i).Value = rs("Reparto").Value
                     Griglia.Item(6, i).Value = ((rs("Quantità").Value * rs("Sconto").Value))
                 End If
-                TotaleColonnaPrezzoTotaleIVA = TotaleColonnaPrezzoTotaleIVA + CdblV(Griglia.Item(3, i).Value)
+                For r As Integer = iRiga To i
+                    TotaleColonnaPrezzoTotaleIVA = TotaleColonnaPrezzoTotaleIVA + CdblV(Griglia.Item(3, r).Value)
+                Next
 xxxxx:
 
                 ' For a "Sconto %" line the Prezzo field holds the percentage, and the line adds
@@ -302,6 +309,7 @@ xxxxx:
                 rs.MoveNext()
             Loop
         End With
+        rs.Close()
 
         ' The last row is coloured green and scrolled into view, so the most recent entry stays
         ' visible.

@@ -23,7 +23,10 @@ Partial Public Class FrmContRegistrazione
 
         Me.Cursor = Cursors.WaitCursor
         Xml = XmlDaP7m(percorsoP7M)
-        If Xml = "" Then Exit Sub
+        If Xml = "" Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         IO.File.WriteAllText(My.Application.Info.DirectoryPath & "\assets\xmlfromp7m.xml", Xml)
         percorsoP7M = My.Application.Info.DirectoryPath & "\assets\xmlfromp7m.xml"
 
@@ -41,9 +44,8 @@ Partial Public Class FrmContRegistrazione
         Dim Indirizzo, NumeroCivico, CAP, Comune, Provincia As String
         Dim condizione As String
         condizione = "FatturaElettronicaHeader/CedentePrestatore/DatiAnagrafici/Anagrafica"
-        ' Every path is relative to the document's first child node, so that node must be the
-        ' invoice root.
-        node = doc.ChildNodes(0).SelectNodes(condizione)
+        ' Every path is relative to the document's root element.
+        node = doc.DocumentElement.SelectNodes(condizione)
         Nome = ValoreElementoNodoXml(node.Item(0), "Nome")
         Cognome = ValoreElementoNodoXml(node.Item(0), "Cognome")
         Denominazione = ValoreElementoNodoXml(node.Item(0), "Denominazione")
@@ -52,11 +54,11 @@ Partial Public Class FrmContRegistrazione
         RaggioneSociale = Denominazione & " " & Cognome & " " & Nome
 
         condizione = "FatturaElettronicaHeader/CedentePrestatore/DatiAnagrafici/IdFiscaleIVA"
-        node = doc.ChildNodes(0).SelectNodes(condizione)
+        node = doc.DocumentElement.SelectNodes(condizione)
         IdCodice = ValoreElementoNodoXml(node.Item(0), "IdCodice")
 
         condizione = "FatturaElettronicaHeader/CedentePrestatore/Sede"
-        node = doc.ChildNodes(0).SelectNodes(condizione)
+        node = doc.DocumentElement.SelectNodes(condizione)
         Indirizzo = ValoreElementoNodoXml(node.Item(0), "Indirizzo")
         NumeroCivico = ValoreElementoNodoXml(node.Item(0), "NumeroCivico")
         CAP = ValoreElementoNodoXml(node.Item(0), "CAP")
@@ -67,7 +69,7 @@ Partial Public Class FrmContRegistrazione
         '                                       CONTROLLO CLIENTE
         '==============================================================================================
         condizione = "FatturaElettronicaHeader/CessionarioCommittente/DatiAnagrafici/Anagrafica"
-        node = doc.ChildNodes(0).SelectNodes(condizione)
+        node = doc.DocumentElement.SelectNodes(condizione)
         Nome = ValoreElementoNodoXml(node.Item(0), "Nome")
         Cognome = ValoreElementoNodoXml(node.Item(0), "Cognome")
         Denominazione = ValoreElementoNodoXml(node.Item(0), "Denominazione")
@@ -114,7 +116,7 @@ Partial Public Class FrmContRegistrazione
         Dim DataDoc As String
         Dim NumeroDoc As String
         condizione = "FatturaElettronicaBody/DatiGenerali/DatiGeneraliDocumento"
-        node = doc.ChildNodes(0).SelectNodes(condizione)
+        node = doc.DocumentElement.SelectNodes(condizione)
         DataDoc = ValoreElementoNodoXml(node.Item(0), "Data")
         ' The XML date is shown as a short date in the current culture.
         Datadocumento.Text = CDate(DataDoc).ToShortDateString.ToString
@@ -139,14 +141,14 @@ Partial Public Class FrmContRegistrazione
         Dim Imposta As Decimal
         Dim Aliquota As Decimal
         condizione = "FatturaElettronicaBody/DatiBeniServizi/DatiRiepilogo"
-        node = doc.ChildNodes(0).SelectNodes(condizione)
+        node = doc.DocumentElement.SelectNodes(condizione)
         i = 0
         ' Each summary block fills two rows: the taxable amount on the odd row and the VAT on the
         ' next even row. Two blocks fill rows 1 to 4.
         For Each elemento As System.Xml.XmlElement In node
-            ImportoImponibile = ValoreElementoNodoXml(elemento, "ImponibileImporto") / 100
-            Imposta = ValoreElementoNodoXml(elemento, "Imposta") / 100
-            Aliquota = ValoreElementoNodoXml(elemento, "AliquotaIVA") / 100
+            ImportoImponibile = CdblX(ValoreElementoNodoXml(elemento, "ImponibileImporto"))
+            Imposta = CdblX(ValoreElementoNodoXml(elemento, "Imposta"))
+            Aliquota = CdblX(ValoreElementoNodoXml(elemento, "AliquotaIVA"))
             i += 1
             ' Taxable rows take their account code from row 1, so on the first pass row 1 is
             ' copied onto itself.

@@ -135,6 +135,7 @@ Public Class FrmContabilita
 
                 Next
             End If
+            rs.Close()
         End If
     End Sub
 
@@ -210,11 +211,12 @@ Public Class FrmContabilita
         ' The account survives the clear, so the next entry starts on the same account, and its
         ' balance is refreshed.
         Dim MyLastconto = conto.Text
+        Dim MyLastId = Id.Text
         puliscicampi(Me)
         conto.Text = MyLastconto
         RiempiAutoComplete()
         data.Focus()
-        If Id.Text <> "" Then Me.Close()
+        If MyLastId <> "" Then Me.Close()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click

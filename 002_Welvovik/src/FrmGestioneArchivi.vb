@@ -136,6 +136,7 @@ Public Class FrmGestioneArchivi
             If Not r.BOF Then
                 ragioneCli.Text = r.Fields("ragione").Value
             End If
+            r.Close()
         End If
 
     End Sub
@@ -158,10 +159,13 @@ Public Class FrmGestioneArchivi
         If Not r.EOF Then
             categoria_desc.Text = r.Fields("Descrizione").Value
         End If
+        r.Close()
     End Sub
 
     Private Sub categoria_KeyDown(sender As Object, e As KeyEventArgs) Handles categoria.KeyDown
-        TabellaCategorie(sender)
+        If e.KeyCode = Keys.F2 Then
+            TabellaCategorie(sender)
+        End If
     End Sub
 
     Private Function CreaQuery()
@@ -219,5 +223,6 @@ Public Class FrmGestioneArchivi
             Conn.Execute("delete from magazz where true " & CreaQuery())
             MsgBox("Operazione completata", MsgBoxStyle.Information)
         End If
+        r.Close()
     End Sub
 End Class

@@ -213,6 +213,7 @@ Partial Public Class FrmInventario
         If Not rs.EOF Then
             categoria_desc.Text = rs("Descrizione").Value
         End If
+        rs.Close()
     End Sub
 
 

@@ -49,13 +49,17 @@ Partial Public Class FrmInventario
         ' must be exact.
         If vettIntestaz(0) <> "CODICE" Then
             MsgBox("Attenzione, formato file Excel non valido. (Codice, Codicebarre, Descrizione,Prezzo1,Prezzo2,Prezzo3,Costo,codiceiva,...)", MsgBoxStyle.Exclamation)
+            Wb.Saved = True
+            App.Workbooks.Close()
+            App.Quit()
+            Me.Cursor = Cursors.Default
             Exit Sub
 
         End If
         nriga = 0
         nriga = Ws.usedrange.Rows.Count
         ' Row 1 holds the headers, so 101 used rows means 100 rows to import.
-        If MsgBox("Numero righe da importare " & nriga - 1 & vbCrLf & "Continuare?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+        If MsgBox("Numero righe da importare " & nriga - 1 & vbCrLf & "Continuare?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then Wb.Saved = True : App.Workbooks.Close() : App.Quit() : Me.Cursor = Cursors.Default : Exit Sub
 
         ' The loop ends at nriga, so the last processed row fills the bar.
         ProgressBar1.Maximum = nriga
@@ -63,7 +67,7 @@ Partial Public Class FrmInventario
         ii = 1
         For ii = 2 To nriga
             ' Rows with an empty first cell are skipped and do not advance the progress bar.
-            If Not IsNothing(Ws.Cells(ii, 1)) AndAlso Ws.Cells(ii, 1).value <> "" Then 'Controlla che non sia vuoto
+            If Not IsNothing(Ws.Cells(ii, 1)) AndAlso CStr(Ws.Cells(ii, 1).value) <> "" Then 'Controlla che non sia vuoto
                 ProgressBar1.Value = ii
                 Dim varcodice As String = ""
                 Dim varcodicebarre As String = ""
@@ -166,7 +170,7 @@ Partial Public Class FrmInventario
                         If vettIntestaz.Contains("CODICEIVA") Then upd &= ",codiceiva=" & varcodiceiva
                         ' Substring(1) drops the leading comma. For example, ",costo=1,prezzo1=2"
                         ' becomes "costo=1,prezzo1=2".
-                        Conn.Execute("Update magazz set " & upd.Substring(1) & " where id=" & idmagazz)
+                        If upd <> "" Then Conn.Execute("Update magazz set " & upd.Substring(1) & " where id=" & idmagazz)
                     End If
 
                 End If

@@ -81,6 +81,7 @@ Partial Public Class FrmInventario
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
+        Try
         ' Every customer is deleted before the first row is written. Answering No above is the
         ' last point where the table is untouched.
         Conn.Execute("delete from clienti")
@@ -207,10 +208,11 @@ Partial Public Class FrmInventario
         ' Marking the workbook as saved lets Close run without a save prompt.
         xlw.Saved = True
 
-
+        Finally
         xlobj.Workbooks.Close()
         xlobj.Quit()
         Me.Cursor = Cursors.Default
+        End Try
         MsgBox("Operazione completata", MsgBoxStyle.Information)
     End Sub
 

@@ -25,6 +25,7 @@ Partial Public Class FrmInventario
 
 
         xls = New Microsoft.Office.Interop.Excel.Application
+        Try
         wb = xls.Workbooks.Open(NomeFileExcel)
         xls.Visible = False
         wb.Activate()
@@ -227,6 +228,14 @@ Partial Public Class FrmInventario
         xls.Quit()
         Me.Cursor = Cursors.Default
         MsgBox("Operazione completata", MsgBoxStyle.Information)
+        Catch
+            ' Close the hidden instance without prompting, then pass the error on.
+            xls.DisplayAlerts = False
+            xls.Workbooks.Close()
+            xls.Quit()
+            Me.Cursor = Cursors.Default
+            Throw
+        End Try
     End Sub
 
 End Class

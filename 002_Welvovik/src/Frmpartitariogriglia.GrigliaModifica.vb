@@ -63,7 +63,17 @@ Partial Public Class Frmpartitariogriglia
                     ' Rows without an item id, such as totals rows, are skipped.
                     If CdblX(griglia.CurrentRow.Cells("idnum").Value) > 0 Then
                         If MsgBox("Eliminare l'allegato alla riga selezionata?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                            Conn.Execute("update clientisiti set documentofile='' where id=" & CdblX(griglia.CurrentRow.Cells("idnum").Value))
+                            ' Payment rows carry their item's idnum, so their attachment is cleared
+                            ' on the payment by idpagamento, as griglia_CellEndEdit saves them.
+                            If CdblX(griglia.CurrentRow.Cells("idpagamento").Value) <> 0 Then
+                                Dim cmd As New ADODB.Command
+                                cmd.ActiveConnection = Conn
+                                cmd.CommandText = "update partitarioclientipag set documentofile='' where id=?"
+                                cmd.Parameters.Append(cmd.CreateParameter("id", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, , CdblX(griglia.CurrentRow.Cells("idpagamento").Value)))
+                                cmd.Execute()
+                            Else
+                                Conn.Execute("update partitarioclienti set documentofile='' where idnum=" & CdblX(griglia.CurrentRow.Cells("idnum").Value))
+                            End If
                             griglia.CurrentCell.Value = ""
                         End If
                     End If

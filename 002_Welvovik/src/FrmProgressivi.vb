@@ -57,6 +57,7 @@ Public Class FrmProgressivi
             Griglia.Item(6, Riga).Value = Rs.Fields("magazzino").Value
             Rs.MoveNext()
         Loop
+        Rs.Close()
         ' With no rows Riga stays at -1, so the grid ends up empty.
         Griglia.RowCount = Riga + 1
         Griglia.Visible = True

@@ -51,8 +51,8 @@ Public Class FrmProtocollo100
         percorso = Parametri.Fields("percorsoprotocollo").Value
 
         Griglia.Visible = False
-        ' The grid is presized so cells can be written by index. The query must return at most
-        ' 10000 rows.
+        ' The grid is presized so cells can be written by index, and grows when the query returns
+        ' more than 10000 rows.
         Griglia.RowCount = 10000
         Griglia.ColumnCount = 6
 
@@ -69,7 +69,7 @@ Public Class FrmProtocollo100
         Griglia.Columns(3).Width = 300
         Griglia.Columns(4).Width = 300
 
-        Griglia.Columns(1).Width = 50
+        Griglia.Columns(5).Width = 50
         Griglia.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         Griglia.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
@@ -82,9 +82,9 @@ Public Class FrmProtocollo100
         If CdblX(Filtronprot.Text) <> 0 Then
             sql = sql & " and progressivo = " & CdblX(Filtronprot.Text)
         End If
-        ' Entries with no matching subject get a null oggetto from the left join, and this LIKE
-        ' drops them even when the filter is empty.
-        sql = sql & " and protocollooggetti.oggetto like '" & Rp(FiltroOggetto.Text) & "%'"
+        ' Entries with no matching subject get a null oggetto from the left join, so this LIKE
+        ' is added only when the filter is not empty.
+        If FiltroOggetto.Text <> "" Then sql = sql & " and protocollooggetti.oggetto like '" & Rp(FiltroOggetto.Text) & "%'"
         ' The date condition is added only when the converted text is a valid date.
         If IsDate(DataItToUs(pdata(FiltroData.Text))) Then sql = sql & " and data =#" & DataItToUs(pdata(FiltroData.Text)) & "#"
         ' Unless Tutti is checked, only the current year is shown.
@@ -96,6 +96,7 @@ Public Class FrmProtocollo100
         X = -1
         While Not rs.EOF
             X = X + 1
+            If X >= Griglia.RowCount Then Griglia.RowCount = X + 1
             Griglia.Item(0, X).Value = rs.Fields("id").Value
             Griglia.Item(1, X).Value = FormatoData(rs.Fields("data").Value)
             Griglia.Item(2, X).Value = rs.Fields("Progressivo").Value
@@ -109,6 +110,7 @@ Public Class FrmProtocollo100
 
             rs.MoveNext()
         End While
+        rs.Close()
 
 
         ' X is the index of the last row written, so an empty result gives X = -1 and zero rows.
@@ -128,6 +130,7 @@ Public Class FrmProtocollo100
             MsgBox("Scheda incompleta", MsgBoxStyle.Critical)
             Data.Focus()
         Else
+            If CdblX(Progressivo.Text) = 0 And IsDate(Data.Text) Then NuovoProgressivo()
             sql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
             rs.Open(sql, Conn, 3, 3)
 
@@ -169,10 +172,11 @@ Public Class FrmProtocollo100
                 Next
                 .Update()
             End With
+            rs.Close()
 
 
-            ' Clearing Id means the next save adds a new row. Progressivo is left blank and is not
-            ' renumbered.
+            ' Clearing Id means the next save adds a new row. Progressivo is left blank and is
+            ' renumbered at the next save.
             puliscicampi(Me)
             Call RiempiGriglia()
             Data.Focus()
@@ -200,7 +204,7 @@ Public Class FrmProtocollo100
                         CampoAct = UCase(c.Name)
                         If Campo = CampoAct Then
                             b = c
-                            If f.Type = 1 Then
+                            If f.Type = 11 Then
                                 b.Text = IIf(NullotoVuoto(f.Value), 1, 0)
                             Else
                                 b.Text = RTrim(NullotoVuoto(f.Value))
@@ -211,6 +215,7 @@ Public Class FrmProtocollo100
                     Next
                 Next
             End If
+            rs.Close()
         End If
     End Sub
 
@@ -276,15 +281,15 @@ Public Class FrmProtocollo100
                 i = 0
 
                 While Not rs.EOF
-                    i = i + 1
                     .Item(0, i).Value = rs.Fields("id").Value
                     .Item(1, i).Value = NullotoVuoto(rs.Fields("oggetto").Value)
+                    i = i + 1
                     rs.MoveNext()
                 End While
                 rs.Close()
                 ' When nothing matches, no list is shown.
                 If i = 0 Then Exit Sub
-                .RowCount = i + 1
+                .RowCount = i
                 frm.ShowDialog()
                 frm.Dispose()
 

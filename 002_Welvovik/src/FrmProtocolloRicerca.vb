@@ -88,6 +88,7 @@ Public Class frmProtocolloRicerca
             Griglia.Item("file", Rg).Value = NullotoVuoto(RsF.Fields("documentofile").Value)
             RsF.MoveNext()
         Loop
+        RsF.Close()
         Griglia.ResumeLayout()
         Griglia.Visible = True
     End Sub
@@ -222,8 +223,8 @@ Public Class frmProtocolloRicerca
             NF.Text = "Elenco voci"
             With NF.Lista
                 .Rows.Clear()
-                ' Rows are allocated in advance and cut back after the read. Here 10000 is the
-                ' upper bound on listed subjects.
+                ' Rows are allocated in advance, grown when more are read, and cut back after
+                ' the read.
                 .RowCount = 10000
                 .ColumnCount = 2
                 .Columns(0).HeaderText = "Id"
@@ -239,6 +240,7 @@ Public Class frmProtocolloRicerca
                 Rs.Open(Ls, Conn, 3)
                 If Not Rs.BOF Then Rg = 0
                 Do While Not Rs.EOF
+                    If Rg >= .RowCount Then .RowCount = Rg + 1
                     .Item(0, Rg).Value = Rs.Fields("id").Value
                     .Item(1, Rg).Value = NullotoVuoto(Rs.Fields("oggetto").Value)
                     Rs.MoveNext()
@@ -246,7 +248,7 @@ Public Class frmProtocolloRicerca
                 Loop
                 Rs.Close()
                 ' When nothing matches, no list is shown.
-                If Rg = 0 Then Exit Sub
+                If Rg = 0 Then NF.Dispose() : Exit Sub
                 .RowCount = Rg + 1
                 NF.ShowDialog()
                 NF.Dispose()

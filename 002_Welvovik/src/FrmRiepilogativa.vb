@@ -64,6 +64,8 @@ Public Class FrmRiepilogativa
             If ProgressBar1.Maximum > 5000 Then
                 If MsgBox("Attenzione, troppe righe selezionate (" & ProgressBar1.Maximum & "). Continuare?", vbYesNo + vbQuestion) = vbNo Then
                     Cursor = Cursors.Default
+                    TS.Close()
+                    Frm.Dispose()
                     Exit Sub
                 End If
             End If
@@ -122,6 +124,7 @@ Public Class FrmRiepilogativa
                     If IsDate(dalladata.Text) = True And dalladata.Text <> "  /  /  " Then quer &= " and data>=str_to_date('" & Rp(dalladata.Text) & "','%d/%m/%Y') "
                     If IsDate(alladata.Text) = True And alladata.Text <> "  /  /  " Then quer &= " and data<=str_to_date('" & Rp(alladata.Text) & "','%d/%m/%Y') "
 
+                    quer &= " order by data,orario,idnum"
                     Dim DatacaricoP As String : DatacaricoP = ""
                     Dim Costou As Decimal : Costou = 0
                     Tr.Open(quer, Conn, 3, 3)
@@ -133,6 +136,7 @@ Public Class FrmRiepilogativa
                     If IsDate(dalladata.Text) = True And dalladata.Text <> "  /  /  " Then quer &= " and data>=str_to_date('" & Rp(dalladata.Text) & "','%d/%m/%Y') "
                     If IsDate(alladata.Text) = True And alladata.Text <> "  /  /  " Then quer &= " and data<=str_to_date('" & Rp(alladata.Text) & "','%d/%m/%Y') "
 
+                    quer &= " order by data,orario,idnum"
                     Dim Dataprezzo As String : Dataprezzo = ""
                     Dim Prezzou As Decimal : Prezzou = 0
                     Tr.Open(quer, Conn, 3, 3)
@@ -227,6 +231,7 @@ Public Class FrmRiepilogativa
         Else
             DescrizioneMovimento.Text = ""
         End If
+        TR.Close()
     End Sub
 
     Private Sub codagente_KeyDown(sender As Object, e As KeyEventArgs) Handles codagente.KeyDown
@@ -277,7 +282,7 @@ Public Class FrmRiepilogativa
         ' Rows already present for this till and sub-till trigger a question. Answering Yes
         ' appends to them rather than replacing them.
         If Ts.RecordCount > 0 Then
-            If MsgBox("L'archivio VENDITE contiene degli articoli, aggiungere gli articoli?", vbQuestion + vbYesNo) = vbNo Then Exit Sub
+            If MsgBox("L'archivio VENDITE contiene degli articoli, aggiungere gli articoli?", vbQuestion + vbYesNo) = vbNo Then Ts.Close() : Exit Sub
         End If
         Dim quer As String = CreaQuery()
         Tr.Open(quer, Conn, 3, 3)
@@ -307,6 +312,7 @@ Public Class FrmRiepilogativa
             Tr.MoveNext()
         End While
         Tr.Close()
+        Ts.Close()
         MsgBox("Operazione completata", MsgBoxStyle.Information)
     End Sub
 
@@ -323,6 +329,7 @@ Public Class FrmRiepilogativa
         If rs.EOF = False Then
             categoria_desc.Text = rs!descrizione
         End If
+        rs.Close()
     End Sub
 
     ''' <summary>

@@ -61,7 +61,7 @@ Public Class Frmarticoliselezione
 
         Ycoord += HeigthRigaGriglia
         Ycoord += HeigthRigaGriglia
-        MyFont = New Font("Verdana", 10, FontStyle.Regular)
+        MyFont.Dispose()
 
         MyFont = griglia.DefaultCellStyle.Font
         Xcoord = intColonna
@@ -124,7 +124,7 @@ Public Class Frmarticoliselezione
             Ycoord += griglia.Rows(ContaRiga).Height
             ' The page break is tested after a row is drawn, with 100 units kept free at the
             ' bottom. On a page 1100 units high, a new page starts once Ycoord passes 1000.
-            If Ycoord > e.PageBounds.Height - 100 Then
+            If Ycoord > e.PageBounds.Height - 100 AndAlso ContaRiga < griglia.RowCount - 1 Then
                 e.HasMorePages = True
                 Exit Do
 
@@ -160,11 +160,6 @@ Public Class Frmarticoliselezione
     End Sub
 
     Private Sub Frmelenco_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        Try
-            griglia.Columns(2).DefaultCellStyle.WrapMode = DataGridViewTriState.True
-        Catch ex As Exception
-
-        End Try
         Dim printDoc = New PrintDocument
         Dim defPrinter As String = printDoc.PrinterSettings.PrinterName
 
@@ -214,6 +209,7 @@ Public Class Frmarticoliselezione
             .Columns("id").Visible = False
             .Columns("codice").ReadOnly = True
             .Columns("descrizione").ReadOnly = True
+            .Columns("descrizione").DefaultCellStyle.WrapMode = DataGridViewTriState.True
             .Columns("um1").ReadOnly = True
 
 

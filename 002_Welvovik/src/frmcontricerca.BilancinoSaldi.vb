@@ -181,6 +181,7 @@ Partial Public Class frmcontricerca
 
             rs.MoveNext()
         End While
+        rs.Close()
 
 
         totriga = IIf(i > y, i, y) + 2
@@ -218,6 +219,7 @@ Partial Public Class frmcontricerca
         ' Every account balance is cleared first, so accounts with no entries this year end at
         ' zero rather than keeping older figures.
         Conn.Execute("update contpiano set SaldoDare=0,SaldoAvere=0")
+        Conn.Execute("update clienti set SaldoDare=0,SaldoAvere=0")
 
 
         Dim MSQL As String = "select codice,sum(importodare) as td,sum(importoavere) as ta from contregistrazionidett "
@@ -269,6 +271,7 @@ Partial Public Class frmcontricerca
 
             rs.MoveNext()
         Loop
+        rs.Close()
 
 
         Cursor = Cursors.Default
@@ -286,7 +289,7 @@ Partial Public Class frmcontricerca
         cmd.ActiveConnection = Conn
         cmd.CommandText = Sql
         For Each Valore As Object In Valori
-            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 255, Convert.ToString(Valore)))
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 255, Convert.ToString(Valore, System.Globalization.CultureInfo.InvariantCulture)))
         Next
         Return cmd
     End Function

@@ -77,14 +77,14 @@ Public Class Frmfitofarmaci
                                 If (Camp.Type = DataTypeEnum.adDate Or Camp.Type = DataTypeEnum.adDBTimeStamp) And Not IsDBNull(Camp.Value) Then
                                     ' Keeps the first six characters and the last two of the date
                                     ' text, so a value shown as "25/12/2024" becomes "25/12/24".
-                                    ctlo.Text = Strings.Left(Camp.Value, 6) & Strings.Right(Camp.Value, 2)
+                                    ctlo.Text = Strings.Left(CStr(CDate(Camp.Value).Date), 6) & Strings.Right(CStr(CDate(Camp.Value).Date), 2)
 
                                 Else
                                     ctlo.Text = RTrim(NullotoVuoto(Camp.Value))
                                     If TypeOf ctlo Is NumericUpDown Then
                                         Dim ctrlN As NumericUpDown
                                         ctrlN = ctrl
-                                        ctrlN.Value = CDec(Camp.Value)
+                                        If Not IsDBNull(Camp.Value) Then ctrlN.Value = CDec(Camp.Value)
                                     End If
                                 End If
                             End If
@@ -94,6 +94,7 @@ Public Class Frmfitofarmaci
                     Next
                 Next
             End If
+            C.Close()
         End If
     End Sub
 
@@ -174,6 +175,7 @@ Public Class Frmfitofarmaci
             If C.BOF Then
                 DoveId = RecordVuotoMysql(MyTabella, Conn, "id", 0)
             End If
+            C.Close()
             ' Every named control on the form is written into the row chosen above.
             ScriviCampiDaFormMySql(MyTabella, Conn, Me, "id", DoveId)
             MyFlagCambiato = False
@@ -221,11 +223,12 @@ Public Class Frmfitofarmaci
         ' When no product has this id, only the name is cleared and ricercatext keeps its code.
         CC.Open("select * from magazz where id=" & CdblX(idarticolo.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not CC.BOF Then
-            Nomearticolo.Text = CC.Fields("Descrizione").Value
-            ricercatext.Text = CC.Fields("codice").Value
+            Nomearticolo.Text = NullotoVuoto(CC.Fields("Descrizione").Value)
+            ricercatext.Text = NullotoVuoto(CC.Fields("codice").Value)
         Else
             Nomearticolo.Text = ""
         End If
+        CC.Close()
     End Sub
 
     Private Sub idanagrafica_TextChanged(sender As System.Object, e As System.EventArgs) Handles idanagrafica.TextChanged

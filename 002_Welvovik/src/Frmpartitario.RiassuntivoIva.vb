@@ -78,8 +78,6 @@ Partial Public Class Frmpartitario
         ' Unlike the colour setting above, this value is read with 0 instead of the PC identifier.
         CheckSenzaBolletteToolStripMenuItem.Checked = LeggiValoredefault("CheckSenzaBollette", 0) = "True"
         SenzaBollette.Checked = CheckSenzaBolletteToolStripMenuItem.Checked
-        Conn.Execute("delete from partitarioclienti where codcliente=942 and idnum in (105562,108346)")
-        Conn.Execute("delete from fatturedati where codcliente=942 and idnumber in (94824,97059)")
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
@@ -314,7 +312,7 @@ Partial Public Class Frmpartitario
         If chk_registroivaedit.Checked = True Then
             Frm = New frmEditTabella
             Frm.mytabella = "registroiva"
-            Dim SQL1 As String = " and registroiva.tipo='A' "
+            Dim SQL1 As String = ""
             If IsDate(dalladata.Text) Then SQL1 = SQL1 & _
                 " and data>=str_to_date('" & dalladata.Text & "','%d/%m/%Y') "
             If IsDate(alladata.Text) Then SQL1 = SQL1 & _

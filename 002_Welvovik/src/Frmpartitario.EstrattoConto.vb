@@ -116,7 +116,7 @@ Partial Public Class Frmpartitario
 
                 ' Documents (TipoRiga 0) and payments (TipoRiga 1) are merged and sorted by
                 ' movement date only.
-                Dim Union = righe1.Union(righe2).OrderBy(Function(x) x.Data).ToList
+                Dim Union = righe1.Concat(righe2).OrderBy(Function(x) x.Data).ToList
 
                 Dim Dare As String = ""
                 For Each Item In Union
@@ -173,6 +173,7 @@ Partial Public Class Frmpartitario
             Next
         End With
 
+        db.Dispose()
         FRip.ShowDialog()
         FRip.Dispose()
 

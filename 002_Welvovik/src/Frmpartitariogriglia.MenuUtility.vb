@@ -162,8 +162,11 @@ Partial Public Class Frmpartitariogriglia
 
     Private Sub CopiaDatiDocumentiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiaDatiDocumentiToolStripMenuItem.Click
         Dim i As Integer
+        Dim righe As New Generic.List(Of Integer)
         For i = 0 To griglia.SelectedCells.Count - 1
-            ' Each selected cell appends "^data;numdoc;totale" to the shared string. Nothing here
+            If righe.Contains(griglia.SelectedCells(i).RowIndex) Then Continue For
+            righe.Add(griglia.SelectedCells(i).RowIndex)
+            ' Each selected row appends "^data;numdoc;totale" to the shared string. Nothing here
             ' clears it first.
             FrmPartClienti_PagatoAdessonote = FrmPartClienti_PagatoAdessonote & _
             "^" & griglia.Rows(griglia.SelectedCells(i).RowIndex).Cells("data").Value & _
@@ -174,7 +177,7 @@ Partial Public Class Frmpartitariogriglia
     End Sub
 
     Private Sub EliminaRigheSelezionateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EliminaRigheSelezionateToolStripMenuItem.Click
-        If griglia.ReadOnly = False Then Exit Sub
+        If griglia.ReadOnly = True Then Exit Sub
         If MsgBox("Eliminare le righe selezionate?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             If MsgBox("Confermi l'eliminare delle righe selezionate?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
                 For Each cell As DataGridViewCell In griglia.SelectedCells
@@ -193,6 +196,7 @@ Partial Public Class Frmpartitariogriglia
                                     Conn.Execute("Delete from fatturedati where idnumber=" & rsTempElimina.Fields("iddocumento").Value)
                                     Conn.Execute("Delete from fatturearticoli where numrecdati=" & rsTempElimina.Fields("iddocumento").Value)
                                 End If
+                                rsTempElimina.Close()
                             End If
 
                             Conn.Execute("DELETE FROM PARTITARIOclienti WHERE IDnum=" & Val(row.Cells("idnum").Value))
@@ -264,16 +268,20 @@ Partial Public Class Frmpartitariogriglia
             ' str_to_date expects datadoc in dd/mm/yyyy form.
             strsql = strsql & " and fatturedati.dataDOC=str_to_date('" & Rp(datadoc) & "','%d/%m/%Y') and fatturedati.numDOC='" & Rp(strdatanumdoc(0)) & "'"
             strsql = strsql & " and fatturedati.dizione='" & Rp(tipodocumento) & "'"
-            ' The lettera filter is added only when numdoc has at least two slashes. It is matched
-            ' as "/" followed by the second part.
-            If UBound(strdatanumdoc) > 1 Then
-                strsql = strsql & " and  fatturedati.lettera='/" & Rp(strdatanumdoc(1)) & "'"
+            ' The lettera filter is added only when numdoc has at least one slash. It is matched
+            ' as the text after the first slash, as nfattura_completo is numdoc/lettera.
+            If UBound(strdatanumdoc) > 0 Then
+                strsql = strsql & " and  fatturedati.lettera='" & Rp(Mid(strnumdoc, Len(strdatanumdoc(0)) + 2)) & "'"
             End If
         End If
         strsql = strsql & " order by idpos"
         rsTemp.Open(strsql, Conn, 3, 3)
         ' With no lines found, no list is shown.
-        If rsTemp.BOF Then Exit Sub
+        If rsTemp.BOF Then
+            rsTemp.Close()
+            elenco.Dispose()
+            Exit Sub
+        End If
         Dim k As Integer = -1
 
         With rsTemp

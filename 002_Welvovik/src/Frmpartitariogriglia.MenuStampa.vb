@@ -17,10 +17,10 @@ Partial Public Class Frmpartitariogriglia
 
 
         Using db As New Welvovik.Welvovik0.DBWelvovik
-            ' The name is fixed, so each print replaces the previous PDF in the temp folder.
-            Dim percorsooutput = Path.GetTempPath & "\output.pdf"
+            ' Each print gets its own name, so a PDF still open in the viewer is not overwritten.
+            Dim percorsooutput = Path.Combine(Path.GetTempPath, "output_" & Guid.NewGuid().ToString("N") & ".pdf")
 
-            Dim pdfDocument As iText.Kernel.Pdf.PdfDocument = New iText.Kernel.Pdf.PdfDocument(New iText.Kernel.Pdf.PdfWriter(percorsooutput))
+            Using pdfDocument As iText.Kernel.Pdf.PdfDocument = New iText.Kernel.Pdf.PdfDocument(New iText.Kernel.Pdf.PdfWriter(percorsooutput))
 
             Dim document As iText.Layout.Document = New iText.Layout.Document(pdfDocument)
             document.SetMargins(10, 10, 10, 10)
@@ -83,6 +83,7 @@ Partial Public Class Frmpartitariogriglia
 
             'Apro visualizzazione del documento
             document.Close()
+            End Using
             ' This runs after document.Close, which writes out the file. The PDF is opened through
             ' the shell's default handler.
             Dim processo As New Process()

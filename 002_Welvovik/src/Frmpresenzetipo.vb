@@ -58,6 +58,7 @@ Public Class Frmpresenzetipo
         Loop
 
         ' i is the last filled index, so an empty table gives -1 + 1 = 0 rows.
+        rec.Close()
         Griglia.RowCount = i + 1
     End Sub
     Private Sub SalvaToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalvaToolStripButton.Click
@@ -106,6 +107,7 @@ Public Class Frmpresenzetipo
                 Next
             Next
             .Update()
+            .Close()
         End With
         puliscicampi(Me)
         RiempiGriglia()
@@ -127,7 +129,10 @@ Public Class Frmpresenzetipo
 
         ' With no matching row the typed fields stay as they are, so a later save inserts under
         ' that id.
-        If rec.BOF Then Exit Sub
+        If rec.BOF Then
+            rec.Close()
+            Exit Sub
+        End If
 
         With rec
             For Each Fld In .Fields
@@ -148,6 +153,7 @@ Public Class Frmpresenzetipo
                 Next
             Next
         End With
+        rec.Close()
     End Sub
 
     Private Sub Griglia_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick

@@ -83,7 +83,10 @@ Partial Public Class Frmstorico
             If lotto.Text <> "" Then sottoquery1 = sottoquery1.Where(Function(x) x.Lotto = lotto.Text)
 
             If SubLotto.Text <> "" Then sottoquery1 = sottoquery1.Where(Function(x) x.SubLotto = SubLotto.Text)
-            If IsDate(DataScadenza.Text) Then sottoquery1 = sottoquery1.Where(Function(x) x.datascadenza = CDate(DataScadenza.Text))
+            If IsDate(DataScadenza.Text) Then
+                Dim datascadenzax As Date = CDate(DataScadenza.Text)
+                sottoquery1 = sottoquery1.Where(Function(x) x.datascadenza = datascadenzax)
+            End If
         Else
             ' Finds the rows that carry the lot, then keeps the rows whose
             ' IdStoricoProduzioneSierolat points at one of them.
@@ -92,7 +95,10 @@ Partial Public Class Frmstorico
             sottoquery2 = db.Storicos.AsQueryable()
             If lotto.Text <> "" Then sottoquery2 = sottoquery2.Where(Function(x) x.Lotto = lotto.Text)
             If SubLotto.Text <> "" Then sottoquery2 = sottoquery2.Where(Function(x) x.SubLotto = SubLotto.Text)
-            If IsDate(DataScadenza.Text) Then sottoquery2 = sottoquery2.Where(Function(x) x.datascadenza = CDate(DataScadenza.Text))
+            If IsDate(DataScadenza.Text) Then
+                Dim datascadenzax As Date = CDate(DataScadenza.Text)
+                sottoquery2 = sottoquery2.Where(Function(x) x.datascadenza = datascadenzax)
+            End If
             ' ToList runs this query immediately. With lot, sublot and expiry all blank it loads
             ' every Idnum, and the list is sent back as an IN list.
             idnum = sottoquery2.Select(Function(x) x.Idnum).ToList

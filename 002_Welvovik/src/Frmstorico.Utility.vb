@@ -464,13 +464,18 @@ Partial Public Class Frmstorico
         ProgressBar1.Value = 0
         If rs1.RecordCount = 0 Then
             MsgBox("Nessun movimento da importare", vbInformation)
+            rs1.Close()
+            cn1.Close()
             Exit Sub
         End If
         If MsgBox("Iimport n. " & rs1.RecordCount & " movimenti di articoli da altro database. Continuare?", vbQuestion + vbYesNo) = vbNo Then
+            rs1.Close()
+            cn1.Close()
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
         Dim rp As Long
+        Try
         ' For each movement a blank row is made in the local storico and the source row is copied
         ' into it. The article's esistenza1 is then lowered by the quantity, and the source row is
         ' flagged last. If a step throws, that row stays unflagged and the next import picks it up
@@ -490,9 +495,11 @@ Partial Public Class Frmstorico
             totale = totale + 1
             rs1.MoveNext()
         Loop
-        rs1.Close()
-        cn1.Close()
-        Me.Cursor = Cursors.Default
+        Finally
+            rs1.Close()
+            cn1.Close()
+            Me.Cursor = Cursors.Default
+        End Try
         MsgBox("Movimenti elaborati: " & riuscite, vbInformation)
     End Sub
 End Class

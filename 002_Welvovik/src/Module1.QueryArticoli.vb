@@ -129,13 +129,6 @@ Partial Module Module1
             End If
 
             If Not IsNothing(ListaColonna(cc - 1)) Then
-                If ListaColonna(cc - 1) = "CATEGORIA" Then
-                    If Not IsNothing(ws.Cells(ct, cc).value) Then
-                        Q = Q & "," & ListaColonna(cc - 1) & "='" & Rp(ws.Cells(ct, cc).value.ToString()) & "'"
-                    End If
-                End If
-            End If
-            If Not IsNothing(ListaColonna(cc - 1)) Then
                 If ListaColonna(cc - 1) = "MARCA" Then
                     If Not IsNothing(ws.Cells(ct, cc).value) Then
                         Q = Q & "," & ListaColonna(cc - 1) & "='" & Rp(ws.Cells(ct, cc).value.ToString()) & "'"

@@ -38,6 +38,7 @@ Partial Friend Module Module1
         If rsp.Fields("seriale").Value Then
             If PortaCommValida((rsp.Fields("CommXonXoffPorta").Value.ToString.Trim)) = "" Then
                 MsgBox("Nessuna porta com indicata", vbExclamation)
+                rsp.Close()
                 Exit Sub
             End If
             Dim ret As String
@@ -87,9 +88,13 @@ Partial Friend Module Module1
                             mscomm1.ReadTimeout = 100
                             Dim chargo As Integer 'Contiene il codice ascii del carattere letto
                             ' ReadChar waits at most 100 ms. If nothing arrives in that time
-                            ' it throws TimeoutException, which leaves the loop through the
-                            ' outer Catch.
-                            chargo = mscomm1.ReadChar
+                            ' it throws TimeoutException: the register has gone quiet, so
+                            ' listening ends and the next command is sent.
+                            Try
+                                chargo = mscomm1.ReadChar
+                            Catch exTimeout As TimeoutException
+                                Exit Do
+                            End Try
                             ' Whenever ETX (3), BEL (7), NAK (21) or CAN (24) is read, an ACK
                             ' (6) is written back to the register.
                             If chargo = 3 Or chargo = 7 Or chargo = 21 Or chargo = 24 Then mscomm1.Write(Chr(6))
@@ -98,12 +103,13 @@ Partial Friend Module Module1
                 Next
                 mscomm1.Close()
             Catch ex As Exception
+                If mscomm1.IsOpen Then mscomm1.Close()
                 MsgBox(ex.Message, vbCritical)
             End Try
         End If
 
         If rsp.Fields("ethernet").Value Then
-            Dim client As New TcpClient()
+            Dim client As TcpClient = Nothing
 
             If ParametriPerPCObjB.SendDataToEcrEthVersione1 Then
                 SendDataToEcrEthVersione1(ListaComandi)
@@ -114,16 +120,19 @@ Partial Friend Module Module1
 
                     If rsp.Fields("ipaddressecr").Value.ToString.Trim = "" Then
                         MsgBox("Nessun indirizzo IP indicato", vbExclamation)
+                        rsp.Close()
                         Exit Sub
                     End If
                     If rsp.Fields("portaecr").Value.ToString.Trim = "" Then
                         MsgBox("Nessuna porta indicata", vbExclamation)
+                        rsp.Close()
                         Exit Sub
                     End If
                     ' The register must answer a ping, so a host that drops ICMP is refused
                     ' even if its port is open.
                     If Not My.Computer.Network.Ping(rsp.Fields("ipaddressecr").Value) Then
                         MsgBox("Impossibile raggiungere l'indirizzo " & rsp.Fields("ipaddressecr").Value, vbExclamation)
+                        rsp.Close()
                         Exit Sub
                     End If
 
@@ -151,9 +160,8 @@ Partial Friend Module Module1
                     End If
                 End If
             End If
-        Else
-            rsp.Close()
         End If
+        rsp.Close()
 
     End Sub
 
@@ -165,10 +173,12 @@ Partial Friend Module Module1
 
         If rsp.Fields("ipaddressecr").Value.ToString.Trim = "" Then
             MsgBox("Nessun indirizzo IP indicato", vbExclamation)
+            rsp.Close()
             Exit Sub
         End If
         If rsp.Fields("portaecr").Value.ToString.Trim = "" Then
             MsgBox("Nessuna porta indicata", vbExclamation)
+            rsp.Close()
             Exit Sub
         End If
 
@@ -179,17 +189,20 @@ Partial Friend Module Module1
                 client.Connect(rsp.Fields("ipaddressecr").Value, rsp.Fields("portaecr").Value)
             Catch ex As Exception
                 MsgBox("Connessione fallita!" & vbCrLf & ex.Message, vbCritical, "Errore")
+                rsp.Close()
                 Exit Sub
             End Try
 
             ' Verifica se la connessione è stata stabilita
             If Not client.Connected Then
                 MsgBox("Impossibile connettersi al ECR", vbCritical)
+                rsp.Close()
                 Exit Sub
             End If
 
             If Not My.Computer.Network.Ping(rsp.Fields("ipaddressecr").Value) Then
                 MsgBox("Impossibile raggiungere l'indirizzo " & rsp.Fields("ipaddressecr").Value, vbExclamation)
+                rsp.Close()
                 Exit Sub
             End If
 
@@ -329,6 +342,7 @@ Partial Friend Module Module1
         Dim renderweb As iTextSharp.text.pdf.PdfContentByte = Nothing
         Dim refpage As iTextSharp.text.pdf.PdfImportedPage = Nothing
         Dim rpagerotation As Integer = 0
+        Dim fsOut As FileStream = Nothing
 
         Try
 
@@ -345,7 +359,8 @@ Partial Friend Module Module1
                 ' The first output page takes its size from page 1 of the first file. The
                 ' 18-point margins have no effect on the imported templates.
                 rdoc = New iTextSharp.text.Document(rpdf_in.GetPageSizeWithRotation(1), 18, 18, 18, 18)
-                ricwrite = iTextSharp.text.pdf.PdfWriter.GetInstance(rdoc, New FileStream(outputPath, FileMode.OpenOrCreate))
+                fsOut = New FileStream(outputPath, FileMode.Create)
+                ricwrite = iTextSharp.text.pdf.PdfWriter.GetInstance(rdoc, fsOut)
                 With rdoc
                     .Open()
                 End With
@@ -381,6 +396,9 @@ Partial Friend Module Module1
                     ' The next reader is opened only when another file remains, and the outer
                     ' loop ends once cont_doc reaches num_doc.
                     If cont_doc < num_doc Then
+                        ricwrite.FreeReader(rpdf_in)
+                        rpdf_in.Close()
+                        rpdf_in = Nothing
                         nome_doc = pdfFiles(cont_doc)
                         rpdf_in = New iTextSharp.text.pdf.PdfReader(nome_doc)
                         num_pagine = rpdf_in.NumberOfPages
@@ -393,6 +411,8 @@ Partial Friend Module Module1
 
         Catch ex As Exception
             ' Any read or write error makes the merge report False.
+            If rpdf_in IsNot Nothing Then rpdf_in.Close()
+            If fsOut IsNot Nothing Then fsOut.Close()
             Return False
         End Try
 

@@ -32,7 +32,7 @@ Partial Module Module1
 
 
         ' With no payment row, the grid keeps its three columns but has no rows.
-        If rsp.BOF Then Exit Sub
+        If rsp.BOF Then rsp.Close() : Exit Sub
         ' An empty or invalid date falls back to today.
         If Not IsDate(Data) Then Data = Today.ToShortDateString()
 
@@ -107,6 +107,7 @@ Partial Module Module1
             griglia("Scadenza", rata - 1).Value = Format(DScad, "d")
 
         Next
+        rsp.Close()
 
     End Sub
     Public Function CercaCodiceIva(Codice As Integer) As Decimal
@@ -188,11 +189,11 @@ Partial Module Module1
                 Dim dati As Byte() = IO.File.ReadAllBytes(Nomefile)
 
                 ' A last byte of 61 ('=') is taken as base64 padding, and the bytes are then read
-                ' as UTF-16 text before decoding. Base64 without padding goes the other path
+                ' as ASCII text before decoding. Base64 without padding goes the other path
                 ' unchanged. An empty file throws here and ends in the Catch.
                 If dati(dati.Length - 1) = 61 Then 'terminazione base 64
                     'occorre trasformare
-                    IO.File.WriteAllBytes(My.Application.Info.DirectoryPath & "\assets\xmltempA.xml", Convert.FromBase64String(Encoding.Unicode.GetString(dati)))
+                    IO.File.WriteAllBytes(My.Application.Info.DirectoryPath & "\assets\xmltempA.xml", Convert.FromBase64String(Encoding.ASCII.GetString(dati)))
 
                 Else
                     IO.File.WriteAllBytes(My.Application.Info.DirectoryPath & "\assets\xmltempA.xml", dati)
@@ -422,6 +423,8 @@ Partial Module Module1
             f.Lista.RowCount = I + 1
             f.ShowDialog()
         End If
+        ro.Close()
+        f.Dispose()
     End Sub
     Public Sub TabellaIdDescrizione(sender As Control, MyTabella As String, Optional iniziale As String = "", Optional campoid As String = "id")
         Dim f As New FrmListaGen
@@ -460,6 +463,8 @@ Partial Module Module1
             f.Lista.RowCount = I + 1
             f.ShowDialog()
         End If
+        ro.Close()
+        f.Dispose()
     End Sub
     Public Sub TabellaCategorie(Controllo As System.Windows.Forms.Control)
         Dim f As New FrmListaGen
@@ -497,6 +502,8 @@ Partial Module Module1
             f.Lista.RowCount = I + 1
             f.ShowDialog()
         End If
+        ro.Close()
+        f.Dispose()
     End Sub
 
 
@@ -547,6 +554,8 @@ Partial Module Module1
             f.Lista.RowCount = I + 1
             f.ShowDialog()
         End If
+        ro.Close()
+        f.Dispose()
     End Sub
 
 End Module

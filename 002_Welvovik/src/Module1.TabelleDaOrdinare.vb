@@ -40,11 +40,13 @@ Partial Module Module1
             CERCA.Lista.Item(1, nRow).Value = Rec.Fields("descrizione").Value
             Rec.MoveNext()
         Loop
+        Rec.Close()
         ' An empty table shows no dialog.
         If nRow > -1 Then
             CERCA.Lista.RowCount = nRow + 1
             CERCA.ShowDialog()
         End If
+        CERCA.Dispose()
     End Sub
     Sub TabellaAnagrafica(controllo As Control, Optional Tipo As String = "")
         Dim cf As String = CType(controllo, TextBox).Text
@@ -77,6 +79,7 @@ Partial Module Module1
                 Rec.MoveNext()
             Loop
         End If
+        Rec.Close()
         ' Shown even when nothing matched.
         CERCA.ShowDialog()
         CERCA.Dispose()

@@ -158,9 +158,15 @@ Partial Module Module1
             Next
             'totale finale
             irow += 1 'non ho togliuto la riga prima
-            ' The last row holds the quantity still accumulated for the final quarter.
+            ' The last rows hold the quantity still accumulated for the final quarter and year.
             .Rows.Add()
             .Item("quantità", irow).Value = q
+            irow += 1 'riga vuota
+            .Rows.Add()
+            irow += 1
+            .Rows.Add()
+            .Item("quantità", irow).Value = qbis
+            .Rows(irow).DefaultCellStyle.BackColor = Color.LightCoral
         End With
 
         frms.ShowDialog()
@@ -181,8 +187,9 @@ Partial Module Module1
         rs.Open("select * from fatturedati where idnumber=" & idfattura, Conn, 3, 3)
         ' BOF on a freshly opened recordset means there are no rows, so no dialog is shown for an
         ' unknown invoice.
-        If rs.BOF Then Exit Sub
+        If rs.BOF Then rs.Close() : Exit Sub
         frms.Text = "Documento n. " & rs("nfattura_completo").Value & " del " & Format(rs("datadoc").Value, "d")
+        rs.Close()
         With frms.griglia
             ' Long descriptions wrap, and each row grows to fit them.
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.AllCells
@@ -286,11 +293,12 @@ Partial Module Module1
         If Not rst.BOF Then
 
             'calcolo il prezzo totale della riga
-            Return Arrot(Nulloto0(rst("Quantità").Value) * Nulloto0(rst("prezzo_unitario").Value) * (1 - Nulloto0(rst("sconto1").Value) / 100) * (1 - Nulloto0(rst("sconto2").Value) / 100), NDecL, 0)
+            PrezzoTotaleScontato = Arrot(Nulloto0(rst("Quantità").Value) * Nulloto0(rst("prezzo_unitario").Value) * (1 - Nulloto0(rst("sconto1").Value) / 100) * (1 - Nulloto0(rst("sconto2").Value) / 100), NDecL, 0)
         Else
             ' A missing row counts as a total of 0.
-            Return 0
+            PrezzoTotaleScontato = 0
         End If
+        rst.Close()
 
     End Function
 

@@ -66,6 +66,7 @@ Partial Module Module1
             RsC.Open(My, Conn, 3, 3)
 
             Dim imp = Nulloto0(RsC.Fields("timp").Value)
+            RsC.Close()
             griglia(2, Riga).Value = "Saldo precedente"
             If imp >= 0 Then
                 griglia(6, Riga).Value = Format(imp, SFormato)
@@ -185,7 +186,7 @@ Partial Module Module1
         If Dare > Avere Then
             griglia(6, Riga).Value = Format(Dare - Avere, SFormato)
         Else
-            griglia(7, Riga).Value = Format(Dare - Avere, SFormato)
+            griglia(7, Riga).Value = Format(Avere - Dare, SFormato)
         End If
 
         griglia = Nothing
@@ -226,10 +227,12 @@ Partial Module Module1
             End If
             Rs.MoveNext()
         Loop
+        Rs.Close()
         If nmsg > -1 Then
             frm.Lista.RowCount = nmsg + 1
             frm.ShowDialog()
         End If
+        frm.Dispose()
 
 
     End Sub
@@ -356,7 +359,7 @@ success:
 
         strconn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & NomeArchivio
         Dim myinizio = MyPaginaServizio & "?pwd=PASSWORD_PLACEHOLDER&strconn=" & strconn & "&stringasql=" & MyQuery
-        Dim myurl As System.Uri = New System.Uri(MyPaginaServizio & "?pwd=PASSWORD_PLACEHOLDER&strconn=" & strconn & "&stringasql=" & MyQuery)
+        Dim myurl As System.Uri = New System.Uri(MyPaginaServizio & "?pwd=PASSWORD_PLACEHOLDER&strconn=" & System.Uri.EscapeDataString(strconn) & "&stringasql=" & System.Uri.EscapeDataString(MyQuery))
 
         'Creo l'oggetto HTTP request
         Dim myReq As System.Net.WebRequest = System.Net.HttpWebRequest.Create(myurl)
@@ -380,6 +383,8 @@ success:
             StrRisp.Append(System.Text.Encoding.ASCII.GetString(myReadByte, 0, nreadrow))
             nreadrow = memStream.Read(myReadByte, 0, 128)
         Loop
+        memStream.Close()
+        myResp.Close()
         Return (StrRisp.ToString())
 
     End Function
@@ -399,7 +404,10 @@ success:
         Dim VQuantita As List(Of Quantitacosto) = New List(Of Quantitacosto)
         If Alladata = "" Then Alladata = Today.ToShortDateString
         RsArt.Open("select * from magazz where id=" & idarticolo, Conn, 3, 3)
-        If RsArt.BOF Then Return 0
+        If RsArt.BOF Then
+            RsArt.Close()
+            Return 0
+        End If
         'Calcola la quantità disponibile a magazzino da tutti i movimenti fuori dalla data specificata
 
         Somma = RsArt.Fields("esistenza1").Value + RsArt.Fields("esistenza2").Value + RsArt.Fields("esistenza3").Value
@@ -433,6 +441,7 @@ success:
             VQuantita.Add(Quantitàcosto)
             Rs.MoveNext()
         Loop
+        Rs.Close()
         If Contaquantità < Somma Then
             Quantitàcosto.Quantita = Somma - Contaquantità
             'Estrae il costo medio iniziale da considerare come costo delle quantita parziale iniziali
@@ -475,5 +484,6 @@ success:
         Else
             CostoFifo = RsArt.Fields("costo").Value
         End If
+        RsArt.Close()
     End Function
 End Module

@@ -79,6 +79,8 @@ Partial Module Module1
                     Else
                         CostoMedioFifo = 0
                     End If
+                    rscal.Close()
+                    rsmag.Close()
                     Exit Function
                 End If
                 rscal.MoveNext()
@@ -98,7 +100,9 @@ Partial Module Module1
             Else
                 CostoMedioFifo = 0
             End If
+            rscal.Close()
         End If
+        rsmag.Close()
     End Function
 
 
@@ -316,7 +320,7 @@ Partial Module Module1
             myregkey.SetValue("DaltaviaAutosaveFormat", VaiFor)
             myregkey.SetValue("DaltaviaAutosaveDirectory", VaiS)
             myregkey.SetValue("DaltaviaAutosaveFilename", Vaifile)
-            myregkey.SetValue("DaltaviaAutosaveStartStandardProgram", 0)
+            myregkey.SetValue("DaltaviaAutosaveStartStandardProgram", If(Vaipro, "0"))
             myregkey.SetValue("DaltaviaUseAutosaveDirectory", Vaisub)
         End If
         myregkey.SetValue("UseAutosave", "1")
@@ -332,7 +336,9 @@ Partial Module Module1
 
         ' The result is True only when the registry now holds the requested directory and file
         ' name.
-        Return myregkey.GetValue("AutosaveFilename") = filename And myregkey.GetValue("AutosaveDirectory") = directory
+        Dim risultato As Boolean = myregkey.GetValue("AutosaveFilename") = filename And myregkey.GetValue("AutosaveDirectory") = directory
+        myregkey.Close()
+        Return risultato
     End Function
 
     ''' <summary>
@@ -355,21 +361,24 @@ Partial Module Module1
             Dim Vaiuse As String = myregkey.GetValue("DaltaviaUseAutosave")
             Dim Vaitipo As String = myregkey.GetValue("DaltaviaAutosaveFormat")
 
-            ' The saved values are restored first. The lines after them then set autosave to fixed
+            ' The saved values are restored when a copy exists. Otherwise autosave is set to fixed
             ' defaults.
+            If Not IsNothing(Vaiuse) And Not IsNothing(Vaisub) Then
             myregkey.SetValue("UseAutosaveDirectory", Vaisub)
             myregkey.SetValue("UseAutosave", Vaiuse)
             myregkey.SetValue("AutosaveFormat", Vaitipo)
             myregkey.SetValue("AutosaveDirectory", VaiS)
             myregkey.SetValue("AutosaveFilename", Vaifile)
             myregkey.SetValue("AutosaveStartStandardProgram", Vaipro)
-
+            Else
             myregkey.SetValue("UseAutosave", "1")
             myregkey.SetValue("AutosaveFormat", 0)
             myregkey.SetValue("AutosaveDirectory", "<MyFiles>\")
             myregkey.SetValue("AutosaveFilename", "<DateTime>")
             myregkey.SetValue("AutosaveStartStandardProgram", "1")
+            End If
 
+            myregkey.Close()
             Return True
         Catch ex As Exception
             Return False
@@ -429,12 +438,12 @@ Partial Module Module1
 
             ' Cambiamo il font?
             If fontFamily <> rtf.SelectionFont.FontFamily.Name Then
-                html += String.Format("</span><span style=""font-family: {0}; font-size: {0}pt;"">", rtf.SelectionFont.FontFamily.Name, fontSize)
+                html += String.Format("</span><span style=""font-family: {0}; font-size: {1}pt;"">", rtf.SelectionFont.FontFamily.Name, fontSize)
                 fontFamily = rtf.SelectionFont.FontFamily.Name
             End If
 
             If fontSize <> rtf.SelectionFont.SizeInPoints Then
-                html += String.Format("</span><span style=""font-family: {0}; font-size: {0}pt;"">", fontFamily, rtf.SelectionFont.SizeInPoints)
+                html += String.Format("</span><span style=""font-family: {0}; font-size: {1}pt;"">", fontFamily, rtf.SelectionFont.SizeInPoints)
                 fontSize = CInt(rtf.SelectionFont.SizeInPoints)
             End If
 
@@ -450,19 +459,15 @@ Partial Module Module1
                     Exit Select
                 Case "&"
                     currentChar = "&amp;"
-                    i += ("&amp;".Length - 1)
                     Exit Select
                 Case "<"
                     currentChar = "&lt;"
-                    i += ("&lt;".Length - 1)
                     Exit Select
                 Case ">"
                     currentChar = "&gt;"
-                    i += ("&gt;".Length - 1)
                     Exit Select
                 Case " "
                     currentChar = "&nbsp;"
-                    i += ("&nbsp;".Length - 1)
                     Exit Select
             End Select
 

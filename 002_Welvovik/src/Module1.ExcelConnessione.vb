@@ -21,6 +21,7 @@ Partial Module Module1
             Exit Sub
         End If
         '''' APRE FILE EXCEL
+        Try
         _workbench = _MezzoExcel.Workbooks.Open(mypath)
         '''' SE SI VUOLE CHE FILE EXCEL NON VENGA MOSTRATO LASCIARE
         Dim tmpstringa As String
@@ -109,6 +110,11 @@ Partial Module Module1
         End If
         _MezzoExcel.Workbooks.Close()
         _MezzoExcel.Quit()
+        Catch ex As Exception
+            _MezzoExcel.DisplayAlerts = False
+            _MezzoExcel.Quit()
+            Throw
+        End Try
     End Sub
     ''' <summary>
     ''' Repeats until it finds a code not present in magazz.codicebarre. There is no limit on
@@ -204,6 +210,8 @@ Partial Module Module1
                 mySerialPort.Close()
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Finally
+                mySerialPort.Close()
             End Try
         End If
         myrecordParametriperpc.Close()
@@ -281,6 +289,7 @@ Partial Module Module1
             If InStr(strLine, "<" & Elemento & ">") > 0 Then
                 tmpPosIniziale = InStr(strLine, ">")
                 tmppOSfINALE = InStr(tmpPosIniziale, strLine, "<")
+                If tmppOSfINALE = 0 Then Exit While
                 tmpValoreCorrente = Mid(strLine, tmpPosIniziale + 1, tmppOSfINALE - tmpPosIniziale - 1)
                 If tmpValoreCorrente <> "" Then
                     FileClose(objReadFile)

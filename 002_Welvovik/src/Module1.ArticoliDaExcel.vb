@@ -30,7 +30,13 @@ Partial Module Module1
         End If
 
 
+        Dim Imported As Integer = 0
+        Dim Updated As Integer = 0
+        Dim Ideleted As New List(Of Long)
+        Dim Arimosso As New List(Of Decimal)
+        Dim Aaggiunto As New List(Of Decimal)
         app = New Microsoft.Office.Interop.Excel.Application()
+        Try
         oWorkBook = app.Workbooks.Open(Nomefile)
         app.Visible = False
         oWorkBook.Activate()
@@ -39,12 +45,7 @@ Partial Module Module1
 
         Dim Codice As String = ""
         Dim riga As Integer = 0
-        Dim Imported As Integer = 0
-        Dim Updated As Integer = 0
         Dim Acolonne As New List(Of String)
-        Dim Ideleted As New List(Of Long)
-        Dim Arimosso As New List(Of Decimal)
-        Dim Aaggiunto As New List(Of Decimal)
         For j = 1 To oWorkSheet.UsedRange.Columns.Count
             If Not IsNothing(oWorkSheet.Cells(1, j).value) Then
                 If oWorkSheet.Cells(1, j).value <> "" Then
@@ -99,9 +100,9 @@ Partial Module Module1
                                             Ideleted.Add(rs("id").Value)
                                             Arimosso.Add(rs("prezzo1").Value)
                                             Aaggiunto.Add(rs("costo").Value)
+                                            Exit For
                                         End If
                                     End If
-                                    Exit For
                                 End If
                                 If Not IsNothing(Acolonne(coloncol - 1)) Then
                                     If Acolonne(coloncol - 1) = "COSTO" Then
@@ -111,9 +112,9 @@ Partial Module Module1
                                                 Ideleted.Add(rs("id").Value)
                                                 Arimosso.Add(rs("prezzo1").Value)
                                                 Aaggiunto.Add(rs("costo").Value)
+                                                Exit For
                                             End If
                                         End If
-                                        Exit For
                                     End If
                                 End If
 
@@ -164,9 +165,14 @@ Partial Module Module1
         Next
 
 
-        oWorkBook.Saved = True
-        app.Workbooks.Close()
-        app.Quit()
+        Finally
+            If rstaglie.State <> 0 Then rstaglie.Close()
+            If rsc.State <> 0 Then rsc.Close()
+            If rs.State <> 0 Then rs.Close()
+            If Not IsNothing(oWorkBook) Then oWorkBook.Saved = True
+            app.Workbooks.Close()
+            app.Quit()
+        End Try
         MsgBox("N. " & Imported & " schede anagrafica articolo create" & vbCrLf & "N. " & Updated & " schede anagrafica articolo aggiornate", MsgBoxStyle.Information)
         If Ideleted.Count > 0 Then
             Dim Frmvisualizza As New FrmElenco

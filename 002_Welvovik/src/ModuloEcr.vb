@@ -56,8 +56,10 @@ Module ModuloEcr
             mscomm1.DiscardOutBuffer()
 
         End If
+        tmpInfo_Stampanti_PC.Close()
         Exit Function
 L2:
+        If tmpInfo_Stampanti_PC IsNot Nothing AndAlso tmpInfo_Stampanti_PC.State = ADODB.ObjectStateEnum.adStateOpen Then tmpInfo_Stampanti_PC.Close()
         fApri_Seriale = False
 
     End Function
@@ -157,7 +159,7 @@ LeggiErrore:
         If gblModelloMF_NonRT = False And tmpComando = "VENDITA" And tmpFiscale = True Then
             ' RT models take the quantity in thousandths, so "2.5" becomes 2500. The VAT index is
             ' padded to two digits, so "3" becomes "03".
-            tmpQta = Int(fNumCheck(tmpQta) * 1000)
+            tmpQta = Int(fNumCheck(Replace(tmpQta, ",", ".")) * 1000)
             tmpIndice_Aliquota_Iva = Right("00" & Val(tmpIndice_Aliquota_Iva), 2)
         End If
 
@@ -233,7 +235,7 @@ LeggiErrore:
                     tmpNome_Campo(1) = tmpStringa_Custom
 
                     ' On non-RT models, a quantity above 1 makes a "qty X price" text line the
-                    ' string that is sent. The sale string is kept in field 2.
+                    ' string that is sent. The sale string is kept in field 2 and sent after it.
                     If Math.Abs(fNumCheck(tmpQta)) > 1 Then
                         'inserisco la parte aggiuntiva sono per la vendita fiscale perchè l'ordine delle righe è diverso da quello
                         'del cassetto fatture(quindi 2 righe dopo quella di cassa)
@@ -249,7 +251,7 @@ LeggiErrore:
 
                     End If
                 Else
-                    tmpStringa_Custom = "NONFISCALE"
+                    tmpStringa_Custom = tmpNome_Campo(1)
                 End If
 
                 ' A sale with a blank description sends nothing. Otherwise the receipt is marked
@@ -268,7 +270,7 @@ LeggiErrore:
                     If gblModelloMF_NonRT = True Then
                         tmpStringa_Custom = "31014" & Right("00" & Trim(Str(Val(tmpReparto_Cassa))), 2) & Right("00" & Len(Trim(tmpDescrizione)), 2) & Trim(tmpDescrizione) & Right(StrDup(9, "0") & Trim(Str(tmpQta * tmpPrezzo * 100)), 9)
                     Else
-                        tmpStringa_Custom = "33014" & Right(StrDup(9, "0") & tmpQta, 9) & Right("000" & Trim(Str(Val(tmpReparto_Cassa))), 3) & Right("00" & Len(Trim(tmpDescrizione)), 2) & Trim(Left(tmpDescrizione, 44)) & Right(StrDup(9, "0") & Trim(Str(Replace(Format(fNumCheck(tmpPrezzo), "#0.#0"), ",", ""))), 9) & tmpIndice_Aliquota_Iva
+                        tmpStringa_Custom = "33014" & Right(StrDup(9, "0") & Int(fNumCheck(Replace(tmpQta, ",", ".")) * 1000), 9) & Right("000" & Trim(Str(Val(tmpReparto_Cassa))), 3) & Right("00" & Len(Trim(tmpDescrizione)), 2) & Trim(Left(tmpDescrizione, 44)) & Right(StrDup(9, "0") & Trim(Str(Replace(Format(fNumCheck(tmpPrezzo), "#0.#0"), ",", ""))), 9) & tmpIndice_Aliquota_Iva
                     End If
                     tmpNome_Campo(1) = tmpStringa_Custom
                 Else
@@ -502,7 +504,9 @@ LeggiErrore:
                 tmpStringa_Custom = "4004"
             End If
 
+            Dim tmpStringa_Seguente As String = tmpNome_Campo(2)
             'invio la stringa
+Invia_Stringa:
             tmpContatore_errori += 1
             fInvia_Cassa(tmpStringa_Custom, tmpCambio)
             sFile_Log_Stampanti("INVIATO: " + tmpStringa_Custom)
@@ -519,7 +523,8 @@ LeggiErrore:
             'verifico se ci sono errori sulla carta
             If tmpRispostatmp = "FINECARTA" Then
                 ' Status is polled with "1009" until characters 10-11 of the reply read "00". The
-                ' loop ends only on "00", and the paper message repeats for "10", "11" and "01".
+                ' loop also ends on any reply that is not a paper status, and the paper message
+                ' repeats for "10", "11" and "01".
                 Do
                     tmpStringa_Custom = "1009"
 
@@ -529,7 +534,7 @@ LeggiErrore:
                     If Mid(tmpRispostatmp, 10, 2) = "10" Or Mid(tmpRispostatmp, 10, 2) = "11" Or Mid(tmpRispostatmp, 10, 2) = "01" Then
                         MsgBox("Controllare la carta nella cassa o chiudere il coperchio!", vbExclamation)
                     End If
-                    If Mid(tmpRispostatmp, 10, 2) = "00" Then Exit Do
+                    If Mid(tmpRispostatmp, 10, 2) = "00" Or (tmpRispostatmp <> "FINECARTA" And Mid(tmpRispostatmp, 10, 2) <> "10" And Mid(tmpRispostatmp, 10, 2) <> "11" And Mid(tmpRispostatmp, 10, 2) <> "01") Then Exit Do
 
                 Loop
             End If
@@ -565,6 +570,7 @@ LeggiErrore:
                         tmpNome_Campo(tmpNumeroRiga) = tmpNome_Campo(tmpNumeroRiga - 1)
                     Next
                     tmpNome_Campo(2) = tmpNome_Campo(1)
+                    GoTo Invia_Stringa
 
                 End If
             ElseIf (tmpRispostatmp = "INVIAREANCORA" Or InStr(tmpRispostatmp, "ERR05") > 0) And tmpContatore_errori > 1 Then
@@ -573,6 +579,13 @@ LeggiErrore:
                                      "Provare ad eseguire di nuovo l'ultima l'operazione!", vbExclamation)
                 fGestione_Custom = "EXIT"
                 Exit Function
+            End If
+
+            If Trim(tmpStringa_Seguente) <> "" Then
+                tmpStringa_Custom = tmpStringa_Seguente
+                tmpStringa_Seguente = ""
+                tmpContatore_errori = 0
+                GoTo Invia_Stringa
             End If
 
             ' Replies to the query commands are decoded by fixed position. The receipt and closure
@@ -647,7 +660,7 @@ LeggiErrore:
         Dim tmpLettera As Long
         Dim tmpStringa As String
 
-        mscomm1.ReadBufferSize = CInt(0)
+        mscomm1.DiscardInBuffer()
         ' The frame counter is cut to its last two digits. Str puts a leading space before
         ' positive numbers, and LTrim removes it. Every caller in this module passes 0, so every
         ' frame starts "00".
@@ -728,8 +741,8 @@ LeggiErrore:
                     Return "FINECARTA"
                 End If
             Else
-                ' Any other ERR code leaves the function without assigning a result, so the caller
-                ' receives Nothing instead of the reply text.
+                ' Any other ERR code leaves the function with the reply text as its result.
+                fRicevi_Cassa = tmpRicevuto_Cassa
                 GoTo fine_ricezione
             End If
         End If

@@ -94,13 +94,13 @@ Module MyStampaModule
                 myRectg = New Rectangle(myRect.X, myRect.Y, myRect.Width, myRect.Height)
                 mystringFormat.Alignment = Alignment(lbl.TextAlign)
                 mystringFormat.LineAlignment = lineAlignment(lbl.TextAlign)
-                If lbl.BorderStyle <> BorderStyle.None Then
-                    e.Graphics.DrawRectangle(Pens.Black, myRectg)
-                End If
                 ' A white background is not filled, so the paper shows through.
                 If lbl.BackColor <> Color.White Then
                     Dim myBrush As New SolidBrush(lbl.BackColor)
                     e.Graphics.FillRectangle(myBrush, myRectg)
+                End If
+                If lbl.BorderStyle <> BorderStyle.None Then
+                    e.Graphics.DrawRectangle(Pens.Black, myRectg)
                 End If
 
                 e.Graphics.DrawString(MyTesto, myfont, Brushes.Black, myRect, mystringFormat)
@@ -236,7 +236,7 @@ Module MyStampaModule
         If Dammi(riga).car > 1 Then
             myRect = New PointF(Dammi(riga).x * FattorePointMillimeter, Dammi(riga).y * FattorePointMillimeter)
             mystringFormat.Alignment = StringAlignment.Near
-            Dim myFont3 As Font = New System.Drawing.Font("Curier New", Dammi(riga).car, FontStyle.Regular)
+            Dim myFont3 As Font = New System.Drawing.Font("Courier New", Dammi(riga).car, FontStyle.Regular)
             e.Graphics.DrawString(Mytesto, myFont3, Brushes.Black, myRect, mystringFormat)
         End If
     End Sub
@@ -362,6 +362,7 @@ Module MyStampaModule
         SendKeys.SendWait("%{PRTSC}")
         Dim data As IDataObject = Clipboard.GetDataObject()
         Dim bm As Bitmap = CType(data.GetData(DataFormats.Bitmap), Bitmap)
+        If bm Is Nothing Then Exit Sub
         ' The capture is written to disk and read back by the print handler, which runs inside
         ' pd.Print.
         bm.Save(My.Application.Info.DirectoryPath & "\assets\schermata.bmp")
@@ -377,6 +378,7 @@ Module MyStampaModule
         ' Stretches the capture over the page less 50 units on width and height, without keeping
         ' its aspect ratio.
         ev.Graphics.DrawImage(myImage, New RectangleF(0, 0, ev.PageBounds.Width - 50, ev.PageBounds.Height - 50))
+        myImage.Dispose()
         ev.HasMorePages = False
 
     End Sub
@@ -469,6 +471,8 @@ Module MyStampaModule
             'compilo il file
             Dim righeModulo() As String
             righeModulo = File.ReadAllLines(nomefilemodulo)
+            DammiX = 0
+            DammiY = 0
             For Each Riga As String In righeModulo          ' mando alla stampante i componenti con i codici della stampante
                 If Trim(Riga) = "" Then Continue For        ' salto le righe vuote
                 Dim mycampo() As String = Split(Riga, ";") ' spacchetto i campi separati da ; a seconda del tipo di riga
@@ -502,7 +506,7 @@ Module MyStampaModule
                     Dim MyPennas As Pen = New Pen(Color.Black, mycampo(3))
                     ' Horizontal line at height field 2 plus DammiY, running to 205 mm from the
                     ' left edge; field 3 is the pen width.
-                    e.Graphics.DrawLine(MyPennas, (CSng(mycampo(2)) + DammiX) * FattorePointMillimeter, (CSng(mycampo(2)) + DammiY) * FattorePointMillimeter, 205 * FattorePointMillimeter, (CSng(mycampo(2)) + DammiY) * FattorePointMillimeter)
+                    e.Graphics.DrawLine(MyPennas, (CSng(mycampo(1)) + DammiX) * FattorePointMillimeter, (CSng(mycampo(2)) + DammiY) * FattorePointMillimeter, 205 * FattorePointMillimeter, (CSng(mycampo(2)) + DammiY) * FattorePointMillimeter)
                 End If
                 If Val(mycampo(0)) = 991 Then
                     Dim MyPennas As Pen = New Pen(Color.Gray, mycampo(3))
@@ -566,10 +570,11 @@ Module MyStampaModule
                         ' Width 0 draws the picture at its own size from the top-left point
                         ' instead of scaling it into the box.
                         If a_sngLarg = 0 Then
-                            e.Graphics.DrawImage(Image.FromFile(fullpathFile), point1)
+                            e.Graphics.DrawImage(MyImage, point1)
                         Else
-                            e.Graphics.DrawImage(Image.FromFile(fullpathFile), rettangoloImmagine)
+                            e.Graphics.DrawImage(MyImage, rettangoloImmagine)
                         End If
+                        MyImage.Dispose()
                     End If
                 End If
             Next
@@ -732,7 +737,7 @@ Module MyStampaModule
             Dim myFont3 As XFont
             Dim myFontGDI As New Font("Curier New", Dammi(riga).car, FontStyle.Regular)
             myFont3 = New XFont("Curier New", Dammi(riga).car, XFontStyleEx.Regular)
-            Dim myDimesioni As Double = GetTextHeight(e, Mytesto, myFontGDI, riga)
+            Dim myDimesioni As Double = GetTextHeight(e, Mytesto, myFontGDI, e.PageSize.Width)
             myRect = New XPoint(Dammi(riga).x * FattorePointMillimeter, Dammi(riga).y * FattorePointMillimeter)
             e.DrawString(Mytesto, myFont3, Brushes.Black, myRect, mystringFormat)
         End If
@@ -773,6 +778,8 @@ Module MyStampaModule
         Dim measureRect = formattedStringG.MeasureString(text, myfont, rectWidth)
 
         ret = measureRect.Height
+        formattedStringG.Dispose()
+        formattedString.Dispose()
         Return ret
     End Function
     ''' <summary>
@@ -837,7 +844,7 @@ Module MyStampaModule
                 mytesto = titolo & " - pag. " & xmax
                 myFont = New XFont("Verdana", 10, XFontStyleEx.Regular)
                 myDimesioni = g.MeasureString(mytesto, myFont)
-                myRect = New RectangleF(offseto, y, p.Width + 150, myDimesioni.Height)
+                myRect = New RectangleF(offseto, y, p.Width - offseto * 2, myDimesioni.Height)
                 myRectg = New Rectangle(myRect.X, myRect.Y, myRect.Width, myRect.Height)
                 mystringFormat.Alignment = XStringAlignment.Near
                 g.DrawRectangle(Pens.Black, myRectg)

@@ -172,6 +172,7 @@ Partial Module mylibreria
 
             Myrecord.MoveNext()
         Loop
+        Myrecord.Close()
 
         ListaTabelle = mylista
 
@@ -286,12 +287,12 @@ Partial Module mylibreria
             Case 1 : Unita = "X"
             Case 2 : Unita = "XX"
             Case 3 : Unita = "XXX"
-            Case 4 : Unita = "XXXX"
+            Case 4 : Unita = "XL"
             Case 5 : Unita = "L"
             Case 6 : Unita = "LX"
             Case 7 : Unita = "LXX"
             Case 8 : Unita = "LXXX"
-            Case 9 : Unita = "LXXXX"
+            Case 9 : Unita = "XC"
 
         End Select
 
@@ -309,7 +310,21 @@ Partial Module mylibreria
         End Select
 
 
-        Return Unita & Mycifra
+        Dim Centinaia As String
+        Centinaia = New String("M"c, Math.Max(0, Mynumero \ 1000))
+        Select Case (Mynumero Mod 1000) \ 100
+            Case 1 : Centinaia &= "C"
+            Case 2 : Centinaia &= "CC"
+            Case 3 : Centinaia &= "CCC"
+            Case 4 : Centinaia &= "CD"
+            Case 5 : Centinaia &= "D"
+            Case 6 : Centinaia &= "DC"
+            Case 7 : Centinaia &= "DCC"
+            Case 8 : Centinaia &= "DCCC"
+            Case 9 : Centinaia &= "CM"
+        End Select
+
+        Return Centinaia & Unita & Mycifra
 
     End Function
 
@@ -357,6 +372,7 @@ Partial Module mylibreria
             myrecord.MoveNext()
 
         Loop
+        myrecord.Close()
         If ir > -1 Then mylista.ShowDialog()
 
     End Sub
@@ -489,6 +505,7 @@ Partial Module mylibreria
 
 
         Day_Recordset.Close()
+        Aa_recordset.Close()
 
     End Function
 

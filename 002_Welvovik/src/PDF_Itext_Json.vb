@@ -130,15 +130,14 @@ Public Class PDF_Itext_Json
 
                         Dim borderWidth As Single = itm.BorderWidth
                         Dim font As PdfFont = PdfFontFactory.CreateFont("Helvetica")
-                        canvas.BeginText()
-                        canvas.SetFontAndSize(font, itm.TextWidth)
-
                         canvas.SetFillColor(backgronds)
                         canvas.Rectangle(x, y, width, height)
                         canvas.Fill()
 
                         canvas.SetLineWidth(borderWidth).SetStrokeColor(borderColor)
                         canvas.Rectangle(x, y, width, height).Stroke()
+                        canvas.BeginText()
+                        canvas.SetFontAndSize(font, itm.TextWidth)
                         Dim textoMisuraX = font.GetWidth(itm.Text, If(itm.TextWidth, 10.0F))
                         ' Left-aligned text sits 2 pt inside the left edge.
                         Dim ancoraX = x + CSng(2)

@@ -35,6 +35,7 @@ Friend Class Socket100
     ''' <returns></returns>
     Public Function ComandoAlServer() As String
 
+        Dim hostSocket As Socket = Nothing
         Try
             Dim risposta As Byte
 
@@ -44,7 +45,7 @@ Friend Class Socket100
             '### CONNESSIONE AL SERVER
             '####################################################################################################################
             Dim hostSocketEndPoint As IPEndPoint = New IPEndPoint(ipAddress, portaServer)
-            Dim hostSocket As Socket = New Socket(ipAddress.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
+            hostSocket = New Socket(ipAddress.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
 
             'Impostando qui il timeout della scoket non funziona nel caso dell'UPLOAD di ficoeril (forse lo timeout prima)
             If timeout = 0 Then timeout = 5
@@ -92,6 +93,8 @@ Friend Class Socket100
         Catch ex As Exception
             Dim rispEsito As Welvovik0.RispostaEsito = New Welvovik0.RispostaEsito With {.Esito = False, .Messaggio = ex.ToString}
             Return JsonConvert.SerializeObject(rispEsito)
+        Finally
+            If hostSocket IsNot Nothing Then hostSocket.Close()
         End Try
 
     End Function
@@ -103,11 +106,12 @@ Friend Class Socket100
     Public Function CheckConnessione() As Boolean
         'Verifica se è possibile collegarsi al server
 
-        Dim ipAddress As IPAddress = GetIPfromHostName(ipServer)  'Permette di convertire un HOSTNAME o un IP
-        Dim hostSocketEndPoint As IPEndPoint = New IPEndPoint(ipAddress, portaServer)
-        Dim hostSocket As Socket = New Socket(ipAddress.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
+        Dim hostSocket As Socket = Nothing
 
         Try
+            Dim ipAddress As IPAddress = GetIPfromHostName(ipServer)  'Permette di convertire un HOSTNAME o un IP
+            Dim hostSocketEndPoint As IPEndPoint = New IPEndPoint(ipAddress, portaServer)
+            hostSocket = New Socket(ipAddress.AddressFamily, SocketType.Stream, ProtocolType.Tcp)
 
             'Impostando qui il timeout della scoket non funziona nel caso dell'UPLOAD di ficoeril (forse lo timeout prima)
             If timeout = 0 Then timeout = 5
@@ -126,6 +130,8 @@ Friend Class Socket100
             Return False
         Catch ex As Exception
             Return False
+        Finally
+            If hostSocket IsNot Nothing Then hostSocket.Close()
         End Try
 
 

@@ -99,6 +99,8 @@ Public Class TestoG
             If Me.Parent.Controls("calendario").Visible Then
                 Me.Parent.Controls("calendario").Visible = False
                 Exit Sub
+            Else
+                Me.Parent.Controls("calendario").Dispose()
             End If
         End If
 
@@ -119,7 +121,9 @@ Public Class TestoG
         ' Removing the calendar lets the next double-click create a fresh one; refocusing strips
         ' the slashes again for editing.
         Me.Text = CType(Me.Parent.Controls("calendario"), MonthCalendar).SelectionRange.Start.ToShortDateString
-        Me.Parent.Controls.Remove(Me.Parent.Controls("calendario"))
+        Dim cal As Control = Me.Parent.Controls("calendario")
+        Me.Parent.Controls.Remove(cal)
+        Me.BeginInvoke(New Action(AddressOf cal.Dispose))
 
 
         Me.Focus()
@@ -188,7 +192,7 @@ Public Class TestoG
                 pdata = da
             Else
                 da = da & Space(6)
-                pdata = da.Substring(0, 2) & "/" & da.Substring(2, 2) & "/" & da.Substring(4, 2)
+                pdata = da.Substring(0, 2) & "/" & da.Substring(2, 2) & "/" & da.Substring(4, If(da.TrimEnd.Length = 8, 4, 2))
                 If Not IsDate(pdata) Then
                     pdata = "  /  /  "
                 End If

@@ -9,7 +9,7 @@ Namespace Welvovik0
             ' The "name=" form requires a connection string named WelvovikDB1 in the config file;
             ' without it the context fails to construct.
             MyBase.New("name=WelvovikDB1")
-            Database.SetInitializer(Of DBWelvovik)(Nothing)
+            Database.SetInitializer(Of DBWelvovik1)(Nothing)
             ' SaveChanges skips entity validation, so invalid values are caught only by database
             ' constraints.
             Me.Configuration.ValidateOnSaveEnabled = False
@@ -41,9 +41,9 @@ Namespace Welvovik0
 
         Public Shared Function GetSqlConnection() As DbConnection
             Dim sqlBuilder As New EntityConnectionStringBuilder()
-            ' This reads "WelvovikDB", not the constructor's "WelvovikDB1"; if the entry is
+            ' This reads "WelvovikDB1", as the constructor does; if the entry is
             ' missing, css is Nothing and the next line throws.
-            Dim css = ConfigurationManager.ConnectionStrings("WelvovikDB")
+            Dim css = ConfigurationManager.ConnectionStrings("WelvovikDB1")
             ' Set the Provider name.
             sqlBuilder.Provider = css.ProviderName
 

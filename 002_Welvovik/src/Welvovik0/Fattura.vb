@@ -214,11 +214,11 @@ Public Class Fattura
     Public ReadOnly Property TotaleImponibile() As Decimal
         Get
 
-            ' Nullable addition propagates Nothing. If any of the four taxable amounts is Nothing,
-            ' the sum has no value, so all four must be set to get a total.
-            Dim _ti1 As Decimal? = Me.Imponibile1 + Me.Imponibile2
-            Dim _ti2 As Decimal? = _ti1 + Me.Imponibile3
-            Dim _tit As Decimal? = _ti2 + Me.Imponibile4
+            ' Nullable addition propagates Nothing, so any taxable amount that is Nothing is
+            ' counted as zero to get a total.
+            Dim _ti1 As Decimal? = Me.Imponibile1.GetValueOrDefault + Me.Imponibile2.GetValueOrDefault
+            Dim _ti2 As Decimal? = _ti1 + Me.Imponibile3.GetValueOrDefault
+            Dim _tit As Decimal? = _ti2 + Me.Imponibile4.GetValueOrDefault
 
             Return _tit
         End Get
@@ -227,11 +227,11 @@ Public Class Fattura
     Public ReadOnly Property TotaleImposta() As Decimal
         Get
 
-            ' Same rule as TotaleImponibile: any VAT amount that is Nothing leaves the sum without
-            ' a value.
-            Dim _ti1 As Decimal? = Me.Iva1 + Me.Iva2
-            Dim _ti2 As Decimal? = _ti1 + Me.Iva3
-            Dim _tit As Decimal? = _ti2 + Me.Iva4
+            ' Same rule as TotaleImponibile: any VAT amount that is Nothing is counted as
+            ' zero.
+            Dim _ti1 As Decimal? = Me.Iva1.GetValueOrDefault + Me.Iva2.GetValueOrDefault
+            Dim _ti2 As Decimal? = _ti1 + Me.Iva3.GetValueOrDefault
+            Dim _tit As Decimal? = _ti2 + Me.Iva4.GetValueOrDefault
 
             Return _tit
         End Get
@@ -262,7 +262,7 @@ Public Class Fattura
 
                 Dim fddt As New FatturaDDT
                 Dim test As FatturaDett = Me.FatturaDetts.OrderBy(Function(x) x.Idpos).ElementAtOrDefault(index)
-                If test.Descrizione.Trim <> "" Then
+                If test.Descrizione IsNot Nothing AndAlso test.Descrizione.Trim <> "" Then
                     startrif = startrif + 1
                     ' The prefix match is case-insensitive because both sides are upper-cased.
                     ' Lines before the first header belong to no delivery note.
@@ -290,7 +290,7 @@ Public Class Fattura
                             ' description.
                             For idt As Integer = index + 1 To Me.FatturaDetts.Count - 1
                                 test = Me.FatturaDetts.OrderBy(Function(x) x.Idpos).ElementAtOrDefault(idt)
-                                If test.Descrizione.ToUpper.StartsWith(_stdescrizione) = False Then
+                                If test.Descrizione Is Nothing OrElse test.Descrizione.ToUpper.StartsWith(_stdescrizione) = False Then
                                     fddt.RiferimentoNumeroLineas.Add(idt + 1)
                                 Else
                                     ' Setting the loop variable to idt - 1 lets the outer Next

@@ -365,10 +365,12 @@ ByVal RicaricheFisseRange As String, Optional ByVal bloccoRicaricaSoloInAumento 
                     If Funzioni.JsonValido(RicaricheFisseRange) = True Then
                         Dim rg = Newtonsoft.Json.JsonConvert.DeserializeObject(Of List(Of RicariceFisseRange))(RicaricheFisseRange)
                         ' Ranges with a category sort ahead of ranges with an empty or null
-                        ' category, and each group runs from the lowest DalPrezzo up. The loop
-                        ' never stops at the first hit, so a price rounded by a category range can
-                        ' be rounded again by a later range it now falls into.
+                        ' category, and each group runs from the lowest DalPrezzo up. Each price is
+                        ' rounded only by the first range it falls into.
                         rg = rg.OrderByDescending(Function(x) x.Categoria).ThenBy(Function(x) x.DalPrezzo).ToList
+                        Dim arrotondato1 As Boolean = False
+                        Dim arrotondato2 As Boolean = False
+                        Dim arrotondato3 As Boolean = False
 
                         For Each ricr In rg
 
@@ -378,14 +380,17 @@ ByVal RicaricheFisseRange As String, Optional ByVal bloccoRicaricaSoloInAumento 
                                 ' Ranges are half-open: DalPrezzo is included and AlPrezzo is not.
                                 ' With CifreArrotondamento 0.5, a price of 15.86 becomes
                                 ' Ceiling(31.72) * 0.5 = 16.00, so rounding only ever goes up.
-                                If venditaNuoPrezzo1 >= ricr.DalPrezzo And venditaNuoPrezzo1 < ricr.AlPrezzo Then
+                                If arrotondato1 = False And venditaNuoPrezzo1 >= ricr.DalPrezzo And venditaNuoPrezzo1 < ricr.AlPrezzo Then
                                     venditaNuoPrezzo1 = Math.Ceiling(venditaNuoPrezzo1 / ricr.CifreArrotondamento) * ricr.CifreArrotondamento
+                                    arrotondato1 = True
                                 End If
-                                If venditaNuoPrezzo2 >= ricr.DalPrezzo And venditaNuoPrezzo2 < ricr.AlPrezzo Then
+                                If arrotondato2 = False And venditaNuoPrezzo2 >= ricr.DalPrezzo And venditaNuoPrezzo2 < ricr.AlPrezzo Then
                                     venditaNuoPrezzo2 = Math.Ceiling(venditaNuoPrezzo2 / ricr.CifreArrotondamento) * ricr.CifreArrotondamento
+                                    arrotondato2 = True
                                 End If
-                                If venditaNuoPrezzo3 >= ricr.DalPrezzo And venditaNuoPrezzo3 < ricr.AlPrezzo Then
+                                If arrotondato3 = False And venditaNuoPrezzo3 >= ricr.DalPrezzo And venditaNuoPrezzo3 < ricr.AlPrezzo Then
                                     venditaNuoPrezzo3 = Math.Ceiling(venditaNuoPrezzo3 / ricr.CifreArrotondamento) * ricr.CifreArrotondamento
+                                    arrotondato3 = True
                                 End If
                             End If
                         Next

@@ -10,7 +10,7 @@ Namespace Welvovik0
 Public Class TabelleJson
 
     Public Sub InizializzaTabellaJson()
-        Dim db As New DBWelvovik
+        Using db As New DBWelvovik
         ' Only the first row is ever used. With no ordering, the database picks which row that is
         ' if several exist.
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
@@ -23,10 +23,11 @@ Public Class TabelleJson
             db.SaveChanges()
 
         End If
+        End Using
     End Sub
 
     Public Function GetListaTipoDocumentoPartitario() As List(Of String)
-        Dim db As New DBWelvovik
+        Using db As New DBWelvovik
         ' This has already saved the row through its own context, so the query below finds it.
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
@@ -34,6 +35,7 @@ Public Class TabelleJson
         Dim lista As List(Of String) = valueItem.TipoDocumentoPartitarios
         If lista Is Nothing Then lista = New List(Of String)
         Return lista
+        End Using
     End Function
 
     ''' <summary>
@@ -41,7 +43,7 @@ Public Class TabelleJson
     ''' values. Passing Nothing stores null, which the getter returns as an empty list.
     ''' </summary>
     Public Sub SetTipoDocumentoPartitario(lista As List(Of String))
-        Dim db As New DBWelvovik
+        Using db As New DBWelvovik
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
         Dim valueItem As TabelleJsonObject = JsonConvert.DeserializeObject(Of TabelleJsonObject)(item.Campo)
@@ -54,21 +56,23 @@ Public Class TabelleJson
         ' added.
         db.TabelleJsonCampos.AddOrUpdate(item)
         db.SaveChanges()
+        End Using
     End Sub
 
 
     Public Function GetListaNomeMagazzinos() As List(Of String)
-        Dim db As New DBWelvovik
+        Using db As New DBWelvovik
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
         Dim valueItem As TabelleJsonObject = JsonConvert.DeserializeObject(Of TabelleJsonObject)(item.Campo)
         Dim lista As List(Of String) = valueItem.NomeMagazzinos
         If lista Is Nothing Then lista = New List(Of String)
         Return lista
+        End Using
     End Function
 
     Public Sub SetNomeMagazzinos(lista As List(Of String))
-        Dim db As New DBWelvovik
+        Using db As New DBWelvovik
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
         Dim valueItem As TabelleJsonObject = JsonConvert.DeserializeObject(Of TabelleJsonObject)(item.Campo)
@@ -78,20 +82,22 @@ Public Class TabelleJson
         item.Campo = JsonConvert.SerializeObject(valueItem)
         db.TabelleJsonCampos.AddOrUpdate(item)
         db.SaveChanges()
+        End Using
     End Sub
 
     Public Function GetListaRicevutoConsegnatos() As List(Of String)
-        Dim db As New DBWelvovik
+        Using db As New DBWelvovik
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
         Dim valueItem As TabelleJsonObject = JsonConvert.DeserializeObject(Of TabelleJsonObject)(item.Campo)
         Dim lista As List(Of String) = valueItem.RicevutoConsegnatoAltros
         If lista Is Nothing Then lista = New List(Of String)
         Return lista
+        End Using
     End Function
 
     Public Sub SetRicevutoConsegnatos(lista As List(Of String))
-        Dim db As New DBWelvovik
+        Using db As New DBWelvovik
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
         Dim valueItem As TabelleJsonObject = JsonConvert.DeserializeObject(Of TabelleJsonObject)(item.Campo)
@@ -101,10 +107,11 @@ Public Class TabelleJson
         item.Campo = JsonConvert.SerializeObject(valueItem)
         db.TabelleJsonCampos.AddOrUpdate(item)
         db.SaveChanges()
+        End Using
     End Sub
 
     Public Sub TabellaInGriglia(lista As List(Of String), sender As Object)
-        Dim hFrLi As New FrmListaGen
+        Using hFrLi As New FrmListaGen
         ActControl = sender
         hFrLi.Text = "Elenco voci"
         hFrLi.Lista.ColumnCount = 1
@@ -122,6 +129,7 @@ Public Class TabelleJson
         Next
         ' An empty list leaves lin at -1, so no dialog is shown.
         If lin > -1 Then hFrLi.ShowDialog()
+        End Using
     End Sub
 End Class
 

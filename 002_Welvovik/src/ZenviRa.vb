@@ -377,14 +377,16 @@ Public Class ZenviRa
         End Using
 
         Try
-            Dim response As WebResponse = request.GetResponse()
-            Using responseStream As Stream = response.GetResponseStream()
-                Using reader As New StreamReader(responseStream)
-                    Dim responseText As String = reader.ReadToEnd()
-                    Return responseText
+            Using response As WebResponse = request.GetResponse()
+                Using responseStream As Stream = response.GetResponseStream()
+                    Using reader As New StreamReader(responseStream)
+                        Dim responseText As String = reader.ReadToEnd()
+                        Return responseText
+                    End Using
                 End Using
             End Using
         Catch ex As WebException
+            If ex.Response IsNot Nothing Then ex.Response.Dispose()
             Return "Errore: " & ex.Message
         End Try
     End Function

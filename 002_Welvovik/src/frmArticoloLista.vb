@@ -118,6 +118,8 @@ Public Class frmArticoloLista
                 frmartvendita.Fields("colli").Value = 0
                 frmartvendita.Fields("codfornitoreda").Value = 0
                 frmartvendita.Update()
+                frmartvendita.Close()
+                frmartvendita2.Close()
                 myformfrmArticoloscarico.ScriviRigaGrigliaVendita(True, Nothing, variabr, False)
                 Me.Close()
             Else
@@ -142,6 +144,7 @@ Public Class frmArticoloLista
         ' A listaarticolistop of 0 closes the list after each pick. Any other value keeps it open
         ' for more picks.
         If parametrir.Fields("listaarticolistop").Value = 0 Then Me.Close()
+        parametrir.Close()
 
     End Sub
 
@@ -170,7 +173,12 @@ Public Class frmArticoloLista
                     If File.Exists(PercorsoArchivio & "\docum\" & griglia.CurrentRow.Cells("documentofile").Value) = True Then
                         On Error Resume Next
                         Using stream As New FileStream(PercorsoArchivio & "\docum\" & griglia.CurrentRow.Cells("documentofile").Value, FileMode.Open, FileAccess.Read)
-                            PictureBox1.Image = Image.FromStream(stream)
+                            Dim ms As New MemoryStream()
+                            stream.CopyTo(ms)
+                            ms.Position = 0
+                            Dim vecchia As Image = PictureBox1.Image
+                            PictureBox1.Image = Image.FromStream(ms)
+                            If vecchia IsNot Nothing AndAlso PictureBox1.Image IsNot vecchia Then vecchia.Dispose()
                         End Using
                         PictureBox1.Visible = True
                         On Error GoTo 0
@@ -230,12 +238,13 @@ Public Class frmArticoloLista
     Private Async Sub griglia_MouseMove(sender As Object, e As MouseEventArgs) Handles griglia.MouseMove
 
         Dim hti As DataGridView.HitTestInfo = griglia.HitTest(e.X, e.Y)
+        If hti.RowIndex < 0 Then Exit Sub
 
         ' Chiamata al database (asincrona)
         Dim result As String
-        ' The date shown is for the current row, not the row under the pointer, and a new query
+        ' The date shown is for the row under the pointer, and a new query
         ' runs on every mouse move.
-        result = Await SearchDatabaseAsync(CdblX(myformfrmArticoloscarico.clienteattivo.Text), CdblX(griglia.CurrentRow.Cells("id").Value), cts.Token)
+        result = Await SearchDatabaseAsync(CdblX(myformfrmArticoloscarico.clienteattivo.Text), CdblX(griglia.Rows(hti.RowIndex).Cells("id").Value), cts.Token)
 
 
         If cts.Token.IsCancellationRequested = False Then

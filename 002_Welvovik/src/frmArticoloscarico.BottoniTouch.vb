@@ -237,6 +237,7 @@ Partial Public Class frmArticoloscarico
                     frm.Dispose()
                     RiempiBottoniArticoli()
                 End If
+                rs.Close()
             End If
 
         End If
@@ -305,7 +306,7 @@ Partial Public Class frmArticoloscarico
     End Sub
 
     Private Sub ToolStripMenuItem30_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem30.Click
-        Stampaxlsx(My.Application.Info.DirectoryPath & "\filecampione\" & Name & ".xslx", Me, Nothing, "", False, "", True, 1, False)
+        Stampaxlsx(My.Application.Info.DirectoryPath & "\filecampione\" & Name & ".xlsx", Me, Nothing, "", False, "", True, 1, False)
     End Sub
 
     Private Sub TimerRitornaSuChiave_Tick(sender As Object, e As EventArgs) Handles TimerRitornaSuChiave.Tick

@@ -17,18 +17,20 @@ Partial Public Class frmArticoloscarico
         Next
         MsgBox(m, MsgBoxStyle.Information)
         OpenFileDialog1.Filter = "File Excel|*.xlsx;*.xls"
+        OpenFileDialog1.FileName = ""
         OpenFileDialog1.ShowDialog()
         Dim Filepath As String = OpenFileDialog1.FileName
         Dim Fileonly As String = OpenFileDialog1.SafeFileName
         ' A cancelled dialog leaves FileName empty, so File.Exists fails and nothing is opened.
         If Not System.IO.File.Exists(Filepath) Then Exit Sub
         Dim appExcel As Excel.Application = New Excel.Application
+        Try
         Dim wb As Excel.Workbook = appExcel.Workbooks.Open(Filepath)
         appExcel.Visible = False
         wb.Activate()
         Dim act As Excel.Worksheet
         act = wb.Worksheets.Item(1)
-        act = appExcel.ActiveSheet
+        act.Activate()
 
         Dim vl As String = ""
         Dim w As Integer = 0
@@ -90,9 +92,12 @@ Partial Public Class frmArticoloscarico
             End If
         End While
 
-        appExcel.Workbooks.Close()
-        appExcel.Quit()
-        Me.Cursor = Cursors.Default
+        Finally
+            If x.State = ADODB.ObjectStateEnum.adStateOpen Then x.Close()
+            appExcel.Workbooks.Close()
+            appExcel.Quit()
+            Me.Cursor = Cursors.Default
+        End Try
 
         RiempiGrigliaVendite()
         MsgBox("Operazione completata", MsgBoxStyle.Information)

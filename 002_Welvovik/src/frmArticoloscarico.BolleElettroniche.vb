@@ -18,7 +18,7 @@ Partial Public Class frmArticoloscarico
         Dim nomefileSenzapercorso As String
 
         OpenFileDialog1.Filter = "File CSV|*.csv"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         nomefile = OpenFileDialog1.FileName
         nomefileSenzapercorso = OpenFileDialog1.SafeFileName
 
@@ -57,6 +57,7 @@ Partial Public Class frmArticoloscarico
             LeggilarghezzaColonne(griglia)
 
 
+            parser.Close()
             ' Answering No writes nothing to the database and only refreshes the document grid.
             If MsgBox("Continuare con l'elabotazione del file CSV?", vbQuestion + vbYesNo) = MsgBoxResult.No Then
                 RiempiGrigliaVendite()
@@ -192,7 +193,7 @@ Partial Public Class frmArticoloscarico
         Dim nomefileSenzapercorso As String
 
         OpenFileDialog1.Filter = "File CSV|*.csv"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         nomefile = OpenFileDialog1.FileName
         nomefileSenzapercorso = OpenFileDialog1.SafeFileName
 
@@ -226,6 +227,7 @@ Partial Public Class frmArticoloscarico
                     MsgBox(ex.Message)
                 End Try
             End While
+            parser.Close()
             LeggilarghezzaColonne(griglia)
 
 

@@ -226,8 +226,8 @@ Partial Public Class frmArticoloscarico
                 End If
 
                 ' Quantity totals count only rows whose shown quantity is non-zero.
-                totq += rs!quantità
-                totq2 += rs!quantità2
+                totq += mylibreria.Nulloto0(rs!quantità)
+                totq2 += mylibreria.Nulloto0(rs!quantità2)
                 ' With two quantities, Colli shows Quantità and Q.tà shows Quantità2. Otherwise
                 ' the single quantity goes under Colli and Q.tà stays blank.
                 If mylibreria.Nulloto0(rs!quantità2) <> 0 Then
@@ -296,7 +296,7 @@ Partial Public Class frmArticoloscarico
         ' The grand total comes from the Totaleeuro field, not from the printed row totals.
         testo = Format(mylibreria.CdblX(Totaleeuro.Text), SFormato)
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(6), Yt), format1)
-        Yt = Yt + e.Graphics.MeasureString(testo, fontQuadro).Height
+        Yt = Yt + e.Graphics.MeasureString(testo, fontTitoloBig).Height
 
         testo = "Provv. 12%"
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(2), Yt), format1)
@@ -307,7 +307,7 @@ Partial Public Class frmArticoloscarico
         tot8 = mylibreria.CdblX(Totaleeuro.Text) * 0.12
         testo = Format(tot8, SFormato)
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(6), Yt), format1)
-        Yt = Yt + e.Graphics.MeasureString(testo, fontQuadro).Height
+        Yt = Yt + e.Graphics.MeasureString(testo, fontTitoloBig).Height
 
         testo = stringa
         e.Graphics.DrawString(testo, fontQuadro, Brushes.Black, New Point(arrx(0), Yt))
@@ -317,7 +317,7 @@ Partial Public Class frmArticoloscarico
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(2), Yt), format1)
         testo = Format(mylibreria.CdblX(Totaleeuro.Text) - tot8, SFormato)
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(6), Yt), format1)
-        Yt = Yt + e.Graphics.MeasureString(testo, fontQuadro).Height
+        Yt = Yt + e.Graphics.MeasureString(testo, fontTitoloBig).Height
         format1 = New StringFormat(StringFormatFlags.LineLimit)
         format1.Alignment = StringAlignment.Near
         Yt = Yt + e.Graphics.MeasureString(testo, fontTitoloBig).Height
@@ -334,6 +334,9 @@ Partial Public Class frmArticoloscarico
 
         pt = 0
         idmag = 0
+
+        rs.Close()
+        rs2.Close()
 
         e.HasMorePages = False
 

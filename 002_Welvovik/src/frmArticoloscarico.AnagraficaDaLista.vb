@@ -26,6 +26,7 @@ Partial Public Class frmArticoloscarico
                 Stampantecon = cn.Fields("nomestampantebolletta").Value.ToString
             End If
         End If
+        cn.Close()
         If Stampantecon <> "" Then
             PrintDocumentF11.DefaultPageSettings.PrinterSettings.PrinterName = Stampantecon
         End If
@@ -103,6 +104,7 @@ Partial Public Class frmArticoloscarico
         End While
         recset = Nothing
         stocom.Close()
+        cn.Close()
 
         ' The grid is refilled before the question, so the imported rows are visible while the
         ' user decides.
@@ -210,15 +212,17 @@ Partial Public Class frmArticoloscarico
                     Dim blist As Double = CdblX(griglia.CurrentRow.Cells("idpos").Value)
                     Dim varproformadettaglio = db.Venditas.Where(Function(x) x.IdPos = blist).FirstOrDefault
 
-                    varproformadettaglio.IdArticolo = newartico.Id
-                    varproformadettaglio.Codice = newartico.Codice
-                    db.Venditas.AddOrUpdate(varproformadettaglio)
-                    db.SaveChanges()
-                    ' The grid cells are set from the saved row, so the grid matches the
-                    ' database without a reload.
-                    griglia.CurrentRow.Cells("idarticolo").Value = varproformadettaglio.IdArticolo
-                    griglia.CurrentRow.Cells("codice").Value = varproformadettaglio.Codice
-                    griglia.CurrentRow.DefaultCellStyle.BackColor = Color.White
+                    If varproformadettaglio IsNot Nothing Then
+                        varproformadettaglio.IdArticolo = newartico.Id
+                        varproformadettaglio.Codice = newartico.Codice
+                        db.Venditas.AddOrUpdate(varproformadettaglio)
+                        db.SaveChanges()
+                        ' The grid cells are set from the saved row, so the grid matches the
+                        ' database without a reload.
+                        griglia.CurrentRow.Cells("idarticolo").Value = varproformadettaglio.IdArticolo
+                        griglia.CurrentRow.Cells("codice").Value = varproformadettaglio.Codice
+                        griglia.CurrentRow.DefaultCellStyle.BackColor = Color.White
+                    End If
                 End If
                 MsgBox("Articolo creato con successo", MsgBoxStyle.Exclamation)
             Else
@@ -304,9 +308,11 @@ Partial Public Class frmArticoloscarico
         ' Two confirmations are needed because the update writes to the item master for every
         ' listed row.
         If MsgBox("Confermi l'aggiornamenti prezzi anagrafica da lista scarico?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            magazz.Close()
             Exit Sub
         End If
         If MsgBox("Ulteriore conferma per l'aggiornamenti prezzi anagrafica da lista scarico?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            magazz.Close()
             Exit Sub
         End If
 
@@ -337,9 +343,11 @@ Partial Public Class frmArticoloscarico
             Exit Sub
         End If
         If MsgBox("Confermi l'aggiornamenti costi anagrafica da lista carico?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            origine.Close()
             Exit Sub
         End If
         If MsgBox("Ulteriore conferma per l'aggiornamenti costi anagrafica da lista carico?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            origine.Close()
             Exit Sub
         End If
         While origine.EOF = False
@@ -361,10 +369,12 @@ Partial Public Class frmArticoloscarico
         origine.Open("select * from Vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, 3, 3)
 
         If MsgBox("Confermi l'aggiornamenti esistenza1 a zero?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            origine.Close()
             Exit Sub
         End If
 
         If MsgBox("Ulteriore conferma per l'aggiornamenti esistenza1 a zero?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            origine.Close()
             Exit Sub
         End If
 
@@ -383,9 +393,11 @@ Partial Public Class frmArticoloscarico
         Dim statement As String
         origine.Open("select * from Vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, 3, 3)
         If MsgBox("Confermi l'aggiornamenti esistenza1 a quantità da lista?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            origine.Close()
             Exit Sub
         End If
         If MsgBox("Ulteriore conferma per l'aggiornamenti esistenza1 a quantità da lista?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+            origine.Close()
             Exit Sub
         End If
         While origine.EOF = False
@@ -420,8 +432,9 @@ Partial Public Class frmArticoloscarico
 
     Private Sub ToolStripMenuItem42_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem42.Click
         ' The clipboard text is typed into the focused control as keystrokes. SendKeys treats
-        ' + ^ % ~ ( ) { } [ ] as control codes, so such characters are not typed literally.
-        SendKeys.Send(Clipboard.GetText)
+        ' + ^ % ~ ( ) { } [ ] as control codes, so such characters are wrapped in braces to be
+        ' typed literally.
+        SendKeys.Send(System.Text.RegularExpressions.Regex.Replace(Clipboard.GetText, "[+^%~(){}\[\]]", "{$0}"))
     End Sub
 
 
@@ -431,8 +444,9 @@ Partial Public Class frmArticoloscarico
 
     Private Sub ToolStripMenuItem43_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem43.Click
         Dim sql As Recordset = New Recordset
-        sql.Open("select * from parametriperpc where identificativopc=" & Cassan, Conn, 3, 3)
-        Dim chesarebbe As String = sql.Fields("nomestampantef11").Value
+        sql.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        Dim chesarebbe As String = ""
+        If sql.BOF = False Then chesarebbe = sql.Fields("nomestampantef11").Value.ToString
         sql.Close()
         If chesarebbe <> "" Then
             ' Portrait orientation is forced before every print from this menu. Nothing prints

@@ -57,6 +57,7 @@ Partial Public Class frmArticoloscarico
         ' (142 points) is drawn 142 x 71 points, starting at x = (213 - 142) / 2 = 35.5.
         rett = New RectangleF((larghezzaCarta - larghezzaLogo) / 2, y, larghezzaLogo, logo.Size.Height * larghezzaLogo / logo.Size.Width)
         e.Graphics.DrawImage(logo, rett)
+        logo.Dispose()
         ' The header starts below the reserved space plus 5 mm, not below the logo's drawn height,
         ' so the second parameter must be at least the logo height or the text will overlap it.
         y = CShort(y + (spazioLogo + 5 * mm))
@@ -71,6 +72,7 @@ Partial Public Class frmArticoloscarico
             Loop
             srTestata.Close()
         End Using
+        fnt.Dispose()
         fnt = New Font(nomeFont, dimFont, stile)
         dimensione = e.Graphics.MeasureString(testo, fnt)
         rett = New RectangleF(margineSx + 1, y, larghezzaStampa, dimensione.Height)
@@ -82,13 +84,16 @@ Partial Public Class frmArticoloscarico
         ' This placeholder is printed when messaggiopromozionef11.txt does not exist.
         testo = "MEssaggio promozionale"
         If File.Exists(My.Application.Info.DirectoryPath & "\f11\messaggiopromozionef11.txt") Then testo = File.ReadAllText(My.Application.Info.DirectoryPath & "\f11\messaggiopromozionef11.txt")
+        fnt.Dispose()
         fnt = New Font(nomeFont, 12, stile)
-        dimensione = e.Graphics.MeasureString(testo, fnt, larghezzaCarta)
+        dimensione = e.Graphics.MeasureString(testo, fnt, larghezzaStampa)
         rett = New RectangleF(margineSx, y, larghezzaStampa, dimensione.Height)
         rettI = New Rectangle(CInt(rett.X), CInt(rett.Y), CInt(rett.Width), CInt(rett.Height))
         fmt.Alignment = StringAlignment.Center
         e.Graphics.DrawString(testo, fnt, Brushes.Black, rett, fmt)
         y = CShort(y + dimensione.Height)
+        fnt.Dispose()
+        fmt.Dispose()
         ' The receipt header always fits on a single page.
         e.HasMorePages = False
     End Sub
@@ -123,7 +128,7 @@ Partial Public Class frmArticoloscarico
         ' Nothing changes when no customer is set or the customer code is not found.
         If CdblX(clienteattivo.Text) = 0 Then Exit Sub
         rs1.Open("Select * from clienti where codice=" & CdblX(clienteattivo.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
-        If rs1.BOF Then Exit Sub
+        If rs1.BOF Then rs1.Close() : Exit Sub
         Dim idlis As Integer = rs1.Fields("listino").Value
         ' A price list of 0 falls back to list 1, and the price is read from the matching magazz
         ' column (list 3 reads prezzo3).
@@ -152,6 +157,7 @@ Partial Public Class frmArticoloscarico
             rs.MoveNext()
         Loop
         rs.Close()
+        rs1.Close()
         If FlagDaModificaArticoliDocumento Then
             AllineaFatturearticolidamodifica()
         End If

@@ -17,7 +17,8 @@ Partial Public Class frmArticoloscarico
         Dim rs1 As New ADODB.Recordset
 
         OpenFileDialog1.Filter = "File TXT|*.txt"
-        OpenFileDialog1.ShowDialog()
+        OpenFileDialog1.FileName = ""
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim NomeFileImportazioneInterforn As String = OpenFileDialog1.FileName
         Dim NomeFileScelto As String = OpenFileDialog1.SafeFileName
 
@@ -28,7 +29,7 @@ Partial Public Class frmArticoloscarico
 
         'verifica file
         If MyRecords_sosterisco.Length < 3 OrElse MyRecords_sosterisco(0).Substring(0, 1) <> "A" OrElse MyRecords_sosterisco(1).Substring(0, 1) <> "B" Then
-            MsgBox("File non conforme per l'import", MsgBoxStyle.AbortRetryIgnore)
+            MsgBox("File non conforme per l'import", MsgBoxStyle.Exclamation)
 
             Exit Sub
         End If
@@ -63,6 +64,7 @@ Partial Public Class frmArticoloscarico
         End If
 
         Me.Cursor = Cursors.WaitCursor
+        Try
         For i = 0 To MyRecords_sosterisco.Length - 1
             Dim TipoRecord As String = MyRecords_sosterisco(i).Substring(0, 1)
             If TipoRecord = "B" Then
@@ -118,6 +120,13 @@ Partial Public Class frmArticoloscarico
                 rs1.Close()
             End If
         Next
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        Finally
+            If rs1.State <> ObjectStateEnum.adStateClosed Then rs1.Close()
+            Me.Cursor = Cursors.Default
+        End Try
 
         RiempiGrigliaVendite()
 
@@ -143,8 +152,8 @@ Partial Public Class frmArticoloscarico
         MyRecords_sosterisco = System.IO.File.ReadAllLines(NomeFileImportazioneInterforn)
 
         'verifica file
-        If MyRecords_sosterisco(0).Substring(0, 2) <> "01" Then
-            MsgBox("File non conforme per l'import", MsgBoxStyle.AbortRetryIgnore)
+        If MyRecords_sosterisco.Length = 0 OrElse MyRecords_sosterisco(0).Length < 2 OrElse MyRecords_sosterisco(0).Substring(0, 2) <> "01" Then
+            MsgBox("File non conforme per l'import", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
 
@@ -185,6 +194,7 @@ Partial Public Class frmArticoloscarico
                 Dim codicearticolo As String = MyRecords_sosterisco(i).Substring(7, 15).Trim
                 Dim barre As String = ""
                 Dim Confezione1 As Double = CdblX(MyRecords_sosterisco(i).Substring(79, 4))
+                If Confezione1 = 0 Then Confezione1 = 1
                 Dim Qta As Double = CdblX(MyRecords_sosterisco(i).Substring(54, 7)) / 100
                 Dim costoivato As Double = CdblX(MyRecords_sosterisco(i).Substring(61, 9)) / 100 / Confezione1
                 Dim AliqIva As Double = CdblX(MyRecords_sosterisco(i).Substring(84, 2))

@@ -78,6 +78,9 @@ Partial Public Class frmArticoloscarico
         rscolonne.Close()
         If co2.Count = 0 Then
             Me.Cursor = Cursors.Default
+            xlWorkBook.Saved = True
+            xlApp.Workbooks.Close()
+            xlApp.Quit()
             MsgBox("Nessuna colonna trovata da importare", MsgBoxStyle.Exclamation)
             Exit Sub
 
@@ -90,17 +93,23 @@ Partial Public Class frmArticoloscarico
         While Not IsNothing(xlWorkSheet.Cells(nrow, co2(0).NColonnaExcel).value)
             nrow += 1
         End While
-        If MsgBox("Numero righe da importare " & nrow - 2 & vbCrLf & "Colonne trovate da importare" & vbCrLf & lista_colonne_trovate.Trim & vbCrLf & "Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-        ' The loop sets Value up to the first empty row index, so Maximum must be at least nrow.
+        If MsgBox("Numero righe da importare " & nrow - 2 & vbCrLf & "Colonne trovate da importare" & vbCrLf & lista_colonne_trovate.Trim & vbCrLf & "Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+            Me.Cursor = Cursors.Default
+            xlWorkBook.Saved = True
+            xlApp.Workbooks.Close()
+            xlApp.Quit()
+            Exit Sub
+        End If
+        ' The loop sets Value up to the last data row index, so Maximum must be at least nrow - 1.
         ProgressBar1.Maximum = nrow + 1
         ProgressBar1.Value = 0
 
         nrow = 1
         xx = 0
 
-        ' The check looks at the current row, then the body moves on and reads the next one, so
-        ' row 1 is only tested and never imported.
-        While Not IsNothing(xlWorkSheet.Cells(nrow, co2(0).NColonnaExcel).value)
+        ' The check looks at the next row, then the body moves on and reads that row, so row 1
+        ' is never imported.
+        While Not IsNothing(xlWorkSheet.Cells(nrow + 1, co2(0).NColonnaExcel).value)
 
             nrow += 1
             Dim sqlu1 As String = ""
@@ -212,8 +221,11 @@ Partial Public Class frmArticoloscarico
             Dim writer2 As New System.Xml.Serialization.XmlSerializer(GetType(FatturaElettronicaObj.FatturaElettronica))
 
             Dim sr As System.IO.StreamReader = New System.IO.StreamReader(filename)
-            drec = writer2.Deserialize(sr)
-            sr.Close()
+            Try
+                drec = writer2.Deserialize(sr)
+            Finally
+                sr.Close()
+            End Try
 
             Dim xmlString1 As String
             Using stringwriter = New StringWriter()
@@ -254,7 +266,7 @@ Partial Public Class frmArticoloscarico
 
             Dim valori As New List(Of String)
             sqlu &= ",descrizione=?"
-            valori.Add(System.IO.Path.GetFileName(filename) & vbCrLf & "Fornitore: " & rag_soc_forn_full & vbCrLf & "Cleinte: " & rag_soc_cli & vbCrLf & "Data doc. " & dataDoc1 & " num. " & numDoc1 & " Tot. " & Format(tot1, SFormato))
+            valori.Add(System.IO.Path.GetFileName(filename1) & vbCrLf & "Fornitore: " & rag_soc_forn_full & vbCrLf & "Cleinte: " & rag_soc_cli & vbCrLf & "Data doc. " & dataDoc1 & " num. " & numDoc1 & " Tot. " & Format(tot1, SFormato))
             sqlu &= ",um=''"
 
             sqlu &= ",quantità=0"

@@ -25,6 +25,7 @@ Partial Public Class frmArticoloscarico
         Dim num9 As Integer
         rs.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
         percorsoscontrini = rs.Fields("percorsoscontrini").Value.ToString
+        rs.Close()
         num9 = CdblX(LeggiValoredefault("Numero caratteri descrizione scontrino di cortesia/preconto", 0))
         ' For an Integer, Nothing is 0, so a missing or zero setting falls back to 16 characters
         ' per description.
@@ -42,8 +43,11 @@ Partial Public Class frmArticoloscarico
         Dim aRef As String
         aRef = ""
         ' Takes the highest operation number recorded today, which is the last sale of the day. At
-        ' least one sale must exist today, because righe.First below has no fallback.
-        bau = (From x In DbWelvovik1.Storicos Where x.data = Today Order By x.NOperazione Descending Select x.NOperazione).FirstOrDefault.Value
+        ' least one sale must exist today, because righe.First below has no fallback, so the
+        ' handler stops when there is none.
+        Dim ultimaOp = (From x In DbWelvovik1.Storicos Where x.data = Today Order By x.NOperazione Descending Select x.NOperazione).FirstOrDefault
+        If Not ultimaOp.HasValue Then Exit Sub
+        bau = ultimaOp.Value
         Dim righe As List(Of Storico)
         righe = (From x In DbWelvovik1.Storicos Where x.NOperazione = bau And x.data = Today Order By x.Idnum).ToList
         For Each it As Storico In righe
@@ -101,6 +105,8 @@ Partial Public Class frmArticoloscarico
                     mscomm1.Close()
                 Catch exx As Exception
                     MsgBox(exx.Message, MsgBoxStyle.Critical)
+                Finally
+                    If mscomm1.IsOpen Then mscomm1.Close()
                 End Try
             End If
         End If
@@ -120,6 +126,7 @@ Partial Public Class frmArticoloscarico
             ' command before anything reaches the register.
             If LeggiValoredefault(nomeChiave, 0) = "" Then
                 MsgBox("Chiave non specificata", MsgBoxStyle.Exclamation)
+                rs1.Close()
                 Exit Sub
             Else
                 Dim lista As New List(Of String)
@@ -192,10 +199,12 @@ Partial Public Class frmArticoloscarico
             nomeChiave = "Azzeramento registratore cassa"
             If LeggiValoredefault(nomeChiave, 0) = "" Then
                 MsgBox("Chiave non specificata", MsgBoxStyle.Exclamation)
+                rs1.Close()
                 Exit Sub
             End If
             ' The fiscal reset closes the register's day, so it needs an explicit Yes.
             If MsgBox("Operazione di chiusura cassa fiscale da effettuare a fine giornata. Continuare?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
+                rs1.Close()
                 Exit Sub
             Else
                 Dim lista As New List(Of String)

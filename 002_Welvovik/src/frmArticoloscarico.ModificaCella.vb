@@ -187,7 +187,12 @@ Partial Public Class frmArticoloscarico
                                     If griglia.Columns(e.ColumnIndex).Name = "aliquota" Then
                                         s1 = s1 & "aliquota =" & RValuta(CdblX(griglia.CurrentCell.Value)) & ","
                                     Else
-                                        s1 = s1 & griglia.Columns(e.ColumnIndex).Name & " = '" & Rp(griglia.CurrentCell.Value.ToString().ToString().Replace(",", ".")) & "',"
+                                        Dim tipoCampo As DataTypeEnum = rs.Fields.Item(sss).Type
+                                        If tipoCampo = DataTypeEnum.adVarWChar Or tipoCampo = DataTypeEnum.adVarChar Or tipoCampo = DataTypeEnum.adLongVarWChar Or tipoCampo = DataTypeEnum.adLongVarChar Then
+                                            s1 = s1 & griglia.Columns(e.ColumnIndex).Name & " = '" & Rp(griglia.CurrentCell.Value.ToString()) & "',"
+                                        Else
+                                            s1 = s1 & griglia.Columns(e.ColumnIndex).Name & " = '" & Rp(griglia.CurrentCell.Value.ToString().ToString().Replace(",", ".")) & "',"
+                                        End If
                                     End If
                                 End If
                             End If
@@ -198,9 +203,11 @@ Partial Public Class frmArticoloscarico
                     MsgBox(ex.Message, MsgBoxStyle.Exclamation) : griglia.CurrentCell.Value = ""
                 End Try
                 'comando update articoli
-                s1 = s1.Substring(0, s1.Length - 1)
-                s1 = s1 & " where idpos=" & ii
-                Conn.Execute(s1)
+                If s1.EndsWith(",") Then
+                    s1 = s1.Substring(0, s1.Length - 1)
+                    s1 = s1 & " where idpos=" & ii
+                    Conn.Execute(s1)
+                End If
 
                 rs.Close()
                 'agg numrecx

@@ -66,6 +66,7 @@ Partial Public Class frmArticoloscarico
         Stringa = Stringa & ".Continuare?"
         If MsgBox(Stringa, MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then
             WB.Close()
+            ARR.Quit()
             Return
         End If
         Me.Cursor = Cursors.WaitCursor
@@ -218,7 +219,9 @@ Partial Public Class frmArticoloscarico
         ' Nothing is changed when no customer code is set or the customer does not exist.
         If CdblX(clienteattivo.Text) = 0 Then Return
         Rsc.Open("Select * from clienti where codice=" & CdblX(clienteattivo.Text), Conn, 3, 3)
-        If Rsc.BOF Then Return
+        Dim clientetrovato As Boolean = Not Rsc.BOF
+        Rsc.Close()
+        If Not clientetrovato Then Return
         ' Walks the lines of the current document, using the same filter as the spreadsheet
         ' import.
         rs.Open("select * from vendite where  tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by vendite.idpos", Conn, 3, 3)

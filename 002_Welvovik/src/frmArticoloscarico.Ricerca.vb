@@ -716,6 +716,7 @@ Partial Public Class frmArticoloscarico
                         Prz_Un = CdblX(Chiave.Text.Substring(7, 5)) / 100
                         If rsB.Prezzo1 <> 0 Then
                             qta = Prz_Un / rsB.Prezzo1
+                            Prz_Un = rsB.Prezzo1
 
                         Else
                             qta = If(CdblX(Moltiplicatore.Text) <> 0, CdblX(Moltiplicatore.Text), 1)
@@ -858,7 +859,7 @@ Partial Public Class frmArticoloscarico
                 Dim barcodearticolo As String = Chiave.Text.Substring(4, 4)
 
                 Dim percorsofilebilancia As String
-                percorsofilebilancia = ParametriPerPC.percorsofilebilancia
+                percorsofilebilancia = ParametriPerPC?.percorsofilebilancia
                 If percorsofilebilancia <> "" Then
                     Dim percorsocartella As String
                     percorsocartella = percorsofilebilancia & "\" & mylibreria.adessorovescio.Substring(0, 10).Replace("_", "")
@@ -943,7 +944,7 @@ Partial Public Class frmArticoloscarico
 
 
                 Dim percorsofilebilancia As String
-                percorsofilebilancia = ParametriPerPC.percorsofilebilancia
+                percorsofilebilancia = ParametriPerPC?.percorsofilebilancia
                 If percorsofilebilancia <> "" Then
                     Dim percorsocartella As String
                     percorsocartella = percorsofilebilancia & "\" & Today.ToShortDateString.ToString.Replace("/", "-")

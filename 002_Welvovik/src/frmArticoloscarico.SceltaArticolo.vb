@@ -198,6 +198,7 @@ Partial Class frmArticoloscarico
 
         If id = -1 Then
             mygriglia.Dispose()
+            CM.Dispose()
             Chiave.Focus()
             Exit Sub
         ElseIf id = 0 Then
@@ -205,14 +206,20 @@ Partial Class frmArticoloscarico
             Dim baa As Double = CdblX(mygriglia.griglia(0, 0).Value)
             Dim myarticolo = (From x In CM.Magazzs Where x.Id = baa).FirstOrDefault
             ' If the item is no longer found, the method leaves without calling Trovato.
-            If myarticolo Is Nothing Then Exit Sub
+            If myarticolo Is Nothing Then
+                mygriglia.Dispose()
+                CM.Dispose()
+                Exit Sub
+            End If
             mygriglia.Dispose()
             Trovato(myarticolo, False, True, "", 1)
+            CM.Dispose()
             Exit Sub
         Else
             mygriglia.myformfrmArticoloscarico = Me
             mygriglia.ShowDialog()
             mygriglia.Dispose()
+            CM.Dispose()
             Exit Sub
         End If
 

@@ -28,7 +28,7 @@ Partial Public Class frmArticoloscarico
         If cod_2 <> 0 Then
             cli = dati.Clientes.AsNoTracking.Where(Function(x) x.codice = cod_2).FirstOrDefault
             If Not cli Is Nothing Then
-                myListino = cli.Listino.Value
+                If cli.Listino.HasValue Then myListino = cli.Listino.Value
                 sconto1 = cli.Sconto1
                 sconto2 = cli.Sconto2
                 sconto3 = Convert.ToInt32(cli.sconto3)
@@ -130,7 +130,7 @@ Partial Public Class frmArticoloscarico
                 Dim MyVenditaarticolo = dati.Venditas.Where(Function(x) x.TipoOperazione = 1 _
                                                 And x.Cassan = Cassan And x.SottoCassaN = Sottocassan _
                                                 And x.IdArticolo = bac.Id _
-                                                And Math.Abs(x.Prezzo_Unitario - bac.Prezzo1) < 0.001 _
+                                                And Math.Abs(x.Prezzo_Unitario - prezzoDaApplicare) < 0.001 _
                                                         And x.Taglia = taglia).FirstOrDefault
                 espo = 0
                 'se è già nello scontrino
@@ -255,11 +255,10 @@ Partial Public Class frmArticoloscarico
             End If
 
             Dim Lastidpos As Long = 0
-            ' The row with the highest IdPos across all tills is taken as the row just written.
-            venditaCorrente = dati.Venditas.OrderByDescending(Function(x) x.IdPos).FirstOrDefault
+            ' The row saved above is the row just written. None is saved when flagVisualizzaprezzo is true.
             Lastidpos = venditaCorrente.IdPos
 
-            If FlagDaModificaArticoliDocumento = True Then
+            If FlagDaModificaArticoliDocumento = True And Lastidpos <> 0 Then
 
 
                 Dim fd As New ADODB.Recordset
@@ -313,15 +312,17 @@ Partial Public Class frmArticoloscarico
                 ' Times shown with a dot separator are converted to the colon MySQL expects.
                 ssql &= ",orario='" & DataToMySql(Today.ToShortDateString) & " " & Now.ToShortTimeString.Substring(0, 5).Replace(".", ":") & "'"
 
-                ' The history line and the stock decrement always move one unit, whatever quantity
-                ' is on the receipt.
+                ' The history line and the stock decrement move the quantity scanned, one unit when
+                ' no multiplier is given.
+                Dim qtaScaricata As Decimal = 1D
+                If CdblX(Moltiplicatore.Text) <> 0 Then qtaScaricata = Convert.ToDecimal(CdblX(Moltiplicatore.Text))
                 ssql &= ",segno = -1"
                 ssql &= ",IDARTICOLO  =" & bac.Id
                 ssql &= ",codice = '" & Rp(bac.Codice) & "'"
                 ssql &= ",DESCRIZIONE='" & Rp(bac.Descrizione) & "'"
                 ssql &= ",UM ='" & Rp(bac.UM1) & "'"
 
-                ssql &= ",quantita=1"
+                ssql &= ",quantita=" & RValuta(qtaScaricata)
                 ssql &= ",prezzou =" & RValuta(bac.Prezzo1)
                 ssql &= ",costou=" & RValuta(bac.Costo)
                 ssql &= ",aliquotaiva =" & bac.CodiceIva
@@ -329,8 +330,9 @@ Partial Public Class frmArticoloscarico
                 ssql &= ",IdNumberFattura =" & iddocumentofatturedati
 
                 dati.Database.ExecuteSqlCommand("update storico set " & ssql.Substring(1) & " where idnum=" & idstorico)
+                nn2.Close()
 
-                dati.Database.ExecuteSqlCommand("update magazz set esistenza1 = esistenza1 - 1 where id=" & bac.Id)
+                dati.Database.ExecuteSqlCommand("update magazz set esistenza1 = esistenza1 - " & RValuta(qtaScaricata) & " where id=" & bac.Id)
 
 
                 ' This links the receipt row to its invoice article row.

@@ -71,7 +71,10 @@ Partial Public Class frmArticoloscarico
 
             vv.Open("select * from vendite where  tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             ' A freshly opened recordset at BOF has no rows, so there is nothing to invoice.
-            If vv.BOF Then Exit Sub
+            If vv.BOF Then
+                vv.Close()
+                Exit Sub
+            End If
             vv.Close()
             vv.Open("select vendite.* from Vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
 
@@ -310,8 +313,8 @@ Partial Public Class frmArticoloscarico
                 CopiaRecord(v1, v2)
                 v2.Fields("SottoCassaN").Value = 77
                 v2.Update()
-                ' This relies on the row just added holding the highest idpos.
-                idrit = CLng(PrimoCampoPrimoRecord("SELECT MAX(IDPOS) FROM VENDITE", Nothing))
+                ' The idpos is read back from the row just added.
+                idrit = CLng(v2.Fields("idpos").Value)
                 idrigaarticolo = Nulloto0(v1!IDARTICOLO)
                 prezzounit = Nulloto0(v1!PREZZO_UNITARIO)
                 ' The serial is appended as " SN " plus the serial, so "Phone" with serial "123"

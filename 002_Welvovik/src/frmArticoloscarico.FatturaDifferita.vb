@@ -85,6 +85,7 @@ Partial Public Class frmArticoloscarico
             If Nulloto0(.Fields("pfuvalore").Value) <> 0 Then griglia("pfu valore", i).Value = Format(.Fields("pfuvalore").Value, SFormatop)
             griglia("esistenza1", i).Value = .Fields("esistenza1").Value
         End With
+        If idvendita <> 0 Then rr.Close()
     End Sub
 
     Private Sub griglia_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles griglia.KeyDown
@@ -125,9 +126,9 @@ Partial Public Class frmArticoloscarico
             rs.Close()
         End If
 
-        rr.Open("select * from vendite where  tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+        rr.Open("select * from vendite where  tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
         ' With no lines for this till and sub-till there is nothing to invoice.
-        If rr.BOF Then Exit Sub
+        If rr.BOF Then rr.Close() : Exit Sub
         rr.Close()
         FlagProvenienza = "DIFFERITA"
 

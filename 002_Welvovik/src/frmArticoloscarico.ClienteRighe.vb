@@ -147,8 +147,8 @@ Partial Public Class frmArticoloscarico
         End Using
     End Sub
     Private Sub clienteattivo_TextChanged(sender As Object, e As EventArgs) Handles clienteattivo.TextChanged
+        Dim rs As Recordset = New Recordset
         Try
-            Dim rs As Recordset = New Recordset
             IdClienteModifica(sender, Nothing)
 
             ' Defaults are set before the lookup, so an unknown code leaves price list 1 and empty
@@ -159,7 +159,7 @@ Partial Public Class frmArticoloscarico
             rs.Open("select * from clienti where codice=" & CdblX(sender.text), Conn, 3, 3)
             If Not rs.BOF Then
                 ' Example: listino 2, sconto1 10, sconto2 5 gives "Name (Listino:  2 Sc. 10+5)".
-                cliente_desc.Text = rs.Fields("ragione").Value & IIf(rs.Fields("listino").Value <> 0, " (Listino:  " & rs.Fields("listino").Value, "") & " Sc. " & rs.Fields("sconto1").Value & "+" & rs.Fields("sconto2").Value & ")"
+                cliente_desc.Text = rs.Fields("ragione").Value & IIf(rs.Fields("listino").Value <> 0, " (Listino:  " & rs.Fields("listino").Value, "") & " Sc. " & rs.Fields("sconto1").Value & "+" & rs.Fields("sconto2").Value & IIf(rs.Fields("listino").Value <> 0, ")", "")
                 codagente.Text = Nulloto0(rs.Fields("codagente").Value)
                 If rs.Fields("listino").Value <> 0 Then
                     NPrezzo.Text = rs.Fields("listino").Value
@@ -177,6 +177,8 @@ Partial Public Class frmArticoloscarico
             End If
             rs.Close()
         Catch ex As Exception
+            If (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
@@ -331,9 +333,10 @@ Partial Public Class frmArticoloscarico
                     aForm.id.Text = rs1.Fields("id").Value
                     aForm.ShowDialog()
                     aForm.Dispose()
-                    rs1.Close()
                 End If
+                rs1.Close()
             End If
+            rs.Close()
         End If
     End Sub
 

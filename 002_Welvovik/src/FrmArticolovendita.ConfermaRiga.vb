@@ -117,7 +117,7 @@ Partial Public Class FrmArticolovendita
             If rsArticolo.Fields("prezzo2").Value <> 0 Then min_prezzo = Min(min_prezzo, rsArticolo.Fields("prezzo2").Value)
             If rsArticolo.Fields("prezzo3").Value <> 0 Then min_prezzo = Min(min_prezzo, rsArticolo.Fields("prezzo3").Value)
 
-            If min_prezzo <> 0 And CostoImponibileArticolo < min_prezzo Then
+            If min_prezzo <> 99999999 And CostoImponibileArticolo < min_prezzo Then
                 MsgBox("Prezzo al di sotto del minimo consentito", MsgBoxStyle.Critical)
                 Exit Sub
             End If
@@ -129,7 +129,7 @@ Partial Public Class FrmArticolovendita
             If rsArticolo.Fields("prezzo2").Value <> 0 Then max_prezzo = Max(max_prezzo, rsArticolo.Fields("prezzo2").Value)
             If rsArticolo.Fields("prezzo3").Value <> 0 Then max_prezzo = Max(max_prezzo, rsArticolo.Fields("prezzo3").Value)
 
-            If max_prezzo <> 0 And CostoImponibileArticolo > max_prezzo Then
+            If max_prezzo <> -99999999 And CostoImponibileArticolo > max_prezzo Then
                 MsgBox("Prezzo al di sopra del massimo consentito", MsgBoxStyle.Critical)
                 Exit Sub
             End If
@@ -264,7 +264,7 @@ Partial Public Class FrmArticolovendita
                                 sqlStorico &= ",DESCRIZIONE='" & Rp(descrizione.Text) & "'"
                                 sqlStorico &= ",UM='" & Rp(UM1.Text) & "'"
                                 sqlStorico &= ",lotto='" & Rp(lotto.Text) & "'"
-                                sqlStorico &= ",taglia='" & Rp(taglia.Text) & "'"
+                                sqlStorico &= ",taglia='" & Rp(rtoId.Cells("taglia").Value & "") & "'"
                                 sqlStorico &= ",quantita=" & RValuta(CdblX(CdblX(rtoId.Cells("qu").Value)))
                                 sqlStorico &= ",prezzou=" & RValuta(CdblX(prezzo.Text) * (1 - CdblX(sconto1.Text) / 100) * (1 - CdblX(sconto2.Text) / 100) * (1 - CdblX(sconto3.Text) / 100) * (1 - CdblX(sconto4.Text) / 100))
                                 sqlStorico &= ",prezzononscontato=" & RValuta(CdblX(prezzo.Text))
@@ -278,7 +278,7 @@ Partial Public Class FrmArticolovendita
                                 ' The stock column name is built from MagazzinoMain; for
                                 ' example, MagazzinoMain = 2 updates esistenza2.
                                 Conn.Execute("update magazz set esistenza" & MagazzinoMain & "=esistenza" & MagazzinoMain & " - " & RValuta(CdblX(CdblX(rtoId.Cells("qu").Value))) & "  where id=" & CdblX(idarticolo.Text))
-                                Conn.Execute("update magazztaglie set quantita=quantita - " & RValuta(CdblX(CdblX(rtoId.Cells("qu").Value))) & "  where idarticolo=" & CdblX(idarticolo.Text) & " and taglia='" & Rp(taglia.Text) & "'")
+                                Conn.Execute("update magazztaglie set quantita=quantita - " & RValuta(CdblX(CdblX(rtoId.Cells("qu").Value))) & "  where idarticolo=" & CdblX(idarticolo.Text) & " and taglia='" & Rp(rtoId.Cells("taglia").Value & "") & "'")
                                 ' This links the sales row back to the invoice line just
                                 ' created.
                                 Conn.Execute("update vendite set iddocumentofatturearticoli=" & idfatturearticoli & " where idpos=" & IdPosVenditaCollegata)
@@ -403,8 +403,8 @@ Partial Public Class FrmArticolovendita
                 Dim qat As New Welvovik0.Magazz
                 Dim pfu = From x In ctx.Magazzs Where x.Codice = newart.pfu
                 ' qat starts as a new, empty Magazz. It changes only when a pfu code is set,
-                ' and becomes Nothing if no article matches that code.
-                If Not newart.pfu = "" Then qat = pfu.FirstOrDefault
+                ' and stays empty if no article matches that code.
+                If Not newart.pfu = "" Then qat = If(pfu.FirstOrDefault, qat)
 
                 If prezzoNuovoPFU = 0 Then
                     If Not qat Is Nothing Then
@@ -520,6 +520,7 @@ Partial Public Class FrmArticolovendita
                     ' FatturaDett properties are matched by name. A property renamed on either
                     ' class is dropped without any error.
                     Dim objj As FatturaDett = JsonConvert.DeserializeObject(Of FatturaDett)(JsonConvert.SerializeObject(obj))
+                    objj.Idpos = 0
                     objj.NumRecdati = CInt(myformfrmArticoloscarico.iddocumentofatturedati)
 
                     ctx.FatturaDetts.AddOrUpdate(objj)
@@ -529,6 +530,7 @@ Partial Public Class FrmArticolovendita
 
                     If objpfu IsNot Nothing Then
                         objj = JsonConvert.DeserializeObject(Of FatturaDett)(JsonConvert.SerializeObject(objpfu))
+                        objj.Idpos = 0
                         objj.NumRecdati = CInt(myformfrmArticoloscarico.iddocumentofatturedati)
 
                         ctx.FatturaDetts.AddOrUpdate(objj)
@@ -557,7 +559,7 @@ Partial Public Class FrmArticolovendita
                         objStorico.um = UM1.Text
                         objStorico.Lotto = lotto.Text
                         objStorico.Taglia = taglia.Text
-                        objStorico.quantita = CDec(CdblX(quantità.Text))
+                        objStorico.quantita = CDec(quantitatoIterare)
                         objStorico.prezzou = CDec(CdblX(prezzo.Text) * (1 - CdblX(sconto1.Text) / 100) * (1 - CdblX(sconto2.Text) / 100) * (1 - CdblX(sconto3.Text) / 100) * (1 - CdblX(sconto4.Text) / 100))
                         objStorico.prezzoNonScontato = CDec(CdblX(prezzo.Text))
                         objStorico.costou = rsArticolo.Fields("costo").Value
@@ -569,8 +571,8 @@ Partial Public Class FrmArticolovendita
                         objStorico.nomeutente = nomeutente
                         ctx.Storicos.AddOrUpdate(objStorico)
                         ctx.SaveChanges()
-                        Conn.Execute("update magazz set esistenza" & MagazzinoMain & "=esistenza" & MagazzinoMain & " - " & RValuta(CdblX(quantità.Text)) & "  where id=" & CdblX(idarticolo.Text))
-                        Conn.Execute("update magazztaglie set quantita=quantita - " & RValuta(CdblX(quantità.Text)) & "  where idarticolo=" & CdblX(idarticolo.Text) & " and taglia='" & Rp(taglia.Text) & "'")
+                        Conn.Execute("update magazz set esistenza" & MagazzinoMain & "=esistenza" & MagazzinoMain & " - " & RValuta(CDec(quantitatoIterare)) & "  where id=" & CdblX(idarticolo.Text))
+                        Conn.Execute("update magazztaglie set quantita=quantita - " & RValuta(CDec(quantitatoIterare)) & "  where idarticolo=" & CdblX(idarticolo.Text) & " and taglia='" & Rp(taglia.Text) & "'")
                         Conn.Execute("update vendite set iddocumentofatturearticoli=" & idfatturearticoli & " where idpos=" & IdPosVenditaCollegata)
 
                         ' AGGIORNAMENTO DELLA GRIGLIA FATTUREARTICOLI

@@ -53,6 +53,7 @@ Public Class frmAvanzateGriglia
         Dim rf As Recordset
 
         rf = New Recordset
+        If Campo_contatore = "" Then Exit Sub
         rf.Open("select * from " & mytabella & " where " & Campo_contatore & "=" & CdblX(griglia.CurrentRow.Cells(Campo_contatore).Value), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' An empty result means no record has this key yet, so a new record is created holding
         ' only the edited field.
@@ -63,6 +64,7 @@ Public Class frmAvanzateGriglia
         ' The field is looked up by header text, which Load set to the field name.
         rf.Fields(griglia.Columns(e.ColumnIndex).HeaderText).Value = griglia.CurrentCell.Value
         rf.Update()
+        griglia.CurrentRow.Cells(Campo_contatore).Value = rf.Fields(Campo_contatore).Value
         rf.Close()
 
     End Sub
@@ -75,7 +77,9 @@ Public Class frmAvanzateGriglia
     End Sub
 
     Private Sub griglia_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles griglia.UserDeletingRow
-        If MsgBox("Sei sicuro di eliminare la riga selezionata?", vbQuestion + vbYesNo) = vbYes Then
+        If Campo_contatore = "" Then
+            e.Cancel = True
+        ElseIf MsgBox("Sei sicuro di eliminare la riga selezionata?", vbQuestion + vbYesNo) = vbYes Then
             Conn.Execute("delete from " & mytabella & " where " & Campo_contatore & "=" & CdblX(griglia.Rows(e.Row.Index).Cells(Campo_contatore).Value))
         Else
             ' Cancelling keeps the row in the grid when the user answers No.

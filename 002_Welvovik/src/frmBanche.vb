@@ -56,6 +56,7 @@ Public Class frmBanche
             Griglia.Item("Descrizione", Indice).Value = rs.Fields("descrizione").Value
             rs.MoveNext()
         End While
+        rs.Close()
         ' With no rows Indice stays -1, which leaves RowCount at 0.
         Griglia.RowCount = Indice + 1
         Griglia.Visible = True
@@ -112,6 +113,7 @@ Public Class frmBanche
                 Next
             Next
         End If
+        rs.Close()
     End Sub
 
     Private Sub Griglia_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick
@@ -153,6 +155,7 @@ Public Class frmBanche
                 FrmListaGen.Lista.Item(0, indice).Value = rs.Fields(primo).Value
                 rs.MoveNext()
             Loop
+            rs.Close()
             ' The list opens only when at least one category matches the typed prefix.
             If indice > -1 Then
                 FrmListaGen.Lista.RowCount = indice + 1
@@ -169,8 +172,10 @@ Public Class frmBanche
         risposta = MsgBox("Eliminare la riga corrente?", 36)
         If risposta = MsgBoxResult.No Then Exit Sub
         Conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
-        ' Only the grid's current row is removed. The grid is not reloaded.
-        Griglia.Rows.Remove(Griglia.CurrentRow)
+        ' Only the grid row with the deleted id is removed. The grid is not reloaded.
+        For Each r As DataGridViewRow In Griglia.Rows
+            If CdblX(r.Cells(0).Value) = CdblX(Id.Text) Then Griglia.Rows.Remove(r) : Exit For
+        Next
         puliscicampi(Me)
 
     End Sub

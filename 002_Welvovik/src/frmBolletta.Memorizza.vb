@@ -74,7 +74,7 @@ Partial Public Class frmBolletta
             ' Accounting entries linked to this document through idfatturazione are removed, so
             ' the posting further down does not add a second set.
             Conn.Execute("delete contregistrazionidett.*  from contregistrazionidett left join contregistrazioni on contregistrazioni.id=contregistrazionidett.idregistrazione where idfatturazione=" & IDfatt)
-            Conn.Execute("delete  contregistrazioni.* from contregistrazionidett left join contregistrazioni on contregistrazioni.id=contregistrazionidett.idregistrazione where idfatturazione=" & IDfatt)
+            ComandoParametri("delete from contregistrazioni where idfatturazione=?", IDfatt).Execute()
         End If
 
         Dim EliminaPartita As Boolean = False
@@ -97,6 +97,8 @@ Partial Public Class frmBolletta
 
         ' Returns the header id, used below as idtestata for every linked table.
         Dim idtestata As Long = ScriviCampiDaFormMySql("Fatturedati", Conn, Me, "idnumber", CdblX(idfatturaDaRistampa.Text))
+        rsf.Close()
+        rs.Close()
         Dim SQL As String
 
         SQL = ""
@@ -276,7 +278,7 @@ Partial Public Class frmBolletta
                         rsPartitarioClienti.Fields("Tipo").Value = "A"
                         rsPartitarioClienti.Fields("Data").Value = datafattura.Text
                         rsPartitarioClienti.Fields("NumDoc").Value = nfattura_completo.Text
-                        rsPartitarioClienti.Fields("orario").Value = Today.ToShortTimeString
+                        rsPartitarioClienti.Fields("orario").Value = Now.ToShortTimeString
                         rsPartitarioClienti.Fields("TipoDocumento").Value = "AGENTE-" & FlagProvenienza
                         rsPartitarioClienti.Fields("TotaleDoc").Value = CdblX(nettodapagare.Text)
                         rsPartitarioClienti.Fields("NRata").Value = 1
@@ -386,7 +388,7 @@ Partial Public Class frmBolletta
                         rsPartitarioClienti.Fields("Data").Value = datafattura.Text
                         rsPartitarioClienti.Fields("NumDoc").Value = nfattura_completo.Text
 
-                        rsPartitarioClienti.Fields("orario").Value = Today.ToShortTimeString
+                        rsPartitarioClienti.Fields("orario").Value = Now.ToShortTimeString
                         rsPartitarioClienti.Fields("TipoDocumento").Value = FlagProvenienza
                         rsPartitarioClienti.Fields("operatore").Value = Operatore.Text
                         rsPartitarioClienti.Fields("TotaleDoc").Value = CdblX(nettodapagare.Text)
@@ -426,9 +428,9 @@ Partial Public Class frmBolletta
                             rsPartitarioClientiPag.Update()
                             rsPartitarioClientiPag.Close()
                         Else
-                            ' Inside the instalment loop, so the deposit is written once for each
-                            ' instalment row.
-                            If CdblX(acconto.Text) <> 0 Then
+                            ' Inside the instalment loop, so the deposit is written only with the
+                            ' first instalment row.
+                            If r = 0 AndAlso CdblX(acconto.Text) <> 0 Then
 
                                 rsPartitarioClientiPag.Open("select * from partitarioclientipag limit 1", Conn, 3, 3)
                                 rsPartitarioClientiPag.AddNew()
@@ -504,6 +506,7 @@ fine:
                 End If
 
             End If
+            rsx.Close()
         End If
 
 
@@ -526,7 +529,7 @@ fine:
 
                     sc.NoScontrino = Noscontrinodopobolletta.Checked
 
-                    myform.ScaricoDaKey = Keys.F9
+                    If Not IsNothing(myform) Then myform.ScaricoDaKey = Keys.F9
                     sc.btn_scarico_Click(sc.btn_scarico, New EventArgs)
                     sc.Dispose()
                 End If

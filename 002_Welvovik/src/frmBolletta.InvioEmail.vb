@@ -6,6 +6,7 @@ Partial Class frmBolletta
 
         Dim rec As New ADODB.Recordset
         rec.Open("select * from clienti where codice=" & Val(idcliente.Text), Conn, 3, 3)
+        Try
         ' A missing customer row gets the same message as an invalid address.
         If rec.BOF Then
             MsgBox("Indirizzo email errato", MsgBoxStyle.Critical)
@@ -39,6 +40,9 @@ Partial Class frmBolletta
         flagInvioEmail = False
         flagCreaPDF = False
 
+        Finally
+            rec.Close()
+        End Try
     End Sub
 
     Private Sub tipodocumento_DoubleClick(sender As System.Object, e As System.EventArgs)

@@ -145,6 +145,7 @@ Partial Public Class FrmCassa
                 ' adding to it.
                 If Not PerVendite.BOF Then
                     If MsgBox("Lista vendite con articoli. Aggiungo?", vbOKCancel + vbQuestion) = vbCancel Then
+                        PerVendite.Close()
                         Exit Sub
                     End If
                 End If
@@ -186,9 +187,11 @@ Partial Public Class FrmCassa
                     PerVendite.Update()
                     Perart.Close()
                 Next
+                PerVendite.Close()
                 Dim Mytotale = CdblV(GranTotale.Text)
                 FlagProvenienza = "VENDITA"
                 Fr.ShowDialog()
+                Fr.Dispose()
                 contanti.Text = ""
                 RiempiGrigliaVendite()
                 RicercaText.Focus()
@@ -258,12 +261,14 @@ Partial Public Class FrmCassa
                 ' happens.
                 Perbottoni.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id", Conn, 3, 3)
                 If Perbottoni.BOF Then
+                    Perbottoni.Close()
                     Exit Sub
                 End If
                 Perbottoni.MoveLast()
                 ' The slot number is the part of the button name after "_".
                 Conn.Execute("update magazz set grigliacassacategoria='" & Replace(CategoriaAttiva, "'", "''") & "',grigliacassa=" & sender.name.ToString.Split("_")(1) & " where id=" & Perbottoni("idarticolo").Value)
                 Vid = Perbottoni("idarticolo").Value
+                Perbottoni.Close()
             End If
             Dim Fr As New FrmArticolo
             Fr.id.Text = Vid

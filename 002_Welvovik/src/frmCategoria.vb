@@ -85,9 +85,11 @@ Public Class frmCategoria
                     Conn, 3, 3)
         If Not Rs.BOF Then
             MsgBox("Codice già utilizzato", vbExclamation)
+            Rs.Close()
             codice.Focus()
             Exit Sub
         End If
+        Rs.Close()
         ' After saving, the fields are cleared before the grid is reloaded, so the form is left
         ' blank with a fresh list.
         ScriviCampiDaFormMySql(MyTabella, Conn, Me, "id", CLng(CdblX(Id.Text)))
@@ -137,6 +139,7 @@ Public Class frmCategoria
                 Next Item
             Next Riga
         End If
+        Rs.Close()
     End Sub
 
 
@@ -187,7 +190,12 @@ Public Class frmCategoria
         If CdblX(Id.Text) = 0 Then Exit Sub
         If MsgBox("Eliminare la riga corrente?", vbQuestion + vbYesNo) = vbYes Then
             Conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
-            Griglia.Rows.Remove(Griglia.CurrentRow)
+            For Each r As DataGridViewRow In Griglia.Rows
+                If CdblX(r.Cells(0).Value) = CdblX(Id.Text) Then
+                    Griglia.Rows.Remove(r)
+                    Exit For
+                End If
+            Next
             puliscicampi(Me)
         End If
     End Sub

@@ -68,6 +68,7 @@ Dim MyTabella As String = "causalimovimenti"
             Griglia("segno2", i).Value = rs.Fields("segno2").Value
             rs.MoveNext()
         Loop
+        rs.Close()
         ' This trims the grid to the rows read; with no records i stays -1 and the grid ends
         ' empty.
         Griglia.RowCount = i + 1
@@ -99,6 +100,7 @@ Dim MyTabella As String = "causalimovimenti"
         LeggiCampiToFormMySql(MyTabella, conn, Me, "id", CdblX(Id.Text))
     End Sub
     Private Sub Griglia_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         ' Column 0 holds the id, as RiempiGriglia adds it first.
         Id.Text = CStr(Griglia.Item(0, e.RowIndex).Value)
         descrizione.Focus()
@@ -114,8 +116,13 @@ Dim MyTabella As String = "causalimovimenti"
 
         If MsgBox("Eliminare la riga corrente?", vbQuestion + vbYesNo) = vbYes Then
             conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
-            ' The grid is not reloaded here; the current row is taken to be the one just deleted.
-            Griglia.Rows.Remove(Griglia.CurrentRow)
+            ' The grid is not reloaded here; the row holding the deleted id is removed.
+            For r As Integer = 0 To Griglia.RowCount - 1
+                If CdblX(CStr(Griglia.Item(0, r).Value)) = CdblX(Id.Text) Then
+                    Griglia.Rows.Remove(Griglia.Rows(r))
+                    Exit For
+                End If
+            Next
             puliscicampi(Me)
         End If
     End Sub

@@ -163,7 +163,12 @@ Public Class frmContCentro
         If CdblX(Id.Text) = 0 Then Exit Sub
         If MsgBox("Eliminare la riga corrente?", vbQuestion + vbYesNo) = vbYes Then
             Conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
-            Griglia.Rows.Remove(Griglia.CurrentRow)
+            For Each r As DataGridViewRow In Griglia.Rows
+                If Val(CStr(r.Cells(0).Value)) = Val(Id.Text) Then
+                    Griglia.Rows.Remove(r)
+                    Exit For
+                End If
+            Next
             puliscicampi(Me)
         End If
     End Sub

@@ -73,7 +73,7 @@ Public Class frmEditTabella
             For Each f In rec.Fields
                 If f.Type = ADODB.DataTypeEnum.adBoolean Then
                     ' Booleans are shown as 1/0. Null values become empty text.
-                    griglia.Item(f.Name, r).Value = IIf(f.Value, 1, 0)
+                    griglia.Item(f.Name, r).Value = If(IsDBNull(f.Value), "", IIf(f.Value, 1, 0))
                 Else
                     griglia.Item(f.Name, r).Value = f.Value.ToString
                 End If

@@ -75,6 +75,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         ' 899 fill the Dammi slots used later for XML values.
         Dim fileReader As Integer = FreeFile
         FileOpen(fileReader, nomexml, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+        Try
         While Not EOF(fileReader)
             vs = LineInput(fileReader)
             If Trim(vs) = "" Then Continue While
@@ -98,12 +99,14 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Else
                         Dammi(Val(Split(0))).car = 1
                     End If
-                    Dammi(Val(Split(0))).testo = Split(4)
+                    If Split.Length > 4 Then Dammi(Val(Split(0))).testo = Split(4)
                 End If
 
             End If
         End While
-        FileClose(fileReader)
+        Finally
+            FileClose(fileReader)
+        End Try
 
         ' The second and third passes reread the whole file so that all lines and boxes are drawn
         ' before any text. Filled boxes would otherwise cover labels placed earlier in the file.
@@ -120,7 +123,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Dim MyPen1 As New Pen(Color.Black, Split(3))
                 ' Layout values are in millimetres and FattorePointMillimeter converts them to
                 ' points. This line always runs to 205 mm on the right.
-                e.DrawLine(MyPen1, (CSng(Split(2)) + DammiX) * FattorePointMillimeter, (CSng(Split(2)) + DammiY) * FattorePointMillimeter, (205) * FattorePointMillimeter, (CSng(Split(2)) + DammiY) * FattorePointMillimeter)
+                e.DrawLine(MyPen1, (CSng(Split(1)) + DammiX) * FattorePointMillimeter, (CSng(Split(2)) + DammiY) * FattorePointMillimeter, (205) * FattorePointMillimeter, (CSng(Split(2)) + DammiY) * FattorePointMillimeter)
 
             End If
             If Val(Split(0)) = 991 Then
@@ -138,7 +141,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     MyColore = Color.FromArgb(240, 240, 240)
                     MyColore = Color.FromArgb(255, 255, 255)
                     If Val(Split(6)) = 1 Then MyColore = Color.FromArgb(240, 240, 240)
-                    If Split(6).Trim.Length = 6 Then MyColore = Color.FromArgb(Convert.ToInt32(Split(6), 16))
+                    If Split(6).Trim.Length = 6 Then MyColore = Color.FromArgb(255, Color.FromArgb(Convert.ToInt32(Split(6), 16)))
                     Dim Mybrushs As New SolidBrush(MyColore)
                     e.DrawRectangle(
                                 Mybrushs,

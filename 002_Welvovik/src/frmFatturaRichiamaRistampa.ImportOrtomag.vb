@@ -41,7 +41,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         Dim audittrailflag = True
 
 
-        Dim message = New MailMessage()
+        Using message = New MailMessage()
         message.From = New MailAddress(PECmittente)
         message.To.Add(PECdestinatario)
 
@@ -56,7 +56,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         message.Attachments.Add(New Attachment(percorsodelfile))
 
 
-        Dim smtp = New SmtpClient()
+        Using smtp = New SmtpClient()
 
         smtp.UseDefaultCredentials = False
         smtp.Credentials = New NetworkCredential(username, password)
@@ -67,6 +67,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         smtp.Port = smtpport
         smtp.Host = smtpserveraddress
         smtp.Send(message)
+        End Using
+        End Using
 
         audittrailflag = False
 
@@ -350,6 +352,8 @@ uscita:
             MsgBox(myerror.Message & vbCrLf & mystringa, vbCritical)
             Cursor = Cursors.Default
             Exit Sub
+        Finally
+            Connorto.Close()
         End Try
         CurrentPage = 0
         RiempiGriglia()

@@ -296,6 +296,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
 
         cn1.Open()
+        Try
         Dim Sql As String = ""
         ' With no valid start date, both ends of the range take the date of the newest Access
         ' invoice. If fatture is empty, no date filter is added below and every invoice is read.
@@ -460,6 +461,9 @@ Partial Public Class frmFatturaRichiamaRistampa
         ' Back to the first page before the grid is refilled with the new data.
         CurrentPage = 0
         RiempiGriglia()
+        Finally
+            cn1.Close()
+        End Try
     End Sub
 
     Private Sub VersioneLightToolStripMenuItem_Click(sender As Object, e As EventArgs)

@@ -61,6 +61,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                                      "Jet OLEDB:Database Password=YOUR_DB_PASSWORD;" & _
                                      "Persist Security Info=False;"
         ConArchivioAvvocatiN.Open()
+        Try
 
 
         Dim sql As String = ""
@@ -257,6 +258,9 @@ Partial Public Class frmFatturaRichiamaRistampa
         CurrentPage = 0
         RiempiGriglia()
 
+        Finally
+            ConArchivioAvvocatiN.Close()
+        End Try
     End Sub
 
 End Class

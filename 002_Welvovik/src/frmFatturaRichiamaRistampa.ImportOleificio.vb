@@ -30,6 +30,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         ConnOrg.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;" & "Data Source=" & Parametri!filearchiviooleificio & ";Jet OLEDB:Database Password=123;Persist Security Info=False;"
         ConnOrg.Open()
+        Try
 
         Dim stringasql As String = ""
 
@@ -206,6 +207,9 @@ Partial Public Class frmFatturaRichiamaRistampa
         ' This returns to the first page so the refreshed grid starts from the beginning.
         CurrentPage = 0
         RiempiGriglia()
+        Finally
+            ConnOrg.Close()
+        End Try
 
     End Sub
 
@@ -229,6 +233,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         ConnOrg.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;" & "Data Source=" & Parametri!filearchiviowelvovik6 & ";Jet OLEDB:Database Password=123;Persist Security Info=False;"
         ConnOrg.Open()
+        Try
 
         Dim stringasql As String = ""
 
@@ -371,6 +376,9 @@ Partial Public Class frmFatturaRichiamaRistampa
         MsgBox(Numimportati & " fattura importate", vbInformation)
         CurrentPage = 0
         RiempiGriglia()
+        Finally
+            ConnOrg.Close()
+        End Try
     End Sub
 
     Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)

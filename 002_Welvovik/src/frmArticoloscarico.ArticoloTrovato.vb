@@ -212,7 +212,7 @@ Partial Public Class frmArticoloscarico
                     strsku &= " And cassan=" & Cassan
                     strsku &= " And sottocassan=" & Sottocassan
                     strsku &= " And idarticolo=" & bac.Id
-                    strsku &= " And abs(prezzo_unitario - " & RValuta(bac.Prezzo1) & ")<0.001"
+                    strsku &= " And abs(prezzo_unitario - " & RValuta(prezzoDaApplicare) & ")<0.001"
                     strsku &= " And taglia='" & Rp(taglia) & "'"
 
                     dati.Database.ExecuteSqlCommand(strsku)

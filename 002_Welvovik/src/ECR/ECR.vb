@@ -338,6 +338,7 @@ Public Class ECR
                 Next xj
                 mscomm1.Close()
             Catch ex As Exception
+                If mscomm1.IsOpen Then mscomm1.Close()
                 MsgBox(ex.Message, vbCritical)
             End Try
         End If
@@ -370,6 +371,7 @@ Public Class ECR
 
         Catch ex As Exception
             MsgBox("Connessione fallita!" & vbNewLine & ex.Message, vbCritical, "Errore")
+            tcpClient.Close()
 
             Exit Sub
         End Try
@@ -377,6 +379,7 @@ Public Class ECR
         'Incomincio a comunicare
         If tcpClient.Connected = False Then
             MsgBox("Impossibile connettersi al ECR", vbCritical)
+            tcpClient.Close()
 
 
             Exit Sub
@@ -386,6 +389,7 @@ Public Class ECR
         ' does not answer ping still stops here.
         If My.Computer.Network.Ping(IPAddressEcr) = False Then
             MsgBox("Impossibile raggiungere l'indirizzo " & IPAddressEcr, vbExclamation)
+            tcpClient.Close()
 
             Exit Sub
         End If

@@ -126,6 +126,8 @@ Partial Module mylibreria
         Catch e As Exception
             Return "KO:Unexpected exception : " & e.ToString()
 
+        Finally
+            sender.Close()
         End Try
     End Function
 

@@ -58,6 +58,7 @@ Public Class frmCategoria
 
         ' j is the index of the last row added, so j + 1 is the row count. It is 0 when the table
         ' is empty.
+        Rs.Close()
         Griglia.RowCount = j + 1
 
         Griglia.Visible = True

@@ -200,7 +200,12 @@ Public Class frmUtenti
         If CdblX(Id.Text) = 0 Then Exit Sub
         If MsgBox("Eliminare la riga corrente?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             Conn.Execute("delete from " & MyTabella & " where id=" & CDblX(Id.Text))
-            Griglia.Rows.Remove(Griglia.CurrentRow)
+            For Each r As DataGridViewRow In Griglia.Rows
+                If CdblX(r.Cells(0).Value) = CdblX(Id.Text) Then
+                    Griglia.Rows.Remove(r)
+                    Exit For
+                End If
+            Next
             puliscicampi(Me)
         End If
     End Sub

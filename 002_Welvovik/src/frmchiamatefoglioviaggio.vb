@@ -609,9 +609,14 @@ Public Class frmchiamatefoglioviaggio
         If MsgBox("Eliminare la riga corrente?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
 
             Conn.Execute("DELETE FROM " & mytabella & "dett WHERE ID=" & CdblX(idriga.Text))
-            ' The grid row is removed directly instead of refilling the whole grid from the
-            ' database.
-            griglia.Rows.Remove(griglia.CurrentRow)
+            ' The grid row loaded into idriga is removed directly instead of refilling the whole
+            ' grid from the database.
+            For Each r As DataGridViewRow In griglia.Rows
+                If CdblX(r.Cells("id").Value) = CdblX(idriga.Text) Then
+                    griglia.Rows.Remove(r)
+                    Exit For
+                End If
+            Next
             ' Clearing idriga also clears the entry fields.
             idriga.Text = ""
 

@@ -646,9 +646,13 @@ Public Class frmchiamateintervento
         If CdblX(idriga.Text) = 0 Then Exit Sub
         If MsgBox("Eliminare la riga corrente?", vbYesNo + vbQuestion) = vbYes Then
             Conn.Execute("DELETE FROM " & mytabella & "dett WHERE ID=" & CdblX(idriga.Text))
-            ' This removes the current grid row instead of refilling the grid. It assumes the
-            ' current row is the one loaded into idriga by double-click.
-            griglia.Rows.Remove(griglia.CurrentRow)
+            ' This removes the grid row loaded into idriga instead of refilling the grid.
+            For Each r As DataGridViewRow In griglia.Rows
+                If CdblX(r.Cells("id").Value) = CdblX(idriga.Text) Then
+                    griglia.Rows.Remove(r)
+                    Exit For
+                End If
+            Next
             idriga.Text = ""
         End If
 

@@ -424,4 +424,26 @@ Public Class VenditaTests
         Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select prezzo1 from magazz where codice='VENDTEST1'")))
     End Sub
 
+    ' A document reopened for editing (Modifica dettaglio): a scan with multiplier 3 unloads 3.
+    <Fact>
+    Public Sub ScansioneConMoltiplicatoreInModificaDocumentoScaricaLaQuantita()
+        Dim idfattura = DocumentoDaModificare()
+        Dim f = ListaAperta(1)
+        f.FlagDaModificaArticoliDocumento = True
+        f.iddocumentofatturedati = idfattura
+        f.ScaricoFlash.Checked = True
+        f.Moltiplicatore.Text = "3"
+        f.Trovato(New Welvovik0.DBWelvovik().Magazzs.First(Function(x) x.Codice = "VENDTEST1"), True, False, "", 0)
+        f.Close()
+        Assert.Equal(7D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
+        Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and idnumberfattura=" & idfattura)))
+    End Sub
+
+    Private Shared Function DocumentoDaModificare() As Long
+        Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where numdoc='VENDTEST9')")
+        Conn.Execute("delete from fatturedati where numdoc='VENDTEST9'")
+        Conn.Execute("insert into fatturedati (numdoc, nfattura_completo, datadoc, codcliente, tipodocumento, dizione, tipomovimento) values ('VENDTEST9', 'VENDTEST9', curdate(), 0, 'DDT', 'DDT', 0)")
+        Return CLng(PrimoCampoPrimoRecord("select idnumber from fatturedati where numdoc='VENDTEST9'"))
+    End Function
+
 End Class

@@ -439,6 +439,28 @@ Public Class VenditaTests
         Assert.Equal(3D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and idnumberfattura=" & idfattura)))
     End Sub
 
+    ' A description with a comma, edited on a line of a document reopened for editing, keeps
+    ' its comma on the document line.
+    <Fact>
+    Public Sub DescrizioneConVirgolaInModificaDocumentoRestaComeScritta()
+        Dim idfattura = DocumentoDaModificare()
+        Conn.Execute("insert into fatturearticoli (numrecdati, codice, descrizione, um) values (" & idfattura & ",'VENDTEST1','ARTICOLO VENDITA','PZ')")
+        Dim idriga = CLng(PrimoCampoPrimoRecord("select idpos from fatturearticoli where numrecdati=" & idfattura))
+        RigaVendita(Cassan, 1, 1, 5)
+        Conn.Execute("update vendite set iddocumentofatturearticoli=" & idriga & " where cassan=" & Cassan & " and codice='VENDTEST1'")
+        Dim f = ListaAperta(1)
+        f.FlagDaModificaArticoliDocumento = True
+        f.iddocumentofatturedati = idfattura
+        With f.griglia
+            .CurrentCell = .Rows(0).Cells("descrizione")
+            .BeginEdit(True)
+            .EditingControl.Text = "OLIO, ACETO"
+            .EndEdit()
+        End With
+        f.Close()
+        Assert.Equal("OLIO, ACETO", PrimoCampoPrimoRecord("select descrizione from fatturearticoli where idpos=" & idriga).ToString)
+    End Sub
+
     Private Shared Function DocumentoDaModificare() As Long
         Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where numdoc='VENDTEST9')")
         Conn.Execute("delete from fatturedati where numdoc='VENDTEST9'")

@@ -70,6 +70,29 @@ Public Class OutputTests
         File.Delete(nome)
     End Sub
 
+    ' An article whose cost alone changes, the price column coming first, is in the list of
+    ' changed articles shown after the import.
+    <Fact>
+    Public Sub ImportArticoliExcelElencaIlSoloCostoCambiato()
+        Conn.Execute("delete from magazz where codice='XLPROVA5'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1,costo) values ('XLPROVA5','OLIO DI SEMI',9.5,3)")
+        Dim griglia As New DataGridView With {.AllowUserToAddRows = False}
+        For Each c In {"CODICE", "DESCRIZIONE", "PREZZO1", "COSTO"}
+            griglia.Columns.Add(c.ToLower, c)
+        Next
+        griglia.Rows.Add("XLPROVA5", "OLIO DI SEMI", 9.5D, 4D)
+        Dim nome = Path.Combine(Path.GetTempPath(), "articoli-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Call New ClassiVarie().EsportaExcel(griglia, nome)
+
+        Dim elencati As New List(Of String)
+        ConMessaggi(Sub() ConMaschera(Of FrmElenco)(Sub() CreaAnagraficaDaFileExcel(nome, New ProgressBar),
+            Sub(el) elencati.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("Codice").Value)))), DialogResult.Yes)
+
+        Assert.Equal({"XLPROVA5"}, elencati.ToArray)
+        Assert.Equal(4D, CDec(Valore("select costo from magazz where codice='XLPROVA5'")))
+        File.Delete(nome)
+    End Sub
+
     <Fact>
     Public Sub EmailInviataConIParametriSmtpDelProgramma()
         Dim ascolto As New TcpListener(IPAddress.Loopback, 0)

@@ -399,7 +399,10 @@ saltapartitario:
                     ' idfatturazione are cleared before the new ones below are written.
                     If WFattura > 0 Then
                         Conn.Execute("delete contregistrazionidett.*  from contregistrazionidett left join contregistrazioni on contregistrazioni.id=contregistrazionidett.idregistrazione where idfatturazione=" & WFattura)
-                        Conn.Execute("delete  contregistrazioni.* from contregistrazionidett left join contregistrazioni on contregistrazioni.id=contregistrazionidett.idregistrazione where idfatturazione=" & WFattura)
+                        Dim cmdReg As New ADODB.Command
+                        cmdReg.ActiveConnection = Conn
+                        cmdReg.CommandText = "delete from contregistrazioni where idfatturazione=?"
+                        cmdReg.Execute(, New Object() {WFattura})
                     End If
                     ' Invoices coming from delivery notes (FlagProvenienza "DDT") produce no
                     ' accounting entries.

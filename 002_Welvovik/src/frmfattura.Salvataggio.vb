@@ -345,7 +345,7 @@ Partial Public Class frmfattura
                                     v2!Tipo.Value = tipo.Text
                                     v2!Data.Value = datafattura.Text
                                     v2!NumDoc.Value = nfattura_completo.Text
-                                    v2!orario.Value = Today.ToShortTimeString
+                                    v2!orario.Value = Now.ToShortTimeString
                                     v2!TipoDocumento.Value = dizione.Text
                                     v2!TotaleDoc.Value = CdblX(nettodapagare.Text)
                                     ' The divisor is RowCount - 1. With nrata 1 and three grid

@@ -78,7 +78,7 @@ Partial Public Class frmfattura
 
                     ' The horizontal line takes its y from field 2 and ends at x = 205 mm. Field 3
                     ' is the pen width.
-                    e.DrawLine(pn, (CSng(riga(2)) + DammiX) * FattorePointMillimeter, (CSng(riga(2)) + DammiY) * FattorePointMillimeter, 205 * FattorePointMillimeter, (CSng(riga(2)) + DammiY) * FattorePointMillimeter)
+                    e.DrawLine(pn, (CSng(riga(1)) + DammiX) * FattorePointMillimeter, (CSng(riga(2)) + DammiY) * FattorePointMillimeter, 205 * FattorePointMillimeter, (CSng(riga(2)) + DammiY) * FattorePointMillimeter)
 
                 End If
                 'linea verticale
@@ -100,7 +100,8 @@ Partial Public Class frmfattura
                     If riga.Length > 6 Then
                         ' Field 6 chooses the rectangle style. If it is missing or its value is
                         ' zero, only an outline is drawn, with pen width from field 3. "1" gives a
-                        ' light gray fill. Any other value is read as a base-16 ARGB number.
+                        ' light gray fill. Any other value is read as a base-16 ARGB number, six digits
+                        ' as an opaque RGB colour.
                         If CdblX(riga(6).Trim) <> CDbl("0") Then
                             Dim colorfill As Color = Color.FromArgb(240, 240, 240)
 
@@ -112,6 +113,7 @@ Partial Public Class frmfattura
                                     colorfill = Color.FromArgb(240, 240, 240)
                                 Else
                                     colorfill = Color.FromArgb(Convert.ToInt32(CdblX(riga(6)), 16))
+                                    If riga(6).Trim.Length = 6 Then colorfill = Color.FromArgb(255, colorfill)
                                 End If
                             End If
                             Dim br As SolidBrush = New SolidBrush(colorfill)

@@ -143,7 +143,7 @@ Partial Public Class frmfattura
                     If Val(arg(0)) = 990 Then
                         ' arg(3) is the pen width. The line always ends at x = 205 mm.
                         Dim penna As New Pen(Color.Black, arg(3))
-                        e.Graphics.DrawLine(penna, (CSng(arg(2)) + DammiX) * FattorePointMillimeter, (CSng(arg(2)) + DammiY) * FattorePointMillimeter, 205 * FattorePointMillimeter, (CSng(arg(2)) + DammiY) * FattorePointMillimeter)
+                        e.Graphics.DrawLine(penna, (CSng(arg(1)) + DammiX) * FattorePointMillimeter, (CSng(arg(2)) + DammiY) * FattorePointMillimeter, 205 * FattorePointMillimeter, (CSng(arg(2)) + DammiY) * FattorePointMillimeter)
                     End If
 
                     If Val(arg(0)) = 991 Then
@@ -164,7 +164,7 @@ Partial Public Class frmfattura
                         ' cancel, so the size is simply arg4 − arg1 by arg5 − arg2. With no
                         ' seventh field, or "0", only an outline is drawn, with pen width
                         ' arg3. "1" gives a light grey fill. Any other value is read as hex
-                        ' for Color.FromArgb. Filled boxes get no outline.
+                        ' for Color.FromArgb, six digits as an opaque colour. Filled boxes get no outline.
                         If arg.Length > 6 AndAlso arg(6).Trim <> "0" Then
                             Dim mycolor As System.Drawing.Color = System.Drawing.Color.FromArgb(240, 240, 240)
                             If arg(6) = "0" Then
@@ -173,6 +173,7 @@ Partial Public Class frmfattura
                                 mycolor = System.Drawing.Color.FromArgb(240, 240, 240)
                             Else
                                 mycolor = System.Drawing.Color.FromArgb(Convert.ToInt32(arg(6), 16))
+                                If arg(6).Trim.Length = 6 Then mycolor = System.Drawing.Color.FromArgb(255, mycolor)
                             End If
                             Dim br = New SolidBrush(mycolor)
                             e.Graphics.FillRectangle(br, New Rectangle((CSng(arg(1)) + DammiX) * FattorePointMillimeter, (CSng(arg(2)) + DammiY) * FattorePointMillimeter, ((CSng(arg(4)) + DammiX) - CSng(arg(1)) - DammiX) * FattorePointMillimeter, ((CSng(arg(5)) + DammiY) - CSng(arg(2)) - DammiY) * FattorePointMillimeter))

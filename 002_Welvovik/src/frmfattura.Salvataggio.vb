@@ -622,7 +622,7 @@ saltapartitario:
                 f.tipodocumento.Text = dizione.Text
                 f.IdNumberFattura.Text = idnumberfatturaInserita
                 f.NoScontrino = True
-                myform.ScaricoDaKey = Keys.F9
+                If Not IsNothing(myform) Then myform.ScaricoDaKey = Keys.F9
                 f.btn_scarico_Click(f.btn_scarico, New EventArgs)
 
                 f.Dispose()

@@ -468,4 +468,18 @@ Public Class VenditaTests
         Return CLng(PrimoCampoPrimoRecord("select idnumber from fatturedati where numdoc='VENDTEST9'"))
     End Function
 
+    ' Etichetta a prezzo (codice a barre di tipo 2) letta in scarico flash: 12,50 su un articolo a
+    ' 5,00 fa 2,5 a 5,00, cioè 12,50 in tutto.
+    <Fact>
+    Public Sub EtichettaAPrezzoInScaricoFlashTieneIlPrezzoDellArticolo()
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, costo, codicebarre, tipocodicebarre) values ('VENDTEST2', 'ARTICOLO A PESO', 'KG', 10, 5, 3, '2123456000000', 2)")
+        Dim f = ListaAperta(1)
+        f.ScaricoFlash.Checked = True
+        f.Chiave.Text = "2123456012506"
+        Clic(f.ricerca)
+        f.Close()
+        Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select prezzo_unitario from vendite where codice='VENDTEST2'")))
+        Assert.Equal(2.5D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where codice='VENDTEST2'")))
+    End Sub
+
 End Class

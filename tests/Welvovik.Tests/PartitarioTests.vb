@@ -316,4 +316,18 @@ Public Class PartitarioTests
         menu.Dispose()
         Assert.Equal("91601", codcli)
     End Sub
+
+    ' Aprire il partitario non cancella partite né documenti di un cliente (qui il 942).
+    <Fact>
+    Public Sub AperturaNonCancellaPartiteEDocumenti()
+        Conn.Execute("delete from partitarioclienti where idnum=105562")
+        Conn.Execute("delete from fatturedati where idnumber=94824")
+        Conn.Execute("insert into partitarioclienti (idnum, codcliente, tipo, data, scadenza, numdoc, tipodocumento, totaledoc, totale, nrata, note) values (105562, 942,'C','2026-03-10','2026-04-10','7','FATTURA',50,50,'1','')")
+        Conn.Execute("insert into fatturedati (idnumber, codcliente, numdoc, datadoc, tipodocumento) values (94824, 942, '7', '2026-03-10', 'IMMEDIATA')")
+        Partitario().Close()
+        Assert.Equal(1, CInt(Valore("select count(*) from partitarioclienti where codcliente=942 and idnum=105562")))
+        Assert.Equal(1, CInt(Valore("select count(*) from fatturedati where codcliente=942 and idnumber=94824")))
+        Conn.Execute("delete from partitarioclienti where idnum=105562")
+        Conn.Execute("delete from fatturedati where idnumber=94824")
+    End Sub
 End Class

@@ -274,4 +274,29 @@ Public Class Guasti4Tests
         Assert.Equal(Path.Combine(cartella, "listino.xlsx"), scelto)
     End Sub
 
+
+    ' Salvata di nuovo con la registrazione contabile dalla bollettazione, la bolletta sostituisce
+    ' le sue registrazioni invece di aggiungerne altre.
+    <Fact>
+    Public Sub BollettaRisalvataNonRaddoppiaLeRegistrazioni()
+        Conn.Execute("update progressivi1 set numero=14 where tipo='BOLLETTA'")
+        RigaVendita(1, 6.1D)
+        Dim id As Integer, dopoIlPrimo As Integer
+        ParametriObjB.RegistrazioneDaBollettazione = True
+        Try
+            DallaLista(Sub(l) ConMaschera(Of frmBolletta)(Sub() Clic(l.btn_bolletta),
+                Sub(b)
+                    b.idcliente.Text = "90501"
+                    ConMessaggi(Sub() Clic(b.btn_salvanonstampa), DialogResult.Cancel) ' niente scarico di magazzino
+                    id = CInt(Valore("select idnumber from fatturedati where tipodocumento='BOLLETTA' and numdoc='15' and codcliente=90501"))
+                    dopoIlPrimo = CInt(Valore("select count(*) from contregistrazioni where idfatturazione=" & id))
+                    b.idfatturaDaRistampa.Text = id
+                    ConMessaggi(Sub() Clic(b.btn_salvanonstampa), DialogResult.Cancel)
+                End Sub))
+        Finally
+            ParametriObjB.RegistrazioneDaBollettazione = False
+        End Try
+        Assert.True(dopoIlPrimo > 0)
+        Assert.Equal(dopoIlPrimo, CInt(Valore("select count(*) from contregistrazioni where idfatturazione=" & id)))
+    End Sub
 End Class

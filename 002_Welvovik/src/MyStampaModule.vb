@@ -115,15 +115,15 @@ Module MyStampaModule
                 myRectg = New Rectangle(myRect.X, myRect.Y, myRect.Width, myRect.Height)
                 mystringFormat.Alignment = Alignment(tbox.TextAlign)
                 mystringFormat.LineAlignment = lineAlignment(tbox.TextAlign)
-                If tbox.BorderStyle <> BorderStyle.None Then
-                    e.Graphics.DrawRectangle(Pens.Black, myRectg)
-                End If
-                If tbox.BorderStyle <> BorderStyle.None Then
-                    e.Graphics.DrawRectangle(Pens.Black, myRectg)
-                End If
                 If tbox.BackColor <> Color.White Then
                     Dim myBrush As New SolidBrush(tbox.BackColor)
                     e.Graphics.FillRectangle(myBrush, myRectg)
+                End If
+                If tbox.BorderStyle <> BorderStyle.None Then
+                    e.Graphics.DrawRectangle(Pens.Black, myRectg)
+                End If
+                If tbox.BorderStyle <> BorderStyle.None Then
+                    e.Graphics.DrawRectangle(Pens.Black, myRectg)
                 End If
 
                 e.Graphics.DrawString(MyTesto, myfont, Brushes.Black, myRect, mystringFormat)

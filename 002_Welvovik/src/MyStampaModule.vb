@@ -252,7 +252,7 @@ Module MyStampaModule
             ' Far alignment at a point makes the text end at x, so values line up on their right
             ' edge.
             mystringFormat.Alignment = StringAlignment.Far
-            Dim myFont3 As Font = New System.Drawing.Font("Curier New", Dammi(riga).car, FontStyle.Regular)
+            Dim myFont3 As Font = New System.Drawing.Font("Courier New", Dammi(riga).car, FontStyle.Regular)
             Dim myDimesioni As New SizeF
             myDimesioni = e.Graphics.MeasureString(Mytesto, myFont3)
             myRect = New PointF(Dammi(riga).x * FattorePointMillimeter, Dammi(riga).y * FattorePointMillimeter)
@@ -590,7 +590,7 @@ Module MyStampaModule
                     MyTesto = mycampo(4)
                     myRect = New PointF(Val(mycampo(1) + DammiX) * FattorePointMillimeter, Val(mycampo(2) + DammiY) * FattorePointMillimeter)
                     mystringFormat.Alignment = StringAlignment.Near
-                    myfont = New Font("Curier New", CSng(mycampo(3)), FontStyle.Regular)
+                    myfont = New Font("Courier New", CSng(mycampo(3)), FontStyle.Regular)
                     e.Graphics.DrawString(MyTesto, myfont, Brushes.Black, myRect, mystringFormat)
                 End If
                 If Val(mycampo(0)) = 998 Then
@@ -614,7 +614,7 @@ Module MyStampaModule
                         Case 2
                             mystringFormat.Alignment = StringAlignment.Far    ' Destra
                     End Select
-                    myfont = New Font("Curier New", CSng(mycampo(3)), FontStyle.Regular)
+                    myfont = New Font("Courier New", CSng(mycampo(3)), FontStyle.Regular)
 
                     e.Graphics.DrawString(mycampo(7), myfont, Brushes.Black, DammiArea, mystringFormat)
                 End If
@@ -638,7 +638,7 @@ Module MyStampaModule
         If Dammi(riga).car > 1 Then
             myRect = New XPoint(Dammi(riga).x * FattorePointMillimeter, Dammi(riga).y * FattorePointMillimeter)
             mystringFormat.Alignment = XStringAlignment.Near
-            Dim myFont3 As XFont = New XFont("Curier New", Dammi(riga).car, XFontStyleEx.Regular)
+            Dim myFont3 As XFont = New XFont("Courier New", Dammi(riga).car, XFontStyleEx.Regular)
             e.DrawString(Mytesto, myFont3, XBrushes.Black, myRect, mystringFormat)
         End If
     End Sub
@@ -735,8 +735,8 @@ Module MyStampaModule
             mystringFormat.Alignment = XStringAlignment.Far
             mystringFormat.LineAlignment = XLineAlignment.Near
             Dim myFont3 As XFont
-            Dim myFontGDI As New Font("Curier New", Dammi(riga).car, FontStyle.Regular)
-            myFont3 = New XFont("Curier New", Dammi(riga).car, XFontStyleEx.Regular)
+            Dim myFontGDI As New Font("Courier New", Dammi(riga).car, FontStyle.Regular)
+            myFont3 = New XFont("Courier New", Dammi(riga).car, XFontStyleEx.Regular)
             Dim myDimesioni As Double = GetTextHeight(e, Mytesto, myFontGDI, e.PageSize.Width)
             myRect = New XPoint(Dammi(riga).x * FattorePointMillimeter, Dammi(riga).y * FattorePointMillimeter)
             e.DrawString(Mytesto, myFont3, Brushes.Black, myRect, mystringFormat)

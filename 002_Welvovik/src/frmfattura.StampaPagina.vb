@@ -108,10 +108,11 @@ Partial Public Class frmfattura
                             p = New Point((DammiX + Ix) * FattorePointMillimeter, (DammiY + Iy) * FattorePointMillimeter)
                             r = New Rectangle((DammiX + Ix) * FattorePointMillimeter, (DammiY + Iy) * FattorePointMillimeter, Iw * FattorePointMillimeter, Ih * FattorePointMillimeter)
                             If Iw = 0 Then
-                                e.Graphics.DrawImage(Image.FromFile(Percorsocompletoimmagine), p)
+                                e.Graphics.DrawImage(img, p)
                             Else
-                                e.Graphics.DrawImage(Image.FromFile(Percorsocompletoimmagine), r)
+                                e.Graphics.DrawImage(img, r)
                             End If
+                            img.Dispose()
                         End If
                     End If
 
@@ -133,10 +134,11 @@ Partial Public Class frmfattura
                             p = New Point((DammiX + Ix) * FattorePointMillimeter, (DammiY + Iy) * FattorePointMillimeter)
                             r = New Rectangle((DammiX + Ix) * FattorePointMillimeter, (DammiY + Iy) * FattorePointMillimeter, Iw * FattorePointMillimeter, Ih * FattorePointMillimeter)
                             If Iw = 0 Then
-                                e.Graphics.DrawImage(Image.FromFile(Percorsocompletoimmagine), p)
+                                e.Graphics.DrawImage(img, p)
                             Else
-                                e.Graphics.DrawImage(Image.FromFile(Percorsocompletoimmagine), r)
+                                e.Graphics.DrawImage(img, r)
                             End If
+                            img.Dispose()
                         End If
                     End If
                     'Per disegnare linee semplici

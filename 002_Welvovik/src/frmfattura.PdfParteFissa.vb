@@ -153,10 +153,11 @@ Partial Public Class frmfattura
                         ' A width of 0 draws the image at its natural size, anchored at the
                         ' position.
                         If delta1 = 0 Then
-                            e.DrawImage(Image.FromFile(sPath), Posizione)
+                            e.DrawImage(img, Posizione)
                         Else
-                            e.DrawImage(Image.FromFile(sPath), rect)
+                            e.DrawImage(img, rect)
                         End If
+                        img.Dispose()
                     End If
 
                 End If
@@ -181,10 +182,11 @@ Partial Public Class frmfattura
                         rect = New Rectangle((DammiX + x) * FattorePointMillimeter, (DammiY + y) * FattorePointMillimeter, delta1 * FattorePointMillimeter, delta2 * FattorePointMillimeter)
 
                         If delta1 = 0 Then
-                            e.DrawImage(Image.FromFile(sPath), Posizione)
+                            e.DrawImage(img, Posizione)
                         Else
-                            e.DrawImage(Image.FromFile(sPath), rect)
+                            e.DrawImage(img, rect)
                         End If
+                        img.Dispose()
                     End If
 
                 End If

@@ -87,6 +87,23 @@ Public Class CassaTests
         Assert.Equal(0L, CLng(Valore("select count(*) from cassa where cassan=" & Cassan)))
     End Sub
 
+    ' Prendi 3 paghi 2: tre pezzi aggiungono la riga dello sconto e il totale ne paga due.
+    <Fact>
+    Public Sub OffertaPrendiTrePaghiDueScontaUnPezzo()
+        Conn.Execute("update magazz set prendi=3,paghi=2 where codice='CASSA01'")
+        Dim f As New FrmCassa
+        f.Show()
+        f.RicercaText.Text = "3"
+        f.btn_per.PerformClick()
+        f.RicercaText.Text = "CASSA01"
+        f.btn_invio.PerformClick()
+        Assert.Equal(2, f.Griglia.RowCount)
+        Assert.Equal("-1,50", f.Griglia.Item(3, 1).Value)
+        Assert.Equal("3,00", f.GranTotale.Text)
+        f.Close()
+        f.Dispose()
+    End Sub
+
     <Fact>
     Public Sub VenditaF9MandaLoScontrinoAlRegistratoreDiCassaInRete()
         Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)

@@ -120,6 +120,40 @@ Public Class ContabilitaTests
         f.Dispose()
     End Sub
 
+    ' Leggi XML: una fattura elettronica che comincia con la dichiarazione XML, letta così com'è
+    ' (XmlDaP7mOpenSSL), riempie fornitore, data, numero, totale e riepilogo.
+    <Fact>
+    Public Sub LeggiXmlConDichiarazioneRiempieLaRegistrazione()
+        Conn.Execute("delete from clienti where codice=99020")
+        Conn.Execute("insert into clienti (codice,ragione,partitaiva) values (99020,'FORNITORE XML PROVA','09876543210')")
+        Dim percorso = Path.Combine(Path.GetTempPath(), "contprova-fattura.xml")
+        File.WriteAllText(percorso, "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbCrLf &
+            "<p:FatturaElettronica versione=""FPR12"" xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaHeader><CedentePrestatore><DatiAnagrafici><IdFiscaleIVA><IdPaese>IT</IdPaese><IdCodice>09876543210</IdCodice></IdFiscaleIVA>" &
+            "<Anagrafica><Denominazione>FORNITORE XML PROVA</Denominazione></Anagrafica></DatiAnagrafici></CedentePrestatore></FatturaElettronicaHeader>" &
+            "<FatturaElettronicaBody><DatiGenerali><DatiGeneraliDocumento><TipoDocumento>TD01</TipoDocumento><Data>2024-03-15</Data><Numero>FT12</Numero>" &
+            "<ImportoTotaleDocumento>122.00</ImportoTotaleDocumento></DatiGeneraliDocumento></DatiGenerali>" &
+            "<DatiBeniServizi><DatiRiepilogo><AliquotaIVA>22.00</AliquotaIVA><ImponibileImporto>100.00</ImponibileImporto><Imposta>22.00</Imposta></DatiRiepilogo></DatiBeniServizi>" &
+            "</FatturaElettronicaBody></p:FatturaElettronica>")
+        Conn.Execute("update parametrigenerali set XmlDaP7mOpenSSL=1")
+        ApriArchivioDiProva() ' rilegge Parametri
+        Dim f As New FrmContRegistrazione
+        Try
+            f.Show()
+            ConFile(f.OpenFileDialog1, percorso, Sub() Clic(f.Button9))
+            Assert.Equal("99020", f.TableLayoutPanel1.Controls("SottoConto_00").Text)
+            Assert.Equal("15/03/2024", f.Datadocumento.Text)
+            Assert.Equal("FT12", f.NumeroDocumento.Text)
+            Assert.Equal(122, CDbl(f.TableLayoutPanel1.Controls("ImportoAvere_00").Text))
+            Assert.Equal(100, CDbl(f.TableLayoutPanel1.Controls("ImportoDare_01").Text))
+            Assert.Equal(22, CDbl(f.TableLayoutPanel1.Controls("ImportoDare_02").Text))
+        Finally
+            f.Dispose()
+            Conn.Execute("update parametrigenerali set XmlDaP7mOpenSSL=0")
+            Conn.Execute("delete from clienti where codice=99020")
+        End Try
+    End Sub
+
     ' Senza causale non si salva nulla.
     <Fact>
     Public Sub RegistrazioneSenzaCausaleNonSalva()

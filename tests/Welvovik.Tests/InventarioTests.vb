@@ -108,6 +108,29 @@ Public Class InventarioTests
         Assert.Equal(2D, CDec(Valore("select prezzo1 from magazz where codice='INVTEST2'")))
     End Sub
 
+    ' Un codice articolo scritto come numero nella cella aggiorna il prezzo come gli altri.
+    <Fact>
+    Public Sub ImportaSoloPrezziConCodiceNumerico()
+        Conn.Execute("delete from magazz where codice='990123'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('990123','INVTEST NUMERICO',3)")
+        Dim file = Path.Combine(Path.GetTempPath(), "invtest-prezzi-numerico.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("Foglio1")
+            ws.Cell(1, 1).Value = "Codice"
+            ws.Cell(1, 2).Value = "Prezzo1"
+            ws.Cell(2, 1).Value = 990123
+            ws.Cell(2, 2).Value = 4.5
+            wb.SaveAs(file)
+        End Using
+        Dim f As New FrmInventario
+        f.Show()
+        ConFile(f.OpenFileDialog1, file, Sub() PrestashopTests.ConfermaMessaggi(Sub() f.ImportaSoloPrezziToolStripMenuItem.PerformClick()))
+        f.Close()
+        Dim prezzo = CDec(Valore("select prezzo1 from magazz where codice='990123'"))
+        Conn.Execute("delete from magazz where codice='990123'")
+        Assert.Equal(4.5D, prezzo)
+    End Sub
+
     ' Stampa > Stampa riepilogativa apre il riepilogo; Ok elenca gli articoli con esistenza.
     <Fact>
     Public Sub StampaRiepilogativaDalMenu()

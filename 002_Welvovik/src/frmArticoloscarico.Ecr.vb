@@ -267,6 +267,7 @@ Partial Public Class frmArticoloscarico
             nomeChiave = "Apertura cassetto"
             If LeggiValoredefault(nomeChiave, 0) = "" Then
                 MsgBox("Chiave non specificata", MsgBoxStyle.Exclamation)
+                rs1.Close()
                 Exit Sub
             Else
                 Dim lista As New List(Of String)

@@ -223,6 +223,16 @@ Public Class CassaTests
     End Sub
 
     <Fact>
+    Public Sub ScontrinoDiCortesiaSenzaVenditeOggiNonSiBlocca()
+        Conn.Execute("delete from storico where data=curdate()")
+        TipoOperazioneV_A = 1
+        Dim f As New frmArticoloscarico
+        Dim ricevuto = Aiuti.DalRegistratore(Sub() f.ScontrinoDiCortesiaToolStripMenuItem.PerformClick())
+        f.Dispose()
+        Assert.Equal("", ricevuto)
+    End Sub
+
+    <Fact>
     Public Sub CassettoEReportCustomMandanoIlPacchettoConLaSomma()
         TipoOperazioneV_A = 1
         Dim f As New frmArticoloscarico

@@ -188,6 +188,22 @@ Public Class TabelleTests
     End Sub
 
     <Fact>
+    Public Sub BancheEliminaTogliedallaGrigliaLaBancaCaricata()
+        Dim f As New frmBanche
+        f.Show()
+        f.Descrizione.Text = "BANCA ELIMINA A" : f.btn_salva.PerformClick()
+        f.Descrizione.Text = "BANCA ELIMINA B" : f.btn_salva.PerformClick()
+        ' A caricata (come dal doppio clic), poi un clic sulla riga di B
+        f.Id.Text = Valore("select id from tab_banche where descrizione='BANCA ELIMINA A'").ToString
+        f.Griglia.CurrentCell = f.Griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Descrizione").Value) = "BANCA ELIMINA B").Cells("Descrizione")
+        ConMessaggi(Sub() f.btn_elimina.PerformClick(), DialogResult.Yes)
+        Dim righe = f.Griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Descrizione").Value)).ToList
+        f.Close()
+        Assert.DoesNotContain("BANCA ELIMINA A", righe)
+        Assert.Contains("BANCA ELIMINA B", righe)
+    End Sub
+
+    <Fact>
     Public Sub TabelleVarieStringhePerVenditaSalva()
         Dim f As New frmStringhePerVendita
         f.Show()

@@ -148,6 +148,21 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
+    Public Sub CancSullAllegatoLoTogliedallaPartita()
+        Dim id = NuovaPartita(70, "P/8")
+        Conn.Execute("update partitarioclienti set documentofile='fattura_p8.pdf' where idnum=" & id)
+        Dim f = Partitario()
+        Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g)
+                g.griglia.CurrentCell = Riga(g, id).Cells("documentofile")
+                Modale(Of Mai)(Sub() Evento(g.griglia, "OnKeyDown", New KeyEventArgs(Keys.Delete)), Function(x) Nothing)
+                Return Nothing
+            End Function)
+        f.Dispose()
+        Assert.Equal("", Valore("select documentofile from partitarioclienti where idnum=" & id).ToString)
+    End Sub
+
+    <Fact>
     Public Sub ModificaScadenzaDalDoppioClic()
         Dim id = NuovaPartita(70, "P/4")
         Dim f = Partitario()

@@ -187,6 +187,7 @@ Partial Public Class frmArticoloscarico
         End If
 
         Me.Cursor = Cursors.WaitCursor
+        Try
         For i = 0 To MyRecords_sosterisco.Length - 1
             Dim TipoRecord As String = MyRecords_sosterisco(i).Substring(0, 2)
             If TipoRecord = "02" Then
@@ -243,6 +244,13 @@ Partial Public Class frmArticoloscarico
                 rs1.Close()
             End If
         Next
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        Finally
+            If rs1.State <> ObjectStateEnum.adStateClosed Then rs1.Close()
+            Me.Cursor = Cursors.Default
+        End Try
 
         RiempiGrigliaVendite()
 

@@ -787,7 +787,7 @@ Public Class FrmArticoloCaricoUscita
 
     Private Sub Elencoaccount_KeyDown(sender As Object, e As KeyEventArgs) Handles elencoaccount.KeyDown
         If e.KeyCode = Keys.Delete Then
-            If IsNothing(elencoaccount.CurrentRow) Then Exit Sub
+            If IsNothing(elencoaccount.CurrentRow) OrElse elencoaccount.CurrentRow.IsNewRow Then Exit Sub
             If MsgBox("Eliminare la riga corrente?", vbQuestion + vbYesNo) = vbYes Then
                 ' Deletes only the database row. The copied file in the docum folder stays.
                 Conn.Execute("Delete from documentiallegati where id=" & elencoaccount.CurrentRow.Cells("id").Value & " and tabellacollegata='" & mytabella & "'")

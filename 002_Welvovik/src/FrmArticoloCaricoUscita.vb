@@ -876,7 +876,7 @@ Public Class FrmArticoloCaricoUscita
                     Process.Start(PercorsoArchivio & "\docum\" & elencoaccount.CurrentCell.Value)
                 End If
             Else
-                OpenFileDialog1.ShowDialog()
+                If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
                 Dim myfile As String = OpenFileDialog1.FileName
                 Dim mynomeonly As String = OpenFileDialog1.SafeFileName
                 If Not IO.File.Exists(myfile) Then Exit Sub

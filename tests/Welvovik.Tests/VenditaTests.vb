@@ -177,6 +177,46 @@ Public Class VenditaTests
         Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and tipomov=90002 and segno=1")))
     End Sub
 
+    ' Una riga a quantità zero lascia a zero il totale iva esclusa: senza costo reale, lo storico
+    ' prende comunque il costo della riga e nessuna spesa ripartita.
+    <Fact>
+    Public Sub ChiusuraCaricoSenzaTotaleScriveIlCostoNelloStorico()
+        RigaVendita(Cassan, 2, 0, 4)
+        Dim f = ListaAperta(2)
+        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
+            Sub(u)
+                u.codmovimento.Text = "90002"
+                u.chk_partita.Checked = False
+                u.chk_creamovimento.Checked = True
+                u.costorealeinstorico.Checked = False
+                SuMessaggio(Sub() Clic(u.btn_scarico))
+            End Sub)
+        f.Close()
+        Assert.Equal(4D, CDec(PrimoCampoPrimoRecord("select costou from storico where codice='VENDTEST1' and tipomov=90002")))
+        Assert.Equal(0D, CDec(PrimoCampoPrimoRecord("select spesetrasporto from storico where codice='VENDTEST1' and tipomov=90002")))
+    End Sub
+
+    ' Con una causale su due magazzini ogni riga di storico è collegata a quella dell'altro
+    ' magazzino della stessa riga della lista, e viceversa.
+    <Fact>
+    Public Sub ChiusuraCaricoSuDueMagazziniCollegaLeRigheDiStorico()
+        Conn.Execute("delete from causalimovimenti where id=90003")
+        Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1, magazzino2, segno2) values (90003, 'TRASFERIMENTO', 'C', 1, 1, 2, -1)")
+        RigaVendita(Cassan, 2, 5, 4)
+        RigaVendita(Cassan, 2, 3, 4)
+        Dim f = ListaAperta(2)
+        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
+            Sub(u)
+                u.codmovimento.Text = "90003"
+                u.chk_partita.Checked = False
+                u.chk_creamovimento.Checked = True
+                SuMessaggio(Sub() Clic(u.btn_scarico))
+            End Sub)
+        f.Close()
+        Assert.Equal(4, CInt(PrimoCampoPrimoRecord("select count(*) from storico where codice='VENDTEST1' and tipomov=90003")))
+        Assert.Equal(4, CInt(PrimoCampoPrimoRecord("select count(*) from storico s join storico t on t.idnum=s.idstoricocollegato where s.codice='VENDTEST1' and s.tipomov=90003 and t.idstoricocollegato=s.idnum and t.magazzino<>s.magazzino")))
+    End Sub
+
     <Fact>
     Public Sub RigaDiVenditaDallaFinestraDiRiga()
         Dim f = ListaAperta(1)

@@ -231,6 +231,16 @@ Public Class ContabilitaTests
         m.Close()
     End Sub
 
+    ' Il mastrino di un conto con più avere che dare mostra il saldo in avere, positivo.
+    <Fact>
+    Public Sub MastrinoSaldoInAverePositivo()
+        Registra("06/05/" & MyAnnoContabile, 70)
+        Dim saldo As Object = Nothing
+        ConMaschera(Of FrmElenco)(Sub() Mastrino("9901002", "", "", ""),
+            Sub(m) saldo = m.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(2).Value) = "Saldo").Cells(7).Value)
+        Assert.Equal(70D, CDec(saldo))
+    End Sub
+
     ' La ricostruzione saldi riporta sul piano dei conti i totali dell'anno contabile.
     <Fact>
     Public Sub RicostruzioneSaldiAggiornaIlPiano()

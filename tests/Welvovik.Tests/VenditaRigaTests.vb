@@ -143,6 +143,27 @@ Public Class VenditaRigaTests
         Assert.Equal(3D, CDec(Valore("select `quantità` from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='VRTEST1'")))
     End Sub
 
+    ' Un utente senza la chiave 20 vende un articolo coi tre prezzi a zero: non ci sono limiti
+    ' di prezzo da far valere, e la riga va nella lista.
+    <Fact>
+    Public Sub UtenteLimitatoVendeLArticoloSenzaPrezzi()
+        Conn.Execute("update magazz set prezzo1=0, prezzo2=0, prezzo3=0 where codice='VRTEST1'")
+        Dim messaggi As New List(Of String), chiave = glchiaveutente
+        Riga(Sub(v)
+                 TipoUtente = 2 : glchiaveutente = StrDup(24, "1")
+                 Mid(glchiaveutente, 20, 1) = "0"
+                 v.quantità.Text = "1"
+                 v.prezzo.Text = "7"
+                 Try
+                     messaggi = ConMessaggi(Sub() Clic(v.btn_ok))
+                 Finally
+                     TipoUtente = 1 : glchiaveutente = chiave
+                 End Try
+             End Sub)
+        Assert.DoesNotContain(messaggi, Function(m) m.Contains("minimo"))
+        Assert.Equal(7D, CDec(Valore("select prezzo_unitario from vendite where tipooperazione=1 and cassan=" & Cassan & " and codice='VRTEST1'")))
+    End Sub
+
     <Fact>
     Public Sub DaOrdinareMetteLArticoloNellOrdineDiRiordino()
         Dim messaggi As New List(Of String)

@@ -49,6 +49,22 @@ Public Class CassaTests
         Assert.Equal(2L, CLng(Valore("select count(*) from cassa where cassan=" & Cassan & " and sottocassan=10")))
     End Sub
 
+    ' Senza costo medio storico il movimento della vendita porta il costo dell'articolo.
+    <Fact>
+    Public Sub VenditaAlBancoScriveNelloStoricoIlCostoDellArticolo()
+        Conn.Execute("update magazz set costo=0.8 where codice='CASSA01'")
+        ParametriObj.CostoMedioStorico = False
+        Dim f As New FrmCassa
+        f.Show()
+        f.RicercaText.Text = "CASSA01"
+        f.btn_invio.PerformClick()
+        CType(f.FlowAlti.Controls("BottoniAlti_F12"), Button).PerformClick()
+        f.Close()
+        f.Dispose()
+
+        Assert.Equal(0.8D, CDec(Valore("select costou from storico where codice='CASSA01' and tasto='F12'")))
+    End Sub
+
     <Fact>
     Public Sub ResoContantiMenoTotaleEF8TogliUltimaRiga()
         Dim f As New FrmCassa

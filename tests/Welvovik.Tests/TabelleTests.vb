@@ -298,6 +298,24 @@ Public Class TabelleTests
         f.Close()
     End Sub
 
+    ' I campi scritti uno dopo l'altro nella riga nuova vanno in un solo record.
+    <Fact>
+    Public Sub AvanzateGrigliaUnaRigaNuovaScriveUnSoloRecord()
+        Dim prima = CLng(Valore("select count(*) from tab_iva"))
+        Dim f As New frmAvanzateGriglia With {.mytabella = "tab_iva"}
+        f.Show()
+        Dim riga = f.griglia.Rows(f.griglia.NewRowIndex)
+        For Each campo In {"Codice", "Descrizione", "Aliquota"}
+            f.griglia.CurrentCell = riga.Cells(campo)
+            f.griglia.BeginEdit(True)
+            f.griglia.EditingControl.Text = If(campo = "Descrizione", "IVA AVANZATE", "22")
+            f.griglia.EndEdit()
+        Next
+        f.Close()
+        Assert.Equal(prima + 1, CLng(Valore("select count(*) from tab_iva")))
+        Assert.Equal(22D, CDec(Valore("select aliquota from tab_iva where descrizione='IVA AVANZATE'")))
+    End Sub
+
     <Fact>
     Public Sub ParametriMySqlMostraLaConnessioneDelFile()
         Dim f As New frmparametriMySql

@@ -250,9 +250,8 @@ Partial Public Class FrmAnagrafica
         Rs1.Update()
         Rs1.Close()
         If CdblX(elencoaccount.CurrentRow.Cells("id").Value) = 0 Then
-            ' This takes the highest id as the record just added, so it relies on no other insert
-            ' landing in between.
-            Rs1.Open("select * from documentiallegati order by id desc limit 1", Conn, 3, 3)
+            ' The id is read back from the record just added on this connection.
+            Rs1.Open("select last_insert_id() as id", Conn, 3, 3)
             elencoaccount.CurrentRow.Cells("id").Value = Rs1.Fields("id").Value
             Rs1.Close()
         End If

@@ -441,7 +441,7 @@ Public Class frmpartitarioModRiga
     End Sub
     Private Sub Elencoaccount_KeyDown(sender As Object, e As KeyEventArgs) Handles elencoaccount.KeyDown
         If e.KeyCode = Keys.Delete Then
-            If Not IsNothing(elencoaccount.CurrentRow) Then
+            If Not IsNothing(elencoaccount.CurrentRow) AndAlso Not elencoaccount.CurrentRow.IsNewRow Then
                 If MsgBox("Eliminare la riga corrente?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     ' Only the documentiallegati record is removed. The copied file in the docum
                     ' folder stays on disk.
@@ -469,18 +469,18 @@ Public Class frmpartitarioModRiga
         rs.Fields("idprimario").Value = idprimario
         rs.Fields("tabellacollegata").Value = mytabella
         If Not IsNothing(elencoaccount.CurrentCell.Value) Then
-            ' Dots in the typed value are stored as commas, whatever the column.
-            rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = elencoaccount.CurrentCell.Value.ToString.Replace(".", ",")
+            ' Dots in the typed value are stored as commas, except in the description text.
+            Dim valore As String = elencoaccount.CurrentCell.Value.ToString
+            If elencoaccount.Columns(e.ColumnIndex).Name.ToUpper <> "DESCRIZIONE" Then valore = valore.Replace(".", ",")
+            rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = valore
         End If
         rs.Update()
         rs.Close()
-        ' A new grid row has an empty id, which reads as 0. The highest id in documentiallegati is
-        ' taken as the row just added and written into the hidden cell, so later edits to the row
-        ' update that record instead of adding another.
+        ' A new grid row has an empty id, which reads as 0. The id of the row just added on this
+        ' connection is written into the hidden cell, so later edits to the row update that
+        ' record instead of adding another.
         If CdblX(elencoaccount.CurrentRow.Cells("id").Value) = 0 Then
-            ' The id is read back as the newest row in the whole table, with no filter on
-            ' idprimario or tabellacollegata.
-            rs.Open("select * from documentiallegati order by id desc limit 1", Conn, 3, 3)
+            rs.Open("select last_insert_id() as id", Conn, 3, 3)
             elencoaccount.CurrentRow.Cells("id").Value = rs!id.value
             rs.Close()
         End If
@@ -543,7 +543,7 @@ Public Class frmpartitarioModRiga
                 End If
 
             Else
-                OpenFileDialog1.ShowDialog()
+                If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 Dim file As String = OpenFileDialog1.FileName
                 Dim nomefile As String = OpenFileDialog1.SafeFileName
                 If Not IO.File.Exists(file) Then Exit Sub
@@ -569,7 +569,9 @@ Public Class frmpartitarioModRiga
         ' Loop through the array and add the files to the list.
         For Each file In MyFiles
             ' Every dropped file gets a new documentiallegati row with no description. Its id is
-            ' read back as the highest id in the table and used in the copy's file name.
+            ' read back as the row just added on this connection and used in the copy's file name.
+            ' A dropped path that is not an existing file, such as a folder, is skipped.
+            If Not System.IO.File.Exists(file) Then Continue For
             Dim rs As New ADODB.Recordset
             rs.Open("select * from documentiallegati", Conn, 3, 3)
             Dim nuovo As Boolean = True
@@ -581,7 +583,7 @@ Public Class frmpartitarioModRiga
 
             rs.Update()
             rs.Close()
-            rs.Open("select * from documentiallegati order by id desc limit 1", Conn, 3, 3)
+            rs.Open("select last_insert_id() as id", Conn, 3, 3)
             Dim idallegato = rs.Fields("id").Value
             rs.Close()
 
@@ -590,8 +592,6 @@ Public Class frmpartitarioModRiga
             Dim mytabella1 = mytabella
             Dim file1 = file
             Dim nomefile As String = System.IO.Path.GetFileName(file1)
-            ' A dropped path that is not an existing file ends the handler. The row just added
-            ' keeps no file, and the grid is not reloaded.
             If Not System.IO.File.Exists(file1) Then Exit Sub
 
             Dim nomefileCopia As String = mytabella1 & "_" & giust(idallegato, "0", 5) & "_" & nomefile

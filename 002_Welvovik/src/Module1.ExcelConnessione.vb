@@ -189,7 +189,7 @@ Partial Module Module1
             Dim tmpstringaZoff As String = ""
             Try
                 mySerialPort.PortName = portaCustomizzatore
-                ' The field is expected as "baud,parity,databits,threshold", for example
+                ' The field is expected as "baud,parity,databits,stopbits", for example
                 ' "9600,N,8,1". Only parity N and E are set; any other letter leaves the port's
                 ' current parity.
                 myvett = Split(myrecordParametriperpc("CommXonXoffVelocità").Value.ToString.Trim, ",")
@@ -202,7 +202,7 @@ Partial Module Module1
                         mySerialPort.Parity = System.IO.Ports.Parity.Even
                 End Select
                 mySerialPort.DataBits = CInt(myvett(2))
-                mySerialPort.ReceivedBytesThreshold = CInt(myvett(3))
+                mySerialPort.StopBits = CType(CInt(myvett(3)), System.IO.Ports.StopBits)
                 mySerialPort.Open()
                 ' Output still pending is dropped so that only myTesto is sent.
                 mySerialPort.DiscardOutBuffer()

@@ -325,9 +325,9 @@ Public Class ECR
                         mscomm1.Parity = Parity.Odd
                 End Select
                 mscomm1.DataBits = Vel(2)
-                ' The fourth field sets ReceivedBytesThreshold, and StopBits is left as it is.
-                ' Fewer than four fields throw, and the Catch shows the error in a message box.
-                mscomm1.ReceivedBytesThreshold = Vel(3)
+                ' The fourth field sets StopBits. Fewer than four fields throw, and the Catch shows
+                ' the error in a message box.
+                mscomm1.StopBits = CType(CInt(Vel(3)), StopBits)
                 mscomm1.Open()
 
                 mscomm1.DiscardOutBuffer()
@@ -492,15 +492,15 @@ Public Class ECR
                 StringaBase = ""
             End If
 
-            ' ScontoValore and the full-price difference are taken once per line, not multiplied
-            ' by the quantity.
+            ' ScontoValore is taken once per line. The full-price difference is per unit, so it is
+            ' multiplied by the quantity.
             PrezzoSc = 0
             If Riga.ScontoValore > 0 Then
                 PrezzoSc = PrezzoSc + Riga.ScontoValore
             End If
             If Riga.PrezzoIntero > 0 Then
                 If Riga.PrezzoIntero > Riga.Prezzo Then
-                    PrezzoSc = PrezzoSc + (Riga.PrezzoIntero - Riga.Prezzo)
+                    PrezzoSc = PrezzoSc + (Riga.PrezzoIntero - Riga.Prezzo) * Quantita
                 End If
             End If
 

@@ -360,6 +360,15 @@ Public Class MenuComandiTests
         Assert.Equal(16D, Welvovik0.Magazz.CalcolaPrezziConRicaricaBloccata(art, 12, ParametriObj.RicaricheFisseRange).Item1)
     End Sub
 
+    <Fact>
+    Public Sub FasceArrotondamentiLaFasciaPerTuttiNonRiarrotondaQuellaDellaCategoria()
+        Dim fasce = "[{""DalPrezzo"":0,""AlPrezzo"":100,""CifreArrotondamento"":0.5,""Categoria"":""VITI""}," &
+                    "{""DalPrezzo"":0,""AlPrezzo"":100,""CifreArrotondamento"":5,""Categoria"":""""}]"
+        Dim art As New Welvovik0.Magazz With {.Costo = 10, .Prezzo1 = 13, .RicaricaFissa1 = 30, .Categoria = "VITI"}
+        ' 12 * 1,30 = 15,60: la fascia della categoria VITI lo porta a 16, e quella per tutte non lo porta a 20
+        Assert.Equal(16D, Welvovik0.Magazz.CalcolaPrezziConRicaricaBloccata(art, 12, fasce).Item1)
+    End Sub
+
     ' Risponde alle InputBox che l'azione apre, nell'ordine, con i testi dati.
     Private Shared Sub ConRisposteInput(azione As Action, ParamArray risposte() As String)
         Dim n As Integer = 0

@@ -70,4 +70,14 @@ Public Class SharedFormsTests
         descrizione.Text = "1234.5"
         Assert.Equal("1234.5", descrizione.Text)
     End Sub
+
+    ' Una data scritta con otto cifre, lasciando la casella, tiene l'anno di quattro cifre.
+    <Fact>
+    Public Sub TestoGDataDiOttoCifreTieneLAnno()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        Dim data As New TestoG With {.Tipo = TestoG.TipoDato.Data}
+        data.Text = "12052024"
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(data, {EventArgs.Empty})
+        Assert.Equal("12/05/2024", data.Text)
+    End Sub
 End Class

@@ -39,6 +39,26 @@ Public Class AnagraficaSchedaTests
         Assert.Equal(1L, CLng(PrimoCampoPrimoRecord("select count(*) from clienti where codice=90001 and ragione='ROSSI MARIO SPA'")))
     End Sub
 
+    ' La descrizione scritta nella riga di un allegato della scheda è salvata con i suoi punti.
+    <Fact>
+    Public Sub AllegatoSalvaLaDescrizioneConIPunti()
+        AnagraficaTests.NuovaScheda(90006, "C", "ALLEGATI SCHEDA")
+        Dim idScheda = CLng(Valore("select id from clienti where codice=90006"))
+        Conn.Execute("insert into documentiallegati (idprimario, tabellacollegata, Descrizione) values (" & idScheda & ",'clienti','')")
+        Dim f As New FrmAnagrafica
+        f.codice.Text = "90006"
+        f.Show()
+        f.TabControl1.SelectedTab = f.TabPage3
+        With f.elencoaccount
+            .CurrentCell = .Rows(0).Cells("descrizione")
+            .BeginEdit(True)
+            .EditingControl.Text = "CONTRATTO N. 1.2"
+            .EndEdit()
+        End With
+        f.Close()
+        Assert.Equal("CONTRATTO N. 1.2", Valore("select Descrizione from documentiallegati where tabellacollegata='clienti' and idprimario=" & idScheda))
+    End Sub
+
     <Fact>
     Public Sub SchedaSenzaRagioneNonSiSalva()
         Dim f As New FrmAnagrafica

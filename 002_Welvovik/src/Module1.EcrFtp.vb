@@ -64,9 +64,8 @@ Partial Friend Module Module1
                         mscomm1.Parity = System.IO.Ports.Parity.Odd
                 End Select
                 mscomm1.DataBits = CInt(PorteCOMM(2))
-                ' This threshold sets how many received bytes it takes before DataReceived
-                ' fires and the reply gets logged.
-                mscomm1.ReceivedBytesThreshold = CInt(PorteCOMM(3))
+                ' The fourth field is the stop bits.
+                mscomm1.StopBits = CType(CInt(PorteCOMM(3)), System.IO.Ports.StopBits)
                 mscomm1.Open()
 
                 ' Output still pending from an earlier use is dropped so that only this

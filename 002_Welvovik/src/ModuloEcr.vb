@@ -37,7 +37,7 @@ Module ModuloEcr
         If Not mscomm1.IsOpen Then
 
             mscomm1.PortName = tmpInfo_Stampanti_PC.Fields("CommXonXoffPorta").Value.ToString.Trim
-            ' The speed column holds "baud,parity,databits,threshold", for example "9600,N,8,1".
+            ' The speed column holds "baud,parity,databits,stopbits", for example "9600,N,8,1".
             Dim tmpValoriDef As String() = Split(tmpInfo_Stampanti_PC.Fields("CommXonXoffVelocità").Value.ToString.Trim, ",")
             mscomm1.BaudRate = tmpValoriDef(0)
             ' Only "N" and "E" are recognised. Any other letter leaves the parity as it was.
@@ -48,7 +48,7 @@ Module ModuloEcr
                     mscomm1.Parity = IO.Ports.Parity.Even
             End Select
             mscomm1.DataBits = tmpValoriDef(2)
-            mscomm1.ReceivedBytesThreshold = tmpValoriDef(3)
+            mscomm1.StopBits = CType(CInt(tmpValoriDef(3)), IO.Ports.StopBits)
             mscomm1.RtsEnable = True
 
             mscomm1.Open()

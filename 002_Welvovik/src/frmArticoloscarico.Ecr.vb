@@ -94,7 +94,7 @@ Partial Public Class frmArticoloscarico
                             mscomm1.Parity = IO.Ports.Parity.Even
                     End Select
                     mscomm1.DataBits = parts(2)
-                    mscomm1.ReceivedBytesThreshold = parts(3)
+                    mscomm1.StopBits = CType(CInt(parts(3)), IO.Ports.StopBits)
                     mscomm1.Open()
                     ' Drops any output still pending from earlier, so only the saved receipt text
                     ' is written.

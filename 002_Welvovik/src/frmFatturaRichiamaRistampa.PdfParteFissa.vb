@@ -171,14 +171,14 @@ Partial Public Class frmFatturaRichiamaRistampa
                 st = Split(4)
                 prndate = New XPoint(Val(Split(1) + DammiX) * FattorePointMillimeter, Val(Split(2) + DammiY) * FattorePointMillimeter)
                 prnformat.Alignment = XStringAlignment.Near
-                prnfont = New XFont("Curier New", CSng(Split(3)), 0 Or 0)
+                prnfont = New XFont("Courier New", CSng(Split(3)), 0 Or 0)
                 e.DrawString(st, prnfont, XBrushes.Black, prndate, prnformat)
             End If
             If FlagProvenienza = "DDT" Then
                 If Val(Split(0)) = 996 Then
                     prndate = New XPoint(Val(Split(1) + DammiX) * FattorePointMillimeter, Val(Split(2) + DammiY) * FattorePointMillimeter)
                     prnformat.Alignment = XStringAlignment.Near
-                    prnfont = New XFont("Curier New", CSng(Split(3)), 0 Or 0)
+                    prnfont = New XFont("Courier New", CSng(Split(3)), 0 Or 0)
                     e.DrawString(Split(4), prnfont, Brushes.Black, prndate, prnformat)
                 End If
             End If
@@ -186,7 +186,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 If Val(Split(0)) = 997 Then
                     prndate = New XPoint(Val(Split(1) + DammiX) * FattorePointMillimeter, Val(Split(2) + DammiY) * FattorePointMillimeter)
                     prnformat.Alignment = XStringAlignment.Near
-                    prnfont = New XFont("Curier New", CSng(Split(3)), 0 Or 0)
+                    prnfont = New XFont("Courier New", CSng(Split(3)), 0 Or 0)
                     e.DrawString(Split(4), prnfont, Brushes.Black, prndate, prnformat)
                 End If
             End If
@@ -204,7 +204,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                         prnformat.Alignment = XStringAlignment.Far
                 End Select
 
-                prnfont = New XFont("Curier New", CSng(Split(3)), 0 Or 0)
+                prnfont = New XFont("Courier New", CSng(Split(3)), 0 Or 0)
                 tf.DrawString(Split(7), prnfont, Brushes.Black, prnrect, prnformat)
             End If
 
@@ -237,7 +237,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         rowX = xmlDoc.ChildNodes.Item(ite).SelectNodes("FatturaElettronicaHeader/CedentePrestatore/DatiAnagrafici/Anagrafica").Item(0)
         prndate = New XPoint(Dammi(100).x * FattorePointMillimeter, Dammi(100).y * FattorePointMillimeter)
         prnformat.Alignment = XStringAlignment.Near
-        prnfont = New XFont("Curier New", 14, 0 Or 0)
+        prnfont = New XFont("Courier New", 14, 0 Or 0)
         ' A company usually fills only Denominazione and a person fills Cognome and Nome, so the
         ' unused parts leave extra spaces.
         st = ValoreElementoNodoXml(rowX, "Denominazione") + " " + ValoreElementoNodoXml(rowX, "Cognome") + " " + ValoreElementoNodoXml(rowX, "Nome")
@@ -246,19 +246,19 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         prndate = New XPoint(Dammi(101).x * FattorePointMillimeter, Dammi(101).y * FattorePointMillimeter)
         prnformat.Alignment = XStringAlignment.Near
-        prnfont = New XFont("Curier New", 12, 0 Or 0)
+        prnfont = New XFont("Courier New", 12, 0 Or 0)
         st = ValoreElementoNodoXml(rowX, "Indirizzo") + " " + ValoreElementoNodoXml(rowX, "NumeroCivico")
         e.DrawString(st, prnfont, XBrushes.Black, prndate, prnformat)
         prndate = New XPoint(Dammi(102).x * FattorePointMillimeter, Dammi(102).y * FattorePointMillimeter)
         prnformat.Alignment = XStringAlignment.Near
-        prnfont = New XFont("Curier New", 12, 0 Or 0)
+        prnfont = New XFont("Courier New", 12, 0 Or 0)
         st = ValoreElementoNodoXml(rowX, "CAP") + " " + ValoreElementoNodoXml(rowX, "Comune") + " " + ValoreElementoNodoXml(rowX, "Provincia")
         e.DrawString(st, prnfont, XBrushes.Black, prndate, prnformat)
 
         rowX = xmlDoc.ChildNodes.Item(ite).SelectNodes("FatturaElettronicaHeader/CedentePrestatore/DatiAnagrafici/IdFiscaleIVA").Item(0)
         prndate = New XPoint(Dammi(103).x * FattorePointMillimeter, Dammi(103).y * FattorePointMillimeter)
         prnformat.Alignment = XStringAlignment.Near
-        prnfont = New XFont("Curier New", 12, 0 Or 0)
+        prnfont = New XFont("Courier New", 12, 0 Or 0)
         st = "P.I./C.F. " + ValoreElementoNodoXml(rowX, "IdCodice") + " " + ValoreElementoNodoXml(rowX, "CodiceFiscale")
         e.DrawString(st, prnfont, XBrushes.Black, prndate, prnformat)
 
@@ -277,7 +277,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         rowY = xmlDoc.ChildNodes.Item(ite).SelectNodes("FatturaElettronicaHeader/DatiTrasmissione").Item(0)
         cc = cc + ValoreElementoNodoXml(rowY, "PECDestinatario") + " " + ValoreElementoNodoXml(rowY, "CodiceDestinatario") + vbCrLf
 
-        prnfont = New XFont("Curier New", Dammi(110).car, 0 Or 0)
+        prnfont = New XFont("Courier New", Dammi(110).car, 0 Or 0)
         xAllineaPrnPar(e, tf, cc, prnfont, XBrushes.Black, Dammi(110).x * FattorePointMillimeter, Dammi(110).y * FattorePointMillimeter, (Dammi(110).x + 88) * FattorePointMillimeter, 0)
 
         rowY = xmlDoc.ChildNodes.Item(ite).SelectNodes("FatturaElettronicaBody/DatiGenerali/DatiGeneraliDocumento").Item(0)

@@ -195,7 +195,7 @@ Partial Public Class frmArticoloscarico
                 ' barcode.
                 Chiave.Focus()
                 Chiave.Text = ""
-                SendKeys.SendWait(sbarra & "{enter}")
+                SendKeys.SendWait(System.Text.RegularExpressions.Regex.Replace(sbarra, "[+^%~(){}\[\]]", "{$0}") & "{enter}")
             End If
         End If
         rs.Close()

@@ -264,9 +264,11 @@ Partial Public Class frmArticoloscarico
         If Not {"JPG", "BMP", "PNG", "GIF"}.Contains(Microsoft.VisualBasic.Right(art.documentofile, 3).ToUpper) Then Exit Sub
         Dim percorso As String = PercorsoArchivio & "\docum\" & art.documentofile
         If Not System.IO.File.Exists(percorso) Then Exit Sub
-        Using fs As New System.IO.FileStream(percorso, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            PictureBox1.Image = New Bitmap(System.Drawing.Image.FromStream(fs))
+        Dim vecchia As System.Drawing.Image = PictureBox1.Image
+        Using fs As New System.IO.FileStream(percorso, System.IO.FileMode.Open, System.IO.FileAccess.Read), letta As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+            PictureBox1.Image = New Bitmap(letta)
         End Using
+        If vecchia IsNot Nothing Then vecchia.Dispose()
         PictureBox1.Visible = True
     End Sub
 

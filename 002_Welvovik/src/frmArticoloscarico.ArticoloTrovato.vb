@@ -267,16 +267,16 @@ Partial Public Class frmArticoloscarico
                 ' The receipt row is copied field by field into an invoice detail row tied to the
                 ' open document.
                 ff = Funzioni.CreateDeepCopy(Of Welvovik0.FatturaDett)(venditaCorrente)
+                ff.Idpos = 0
 
                 ff.NumRecdati = iddocumentofatturedati
                 dati.FatturaDetts.AddOrUpdate(ff)
                 dati.SaveChanges()
 
 
-                Dim idfatturearticoli As Int32 = 0
+                Dim idfatturearticoli As Int32 = ff.Idpos
 
                 If idfatturearticoli = 0 Then
-                    ' The newest fatturearticoli row is taken as the one saved just above.
                     fd.Open("select * from fatturearticoli order by idpos desc limit 1", Conn, 3, 3)
                     idfatturearticoli = fd.Fields("idpos").Value
                     fd.Close()

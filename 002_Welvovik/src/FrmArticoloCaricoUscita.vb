@@ -810,8 +810,12 @@ Public Class FrmArticoloCaricoUscita
         If yw = 0 Then yw = IdentificativoPc * -1
         rs.Fields("idprimario").Value = yw
         rs.Fields("tabellacollegata").Value = mytabella
-        ' Dots are stored as commas.
-        If Not IsNothing(elencoaccount.CurrentCell.Value) Then rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = elencoaccount.CurrentCell.Value.ToString.Replace(".", ",")
+        ' Dots are stored as commas, except in the description text.
+        If Not IsNothing(elencoaccount.CurrentCell.Value) Then
+            Dim valore As String = elencoaccount.CurrentCell.Value.ToString
+            If elencoaccount.Columns(e.ColumnIndex).Name.ToUpper <> "DESCRIZIONE" Then valore = valore.Replace(".", ",")
+            rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = valore
+        End If
         rs.Update()
         rs.Close()
         If CdblX(elencoaccount.CurrentRow.Cells("id").Value) = 0 Then

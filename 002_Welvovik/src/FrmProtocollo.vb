@@ -427,8 +427,10 @@ L0:
         Dim valore As Object = ValoreCellaCorrente(elencoaccount) ' what was typed, also in the new row under Mono
         If Not IsNothing(valore) Then
             ' Every edited value has dots turned into commas, so for example "1.5" is stored as
-            ' "1,5".
-            xTemp.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = valore.ToString.Replace(".", ",")
+            ' "1,5", except the description text.
+            Dim testo As String = valore.ToString
+            If elencoaccount.Columns(e.ColumnIndex).Name.ToUpper <> "DESCRIZIONE" Then testo = testo.Replace(".", ",")
+            xTemp.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = testo
         End If
         xTemp.Update()
         xTemp.Close()

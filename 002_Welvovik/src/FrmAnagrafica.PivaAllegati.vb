@@ -389,7 +389,6 @@ Partial Public Class FrmAnagrafica
             Dim Tabella As String = MyTabella
             Dim source As String = File
             Dim fileName As String = System.IO.Path.GetFileName(source)
-            If Not System.IO.File.Exists(source) Then Exit Sub
             Dim NomeFileNew As String = Tabella & "_" & giust(iddocumentiallegati, "0", 5) & "_" & fileName
             If My.Computer.FileSystem.FileExists(PercorsoArchivio & "\docum\" & NomeFileNew) = True Then
                 My.Computer.FileSystem.DeleteFile(PercorsoArchivio & "\docum\" & NomeFileNew)

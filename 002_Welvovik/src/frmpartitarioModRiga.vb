@@ -592,7 +592,6 @@ Public Class frmpartitarioModRiga
             Dim mytabella1 = mytabella
             Dim file1 = file
             Dim nomefile As String = System.IO.Path.GetFileName(file1)
-            If Not System.IO.File.Exists(file1) Then Exit Sub
 
             Dim nomefileCopia As String = mytabella1 & "_" & giust(idallegato, "0", 5) & "_" & nomefile
             If My.Computer.FileSystem.FileExists(PercorsoArchivio & "\docum\" & nomefileCopia) Then My.Computer.FileSystem.DeleteFile(PercorsoArchivio & "\docum\" & nomefileCopia)

@@ -173,9 +173,7 @@ Public Class frmBanche
         If risposta = MsgBoxResult.No Then Exit Sub
         Conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
         ' Only the grid row with the deleted id is removed. The grid is not reloaded.
-        For Each r As DataGridViewRow In Griglia.Rows
-            If CdblX(r.Cells(0).Value) = CdblX(Id.Text) Then Griglia.Rows.Remove(r) : Exit For
-        Next
+        RimuoviRigaGriglia(Griglia, 0, Id.Text)
         puliscicampi(Me)
 
     End Sub

@@ -191,12 +191,7 @@ Public Class frmCategoria
         If CdblX(Id.Text) = 0 Then Exit Sub
         If MsgBox("Eliminare la riga corrente?", vbQuestion + vbYesNo) = vbYes Then
             Conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
-            For Each r As DataGridViewRow In Griglia.Rows
-                If CdblX(r.Cells(0).Value) = CdblX(Id.Text) Then
-                    Griglia.Rows.Remove(r)
-                    Exit For
-                End If
-            Next
+            RimuoviRigaGriglia(Griglia, 0, Id.Text)
             puliscicampi(Me)
         End If
     End Sub

@@ -117,12 +117,7 @@ Dim MyTabella As String = "causalimovimenti"
         If MsgBox("Eliminare la riga corrente?", vbQuestion + vbYesNo) = vbYes Then
             conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
             ' The grid is not reloaded here; the row holding the deleted id is removed.
-            For r As Integer = 0 To Griglia.RowCount - 1
-                If CdblX(CStr(Griglia.Item(0, r).Value)) = CdblX(Id.Text) Then
-                    Griglia.Rows.Remove(Griglia.Rows(r))
-                    Exit For
-                End If
-            Next
+            RimuoviRigaGriglia(Griglia, 0, Id.Text)
             puliscicampi(Me)
         End If
     End Sub

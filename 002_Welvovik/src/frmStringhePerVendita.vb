@@ -196,12 +196,7 @@ Public Class frmStringhePerVendita
         If MsgBox("Eliminare la riga corrente?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
 
         Conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
-        For Each r As DataGridViewRow In Griglia.Rows
-            If CdblX(r.Cells(0).Value) = CdblX(Id.Text) Then
-                Griglia.Rows.Remove(r)
-                Exit For
-            End If
-        Next
+        RimuoviRigaGriglia(Griglia, 0, Id.Text)
         puliscicampi(Me)
     End Sub
 

@@ -200,12 +200,7 @@ Public Class frmUtenti
         If CdblX(Id.Text) = 0 Then Exit Sub
         If MsgBox("Eliminare la riga corrente?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             Conn.Execute("delete from " & MyTabella & " where id=" & CDblX(Id.Text))
-            For Each r As DataGridViewRow In Griglia.Rows
-                If CdblX(r.Cells(0).Value) = CdblX(Id.Text) Then
-                    Griglia.Rows.Remove(r)
-                    Exit For
-                End If
-            Next
+            RimuoviRigaGriglia(Griglia, 0, Id.Text)
             puliscicampi(Me)
         End If
     End Sub

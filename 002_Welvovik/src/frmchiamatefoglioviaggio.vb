@@ -611,12 +611,7 @@ Public Class frmchiamatefoglioviaggio
             Conn.Execute("DELETE FROM " & mytabella & "dett WHERE ID=" & CdblX(idriga.Text))
             ' The grid row loaded into idriga is removed directly instead of refilling the whole
             ' grid from the database.
-            For Each r As DataGridViewRow In griglia.Rows
-                If CdblX(r.Cells("id").Value) = CdblX(idriga.Text) Then
-                    griglia.Rows.Remove(r)
-                    Exit For
-                End If
-            Next
+            RimuoviRigaGriglia(griglia, griglia.Columns("id").Index, idriga.Text)
             ' Clearing idriga also clears the entry fields.
             idriga.Text = ""
 

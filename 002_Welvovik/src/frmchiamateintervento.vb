@@ -647,12 +647,7 @@ Public Class frmchiamateintervento
         If MsgBox("Eliminare la riga corrente?", vbYesNo + vbQuestion) = vbYes Then
             Conn.Execute("DELETE FROM " & mytabella & "dett WHERE ID=" & CdblX(idriga.Text))
             ' This removes the grid row loaded into idriga instead of refilling the grid.
-            For Each r As DataGridViewRow In griglia.Rows
-                If CdblX(r.Cells("id").Value) = CdblX(idriga.Text) Then
-                    griglia.Rows.Remove(r)
-                    Exit For
-                End If
-            Next
+            RimuoviRigaGriglia(griglia, griglia.Columns("id").Index, idriga.Text)
             idriga.Text = ""
         End If
 

@@ -51,6 +51,14 @@ Partial Module mylibreria
         MsgBox("Reset colonne completato", MsgBoxStyle.Information)
     End Sub
 
+    ' Removes the grid row whose column colonna holds id (the record just deleted), so the grid
+    ' need not be reloaded.
+    Public Sub RimuoviRigaGriglia(ByVal griglia As DataGridView, ByVal colonna As Integer, ByVal id As Object)
+        For Each r As DataGridViewRow In griglia.Rows
+            If CdblX(r.Cells(colonna).Value) = CdblX(id) Then griglia.Rows.Remove(r) : Exit For
+        Next
+    End Sub
+
     ' shift pragramatico dei file
     ' il primo bit serve per la corruzione del file
     ' il secondof bit per proteggere il file dalle operazioni in chde non si fa in tempo a correggere la situazione

@@ -28,6 +28,17 @@ Public Class CassaTests
         Return v
     End Function
 
+    ' Una CASSA01 al banco, chiusa col tasto alto dato (F9 scontrino, F12 senza).
+    Private Shared Sub VendiCassa01(tasto As String)
+        Dim f As New FrmCassa
+        f.Show()
+        f.RicercaText.Text = "CASSA01"
+        f.btn_invio.PerformClick()
+        CType(f.FlowAlti.Controls("BottoniAlti_" & tasto), Button).PerformClick()
+        f.Close()
+        f.Dispose()
+    End Sub
+
     <Fact>
     Public Sub VenditaAlBancoF12ScaricaMagazzinoEStoricoETieneLaVenditaPerF10()
         Dim f As New FrmCassa
@@ -54,13 +65,7 @@ Public Class CassaTests
     Public Sub VenditaAlBancoScriveNelloStoricoIlCostoDellArticolo()
         Conn.Execute("update magazz set costo=0.8 where codice='CASSA01'")
         ParametriObj.CostoMedioStorico = False
-        Dim f As New FrmCassa
-        f.Show()
-        f.RicercaText.Text = "CASSA01"
-        f.btn_invio.PerformClick()
-        CType(f.FlowAlti.Controls("BottoniAlti_F12"), Button).PerformClick()
-        f.Close()
-        f.Dispose()
+        VendiCassa01("F12")
 
         Assert.Equal(0.8D, CDec(Valore("select costou from storico where codice='CASSA01' and tasto='F12'")))
     End Sub
@@ -133,13 +138,7 @@ Public Class CassaTests
                                    End Using
                                End Sub)
         Try
-            Dim f As New FrmCassa
-            f.Show()
-            f.RicercaText.Text = "CASSA01"
-            f.btn_invio.PerformClick()
-            CType(f.FlowAlti.Controls("BottoniAlti_F9"), Button).PerformClick()
-            f.Close()
-            f.Dispose()
+            VendiCassa01("F9")
             t.Wait(5000)
         Finally
             ascolto.Stop()
@@ -192,13 +191,7 @@ Public Class CassaTests
     Public Sub GestioneCassaCalcolaIlVendutoDelGiornoEAggiungeUnTipo()
         Conn.Execute("delete from gestionecassanewtipo where descrizione in ('VERSAMENTO PROVA','INCASSO PROVA')")
         Conn.Execute("insert into gestionecassanewtipo (descrizione,segno) values ('INCASSO PROVA',1)")
-        Dim f As New FrmCassa
-        f.Show()
-        f.RicercaText.Text = "CASSA01"
-        f.btn_invio.PerformClick()
-        CType(f.FlowAlti.Controls("BottoniAlti_F12"), Button).PerformClick()
-        f.Close()
-        f.Dispose()
+        VendiCassa01("F12")
         Dim menu As New frmmenu
         Dim importo As String = ""
         Dim tipi As Integer

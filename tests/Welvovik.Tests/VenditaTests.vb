@@ -100,6 +100,20 @@ Public Class VenditaTests
         Return f
     End Function
 
+    ' Chiude la lista di carico con la causale data: nessuna partita, movimento creato.
+    Private Shared Sub ChiudiCarico(causale As String, Optional costoRealeInStorico As Boolean = True)
+        Dim f = ListaAperta(2)
+        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
+            Sub(u)
+                u.codmovimento.Text = causale
+                u.chk_partita.Checked = False
+                u.chk_creamovimento.Checked = True
+                If Not costoRealeInStorico Then u.costorealeinstorico.Checked = False
+                SuMessaggio(Sub() Clic(u.btn_scarico))
+            End Sub)
+        f.Close()
+    End Sub
+
     Private Shared Sub RigaVendita(cassa As Integer, tipo As Integer, quantita As Decimal, prezzo As Decimal, Optional sconto1 As Decimal = 0)
         Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, sconto1, costo, taglia) values (" &
                      tipo & "," & cassa & ",1," & IdArticolo() & ",'VENDTEST1','ARTICOLO VENDITA','PZ'," & RValuta(quantita) & "," & RValuta(prezzo) & "," & RValuta(sconto1) & ",3,'')")
@@ -164,15 +178,7 @@ Public Class VenditaTests
     <Fact>
     Public Sub ChiusuraCaricoAggiungeGiacenzaECosto()
         RigaVendita(Cassan, 2, 5, 4)
-        Dim f = ListaAperta(2)
-        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
-            Sub(u)
-                u.codmovimento.Text = "90002"
-                u.chk_partita.Checked = False
-                u.chk_creamovimento.Checked = True
-                SuMessaggio(Sub() Clic(u.btn_scarico))
-            End Sub)
-        f.Close()
+        ChiudiCarico("90002")
         Assert.Equal(15D, CDec(PrimoCampoPrimoRecord("select esistenza1 from magazz where codice='VENDTEST1'")))
         Assert.Equal(5D, CDec(PrimoCampoPrimoRecord("select sum(quantita) from storico where codice='VENDTEST1' and tipomov=90002 and segno=1")))
     End Sub
@@ -182,16 +188,7 @@ Public Class VenditaTests
     <Fact>
     Public Sub ChiusuraCaricoSenzaTotaleScriveIlCostoNelloStorico()
         RigaVendita(Cassan, 2, 0, 4)
-        Dim f = ListaAperta(2)
-        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
-            Sub(u)
-                u.codmovimento.Text = "90002"
-                u.chk_partita.Checked = False
-                u.chk_creamovimento.Checked = True
-                u.costorealeinstorico.Checked = False
-                SuMessaggio(Sub() Clic(u.btn_scarico))
-            End Sub)
-        f.Close()
+        ChiudiCarico("90002", costoRealeInStorico:=False)
         Assert.Equal(4D, CDec(PrimoCampoPrimoRecord("select costou from storico where codice='VENDTEST1' and tipomov=90002")))
         Assert.Equal(0D, CDec(PrimoCampoPrimoRecord("select spesetrasporto from storico where codice='VENDTEST1' and tipomov=90002")))
     End Sub
@@ -204,15 +201,7 @@ Public Class VenditaTests
         Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1, magazzino2, segno2) values (90003, 'TRASFERIMENTO', 'C', 1, 1, 2, -1)")
         RigaVendita(Cassan, 2, 5, 4)
         RigaVendita(Cassan, 2, 3, 4)
-        Dim f = ListaAperta(2)
-        SuModale(Of FrmArticoloCaricoUscita)(Sub() Clic(f.btn_scarico),
-            Sub(u)
-                u.codmovimento.Text = "90003"
-                u.chk_partita.Checked = False
-                u.chk_creamovimento.Checked = True
-                SuMessaggio(Sub() Clic(u.btn_scarico))
-            End Sub)
-        f.Close()
+        ChiudiCarico("90003")
         Assert.Equal(4, CInt(PrimoCampoPrimoRecord("select count(*) from storico where codice='VENDTEST1' and tipomov=90003")))
         Assert.Equal(4, CInt(PrimoCampoPrimoRecord("select count(*) from storico s join storico t on t.idnum=s.idstoricocollegato where s.codice='VENDTEST1' and s.tipomov=90003 and t.idstoricocollegato=s.idnum and t.magazzino<>s.magazzino")))
     End Sub

@@ -130,7 +130,6 @@ Partial Public Class frmArticoloscarico
 
         RiempiGrigliaVendite()
 
-        Me.Cursor = Cursors.Default
         MsgBox("Operazione completata", MsgBoxStyle.Information)
 
     End Sub
@@ -254,7 +253,6 @@ Partial Public Class frmArticoloscarico
 
         RiempiGrigliaVendite()
 
-        Me.Cursor = Cursors.Default
         MsgBox("Operazione completata", MsgBoxStyle.Information)
 
 

@@ -436,7 +436,7 @@ Partial Public Class frmArticoloscarico
         ' The clipboard text is typed into the focused control as keystrokes. SendKeys treats
         ' + ^ % ~ ( ) { } [ ] as control codes, so such characters are wrapped in braces to be
         ' typed literally.
-        SendKeys.Send(System.Text.RegularExpressions.Regex.Replace(Clipboard.GetText, "[+^%~(){}\[\]]", "{$0}"))
+        SendKeys.Send(EscapeSendKeys(Clipboard.GetText))
     End Sub
 
 

@@ -195,7 +195,7 @@ Partial Public Class frmArticoloscarico
                 ' barcode.
                 Chiave.Focus()
                 Chiave.Text = ""
-                SendKeys.SendWait(System.Text.RegularExpressions.Regex.Replace(sbarra, "[+^%~(){}\[\]]", "{$0}") & "{enter}")
+                SendKeys.SendWait(EscapeSendKeys(sbarra) & "{enter}")
             End If
         End If
         rs.Close()

@@ -51,6 +51,13 @@ Partial Module mylibreria
         MsgBox("Reset colonne completato", MsgBoxStyle.Information)
     End Sub
 
+    ' SendKeys reads + ^ % ~ ( ) { } [ ] as control codes: each is wrapped in braces, so the text
+    ' is typed as it is.
+    Public Function EscapeSendKeys(ByVal testo As String) As String
+        If testo Is Nothing Then Return testo
+        Return Regex.Replace(testo, "[+^%~(){}\[\]]", "{$0}")
+    End Function
+
     ' Removes the grid row whose column colonna holds id (the record just deleted), so the grid
     ' need not be reloaded.
     Public Sub RimuoviRigaGriglia(ByVal griglia As DataGridView, ByVal colonna As Integer, ByVal id As Object)

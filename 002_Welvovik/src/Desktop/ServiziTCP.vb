@@ -1,5 +1,4 @@
 Imports Newtonsoft.Json
-Imports System.Text.RegularExpressions
 
 Namespace Desktop
 Public Class ServiziTCP
@@ -24,11 +23,6 @@ Public Class ServiziTCP
 
     End Function
 
-
-    Private Function EscapeSendKeys(ByVal testo As String) As String
-        If testo Is Nothing Then Return testo
-        Return Regex.Replace(testo, "[+^%~(){}\[\]]", "{$0}")
-    End Function
 
     Public Function NumeroRigheVendita(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
 

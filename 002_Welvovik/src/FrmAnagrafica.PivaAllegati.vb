@@ -243,9 +243,7 @@ Partial Public Class FrmAnagrafica
         If Not IsNothing(elencoaccount.CurrentCell.Value) Then
             ' Only the edited column is written. Every dot in the value becomes a comma, except in
             ' the description text.
-            Dim valore As String = elencoaccount.CurrentCell.Value.ToString
-            If elencoaccount.Columns(e.ColumnIndex).Name.ToUpper <> "DESCRIZIONE" Then valore = valore.Replace(".", ",")
-            Rs1.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = valore
+            Rs1.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = ValoreAllegato(elencoaccount.Columns(e.ColumnIndex).Name, elencoaccount.CurrentCell.Value.ToString)
         End If
         Rs1.Update()
         Rs1.Close()

@@ -811,11 +811,7 @@ Public Class FrmArticoloCaricoUscita
         rs.Fields("idprimario").Value = yw
         rs.Fields("tabellacollegata").Value = mytabella
         ' Dots are stored as commas, except in the description text.
-        If Not IsNothing(elencoaccount.CurrentCell.Value) Then
-            Dim valore As String = elencoaccount.CurrentCell.Value.ToString
-            If elencoaccount.Columns(e.ColumnIndex).Name.ToUpper <> "DESCRIZIONE" Then valore = valore.Replace(".", ",")
-            rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = valore
-        End If
+        If Not IsNothing(elencoaccount.CurrentCell.Value) Then rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = ValoreAllegato(elencoaccount.Columns(e.ColumnIndex).Name, elencoaccount.CurrentCell.Value.ToString)
         rs.Update()
         rs.Close()
         If CdblX(elencoaccount.CurrentRow.Cells("id").Value) = 0 Then

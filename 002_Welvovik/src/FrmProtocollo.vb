@@ -428,9 +428,7 @@ L0:
         If Not IsNothing(valore) Then
             ' Every edited value has dots turned into commas, so for example "1.5" is stored as
             ' "1,5", except the description text.
-            Dim testo As String = valore.ToString
-            If elencoaccount.Columns(e.ColumnIndex).Name.ToUpper <> "DESCRIZIONE" Then testo = testo.Replace(".", ",")
-            xTemp.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = testo
+            xTemp.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = ValoreAllegato(elencoaccount.Columns(e.ColumnIndex).Name, valore.ToString)
         End If
         xTemp.Update()
         xTemp.Close()

@@ -470,9 +470,7 @@ Public Class frmpartitarioModRiga
         rs.Fields("tabellacollegata").Value = mytabella
         If Not IsNothing(elencoaccount.CurrentCell.Value) Then
             ' Dots in the typed value are stored as commas, except in the description text.
-            Dim valore As String = elencoaccount.CurrentCell.Value.ToString
-            If elencoaccount.Columns(e.ColumnIndex).Name.ToUpper <> "DESCRIZIONE" Then valore = valore.Replace(".", ",")
-            rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = valore
+            rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = ValoreAllegato(elencoaccount.Columns(e.ColumnIndex).Name, elencoaccount.CurrentCell.Value.ToString)
         End If
         rs.Update()
         rs.Close()

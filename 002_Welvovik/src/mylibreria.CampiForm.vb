@@ -58,6 +58,13 @@ Partial Module mylibreria
         Return Regex.Replace(testo, "[+^%~(){}\[\]]", "{$0}")
     End Function
 
+    ' An attachment grid stores the typed value with its dots as commas, except the description
+    ' text.
+    Public Function ValoreAllegato(ByVal colonna As String, ByVal valore As String) As String
+        If colonna.ToUpper = "DESCRIZIONE" Then Return valore
+        Return valore.Replace(".", ",")
+    End Function
+
     ' Removes the grid row whose column colonna holds id (the record just deleted), so the grid
     ' need not be reloaded.
     Public Sub RimuoviRigaGriglia(ByVal griglia As DataGridView, ByVal colonna As Integer, ByVal id As Object)

@@ -40,6 +40,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 		rs1.Open("select * from Progressivi1 WHERE TIPO='" & Rp(tipodoc) & "' and lettera='" & Rp(lett) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, 3, 3)
 		If rs1.BOF Then
 			MsgBox("Progressivo documento inesistente. Impossibile continuare", MsgBoxStyle.Exclamation)
+			EseguiComando("delete from fatturedati where idnumber=?", idNewPN)
 			Exit Sub
 		End If
 		If Not rs1.BOF Then
@@ -194,7 +195,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 		Loop
 		RS.Close()
 		Cursor = Cursors.Default
-		If Riga = 0 Then Exit Sub
+		If Riga = -1 Then Exit Sub
 		frm.ShowDialog()
 		frm.Dispose()
 		griglia = Nothing
@@ -232,6 +233,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 						rs1.Open("select * from Progressivi1 WHERE TIPO='" & Rp(tipodoc) & "' and lettera='" & Rp(lett) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, 3, 3)
 						If rs1.BOF Then
 							MsgBox("Progressivo documento inesistente. Impossibile continuare", MsgBoxStyle.Exclamation)
+							EseguiComando("delete from fatturedati where idnumber=?", idNewPN)
 							' Leaving here skips the grid refresh. Documents already created for
 							' earlier selected rows stay in the database.
 							Exit Sub

@@ -29,11 +29,12 @@ Partial Public Class frmFatturaRichiamaRistampa
         End If
         Cn.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & Parametri!filearchiviowincash & ";Jet OLEDB:Database Password=YOUR_DATABASE_PASSWORD;Persist Security Info=False;"
         Cn.Open()
+        Try
         'elimina i pagamenti
         Sql = ""
         If Not IsDate(dalladata.Text) Then
             Sql = ""
-            Sql = Sql & "select top 1 * from fatturedati where true"
+            Sql = Sql & "select top 1 * from fatture where true"
             Sql = Sql & " order by datadoc desc"
             Rs3.Open(Sql, Cn, 3, 3)
             If Not Rs3.BOF Then
@@ -184,6 +185,9 @@ Partial Public Class frmFatturaRichiamaRistampa
         MsgBox(Ln & " fattura importate", vbInformation)
         CurrentPage = 0
         Call RiempiGriglia()
+        Finally
+            Cn.Close()
+        End Try
 
     End Sub
 

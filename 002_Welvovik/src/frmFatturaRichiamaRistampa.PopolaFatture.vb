@@ -71,7 +71,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
             datalavorazionefine = DateAndTime.Today.ToShortDateString
 
-            datalavorazionefine = Format(CDate(alladatalavorazione), "d")
+            If IsDate(alladatalavorazione) Then datalavorazionefine = Format(CDate(alladatalavorazione), "d")
 
             stringa = ""
 

@@ -43,6 +43,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         ' If the target list already has rows, answering No leaves everything unchanged.
         If rs.RecordCount > 0 Then
             If MsgBox("La lista contiene degli articoli, aggiungere gli articoli?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                rs.Close()
                 Exit Sub
             End If
         End If
@@ -109,7 +110,8 @@ Partial Public Class frmFatturaRichiamaRistampa
             rs1.Close()
             rsf.Close()
         Next
-        MsgBox("Operazione completata (Sottocassa=" & Module1.Sottocassan & ")", MsgBoxStyle.Information)
+        rs.Close()
+        MsgBox("Operazione completata (Sottocassa=" & IIf(Tipo = 1, Module1.Sottocassan, Module1.SottocassaCn) & ")", MsgBoxStyle.Information)
     End Sub
 
 End Class

@@ -84,6 +84,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' on disk.
             If rspagamento.Fields("codicecig").Value.ToString <> "" And rspagamento.Fields("nordine").Value.ToString = "" Then
                 MsgBox("Attenzione, in presenza di codice CIG, indicare il numero ordine in fattura", vbCritical)
+                rspagamento.Close() : rscliente.Close() : rsstp.Close()
                 Exit Sub
             End If
 
@@ -111,6 +112,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' An existing file with the same name is overwritten by the writer.
             nomefile = cartella & "\IT" & Parametri.Fields("partitaiva").Value & "_" & giust(Idprogressivo, "0", 5) & ".xml"
             Dim xmlw As New Xml.XmlTextWriter(nomefile, System.Text.Encoding.UTF8)
+            Try
             xmlw.Formatting = System.Xml.Formatting.Indented
 
             'Dati trasmissione
@@ -700,7 +702,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
                     Dim trovato As Boolean = False
                     For cr = 1 To maxindice
-                        If aliquoteriepilogo(cr) = ivariga Then
+                        If valorealiquota(cr) = ivariga Then
                             Totali(cr) += totale
                             Imposte(cr) += totale * ivariga / 100
                             trovato = True : Exit For
@@ -783,6 +785,11 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' The file is closed before the database update, so the stored name refers to a
             ' complete file.
             xmlw.Close()
+            Catch
+                xmlw.Close()
+                System.IO.File.Delete(nomefile)
+                Throw
+            End Try
 
             ' The name is stored only after the whole file is written. An exception earlier leaves
             ' the invoice without a name, even though the counter has already advanced.

@@ -175,8 +175,8 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim msg As String = ex.Message
 
                     ' The API error text may carry a JSON body after its first "{". Only its
-                    ' error.message is shown, so a body without that field shows nothing for that
-                    ' invoice. The loop then goes on with the next invoice.
+                    ' error.message is shown, or the whole text when that field is missing.
+                    ' The loop then goes on with the next invoice.
                     Dim start As Integer = msg.IndexOf("{"c)
                     If start >= 0 Then
                         ' Estrae la parte JSON
@@ -187,6 +187,8 @@ Partial Public Class frmFatturaRichiamaRistampa
                         Dim messaggioErrore As String = obj("error")?("message")?.ToString()
                         If messaggioErrore IsNot Nothing Then
                             MsgBox(messaggioErrore, MsgBoxStyle.Critical)
+                        Else
+                            MsgBox(msg, MsgBoxStyle.Critical)
                         End If
                     Else
                         MsgBox(msg, MsgBoxStyle.Critical)
@@ -288,6 +290,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
             ' The saved path is stored on the invoice row so it can be found again later.
             Conn.Execute("update fatturedati set nomefilexml='" & Rp(nomefile) & "' where idnumber=" & fatt.ID)
+            ProgressBar1.Value += 1
         Next
 
         fattureincloud.Invoices = invoices
@@ -391,6 +394,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             System.IO.File.WriteAllText(nomeh, htmlg)
 
             Conn.Execute("update fatturedati set nomefilexml='" & Rp(nomearticolo) & "' where idnumber=" & fatt.ID)
+            ProgressBar1.Value += 1
         Next
 
         Dim info As String = "FatturazioneElettronicaXML" & "\" & CDate(datasist).Year

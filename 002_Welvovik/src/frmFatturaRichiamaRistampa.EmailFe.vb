@@ -58,6 +58,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim browser As New FrmBrowser
                     browser.WebBrowser1.DocumentText = htmlContent
                     browser.ShowDialog()
+                    browser.Dispose()
                 Else
                     Process.Start(pdf)
                 End If

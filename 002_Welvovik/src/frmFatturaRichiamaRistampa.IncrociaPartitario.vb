@@ -119,11 +119,12 @@ Partial Public Class frmFatturaRichiamaRistampa
             frmElencoDoc.griglia("Totale", i).Value = g.NettoDaPagare.GetValueOrDefault.ToString("f2")
             ' Null payment totals count as 0, as in the filter.
             frmElencoDoc.griglia("Partitario", i).Value = g.Partitarios.Sum(Function(x) x.Totale.GetValueOrDefault).ToString("f2")
-            tTotale = tTotale + g.NettoDaPagare
+            tTotale = tTotale + g.NettoDaPagare.GetValueOrDefault
         Next
         Me.Cursor = Cursors.Default
         frmElencoDoc.ShowDialog()
         frmElencoDoc.Dispose()
+        dbMyContext.Dispose()
     End Sub
 
 End Class

@@ -174,8 +174,9 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' date and number on the same page between requests.
             Dim ls = ricerca.OrderBy(Function(g) g.Datadoc).ThenBy(Function(g) CType(g.numdoc, Integer)).ThenBy(Function(g) g.idnumber).Skip(CurrentPage * PageSize).Take(PageSize).ToList()
 
-            ' The mapping runs in memory on this page only. Incasso is always 0 here, and the page
-            ' is re-sorted by the leading number that Val reads from the full document number.
+            ' The mapping runs in memory on this page only. Incasso sums the payments recorded on the
+            ' document's ledger entries, and the page is re-sorted by the leading number that Val
+            ' reads from the full document number.
             Me.fatturas = ls.Select(
                 Function(x)
                     Return New FatturaViewModel With {
@@ -188,7 +189,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                                 .Città = x.Cliente?.citta & " " & x.Cliente?.Zona,
                                 .Colore = x.colore,
                                 .NettoDaPagare = x.NettoDaPagare,
-                                .Incasso = 0,
+                                .Incasso = x.Partitarios.Sum(Function(p) p.PartitarioPags.Sum(Function(q) q.importo)),
                                 .FatturatoDataFattura = x.fatturatodatafattura,
                                 .FatturatoNumeroFattura = x.fatturatoNumerofattura,
                                 .Rendimento = x.rendimento,

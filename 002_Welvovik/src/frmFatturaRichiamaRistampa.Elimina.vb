@@ -88,10 +88,10 @@ Partial Public Class frmFatturaRichiamaRistampa
                             If rs6.Fields("numero").Value = rs.Fields("NumDoc").Value Then
                                 rs6.Fields("numero").Value -= 1
                                 rs6.Update()
-                                rs6.Close()
                                 MsgBox("Decremento progressivo effettuato", MsgBoxStyle.Information)
                             End If
                         End If
+                        rs6.Close()
 
                         Dim f As FatturaViewModel
                         ' Removing the item from the bound list is what drops the row from the

@@ -21,10 +21,14 @@ Partial Public Class frmFatturaRichiamaRistampa
         Dim rs1 As New ADODB.Recordset
         Rs.Open("select * from Fatturedati where idnumber=" & CdblX(idfattura.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Rs.BOF Then
+            Rs.Close()
             Exit Sub
         End If
         ' Documents with tipomovimento 1 are never reprinted from this form.
-        If Rs("tipomovimento").Value = 1 Then Exit Sub
+        If Rs("tipomovimento").Value = 1 Then
+            Rs.Close()
+            Exit Sub
+        End If
         ' The document reopens as the type it was stored with: the forms take their title, heading,
         ' numbering and save from FlagProvenienza.
         FlagProvenienza = Rs("tipodocumento").Value.ToString
@@ -40,6 +44,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 End If
             End If
         End If
+        rs_b.Close()
         ' The bill form is used only when no existing module file is configured; otherwise even a
         ' BOLLETTA goes to the invoice form below with every flag on.
         If stampatoinmodulo = False And Rs("tipodocumento").Value.ToString.ToUpper = "BOLLETTA" Then

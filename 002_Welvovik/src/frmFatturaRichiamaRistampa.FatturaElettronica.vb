@@ -504,6 +504,9 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' and summary steps are skipped.
                     If rsPagamento!codicecig.Value.ToString <> "" And rsPagamento!nordine.Value.ToString = "" Then
                         MsgBox("Attenzione, in presenza di codice CIG, indicare il numero ordine in fattura", MsgBoxStyle.Critical)
+                        rsPagamento.Close()
+                        rsCliente.Close()
+                        rsTesta.Close()
                         Exit Sub
                     End If
 
@@ -571,6 +574,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' Encoding.UTF8 makes the writer emit a byte order mark at the start of the
                     ' file. WriteStartDocument(True) adds standalone="yes".
                     Dim XMLWriter1 As New XmlTextWriter(filexml, System.Text.Encoding.UTF8)
+                    Try
                     XMLWriter1.Formatting = System.Xml.Formatting.Indented
                     Dim vers As String = ""
                     ' The same value is written both as the versione attribute and as
@@ -1365,7 +1369,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
                             Dim trovato As Boolean = False
                             For I1 As Integer = 1 To n2
-                                If riepilogoivaAliquota(I1) = varID1 Then
+                                If riepilogoivaAliquotaIva(I1) = varID1 AndAlso riepilogoivaNatura(I1) = "" Then
                                     riepilogoivaImponibile(I1) += prezzototale2
                                     riepilogoivaimposta(I1) += prezzototale2 * varID1 / 100
                                     trovato = True
@@ -1526,6 +1530,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                             XMLWriter1.WriteElementString("CodicePagamento", Strings.Left(Des_Pag1, 60))
                         End If
                         XMLWriter1.WriteEndElement()
+                        partitario.Close()
                     Else
 
                         Do Until partitario.EOF = True
@@ -1578,7 +1583,9 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' The writer must be closed before the file is copied and read back, otherwise
                     ' the copy and the stored XML text could be incomplete.
                     XMLWriter1.Flush()
+                    Finally
                     XMLWriter1.Close()
+                    End Try
 
 
                     'Copio il file XML nella cartella "ultima"

@@ -242,6 +242,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         OpenFileDialog1.Filter = "XML|*.xml"
         OpenFileDialog1.Title = "Seleziona la fattura elettronica"
 
+        OpenFileDialog1.FileName = ""
         OpenFileDialog1.ShowDialog()
 
         Dim nomefile = OpenFileDialog1.FileName
@@ -319,7 +320,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         ' converts to 0 add no id.
         For Each ww As DataGridViewRow In griglia.Rows
             If CdblX(ww.Cells(0).Value) <> 0 Then
-                sql &= IIf(ww.Index > 0, ",", "") & CdblX(ww.Cells(0).Value)
+                sql &= IIf(sql.EndsWith("("), "", ",") & CdblX(ww.Cells(0).Value)
             End If
         Next
         sql &= ")"
@@ -340,7 +341,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             Do Until .EOF
                 conta = conta + 1
 
-                Dim vvv As Single
+                Dim vvv As Decimal
                 frm.griglia.Rows.Add()
                 frm.griglia("codice", conta).Value = .Fields("codice").Value
                 frm.griglia("descrizione", conta).Value = .Fields("Descrizione").Value

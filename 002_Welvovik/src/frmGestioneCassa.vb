@@ -239,6 +239,7 @@ Public Class frmGestioneCassa
     End Sub
 
     Private Sub Griglia_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         Id.Text = Griglia.Item(0, e.RowIndex).Value
         Note.Focus()
     End Sub

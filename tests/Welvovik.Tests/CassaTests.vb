@@ -187,6 +187,24 @@ Public Class CassaTests
         Assert.Equal(12.5D, CDec(Valore("select importo from gestionecassanew where note='PROVA CASSA'")))
         Assert.True(righe >= 3)
     End Sub
+    ' Il doppio clic sull'intestazione di una colonna (riga -1) non carica nulla e non si blocca.
+    <Fact>
+    Public Sub GestioneCassaDoppioClicSullIntestazione()
+        Dim menu As New frmmenu
+        Dim id As String = "x"
+        Aiuti.ConMaschera(Of frmGestioneCassa)(
+            Sub() menu.GestioneCassaToolStripMenuItem.PerformClick(),
+            Sub(g)
+                Try
+                    g.GetType().GetMethod("Griglia_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {g.Griglia, New DataGridViewCellEventArgs(1, -1)})
+                    id = g.Id.Text
+                Catch ex As Exception
+                    id = ex.InnerException?.GetType().Name
+                End Try
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("", id)
+    End Sub
     <Fact>
     Public Sub GestioneCassaCalcolaIlVendutoDelGiornoEAggiungeUnTipo()
         Conn.Execute("delete from gestionecassanewtipo where descrizione in ('VERSAMENTO PROVA','INCASSO PROVA')")

@@ -78,11 +78,6 @@ Public Class frmImportAccoding
         ' table, destination table, then source and destination column pairs. Button3_Click reads
         ' this layout back.
         System.IO.File.WriteAllText(My.Application.Info.DirectoryPath & "\assets\" & Dallatabella.Text & ".txt", mystr)
-        If chksvuota.Checked Then
-            ' Runs as its own statement before the insert, so the destination stays emptied even
-            ' if the insert then fails.
-            Conn.Execute("delete from " & Allatabella.Text)
-        End If
 
         MySql &= "INSERT INTO " & Allatabella.Text & " ("
 
@@ -105,7 +100,19 @@ Public Class frmImportAccoding
         MySql &= mystr.Substring(1)
 
         MySql &= " FROM " & Dallatabella.Text
-        Conn.Execute(MySql)
+        Try
+            If chksvuota.Checked Then
+                ' Runs inside a transaction with the insert, so the destination is restored if the
+                ' insert then fails.
+                Conn.Execute("START TRANSACTION")
+                Conn.Execute("delete from " & Allatabella.Text)
+            End If
+            Conn.Execute(MySql)
+        Catch
+            If chksvuota.Checked Then Conn.Execute("ROLLBACK")
+            Throw
+        End Try
+        If chksvuota.Checked Then Conn.Execute("COMMIT")
         MsgBox("Fatto", MsgBoxStyle.Information)
     End Sub
 

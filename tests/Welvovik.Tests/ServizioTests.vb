@@ -245,6 +245,33 @@ Public Class ServizioTests
         Assert.Equal("ACCODING PROVA", Valore("select cognome from produttori where nome='ACC'"))
     End Sub
 
+    ' Accoding con "svuota" e una copia che non riesce (un codice ripetuto nel campo id): la
+    ' tabella di destinazione resta com'era.
+    <Fact>
+    Public Sub AccodingNonRiuscitoLasciaLaDestinazione()
+        Conn.Execute("delete from produttori")
+        Conn.Execute("insert into produttori (nome) values ('RESTA')")
+        Conn.Execute("insert into categoria (codice,descrizione) values ('77','DOPPIO'),('77','DOPPIO')")
+        Directory.CreateDirectory(Path.Combine(My.Application.Info.DirectoryPath, "assets"))
+        Dim menu As New frmmenu
+        Aiuti.ConMaschera(Of frmImportAccoding)(
+            Sub() menu.ToolStripMenuItem74.PerformClick(),
+            Sub(f)
+                f.Dallatabella.SelectedItem = "categoria"
+                f.Allatabella.SelectedItem = "produttori"
+                f.ListBoxdalla.SelectedItem = f.ListBoxdalla.Items.Cast(Of String).First(Function(x) x.ToLower = "codice")
+                f.ListBoxalla.SelectedItem = "idnum"
+                f.Button1.PerformClick()
+                f.chksvuota.Checked = True
+                Try
+                    f.Button2.PerformClick()
+                Catch ex As Exception ' chiave doppia
+                End Try
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("RESTA", CStr(Valore("select group_concat(nome) from produttori") & ""))
+    End Sub
+
     <Fact>
     Public Sub FunzioniPdfCreaIlPdfDalTesto()
         Dim pdf = Path.Combine(Path.GetTempPath(), "servizio-appunti.pdf")

@@ -38,8 +38,10 @@ Public Class frmInventarioReplace
         If fa.Type = 131 Or fa.Type = 131 Or fa.Type = 6 Or fa.Type = 5 Or fa.Type = 4 Or fa.Type = 3 Or fa.Type = 2 Then
         Else
             MsgBox("Tipo campo non valido. Impossibile continuare.", vbCritical)
+            rs.Close()
             Exit Sub
         End If
+        rs.Close()
 
         ' Sostituisci, incrementa and decrementa share one group, so at most one of the updates
         ' below runs.
@@ -78,16 +80,17 @@ Public Class frmInventarioReplace
         Dim rs As New ADODB.Recordset
         Dim t As Object
         Dim fa As ADODB.Field
+        Dim filtro As String = mywhere
         If ListaIdDaSelezionatoFrmElenco.Count > 0 Then
             ' Starting with false lets each selected id be added as an OR term, e.g. ids 4 and 7
             ' give " and (false or id = 4 or id = 7 )".
-            mywhere &= " and (false"
+            filtro &= " and (false"
             For i = 0 To ListaIdDaSelezionatoFrmElenco.Count - 1
-                mywhere &= " or id = " & ListaIdDaSelezionatoFrmElenco(i)
+                filtro &= " or id = " & ListaIdDaSelezionatoFrmElenco(i)
             Next
-            mywhere &= " )"
+            filtro &= " )"
         End If
-        t = PrimoCampoPrimoRecord("Select count(id) as t from  magazz where " & mywhere, Nothing)
+        t = PrimoCampoPrimoRecord("Select count(id) as t from  magazz where " & filtro, Nothing)
         If MsgBox("Attenzione, funzione non consigliata, " & t & " articoli da variare. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         If ListBox1.Text = "" Then Exit Sub
 
@@ -98,8 +101,10 @@ Public Class frmInventarioReplace
         ' adSmallInt), so text replacement only reaches non-numeric fields.
         If fa.Type = 131 Or fa.Type = 131 Or fa.Type = 6 Or fa.Type = 5 Or fa.Type = 4 Or fa.Type = 3 Or fa.Type = 2 Then
             MsgBox("Tipo campo non valido. Impossibile continuare.", vbCritical)
+            rs.Close()
             Exit Sub
         End If
+        rs.Close()
 
         If sostituiscicon.Text.Trim = "" Then
             If MsgBox("Stringa di testo vuota. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
@@ -112,10 +117,10 @@ Public Class frmInventarioReplace
         cmd.CommandType = ADODB.CommandTypeEnum.adCmdText
         ' An empty search string replaces the whole field, as its label says.
         If stringa.Text.Trim = "" Then
-            cmd.CommandText = "Update magazz set " & ListBox1.Text & "=? where " & mywhere
+            cmd.CommandText = "Update magazz set " & ListBox1.Text & "=? where " & filtro
             cmd.Parameters.Append(ParametroTesto(cmd, sostituiscicon.Text))
         Else
-            cmd.CommandText = "Update magazz set " & ListBox1.Text & "=replace(" & ListBox1.Text & ",?,?) where " & mywhere
+            cmd.CommandText = "Update magazz set " & ListBox1.Text & "=replace(" & ListBox1.Text & ",?,?) where " & filtro
             cmd.Parameters.Append(ParametroTesto(cmd, stringa.Text))
             cmd.Parameters.Append(ParametroTesto(cmd, sostituiscicon.Text))
         End If

@@ -42,8 +42,8 @@ Public Class frmMagazzinoAnagrafica
         Dim i As Integer
         ' Hiding the grid during the fill avoids redrawing it after every cell.
         Griglia.Visible = False
-        ' Rows are preallocated and trimmed after the loop. More than 10000 records would index
-        ' past the grid. With no records, the count becomes 0.
+        ' Rows are preallocated in blocks of 10000, grown as needed and trimmed after the loop.
+        ' With no records, the count becomes 0.
         Griglia.RowCount = 10000
         Griglia.ColumnCount = 6
         Griglia.Columns(0).HeaderText = ""
@@ -65,6 +65,7 @@ Public Class frmMagazzinoAnagrafica
         i = -1
         Do While Not MyRecordSet.EOF
             i += 1
+            If i >= Griglia.RowCount Then Griglia.RowCount = Griglia.RowCount + 10000
             Griglia(0, i).Value = MyRecordSet.Fields("id").Value
             Griglia(1, i).Value = MyRecordSet.Fields("codice").Value
             Griglia(2, i).Value = MyRecordSet.Fields("descrizione").Value
@@ -73,6 +74,7 @@ Public Class frmMagazzinoAnagrafica
             Griglia(5, i).Value = MyRecordSet.Fields("quantità").Value
             MyRecordSet.MoveNext()
         Loop
+        MyRecordSet.Close()
         Griglia.RowCount = i + 1
         Griglia.Visible = True
     End Sub
@@ -99,6 +101,7 @@ Public Class frmMagazzinoAnagrafica
         MyRecordset.Open(SQL, Conn, 3, 3)
         If Not MyRecordset.BOF Then
             MsgBox("Codice già utilizzato", MsgBoxStyle.Critical)
+            MyRecordset.Close()
             codice.Focus() : Exit Sub
         End If
         MyRecordset.Close()
@@ -159,7 +162,7 @@ Public Class frmMagazzinoAnagrafica
         If Val(Id.Text) = 0 Then Exit Sub
         SQL = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
         MyRecordSet.Open(SQL, Conn, 3, 3)
-        If MyRecordSet.BOF Then Exit Sub
+        If MyRecordSet.BOF Then MyRecordSet.Close() : Exit Sub
         For Each MyCampo In MyRecordSet.Fields
             NomeCampo = UCase(MyCampo.Name)
             For Each Mycontrol In Me.Controls
@@ -180,6 +183,7 @@ Public Class frmMagazzinoAnagrafica
                 End If
             Next
         Next
+        MyRecordSet.Close()
     End Sub
 
     Private Sub Griglia_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick
@@ -216,6 +220,7 @@ Public Class frmMagazzinoAnagrafica
             FrmListaGen.Lista(0, i).Value = MyRecordset.Fields(codcat).Value
             MyRecordset.MoveNext()
         Loop
+        MyRecordset.Close()
         ' The list is shown only when at least one category matched.
         If i > -1 Then
             FrmListaGen.Lista.RowCount = i + 1

@@ -85,6 +85,7 @@ Public Class frmMagazzinoStorico
         End If
 
         ApriRecordset(rs, strsql, parametri)
+        Try
 
         ' Opened only to get an updatable recordset on vendite for AddNew. The row it reads is
         ' never used.
@@ -103,10 +104,16 @@ Public Class frmMagazzinoStorico
                 r = (rs.Fields("ColTg").Value - 1) Mod 50 + 1
                 AddStr = "+"
             Else
+                Addizione = Int((rs.Fields("ColTg").Value - 1) / 50) + 1
                 AddStr = ""
             End If
 
             ApriRecordset(rs2, "select * from articoli where CodiceArtFornitore=?", New List(Of Object) From {rs.Fields("CodiceArtFornitore").Value & AddStr})
+            If rs2.EOF Then
+                rs2.Close()
+                rs.MoveNext()
+                Continue Do
+            End If
 
             strsql = "select * from articoliDett where idarticolo=?"
             strsql = strsql & " and Colore=?"
@@ -144,6 +151,10 @@ Public Class frmMagazzinoStorico
             rsrighe.Close()
             rs.MoveNext()
         Loop
+        Finally
+            If rs1.State = ADODB.ObjectStateEnum.adStateOpen Then rs1.Close()
+            rs.Close()
+        End Try
         MsgBox("Operazione completata", MsgBoxStyle.Information)
     End Sub
 
@@ -338,7 +349,7 @@ salta:
         Dim strsql As String
         ' The buyer name is built from the cognome and nome columns of the produttori table,
         ' joined on idcliente.
-        strsql = "SELECT Storico.costo as CostosT,storico.prezzo as PrezzoSt,storico.id as idSt,storico.*,produttori.CONCAT_WS(' ',cognome ,produttori.nome) as RagioneCli from "
+        strsql = "SELECT Storico.costo as CostosT,storico.prezzo as PrezzoSt,storico.id as idSt,storico.*,CONCAT_WS(' ',produttori.cognome ,produttori.nome) as RagioneCli from "
         strsql = strsql & "storico " & _
                                 " left join produttori on storico.idcliente=produttori.idnum " & _
                                 " where 1=1 "
@@ -385,7 +396,10 @@ salta:
         End If
 
         ApriRecordset(rs, strsql, parametri)
-        If rs.BOF Then Exit Sub
+        If rs.BOF Then
+            rs.Close()
+            Exit Sub
+        End If
         rs.MoveLast()
         Dim Tot As Integer
         Dim Quale As Integer
@@ -431,6 +445,7 @@ salta:
             End If
             rs.MoveNext()
         Loop
+        rs.Close()
         If appoggio > -1 Then
             ' Two rows are added and the totals go in the second, leaving a blank row between the
             ' movements and the totals.
@@ -491,5 +506,6 @@ salta:
         Else
             Me.DescrizioneMovimento.Text = ""
         End If
+        rs.Close()
     End Sub
 End Class

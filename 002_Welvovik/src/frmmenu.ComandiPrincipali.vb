@@ -58,8 +58,8 @@ Partial Public Class frmmenu
                 VediScad = False
             End If
             DayView1.Left = grigliascadenze.Location.X
-            If VediScad Then DayView1.Left = grigliascadenze.Location.X + grigliascadenze.Width
-            grigliascadenze.Visible = VediScad
+            If grigliascadenze.RowCount > 0 Then DayView1.Left = grigliascadenze.Location.X + grigliascadenze.Width
+            grigliascadenze.Visible = grigliascadenze.RowCount > 0
             VediScad = False
         End Using
     End Sub
@@ -105,7 +105,7 @@ Partial Public Class frmmenu
             Dim grafica As Graphics = e.Graphics
 
             ' The gradient runs from white at the left edge to blue at the form's full width.
-            Dim gradient As New LinearGradientBrush(
+            Using gradient As New LinearGradientBrush(
                 New Point(0, 0), ' Start point (top left corner)
                 New Point(Width, 0), ' End point (top right corner)
                 Color.White, ' Start color
@@ -114,6 +114,7 @@ Partial Public Class frmmenu
 
             ' Disegno del rettangolo con il gradiente orizzontale
             grafica.FillRectangle(gradient, ClientRectangle)
+            End Using
         End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs)
@@ -342,6 +343,7 @@ Partial Public Class frmmenu
 
         ' BOF right after opening means no rows. The grid then keeps whatever it showed before.
         If rsScorta.BOF Then
+            rsScorta.Close()
             Exit Sub
         End If
         griglia.Rows.Clear()
@@ -363,7 +365,7 @@ Partial Public Class frmmenu
             griglia.Rows.Add()
             griglia("codice", i).Value = rsScorta!codice.Value
             griglia("descrizione", i).Value = rsScorta!descrizione.Value
-            griglia("giacenza", i).Value = rsScorta!esistenza1.Value
+            griglia("giacenza", i).Value = rsScorta!esistenza1.Value + rsScorta!esistenza2.Value + rsScorta!esistenza3.Value
             griglia("Scorta", i).Value = rsScorta!scortaminima.Value
             rsScorta.MoveNext()
         Loop

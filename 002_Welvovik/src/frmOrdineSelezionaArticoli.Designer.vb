@@ -191,7 +191,7 @@ Partial Class frmOrdineSelezionaArticoli
         Me.codicebarre.BackColor = System.Drawing.Color.White
         Me.codicebarre.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.codicebarre.Location = New System.Drawing.Point(346, 61)
-        Me.codicebarre.MaxLength = 3
+        Me.codicebarre.MaxLength = 32767
         Me.codicebarre.Name = "codicebarre"
         Me.codicebarre.Size = New System.Drawing.Size(131, 20)
         Me.codicebarre.TabIndex = 229

@@ -205,6 +205,7 @@ Public Class frmOrdineSelezionaArticoli
                 abe.MoveNext()
 
             Loop
+            abe.Close()
 
         End With
     End Sub
@@ -235,6 +236,7 @@ Public Class frmOrdineSelezionaArticoli
         ' A change in categoria_desc also rebuilds the grid, so one edit here can rebuild it up to
         ' three times.
         If Not abe.EOF Then categoria_desc.Text = abe.Fields("Descrizione").Value
+        abe.Close()
 
         RiempiGrigliavendite()
 
@@ -276,7 +278,14 @@ Public Class frmOrdineSelezionaArticoli
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles selezionatutti.CheckedChanged
         For Each riga As DataGridViewRow In griglia.Rows
-            riga.Cells("QUANTITA").Value = 1
+            If riga.IsNewRow Then Continue For
+            Dim idriga As Int64 = CLng(CdblX(riga.Cells("id").Value))
+            If selezionatutti.Checked Then riga.Cells("QUANTITA").Value = 1 Else riga.Cells("QUANTITA").Value = Nothing
+            Dim reg As New idarticoloquantita
+            reg.idarticolo = idriga
+            reg.quantita = If(selezionatutti.Checked, 1, 0)
+            Dim pos As Integer = mylistaquantità.FindIndex(Function(x) x.idarticolo = idriga)
+            If pos >= 0 Then mylistaquantità(pos) = reg Else mylistaquantità.Add(reg)
         Next
     End Sub
 
@@ -300,6 +309,8 @@ Public Class frmOrdineSelezionaArticoli
             If mylistaArticoliInOrdine.Any(Function(x) x.idarticolo = idarticolo) = True Then
                 If MsgBox("Articolo già presente in ordine. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                     griglia.CurrentRow.Cells("QUANTITA").Value = ""
+                    Dim pos As Integer = mylistaquantità.FindIndex(Function(x) x.idarticolo = idarticolo)
+                    If pos >= 0 Then mylistaquantità.RemoveAt(pos)
                     Exit Sub
                 End If
             End If
@@ -455,6 +466,7 @@ Public Class frmOrdineSelezionaArticoli
                 rec.MoveNext()
 
             Loop
+            rec.Close()
 
             ' Scrolls to and selects the last line, so newly added lines are in view.
             If grigliaOrdine.Rows.Count > 0 Then

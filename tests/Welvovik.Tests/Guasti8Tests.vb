@@ -56,6 +56,27 @@ Public Class Guasti8Tests
         Assert.Equal({"G8ORD1 2", "G8ORD1 2", "G8PREV"}, righe)
     End Sub
 
+    ' Articoli con "Seleziona tutti": Aggiungi mette nel preventivo ogni articolo della griglia.
+    <Fact>
+    Public Sub SelezionaTuttiAggiungeGliArticoli()
+        Conn.Execute("delete from magazz where codice like 'G8TUT%'")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, costo) values ('G8TUT1', 'ARTICOLO TUTTI UNO', 'PZ', 10, 7, 3), ('G8TUT2', 'ARTICOLO TUTTI DUE', 'PZ', 10, 7, 3)")
+        Dim menu As New frmmenu
+        Dim righe As New List(Of String)
+        ConMaschera(Of FrmOrdine)(Sub() menu.ToolStripButton1.PerformClick(),
+            Sub(o)
+                ConMaschera(Of frmOrdineSelezionaArticoli)(Sub() Clic(o.btn_articoli),
+                    Sub(p)
+                        p.codice.Text = "G8TUT"
+                        p.selezionatutti.Checked = True
+                        ConMessaggi(Sub() Clic(p.Button1))
+                        righe.AddRange(p.grigliaOrdine.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("codice").Value & " " & r.Cells("Quantità").Value)))
+                    End Sub)
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"G8TUT2 1", "G8TUT1 1"}, righe)
+    End Sub
+
     ' Gestione ordini: richiamato un ordine salvato (901, con una riga), un numero senza ordine
     ' salvato (902) ne avvia uno nuovo senza righe, e Salva lo inserisce lasciando com'era il 901.
     <Fact>

@@ -42,6 +42,8 @@ Public Class frmQueryDatabase
 
             MsgBox(ex.ToString)
 
+        Finally
+            If db.State <> ADODB.ObjectStateEnum.adStateClosed Then db.Close()
         End Try
 
         ' Also reached after an error, then showing an empty grid.

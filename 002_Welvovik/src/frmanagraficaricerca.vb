@@ -59,7 +59,10 @@ Public Class frmanagraficaricerca
             myquery = myquery & " ORDER BY ragione limit 200"
         End If
         rs.Open(myquery, Conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        If rs.BOF Then Exit Sub
+        If rs.BOF Then
+            rs.Close()
+            Exit Sub
+        End If
 
         i = -1
         While rs.EOF = False

@@ -87,10 +87,12 @@ Public Class frmchiamate
 
                 rs.MoveNext()
             Loop
+            rs.Close()
             If recordcount > -1 Then
                 listaartform.Lista.RowCount = recordcount + 1
                 listaartform.ShowDialog()
             End If
+            listaartform.Dispose()
         End If
     End Sub
 
@@ -403,22 +405,25 @@ Public Class frmchiamate
 
                 Next
             Next cl
+            ' The stored status must lie in 0 to 12, the range of the thirteen items. Any other value
+            ' makes SelectedIndex throw ArgumentOutOfRangeException.
+            statochiamata.SelectedIndex = inse.Fields("statochiamata").Value
+            ' If the stored type id is not in the list, the current selection is left unchanged.
+            For index As Integer = 0 To idtipointerventoitem.Count - 1
+                If idtipointerventoitem(index) = inse.Fields("idtipoINTERVENTO").Value Then
+                    idtipointervento.SelectedIndex = index
+                    Exit For
+                End If
+            Next
         End If
-        ' The stored status must lie in 0 to 12, the range of the thirteen items. Any other value
-        ' makes SelectedIndex throw ArgumentOutOfRangeException.
-        statochiamata.SelectedIndex = inse.Fields("statochiamata").Value
-        ' If the stored type id is not in the list, the current selection is left unchanged.
-        For index As Integer = 0 To idtipointerventoitem.Count - 1
-            If idtipointerventoitem(index) = inse.Fields("idtipoINTERVENTO").Value Then
-                idtipointervento.SelectedIndex = index
-                Exit For
-            End If
-        Next
         'LEGGO ID APPARECCHI
         inse.Close()
-        ' By now the loop above has set idcliente, whose TextChanged has refilled the device list
-        ' for this customer. That is what lets the saved links be ticked here. Links to devices
-        ' not in the list are ignored.
+        ' By now the loop above has set idcliente, so the device list holds the devices of this
+        ' customer. That is what lets the saved links be ticked here. Links to devices
+        ' not in the list are ignored. Ticks left from a previous call are cleared first.
+        For i As Integer = 0 To apparecchi.Items.Count - 1
+            apparecchi.SetItemChecked(i, False)
+        Next i
         inse.Open("select * from chiamateapparecchi where idchiamata=" & CdblX(id.Text), Conn, 3, 3)
 
         Do While Not inse.EOF()

@@ -142,7 +142,10 @@ Public Class frmchiamateapparecchi
         sqls = "select * from " & mytabella & " where id=" & CdblX(id.Text)
         rs.Open(sqls, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' When no record has this id, the fields keep whatever they showed before.
-        If rs.BOF Then Exit Sub
+        If rs.BOF Then
+            rs.Close()
+            Exit Sub
+        End If
 
         ' Every column is copied into the control whose Name matches it, ignoring case, searched
         ' in the form and up to two levels of nested containers. Renaming a control or a column
@@ -215,6 +218,7 @@ Public Class frmchiamateapparecchi
                 End If
             Next
         Next
+        rs.Close()
 
     End Sub
 

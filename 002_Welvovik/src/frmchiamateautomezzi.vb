@@ -39,8 +39,8 @@ Public Class frmchiamateautomezzi
 
         With Griglia
             .Visible = False
-            ' Rows are allocated in advance and trimmed afterwards, so at most 10000 records can
-            ' be shown.
+            ' Rows are allocated in advance, grown when more records arrive, and trimmed
+            ' afterwards.
             .RowCount = 10000
             .ColumnCount = 2
             .Columns(0).HeaderText = ""
@@ -54,10 +54,12 @@ Public Class frmchiamateautomezzi
             i = -1
             Do While Not rs.EOF
                 i = i + 1
+                If i >= .RowCount Then .RowCount = i + 1
                 Griglia(0, i).Value = rs.Fields("id").Value
                 Griglia(1, i).Value = rs.Fields("descrizione").Value
                 rs.MoveNext()
             Loop
+            rs.Close()
             ' This trims the grid to the rows actually read, or to 0 when the table is empty.
             .RowCount = i + 1
             .Visible = True
@@ -80,6 +82,7 @@ Public Class frmchiamateautomezzi
         ' new.
         Dim sql As String = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
         TRs.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Try
         If TRs.BOF Then
             TRs.AddNew()
         End If
@@ -118,6 +121,10 @@ Public Class frmchiamateautomezzi
             Next
             .Update()
         End With
+        Finally
+            If TRs.EditMode <> ADODB.EditModeEnum.adEditNone Then TRs.CancelUpdate()
+            TRs.Close()
+        End Try
         ' Clearing Id fires Id_TextChanged, which stops at once because the id is now empty.
         puliscicampi(Me)
         Call RiempiGriglia()
@@ -132,7 +139,7 @@ Public Class frmchiamateautomezzi
         ' Val of an empty or non-numeric id is 0, so clearing the fields runs no query.
         If Val(Id.Text) = 0 Then Exit Sub
         sql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        TRs.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        TRs.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
         If Not TRs.BOF Then
 
 
@@ -154,7 +161,7 @@ Public Class frmchiamateautomezzi
                         Else
                             If myf.Type = 11 Then
                                 Dim ch As CheckBox = CType(ctrltxt, CheckBox)
-                                ch.Checked = CBool(myf.Value)
+                                ch.Checked = Not IsDBNull(myf.Value) AndAlso CBool(myf.Value)
                             Else
                                 ctrltxt.Text = RTrim(NullotoVuoto(myf.Value))
 
@@ -168,6 +175,7 @@ Public Class frmchiamateautomezzi
             Next
 
         End If
+        TRs.Close()
 
     End Sub
 

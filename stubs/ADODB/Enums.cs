@@ -14,10 +14,14 @@ namespace ADODB
 
     public enum ParameterDirectionEnum { adParamUnknown = 0, adParamInput = 1 }
 
+    public enum EditModeEnum { adEditNone = 0, adEditInProgress = 1, adEditAdd = 2, adEditDelete = 4 }
+
+    public enum FieldAttributeEnum { adFldMayDefer = 2, adFldUpdatable = 4, adFldUnknownUpdatable = 8, adFldFixed = 16, adFldIsNullable = 32, adFldMayBeNull = 64 }
+
     public enum DataTypeEnum
     {
         adEmpty = 0, adSmallInt = 2, adInteger = 3, adSingle = 4, adDouble = 5, adCurrency = 6, adDate = 7,
-        adBoolean = 11, adTinyInt = 16, adBigInt = 20, adBinary = 128, adNumeric = 131, adDBDate = 133,
+        adBoolean = 11, adTinyInt = 16, adUnsignedTinyInt = 17, adBigInt = 20, adBinary = 128, adNumeric = 131, adDBDate = 133,
         adDBTime = 134, adDBTimeStamp = 135, adVarChar = 200, adLongVarChar = 201, adVarWChar = 202, adLongVarWChar = 203
     }
 }

@@ -268,6 +268,18 @@ namespace ADODB
             r.Cambiati = new bool[r.Valori.Length];
         }
 
+        public EditModeEnum EditMode => inModifica == null ? EditModeEnum.adEditNone : inModifica.Nuova ? EditModeEnum.adEditAdd : EditModeEnum.adEditInProgress;
+
+        /// <summary>Drops the pending changes: a new row goes away, an edited row gets its read values back.</summary>
+        public void CancelUpdate()
+        {
+            var r = inModifica;
+            inModifica = null;
+            if (r == null) return;
+            if (r.Nuova) { righe.Remove(r); pos = righe.Count - 1; }
+            else { r.Valori = (object[])r.Originali.Clone(); r.Cambiati = new bool[r.Valori.Length]; }
+        }
+
         public void Delete(int AffectRecords = 1)
         {
             var r = Corrente;

@@ -92,6 +92,7 @@ Public Class frmchiamatehome
 
     Private Sub monthCalendar1_DateChanged(sender As Object, e As DateRangeEventArgs) Handles monthCalendar1.DateChanged
         DayView1.StartDate = monthCalendar1.SelectionStart
+        RiempiDayView()
         RiempiChiamate()
     End Sub
 

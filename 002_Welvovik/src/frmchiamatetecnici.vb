@@ -45,6 +45,7 @@ Public Class frmchiamatetecnici
 
             Rec.MoveNext()
         Loop
+        Rec.Close()
         Griglia.RowCount = counter + 1
         Griglia.Visible = True
 
@@ -67,6 +68,7 @@ Public Class frmchiamatetecnici
 
         Dim sql As String = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
         Rec.Open(sql, Conn, 3, 3)
+        Try
         ' When no row matches the id, the recordset is empty and a new record is added; otherwise
         ' the existing one is overwritten.
         If Rec.BOF Then
@@ -111,6 +113,10 @@ Public Class frmchiamatetecnici
             Next
             .Update()
         End With
+        Finally
+            If Rec.EditMode <> EditModeEnum.adEditNone Then Rec.CancelUpdate()
+            Rec.Close()
+        End Try
         ' Clearing also empties Id, so the next save inserts a new record.
         puliscicampi(Me)
 
@@ -150,6 +156,7 @@ Public Class frmchiamatetecnici
                 Next
             Next
         End If
+        Rec.Close()
     End Sub
 
     Private Sub Griglia_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick

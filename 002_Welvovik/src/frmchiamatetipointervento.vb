@@ -59,6 +59,7 @@ Public Class frmchiamatetipointervento
             Griglia.Item(1, I).Value = R.Fields("descrizione").Value
             R.MoveNext()
         Loop
+        R.Close()
         Griglia.RowCount = I + 1
 
         Griglia.Visible = True
@@ -148,7 +149,7 @@ Public Class frmchiamatetipointervento
 
         R.Open(myasql, Conn, 3, 3)
         ' With no matching row, the controls keep whatever text they already had.
-        If R.BOF Then Exit Sub
+        If R.BOF Then R.Close() : Exit Sub
         For Each MyCampo In R.Fields
             NomeCampoTabella = UCase(MyCampo.Name)
 
@@ -169,6 +170,7 @@ Public Class frmchiamatetipointervento
                 End If
             Next
         Next
+        R.Close()
     End Sub
 
     Private Sub Griglia_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick

@@ -27,6 +27,7 @@ Public Class frmchiusuramagazzino
 
         TabellaT.Open(SqlT, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If TabellaT.BOF Then
+            TabellaT.Close()
             Me.Cursor = Cursors.Default
             Exit Sub
         End If

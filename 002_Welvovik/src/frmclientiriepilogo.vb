@@ -109,6 +109,7 @@ Public Class frmclientiriepilogo
 
                 rs.MoveNext()
             Loop
+            rs.Close()
             ' Skipping one index leaves a blank separator row before the total row. With no
             ' customers, indiceriga goes from -1 to 1, so row 0 is blank and row 1 holds the
             ' totals.
@@ -223,6 +224,7 @@ Public Class frmclientiriepilogo
 
                 rs.MoveNext()
             Loop
+            rs.Close()
             indiceriga = indiceriga + 2
 
             .Rows.Add()

@@ -220,12 +220,13 @@ Public Class frmcontassegnipart
                 ricerca.Lista(0, nriga).Value = rs.Fields(nomecampo).Value
                 rs.MoveNext()
             Loop
+            rs.Close()
             ' The picker opens only when at least one bank matches.
             If nriga > -1 Then
                 ricerca.Lista.RowCount = nriga + 1
                 ricerca.ShowDialog()
-                ricerca.Dispose()
             End If
+            ricerca.Dispose()
         End If
     End Sub
 
@@ -267,6 +268,7 @@ Public Class frmcontassegnipart
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If griglia.CurrentRow Is Nothing Then Exit Sub
         Dim schedacliente As New frmpartitariopagam
         schedacliente.id.Text = griglia.CurrentRow.Cells("idpagamento").Value
         schedacliente.ShowDialog()

@@ -30,10 +30,12 @@ Partial Public Class frmcontricerca
         ' before Excel is started.
         If Not File.Exists(NomeFile) Then Return
         vXLS = New Excel.Application
+        Try
         vwb = vXLS.Workbooks.Open(NomeFile)
         vXLS.Visible = False
         vwb.Activate()
         ShB = vwb.Worksheets(1)
+        ShB.Activate()
         ShB = vXLS.ActiveSheet
         riga = ""
         Dim idriga As Integer = 0
@@ -142,11 +144,14 @@ Partial Public Class frmcontricerca
             ' Each row is saved through the entry form's own save handler without the form being
             ' shown, so it follows that form's saving rules.
             rg.btn_salva_Click(sender, e)
+            rg.Dispose()
         Loop
 
+        Finally
         vXLS.Workbooks.Close()
         vXLS.Quit()
         Cursor = Cursors.Default
+        End Try
         MsgBox("Operazione completata", MsgBoxStyle.Information)
         Return
     End Sub

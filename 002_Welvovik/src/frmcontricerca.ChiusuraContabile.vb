@@ -9,8 +9,6 @@ Partial Public Class frmcontricerca
 
         Dim rs As New ADODB.Recordset
         Dim rs1 As New ADODB.Recordset
-        Dim rs2 As New ADODB.Recordset
-        Dim rsx As New ADODB.Recordset
 
         ' The closing runs only after a fresh login succeeds.
         Dim f As New frmlogin1
@@ -44,6 +42,7 @@ Partial Public Class frmcontricerca
         ' before changing anything.
         If rs.BOF Then
             MsgBox("Attenzione, non ci sono registrazioni nell'anno contabile " & MyAnnoContabile - 1 & ". Probabile chiusura contabile già effettuata. impossibuile continuare", MsgBoxStyle.Critical)
+            rs.Close()
             Exit Sub
 
         Else
@@ -74,9 +73,6 @@ Partial Public Class frmcontricerca
         ' forward.
         Conn.Execute("delete  from contregistrazioni where idcausale=" & idcausaleDefinitiva & " and year(dataregistrazione)=" & MyAnnoContabile - 1)
 
-
-        rs2.Open("select * from contregistrazioni", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-        rsx.Open("select * from contregistrazionidett", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ' t is debit minus credit per account and sottoconto for last year, balance-sheet section
         ' 'P' only. Accounts that are already at zero are skipped.

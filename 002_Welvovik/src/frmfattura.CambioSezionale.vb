@@ -45,8 +45,7 @@ Partial Public Class frmfattura
                         If Not Rs.EOF AndAlso Rs!DICITURADOCUMENTO.Value.ToString.Trim <> "" Then dizione.Text = Rs!DICITURADOCUMENTO.Value.ToString.Trim
                     Case ("PRO-FORMA")
                         Text = "Stampa fattura Pro-forma"
-                        dizione.Text = "DDT"
-                        If Parametri!dizddt.Value.ToString.Trim <> "" Then dizione.Text = Parametri!dizddt.Value
+                        dizione.Text = "PRO-FORMA"
                         If Not Rs.EOF AndAlso Rs!DICITURADOCUMENTO.Value.ToString.Trim <> "" Then dizione.Text = Rs!DICITURADOCUMENTO.Value.ToString.Trim
                     Case ("RICEVUTAFISCALE")
                         Text = "Stampa RICEVUTA FISCALE"

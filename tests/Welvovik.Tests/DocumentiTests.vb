@@ -183,6 +183,21 @@ Public Class DocumentiTests
         rs.Close()
     End Sub
 
+    ' Il pulsante della serie successiva su una Pro-forma senza dicitura di serie: la dicitura resta quella della Pro-forma.
+    <Fact>
+    Public Sub ProFormaSerieSuccessivaTieneLaDicitura()
+        Conn.Execute("delete from progressivi1 where tipo='PRO-FORMA'")
+        Conn.Execute("insert into progressivi1 (tipo, numero, lettera, magazzino, priorita) values ('PRO-FORMA',3,'A',0,1),('PRO-FORMA',9,'B',0,1)")
+        Dim f = Documento("PRO-FORMA")
+        Dim prima = f.dizione.Text
+        Clic(f.Button1)
+        Assert.Equal("B", f.lettera.Text)
+        Assert.Equal("10", f.Nfattura.Text)
+        Assert.Equal("PRO-FORMA", prima)
+        Assert.Equal(prima, f.dizione.Text)
+        f.Close()
+    End Sub
+
     ' Apre dal menu la maschera modale T, ci esegue azione e la chiude.
     Friend Shared Sub DalMenu(Of T As Form)(clic As Action, azione As Action(Of T))
         Dim avvia As New Timer With {.Interval = 300}

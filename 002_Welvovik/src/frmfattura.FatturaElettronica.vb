@@ -314,8 +314,8 @@ Partial Public Class frmfattura
 
                 End If
             End If
-            rs.Close()
         End If
+        rs.Close()
     End Sub
 
     Private Sub Button12_Click(sender As Object, e As EventArgs)

@@ -38,6 +38,7 @@ Partial Public Class frmfattura
 
         Dim rs1 As New ADODB.Recordset
         rs1.Open("select * from clienti where codice=" & Val(idcliente.Text), Conn, 3, 3)
+        Try
 
         ' BOF right after opening means no customer has this code; Val gives 0 for non-numeric
         ' text.
@@ -79,6 +80,9 @@ Partial Public Class frmfattura
         btn_stampa_Click(sender, e)
         ' Cleared afterwards so a later plain print does not send mail again.
         flagInvioEmail = False
+        Finally
+            rs1.Close()
+        End Try
 
     End Sub
 

@@ -11,8 +11,8 @@ Partial Public Class frmfatturamodulo
 
         ' The logo is optional. If logo.png is missing from assets beside the executable, PicLogo
         ' keeps its design-time image and printing still goes ahead.
+        Dim img As Image = Nothing
         If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\assets\logo.png") = True Then
-            Dim img As Image
             ' Image.FromFile keeps logo.png locked for as long as this Image is alive.
             img = Image.FromFile(My.Application.Info.DirectoryPath & "\assets\logo.png")
             PicLogo.Image = img
@@ -32,6 +32,10 @@ Partial Public Class frmfatturamodulo
         ' Close sits outside the Try, so the form closes whether printing succeeded or failed and
         ' is never left open on screen.
         Me.Close()
+        If img IsNot Nothing Then
+            PicLogo.Image = Nothing
+            img.Dispose()
+        End If
     End Sub
 
 End Class

@@ -30,6 +30,7 @@ Partial Public Class frmfatturamodulo
         DefaultPrinterName = PrintDocument1.PrinterSettings.PrinterName
 
         printfont = New Font("Verdana", 14, FontStyle.Regular)
+        printfont.Dispose()
 
 
         ' A copy count of 0 is treated as 1, so a form with no count set still prints one copy.
@@ -72,14 +73,15 @@ Partial Public Class frmfatturamodulo
                 'le proprietà possono essere – Fixed3D, FixedSingle, None
 
 
-                If Not lbl.BorderStyle = BorderStyle.None Then
-                    e.Graphics.DrawRectangle(Pens.Black, rect)
-                End If
-
                 ' White backgrounds are not filled, so the paper stays blank behind those labels.
                 If lbl.BackColor <> Color.White Then
                     Dim _SolidBrush As New SolidBrush(lbl.BackColor)
                     e.Graphics.FillRectangle(_SolidBrush, rect)
+                    _SolidBrush.Dispose()
+                End If
+
+                If Not lbl.BorderStyle = BorderStyle.None Then
+                    e.Graphics.DrawRectangle(Pens.Black, rect)
                 End If
                 e.Graphics.DrawString(stampa, printfont, Brushes.Black, celL, format)
             End If
@@ -91,7 +93,7 @@ Partial Public Class frmfatturamodulo
                 celL = New RectangleF(Xo + controllo.Location.X * r, Yo + controllo.Location.Y * r, controllo.Size.Width * r, controllo.Size.Height * r)
                 rect = New Rectangle(celL.X, celL.Y, celL.Width, celL.Height)
 
-                format.Alignment = Alignment(txt.TextAlign)
+                format.Alignment = If(txt.TextAlign = HorizontalAlignment.Right, StringAlignment.Far, If(txt.TextAlign = HorizontalAlignment.Center, StringAlignment.Center, StringAlignment.Near))
                 format.LineAlignment = lineAlignment(txt.TextAlign)
 
                 'la proprietà borderstyle vale fisso 3D se ha bordo
@@ -106,6 +108,7 @@ Partial Public Class frmfatturamodulo
                 If txt.BackColor <> Color.White Then
                     Dim _SolidBrush As New SolidBrush(txt.BackColor)
                     e.Graphics.FillRectangle(_SolidBrush, rect)
+                    _SolidBrush.Dispose()
                 End If
 
                 e.Graphics.DrawString(stampa, printfont, Brushes.Black, celL, format)

@@ -57,6 +57,7 @@ Public Class frmgestionecassanewtipo
             rs.MoveNext()
 
         Loop
+        rs.Close()
         ' An empty table leaves Conta at -1, giving 0 rows.
         Griglia.RowCount = Conta + 1
         Griglia.Visible = True
@@ -117,6 +118,7 @@ Public Class frmgestionecassanewtipo
             Next
             .Update()
         End With
+        rs.Close()
         Myrs = Nothing
         ' Clearing the form also empties Id, which raises Id_TextChanged; it exits there because
         ' Val of an empty string is 0.
@@ -165,6 +167,7 @@ Public Class frmgestionecassanewtipo
                 Next
             Next
         End If
+        rs.Close()
 
     End Sub
 

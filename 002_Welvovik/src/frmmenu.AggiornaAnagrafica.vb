@@ -109,10 +109,10 @@ Partial Public Class frmmenu
             StringaFile = StringaFile & riga & ";"
 
             Dim valp() As String
-            ' Only lines with exactly one "=" are used, so a value that itself contains "=" leaves
-            ' its setting empty. Keys are trimmed and lowercased but values are kept as written,
+            ' Only lines with an "=" are used, and the value is everything after the first one.
+            ' Keys are trimmed and lowercased but values are kept as written,
             ' and a later line for the same key overrides an earlier one.
-            valp = riga.Split("=")
+            valp = riga.Split(New Char() {"="c}, 2)
             If valp.Length = 2 Then
                 Select Case valp(0).Trim.ToLower
 
@@ -250,7 +250,7 @@ Partial Public Class frmmenu
             StringaFile = StringaFile & riga & ";"
 
             Dim valp() As String
-            valp = riga.Split("=")
+            valp = riga.Split(New Char() {"="c}, 2)
             If valp.Length = 2 Then
                 Select Case valp(0).Trim.ToLower
 
@@ -336,7 +336,7 @@ Partial Public Class frmmenu
             StringaFile = StringaFile & riga & ";"
 
             Dim valp() As String
-            valp = riga.Split("=")
+            valp = riga.Split(New Char() {"="c}, 2)
             If valp.Length = 2 Then
                 Select Case valp(0).Trim.ToLower
 
@@ -458,8 +458,8 @@ Partial Public Class frmmenu
                 ' deletes must run first for numbering to restart at 1.
                 Conn.Execute("ALTER TABLE fatturedati AUTO_INCREMENT = 1")
                 Conn.Execute("ALTER TABLE fatturearticoli AUTO_INCREMENT = 1")
+                MsgBox("Fatto", vbInformation)
             End If
-            MsgBox("Fatto", vbInformation)
 
 
         End If

@@ -96,7 +96,7 @@ Partial Public Class frmmenu
                         righe &= "<b>" & rs.Fields("descrizione").Value & "</b><br />"
 
                         righe &= "UM: " & rs.Fields("um1").Value & "<br />"
-                        righe &= "UM: " & rs.Fields("ragione").Value & "<br />"
+                        righe &= "Fornitore: " & rs.Fields("ragione").Value & "<br />"
                         ' The pack line appears only when confezione is nonzero.
                         If rs.Fields("confezione").Value <> 0 Then
                             righe &= rs.Fields("um1").Value & " a conf. " & rs.Fields("confezione").Value & "<br />"
@@ -139,6 +139,9 @@ Partial Public Class frmmenu
             ' placeholders. Without the template, index.html is not rewritten.
             Dim fileReader = System.IO.File.ReadAllText(path & "\catalogo.html").Replace("<testata>", testata).Replace("<righe>", righe)
             System.IO.File.WriteAllText(path & "\index.html", fileReader)
+        Else
+            MsgBox("Modello catalogo.html non trovato in " & path, MsgBoxStyle.Exclamation)
+            Return
         End If
 
 
@@ -168,8 +171,8 @@ Partial Public Class frmmenu
 
             While Not rs.EOF
 
-                ' The id is padded on the right with zeros, e.g. id 42 gives AR_42000000_xxx.bmp.
-                nome = "AR_" & rs.Fields("id").Value.ToString.PadRight(8, "0") & "_xxx.bmp"
+                ' The id is padded on the left with zeros, e.g. id 42 gives AR_00000042_xxx.bmp.
+                nome = "AR_" & rs.Fields("id").Value.ToString.PadLeft(8, "0") & "_xxx.bmp"
                 If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\docum\" & rs.Fields("id").Value & ".bmp") Then
                     'rinomina il file immagini.fix il nome originario
                     System.IO.File.Copy(My.Application.Info.DirectoryPath & "\docum\" & rs.Fields("id").Value & ".bmp", My.Application.Info.DirectoryPath & "\docum\" & nome, True)
@@ -313,21 +316,25 @@ Partial Public Class frmmenu
 
         OpenFileDialog1.Filter = "File PDF|*.pdf;*.pdf"
         OpenFileDialog1.Multiselect = True
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
 
         Dim array As String() = OpenFileDialog1.FileNames
 
-        ' Cancelling the dialog leaves FileNames empty and ends here.
+        ' An empty selection ends here.
         If array.Length = 0 Then
             Return
         End If
 
         SaveFileDialog1.Filter = "File PDF|*.pdf;*.pdf"
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
 
         Dim file As String = SaveFileDialog1.FileName
 
-        ' A cancelled save gives an empty name.
+        ' An empty name ends here.
         If file = "" Then
             Return
         End If
@@ -350,12 +357,13 @@ Partial Public Class frmmenu
         End If
         OpenFileDialog1.Filter = "File MDB|*.mdb;*.mdb"
 
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then
+            Return
+        End If
 
         Dim nomefile As String = OpenFileDialog1.FileName
         Dim nomefilesenzapath As String = OpenFileDialog1.SafeFileName
-        ' A cancelled dialog leaves no existing file, so the import ends before the Access file is
-        ' opened.
+        ' A file that does not exist ends the import before the Access file is opened.
         If Not File.Exists(nomefile) Then
             Return
         End If

@@ -61,6 +61,10 @@ Partial Public Class frmmenu
         Dim ws As Microsoft.Office.Interop.Excel.Worksheet
         Dim rs = New ADODB.Recordset
         objexcel = New Microsoft.Office.Interop.Excel.Application
+        Dim aggiunti = 0
+        Dim aggiornati = 0
+        Dim prezzi = 0
+        Try
         objwb = objexcel.Workbooks.Open(Path)
         objexcel.Visible = False
         objwb.Activate()
@@ -73,9 +77,6 @@ Partial Public Class frmmenu
         ' Row numbers go up before each read, so reading starts at row 4 and rows 1 to 3 are
         ' skipped.
         Dim riga = 3
-        Dim aggiunti = 0
-        Dim aggiornati = 0
-        Dim prezzi = 0
 
         Cursor = Cursors.WaitCursor
         ' This first pass stops at the first empty cell in column A. With data in rows 4 to 10 it
@@ -101,7 +102,7 @@ Partial Public Class frmmenu
             If IsNothing(ws.Cells(riga, 1).value) Then Exit Do
             ' Column A only marks the end of the data. Column B holds the code, and a row with a
             ' blank code is skipped without ending the loop.
-            valore = ws.Cells(riga, 2).value.ToString.Trim()
+            valore = Convert.ToString(ws.Cells(riga, 2).value).Trim()
             If valore <> "" Then
                 rs.Open("select * from magazz where codice='" & Rp(valore) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If Not rs.BOF Then
@@ -151,8 +152,10 @@ Partial Public Class frmmenu
 
             End If
         Loop
-        objexcel.Workbooks.Close()
-        objexcel.Quit()
+        Finally
+            objexcel.Workbooks.Close()
+            objexcel.Quit()
+        End Try
         Cursor = Cursors.Default
         MsgBox("Operazione completata:" & vbCrLf & "Anagrafiche create: " & aggiunti & vbCrLf & "Anagrafiche già esistenti: " & aggiornati & vbCrLf & "Prezzi aggiornati: " & prezzi, vbInformation)
     End Sub
@@ -227,6 +230,7 @@ Partial Public Class frmmenu
         Dim rs1 As New ADODB.Recordset
         Dim rs2 As New ADODB.Recordset
         Dim rs3 As New ADODB.Recordset
+        Try
         ' Articles are skipped when they are retired or when codfornitore is null or blank.
         rs.Open("Select * from articoli where trim(codfornitore)<>'' and not codfornitore is null and  not radiato", connteca, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' The static cursor gives a real RecordCount here.
@@ -329,8 +333,13 @@ Partial Public Class frmmenu
 
             rs.MoveNext()
         Loop
-        rs.Close()
-        connteca.Close()
+        Finally
+            If rs3.State <> ADODB.ObjectStateEnum.adStateClosed Then rs3.Close()
+            If rs2.State <> ADODB.ObjectStateEnum.adStateClosed Then rs2.Close()
+            If rs1.State <> ADODB.ObjectStateEnum.adStateClosed Then rs1.Close()
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            connteca.Close()
+        End Try
 
         Cursor = Cursors.Default
         MsgBox("Operazione completata" & vbCrLf & "Articoli nuovi: " & aggiunti & vbCrLf & "Articoli aggiornati: " & aggiornati, vbInformation)
@@ -356,8 +365,9 @@ Partial Public Class frmmenu
     ''' </summary>
     Private Sub MAgazzToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MAgazzToolStripMenuItem.Click
         Dim SQL = ""
+        If IO.File.Exists(My.Application.Info.DirectoryPath & "\assets\magazz.csv") Then IO.File.Delete(My.Application.Info.DirectoryPath & "\assets\magazz.csv")
         SQL = SQL & " Select * From magazz"
-        SQL = SQL & " INTO OUTFILE '" & My.Application.Info.DirectoryPath & "\assets\magazz.csv'"
+        SQL = SQL & " INTO OUTFILE '" & My.Application.Info.DirectoryPath.Replace("\", "\\") & "\\assets\\magazz.csv'"
         SQL = SQL & " Fields ENCLOSED BY '""'"
         SQL = SQL & " TERMINATED BY ';'"
         ' Because the escape character is the quote itself, a quote inside a field is written

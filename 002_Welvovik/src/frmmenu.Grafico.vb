@@ -52,7 +52,7 @@ Partial Public Class frmmenu
 
             ' Only the latest 5000 sale rows are summed, so the oldest weeks shown may be partial.
             ' The outer limit keeps at most 20 weeks.
-            rs.Open("select   week( data,1) as d,year(data) as y,sum(quantita*prezzou) as t from (select   * from storico where tipomov=" & IdCausaleVenditaMain & " order by data desc limit 5000) a1  group by year(data),week(data) order by year(data) desc,week(data,1) desc limit 20", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+            rs.Open("select   week(data,0) as d,year(data) as y,sum(quantita*prezzou) as t from (select   * from storico where tipomov=" & IdCausaleVenditaMain & " order by data desc limit 5000) a1  group by year(data),week(data,0) order by year(data) desc,week(data,0) desc limit 20", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
             ' Rows arrive newest week first, so starting at the last row and stepping back adds
             ' bars oldest to newest. An empty result leaves BOF true and the chart empty.

@@ -62,7 +62,7 @@ Public Class frmparametriModulireport
             ' InStr returns a 1-based position but SelectionStart is 0-based, so a match found at
             ' 5 selects from 4.
             Me.textbox1.SelectionStart = target_pos - 1
-            Me.textbox1.SelectionLength = Len(target)
+            Me.textbox1.SelectionLength = Len(Me.txt_trova.Text)
         Else
             ' We didn't find the target.
             MsgBox("Testo non trovato")

@@ -7,9 +7,9 @@ Public Class frmparametriMySql
             Dim files() As String
             files = File.ReadAllLines(My.Application.Info.DirectoryPath & "\parametrimysql.txt")
             For Each txt As String In files
-                Dim riga() As String = txt.Split("="c)
-                ' A line with more than one '=' splits into over two parts and is skipped, so a
-                ' value containing '=' is not loaded.
+                Dim riga() As String = txt.Split(New Char() {"="c}, 2)
+                ' Only the first '=' separates name from value, so a value containing '=' is
+                ' loaded whole.
                 If riga.Length = 2 Then
                     Select Case riga(0).Trim.ToLower
 

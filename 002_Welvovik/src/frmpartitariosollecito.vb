@@ -130,6 +130,7 @@ Public Class frmpartitariosollecito
                 RichTextBox1.SelectedText = daSostituire
             End If
         End If
+        rs2.Close()
 
         'LINES TABELLA
 
@@ -250,10 +251,12 @@ Public Class frmpartitariosollecito
                 rs2.Open("select * from clienti where codice=" & CdblX(myform.codcli.Text), Conn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
                 If (rs2.BOF) Then
                     MsgBox("Anagrafica non specificata", MsgBoxStyle.Information)
+                    rs2.Close()
                     Exit Sub
                 End If
 
                 If (MsgBox("Inviare il sollecito di pagamento all'indirizzo email: " & rs2.Fields("indirizzoemail").Value.ToString & "?", MsgBoxStyle.Question + vbYesNo) = vbNo) Then
+                    rs2.Close()
                     Exit Sub
                 End If
 
@@ -272,6 +275,7 @@ Public Class frmpartitariosollecito
                     .IsBodyHtml = True,
                     .EnableSsl = credenziali.EnableSsl
                                         }
+                rs2.Close()
                 With mailDati
                     .Body &= "<b>" & Parametri.Fields("Intestazione").Value & "</b><br><br>Da una verifica contabile risultano fatture scadute non pagate, come da prospetto allegato.<br><br>Cordiali saluti"
                     .Body &= "<img src='cid:immagineID'/>"

@@ -278,6 +278,7 @@ Public Class frmpartitariosollecitopdf
                     riga = k + 1
                     Exit For
                 End If
+                riga = k
 
             Next
 
@@ -459,7 +460,7 @@ Public Class frmpartitariosollecitopdf
 
             ' Several addresses may be stored separated by ";". One invalid address stops the
             ' whole send.
-            Dim arr = clienteSel.indirizzoemail.Split(";")
+            Dim arr = (clienteSel.indirizzoemail & "").Split(";")
 
 
             If arr.Length = 0 Then
@@ -805,11 +806,12 @@ Public Class frmpartitariosollecitopdf
 
 
     Private Function CreaPDFSollecito(nomeFile As String) As Boolean
+        Dim writer As PdfWriter = Nothing
         Try
 
 
             ' Specify the destination path for the PDF file
-            Dim writer = New PdfWriter(nomeFile)
+            writer = New PdfWriter(nomeFile)
 
             ' Create PdfDocument instance
             Dim pdf = New PdfDocument(writer)
@@ -930,6 +932,7 @@ Public Class frmpartitariosollecitopdf
         Catch ex As Exception
             ' Any failure while building the PDF shows the message and returns False. btn_stampa
             ' then falls back to the xlsx template or the report.
+            If writer IsNot Nothing Then writer.Close()
             MsgBox(ex.Message, vbCritical)
             Return False
 

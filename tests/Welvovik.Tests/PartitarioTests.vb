@@ -205,6 +205,20 @@ Public Class PartitarioTests
     End Sub
 
     <Fact>
+    Public Sub SollecitoDallUltimaPartitaTotalizzaTutteQuelleDelCliente()
+        Dim ids = {NuovaPartita(100, "P/12"), NuovaPartita(20, "P/13")}
+        Dim f = Partitario()
+        Dim totale = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g)
+                g.griglia.CurrentCell = ids.Select(Function(x) Riga(g, x)).OrderBy(Function(r) r.Index).Last.Cells("numdoc")
+                Return Modale(Of frmpartitariosollecitopdf)(Sub() g.StampaSollecitoToolStripMenuItem1.PerformClick(),
+                    Function(s) s.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = "Totale").Cells(5).Value)
+            End Function)
+        f.Dispose()
+        Assert.Equal(Format(120D, SFormato), totale)
+    End Sub
+
+    <Fact>
     Public Sub ScadenzarioAssegniESchedaAssegno()
         Dim id = NuovaPartita(60, "P/6")
         Conn.Execute("insert into partitarioclientipag (idpartita, data, importo, assegno, datascadenza) values (" & id & ",'2026-03-20',60,1,'2026-04-30')")

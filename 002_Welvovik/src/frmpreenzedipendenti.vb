@@ -44,6 +44,7 @@ Public Class frmpreenzedipendenti
 
         altezzariga_effettiva = MyTop
         myimage = Image.FromFile("logo.bmp")
+        myimage.Dispose()
         myloc = New Point(0, 0)
         Dim xx As String
         xx = ""
@@ -53,11 +54,13 @@ Public Class frmpreenzedipendenti
         RecDestinatario.Open("select * from clienti where id=" & CdblX(idanagrafica.Text), Conn, 3, 3)
         xx = "Spett."
 
-        xx = xx & RecDestinatario.Fields("nominativo").Value
-        xx = xx & ControlChars.NewLine
-        xx = xx & RecDestinatario.Fields("indirizzo").Value
-        xx = xx & ControlChars.NewLine
-        xx = xx & RecDestinatario.Fields("Citta").Value
+        If Not RecDestinatario.BOF Then
+            xx = xx & RecDestinatario.Fields("nominativo").Value
+            xx = xx & ControlChars.NewLine
+            xx = xx & RecDestinatario.Fields("indirizzo").Value
+            xx = xx & ControlChars.NewLine
+            xx = xx & RecDestinatario.Fields("Citta").Value
+        End If
         RecDestinatario.Close()
         DescrizioneNormale = New System.Drawing.Font("Verdana", 12, System.Drawing.FontStyle.Regular)
         dimensionebordo = e.Graphics.MeasureString(xx, DescrizioneNormale)
@@ -85,10 +88,10 @@ Public Class frmpreenzedipendenti
         pdentata = 230
         Dim perc As Double
         perc = 1.5
+        DescrizioneNormale = New System.Drawing.Font("Verdana", 12, System.Drawing.FontStyle.Regular)
         For Each c As Control In Me.Controls
             xx = c.Text
 
-            DescrizioneNormale = New System.Drawing.Font("Verdana", 12, System.Drawing.FontStyle.Regular)
 
             ' Each form control is drawn at its form position scaled by 1.5 and shifted by (10,
             ' 230). For example, a control at (12, 34) prints at (28, 281).
@@ -104,6 +107,7 @@ Public Class frmpreenzedipendenti
             e.Graphics.DrawString(xx, DescrizioneNormale, Brushes.Black, rettabordo, FormatoStringa)
 
         Next
+        DescrizioneNormale.Dispose()
 
 
         altezzariga_effettiva = CShort(altezzariga_effettiva + AltezzaRigaDescrizione)
@@ -116,7 +120,7 @@ Public Class frmpreenzedipendenti
         DescrizioneNormale = New System.Drawing.Font("Verdana", 12, System.Drawing.FontStyle.Regular)
         dimensionebordo = e.Graphics.MeasureString(xx, DescrizioneNormale)
         ' The signature box is aligned so its bottom edge sits at the bottom of the margin area.
-        rettabordo = New RectangleF(500, CSng(e.MarginBounds.Height - dimensionebordo.Height), 300, dimensionebordo.Height)
+        rettabordo = New RectangleF(500, CSng(e.MarginBounds.Bottom - dimensionebordo.Height), 300, dimensionebordo.Height)
         rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
         FormatoStringa.Alignment = StringAlignment.Near
         e.Graphics.DrawRectangle(Pens.Black, rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter)

@@ -9,6 +9,8 @@ Public Class frmprestashopAnalisi
         Dim rs2 As New Recordset
         Dim s As New TestoG
 
+        Button1.Enabled = False
+        Try
         ConnPS = ConnettiAPrestashop()
 
 
@@ -41,6 +43,9 @@ Public Class frmprestashopAnalisi
         rs.Close()
 
         MsgBox("Fatto")
+        Finally
+            Button1.Enabled = True
+        End Try
     End Sub
 
     Private Sub griglia_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles griglia.CellContentClick
@@ -48,8 +53,9 @@ Public Class frmprestashopAnalisi
     End Sub
 
     Private Sub griglia_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles griglia.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
         Dim f As New frmEditTabella
-        f.mytabella = griglia.CurrentCell.Value
+        f.mytabella = griglia.Item("table_name", e.RowIndex).Value
         f.MyConn = ConnPS
 
         f.ShowDialog()

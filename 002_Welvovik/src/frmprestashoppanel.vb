@@ -94,6 +94,7 @@ Public Class frmprestashoppanel
             Msg = MsgBox(rec.RecordCount & " righe da visualizzare. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel)
             If Msg = MsgBoxResult.Cancel Then
                 Cursor = Cursors.Default
+                rec.Close()
                 Exit Sub
             End If
         End If
@@ -161,11 +162,11 @@ Public Class frmprestashoppanel
 
             ProgressBar1.Value += 1
 
-            F1.idprodotto.Text = rec.Fields("idprodottoprestashop").Value
-            F1.nomeprodotto.Text = rec.Fields("Descrizione").Value
-            F1.ean_txt.Text = rec.Fields("codicebarre").Value
-            F1.descrizioneweb.Text = rec.Fields("Descrizione").Value
-            F1.quantitaweb.Text = rec.Fields("esistenza1").Value
+            F1.idprodotto.Text = rec.Fields("idprodottoprestashop").Value.ToString
+            F1.nomeprodotto.Text = rec.Fields("Descrizione").Value.ToString
+            F1.ean_txt.Text = rec.Fields("codicebarre").Value.ToString
+            F1.descrizioneweb.Text = rec.Fields("Descrizione").Value.ToString
+            F1.quantitaweb.Text = rec.Fields("esistenza1").Value.ToString
             Dim Aliquota As Single
             Aliquota = CercaCodiceIva(Nulloto0(rec.Fields("CODICEIVA").Value)) / 100 + 1
             If chk_ivainclusa.Checked = True Then
@@ -269,6 +270,8 @@ Public Class frmprestashoppanel
 
             rec.MoveNext()
         Loop
+        rec.Close()
+        ConnMysql.Close()
         Cursor = Cursors.Default
         If indice > -1 Then
             Elenco.ShowDialog()
@@ -352,6 +355,7 @@ Public Class frmprestashoppanel
         StringaConnessioneMySql = StringaConnessioneMySql & "password=" & passwordmysql
         ConnMysql.CursorLocation = 3
         ConnMysql.Open(StringaConnessioneMySql)
+        ConnMysql.Close()
 
         MsgBox("Operazione completata", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
     End Sub
@@ -397,7 +401,10 @@ Public Class frmprestashoppanel
         StringaConnessioneMySql = StringaConnessioneMySql & "port=3306;"
         StringaConnessioneMySql = StringaConnessioneMySql & "password=" & passwordmysql
         ConnMysql.Open(StringaConnessioneMySql)
-        ConnettiAPrestashop().Execute(TestoG1.Text)
+        ConnMysql.Close()
+        Dim ConnPs As Connection = ConnettiAPrestashop()
+        ConnPs.Execute(TestoG1.Text)
+        ConnPs.Close()
         MsgBox("Fatto", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
     End Sub
 
@@ -451,6 +458,7 @@ Public Class frmprestashoppanel
             rsTmp.MoveNext()
         Loop
         rsTmp.Close()
+        ConnMysql.Close()
 
         MsgBox("fatto")
     End Sub
@@ -510,12 +518,14 @@ Public Class frmprestashoppanel
             rs2.Open("Select * from magazz where codice='" & Rp(rs1.Fields("reference").Value) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If rs2.BOF = False Then
                 'aggiorno il prezzo su prestashop
-                ConnettiAPrestashop().Execute("update ps_product set price=" & RValuta(rs2.Fields("prezzolistino").Value) & " where id_product=" & rs1.Fields("id_product").Value)
-                ConnettiAPrestashop().Execute("update ps_product_shop set price=" & RValuta(rs2.Fields("prezzolistino").Value) & " where id_product=" & rs1.Fields("id_product").Value)
-                ConnettiAPrestashop().Execute("update ps_stock set price=" & RValuta(rs2.Fields("prezzolistino").Value) & " where id_product=" & rs1.Fields("id_product").Value)
-                ConnettiAPrestashop().Execute("update ps_stock_mvt set price=" & RValuta(rs2.Fields("prezzolistino").Value) & " where id_product=" & rs1.Fields("id_product").Value)
-                ConnettiAPrestashop().Execute("update ps_product set quantity=" & RValuta(rs2.Fields("esistenza1").Value) & " where id_product=" & rs1.Fields("id_product").Value)
-                ConnettiAPrestashop().Execute("update ps_stock_available set quantity=" & RValuta(rs2.Fields("esistenza1").Value) & " where id_product=" & rs1.Fields("id_product").Value)
+                Dim ConnPs As Connection = ConnettiAPrestashop()
+                ConnPs.Execute("update ps_product set price=" & RValuta(rs2.Fields("prezzolistino").Value) & " where id_product=" & rs1.Fields("id_product").Value)
+                ConnPs.Execute("update ps_product_shop set price=" & RValuta(rs2.Fields("prezzolistino").Value) & " where id_product=" & rs1.Fields("id_product").Value)
+                ConnPs.Execute("update ps_stock set price=" & RValuta(rs2.Fields("prezzolistino").Value) & " where id_product=" & rs1.Fields("id_product").Value)
+                ConnPs.Execute("update ps_stock_mvt set price=" & RValuta(rs2.Fields("prezzolistino").Value) & " where id_product=" & rs1.Fields("id_product").Value)
+                ConnPs.Execute("update ps_product set quantity=" & RValuta(rs2.Fields("esistenza1").Value) & " where id_product=" & rs1.Fields("id_product").Value)
+                ConnPs.Execute("update ps_stock_available set quantity=" & RValuta(rs2.Fields("esistenza1").Value) & " where id_product=" & rs1.Fields("id_product").Value)
+                ConnPs.Close()
                 ConnMysql.Execute("insert into ps_specific_price (id_specific_price_rule,id_cart,id_product,id_shop,id_shop_group,id_currency,id_country,id_group,id_customer,id_product_attribute,price,from_quantity,reduction,reduction_tax,reduction_type,`from`,`to`) values (0,0," & rs1.Fields("id_product").Value & ",1,0,0,0,4,0,0," & RValuta(rs2.Fields("prezzo1").Value / (1 + CercaCodiceIva(rs2.Fields("codiceiva").Value) / 100)) & ",1,0,1,'amount',0,0)")
 
             End If
@@ -524,6 +534,7 @@ Public Class frmprestashoppanel
             rs1.MoveNext()
         Loop
         rs1.Close()
+        ConnMysql.Close()
 
         MsgBox("fatto")
 

@@ -86,7 +86,7 @@ Public Class frmprezzimodifica
         salto = salto + LineHeight
 
 
-        printFont = New Font("Verdana", 10, FontStyle.Regular)
+        printFont.Dispose()
         printFont = griglia.DefaultCellStyle.Font
         curWidth = inizio_x
         'scrive l'intestazione della griglia 
@@ -241,6 +241,7 @@ Public Class frmprezzimodifica
             .Columns("codice").ReadOnly = True
             .Columns("descrizione").ReadOnly = True
             .Columns("um").ReadOnly = True
+            .Columns("descrizione").DefaultCellStyle.WrapMode = DataGridViewTriState.True
             .Columns("esistenza1").ReadOnly = False
 
             .Columns("id").Visible = False
@@ -313,12 +314,15 @@ Public Class frmprezzimodifica
         Dim colonna = griglia.Columns(e.ColumnIndex).Name
         ' Writes only the edited cell back, into the field named like its column. The record is
         ' updated only if the id is found.
-        Rec1.Open("select * from magazz where id=" & CLng(Id), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
-        If Rec1.BOF = False Then
-            Rec1.Fields(colonna).Value = CdblX(griglia.CurrentCell.Value)
-            Rec1.Update()
-        End If
-        Rec1.Close()
+        Try
+            Rec1.Open("select * from magazz where id=" & CLng(Id), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+            If Rec1.BOF = False Then
+                Rec1.Fields(colonna).Value = CdblX(griglia.CurrentCell.Value)
+                Rec1.Update()
+            End If
+        Finally
+            If Rec1.State = ObjectStateEnum.adStateOpen Then Rec1.Close()
+        End Try
 
     End Sub
 

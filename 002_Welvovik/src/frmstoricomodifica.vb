@@ -155,10 +155,10 @@ Public Class frmstoricomodifica
                         End If
 
                         ' The old quantity for the row's size is reversed first, and then the new
-                        ' quantity is added with the sign stored on the row.
+                        ' quantity is added with the sign of the chosen causale.
                         Conn.Execute("update magazztaglie set quantita=quantita + " & RValuta(myrs.Fields("quantita").Value * myrs("Segno").Value * -1) & " where idarticolo=" & Nulloto0(myrs.Fields("idarticolo").Value) & " and taglia='" & Rp(myrs.Fields("taglia").Value.ToString) & "'")
 
-                        Conn.Execute("update magazztaglie set quantita=quantita + " & RValuta(CdblX(quantita.Text) * myrs.Fields("Segno").Value) & " where idarticolo=" & Nulloto0(myrs.Fields("idarticolo").Value) & " and taglia='" & Rp(myrs.Fields("taglia").Value.ToString) & "'")
+                        Conn.Execute("update magazztaglie set quantita=quantita + " & RValuta(CdblX(quantita.Text) * If(js = 1, recordmovimento.segno1, recordmovimento.segno2)) & " where idarticolo=" & Nulloto0(myrs.Fields("idarticolo").Value) & " and taglia='" & Rp(myrs.Fields("taglia").Value.ToString) & "'")
 
                         ' The article's cost is changed only for the main purchase causale, only
                         ' when that parameter is 0, and only if this row is the newest tipomov 2
@@ -229,6 +229,8 @@ Public Class frmstoricomodifica
 
                     Me.Myform._entityStoricos(index) = y
                 End If
+            Else
+                myrs.Close()
             End If
         Next
 
@@ -248,6 +250,7 @@ Public Class frmstoricomodifica
             frm.ShowDialog()
             frm.Dispose()
         End If
+        myrs.Close()
     End Sub
 
     Private Sub idanagrafica_TextChanged(sender As Object, e As EventArgs) Handles codclifor.TextChanged
@@ -270,6 +273,7 @@ Public Class frmstoricomodifica
         Else
             DescrizioneMovimento.Text = ""
         End If
+        myrs.Close()
     End Sub
 
     Private Sub tipodocumento_KeyDown(sender As Object, e As KeyEventArgs) Handles tipodocumento.KeyDown
@@ -304,6 +308,7 @@ Public Class frmstoricomodifica
         ' The new code must exist before anything is changed.
         If myrs.BOF = True Then
             MsgBox("Codice articolo inesistente", vbExclamation)
+            myrs.Close()
         Else
             myrs.Close()
 
@@ -330,10 +335,10 @@ Public Class frmstoricomodifica
                     If (myrss.Fields("Magazzino").Value) <> 0 Then
                         myrs.Fields("esistenza" & myrss.Fields("Magazzino").Value).Value = myrs.Fields("esistenza" & myrss.Fields("Magazzino").Value).Value + (myrss.Fields("quantita").Value * myrss.Fields("Segno").Value)
                         myrs.Update()
-                        id = myrs.Fields("id").Value
-                        descrizioneArticolo = myrs.Fields("descrizione").Value
-                        umArticolo = myrs.Fields("um1").Value
                     End If
+                    id = myrs.Fields("id").Value
+                    descrizioneArticolo = myrs.Fields("descrizione").Value
+                    umArticolo = myrs.Fields("um1").Value
                 End If
                 myrs.Close()
 

@@ -66,6 +66,7 @@ Partial Module mylibreria
             rst.Open("select * from valoridefault where codice='" & Rp(codice) & "' and identificativopc=" & MyIdentificaativopc, Conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             If Not rst.BOF Then
                 LeggiValoredefault = rst.Fields("descrizione").Value
+                rst.Close()
                 Exit Function
             Else
                 rst.Close()

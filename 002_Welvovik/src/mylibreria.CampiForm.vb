@@ -148,7 +148,7 @@ Partial Module mylibreria
                 Case GetType(RadioButton), GetType(CheckBox)
                     If TypeOf c Is RadioButton Then
                         Dim mioradio As RadioButton = c
-                        mioradio.Checked = f.Value
+                        mioradio.Checked = IIf(Not IsDBNull(f.Value), f.Value, 0)
                     Else
                         Dim miocheck As CheckBox = c
                         miocheck.Checked = IIf(Not IsDBNull(f.Value), f.Value, 0)
@@ -180,7 +180,7 @@ Partial Module mylibreria
                         End If
                     ElseIf f.Type = 131 Or f.Type = DataTypeEnum.adCurrency Or f.Type = DataTypeEnum.adDouble Or f.Type = DataTypeEnum.adSingle Or f.Type = DataTypeEnum.adInteger Or f.Type = DataTypeEnum.adSmallInt Then
                         f.Value = CdblX(c.Text)
-                    ElseIf f.Type = DataTypeEnum.adTinyInt Or f.Type = DataTypeEnum.adTinyInt Or f.Type = DataTypeEnum.adBoolean Then
+                    ElseIf (f.Type = DataTypeEnum.adTinyInt Or f.Type = DataTypeEnum.adUnsignedTinyInt Or f.Type = DataTypeEnum.adBoolean) And (TypeOf c Is RadioButton Or TypeOf c Is CheckBox) Then
                         If TypeOf c Is RadioButton Then
                             Dim mioradio As RadioButton = c
                             f.Value = mioradio.Checked
@@ -236,7 +236,9 @@ Partial Module mylibreria
         Dim rst As New ADODB.Recordset
 
         rst.Open("Select " & NomeCampoChiave & " from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " limit 1", MyConn, 3, 3)
-        Return Not rst.BOF
+        Dim esiste As Boolean = Not rst.BOF
+        rst.Close()
+        Return esiste
     End Function
 
     Public Function SeEsisteTabellaMySql(Mytabella As String, Nomedatabase As String, ByVal MyConn As ADODB.Connection) As Boolean
@@ -245,7 +247,9 @@ Partial Module mylibreria
         Dim query As String = "SELECT COUNT( * ) as t  FROM information_schema.tables WHERE table_schema =  '" & Replace(Replace(Nomedatabase, "\", "\\"), "'", "''") & "' and table_name =  '" & Replace(Replace(Mytabella, "\", "\\"), "'", "''") & "'"
         rst.Open(query, MyConn, 3, 3)
 
-        Return Nulloto0(rst.Fields("t").Value) > 0
+        Dim esiste As Boolean = Nulloto0(rst.Fields("t").Value) > 0
+        rst.Close()
+        Return esiste
 
     End Function
 
@@ -253,13 +257,17 @@ Partial Module mylibreria
         Dim db As New dao.DBEngine
         Dim dbconnection As dao.Database = db.OpenDatabase(Nomedatabase, False, False, ";pwd=YOUR_DB_PASSWORD")
         Dim ttable As dao.TableDef
-        For Each ttable In dbconnection.TableDefs
-            If Left(ttable.Name, 2) <> "MS" Then
-                If Mytabella.ToUpper = ttable.Name.ToUpper Then Return True
-            End If
-        Next
+        Try
+            For Each ttable In dbconnection.TableDefs
+                If Left(ttable.Name, 2) <> "MS" Then
+                    If Mytabella.ToUpper = ttable.Name.ToUpper Then Return True
+                End If
+            Next
 
-        Return False
+            Return False
+        Finally
+            dbconnection.Close()
+        End Try
     End Function
 
     Public Function ScriviCampiDaFormMySql(Mytabella As String, ByVal MyConn As ADODB.Connection, myform As Control, Optional NomeCampoChiave As String = "ID", Optional Chiave As Long = 0) As Long
@@ -334,7 +342,7 @@ Partial Module mylibreria
 
     Public Function StringaRandom(Optional n As Integer = 8) As String
         Dim chars = "ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
-        Dim random = New Random()
+        Static random As New Random()
         Dim risultato As New StringBuilder
         Dim len As Integer = Math.Max(n, 8)
         For i As Integer = 1 To len
@@ -364,7 +372,10 @@ Partial Module mylibreria
                 aggiornato = False
                 On Error Resume Next
                 MyConn.Execute("insert into " & Mytabella & " values ()")
+                aggiornato = (Err.Number = 0)
+                Dim erroreInserimento As Exception = Err.GetException()
                 On Error GoTo 0
+                If Not aggiornato Then Throw erroreInserimento
                 rst2.Open("Select max(" & NomeCampoChiave & ") as m  from " & Mytabella, MyConn, 3, 3)
                 Chiave = rst2.Fields("m").Value
                 rst2.Close()

@@ -21,7 +21,7 @@ Partial Module mylibreria
             iniziocampo = InStr(finecampo + 1, mytesto, Da)
             If iniziocampo > 0 Then
                 'trovo fine campo
-                finecampo = InStr(iniziocampo + 2, mytesto, a)
+                finecampo = InStr(iniziocampo + Da.Length, mytesto, a)
                 If finecampo > 0 Then
                     valore = mytesto.Substring(iniziocampo + Da.Length - 1, finecampo - iniziocampo - Da.Length)
                     ListaCampi.Add(valore)
@@ -47,6 +47,8 @@ Partial Module mylibreria
             MyCampo = MyCampo.Trim
             iniziocampo = InStr(1, MyCampo, "<", CompareMethod.Binary)
             If iniziocampo > 0 Then
+                campo = ""
+                valore = ""
                 i = InStr(iniziocampo + 1, MyCampo, ">", CompareMethod.Binary)
                 If i > 0 Then
                     campo = MyCampo.Substring(iniziocampo, i - iniziocampo - 1)
@@ -139,7 +141,7 @@ Partial Module mylibreria
         If a > 0 Then
             ' Cerco l'ultima occorrenza di traA
             b = InStrRev(Testo, traA, , CompareMethod.Binary)
-            If b > 0 Then
+            If b >= a + TraDa.Length Then
                 c = Mid(Testo, a + TraDa.Length, b - (a + TraDa.Length))
             End If
         Else
@@ -160,6 +162,7 @@ Partial Module mylibreria
         Else
             PrimoCampoPrimoRecord = ""
         End If
+        rs.Close()
     End Function
 
     Public Sub PrimoCampoPrimoRecordScrivi(MyTabella As String, ByVal Myconn As ADODB.Connection, MyCampo As String, Myvalore As String, MyWhere As String)

@@ -32,10 +32,12 @@ Partial Module mylibreria
         Dim mywb As Microsoft.Office.Interop.Excel.Workbook
         Dim mysheet As Microsoft.Office.Interop.Excel.Worksheet
 
-        If Path.GetExtension(mypath).ToUpper <> ".XLSX" Then
+        If Path.GetExtension(mypath).ToUpper <> ".XLSX" AndAlso Path.GetExtension(mypath).ToUpper <> ".XLSM" Then
             MsgBox("File non compatibile", vbExclamation)
+            xlApp.Quit()
             Exit Sub
         End If
+        Try
         mywb = xlApp.Workbooks.Open(mypath)
         mywb.Activate()
         For Each mysheet In mywb.Worksheets
@@ -104,7 +106,7 @@ Partial Module mylibreria
                         Dim Nrighe As Integer = myclone.Rows.Count
                         'elimino eventuali righe vuote a fine griglia:
                         For i = Nrighe - 1 To 0 Step -1
-                            If IsNothing(myclone.Rows(i).Cells(0).Value) And IsNothing(myclone.Rows(i).Cells(1).Value) And IsNothing(myclone.Rows(i).Cells(2).Value) Then
+                            If myclone.Rows(i).Cells.Cast(Of DataGridViewCell)().Take(3).All(Function(c) IsNothing(c.Value)) Then
 
                             Else
                                 myclone.RowCount = i + 1
@@ -117,12 +119,12 @@ Partial Module mylibreria
                             If Not IsNothing(mycella) Then
                                 Dim coordinateWord As String = mycella(1, 1).address
                                 coordinateWord = coordinateWord.Replace("$", "")
-                                ' stRiga holds the column number, read from the first letter of
-                                ' the address only (A=1 … Z=26). stColonna holds the row number.
+                                ' stRiga holds the column number of the found cell (A=1, AA=27).
+                                ' stColonna holds the row number.
                                 ' For example, "$C$5" becomes "C5", giving stRiga 3 and stColonna
                                 ' 5.
-                                Dim stRiga As Integer = Asc(coordinateWord.Substring(0, 1).ToUpper) - 64
-                                Dim stColonna As Integer = CInt(CdblX(Mid(coordinateWord, 2)))
+                                Dim stRiga As Integer = mycella.Column
+                                Dim stColonna As Integer = mycella.Row
 
                                 If CreaRigheGriglia Then
                                     ' Rows are inserted once per grid, on the first column
@@ -244,6 +246,11 @@ Partial Module mylibreria
                 xlApp.Visible = True
             End If
         End If
+        Catch
+            xlApp.DisplayAlerts = False
+            xlApp.Quit()
+            Throw
+        End Try
     End Sub
 
 End Module

@@ -39,6 +39,7 @@ Partial Module mylibreria
         Dim WordApp As New Word.Application
         If Path.GetExtension(mypath).ToUpper <> ".DOCX" And Path.GetExtension(mypath).ToUpper <> ".DOC" Then
             MsgBox("File non compatibile", MsgBoxStyle.Exclamation)
+            WordApp.Quit()
             Exit Sub
         End If
 
@@ -53,6 +54,7 @@ Partial Module mylibreria
         System.IO.File.Copy(mypath, nomecopia)
 
         Dim doc As Word.Document
+        Try
         ' Apre il documento in Word
         doc = WordApp.Documents.Open(nomecopia)
 
@@ -152,7 +154,7 @@ Partial Module mylibreria
                         Next
                         If PrimaRigaCampiDaStampare Then ' controllo inutile perchè se è primario allora esiste almeno la prima 
                             For RigagrigliaDaStam As Integer = 0 To NRigheGriglia - 1
-                                If RigagrigliaDaStam + RigaCampiDaStampare > tbl.Rows.Count - RigaCampiDaStampare + 1 + 1 Then
+                                If RigagrigliaDaStam + RigaCampiDaStampare > tbl.Rows.Count Then
                                     tbl.Rows.Add()
                                 End If
 
@@ -171,7 +173,7 @@ Partial Module mylibreria
                                             ' RigaCampiDaStampare + i, so the first grid row
                                             ' overwrites the marker row. Columns whose number is 0
                                             ' keep their template text.
-                                            tbl.Cell(RigaCampiDaStampare + RigagrigliaDaStam, Ix + 1).Range.Text = dgg.Rows(RigagrigliaDaStam).Cells(RigagriglaDaStmpre).Value
+                                            tbl.Cell(RigaCampiDaStampare + RigagrigliaDaStam, Ix + 1).Range.Text = If(IsDBNull(dgg.Rows(RigagrigliaDaStam).Cells(RigagriglaDaStmpre).Value), "", dgg.Rows(RigagrigliaDaStam).Cells(RigagriglaDaStmpre).Value)
                                         End If
                                     End If
                                 Next
@@ -202,7 +204,7 @@ Partial Module mylibreria
                     WordApp.Selection.Find.Replacement.ClearFormatting()
                     With WordApp.Selection.Find
                         .Text = lookupString
-                        .Replacement.Text = replacewithString
+                        .Replacement.Text = If(replacewithString.Length > 255, "", replacewithString)
                         .Forward = True
                         .Wrap = Word.WdFindWrap.wdFindContinue
                         .Format = False
@@ -212,7 +214,15 @@ Partial Module mylibreria
                         .MatchSoundsLike = False
                         .MatchAllWordForms = False
                     End With
-                    WordApp.Selection.Find.Execute(Replace:=Word.WdReplace.wdReplaceAll)
+                    If replacewithString.Length > 255 Then
+                        Dim rng As Word.Range = doc.Content
+                        Do While rng.Find.Execute(FindText:=lookupString, MatchCase:=False, MatchWholeWord:=False, MatchWildcards:=False, MatchSoundsLike:=False, MatchAllWordForms:=False, Forward:=True, Wrap:=Word.WdFindWrap.wdFindStop, Format:=False)
+                            rng.Text = replacewithString
+                            rng.Collapse(Word.WdCollapseDirection.wdCollapseEnd)
+                        Loop
+                    Else
+                        WordApp.Selection.Find.Execute(Replace:=Word.WdReplace.wdReplaceAll)
+                    End If
 
                 End If
 
@@ -220,6 +230,10 @@ Partial Module mylibreria
 
             xIndex = xIndex + 1
         Next xk
+        Catch
+            WordApp.Quit(Word.WdSaveOptions.wdDoNotSaveChanges)
+            Throw
+        End Try
 
         ' Marks the filled copy as unmodified so Documents.Close does not prompt to save it.
         doc.Saved = True ' rende inattivo il reperimento della versione precedente del file
@@ -247,10 +261,17 @@ Partial Module mylibreria
         ElseIf ApriExcel = False Then
             '1)stampa su stampante del computer
             Dim nome As String = ""
+            If Nomestampante <> "" Then
+                nome = WordApp.ActivePrinter
+                WordApp.ActivePrinter = Nomestampante
+            End If
             ' Each pass is a separate print job, and an NCopie of 0 or less prints nothing.
             For NumCopi As Integer = 1 To NCopie
                 WordApp.PrintOut()
             Next
+            If nome <> "" Then
+                WordApp.ActivePrinter = nome
+            End If
 
             WordApp.Documents.Close()
             WordApp.Quit()
@@ -271,7 +292,7 @@ Partial Module mylibreria
         End If
 
         Dim stringa As String
-        If VarType(at) <> VariantType.String Then
+        If VarType(at) <> VariantType.String AndAlso IsNumeric(tmp) Then
 
             stringa = Str(tmp)
         Else
@@ -345,7 +366,7 @@ Partial Module mylibreria
     Public Sub SvuotaRecord(Da_Recordset As ADODB.Recordset)
         Dim Field As ADODB.Field, DataType As ADODB.DataTypeEnum
         For Each Field In Da_Recordset.Fields
-            If Field.Attributes <> 16 Then
+            If (Field.Attributes And (FieldAttributeEnum.adFldUpdatable Or FieldAttributeEnum.adFldUnknownUpdatable)) <> 0 Then
                 ' Se non è un campo computed
                 DataType = Field.Type
 

@@ -18,6 +18,7 @@ namespace Microsoft.Office.Interop.Word
     public enum WdFindWrap { wdFindStop = 0, wdFindContinue = 1, wdFindAsk = 2 }
     public enum WdExportFormat { wdExportFormatPDF = 17, wdExportFormatXPS = 18 }
     public enum WdSaveOptions { wdDoNotSaveChanges = 0, wdSaveChanges = -1, wdPromptToSaveChanges = -2 }
+    public enum WdCollapseDirection { wdCollapseEnd = 0, wdCollapseStart = 1 }
 
     [ComVisible(true), ProgId("Word.Application")]
     public class Application
@@ -27,6 +28,8 @@ namespace Microsoft.Office.Interop.Word
         public Selection Selection { get; }
         public bool Visible { get; set; }
         public bool DisplayAlerts { get; set; }
+        /// <summary>The printer PrintOut writes to (a stand-in printer, see Stampa.cs).</summary>
+        public string ActivePrinter { get; set; } = "stampante";
         internal Document Attivo;
         public Document ActiveDocument => Attivo ?? throw new COMException("Nessun documento aperto.");
         public void PrintOut(object Background = null, object Append = null, object Range = null, object OutputFileName = null,
@@ -78,6 +81,10 @@ namespace Microsoft.Office.Interop.Word
         public string FullName => percorso;
         public string Name => Path.GetFileName(percorso);
         public bool Saved { get; set; }
+        /// <summary>The main text, as a range that Find moves over its paragraphs.</summary>
+        public Range Content => new Range(this);
+        internal List<W.Paragraph> Paragrafi => Corpo.Descendants<W.Paragraph>().ToList();
+        internal static string Testo(W.Paragraph p) => string.Concat(p.Descendants<W.Text>().Select(t => t.Text));
         public Tables Tables => new Tables(Corpo.Elements<W.Table>().ToList());
 
         public void SaveAs(object FileName = null, object FileFormat = null, object LockComments = null, object Password = null,
@@ -118,7 +125,7 @@ namespace Microsoft.Office.Interop.Word
             object From = null, object To = null, object Item = null, object Copies = null)
         {
             int copie = Copies == null ? 1 : Convert.ToInt32(Copies);
-            for (int i = 0; i < copie; i++) Stampante.Stampa(null, f => PdfFogli.Scrivi(Testi(), f));
+            for (int i = 0; i < copie; i++) Stampante.Stampa(app.ActivePrinter, f => PdfFogli.Scrivi(Testi(), f));
         }
 
         public void Activate() { app.Attivo = this; }
@@ -148,24 +155,30 @@ namespace Microsoft.Office.Interop.Word
                         string tutto = string.Concat(testi.Select(t => t.Text));
                         int pos = tutto.IndexOf(cerca, da, confronto);
                         if (pos < 0) break;
-                        int fine = pos + cerca.Length, inizio = 0;
-                        bool messo = false;
-                        foreach (var t in testi)
-                        {
-                            int a = inizio, b = inizio + t.Text.Length;
-                            inizio = b;
-                            if (b <= pos || a >= fine) continue;
-                            string prima = pos > a ? t.Text.Substring(0, pos - a) : "";
-                            string dopo = fine < b ? t.Text.Substring(fine - a) : "";
-                            t.Text = prima + (messo ? "" : nuovo) + dopo;
-                            t.Space = SpaceProcessingModeValues.Preserve;
-                            messo = true;
-                        }
+                        Scrivi(par, pos, pos + cerca.Length, nuovo);
                         da = pos + nuovo.Length;
                         n++;
                     }
                 }
             return n;
+        }
+
+        // Puts nuovo in place of the characters pos..fine of the paragraph, also across runs.
+        internal static void Scrivi(W.Paragraph par, int pos, int fine, string nuovo)
+        {
+            int inizio = 0;
+            bool messo = false;
+            foreach (var t in par.Descendants<W.Text>().ToList())
+            {
+                int a = inizio, b = inizio + t.Text.Length;
+                inizio = b;
+                if (b <= pos || a >= fine) continue;
+                string prima = pos > a ? t.Text.Substring(0, pos - a) : "";
+                string dopo = fine < b ? t.Text.Substring(fine - a) : "";
+                t.Text = prima + (messo ? "" : nuovo) + dopo;
+                t.Space = SpaceProcessingModeValues.Preserve;
+                messo = true;
+            }
         }
     }
 
@@ -186,7 +199,9 @@ namespace Microsoft.Office.Interop.Word
     public class Find
     {
         private readonly Application app;
+        private readonly Range intervallo;
         internal Find(Application app) { this.app = app; }
+        internal Find(Range intervallo) { this.intervallo = intervallo; }
         public string Text { get; set; }
         public Replacement Replacement { get; } = new Replacement();
         public bool Forward { get; set; } = true;
@@ -208,6 +223,7 @@ namespace Microsoft.Office.Interop.Word
             string nuovo = ReplaceWith != null ? Convert.ToString(ReplaceWith) : Replacement.Text ?? "";
             bool maiuscole = MatchCase != null ? Convert.ToBoolean(MatchCase) : this.MatchCase;
             var modo = Replace == null ? WdReplace.wdReplaceNone : (WdReplace)Convert.ToInt32(Replace);
+            if (intervallo != null) return intervallo.Cerca(cerca ?? "", maiuscole);
             var doc = app.ActiveDocument;
             if (modo == WdReplace.wdReplaceNone)
                 return doc.Corpo.InnerText.IndexOf(cerca ?? "", maiuscole ? StringComparison.Ordinal : StringComparison.OrdinalIgnoreCase) >= 0;
@@ -297,15 +313,37 @@ namespace Microsoft.Office.Interop.Word
 
     // The text of a cell: read with Word's end-of-cell mark "\r\a"; written as one paragraph,
     // keeping the formatting of the first paragraph and run.
+    // A range of the document's text is a stretch of one paragraph: Find moves it to the next match,
+    // Text replaces it, Collapse shrinks it to one end.
     public class Range
     {
         private readonly W.TableCell c;
+        private readonly Document doc;
+        private int par, da, a;
         internal Range(W.TableCell c) { this.c = c; }
+        internal Range(Document doc) { this.doc = doc; }
+        public Find Find => new Find(this);
+        public void Collapse(object Direction = null)
+        {
+            if (Direction != null && Convert.ToInt32(Direction) == (int)WdCollapseDirection.wdCollapseEnd) da = a; else a = da;
+        }
+        internal bool Cerca(string cerca, bool maiuscole)
+        {
+            var paragrafi = doc.Paragrafi;
+            for (int p = par; p < paragrafi.Count && cerca.Length > 0; p++)
+            {
+                int pos = Document.Testo(paragrafi[p]).IndexOf(cerca, p == par ? da : 0, maiuscole ? StringComparison.Ordinal : StringComparison.OrdinalIgnoreCase);
+                if (pos >= 0) { par = p; da = pos; a = pos + cerca.Length; return true; }
+            }
+            return false;
+        }
         public string Text
         {
-            get => string.Join("\r", c.Elements<W.Paragraph>().Select(p => p.InnerText)) + "\r\a";
+            get => doc != null ? Document.Testo(doc.Paragrafi[par]).Substring(da, a - da)
+                : string.Join("\r", c.Elements<W.Paragraph>().Select(p => p.InnerText)) + "\r\a";
             set
             {
+                if (doc != null) { Document.Scrivi(doc.Paragrafi[par], da, a, value ?? ""); a = da + (value ?? "").Length; return; }
                 var paragrafi = c.Elements<W.Paragraph>().ToList();
                 var primo = paragrafi.FirstOrDefault() ?? c.AppendChild(new W.Paragraph());
                 foreach (var p in paragrafi.Skip(1)) p.Remove();

@@ -180,12 +180,12 @@ Partial Module mylibreria
     ''' <summary>
     ''' The row key is the sum of the character codes of all header texts, e.g. headers "A" and "B"
     ''' give 65 + 66 = 131. Any grid whose headers have the same sum, such as "AB" and "BA", shares
-    ''' the same row. A sum above 32767 throws OverflowException on the Short conversion.
+    ''' the same row. The sum is kept as an Integer.
     ''' </summary>
     Public Sub ScriviLarghezzaColonneAccess(Griglia As System.Windows.Forms.DataGridView)
 
         Dim tColumn As Short = 0
-        Dim TotAsc As Short = 0
+        Dim TotAsc As Integer = 0
         Dim ccc, cColumn As Short
         Dim templarghezza As String
 
@@ -194,7 +194,7 @@ Partial Module mylibreria
 
         For tColumn = 0 To Griglia.ColumnCount - 1
             For ccc = 1 To Len(Griglia.Columns(tColumn).HeaderText)
-                TotAsc = CType(TotAsc + Asc(Mid(Griglia.Columns(tColumn).HeaderText, ccc, 1)), Short)
+                TotAsc += Asc(Mid(Griglia.Columns(tColumn).HeaderText, ccc, 1))
             Next
         Next
         templarghezza = ""
@@ -376,10 +376,10 @@ Partial Module mylibreria
             End If
         Next
 
+        Dim mail As New MailMessage
+        Dim smtp As SmtpClient = Nothing
         Try
-            Dim mail As New MailMessage
             Dim mittente As MailAddress
-            Dim smtp As SmtpClient
 
             ' To
             Dim sEmail() = Destinatari.Split(";")
@@ -411,7 +411,7 @@ Partial Module mylibreria
 
                         Dim fileAllegato As String = System.IO.Path.GetFullPath(Allegato)
                         mail.Attachments.Add(New Mail.Attachment(fileAllegato))
-                    Catch ex As System.Data.InvalidExpressionException
+                    Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
                         MsgBox(ex.Message & " - Problemi con il file allegato", MsgBoxStyle.Exclamation)
                         Return False
                     End Try
@@ -437,12 +437,16 @@ Partial Module mylibreria
             mail.Bcc.Clear()
             mail.CC.Clear()
             Try
+                mail.Attachments.Dispose()
                 mail.Attachments.Clear()
             Catch
             End Try
         Catch ecc As SmtpException
             MsgBox(ecc.Message & vbCrLf & "Nessuna connessione ad internet attiva", MsgBoxStyle.Exclamation, "Errore")
             Return False
+        Finally
+            If smtp IsNot Nothing Then smtp.Dispose()
+            mail.Dispose()
         End Try
         Return True
     End Function
@@ -605,9 +609,10 @@ Public Class ProgressCell
 
     Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, ByVal valueTypeConverter As TypeConverter, ByVal formattedValueTypeConverter As TypeConverter, ByVal context As DataGridViewDataErrorContexts) As Object
         Dim result As Object = Nothing
-        Dim bmp As New Bitmap(Me.Size.Width, Me.Size.Height)
+        Dim bmp As Bitmap
         ' A cell with no value gets no image. A value that does not parse draws as 0 %.
         If Not IsNothing(Me.Value) Then
+            bmp = New Bitmap(Me.Size.Width, Me.Size.Height)
             Using g As Graphics = Graphics.FromImage(bmp)
                 Dim percentage As Double = 0
                 Double.TryParse(Me.Value.ToString(), percentage)
@@ -623,6 +628,8 @@ Public Class ProgressCell
                 Dim sf As New StringFormat()
                 sf.Alignment = StringAlignment.Center
                 g.DrawString(progressVal, fnt, Brushes.Red, rect, sf)
+                sf.Dispose()
+                fnt.Dispose()
             End Using
             result = bmp
         End If

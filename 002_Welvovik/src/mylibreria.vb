@@ -98,15 +98,11 @@ Partial Module mylibreria
         Dim objectType As Type = obj.GetType()
         Dim collection As Microsoft.VisualBasic.Collection = ConvertFieldsToCollection(rst)
 
-        Dim i As Integer = 1 ' Start from index 1
-        For Each item As Object In collection
-            If TypeOf item Is String Then
-                Dim propertyInfo As PropertyInfo = objectType.GetProperty(CType(item, String))
-                If propertyInfo IsNot Nothing Then
-                    Dim propertyValue As Object = collection.Item(i)
-                    i += 2 ' Increment by 2 to skip property name and move to the next property value
-                    propertyInfo.SetValue(obj, Convert.ChangeType(propertyValue, propertyInfo.PropertyType))
-                End If
+        For Each fld As ADODB.Field In rst
+            Dim propertyInfo As PropertyInfo = objectType.GetProperty(fld.Name)
+            If propertyInfo IsNot Nothing Then
+                Dim propertyValue As Object = collection.Item(fld.Name)
+                propertyInfo.SetValue(obj, Convert.ChangeType(propertyValue, propertyInfo.PropertyType))
             End If
         Next
 
@@ -264,6 +260,7 @@ Partial Module mylibreria
     Public Sub EliminaNullTabella(nometabella As String)
         Dim rstz As New ADODB.Recordset
         rstz.Open("select * from `" & nometabella & "` limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        Try
         For Each fld As ADODB.Field In rstz.Fields
             If Not (fld.Properties("IsAutoIncrement").Value) Then
                 If fld.Name.ToLower = "prezzo unitario" Then
@@ -305,7 +302,9 @@ Partial Module mylibreria
                 Conn.Execute("ALTER TABLE `" & NomeSchemaMySql & "`.`" & nometabella & "` CHANGE COLUMN `" & fldz.Name & "` `" & fldz.Name & "` TINYINT(4) NOT NULL DEFAULT 0")
             End If
         Next
-        rstz.Close()
+        Finally
+            If rstz.State = ObjectStateEnum.adStateOpen Then rstz.Close()
+        End Try
 
     End Sub
 
@@ -364,6 +363,7 @@ Partial Module mylibreria
         Dim pPic As New PictureBox With {.Width = 100, .Height = 20}
         pPic.Image = New Bitmap(pPic.Width, pPic.Height)
         Dim g As Drawing.Graphics = Drawing.Graphics.FromImage(pPic.Image)
+        Try
         g.Clear(Color.White)
         If codicebarre = "" Then Return pPic.Image
         ' An empty code or a wrong check digit returns a blank white image instead of raising, so
@@ -420,7 +420,13 @@ Partial Module mylibreria
                 g.DrawLine(spenow, xpos + (iCnt * unità), 0, xpos + (iCnt * unità), pPic.Height)
             End If
         Next
+        mypen.Dispose()
+        spenow.Dispose()
         Return pPic.Image
+        Finally
+            g.Dispose()
+            pPic.Dispose()
+        End Try
     End Function
 
 

@@ -180,7 +180,7 @@ Partial Class frmOrdineSelezionaArticoli
         Me.codice.BackColor = System.Drawing.Color.White
         Me.codice.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
         Me.codice.Location = New System.Drawing.Point(126, 60)
-        Me.codice.MaxLength = 3
+        Me.codice.MaxLength = 32767
         Me.codice.Name = "codice"
         Me.codice.Size = New System.Drawing.Size(100, 20)
         Me.codice.TabIndex = 227

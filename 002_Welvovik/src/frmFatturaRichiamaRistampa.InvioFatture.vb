@@ -232,10 +232,10 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         Dim datasist = DateAndTime.Today.ToShortDateString
 
-        ' The folder date comes from the "to" date, not today. For a short date dd/MM/yyyy,
-        ' Substring(3) gives MM/yyyy, so the tree is year\MM-yyyy\dd-MM-yyyy. This relies on a
-        ' two-digit day first.
-        datasist = Format(CDate(alladata), "d")
+        ' The folder date comes from the "to" date, or today when that is not a date. For a short
+        ' date dd/MM/yyyy, Substring(3) gives MM/yyyy, so the tree is year\MM-yyyy\dd-MM-yyyy. This
+        ' relies on a two-digit day first.
+        If IsDate(alladata) Then datasist = Format(CDate(alladata), "d")
 
         percorso = percorso & "\" & CDate(datasist).Year
         If Not System.IO.Directory.Exists(percorso) Then
@@ -336,7 +336,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         Dim datasist = DateAndTime.Today.ToShortDateString
 
-        datasist = Format(CDate(alladata), "d")
+        If IsDate(alladata) Then datasist = Format(CDate(alladata), "d")
 
         percorso = percorso & "\" & CDate(datasist).Year
         If Not System.IO.Directory.Exists(percorso) Then

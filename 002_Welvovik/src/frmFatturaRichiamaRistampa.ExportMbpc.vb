@@ -195,6 +195,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim fr As New FrmBrowser()
                     fr.WebBrowser1.DocumentText = ritorno
                     fr.ShowDialog()
+                    fr.Dispose()
                 Else
                     Process.Start(r)
                 End If

@@ -66,6 +66,26 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
+    Public Sub BollaElettronicaSpeseNelRiepilogoDellaLoroAliquota()
+        ' spese di trasporto all'aliquota massima (22%, codice iva 922 sulle righe): un solo
+        ' riepilogo al 22%, non un secondo per le spese
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("update fatturedati set tipodocumento='DDT', dizione='DDT', trasporto=10 where idnumber=" & id)
+        Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
+        f.griglia.ClearSelection()
+        f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
+        f.Hide()
+        Assert.Equal("Operazione completata", AnagraficaTests.LeggiMessaggio(Sub() f.ToolStripMenuItem14.PerformClick()))
+        f.Close()
+        f.Dispose()
+        Dim documento = System.Xml.Linq.XDocument.Load(Assert.Single(Directory.GetFiles(cartella, "*.xml")))
+        Dim aliquote = documento.Descendants().Where(Function(x) x.Name.LocalName = "DatiRiepilogo").Select(Function(x) CdblX(x.Elements().First(Function(c) c.Name.LocalName = "AliquotaIVA").Value.Replace(".", ","))).ToList
+        Assert.Equal({22.0, 10.0}, aliquote.ToArray)
+    End Sub
+
+    <Fact>
     Public Sub RiepilogoArticoliDeiDocumenti()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Dim f = FatturaElettronicaTests.ArchivioDelCliente()
@@ -107,6 +127,26 @@ Public Class ArchivioTests
         Assert.Equal(2, CInt(PrimoCampoPrimoRecord("select count(*) from fatturearticoli where numrecdati=" & rs.Fields("idnumber").Value)))
         rs.Close()
         Assert.Equal(43, CInt(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='IMMEDIATA' and lettera='T'")))
+    End Sub
+
+    <Fact>
+    Public Sub NotaDiCreditoSenzaProgressivoNonLasciaCopie()
+        ' nessun progressivo della serie "T": le note di credito si fermano senza lasciare copie
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("delete from progressivi1 where lettera='T'")
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
+        Dim riga = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id)
+        f.griglia.CurrentCell = riga.Cells("numdoc")
+        riga.Selected = True
+        ' Utility > Crea nota di credito da documento precedente, e nota di credito e nuova fattura
+        Dim messaggi = ConMessaggi(Sub()
+                                       f.ToolStripMenuItem9.PerformClick()
+                                       f.ToolStripMenuItem10.PerformClick()
+                                   End Sub, DialogResult.Yes)
+        f.Close()
+        f.Dispose()
+        Assert.Equal(2, messaggi.Where(Function(m) m.StartsWith("Progressivo documento inesistente")).Count)
+        Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from fatturedati where codcliente=90301")))
     End Sub
 
     <Fact>

@@ -676,9 +676,9 @@ Public Class frmpartitarioModRiga
             ' The stored electronic invoice is read through Entity Framework by Idnum equal to the
             ' form's id.
             Dim docElettro = context.Partitarios.Where(Function(x) x.Idnum = idpartitario).FirstOrDefault()
-            ' A null XML column means there is no electronic invoice for this entry, and only a
-            ' message is shown.
-            If docElettro.XML IsNot Nothing Then
+            ' A missing row or a null XML column means there is no electronic invoice for this
+            ' entry, and only a message is shown.
+            If docElettro IsNot Nothing AndAlso docElettro.XML IsNot Nothing Then
 
                 ' Define the file paths
                 Dim xmlFilePath As String = docElettro.NomeFileXML
@@ -737,7 +737,7 @@ Public Class frmpartitarioModRiga
             Dim docElettro = context.Partitarios.Where(Function(x) x.Idnum = idpartitario).FirstOrDefault()
             ' This method builds the same HTML as the "Fattura elettronica" button. The temporary
             ' HTML file is what gets attached to the email.
-            If docElettro.XML IsNot Nothing Then
+            If docElettro IsNot Nothing AndAlso docElettro.XML IsNot Nothing Then
 
                 ' Define the file paths
                 Dim xmlFilePath As String = docElettro.NomeFileXML
@@ -768,6 +768,10 @@ Public Class frmpartitarioModRiga
                     ' The recipient is the email address of the customer whose code is in
                     ' codcliente.
                     Dim cliente = context.Clientes.Where(Function(x) x.codice = Me.codcliente.Text).FirstOrDefault()
+                    If cliente Is Nothing Then
+                        MsgBox("Attenzione, codice cliente inesistente", MsgBoxStyle.Critical)
+                        Exit Sub
+                    End If
                     Dim credenziali As MailCredenziali = JsonConvert.DeserializeObject(Of MailCredenziali)(ParametriObj.MailCredenziali)
 
 

@@ -215,7 +215,7 @@ Partial Module mylibreria
                     If TypeOf c Is RadioButton Or TypeOf c Is CheckBox Then
                         If TypeOf c Is RadioButton Then
                             Dim mioradio As RadioButton = c
-                            mioradio.Checked = f.Value
+                            mioradio.Checked = IIf(Not IsDBNull(f.Value), f.Value, 0)
                         Else
                             Dim miocheck As CheckBox = c
                             miocheck.Checked = IIf(Not IsDBNull(f.Value), f.Value, 0)

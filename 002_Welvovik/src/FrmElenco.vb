@@ -114,7 +114,7 @@ Public Class FrmElenco
 
     ' Il modello (elenco.xlsx) ha un segnaposto per colonna dell'elenco più largo (Storico movimenti,
     ' 43 colonne): <<griglia_00>>…<<griglia_25>> in A…Z del primo foglio, <<griglia_26>>…<<griglia_42>>
-    ' nel secondo (Stampaxlsx legge una sola lettera di colonna). Stampaxlsx riempie solo quelli delle
+    ' nel secondo. Stampaxlsx riempie solo quelli delle
     ' colonne che la griglia ha, senza intestazioni: si stampa una copia dell'elenco con le colonne
     ' visibili, le intestazioni come prima riga e almeno 43 colonne.
     Private Sub btn_stampa_Click(sender As Object, e As EventArgs) Handles btn_stampa.Click

@@ -387,7 +387,7 @@ Partial Module mylibreria
                     ElseIf F.Type = 131 Or F.Type = DataTypeEnum.adCurrency Or F.Type = DataTypeEnum.adDouble Or F.Type = DataTypeEnum.adSingle Or F.Type = DataTypeEnum.adInteger Or F.Type = DataTypeEnum.adSmallInt Then
                         strSQL += "," & F.Name & "=0"
                     Else
-                        If F.Type = DataTypeEnum.adTinyInt Or F.Type = DataTypeEnum.adTinyInt Or F.Type = DataTypeEnum.adBoolean Then
+                        If F.Type = DataTypeEnum.adTinyInt Or F.Type = DataTypeEnum.adUnsignedTinyInt Or F.Type = DataTypeEnum.adBoolean Then
                             strSQL += "," & F.Name & "=false"
                         Else
                             strSQL += "," & F.Name & "=''"

@@ -796,6 +796,7 @@ Public Class frmpartitariosollecitopdf
             Dim myform As New FrmBrowser
             myform.WebBrowser1.DocumentText = Chtml
             myform.ShowDialog()
+            myform.Dispose()
         Else
 
             Process.Start(outputfile)

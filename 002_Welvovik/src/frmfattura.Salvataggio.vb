@@ -336,6 +336,7 @@ Partial Public Class frmfattura
                             ' This opens an updatable recordset only to append rows with AddNew.
                             v2.Open("select * from partitarioclienti  limit 1", Conn, 3, 3)
                             Dim campidate As Integer
+                            Dim primaRataScritta As Boolean = False
                             For campidate = 0 To grigliascadenze.RowCount - 1
                                 ' Instalments with a zero amount produce no ledger row.
                                 If CdblX(grigliascadenze(2, campidate).Value) <> 0 Then
@@ -379,11 +380,12 @@ Partial Public Class frmfattura
                                         v3.Update()
                                         v3.Close()
                                     End If
-                                    If campidate = 0 Then
-                                        ' Only the first instalment written (campidate = 0) picks
+                                    If Not primaRataScritta Then
+                                        ' Only the first instalment written picks
                                         ' up the parked payments. All of them go to that one
                                         ' partita.
                                         Conn.Execute("update partitarioclientipag set idpartita=" & lddtt & " where idpartita=" & (IdentificativoPc * -1))
+                                        primaRataScritta = True
                                     End If
                                 End If
                             Next
@@ -529,6 +531,7 @@ saltapartitario:
                                         End If
                                     End If
                                 End If
+                                v.Close()
                             Else
                                 Dim f As New FrmContRegistrazione
                                 f.DataRegistrazione.Text = datafattura.Text
@@ -562,7 +565,7 @@ saltapartitario:
                                         f1.DataRegistrazione.Text = datafattura.Text
                                         f1.Datadocumento.Text = datafattura.Text
                                         f1.NumeroDocumento.Text = nfattura_completo.Text
-                                        f1.idcausale.Text = IIf(Parametri("CausaleIncassoClienti").Value = 0, 61, Parametri("CausaleEmissioneFattura").Value)
+                                        f1.idcausale.Text = IIf(Parametri("CausaleIncassoClienti").Value = 0, 61, Parametri("CausaleIncassoClienti").Value)
                                         Dim idp As Integer = 0
                                         For i = 0 To 2
                                             If f1.TableLayoutPanel1.Controls("Codice_" & i.ToString.PadLeft(2, "0")).Text = "0104001" Then
@@ -590,6 +593,7 @@ saltapartitario:
                                         End If
                                     End If
                                 End If
+                                v.Close()
                             End If
                         End If
 

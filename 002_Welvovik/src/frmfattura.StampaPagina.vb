@@ -19,6 +19,8 @@ Partial Public Class frmfattura
         Try
             b = New Bitmap(CInt(e.PageSettings.PrinterSettings.DefaultPageSettings.PrintableArea.Width), CInt(e.PageSettings.PrinterSettings.DefaultPageSettings.PrintableArea.Height))
             g = Graphics.FromImage(b)
+            g.Dispose()
+            b.Dispose()
 
             Dim rs As New ADODB.Recordset, rsMagazz As New ADODB.Recordset
 
@@ -273,8 +275,10 @@ Partial Public Class frmfattura
                 ' wide at 100 pt with a 650 margin gives 650 × 100 / 500 − 5 = 125 pt. Alpha
                 ' 16 keeps it faint behind the page.
                 larghezza = e.Graphics.MeasureString(dizione.Text, New Font("Tahoma", 100)).Width
-                larghezzafinale = CType(e.MarginBounds.Width * 100 / larghezza - 5, Integer)
-                e.Graphics.DrawString(dizione.Text, New Font("Tahoma", larghezzafinale), New SolidBrush(Color.FromArgb(16, Color.Black)), New Point(DammiX, e.MarginBounds.Height / 2))
+                If larghezza > 0 Then
+                    larghezzafinale = CType(e.MarginBounds.Width * 100 / larghezza - 5, Integer)
+                    e.Graphics.DrawString(dizione.Text, New Font("Tahoma", larghezzafinale), New SolidBrush(Color.FromArgb(16, Color.Black)), New Point(DammiX, e.MarginBounds.Height / 2))
+                End If
             End If
 
             StampaPrn(e, Trim(Parametri.Fields("Ragionesoc").Value), 100)
@@ -343,6 +347,7 @@ Partial Public Class frmfattura
                 StampaPrn(e, NullotoVuoto(rs.Fields("PartitaIva").Value), 142)
                 StampaPrn(e, rs.Fields("codicefiscale").Value.ToString, 143)
             End If
+            rs.Close()
 
             StampaPrn(e, causale_d.Text, 144)
             StampaPrn(e, nordine.Text, 145)
@@ -404,7 +409,8 @@ Partial Public Class frmfattura
                                 img = Image.FromFile(nome_file)
                                 yimmag = larghezzamassima * img.Height / img.Width
                                 r = New Rectangle(Dammi(150).x * FattorePointMillimeter, iposy, larghezzamassima, yimmag)
-                                e.Graphics.DrawImage(Image.FromFile(nome_file), r)
+                                e.Graphics.DrawImage(img, r)
+                                img.Dispose()
                                 ypos2 = iposy + yimmag + 2 * FattorePointMillimeter
 
                                 immaginepresente = True

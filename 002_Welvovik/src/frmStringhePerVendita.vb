@@ -51,6 +51,7 @@ Public Class frmStringhePerVendita
             Griglia.Item(2, k).Value = Rec.Fields("riga2").Value
             Rec.MoveNext()
         Loop
+        Rec.Close()
         ' This keeps one row per record. For example, three records leave k at 2 and give 3 rows,
         ' and an empty table leaves k at -1 and gives 0 rows.
         Griglia.RowCount = k + 1
@@ -112,6 +113,7 @@ Public Class frmStringhePerVendita
                 Next
             Next
             .Update()
+            .Close()
         End With
         ' This also empties Id, so the next save inserts a new record unless a row is picked
         ' again.
@@ -127,7 +129,7 @@ Public Class frmStringhePerVendita
         Dim sqlStr As String = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
         Rec.Open(sqlStr, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' When no row matches, the fields keep their current values.
-        If Rec.BOF Then Exit Sub
+        If Rec.BOF Then Rec.Close() : Exit Sub
         For Each campo As Field In Rec.Fields
             Dim NomeCampo As String = UCase(campo.Name)
             For Each controllo As Control In Me.Controls
@@ -146,6 +148,7 @@ Public Class frmStringhePerVendita
                 End If
             Next
         Next
+        Rec.Close()
     End Sub
 
     Private Sub Griglia_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick

@@ -85,6 +85,7 @@ Public Class frmUtenti
             Griglia.Item(5, i).Value = rs.Fields("email").Value
             rs.MoveNext()
         Loop
+        rs.Close()
         Griglia.RowCount = i + 1
         Griglia.Visible = True
     End Sub
@@ -159,6 +160,7 @@ Public Class frmUtenti
             Next
             Password.Text = mylibreria.RC4(rs.Fields("password").Value.ToString(), "Welvovik")
         End If
+        rs.Close()
     End Sub
 
     Private Sub Griglia_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Griglia.CellDoubleClick
@@ -189,6 +191,7 @@ Public Class frmUtenti
                 FrmListaGen.Lista.Item(0, i).Value = rs.Fields(campo).Value
                 rs.MoveNext()
             Loop
+            rs.Close()
             If i > -1 Then
                 FrmListaGen.Lista.RowCount = i + 1
                 FrmListaGen.Show()

@@ -164,7 +164,7 @@ GestioneErrori:
 
         ' Analisi delle coppie chiave-valore e memorizzazione nella lista
         For Each coppia As String In paia
-            Dim chiaveValore As String() = coppia.Split("="c)
+            Dim chiaveValore As String() = coppia.Split(New Char() {"="c}, 2)
             If chiaveValore.Length = 2 Then
                 Dim chiave As String = chiaveValore(0).Trim()
                 Dim valore As String = chiaveValore(1).Trim()

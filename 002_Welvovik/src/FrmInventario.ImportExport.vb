@@ -105,7 +105,7 @@ Partial Public Class FrmInventario
         End If
         Dim parti As New List(Of String)
         For Each riga As String In File.ReadAllLines(My.Application.Info.DirectoryPath & "\parametrimysql2.txt")
-            Dim wpar() As String = riga.Split("=")
+            Dim wpar() As String = riga.Split(New Char() {"="c}, 2)
             If wpar.Length = 2 AndAlso {"driver", "server", "database", "user", "password", "port"}.Contains(wpar(0).Trim.ToLower) Then parti.Add(wpar(0).Trim.ToLower & "=" & wpar(1).Trim)
         Next
         Dim cn1 As New ADODB.Connection

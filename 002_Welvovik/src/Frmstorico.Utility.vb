@@ -396,9 +396,8 @@ Partial Public Class Frmstorico
 
         For Each riga As String In textFromFile
             stringaparametri = stringaparametri + riga + ";"
-            Dim wpar() As String = riga.Split("=")
-            ' Only lines that split into exactly two parts are used. A line whose value itself
-            ' contains "=" is ignored, leaving that setting empty.
+            Dim wpar() As String = riga.Split(New Char() {"="c}, 2)
+            ' Only lines with an "=" are used, and the value is everything after the first one.
             If wpar.Length = 2 Then
                 Select Case wpar(0).Trim.ToLower
                     Case "driver"

@@ -33,7 +33,8 @@ Partial Public Class FrmInventario
         xlobj.Visible = False
         xlw.Activate()
         xls = xlw.Worksheets(1)
-        ' Rows are read from whichever sheet is active once the workbook is activated.
+        xls.Activate()
+        ' Rows are read from the first worksheet, activated above.
         xls = xlobj.ActiveSheet
 
 

@@ -30,6 +30,7 @@ Partial Public Class FrmInventario
         xls.Visible = False
         wb.Activate()
         ws = wb.Worksheets.Item(1)                                        ' primo foglio
+        ws.Activate()
         ws = xls.ActiveSheet
         Dim aa As String = ""
         Dim riga_xls As Integer = 0

@@ -25,8 +25,8 @@ Partial Public Class FrmInventario
         App.Visible = False
         Wb.Activate()
         Ws = CType(Wb.Worksheets(1), Excel.Worksheet)
-        ' The rows are read from whichever sheet was active when the workbook was saved, because
-        ' this replaces the first-sheet assignment above.
+        Ws.Activate()
+        ' The rows are read from the first sheet, activated above.
         Ws = CType(App.ActiveSheet, Excel.Worksheet)
         Dim c As String = ""
         Dim ii As Integer = 0

@@ -41,6 +41,7 @@ Partial Module Module1
         app.Visible = False
         oWorkBook.Activate()
         oWorkSheet = oWorkBook.Worksheets(1)
+        oWorkSheet.Activate()
         oWorkSheet = app.ActiveSheet
 
         Dim Codice As String = ""

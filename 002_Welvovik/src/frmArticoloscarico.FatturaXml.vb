@@ -31,6 +31,7 @@ Partial Public Class frmArticoloscarico
 
         xlWorkBook.Activate()
         xlWorkSheet = xlWorkBook.Worksheets(1)
+        xlWorkSheet.Activate()
         xlWorkSheet = xlApp.ActiveSheet
 
         Dim totalerow As Integer = 0

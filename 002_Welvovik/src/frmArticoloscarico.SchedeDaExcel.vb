@@ -31,6 +31,7 @@ Partial Public Class frmArticoloscarico
         ARR.Visible = False
         WB.Activate()
         WS = WB.Worksheets(1)
+        WS.Activate()
         WS = ARR.ActiveSheet
         ' Opened only to read the magazz field names. No row data is used.
         RS.Open("Select * from magazz limit 1", Conn, 3, 3)

@@ -32,6 +32,7 @@ Public Class frmlistiniimport
         xlsapp.Visible = False
         Wb.Activate()
         Ws = Wb.Worksheets.Item(1)
+        Ws.Activate()
         Ws = xlsapp.ActiveSheet
         Dim Codiceart As String = ""
         Dim Numriga As Integer = 0
@@ -111,6 +112,7 @@ Public Class frmlistiniimport
         xlsapp.Visible = False
         Wb.Activate()
         Ws = Wb.Worksheets.Item(1)
+        Ws.Activate()
         Ws = xlsapp.ActiveSheet
         Dim Codiceart As String = ""
         Dim Numriga As Integer = 0

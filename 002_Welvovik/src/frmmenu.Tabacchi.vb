@@ -69,8 +69,8 @@ Partial Public Class frmmenu
         objexcel.Visible = False
         objwb.Activate()
         ws = objwb.Worksheets(1)
-        ' The sheet that is read is the active sheet, which replaces the first-worksheet
-        ' assignment above.
+        ws.Activate()
+        ' Activating the first worksheet makes it the active sheet that is read.
         ws = objexcel.ActiveSheet
 
         Dim valore = ""

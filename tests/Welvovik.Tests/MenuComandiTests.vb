@@ -245,6 +245,26 @@ Public Class MenuComandiTests
         Assert.Equal(5.5D, CDec(Valore("select prezzo1 from magazz where codice='CMDTEST9'")))
     End Sub
 
+    ' Una riga con la colonna A piena e il codice (B) vuoto si salta; la riga dopo si importa.
+    <Fact>
+    Public Sub AggiornaTabacchiSaltaLaRigaSenzaCodice()
+        Dim xlsx = Path.Combine(Path.GetTempPath, "cmdtest-aggt-vuoto.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("aggt")
+            ws.Cell(4, 1).Value = "1"
+            ws.Cell(4, 3).Value = "senza codice"
+            ws.Cell(5, 1).Value = "2"
+            ws.Cell(5, 2).Value = "CMDTEST8"
+            ws.Cell(5, 3).Value = "trinciato cmd"
+            ws.Cell(5, 5).Value = 4
+            wb.SaveAs(xlsx)
+        End Using
+        Dim menu As New frmmenu
+        ConFile(menu.OpenFileDialog1, xlsx, Sub() ConMessaggi(Sub() menu.ViaFileToolStripMenuItem.PerformClick(), DialogResult.Yes))
+        menu.Dispose()
+        Assert.Equal("TRINCIATO CMD", Valore("select descrizione from magazz where codice='CMDTEST8'").ToString)
+    End Sub
+
     <Fact>
     Public Sub AssegnaBarcodeAgliArticoliSenza()
         Conn.Execute("update magazz set codicebarre='' where codice='CMDTEST1'")

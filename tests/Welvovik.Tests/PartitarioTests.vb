@@ -346,6 +346,36 @@ Public Class PartitarioTests
         Assert.Equal("91601", codcli)
     End Sub
 
+    ' Alla seconda attivazione del menu (dopo un dialogo) le scadenze restano a sinistra del calendario.
+    <Fact>
+    Public Sub ScadenzeRestanoAllaSecondaAttivazione()
+        Conn.Execute("insert into partitarioclienti (codcliente, tipo, data, scadenza, numdoc, tipodocumento, totaledoc, totale, nrata, note) values (91601,'C',curdate(),curdate(),'P/12','FATTURA',30,30,'1','')")
+        Dim menu As New frmmenu
+        ParametriPerPCObj.listascadenza = True
+        VediScad = True
+        Evento(menu, "OnActivated", EventArgs.Empty)
+        Evento(menu, "OnActivated", EventArgs.Empty)
+        Dim g = menu.grigliascadenze
+        Assert.True(g.RowCount > 0)
+        Assert.Equal(g.Location.X + g.Width, menu.DayView1.Left)
+        menu.Dispose()
+    End Sub
+
+    ' Dettaglio con lo scadenzario assegni vuoto (né clienti né fornitori): nessuna riga, nessun errore.
+    <Fact>
+    Public Sub AssegniSenzaRigheDettaglioNonSiFerma()
+        Dim menu As New frmmenu
+        Dim righe = Modale(Of frmcontassegnipart)(Sub() menu.ToolStripMenuItem45.PerformClick(),
+            Function(s)
+                s.chk_clienti.Checked = False
+                s.chk_fornitori.Checked = False
+                s.Button1.PerformClick()
+                Return s.griglia.RowCount
+            End Function)
+        menu.Dispose()
+        Assert.Equal(0, righe)
+    End Sub
+
     ' Aprire il partitario non cancella partite né documenti di un cliente (qui il 942).
     <Fact>
     Public Sub AperturaNonCancellaPartiteEDocumenti()

@@ -597,9 +597,9 @@ Public Class frmfatturaddt
                 If vendite.Fields("numero").Value = fatture.Fields("NumDoc").Value And vendite.Fields("lettera").Value = fatture.Fields("lettera").Value Then
                     vendite.Fields("numero").Value -= 1
                     vendite.Update()
-                    vendite.Close()
                     MsgBox("Decremento progressivo effettuato", MsgBoxStyle.Information)
                 End If
+                vendite.Close()
                 Me.griglia.Rows.Remove(Me.griglia.CurrentRow)
                 partitario.Open("select * from partitarioclienti where iddocumento=" & c, Conn, 3, 3)
                 If Not partitario.BOF Then

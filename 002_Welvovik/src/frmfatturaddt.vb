@@ -800,7 +800,7 @@ Public Class frmfatturaddt
         myordini.Update()
         myordini.Close()
 
-        myordini.Open("select * from ordini order by id desc LIMIT 1", Conn, 3, 3)
+        myordini.Open("select last_insert_id() as id", Conn, 3, 3)
         Dim idordine As Object = myordini.Fields("id").Value
         myordini.Close()
 

@@ -788,6 +788,7 @@ Public Class frmfatturaddt
 
         'Leggiamo il totale della mia fattura
         Dim totfat As Decimal = p.Totaleeuro.Text
+        p.Dispose()
 
         'Creiamo un documento di modifica, lo contabilizziamo ed aggiorniamo il documento originale
         myordini.Open("select * from ordini LIMIT 1", Conn, 3, 3)

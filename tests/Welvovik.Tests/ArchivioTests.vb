@@ -100,6 +100,37 @@ Public Class ArchivioTests
     End Sub
 
     <Fact>
+    Public Sub RiepilogoArticoliConLaGrigliaOrdinataPerData()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
+        ' ordinata per data la riga dei totali (senza id) viene prima
+        f.griglia.Sort(f.griglia.Columns("datadoc"), System.ComponentModel.ListSortDirection.Ascending)
+        Assert.Equal(0, CdblX(f.griglia.Rows(0).Cells(0).Value))
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        Dim righe As New List(Of String)
+        DocumentiTests.DalMenu(Of FrmElenco)(Sub() f.RiepilogoArticoliDeiDocumentiToolStripMenuItem.PerformClick(),
+            Sub(el) righe.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells("codice").Value))))
+        f.Close()
+        f.Dispose()
+        Assert.Equal({"FE1", "FE2", ""}, righe.ToArray)
+    End Sub
+
+    ' La colonna Incasso somma i pagamenti registrati sulle partite del documento.
+    <Fact>
+    Public Sub ArchivioMostraLIncassoDelDocumento()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("insert into partitarioclienti (codcliente, iddocumento, numdoc, totale) values (90301," & id & ",'42/T',35.40)")
+        Dim partita = Valore("select max(idnum) from partitarioclienti where iddocumento=" & id)
+        Conn.Execute("insert into partitarioclientipag (idpartita, importo) values (" & partita & ",10),(" & partita & ",5.50)")
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
+        Dim riga = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id)
+        Dim incasso = CDec(riga.Cells("Incasso").Value)
+        f.Close()
+        f.Dispose()
+        Assert.Equal(15.5D, incasso)
+    End Sub
+
+    <Fact>
     Public Sub NotaDiCreditoDaDocumentoPrecedente()
         Dim id = FatturaElettronicaTests.FatturaSalvata()
         Conn.Execute("delete from progressivi1 where tipo='IMMEDIATA'")

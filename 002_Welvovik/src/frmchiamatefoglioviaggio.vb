@@ -88,6 +88,7 @@ Public Class frmchiamatefoglioviaggio
                 l.Lista.Item(1, riga).Value = rs.Fields("Descrizione").Value
                 rs.MoveNext()
             Loop
+            rs.Close()
 
             ' The picker opens only when the table has at least one row. riga stays at -1 when the
             ' table is empty.
@@ -95,6 +96,7 @@ Public Class frmchiamatefoglioviaggio
                 l.Lista.RowCount = riga + 1
                 l.ShowDialog()
             End If
+            l.Dispose()
 
         End If
 
@@ -538,6 +540,7 @@ Public Class frmchiamatefoglioviaggio
             Loop
 
         End With
+        rs.Close()
 
     End Sub
 
@@ -579,7 +582,10 @@ Public Class frmchiamatefoglioviaggio
                 codice.Text = rs.Fields("codice").Value
                 quantità.Text = rs.Fields("quantità").Value
                 prezzou.Text = rs.Fields("prezzo_unitario").Value
+                sconto1.Text = Nulloto0(rs.Fields("sconto1").Value)
+                Sconto2.Text = Nulloto0(rs.Fields("sconto2").Value)
             End If
+            rs.Close()
         End If
     End Sub
 

@@ -69,11 +69,13 @@ Public Class frmchiamateintervento
                 f.Lista.Item(1, indice).Value = rs.Fields("Nominativo").Value
                 rs.MoveNext()
             Loop
+            rs.Close()
             ' The list opens only when at least one technician exists.
             If indice > -1 Then
                 f.Lista.RowCount = indice + 1
                 f.ShowDialog()
             End If
+            f.Dispose()
         End If
 
     End Sub
@@ -255,7 +257,7 @@ Public Class frmchiamateintervento
             ' This selects the combo entry whose id equals the stored idtipointervento. If none
             ' matches, the selection is left unchanged.
             For tipoindex = 0 To idtipointerventoitem.Count - 1
-                If idtipointerventoitem.Item(tipoindex) = rs("idtipoINTERVENTO").Value Then
+                If Not rs.BOF AndAlso idtipointerventoitem.Item(tipoindex) = rs("idtipoINTERVENTO").Value Then
                     idtipointervento.SelectedIndex = tipoindex
                     Exit For
                 End If
@@ -457,6 +459,7 @@ Public Class frmchiamateintervento
 
             rs1.Update()
             rs1.Close()
+            rs.Close()
             RiempiGriglia()
             ' Setting "-1" first makes the following "" a real change even when idriga was already
             ' empty. That change runs idriga_TextChanged, which clears the entry fields for the
@@ -562,6 +565,7 @@ Public Class frmchiamateintervento
 
             End While
         End With
+        rs.Close()
 
     End Sub
 
@@ -612,8 +616,11 @@ Public Class frmchiamateintervento
                 ' prezzo1 into prezzou. This line must stay after it so the price stored on the
                 ' row wins.
                 prezzou.Text = rs.Fields("prezzo_unitario").Value
+                sconto1.Text = Nulloto0(rs.Fields("sconto1").Value)
+                Sconto2.Text = Nulloto0(rs.Fields("sconto2").Value)
 
             End If
+            rs.Close()
         End If
 
 
@@ -629,6 +636,7 @@ Public Class frmchiamateintervento
             datachiamata.Text = rs("datachiamata").Value
 
         End If
+        rs.Close()
 
     End Sub
 

@@ -26,8 +26,8 @@ Public Class frmchiamatetecnici
     Public Sub RiempiGriglia()
         Dim Rec As New ADODB.Recordset ' Creazione Object
         Griglia.Visible = False
-        ' Rows are preallocated so cells can be written by index while reading; the count is cut
-        ' to the real number of records after the loop.
+        ' Rows are preallocated so cells can be written by index while reading, grown when more
+        ' records arrive; the count is cut to the real number of records after the loop.
         Griglia.RowCount = 10000
         Griglia.ColumnCount = 2
         Griglia.Columns(0).HeaderText = ""
@@ -40,6 +40,7 @@ Public Class frmchiamatetecnici
         Dim counter As Integer = -1
         Do Until Rec.EOF
             counter = counter + 1
+            If counter >= Griglia.RowCount Then Griglia.RowCount = counter + 1
             Griglia.Item(0, counter).Value = Rec.Fields("id").Value
             Griglia.Item(1, counter).Value = Rec.Fields("Nominativo").Value
 

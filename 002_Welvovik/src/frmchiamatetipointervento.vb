@@ -41,8 +41,8 @@ Public Class frmchiamatetipointervento
         Dim I As Integer
 
         Griglia.Visible = False
-        ' Rows are written into these 10000 pre-created rows, so the table must hold no more than
-        ' 10000 records.
+        ' Rows are written into these 10000 pre-created rows, and the grid grows when the table
+        ' holds more records.
         Griglia.RowCount = 10000
         Griglia.ColumnCount = 2
 
@@ -55,6 +55,7 @@ Public Class frmchiamatetipointervento
         I = -1
         Do While Not R.EOF
             I = I + 1
+            If I >= Griglia.RowCount Then Griglia.RowCount = I + 1
             Griglia.Item(0, I).Value = R.Fields("id").Value
             Griglia.Item(1, I).Value = R.Fields("descrizione").Value
             R.MoveNext()

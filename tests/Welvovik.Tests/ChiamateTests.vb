@@ -244,4 +244,72 @@ Public Class ChiamateTests
         Assert.NotNull(Valore("select id from tipointerventi where descrizione='Collaudo prova'"))
         ti.Close()
     End Sub
+
+    <Fact>
+    Public Sub AltraChiamataDelloStessoClienteNonTieneLeSpunteEUnIdSenzaChiamataNonSiBlocca()
+        Conn.Execute("delete from apparecchi where idcliente=" & CodiceCliente)
+        Conn.Execute("insert into apparecchi (idcliente,tipoapparecchio,Marca,modello) values (" & CodiceCliente & ",'Caldaia','Baxi','Luna')")
+        Dim idA = Chiamata("Con apparecchio", "09:00")
+        Dim idB = Chiamata("Senza apparecchio", "10:00")
+        Conn.Execute("update chiamate set statochiamata=0 where id in (" & idA & "," & idB & ")")
+        Conn.Execute("insert into chiamateapparecchi (idchiamata,idapparecchio,attivo) values (" & idA & "," & Valore("select max(id) from apparecchi") & ",true)")
+
+        Dim f As New frmchiamate
+        f.id.Text = idA
+        Assert.True(f.apparecchi.GetItemChecked(0))
+        f.id.Text = idB
+        Assert.False(f.apparecchi.GetItemChecked(0))
+        ' Un id scritto cifra per cifra passa da numeri senza chiamata
+        f.id.Text = idB & "99"
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnGiornoDiUnAltraSettimanaNelCalendarioNeMostraGliAppuntamenti()
+        Dim id = Chiamata("Settimana dopo", "11:00")
+        Conn.Execute("update chiamate set dataappuntamento=date_add(curdate(), interval 10 day) where id=" & id)
+        Dim h As New frmchiamatehome
+        h.Show()
+        ' Sotto Mono la griglia rifatta da RiempiChiamate (ColumnCount = 0) non regge una cella corrente
+        h.griglia.CurrentCell = Nothing
+        CType(h.Controls.Find("monthCalendar1", True)(0), MonthCalendar).SetDate(Today.AddDays(10))
+        Dim args As New Calendar.ResolveAppointmentsEventArgs(Today.AddDays(10), Today.AddDays(17))
+        h.GetType.GetMethod("DayView1_ResolveAppointments", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(h, {h.DayView1, args})
+        h.Close()
+        Assert.Contains(id, args.Appointments.Select(Function(a) a.Id))
+    End Sub
+
+    <Fact>
+    Public Sub RigaRiapertaEConfermataTieneGliSconti()
+        Conn.Execute("delete from magazz where Codice='CHIAM03'")
+        Conn.Execute("insert into magazz (Codice,Descrizione,Prezzo1,UM1,CodiceIva) values ('CHIAM03','Raccordo',4,'PZ',22)")
+
+        Dim i As New frmchiamateintervento
+        i.Show()
+        i.codice.Text = "CHIAM03"
+        i.quantità.Text = "1"
+        i.sconto1.Text = "10"
+        i.Sconto2.Text = "5"
+        i.btn_ok.PerformClick()
+        i.idriga.Text = i.griglia.Item("id", 0).Value
+        i.btn_ok.PerformClick()
+        Dim rigaI = i.griglia.Item("id", 0).Value
+        i.Close()
+        Assert.Equal(10D, CDec(Valore("select sconto1 from chiamateinterventidett where id=" & rigaI)))
+        Assert.Equal(5D, CDec(Valore("select sconto2 from chiamateinterventidett where id=" & rigaI)))
+
+        Dim v As New frmchiamatefoglioviaggio
+        v.Show()
+        v.codice.Text = "CHIAM03"
+        v.quantità.Text = "1"
+        v.sconto1.Text = "10"
+        v.Sconto2.Text = "5"
+        v.btn_ok.PerformClick()
+        v.idriga.Text = v.griglia.Item("id", 0).Value
+        v.btn_ok.PerformClick()
+        Dim rigaV = v.griglia.Item("id", 0).Value
+        v.Close()
+        Assert.Equal(10D, CDec(Valore("select sconto1 from fogliviaggiodett where id=" & rigaV)))
+        Assert.Equal(5D, CDec(Valore("select sconto2 from fogliviaggiodett where id=" & rigaV)))
+    End Sub
 End Class

@@ -104,6 +104,7 @@ Public Class frmchiamatehome
         Dim rs As New ADODB.Recordset
         With griglia
 
+            .CurrentCell = Nothing
             .ColumnCount = 0
             .Rows.Clear()
             .Columns.Add("id", "id")

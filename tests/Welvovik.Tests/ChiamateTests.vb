@@ -270,8 +270,6 @@ Public Class ChiamateTests
         Conn.Execute("update chiamate set dataappuntamento=date_add(curdate(), interval 10 day) where id=" & id)
         Dim h As New frmchiamatehome
         h.Show()
-        ' Sotto Mono la griglia rifatta da RiempiChiamate (ColumnCount = 0) non regge una cella corrente
-        h.griglia.CurrentCell = Nothing
         CType(h.Controls.Find("monthCalendar1", True)(0), MonthCalendar).SetDate(Today.AddDays(10))
         Dim args As New Calendar.ResolveAppointmentsEventArgs(Today.AddDays(10), Today.AddDays(17))
         h.GetType.GetMethod("DayView1_ResolveAppointments", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(h, {h.DayView1, args})

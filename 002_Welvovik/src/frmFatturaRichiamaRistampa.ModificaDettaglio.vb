@@ -206,9 +206,9 @@ Partial Public Class frmFatturaRichiamaRistampa
                 End If
                 ' When no row is current, the new amount is shown on the first grid row.
                 If griglia.CurrentRow Is Nothing Then
-                    griglia.Rows(0).Cells("NettoDaPagare").Value = Format(DIF, SFormato)
+                    griglia.Rows(0).Cells("NettoDaPagare").Value = DIF
                 Else
-                    griglia.CurrentRow.Cells("NettoDaPagare").Value = Format(DIF, SFormato)
+                    griglia.CurrentRow.Cells("NettoDaPagare").Value = DIF
                 End If
                 ' Staged rows are removed once the edit is finished.
                 Conn.Execute("delete  from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & 77)

@@ -281,6 +281,7 @@ Public Class FrmProtocollo100
                 i = 0
 
                 While Not rs.EOF
+                    If i >= .RowCount Then .RowCount = i + 1
                     .Item(0, i).Value = rs.Fields("id").Value
                     .Item(1, i).Value = NullotoVuoto(rs.Fields("oggetto").Value)
                     i = i + 1

@@ -144,6 +144,7 @@ Public Class frmProtocolloRicerca
             Dim Rg As Integer = -1
             Do While Not RsF.EOF
                 Rg = Rg + 1
+                If Rg + 4 >= Gr.RowCount Then Gr.RowCount = Rg + 5
                 Gr(0, Rg).Value = RsF.Fields("id").Value
                 Gr(1, Rg).Value = RsF.Fields("Progressivo").Value
                 Gr(2, Rg).Value = FormatoData(RsF.Fields("data").Value)

@@ -152,6 +152,7 @@ Public Class frmBanche
             Dim indice As Short = -1
             Do While rs.EOF = False
                 indice = indice + 1
+                If indice >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = indice + 1
                 FrmListaGen.Lista.Item(0, indice).Value = rs.Fields(primo).Value
                 rs.MoveNext()
             Loop

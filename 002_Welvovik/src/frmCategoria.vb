@@ -175,6 +175,7 @@ Public Class frmCategoria
             Px = -1
             Do While Not Rs.EOF
                 Px = Px + 1
+                If Px >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = Px + 1
                 FrmListaGen.Lista.Item(0, Px).Value = Rs.Fields(Campo).Value
                 Rs.MoveNext()
             Loop

@@ -148,6 +148,7 @@ Public Class frmContCentro
                 Dim i1 As Int16 = -1
                 Do Until rs.EOF
                     i1 += 1
+                    If i1 >= .RowCount Then .RowCount = i1 + 1
                     .Item(0, i1).Value = rs.Fields(NomeCampo).Value
                     rs.MoveNext()
                 Loop

@@ -267,6 +267,7 @@ Public Class frmGestioneCassa
             Dim indice As Short = -1
             While Not mydatareader.EOF
                 indice = indice + 1
+                If indice >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = indice + 1
                 FrmListaGen.Lista.Item(0, indice).Value = mydatareader.Fields(campo).Value
                 mydatareader.MoveNext()
             End While

@@ -217,6 +217,7 @@ Public Class frmMagazzinoAnagrafica
         i = -1
         Do While Not MyRecordset.EOF
             i += 1
+            If i >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = i + 1
             FrmListaGen.Lista(0, i).Value = MyRecordset.Fields(codcat).Value
             MyRecordset.MoveNext()
         Loop

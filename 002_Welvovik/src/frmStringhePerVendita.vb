@@ -181,6 +181,7 @@ Public Class frmStringhePerVendita
             k = -1
             Do Until rec.EOF
                 k = k + 1
+                If k >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = k + 1
                 FrmListaGen.Lista.Item(0, k).Value = rec.Fields(MyCampo).Value
                 rec.MoveNext()
             Loop

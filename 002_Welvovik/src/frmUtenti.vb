@@ -77,6 +77,7 @@ Public Class frmUtenti
         i = -1
         Do Until rs.EOF
             i = i + 1
+            If i >= Griglia.RowCount Then Griglia.RowCount = i + 1
             Griglia.Item(0, i).Value = rs.Fields("id").Value
             Griglia.Item(1, i).Value = rs.Fields("nomeutente").Value
             Griglia.Item(2, i).Value = mylibreria.RC4(rs.Fields("password").Value.ToString(), "Welvovik")
@@ -188,6 +189,7 @@ Public Class frmUtenti
             Dim i As Short = -1
             Do Until rs.EOF
                 i = i + 1
+                If i >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = i + 1
                 FrmListaGen.Lista.Item(0, i).Value = rs.Fields(campo).Value
                 rs.MoveNext()
             Loop

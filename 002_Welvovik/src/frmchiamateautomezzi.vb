@@ -218,6 +218,7 @@ Public Class frmchiamateautomezzi
 
                 Do While Not rs.EOF
                     i = i + 1
+                    If i >= .Lista.RowCount Then .Lista.RowCount = i + 1
                     .Lista(0, i).Value = rs.Fields(campo).Value
                     rs.MoveNext()
                 Loop

@@ -193,6 +193,7 @@ Public Class frmchiamatetecnici
             Dim Counter As Int16 = -1
             Do Until rsc.EOF
                 Counter += 1
+                If Counter >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = Counter + 1
                 FrmListaGen.Lista.Item(0, Counter).Value = rsc.Fields(campo).Value
                 rsc.MoveNext()
             Loop

@@ -203,6 +203,7 @@ Public Class frmchiamatetipointervento
             Dim i As Short = -1
             Do While Not rs.EOF
                 i += 1
+                If i >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = i + 1
                 FrmListaGen.Lista.Item(0, i).Value = rs.Fields(Campo).Value
 
                 rs.MoveNext()

@@ -208,7 +208,8 @@ Public Class frmcontassegnipart
             rs.Open(ComandoSql("select distinct(" + nomecampo + ") from " + nometabella + " where " + nomecampo + " like ?  order by " + nomecampo, ActControl.Text + "%"), Type.Missing, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             ricerca.Text = "Elenco voci"
             ricerca.Lista.ColumnCount = 1
-            ' The list is sized at 1000 rows, then trimmed to the rows actually found.
+            ' The list is sized at 1000 rows, grown when more are found, then trimmed to the rows
+            ' actually found.
             ricerca.Lista.RowCount = 1000
             ricerca.Lista.Columns(0).HeaderText = nomecampo
             ricerca.Lista.Columns(0).Width = FrmListaGen.Lista.Width
@@ -217,6 +218,7 @@ Public Class frmcontassegnipart
             Dim nriga As Int16 : nriga = -1
             Do Until rs.EOF
                 nriga = nriga + 1
+                If nriga >= ricerca.Lista.RowCount Then ricerca.Lista.RowCount = nriga + 1
                 ricerca.Lista(0, nriga).Value = rs.Fields(nomecampo).Value
                 rs.MoveNext()
             Loop

@@ -191,6 +191,7 @@ Public Class frmcontcausali
         i = -1
         Do While Not Rs_Diz.EOF
             i += 1
+            If i >= x.Lista.RowCount Then x.Lista.RowCount = i + 1
             x.Lista(0, i).Value = Rs_Diz.Fields(campo).Value
             Rs_Diz.MoveNext()
         Loop

@@ -26,8 +26,8 @@ Partial Public Class frmcontricerca
             .Columns("dare").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("avere").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Columns("separatore").DefaultCellStyle.BackColor = Color.Red
-            ' The row count is fixed in advance because cells are written by index. An index at
-            ' 5000 or above is out of range.
+            ' The row count is set in advance because cells are written by index; the loops below
+            ' grow it when more accounts arrive.
             .RowCount = 5000
 
             ' Column headers are hidden, so row 1 acts as the header and row 0 stays empty.
@@ -54,6 +54,8 @@ Partial Public Class frmcontricerca
         ' 3, 3 open a static cursor with optimistic locking.
         rs.Open("select * from ContPiano where right(codice,3)='000' and sezionebilancio='P'", Conn, 3, 3)
         While rs.EOF = False
+            ' Room is kept for this row and the totals and header rows written after the loop.
+            If Math.Max(i, y) + 10 >= Grid.RowCount Then Grid.RowCount += 5000
 
 
             ' Only master accounts whose code ends in 000 are read here. Each one sums every
@@ -143,6 +145,7 @@ Partial Public Class frmcontricerca
 
         rs.Open("select * from ContPiano where right(codice,3)='000' and sezionebilancio='E'", Conn, 3, 3)
         While rs.EOF = False
+            If Math.Max(i, y) + 10 >= Grid.RowCount Then Grid.RowCount += 5000
 
             Dim codice As String = Strings.Left(rs.Fields("Codice").Value, 4)
             Dim Sql As String = "select sum(importodare) as td,sum(importoavere) as ta from contregistrazionidett "

@@ -35,8 +35,8 @@ Public Class frmgestionecassanewtipo
         Dim Conta As Integer
         Griglia.Visible = False
         With Griglia
-            ' 10000 is the most rows this fill can hold; RowCount is cut down to the real count
-            ' afterwards.
+            ' 10000 rows are made in advance and grown when more records arrive; RowCount is cut
+            ' down to the real count afterwards.
             .RowCount = 10000
             .ColumnCount = 4
             .Columns(0).HeaderText = ""
@@ -51,6 +51,7 @@ Public Class frmgestionecassanewtipo
         Conta = -1
         Do While Not rs.EOF
             Conta = Conta + 1
+            If Conta >= Griglia.RowCount Then Griglia.RowCount = Conta + 1
             Griglia.Item(0, Conta).Value = rs.Fields("id").Value
             Griglia.Item(1, Conta).Value = rs.Fields("descrizione").Value
             Griglia.Item(2, Conta).Value = rs.Fields("segno").Value
@@ -211,6 +212,7 @@ Public Class frmgestionecassanewtipo
             Conta = -1
             Do While Not rs.EOF
                 Conta = Conta + 1
+                If Conta >= FrmListaGen.Lista.RowCount Then FrmListaGen.Lista.RowCount = Conta + 1
                 FrmListaGen.Lista.Item(0, Conta).Value = rs.Fields(NomeCampo).Value
                 rs.MoveNext()
             Loop

@@ -546,8 +546,8 @@ Public Class frmpreenzedipendenti
             rec.Open("select distinct(" & campo & ") from " & tabella & " order by " & campo, Conn, 3, 3)
             My.Forms.FrmListaGen.Text = "Elenco voci"
             My.Forms.FrmListaGen.Lista.ColumnCount = 1
-            ' Room is made for at most 1000 distinct values. RowCount is trimmed afterwards to the
-            ' number actually read.
+            ' Room is made for 1000 distinct values and grown when more are read. RowCount is
+            ' trimmed afterwards to the number actually read.
             My.Forms.FrmListaGen.Lista.RowCount = 1000
             My.Forms.FrmListaGen.Lista.Columns(0).HeaderText = campo
             My.Forms.FrmListaGen.Lista.Columns(0).Width = My.Forms.FrmListaGen.Width
@@ -555,6 +555,7 @@ Public Class frmpreenzedipendenti
             Dim riga As Short = -1
             Do While Not rec.EOF
                 riga = riga + 1
+                If riga >= My.Forms.FrmListaGen.Lista.RowCount Then My.Forms.FrmListaGen.Lista.RowCount = riga + 1
                 My.Forms.FrmListaGen.Lista(0, riga).Value = rec.Fields(campo).Value
                 rec.MoveNext()
             Loop

@@ -151,9 +151,7 @@ namespace Microsoft.Office.Interop.Word
                     int da = 0;
                     while (true)
                     {
-                        var testi = par.Descendants<W.Text>().ToList();
-                        string tutto = string.Concat(testi.Select(t => t.Text));
-                        int pos = tutto.IndexOf(cerca, da, confronto);
+                        int pos = Testo(par).IndexOf(cerca, da, confronto);
                         if (pos < 0) break;
                         Scrivi(par, pos, pos + cerca.Length, nuovo);
                         da = pos + nuovo.Length;

@@ -40,7 +40,7 @@ Public Class ClassiVarie
         Using DB As New Welvovik0.DBWelvovik
             Dim LIdDelete As New List(Of Integer)
             Dim LCodiciVisti As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-            rs.Open("select * from magazz", Conn, 3, 3)
+            rs.Open("select * from magazz", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             Do Until rs.EOF
                 ' The static snapshot still shows a code that an earlier row has already cleared
                 ' from this one, so a code seen before is treated as blank.
@@ -49,7 +49,7 @@ Public Class ClassiVarie
                 If Trim(CodiceRiga) <> "" Then
                     LCodiciVisti.Add(Trim(CodiceRiga))
                     Conn.Execute("update magazz set codicebarre='' where codicebarre='" & Rp(rs("codicebarre").Value) & "' and id<>" & rs("id").Value)
-                    rs2.Open("select * from articolibarre where idarticolo=" & rs("id").Value & " and codicebarre='" & Rp(rs("codicebarre").Value) & "'", Conn, 3, 3)
+                    rs2.Open("select * from articolibarre where idarticolo=" & rs("id").Value & " and codicebarre='" & Rp(rs("codicebarre").Value) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                     ' A freshly opened recordset at BOF is empty, so the article has no row for
                     ' its own barcode. Rows of other articles with that code are deleted before
                     ' the new principal row is added.
@@ -67,7 +67,7 @@ Public Class ClassiVarie
                 End If
                 ' This runs for blank barcodes too. Only the first row of another article with the
                 ' same code is queued here; the grouped pass below handles any further duplicates.
-                rs2.Open("Select * from articolibarre where idarticolo<>" & rs("id").Value & " and codicebarre='" & Rp(CodiceRiga) & "'", Conn, 3, 3)
+                rs2.Open("Select * from articolibarre where idarticolo<>" & rs("id").Value & " and codicebarre='" & Rp(CodiceRiga) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If Not rs2.EOF Then
                     LIdDelete.Add(rs2("id").Value)
                 End If
@@ -746,10 +746,10 @@ Public Class ClassiVarie
                 Conn.Execute("alter table parametrigenerali  add column giustificanumerifattura bit(1) Default 0")
                 ' Parametri is reopened so the newly added field can be read in the loop below.
                 Parametri.Close()
-                Parametri.Open("Select * from parametrigenerali  order by id   limit 1", Conn, 3, 3)
+                Parametri.Open("Select * from parametrigenerali  order by id   limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             End If
             Conn.Execute("alter table fatturedati  add column nfattura_completo varchar(50) Default ''")
-            rs.Open("Select * from fatturedati", Conn, 3, 3)
+            rs.Open("Select * from fatturedati", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             Do While Not rs.EOF
                 If Parametri.Fields("giustificanumerifattura").Value Then
                     ' With justification, the letter without slashes comes first, followed by

@@ -8,7 +8,7 @@ Public Class FRMprestashop
         Try
             Dim iniFile() As String = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath & "\assets\prestashop.ini")
             ConnMysql = New ConnectionClass
-            ConnMysql.CursorLocation = 3
+            ConnMysql.CursorLocation = CursorLocationEnum.adUseClient
             ConnMysql.Open("driver={MySQL ODBC 5.1 Driver};server=" & LeggiFileIni(iniFile, "server_mysql") & ";user=" & LeggiFileIni(iniFile, "userName_mysql") & ";database=" & LeggiFileIni(iniFile, "DatabaseName_mysql") & ";port=3306;password=" & LeggiFileIni(iniFile, "password_mysql"))
             Return "OK"
         Catch ex As Exception

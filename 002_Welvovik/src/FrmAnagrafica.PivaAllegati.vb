@@ -225,7 +225,7 @@ Partial Public Class FrmAnagrafica
 
         ' When no record matches, for example on a row with no id yet, a new one is added.
         ' Otherwise the existing one is updated.
-        Rs1.Open("select * from documentiallegati where id=" & CdblX(elencoaccount.CurrentRow.Cells("id").Value) & " and tabellacollegata='" & MyTabella & "'", Conn, 3, 3)
+        Rs1.Open("select * from documentiallegati where id=" & CdblX(elencoaccount.CurrentRow.Cells("id").Value) & " and tabellacollegata='" & MyTabella & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Rs1.BOF = True Then
             trovato = True
             Rs1.AddNew()
@@ -249,7 +249,7 @@ Partial Public Class FrmAnagrafica
         Rs1.Close()
         If CdblX(elencoaccount.CurrentRow.Cells("id").Value) = 0 Then
             ' The id is read back from the record just added on this connection.
-            Rs1.Open("select last_insert_id() as id", Conn, 3, 3)
+            Rs1.Open("select last_insert_id() as id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             elencoaccount.CurrentRow.Cells("id").Value = Rs1.Fields("id").Value
             Rs1.Close()
         End If
@@ -287,7 +287,7 @@ Partial Public Class FrmAnagrafica
         sql = sql & " where (idprimario=" & CdblX(id.Text) & " or idprimario=" & IdentificativoPc * (-1) & ")"
         sql = sql & " and tabellacollegata='" & MyTabella & "'"
         sql = sql & " order by  id"
-        Rs1.Open(sql, Conn, 3, 3)
+        Rs1.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim riga As Integer = -1
         With Rs1
             Do Until .EOF
@@ -365,7 +365,7 @@ Partial Public Class FrmAnagrafica
         For Each File As String In MyDroppedFiles
             If Not System.IO.File.Exists(File) Then Continue For
             Dim rs1 As New ADODB.Recordset
-            rs1.Open("select * from documentiallegati", Conn, 3, 3)
+            rs1.Open("select * from documentiallegati", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim trovato As Boolean = True
             rs1.AddNew()
             idpri = CdblX(id.Text)
@@ -377,7 +377,7 @@ Partial Public Class FrmAnagrafica
             rs1.Update()
             rs1.Close()
 
-            rs1.Open("select last_insert_id() as id", Conn, 3, 3)
+            rs1.Open("select last_insert_id() as id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim iddocumentiallegati As Object = rs1.Fields("id").Value
             rs1.Close()
 
@@ -457,7 +457,7 @@ Partial Public Class FrmAnagrafica
         Cmd.CommandText = "select * from contpiano where codice=?"
         ' The size is the text length plus one, so an empty code still gets a size of 1.
         Cmd.Parameters.Append(Cmd.CreateParameter("codice", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Len(ContoCostoPD.Text) + 1, ContoCostoPD.Text))
-        Rs.Open(Cmd, , 3, 3)
+        Rs.Open(Cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' The first matching account supplies the description. No match clears it.
         If Rs.BOF = False Then
             descrizioneContoCostoPD.Text = Trim(Rs.Fields("Descrizione").Value)

@@ -20,7 +20,7 @@ Partial Public Class FrmArticolo
             Do
                 x += 1
                 valore = mylibreria.giust(x, "0", 5)
-                rs.Open("select * from magazz where codice='" & mylibreria.Rp(valore) & "'", Conn, 3, 3)
+                rs.Open("select * from magazz where codice='" & mylibreria.Rp(valore) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If rs.BOF Then
                     Codice.Text = valore
                     rs.Close()
@@ -44,7 +44,7 @@ Partial Public Class FrmArticolo
         Next
         barra = barra & CheckBar(barra)
 
-        rs.Open("select * from magazz where Codicebarre='" & mylibreria.Rp(barra) & "'", Conn, 3, 3)
+        rs.Open("select * from magazz where Codicebarre='" & mylibreria.Rp(barra) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rs.BOF Then
             CodiceBarre.Text = barra
         End If
@@ -62,7 +62,7 @@ Partial Public Class FrmArticolo
     Private Sub codiceIva_TextChanged_1(sender As Object, e As EventArgs)
         Dim rs As New Recordset
         descrIva.Text = ""
-        rs.Open("select * from tab_iva where codice=" & CdblX(codiceIva.Text), Conn, 3, 3)
+        rs.Open("select * from tab_iva where codice=" & CdblX(codiceIva.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.EOF Then
             descrIva.Text = rs!descrizione
         End If
@@ -137,7 +137,7 @@ Partial Public Class FrmArticolo
         Dim rs As New Recordset
         If CodiceBarre.Text = "" Then Exit Sub
         ' The current article is excluded, so its own barcode is not reported as a duplicate.
-        rs.Open("select * from magazz where id<>" & CdblX(id.Text) & " and  CodiceBarre='" & mylibreria.Rp(CodiceBarre.Text) & "'", Conn, 3, 3)
+        rs.Open("select * from magazz where id<>" & CdblX(id.Text) & " and  CodiceBarre='" & mylibreria.Rp(CodiceBarre.Text) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             MsgBox("Codice articolo già utilizzato" & vbCrLf & rs!descrizione, MsgBoxStyle.Critical)
             CodiceBarre.Focus()
@@ -146,7 +146,7 @@ Partial Public Class FrmArticolo
             ' Alternative barcodes are checked too. A null descrizione from the left join means
             ' the owning article row no longer exists, so that leftover row is deleted, but the
             ' message is still shown.
-            rs.Open("select magazz.descrizione,articolibarre.id from articolibarre left join magazz on magazz.id=articolibarre.idarticolo where idarticolo<>" & CdblX(id.Text) & " and  articolibarre.CodiceBarre='" & mylibreria.Rp(CodiceBarre.Text) & "'", Conn, 3, 3)
+            rs.Open("select magazz.descrizione,articolibarre.id from articolibarre left join magazz on magazz.id=articolibarre.idarticolo where idarticolo<>" & CdblX(id.Text) & " and  articolibarre.CodiceBarre='" & mylibreria.Rp(CodiceBarre.Text) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If Not rs.BOF Then
                 If IsDBNull(rs!descrizione) Then
                     Conn.Execute("Delete From articolibarre where ID=" & rs!id)
@@ -172,7 +172,7 @@ Partial Public Class FrmArticolo
         Dim rs As New Recordset
         IdClienteModifica(sender, ragioneCli)
         ragioneCli.Text = ""
-        rs.Open("select * from clienti where codice=" & CdblX(sender.text), Conn, 3, 3)
+        rs.Open("select * from clienti where codice=" & CdblX(sender.text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             ' Shows the customer's name followed by its two discounts, for example "(10+5)".
             ragioneCli.Text = rs!ragione & " (" & rs!sconto1 & "+" & rs!sconto2 & ")"
@@ -203,7 +203,7 @@ Partial Public Class FrmArticolo
     Private Sub categoria_TextChanged(sender As Object, e As EventArgs) Handles categoria.TextChanged
         categoria_desc.Text = ""
         Dim rs As New Recordset
-        rs.Open("Select * from categoria where codice='" & mylibreria.Rp(categoria.Text) & "'", Conn, 3, 3)
+        rs.Open("Select * from categoria where codice='" & mylibreria.Rp(categoria.Text) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.EOF Then
             categoria_desc.Text = rs!Descrizione
         End If
@@ -237,7 +237,7 @@ Partial Public Class FrmArticolo
             ' one. After 99999 it moves on to six-character codes starting with 1 (100001 to
             ' 199999), then to those starting with 2 (200001 to 299999). Past 299999 Codice stays
             ' empty.
-            rs.Open("select codice from magazz where codice REGEXP '[0-9]+' and  LENGTH(codice)=5 order by cast(codice as UNSIGNED) desc limit 1", Conn, 3, 3)
+            rs.Open("select codice from magazz where codice REGEXP '[0-9]+' and  LENGTH(codice)=5 order by cast(codice as UNSIGNED) desc limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If rs.BOF Then
                 Codice.Text = "00001"
             Else
@@ -245,7 +245,7 @@ Partial Public Class FrmArticolo
                     Codice.Text = mylibreria.giust(Val(rs!codice) + 1, "0", 5)
                 Else 'recuperotutti gli articolini a 6  di cui il primo è 1 e ne trovo l'ultimo disponibile
 
-                    rsc.Open("select codice from magazz where codice REGEXP '[0-9]+' and  LENGTH(codice)=6 and codice like '1%' order by cast(codice as UNSIGNED) desc limit 1", Conn, 3, 3)
+                    rsc.Open("select codice from magazz where codice REGEXP '[0-9]+' and  LENGTH(codice)=6 and codice like '1%' order by cast(codice as UNSIGNED) desc limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                     If rsc.BOF Then
                         Codice.Text = "100001"
@@ -256,7 +256,7 @@ Partial Public Class FrmArticolo
 
                         Else
 
-                            subart2.Open("select codice from magazz where codice REGEXP '[0-9]+' and  LENGTH(codice)=6 and codice like '2%' order by cast(codice as UNSIGNED) desc limit 1", Conn, 3, 3)
+                            subart2.Open("select codice from magazz where codice REGEXP '[0-9]+' and  LENGTH(codice)=6 and codice like '2%' order by cast(codice as UNSIGNED) desc limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                             If subart2.BOF Then
                                 Codice.Text = "200001"
@@ -286,7 +286,7 @@ Partial Public Class FrmArticolo
         ' characters long, so this block does not run.
         If Codice.Text.Length = 2 And IsNumeric(Codice.Text) Then
 
-            rs.Open("select * from magazz where codice like '" & mylibreria.Rp(Codice.Text) & "%' and codice REGEXP '[0-9]+' and  LENGTH(codice)=5 order by cast(codice as UNSIGNED) desc limit 1", Conn, 3, 3)
+            rs.Open("select * from magazz where codice like '" & mylibreria.Rp(Codice.Text) & "%' and codice REGEXP '[0-9]+' and  LENGTH(codice)=5 order by cast(codice as UNSIGNED) desc limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If rs.BOF Then
                 ' With no code matching the prefix, the result is "00001", whatever the prefix
                 ' was.
@@ -302,7 +302,7 @@ Partial Public Class FrmArticolo
                     Do
                         x += 1
                         valore = mylibreria.giust(x, "0", 5)
-                        rsc.Open("select * from magazz where codice='" & mylibreria.Rp(valore) & "'", Conn, 3, 3)
+                        rsc.Open("select * from magazz where codice='" & mylibreria.Rp(valore) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                         If rsc.BOF Then
                             Codice.Text = valore
                             rsc.Close()
@@ -334,7 +334,7 @@ Partial Public Class FrmArticolo
         barra = barra & CheckBar(barra)
         ' An existing barcode is never overwritten here. If the generated one is already in
         ' magazz, CodiceBarre keeps its previous text.
-        rs.Open("select * from magazz where Codicebarre='" & mylibreria.Rp(barra) & "'", Conn, 3, 3)
+        rs.Open("select * from magazz where Codicebarre='" & mylibreria.Rp(barra) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rs.BOF Then
             CodiceBarre.Text = barra
         End If
@@ -423,7 +423,7 @@ Partial Public Class FrmArticolo
 
     Private Sub Codice_LostFocus(sender As Object, e As EventArgs) Handles Codice.LostFocus
         Dim rs As New Recordset
-        rs.Open("select * from magazz where   codice='" & mylibreria.Rp(Codice.Text) & "'", Conn, 3, 3)
+        rs.Open("select * from magazz where   codice='" & mylibreria.Rp(Codice.Text) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             ' A match on the article's own id is accepted, so reopening a saved article raises no
             ' warning.

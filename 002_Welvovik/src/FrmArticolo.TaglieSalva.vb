@@ -14,7 +14,7 @@ Partial Public Class FrmArticolo
         grigliataglie.Columns.Add("quantita", "Quantità")
         grigliataglie.Columns.Add("codicebarre", "Codice barre")
         grigliataglie.Columns("id").Visible = False
-        rs.Open("select * from magazztaglie where idarticolo=" & CdblX(id.Text) & " order by riga", Conn, 3, 3)
+        rs.Open("select * from magazztaglie where idarticolo=" & CdblX(id.Text) & " order by riga", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             grigliataglie.Rows.Add(rs("id").Value, rs("taglia").Value, rs("colore").Value, rs("quantita").Value, rs("codicebarre").Value)
             rs.MoveNext()
@@ -33,7 +33,7 @@ Partial Public Class FrmArticolo
         grigliaarticolicollegati.Columns.Add("codice", "Codice")
         grigliaarticolicollegati.Columns.Add("descrizione", "Descrizione")
         grigliaarticolicollegati.Columns("id").Visible = False
-        rs.Open("select magazzarticolicollegati.id,magazzarticolicollegati.codice,magazz.descrizione from magazzarticolicollegati left join magazz on magazz.codice=magazzarticolicollegati.codice where magazzarticolicollegati.idarticolo=" & CdblX(id.Text) & " order by magazzarticolicollegati.id", Conn, 3, 3)
+        rs.Open("select magazzarticolicollegati.id,magazzarticolicollegati.codice,magazz.descrizione from magazzarticolicollegati left join magazz on magazz.codice=magazzarticolicollegati.codice where magazzarticolicollegati.idarticolo=" & CdblX(id.Text) & " order by magazzarticolicollegati.id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             grigliaarticolicollegati.Rows.Add(rs("id").Value, rs("codice").Value, rs("descrizione").Value.ToString)
             rs.MoveNext()

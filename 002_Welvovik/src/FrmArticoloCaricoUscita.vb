@@ -24,9 +24,9 @@ Public Class FrmArticoloCaricoUscita
         Dim rsm As New ADODB.Recordset
         ' Prefills the supplier from the first staging line's article. A non-zero active client on
         ' the calling form takes precedence.
-        rOrdNome.Open("select * from vendite where tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & SottocassaCn & " order by idpos", Conn, 3, 3)
+        rOrdNome.Open("select * from vendite where tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & SottocassaCn & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rOrdNome.BOF = False Then
-            rsm.Open("select * from magazz  where codice='" & Rp(NullotoVuoto(rOrdNome!codice)) & "'", Conn, 3, 3)
+            rsm.Open("select * from magazz  where codice='" & Rp(NullotoVuoto(rOrdNome!codice)) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If rsm.BOF = False Then
                 idanagrafica.Text = rsm!codfornitore
             End If
@@ -42,7 +42,7 @@ Public Class FrmArticoloCaricoUscita
     End Sub
     Private Sub btn_schedaCliente_Click(sender As Object, e As EventArgs) Handles btn_schedaCliente.Click
         Dim r As New ADODB.Recordset
-        r.Open("select * from clienti where codice=" & CdblX(idanagrafica.Text), Conn, 3, 3)
+        r.Open("select * from clienti where codice=" & CdblX(idanagrafica.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If r.BOF = False Then
             Dim fr As New FrmAnagrafica
             fr.codice.Text = idanagrafica.Text
@@ -73,7 +73,7 @@ Public Class FrmArticoloCaricoUscita
             Dim myCampo As String = "causalimovimenti"
             Dim mywhere As String = ""
             Dim r As New ADODB.Recordset
-            r.Open("select * from " & myCampo & mywhere & " order by id", Conn, 3, 3)
+            r.Open("select * from " & myCampo & mywhere & " order by id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim f As New FrmListaGen
             f.Text = "Elenco codici movimento"
             f.Lista.Rows.Clear()
@@ -97,7 +97,7 @@ Public Class FrmArticoloCaricoUscita
     End Sub
     Private Sub codmovimento_TextChanged(sender As Object, e As EventArgs) Handles codmovimento.TextChanged
         Dim r As New ADODB.Recordset
-        r.Open("select * from cAUSALImovimenti where id=" & CdblX(codmovimento.Text), Conn, 3, 3)
+        r.Open("select * from cAUSALImovimenti where id=" & CdblX(codmovimento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If r.BOF = False Then
             DescrizioneMovimento.Text = r!Descrizione
         Else
@@ -137,7 +137,7 @@ Public Class FrmArticoloCaricoUscita
                 Dim lascialista As Boolean = False
                 ' The movement code must exist. It supplies the list handling, the warehouses and
                 ' the signs used below.
-                rs.Open("select * from cAUSALImovimenti where ID=" & CdblX(codmovimento.Text), Conn, 3, 3)
+                rs.Open("select * from cAUSALImovimenti where ID=" & CdblX(codmovimento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If rs.BOF = True Then
                     MsgBox("Operazione non ammessa", 64)
                     Exit Sub
@@ -156,7 +156,7 @@ Public Class FrmArticoloCaricoUscita
                 ' It creates no invoice and no history. Declining exits without changes.
                 If Chk_Sostituiscigiacenza.Checked Then
                     If MsgBox("Attenzione, si è scelta la funzione di non aggiungere le quantità in carico ma di sostituire le quantità esistenti. Continuare?", vbQuestion + vbYesNo) = vbYes Then
-                        rs.Open("select * from vendite where tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & SottocassaCn & " order by idpos", Conn, 3, 3)
+                        rs.Open("select * from vendite where tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & SottocassaCn & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         While rs.EOF = False
                             Conn.Execute("update magazz set esistenza" & Arma(1) & "=" & RValuta(rs!quantità) & ",ultimadtac=curdate() where codice='" & Rp(rs!Codice) & "'")
                             rs.MoveNext()
@@ -236,7 +236,7 @@ Public Class FrmArticoloCaricoUscita
                 Dim mycodag As String = ""
 
                 If Lista.Count > 0 Then
-                    rsm.Open("select * from magazz where codice='" & Rp(Lista.Item(0).Codice) & "'", Conn, 3, 3)
+                    rsm.Open("select * from magazz where codice='" & Rp(Lista.Item(0).Codice) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     If rsm.BOF = False Then
                         mycodag = Lista.Item(0).Codice
                         ' Expected stock of the first line's article after loading, in warehouse
@@ -293,7 +293,7 @@ Public Class FrmArticoloCaricoUscita
                         ' A separate ADODB read of the same article. Stock and cost values are
                         ' taken from the database as they stand before this pass writes. On the
                         ' second pass it therefore sees the first pass's update.
-                        rt2.Open("select * from magazz where codice='" & Rp(myrowpos.Codice) & "'", Conn, 3, 3)
+                        rt2.Open("select * from magazz where codice='" & Rp(myrowpos.Codice) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If rt2.BOF = False Then
                             Dim cpcomp As String = ""
                             w = NullotoVuoto(rt2!categoria)
@@ -565,7 +565,7 @@ Public Class FrmArticoloCaricoUscita
                         Conn.Execute("delete ordinidett.* From ordinidett left join ordini on ordini.id=ordinidett.idordine where tipo=1 and codice='" & Rp(myrowpos.Codice) & "'")
                     End If
                     If ParametriObjB.categoriafitosanitari <> "" Then
-                        rt1.Open("select * from magazz where id=" & Nulloto0(myrowpos.IdArticolo), Conn, 3, 3)
+                        rt1.Open("select * from magazz where id=" & Nulloto0(myrowpos.IdArticolo), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If Not rt1.BOF AndAlso (rt1!numeroregistrazione <> "" And (rt1!categoria = ParametriObjB.categoriafitosanitari Or rt1!categoria = ParametriObjB.categoriafitosanitari1)) Then
                             ' The row identified by idregistro is filled in by the update below.
                             Dim idregistro As Long = RecordVuotoMysql("registrocaricoscaricofitofarmaci", Conn, "id", 0)
@@ -585,7 +585,7 @@ Public Class FrmArticoloCaricoUscita
                     End If
                 Next
                 If mycodag <> "" Then
-                    rt1.Open("select * from magazz where codice='" & Rp(mycodag) & "'", Conn, 3, 3)
+                    rt1.Open("select * from magazz where codice='" & Rp(mycodag) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     If rt1.BOF = False Then
                         ' A mismatch only warns; nothing is undone.
                         If givecefINI <> rt1.Fields("esistenza" & Arma(1)).Value Then MsgBox("Attenzionare quantità caricata in anagrafica", vbExclamation)
@@ -799,7 +799,7 @@ Public Class FrmArticoloCaricoUscita
     Private Sub Elencoaccount_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles elencoaccount.CellEndEdit
         Dim rs As New ADODB.Recordset
         Dim mynew As Boolean = False
-        rs.Open("select * from documentiallegati where id=" & CdblX(elencoaccount.CurrentRow.Cells("id").Value) & " and tabellacollegata='" & mytabella & "'", Conn, 3, 3)
+        rs.Open("select * from documentiallegati where id=" & CdblX(elencoaccount.CurrentRow.Cells("id").Value) & " and tabellacollegata='" & mytabella & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF = True Then
             mynew = True
             rs.AddNew()
@@ -816,7 +816,7 @@ Public Class FrmArticoloCaricoUscita
         rs.Close()
         If CdblX(elencoaccount.CurrentRow.Cells("id").Value) = 0 Then
             ' Takes the id generated by this connection's insert as the id of the row just added.
-            rs.Open("select last_insert_id() as id", Conn, 3, 3)
+            rs.Open("select last_insert_id() as id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             elencoaccount.CurrentRow.Cells("id").Value = rs!id
             rs.Close()
         End If
@@ -847,7 +847,7 @@ Public Class FrmArticoloCaricoUscita
         s1 &= " where (idprimario=" & CdblX(id.Text) & " or idprimario=" & IdentificativoPc * -1 & ")"
         s1 &= " and tabellacollegata='" & mytabella & "'"
         s1 &= " order by  id"
-        ra.Open(s1, Conn, 3, 3)
+        ra.Open(s1, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim ck As Integer = -1
         With ra
             While .EOF = False
@@ -907,7 +907,7 @@ Public Class FrmArticoloCaricoUscita
             Dim mynew As Boolean = False
             Dim rs As New ADODB.Recordset
             Dim wav As Object
-            rs.Open("select * from documentiallegati", Conn, 3, 3)
+            rs.Open("select * from documentiallegati", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             mynew = True
             rs.AddNew()
             Dim yw As Long = CdblX(id.Text)
@@ -917,7 +917,7 @@ Public Class FrmArticoloCaricoUscita
             rs.Update()
             rs.Close()
             ' Takes the id generated by this connection's insert as the id of the row just added.
-            rs.Open("select last_insert_id() as id", Conn, 3, 3)
+            rs.Open("select last_insert_id() as id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             wav = rs!id
             rs.Close()
             If IO.Directory.Exists(PercorsoArchivio & "\docum") = False Then IO.Directory.CreateDirectory(PercorsoArchivio & "\docum")

@@ -16,7 +16,7 @@ Partial Public Class FrmArticoloScaricoUscita
         codmovimento.Text = IdCausaleVenditaMain
 
         Dim rs As New ADODB.Recordset
-        rs.Open("select max(NOperazione) as NOperazione from storico where magazzino=" & MagazzinoMain & " and  data=curdate() and tipomov=1", Conn, 3, 3)
+        rs.Open("select max(NOperazione) as NOperazione from storico where magazzino=" & MagazzinoMain & " and  data=curdate() and tipomov=1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF = False Then
             ' An aggregate query always returns one row, so this branch runs even with no
             ' movements today, when the max is null.

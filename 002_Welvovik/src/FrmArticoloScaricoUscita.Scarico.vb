@@ -16,7 +16,7 @@ Partial Public Class FrmArticoloScaricoUscita
                 Dim Arma(2) As Long
                 Dim Arem(2) As Integer
                 Dim rs As New ADODB.Recordset
-                rs.Open("select * from cAUSALImovimenti where ID=" & CdblX(codmovimento.Text), Conn, 3, 3)
+                rs.Open("select * from cAUSALImovimenti where ID=" & CdblX(codmovimento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If rs.BOF = True Then
                     MsgBox("Operazione non ammessa", 64)
                     Exit Sub
@@ -123,7 +123,7 @@ Partial Public Class FrmArticoloScaricoUscita
         cmd.ActiveConnection = Conn
         cmd.CommandText = "select * from parametriperpc where identificativopc=?"
         cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adEmpty, ADODB.ParameterDirectionEnum.adParamInput, 0, IdentificativoPc))
-        pc.Open(cmd, , 3, 3)
+        pc.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If pc.BOF Then Exit Sub
         Dim ditron As Boolean = Nulloto0(pc!ditron.Value) <> 0, xonxoffplus As Boolean = Nulloto0(pc!xonxoffplus.Value) <> 0, customvb6 As Boolean = Nulloto0(pc!customvb6.Value) <> 0
         Dim xonxoff As Boolean = Nulloto0(pc!xonxoff.Value) <> 0, custom As Boolean = Nulloto0(pc!custom.Value) <> 0, vita As Boolean = Nulloto0(pc!vita.Value) <> 0

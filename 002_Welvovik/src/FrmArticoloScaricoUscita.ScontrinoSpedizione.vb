@@ -24,7 +24,7 @@ Partial Public Class FrmArticoloScaricoUscita
 
         ' Sorting by the sign of quantity times price sends sale lines before return lines, and
         ' within each group by insertion order.
-        rs.Open("select *, vendite.id as idpos,articoli.*,vendite.prezzo as prezzoU from Vendite inner join articoli on articoli.id=vendite.idarticolo where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by sgn(quantità*vendite.prezzo) desc, vendite.id", Conn, 3, 3)
+        rs.Open("select *, vendite.id as idpos,articoli.*,vendite.prezzo as prezzoU from Vendite inner join articoli on articoli.id=vendite.idarticolo where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by sgn(quantità*vendite.prezzo) desc, vendite.id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
 
             ' Zero-quantity lines are skipped. If every line is zero, the port is never opened and
@@ -137,7 +137,7 @@ Partial Public Class FrmArticoloScaricoUscita
     Sub StampaScontrinoDitron()
 
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        rs.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim percorsoScontrini As String = rs!percorsoscontrini.Value.ToString
         rs.Close()
 
@@ -209,7 +209,7 @@ Partial Public Class FrmArticoloScaricoUscita
 
     Private Sub btn_schedaCliente_Click(sender As Object, e As EventArgs) Handles btn_schedaCliente.Click
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from clienti where codice=" & CdblX(idanagrafica.Text), Conn, 3, 3)
+        rs.Open("select * from clienti where codice=" & CdblX(idanagrafica.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim m As New FrmAnagrafica
         ' When no customer matches, an empty card opens instead.
         If Not rs.BOF Then
@@ -276,7 +276,7 @@ Partial Public Class FrmArticoloScaricoUscita
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim rs As New ADODB.Recordset
-        rs.Open("select indirizzoemail from clienti where codice=" & CdblX(idanagrafica.Text), Conn, 3, 3)
+        rs.Open("select indirizzoemail from clienti where codice=" & CdblX(idanagrafica.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim email As String = If(rs.EOF, "", NullotoVuoto(rs.Fields("indirizzoemail").Value))
         rs.Close()
         If InStr(email, "@") = 0 Then
@@ -298,7 +298,7 @@ Partial Public Class FrmArticoloScaricoUscita
     ''' <summary>Etichetta anagrafica: the customer's address label, on the F11 slip printer.</summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim rs As New ADODB.Recordset
-        rs.Open("select nomestampantef11 from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        rs.Open("select nomestampantef11 from parametriperpc where identificativopc=" & IdentificativoPc, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.EOF AndAlso NullotoVuoto(rs.Fields("nomestampantef11").Value) <> "" Then PrintDocumentF11.PrinterSettings.PrinterName = rs.Fields("nomestampantef11").Value
         rs.Close()
         Try
@@ -332,7 +332,7 @@ Partial Public Class FrmArticoloScaricoUscita
             d(c) = ""
         Next
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from clienti where codice=" & CdblX(idanagrafica.Text), Conn, 3, 3)
+        rs.Open("select * from clienti where codice=" & CdblX(idanagrafica.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.EOF Then
             Dim consegna As Boolean = NullotoVuoto(rs.Fields("d_indirizzo").Value) <> ""
             d("destinatario") = NullotoVuoto(rs.Fields(If(consegna AndAlso NullotoVuoto(rs.Fields("d_ragione").Value) <> "", "d_ragione", "ragione")).Value)
@@ -461,7 +461,7 @@ Partial Public Class FrmArticoloScaricoUscita
             m.Lista.Columns(3).HeaderText = "Città"
             Dim rs As New ADODB.Recordset
             ' F2 lists customers whose name starts with the typed text.
-            rs.Open("select * from clienti where ragione like '" & Rp(idanagrafica.Text) & "%' order by ragione ", Conn, 3, 3)
+            rs.Open("select * from clienti where ragione like '" & Rp(idanagrafica.Text) & "%' order by ragione ", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If Not rs.BOF Then
                 Dim i As Integer = -1
                 Do Until rs.EOF
@@ -492,7 +492,7 @@ Partial Public Class FrmArticoloScaricoUscita
         Dim rs As New ADODB.Recordset
         ' The description is cleared first, so an unknown code leaves it blank.
         DescrizioneMovimento.Text = ""
-        rs.Open("select * from cAUSALImovimenti where id=" & CdblX(codmovimento.Text), Conn, 3, 3)
+        rs.Open("select * from cAUSALImovimenti where id=" & CdblX(codmovimento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF Then rs.Close() : Exit Sub
         DescrizioneMovimento.Text = rs!Descrizione.Value
         rs.Close()

@@ -50,7 +50,7 @@ Partial Public Class FrmArticoloScaricoUscita
                                          Return X.Quantita < 0
                                      End Function)
 
-        prt.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        prt.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ecrStampa.Seriale = prt!seriale.Value
         ecrStampa.CommXonXoffPorta = prt!CommXonXoffPorta.Value
         ecrStampa.CommXonXoffVelocita = prt!CommXonXoffVelocità.Value
@@ -83,7 +83,7 @@ Partial Public Class FrmArticoloScaricoUscita
         Dim myreord As New ADODB.Recordset
         Dim prt As New Recordset
         Dim sp As String
-        prt.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        prt.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         sp = prt!percorsoscontrini.Value.ToString
         prt.Close()
@@ -111,7 +111,7 @@ Partial Public Class FrmArticoloScaricoUscita
             startit = True
             Dim repartoiva As String
             repartoiva = ""
-            prt.Open("select * from tab_iva where codice=" & Nulloto0(myreord!Aliquota.Value), Conn, 3, 3)
+            prt.Open("select * from tab_iva where codice=" & Nulloto0(myreord!Aliquota.Value), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If Not prt.BOF Then
                 repartoiva = prt!Reparto.Value.ToString
                 If Microsoft.VisualBasic.Left(repartoiva, 1) <> "R" Then repartoiva = "R1"

@@ -13,7 +13,7 @@ Public Class FrmAvanzate
     Private Sub FrmAvanzate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim rs As New ADODB.Recordset
         Tabelle.Items.Clear()
-        rs.Open("show tables", Conn, 3, 3)
+        rs.Open("show tables", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Do While Not rs.EOF
             Tabelle.Items.Add(rs.Fields(0).Value.ToString)
             rs.MoveNext()

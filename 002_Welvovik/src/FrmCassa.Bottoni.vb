@@ -32,7 +32,7 @@ Partial Public Class FrmCassa
         sql += ")"
         sql += " order by grigliacassa"
 
-        Perlotto.Open(sql, Conn, 3, 3)
+        Perlotto.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not Perlotto.EOF
             ' The grigliacassa value is the slot number in the button name; slots above mymassimo
             ' have no button and are skipped. If two products share a slot, the later row
@@ -140,7 +140,7 @@ Partial Public Class FrmCassa
                 End If
             Case "I"
                 Dim PerVendite, Perart As New ADODB.Recordset
-                PerVendite.Open("select * from vendite where tipooperazione=" & 1 & " and cassan=" & Cassan & " and  sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+                PerVendite.Open("select * from vendite where tipooperazione=" & 1 & " and cassan=" & Cassan & " and  sottocassan=" & Sottocassan & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 ' Existing rows mean the sales list is not empty, so the user must confirm before
                 ' adding to it.
                 If Not PerVendite.BOF Then
@@ -157,7 +157,7 @@ Partial Public Class FrmCassa
                         Fr.ScontoL.Text = Math.Abs(CdblX(Griglia.Item(3, i + 1).Value))
                         Exit For
                     End If
-                    Perart.Open("select * from magazz where id=" & CdblX(Griglia.Item(7, i).Value), Conn, 3, 3)
+                    Perart.Open("select * from magazz where id=" & CdblX(Griglia.Item(7, i).Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     PerVendite.AddNew()
                     PerVendite("idarticolo").Value = CdblX(Griglia.Item(7, i).Value)
                     If Not Perart.BOF Then
@@ -215,7 +215,7 @@ Partial Public Class FrmCassa
         sql = "Select * from magazz where categoria='" & sender.tag.ToString.Replace("'", "''") & "'"
         sql += " order by descrizione"
 
-        rsp.Open(sql, Conn, 3, 3)
+        rsp.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not rsp.EOF
             ' Slots are filled from 1 in description order and stop at mymassimo, so extra
             ' products are not shown.
@@ -240,7 +240,7 @@ Partial Public Class FrmCassa
         Vid = CdblX(Bot.Tag)
         ' The product is read again by ID, so a button whose product no longer exists adds no
         ' line.
-        Perlotto.Open("select * from magazz where id=" & Vid, Conn, 3, 3)
+        Perlotto.Open("select * from magazz where id=" & Vid, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not Perlotto.BOF Then
             MemorizzaRiga(Perlotto("id").Value)
         End If
@@ -259,7 +259,7 @@ Partial Public Class FrmCassa
                 ' On an empty slot, the last line (highest id) of the current sub-register is
                 ' bound to this slot under the active category. If there are no lines, nothing
                 ' happens.
-                Perbottoni.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id", Conn, 3, 3)
+                Perbottoni.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If Perbottoni.BOF Then
                     Perbottoni.Close()
                     Exit Sub

@@ -76,7 +76,7 @@ Partial Public Class FrmCassa
             If Griglia.RowCount >= 0 Then
                 ' Sorting by descending id puts the most recently added line first, and that is
                 ' the one deleted. The BOF check covers an empty sale.
-                rs.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id desc", Conn, 3, 3)
+                rs.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id desc", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If Not rs.BOF Then
                     rs.Delete()
                 End If
@@ -111,7 +111,7 @@ Partial Public Class FrmCassa
     Private Sub RiempiBottoniCategorie()
 
         Dim rs As New ADODB.Recordset
-        rs.Open("select distinct categoria.codice,categoria.descrizione from magazz inner join categoria on categoria.codice=magazz.categoria group by categoria.descrizione,categoria.codice order by categoria.descrizione", Conn, 3, 3)
+        rs.Open("select distinct categoria.codice,categoria.descrizione from magazz inner join categoria on categoria.codice=magazz.categoria group by categoria.descrizione,categoria.codice order by categoria.descrizione", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         FlowCategorie.Controls.Clear()
         Dim k As Byte = 0
         Dim NuovoBottoneCategoria As Button
@@ -194,7 +194,7 @@ Partial Public Class FrmCassa
         Dim listaQty(1000) As Decimal
         Dim ScontoXQtySeprto As Short
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id", Conn, 3, 3)
+        rs.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim TotaleColonnaPrezzoTotaleIVA As Decimal = 0
 
 
@@ -328,7 +328,7 @@ xxxxx:
     Public Sub Conta()
         Dim rs2 As New ADODB.Recordset
         Dim rs3 As New ADODB.Recordset
-        rs2.Open("select sum(quantità*(prezzo-sconto)) as t,sum(quantità) as q from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa, Conn, 3, 3)
+        rs2.Open("select sum(quantità*(prezzo-sconto)) as t,sum(quantità) as q from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim appo As Decimal = 0
         Dim x As Integer
         For x = 0 To Griglia.RowCount - 1

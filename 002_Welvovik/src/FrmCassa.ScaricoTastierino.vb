@@ -14,12 +14,12 @@ Partial Public Class FrmCassa
     ''' </summary>
     Private Sub MemorizzaRiga(idarticolo As Long)
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from magazz where id=" & idarticolo, Conn, 3, 3)
+        rs.Open("select * from magazz where id=" & idarticolo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF Then rs.Close() : Exit Sub
         Dim qta As Decimal = 1
         If CdblX(Moltiplicatore.Text) <> 0 Then qta = CdblX(Moltiplicatore.Text)
         Dim riga As New ADODB.Recordset
-        riga.Open("select * from cassa where id=0", Conn, 3, 3)
+        riga.Open("select * from cassa where id=0", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         riga.AddNew()
         riga("cassan").Value = Cassan
         riga("sottocassan").Value = PlSottoCassa
@@ -57,7 +57,7 @@ Partial Public Class FrmCassa
     ''' </summary>
     Private Sub Scarico()
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id", Conn, 3, 3)
+        rs.Open("select * from cassa where cassan=" & Cassan & " and sottocassan=" & PlSottoCassa & " order by id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF Then rs.Close() : Exit Sub
         Dim db As New Welvovik0.DBWelvovik
         Dim righe As New List(Of Welvovik0.Vendita)
@@ -101,7 +101,7 @@ Partial Public Class FrmCassa
             ecrStampa.Sconto = scontoTotale
             ecrStampa.TipoPagamento = 1
             Dim prt As New ADODB.Recordset
-            prt.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+            prt.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If Not prt.BOF Then
                 ecrStampa.Seriale = prt("seriale").Value
                 ecrStampa.CommXonXoffPorta = prt("CommXonXoffPorta").Value.ToString
@@ -155,7 +155,7 @@ Partial Public Class FrmCassa
         e.Handled = True
         If RicercaText.Text.Trim = "" Then Exit Sub
         Dim rs As New ADODB.Recordset
-        rs.Open("select id from magazz where codice='" & Rp(RicercaText.Text.Trim) & "' or codicebarre='" & Rp(RicercaText.Text.Trim) & "'", Conn, 3, 3)
+        rs.Open("select id from magazz where codice='" & Rp(RicercaText.Text.Trim) & "' or codicebarre='" & Rp(RicercaText.Text.Trim) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF Then
             rs.Close()
             MsgBox("Articolo non trovato", vbExclamation)
@@ -220,7 +220,7 @@ Partial Public Class FrmCassa
         Dim risposta As String = InputBox("Quantità", , CStr(Griglia.Item(1, e.RowIndex).Value))
         If risposta = "" OrElse Not IsNumeric(risposta) Then RicercaText.Focus() : Exit Sub
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from cassa where id=" & id, Conn, 3, 3)
+        rs.Open("select * from cassa where id=" & id, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             If CdblX(risposta) = 0 Then
                 rs.Delete()

@@ -31,7 +31,7 @@ Public Class FrmClientiLista
         cmd.CommandText = "select * from clienti where tipo like ? order by ragione"
         cmd.Parameters.Append(cmd.CreateParameter("tipo", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Len(Tipo.Text) + 1, Tipo.Text & "%"))
         Dim rs As New ADODB.Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         RiempiGrigliaFromRstSuColonne(rs, griglia)
         rs.Close()
     End Sub

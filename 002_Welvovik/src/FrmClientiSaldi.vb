@@ -24,7 +24,7 @@ Public Class FrmClientiSaldi
         sql = sql & " from partitarioclienti inner join clienti on clienti.codice=partitarioclienti.codcliente"
         sql = sql & " group by clienti.codice, clienti.ragione, clienti.citta order by clienti.ragione"
         Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
+        rs.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim riga As Integer = -1
         Dim somma As Decimal = 0
         While Not rs.EOF

@@ -75,11 +75,11 @@ Partial Public Class FrmContRegistrazione
         Dim n As String = Strings.Right(sender.Name, 2)
         Dim rs As New ADODB.Recordset
         Dim descr As String = ""
-        rs.Open(ComandoParametri("select descrizione from contpiano where codice=?", TableLayoutPanel1.Controls("Codice_" & n).Text), , 3, 3)
+        rs.Open(ComandoParametri("select descrizione from contpiano where codice=?", TableLayoutPanel1.Controls("Codice_" & n).Text), , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then descr = NullotoVuoto(rs.Fields("descrizione").Value)
         rs.Close()
         If CdblX(TableLayoutPanel1.Controls("SottoConto_" & n).Text) <> 0 Then
-            rs.Open(ComandoParametri("select ragione from clienti where codice=?", CdblX(TableLayoutPanel1.Controls("SottoConto_" & n).Text)), , 3, 3)
+            rs.Open(ComandoParametri("select ragione from clienti where codice=?", CdblX(TableLayoutPanel1.Controls("SottoConto_" & n).Text)), , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If Not rs.BOF Then descr = descr & " - " & NullotoVuoto(rs.Fields("ragione").Value)
             rs.Close()
         End If
@@ -110,7 +110,7 @@ Partial Public Class FrmContRegistrazione
     Private Sub idcausale_TextChanged(sender As Object, e As EventArgs) Handles idcausale.TextChanged
         Dim rs As New ADODB.Recordset
         causale.Text = ""
-        rs.Open(ComandoParametri("select * from contcausali where id=?", CdblX(idcausale.Text)), , 3, 3)
+        rs.Open(ComandoParametri("select * from contcausali where id=?", CdblX(idcausale.Text)), , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rs.BOF Then
             rs.Close()
             Exit Sub
@@ -127,7 +127,7 @@ Partial Public Class FrmContRegistrazione
             Riga("SottoConto_", r).Text = ""
             Riga("CI_", r).Text = ""
         Next
-        rs.Open(ComandoParametri("select * from contcausalidett where idcausale=? order by id", CdblX(idcausale.Text)), , 3, 3)
+        rs.Open(ComandoParametri("select * from contcausalidett where idcausale=? order by id", CdblX(idcausale.Text)), , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim i As Integer = 0
         Do While Not rs.EOF And i < NumeroMaxRigheDettaglio
             Riga("Codice_", i).Text = NullotoVuoto(rs.Fields("codice").Value)
@@ -143,7 +143,7 @@ Partial Public Class FrmContRegistrazione
     Private Sub id_TextChanged(sender As Object, e As EventArgs) Handles id.TextChanged
         If CdblX(id.Text) = 0 Then Exit Sub
         Dim rs As New ADODB.Recordset
-        rs.Open(ComandoParametri("select * from contregistrazioni where id=?", CdblX(id.Text)), , 3, 3)
+        rs.Open(ComandoParametri("select * from contregistrazioni where id=?", CdblX(id.Text)), , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rs.BOF Then
             rs.Close()
             Exit Sub
@@ -159,7 +159,7 @@ Partial Public Class FrmContRegistrazione
         registro.Text = NullotoVuoto(rs.Fields("registro").Value)
         rs.Close()
         PulisciRighe()
-        rs.Open(ComandoParametri("select * from contregistrazionidett where idregistrazione=? order by id", CdblX(id.Text)), , 3, 3)
+        rs.Open(ComandoParametri("select * from contregistrazionidett where idregistrazione=? order by id", CdblX(id.Text)), , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim i As Integer = 0
         Do While Not rs.EOF And i < NumeroMaxRigheDettaglio
             Riga("Codice_", i).Text = NullotoVuoto(rs.Fields("codice").Value)

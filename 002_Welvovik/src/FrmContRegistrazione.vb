@@ -81,10 +81,10 @@ Partial Public Class FrmContRegistrazione
         idcausale.Text = 10
         Dim sql As String = ""
         ' The supplier is matched on the VAT code alone.
-        rs.Open("Select * from clienti where partitaiva='" & Rp(IdCodice) & "'", Conn, 3, 3)
+        rs.Open("Select * from clienti where partitaiva='" & Rp(IdCodice) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rs.BOF Then
 
-            RsColl.Open("Select * from clienti order by codice desc limit 1", Conn, 3, 3)
+            RsColl.Open("Select * from clienti order by codice desc limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             sql = ""
             ' The new code is one above the highest existing code: if the top code is 1045, the
             ' new one is 1046.
@@ -104,7 +104,7 @@ Partial Public Class FrmContRegistrazione
 
         ' The supplier is read again, so new and existing suppliers both fill the row the same
         ' way.
-        rs.Open("Select * from clienti where partitaiva='" & Rp(IdCodice) & "'", Conn, 3, 3)
+        rs.Open("Select * from clienti where partitaiva='" & Rp(IdCodice) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             ' The supplier's code goes on the first row, which also takes the document total.
             TableLayoutPanel1.Controls("SottoConto_" & s(0)).Text = rs.Fields("codice").Value

@@ -40,7 +40,7 @@ Public Class FrmGestioneArchivi
             ss = "select * from magazz where true " & CreaQuery()
             ' Cursor type 3 (static) makes RecordCount the real row count, which sizes the
             ' progress bar.
-            R1.Open(ss, Conn, 3, 3)
+            R1.Open(ss, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
 
             ProgressBar1.Maximum = R1.RecordCount
@@ -131,7 +131,7 @@ Public Class FrmGestioneArchivi
         Else
             ' Val reads only leading digits, so a non-numeric code becomes 0.
             ss = "select * from clienti where codice=" & Val(codfornitore.Text)
-            r.Open(ss, Conn, 3, 3)
+            r.Open(ss, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             ' BOF on open means no matching row, so the name stays blank.
             If Not r.BOF Then
                 ragioneCli.Text = r.Fields("ragione").Value
@@ -155,7 +155,7 @@ Public Class FrmGestioneArchivi
         r = New Recordset
 
         categoria_desc.Text = ""
-        r.Open("Select * from categoria where codice='" & Rp(categoria.Text) & "'", Conn, 3, 3)
+        r.Open("Select * from categoria where codice='" & Rp(categoria.Text) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not r.EOF Then
             categoria_desc.Text = r.Fields("Descrizione").Value
         End If
@@ -214,7 +214,7 @@ Public Class FrmGestioneArchivi
         ss = "select * from magazz where true " & CreaQuery()
 
         ' Static cursor so RecordCount in the confirmation gives the number of rows to be deleted.
-        r.Open(ss, Conn, 3, 3)
+        r.Open(ss, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         If MsgBox("Attenzione, n. " & r.RecordCount & " verranno eliminati. Continuare=", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 

@@ -149,7 +149,7 @@ Partial Public Class FrmInventario
                     cmd.CommandText = "Select * from magazz where codice=? limit 1"
                     ' The parameter size is the length of this code.
                     cmd.Parameters.Append(cmd.CreateParameter("codice", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, varcodice.Length, varcodice))
-                    rs.Open(cmd, , 3, 3)
+                    rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                     ' With "limit 1", only the first article matching the code is updated.
                     If Not rs.BOF Then
                         idmagazz = rs.Fields("id").Value

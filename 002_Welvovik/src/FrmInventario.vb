@@ -333,7 +333,7 @@ Partial Public Class FrmInventario
                 .Columns("giacenza").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
 
-                rs1.Open(CStr(CreaQuery()), Conn, 3, 3)
+                rs1.Open(CStr(CreaQuery()), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If rs1.BOF = False Then
                     ProgressBar1.Maximum = rs1.RecordCount
                     ProgressBar1.Value = 0
@@ -370,7 +370,7 @@ Partial Public Class FrmInventario
 
                     If IsDate(Data.Text) AndAlso DateValue(Data.Text) <> DateValue(Today.ToShortDateString) Then
                         Dim dataselezionata As String = DateValue(Data.Text).ToString("dd'/'MM'/'yyyy", System.Globalization.CultureInfo.InvariantCulture)
-                        rs5.Open("Select sum(quantita*segno*(-1)) As tot from storico where storico.idarticolo=" & rs1.Fields("ID").Value & " And data > str_to_date('" & dataselezionata & "','%d/%m/%Y') " & IIf(Me.magazzino.Text <> "", "and magazzino=" & magazzino.Text, ""), Conn, 3, 3)
+                        rs5.Open("Select sum(quantita*segno*(-1)) As tot from storico where storico.idarticolo=" & rs1.Fields("ID").Value & " And data > str_to_date('" & dataselezionata & "','%d/%m/%Y') " & IIf(Me.magazzino.Text <> "", "and magazzino=" & magazzino.Text, ""), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         quantita += CSng(mylibreria.Nulloto0(rs5.Fields("tot").Value))
                         rs5.Close()
                     End If
@@ -383,7 +383,7 @@ Partial Public Class FrmInventario
                     If rb_costomedio.Checked = True Then costo1 = Module1.CostoFifo(rs1.Fields("ID").Value, quantita, Data.Text)
                     Dim restituisciragiosnesociale = ""
                     If rb_costomedio.Checked = True Then
-                        rs4.Open("select ragione from storico inner join clienti on clienti.codice=storico.codclifor where costou=" & Replace(CStr(costo1), ",", ".") & " and tipomov=2", Conn, 3, 3)
+                        rs4.Open("select ragione from storico inner join clienti on clienti.codice=storico.codclifor where costou=" & Replace(CStr(costo1), ",", ".") & " and tipomov=2", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If rs4.BOF = False Then
                             restituisciragiosnesociale = rs4.Fields("ragione").Value
                         Else
@@ -394,7 +394,7 @@ Partial Public Class FrmInventario
                     If rb_ultimocosto.Checked = True Then
                         If DateValue(Data.Text) <> DateValue(Today.ToShortDateString) Then
                             Dim datacosto As String = DateValue(Data.Text).ToString("dd'/'MM'/'yyyy", System.Globalization.CultureInfo.InvariantCulture)
-                            rs2.Open("select costou from storico where idarticolo=" & rs1.Fields("ID").Value & " and tipomov=2 and data<=str_to_date('" & datacosto & "','%d/%m/%Y') order by data desc", Conn, 3, 3)
+                            rs2.Open("select costou from storico where idarticolo=" & rs1.Fields("ID").Value & " and tipomov=2 and data<=str_to_date('" & datacosto & "','%d/%m/%Y') order by data desc", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                             If rs2.BOF = False Then
                                 costo1 = CDec(mylibreria.Nulloto0(rs2.Fields("CostoU").Value))
                             Else
@@ -449,14 +449,14 @@ Partial Public Class FrmInventario
                         .Item("fornitore", contatore).Value = rs1.Fields("ragione").Value.ToString
                     End If
                     If chk_ultdtvend.Checked Then
-                        rs5.Open("select data from storico where storico.idarticolo=" & rs1.Fields("ID").Value & " and tipomov=1 order by data desc limit 1", Conn, 3, 3)
+                        rs5.Open("select data from storico where storico.idarticolo=" & rs1.Fields("ID").Value & " and tipomov=1 order by data desc limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If rs5.BOF = False Then
                             If IsDate(rs5.Fields("data").Value) Then .Item("ultdtvend", contatore).Value = Format(rs5.Fields("data").Value, "d")
                         End If
                         rs5.Close()
                     End If
                     If chk_ultdtacqu.Checked Then
-                        rs5.Open("select data from storico where storico.idarticolo=" & rs1.Fields("ID").Value & " and tipomov=2 order by data desc limit 1", Conn, 3, 3)
+                        rs5.Open("select data from storico where storico.idarticolo=" & rs1.Fields("ID").Value & " and tipomov=2 order by data desc limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If rs5.BOF = False Then
                             If IsDate(rs5.Fields("data").Value) Then .Item("ultdtacqu", contatore).Value = Format(rs5.Fields("data").Value, "d")
                         End If
@@ -469,7 +469,7 @@ Partial Public Class FrmInventario
                         Dim sn1 = "Select numeroseriale from storico where tipomov=2 and idarticolo=" & rs1.Fields("id").Value 'quelli di carico per prelevare quelli poi venduti
                         Dim sn2 = "Select numeroseriale from storico where tipomov=1 and idarticolo=" & rs1.Fields("id").Value 'quelli di vendita da togliere
                         Dim arraysnseriali As New List(Of String)
-                        rs3.Open(sn1 & " and not numeroseriale in (" & sn2 & ") order by numeroseriale", Conn, 3, 3)
+                        rs3.Open(sn1 & " and not numeroseriale in (" & sn2 & ") order by numeroseriale", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         Do While rs3.EOF = False
                             arraysnseriali.Add(rs3.Fields("numeroseriale").Value)
                             rs3.MoveNext()

@@ -16,7 +16,7 @@ Partial Public Class FrmParametri
         ' This runs on every close, including Escape without saving, and reopens the shared
         ' Parametri recordset so the rest of the program reads the current stored row.
         Parametri.Close()
-        Parametri.Open("select * from parametrigenerali order by id   limit 1", Conn, 3, 3)
+        Parametri.Open("select * from parametrigenerali order by id   limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
     End Sub
 
     Private Sub FrmArticolo_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
@@ -54,7 +54,7 @@ Partial Public Class FrmParametri
         Dim CC As New ControlsCollection(Me)
         ' The general parameters are always the first row of the table by id, and that id is the
         ' key for both reading and writing.
-        r.Open("select * from " & MyTabella & " order by id limit 1", Conn, 3, 3)
+        r.Open("select * from " & MyTabella & " order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim controllo = r.Fields("id").Value
         r.Close()
 
@@ -66,7 +66,7 @@ Partial Public Class FrmParametri
         ' A parametriperpc row for this IdentificativoPc is expected to exist, because its id is
         ' read without checking for an empty result.
         Dim s = "select * from parametriperpc where identificativopc=" & IdentificativoPc
-        r.Open(s, Conn, 3, 3)
+        r.Open(s, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         LeggiCampiToFormMySql("parametriperpc", Conn, Me, "id", r.Fields("id").Value)
         Dim ParametriPCB = New ParametriPerPCB
@@ -103,14 +103,14 @@ Partial Public Class FrmParametri
             Dim r As New ADODB.Recordset
             Dim CC As New ControlsCollection(Me)
             ' The same first-by-id row as in Load, so the save goes to the row that was shown.
-            r.Open("select * from parametrigenerali order by id limit 1", Conn, 3, 3)
+            r.Open("select * from parametrigenerali order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim controllo = r.Fields("id").Value
             r.Close()
 
             ScriviCampiDaFormMySql(MyTabella, Conn, Me, "Id", controllo)
 
             Dim s As String = "select * from parametriperpc where identificativopc=" & IdentificativoPc
-            r.Open(s, Conn, 3, 3)
+            r.Open(s, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim controllo2 = r.Fields("id").Value
             ScriviCampiDaFormMySql("parametriperpc", Conn, Me, "id", controllo2)
             r.Close()

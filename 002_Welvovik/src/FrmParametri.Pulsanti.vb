@@ -348,7 +348,7 @@ Partial Public Class FrmParametri
             With rs
                 ' Cursor type 3 is adOpenStatic and lock type 3 is adLockOptimistic. The table
                 ' must have at least one row, or reading the id fails.
-                .Open("select * from parametrigeneralib order by id limit 1", Conn, 3, 3)
+                .Open("select * from parametrigeneralib order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Dim iddafiliale = .Fields("id").Value
                 .Close()
                 mylibreria.LeggiCampiToFormMySql("parametrigeneralib", Conn, Me, "id", iddafiliale)

@@ -42,7 +42,7 @@ Public Class FrmProgressivi
         Griglia.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
         Appoggio = "select * from " & MyTabella & " order by tipo, lettera"
-        Rs.Open(Appoggio, Conn, 3, 3)
+        Rs.Open(Appoggio, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Riga = -1
         Do Until Rs.EOF
             Riga = Riga + 1
@@ -110,7 +110,7 @@ Public Class FrmProgressivi
         Dim Appoggio As String
         Dim Vuovo As Integer
         Appoggio = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        Rs.Open(Appoggio, Conn, 3, 3)
+        Rs.Open(Appoggio, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Vuovo = CInt(CdblX(Id.Text))
         ' An empty recordset means no row has this id, so a blank record is created first and its
         ' id is the one written to.

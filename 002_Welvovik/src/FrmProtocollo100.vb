@@ -14,7 +14,7 @@ Public Class FrmProtocollo100
         ' The next number is the highest progressivo for the year of Data and the chosen
         ' direction, plus one. For example, if the last incoming entry this year is 41, the field
         ' shows 42; with no entries yet it shows 1.
-        rs.Open("Select * from  protocollo where year(data)=" & Year(Data.Text) & " and entrata=" & IIf(Entrata.Checked, "true", "false") & " order by progressivo desc", Conn, 3, 3)
+        rs.Open("Select * from  protocollo where year(data)=" & Year(Data.Text) & " and entrata=" & IIf(Entrata.Checked, "true", "false") & " order by progressivo desc", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             Progressivo.Text = rs.Fields("Progressivo").Value + 1
         Else
@@ -92,7 +92,7 @@ Public Class FrmProtocollo100
             sql = sql & " and year(data)=year(date())"
         End If
         sql = sql & " order by data desc,progressivo desc"
-        rs.Open(sql, Conn, 3, 3)
+        rs.Open(sql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         X = -1
         While Not rs.EOF
             X = X + 1
@@ -132,7 +132,7 @@ Public Class FrmProtocollo100
         Else
             If CdblX(Progressivo.Text) = 0 And IsDate(Data.Text) Then NuovoProgressivo()
             sql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-            rs.Open(sql, Conn, 3, 3)
+            rs.Open(sql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
             ' When no row has this id, a new row is added instead.
             If rs.BOF Then
@@ -196,7 +196,7 @@ Public Class FrmProtocollo100
         ' Clearing the fields fires this handler with empty text, which is ignored here.
         If Val(Id.Text) <> 0 Then
             sql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-            rs.Open(sql, Conn, 3, 3)
+            rs.Open(sql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If Not rs.BOF Then
                 For Each f In rs.Fields
                     Campo = UCase(f.Name)
@@ -301,7 +301,7 @@ Public Class FrmProtocollo100
     Private Sub IdOggetto_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IdOggetto.TextChanged
         Dim rs As New Recordset
         ' An unknown or blank id clears the description.
-        rs.Open("select * from protocollooggetti where id=" & CdblX(IdOggetto.Text), Conn, 3, 3)
+        rs.Open("select * from protocollooggetti where id=" & CdblX(IdOggetto.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             DescOggetto.Text = rs.Fields("oggetto").Value
         Else

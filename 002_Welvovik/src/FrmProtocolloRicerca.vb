@@ -68,7 +68,7 @@ Public Class frmProtocolloRicerca
             Ls = Ls & " limit 100"
         End If
         ' 3, 3 are the ADO values for a static cursor with optimistic locking.
-        RsF.Open(Ls, Conn, 3, 3)
+        RsF.Open(Ls, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' This starts at -1 so that the first increment matches the index of the row just added.
         Dim Rg As Integer = -1
         Do While Not RsF.EOF
@@ -140,7 +140,7 @@ Public Class frmProtocolloRicerca
             If IsDate(pdata(Alladata.Text)) Then Ls = Ls & " and data <=#" & DataItToUs(pdata(Alladata.Text)) & "#"
             Ls = Ls & " order by data, progressivo "
 
-            RsF.Open(Ls, Conn, 3, 3)
+            RsF.Open(Ls, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             Dim Rg As Integer = -1
             Do While Not RsF.EOF
                 Rg = Rg + 1

@@ -53,7 +53,7 @@ Public Class FrmRiepilogativa
             If chk_maggiore0.Checked = False Then quer &= " and not esistenza1>0"
             If chk_minore0.Checked = False Then quer &= " and  not esistenza1<0"
             quer &= " order by magazz.descrizione"
-            TS.Open(quer, Conn, 3, 3)
+            TS.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             ' Cursor type 3 (static) is what makes RecordCount a real count, so the progress bar's
             ' maximum matches the number of loop steps.
             ProgressBar1.Maximum = TS.RecordCount
@@ -98,7 +98,7 @@ Public Class FrmRiepilogativa
                 ' A warehouse value of zero adds no filter, so movements of all warehouses are
                 ' summed.
                 If CdblX(magazzino.Text) <> 0 Then quer &= " and magazzino=" & CdblX(magazzino.Text)
-                Tr.Open(quer, Conn, 3, 3)
+                Tr.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 ' With segno fixed to 1, quantita*segno is just the received quantity. No matching
                 ' rows gives NULL, which is read as 0.
                 Dim GiacCarico As Single = Convert.ToSingle(Nulloto0(Tr("totcarico").Value))
@@ -109,7 +109,7 @@ Public Class FrmRiepilogativa
                 If IsDate(alladata.Text) = True And alladata.Text <> "  /  /  " Then quer &= "and data<=str_to_date('" & Rp(alladata.Text) & "','%d/%m/%Y') "
                 If idanagrafica.Text <> "" Then quer &= "and codclifor=" & CdblX(idanagrafica.Text)
                 If CdblX(magazzino.Text) <> 0 Then quer &= " and magazzino=" & CdblX(magazzino.Text)
-                Tr.Open(quer, Conn, 3, 3)
+                Tr.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Dim GiacScarico As Single = Convert.ToSingle(Nulloto0(Tr("totscarico").Value))
                 ' totISca is the sum of quantity × unit cost over issues, e.g. 3 × 2.50 + 2 × 4.00
                 ' = 15.50. SUM returns NULL when there are no rows, and it is read as 0.
@@ -127,7 +127,7 @@ Public Class FrmRiepilogativa
                     quer &= " order by data,orario,idnum"
                     Dim DatacaricoP As String : DatacaricoP = ""
                     Dim Costou As Decimal : Costou = 0
-                    Tr.Open(quer, Conn, 3, 3)
+                    Tr.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     ' BOF being False means at least one row came back. MoveLast then reads the
                     ' date and cost of the last row returned.
                     If Tr.BOF = False Then Tr.MoveLast() : DatacaricoP = NullotoVuoto(Tr!Data) : Costou = Nulloto0(Tr!costou)
@@ -139,14 +139,14 @@ Public Class FrmRiepilogativa
                     quer &= " order by data,orario,idnum"
                     Dim Dataprezzo As String : Dataprezzo = ""
                     Dim Prezzou As Decimal : Prezzou = 0
-                    Tr.Open(quer, Conn, 3, 3)
+                    Tr.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     If Tr.BOF = False Then Tr.MoveLast() : Dataprezzo = NullotoVuoto(Tr!Data) : Prezzou = Nulloto0(Tr!PrezzoU)
                     Tr.Close()
                     quer = "Select sum(quantita*costou) as Numeratore from storico where idarticolo = " & TS!Id & " and segno = 1"
                     If IsDate(dalladata) = True And dalladata.Text <> "  /  /  " Then quer &= "and data>=str_to_date('" & Rp(dalladata.Text) & "','%d/%m/%Y') "
                     If IsDate(alladata) = True And alladata.Text <> "  /  /  " Then quer &= "and data<=str_to_date('" & Rp(alladata.Text) & "','%d/%m/%Y') "
                     Dim MSCp As Decimal : MSCp = 0
-                    Tr.Open(quer, Conn, 3, 3)
+                    Tr.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     ' Average unit cost of goods received, e.g. 15.50 / 5 = 3.10. The guard avoids
                     ' dividing by zero when nothing was received.
                     If GiacCarico <> 0 Then MSCp = Convert.ToSingle(Nulloto0(Tr("Numeratore").Value)) / GiacCarico
@@ -155,7 +155,7 @@ Public Class FrmRiepilogativa
                     quer = "Select sum(quantita*prezzou) as Numeratore from storico where idarticolo = " & TS!Id & " and segno=-1 "
                     If IsDate(dalladata) = True And dalladata.Text <> "  /  /  " Then quer &= "and data>=str_to_date('" & Rp(dalladata.Text) & "','%d/%m/%Y') "
                     If IsDate(alladata) = True And alladata.Text <> "  /  /  " Then quer &= "and data<=str_to_date('" & Rp(alladata.Text) & "','%d/%m/%Y') "
-                    Tr.Open(quer, Conn, 3, 3)
+                    Tr.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     Dim MSCSp As Decimal : MSCSp = 0
                     If GiacScarico <> 0 Then MSCSp = Arrot(Convert.ToSingle(Nulloto0(Tr("Numeratore").Value)) / GiacScarico, NDecL, 0)
                     Dim NumeratoreP = Nulloto0(Tr("Numeratore").Value)
@@ -225,7 +225,7 @@ Public Class FrmRiepilogativa
         Dim TR As New ADODB.Recordset
         ' This runs on every change of the field. When no cause matches, the description is
         ' blanked.
-        TR.Open("select * from cAUSALImovimenti where id=" & CdblX(codmovimento.Text), Conn, 3, 3)
+        TR.Open("select * from cAUSALImovimenti where id=" & CdblX(codmovimento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If TR.BOF = False Then
             DescrizioneMovimento.Text = TR!Descrizione
         Else
@@ -278,14 +278,14 @@ Public Class FrmRiepilogativa
         Dim Ts As New ADODB.Recordset
         Dim Tr As New ADODB.Recordset
         Dim TipoOp As Integer : TipoOp = 1
-        Ts.Open("select * from vendite where tipooperazione=" & TipoOp & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+        Ts.Open("select * from vendite where tipooperazione=" & TipoOp & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' Rows already present for this till and sub-till trigger a question. Answering Yes
         ' appends to them rather than replacing them.
         If Ts.RecordCount > 0 Then
             If MsgBox("L'archivio VENDITE contiene degli articoli, aggiungere gli articoli?", vbQuestion + vbYesNo) = vbNo Then Ts.Close() : Exit Sub
         End If
         Dim quer As String = CreaQuery()
-        Tr.Open(quer, Conn, 3, 3)
+        Tr.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While Tr.EOF = False
             Ts.AddNew()
             For Each CAMPO As ADODB.Field In Ts.Fields
@@ -325,7 +325,7 @@ Public Class FrmRiepilogativa
     Private Sub Categoria_TextChanged(sender As Object, e As EventArgs) Handles Categoria.TextChanged
         categoria_desc.Text = ""
         Dim rs As New ADODB.Recordset
-        rs.Open("Select * from categoria where codice='" & Rp(Categoria.Text) & "'", Conn, 3, 3)
+        rs.Open("Select * from categoria where codice='" & Rp(Categoria.Text) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.EOF = False Then
             categoria_desc.Text = rs!descrizione
         End If
@@ -345,7 +345,7 @@ Public Class FrmRiepilogativa
         QUER = "Select count(distinct data) as t  from storico where true "
         If IsDate(dalladata.Text) Then QUER &= "and data>=" & str_to_date(dalladata.Text)
         If IsDate(alladata.Text) Then QUER &= "and data<=" & str_to_date(alladata.Text)
-        TR.Open(QUER, Conn, 3, 3)
+        TR.Open(QUER, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         giornilavorati.Text = Nulloto0(TR("t").Value)
         TR.Close()
     End Sub
@@ -377,7 +377,7 @@ Public Class FrmRiepilogativa
             If IsDate(alladata.Text) Then quer &= " and date(data)<=" & str_to_date(alladata.Text)
             quer &= " group by barcode"
             quer &= " order by barcode"
-            TS.Open(quer, Conn, 3, 3)
+            TS.Open(quer, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim tot_importo As Decimal : tot_importo = 0
             Dim tot_punti As Integer : tot_punti = 0
             Dim tot_puntiutilizzati As Integer : tot_puntiutilizzati = 0

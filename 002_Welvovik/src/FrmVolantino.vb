@@ -22,7 +22,7 @@ Public Class FrmVolantino
         cmd.Parameters.Append(cmd.CreateParameter("codice", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, ricerca.Text))
         cmd.Parameters.Append(cmd.CreateParameter("descrizione", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, "%" & ricerca.Text & "%"))
         Dim rs As New Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             griglia.Rows.Add(rs.Fields("id").Value, rs.Fields("codice").Value, rs.Fields("descrizione").Value, Format(Nulloto0(rs.Fields("prezzo1").Value), "0.00"))
             rs.MoveNext()

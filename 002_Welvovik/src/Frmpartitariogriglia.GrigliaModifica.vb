@@ -10,7 +10,7 @@ Partial Public Class Frmpartitariogriglia
             ' Rows with a payment id are payment lines and are saved to partitarioclientipag; rows
             ' without one are items saved to partitarioclienti by idnum. Cursor 3 and lock 3 are
             ' ADODB static and optimistic.
-            rs.Open("select * from partitarioclientipag where id=" & CdblX(griglia.Item("idpagamento", e.RowIndex).Value), Conn, 3, 3)
+            rs.Open("select * from partitarioclientipag where id=" & CdblX(griglia.Item("idpagamento", e.RowIndex).Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.BOF = False Then
                 Dim nomecampo As String = griglia.Columns(griglia.CurrentCell.ColumnIndex).Name
                 ' Payment lines show Data and Importo under the Scadenza and Pagato columns. Any
@@ -28,7 +28,7 @@ Partial Public Class Frmpartitariogriglia
             End If
             rs.Close()
         Else
-            rs.Open("select * from partitarioclienti where idnum=" & CdblX(griglia.Item("idnum", e.RowIndex).Value), Conn, 3, 3)
+            rs.Open("select * from partitarioclienti where idnum=" & CdblX(griglia.Item("idnum", e.RowIndex).Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.BOF = False Then
                 Dim nomecampo As String = griglia.Columns(griglia.CurrentCell.ColumnIndex).Name
 

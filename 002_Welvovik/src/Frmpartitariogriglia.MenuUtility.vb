@@ -191,7 +191,7 @@ Partial Public Class Frmpartitariogriglia
                                 ' With this parameter on, a BOLLETTA entry also loses its invoice
                                 ' header and lines. These are read and deleted before the ledger
                                 ' row because the iddocumento key is taken from that row.
-                                rsTempElimina.Open("Select * FROM PARTITARIOclienti WHERE tipodocumento='BOLLETTA' and  IDnum=" & Val(row.Cells("idnum").Value), Conn, 3, 3)
+                                rsTempElimina.Open("Select * FROM PARTITARIOclienti WHERE tipodocumento='BOLLETTA' and  IDnum=" & Val(row.Cells("idnum").Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If Not rsTempElimina.BOF Then
                                     Conn.Execute("Delete from fatturedati where idnumber=" & rsTempElimina.Fields("iddocumento").Value)
                                     Conn.Execute("Delete from fatturearticoli where numrecdati=" & rsTempElimina.Fields("iddocumento").Value)
@@ -275,7 +275,7 @@ Partial Public Class Frmpartitariogriglia
             End If
         End If
         strsql = strsql & " order by idpos"
-        rsTemp.Open(strsql, Conn, 3, 3)
+        rsTemp.Open(strsql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' With no lines found, no list is shown.
         If rsTemp.BOF Then
             rsTemp.Close()

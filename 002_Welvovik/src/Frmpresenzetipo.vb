@@ -45,7 +45,7 @@ Public Class Frmpresenzetipo
 
 
         Sql = "select * from " & MyTabella & " order by id"
-        rec.Open(Sql, Conn, 3, 3)
+        rec.Open(Sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         i = -1
 
@@ -69,7 +69,7 @@ Public Class Frmpresenzetipo
         Dim StrControls As String
         Dim Sql As String
         Sql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        rec.Open(Sql, Conn, 3, 3)
+        rec.Open(Sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ' An empty recordset means no row has this id: AddNew inserts one, otherwise the found row
         ' is updated.
@@ -125,7 +125,7 @@ Public Class Frmpresenzetipo
         ' left by puliscicampi, gives 0 here and loads nothing.
         If Val(Id.Text) = 0 Then Exit Sub
         Sql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        rec.Open(Sql, Conn, 3, 3)
+        rec.Open(Sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ' With no matching row the typed fields stay as they are, so a later save inserts under
         ' that id.

@@ -258,7 +258,7 @@ Public Class Frmriparazionelista
             If UBound(barcode.Text.Split("/"c)) = 2 Then
                 ' 3, 3 are adOpenStatic and adLockOptimistic. If several rows match, the first one
                 ' opens.
-                rsr.Open("select * from riparazioni where nriparazione=" & CdblX(barcode.Text.Split("/"c)(0)) & " and year(data)=" & CdblX(barcode.Text.Split("/"c)(2)), Conn, 3, 3)
+                rsr.Open("select * from riparazioni where nriparazione=" & CdblX(barcode.Text.Split("/"c)(0)) & " and year(data)=" & CdblX(barcode.Text.Split("/"c)(2)), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If rsr.BOF = False Then
                     With New Frmriparazione
                         .Id.Text = (rsr.Fields("id").Value)

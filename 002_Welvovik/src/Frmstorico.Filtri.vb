@@ -18,7 +18,7 @@ Partial Public Class Frmstorico
         cmd.CommandText = "select descrizione from causalimovimenti where id=?"
         cmd.Parameters.Append(cmd.CreateParameter("id", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, 4, CInt(CdblX(codmovimento.Text))))
         Dim rs As New Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.EOF Then DescrizioneMovimento.Text = NullotoVuoto(rs.Fields("descrizione").Value)
         rs.Close()
     End Sub
@@ -58,7 +58,7 @@ Partial Public Class Frmstorico
         cmd.CommandText = "select descrizione from categoria where codice=?"
         cmd.Parameters.Append(cmd.CreateParameter("codice", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, Categoria.Text))
         Dim rs As New Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.EOF Then categoria_desc.Text = NullotoVuoto(rs.Fields("descrizione").Value)
         rs.Close()
     End Sub

@@ -84,7 +84,7 @@ Partial Module Module1
             Else
                 Codice = oWorkSheet.Cells(riga, 1).value.ToString.Trim.Replace(" ", "")
                 If Codice <> "" Then
-                    rs.Open("select * from magazz where codice='" & Rp(Codice) & "'", Conn, 3, 3)
+                    rs.Open("select * from magazz where codice='" & Rp(Codice) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     If rs.BOF Then
                         idnuovoarticolo = RecordVuotoMysql("magazz", Conn, "id", 0)
                         Conn.Execute("insert into articolibarre (idarticolo, CodiceBarre, principale) values (" & idnuovoarticolo & ",'" & Rp(oWorkSheet.Cells(riga, 2).value) & "',true)")
@@ -140,9 +140,9 @@ Partial Module Module1
                                 If Not IsNothing(oWorkSheet.Cells(riga, coloncol).value) Then
                                     For Each Taglia As String In oWorkSheet.Cells(riga, coloncol).value.ToString.Split(",")
 
-                                        rstaglie.Open("select * From magazztaglie where idarticolo=" & idnuovoarticolo & " and taglia='" & Rp(Taglia) & "'", Conn, 3, 3)
+                                        rstaglie.Open("select * From magazztaglie where idarticolo=" & idnuovoarticolo & " and taglia='" & Rp(Taglia) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                         If rstaglie.BOF Then
-                                            rsc.Open("select * From magazztaglie where idarticolo=" & idnuovoarticolo & " order by riga desc", Conn, 3, 3)
+                                            rsc.Open("select * From magazztaglie where idarticolo=" & idnuovoarticolo & " order by riga desc", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                             Dim riganuova As Integer = 1
                                             If Not rsc.BOF Then
                                                 riganuova = rsc("riga").Value + 1
@@ -191,7 +191,7 @@ Partial Module Module1
 
             For j = 0 To Ideleted.Count - 1
                 Frmvisualizza.griglia.Rows.Add()
-                rs.Open("Select * from magazz where id=" & Ideleted(j), Conn, 3, 3)
+                rs.Open("Select * from magazz where id=" & Ideleted(j), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Frmvisualizza.griglia.Item("id", j).Value = Ideleted(j)
                 Frmvisualizza.griglia.Item("Codice", j).Value = rs("codice").Value
                 Frmvisualizza.griglia.Item("Descrizione", j).Value = rs("descrizione").Value

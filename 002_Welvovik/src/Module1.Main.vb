@@ -128,11 +128,11 @@ Partial Module Module1
         }
 
         Conn = New ADODB.Connection
-        Conn.CursorLocation = 3
+        Conn.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         Conn.Open(StringaConnessione)
 
         Parametri = New ADODB.Recordset
-        Parametri.Open("select * from parametrigenerali order by id limit 1", Conn, 3, 3)
+        Parametri.Open("select * from parametrigenerali order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
     End Sub
 
     ''' <summary>

@@ -63,7 +63,7 @@ Partial Module Module1
             If Colore <> "" Then
                 My = My & " and colore='" & Colore & "'"
             End If
-            RsC.Open(My, Conn, 3, 3)
+            RsC.Open(My, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
             Dim imp = Nulloto0(RsC.Fields("timp").Value)
             RsC.Close()
@@ -104,7 +104,7 @@ Partial Module Module1
             My &= " and dataregistrazione<=str_to_date('" & alladata & "','%d/%m/%Y') "
         End If
         My &= " order by dataregistrazione,contregistrazioni.id"
-        Rs1.Open(My, Conn, 3, 3)
+        Rs1.Open(My, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
 
         While Not Rs1.EOF
@@ -136,7 +136,7 @@ Partial Module Module1
             If sottoconto <> "" Then
                 My = My & " and Contregistrazionidett.sottoconto=" & Val(sottoconto)
             End If
-            RsDett.Open(My, Conn, 3, 3)
+            RsDett.Open(My, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             Do While Not RsDett.EOF
                 Riga += 1
                 If Not RigaApp = Riga Then
@@ -149,7 +149,7 @@ Partial Module Module1
                     griglia(0, Riga).Value = Rs1.Fields("[contregistrazioni.id]").Value
                 End If
                 griglia(5, Riga).Value = NullotoVuoto(RsDett.Fields("Descrizione").Value)
-                Rsapp.Open("select * from clienti where codice=" & Nulloto0(RsDett.Fields("ContregistrazionidettSottoconto").Value), Conn, 3, 3)
+                Rsapp.Open("select * from clienti where codice=" & Nulloto0(RsDett.Fields("ContregistrazionidettSottoconto").Value), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If Not Rsapp.BOF Then
                     griglia(5, Riga).Value = Rsapp.Fields("ragione").Value
                 End If
@@ -202,7 +202,7 @@ Partial Module Module1
         ActControl = Controllo 'memorizza il controllo utilizzato su cui andrà a scrivere i dati
         Orderby = "codice"
         NomeTabella = "contpiano"
-        Rs.Open("select * from " & NomeTabella & " where    (codice like '" & Rp(Controllo.Text) & "%' or descrizione like '%" & Rp(Controllo.Text) & "%')  order by " & Orderby, Conn, 3, 3)
+        Rs.Open("select * from " & NomeTabella & " where    (codice like '" & Rp(Controllo.Text) & "%' or descrizione like '%" & Rp(Controllo.Text) & "%')  order by " & Orderby, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         frm.Text = "Elenco voci"
         frm.Lista.ColumnCount = 2
         frm.Lista.RowCount = 0
@@ -252,7 +252,7 @@ Partial Module Module1
         Dim MEsStock As Integer
         'In quest funzione vengono ricalcolate tutte le informazioni inerenti il documento
         'in base alla tipologia del documento
-        RsArt.Open("select * from fatturearticoli where numrecdati=" & idnumber, Conn, 3, 3)
+        RsArt.Open("select * from fatturearticoli where numrecdati=" & idnumber, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Aliq = 0
         Dim TotaleMerce As Single
         Dim TotDascontare As Single
@@ -403,7 +403,7 @@ success:
         Dim Quantitàcosto As Quantitacosto
         Dim VQuantita As List(Of Quantitacosto) = New List(Of Quantitacosto)
         If Alladata = "" Then Alladata = Today.ToShortDateString
-        RsArt.Open("select * from magazz where id=" & idarticolo, Conn, 3, 3)
+        RsArt.Open("select * from magazz where id=" & idarticolo, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If RsArt.BOF Then
             RsArt.Close()
             Return 0
@@ -411,7 +411,7 @@ success:
         'Calcola la quantità disponibile a magazzino da tutti i movimenti fuori dalla data specificata
 
         Somma = RsArt.Fields("esistenza1").Value + RsArt.Fields("esistenza2").Value + RsArt.Fields("esistenza3").Value
-        Rs.Open("select sum(quantita*segno*(-1)) as tot from storico where storico.idarticolo=" & RsArt.Fields("ID").Value & " and data > str_to_date('" & Rp(Alladata) & "','%d/%m/%Y') ", Conn, 3, 3)
+        Rs.Open("select sum(quantita*segno*(-1)) as tot from storico where storico.idarticolo=" & RsArt.Fields("ID").Value & " and data > str_to_date('" & Rp(Alladata) & "','%d/%m/%Y') ", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Somma += Nulloto0(Rs.Fields("tot").Value)
         Rs.Close()
         'Genero l'elenco delle quantità
@@ -422,7 +422,7 @@ success:
         'evito tutti gli storici NON scaricati se è impostata la data iniziale
         If IsDate(RsArt.Fields("Datagiacenzainiziale").Value) Then My &= " and data>=str_to_date('" & RsArt.Fields("Datagiacenzainiziale").Value & "','%d/%m/%Y')"
         My &= "  order by data desc,idnum desc"
-        Rs.Open(My, Conn, 3, 3)
+        Rs.Open(My, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Contaquantità = 0
         Do While Not Rs.EOF
             'se raggiungo il valore della giacenza attuale, esco dal ciclo

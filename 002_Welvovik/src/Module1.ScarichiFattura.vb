@@ -184,7 +184,7 @@ Partial Module Module1
         frms.Flag = "DaDettaglioFattura"
 
         'carico i dati della fattura
-        rs.Open("select * from fatturedati where idnumber=" & idfattura, Conn, 3, 3)
+        rs.Open("select * from fatturedati where idnumber=" & idfattura, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' BOF on a freshly opened recordset means there are no rows, so no dialog is shown for an
         ' unknown invoice.
         If rs.BOF Then rs.Close() : Exit Sub
@@ -222,7 +222,7 @@ Partial Module Module1
         sql = sql & " on fatturearticoli.numrecdati=fatturedati.idnumber) "
         sql = sql & " where fatturedati.idnumber=" & idfattura
         sql = sql & " order by fatturearticoli.idpos"
-        rst.Open(sql, Conn, 3, 3)
+        rst.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         frms.IdFattura = idfattura
 
@@ -289,7 +289,7 @@ Partial Module Module1
 
         Dim rst As New ADODB.Recordset
 
-        rst.Open("Select * from " & MyTabella & " where idpos=" & idd, Conn, 3, 3)
+        rst.Open("Select * from " & MyTabella & " where idpos=" & idd, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rst.BOF Then
 
             'calcolo il prezzo totale della riga

@@ -22,7 +22,7 @@ Partial Module Module1
         Fld = "id"
         Tab = "causalimovimenti"
         ' 3, 3 are adOpenStatic and adLockOptimistic.
-        Rec.Open("select * from " & Tab & " order by " & Fld, Conn, 3, 3)
+        Rec.Open("select * from " & Tab & " order by " & Fld, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         CERCA.Text = "Elenco voci"
         CERCA.Lista.ColumnCount = 2
         CERCA.Lista.RowCount = 0
@@ -65,7 +65,7 @@ Partial Module Module1
         ' rows with a blank type always match.
         If cf = "0" Then cf = ""
         Dim Rec As New ADODB.Recordset
-        Rec.Open("select * from clienti where (tipo like '" & Tipo.ToUpper.Replace("'", "''") & "%' or trim(tipo)='') and ragione like '" & Rp(cf) & "%' order by ragione ", Conn, 3, 3)
+        Rec.Open("select * from clienti where (tipo like '" & Tipo.ToUpper.Replace("'", "''") & "%' or trim(tipo)='') and ragione like '" & Rp(cf) & "%' order by ragione ", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not Rec.BOF Then
             Dim nRow As Integer = -1
             Do Until Rec.EOF
@@ -94,9 +94,9 @@ Partial Module Module1
         ' Numeric text, such as a code already in the field, lists every term. Other text filters
         ' by description prefix.
         If Not IsNumeric(controllo.Text) Then
-            Rec.Open("select * from " & Tab & " where " & Fld & " like '" & Rp(controllo.Text) & "%' order by codice", Conn, 3, 3)
+            Rec.Open("select * from " & Tab & " where " & Fld & " like '" & Rp(controllo.Text) & "%' order by codice", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Else
-            Rec.Open("select * from " & Tab & "  order by codice", Conn, 3, 3)
+            Rec.Open("select * from " & Tab & "  order by codice", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         End If
         Dim CERCA As New FrmListaGen
         CERCA.Text = "Elenco " & Fld

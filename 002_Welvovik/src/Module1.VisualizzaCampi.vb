@@ -42,7 +42,7 @@ Partial Module Module1
 
         ' Cursor 3 and lock 3 are ADO's static cursor and optimistic locking. An unknown article
         ' gives BOF and a cost of 0.
-        rsmag.Open("select * from magazz where id=" & idarticolo, Conn, 3, 3)
+        rsmag.Open("select * from magazz where id=" & idarticolo, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         'trovo il costo medio all'ultimo acquisto
         If rsmag.BOF() Then
             CostoMedioFifo = 0
@@ -58,7 +58,7 @@ Partial Module Module1
             End If
             ' The idnum tiebreak keeps same-day purchases in insertion order, newest first.
             strsql = strsql & "  order by data desc,idnum desc"
-            rscal.Open(strsql, Conn, 3, 3)
+            rscal.Open(strsql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             sommaq = 0
             sommavalore = 0
             quantità = 0
@@ -132,7 +132,7 @@ Partial Module Module1
         rs2 = rscodfor
         ' rs2 refers to the same recordset, so BOF right after opening means no client has this
         ' code.
-        rscodfor.Open("select * from clienti where codice=" & Codfor, Conn, 3, 3)
+        rscodfor.Open("select * from clienti where codice=" & Codfor, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If (Not rs2.BOF()) Then
 
             CodFortoRag = rs2.Fields("ragione").Value

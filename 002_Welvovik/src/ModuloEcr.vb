@@ -26,7 +26,7 @@ Module ModuloEcr
         Dim tmpImpostazioni_Porta As String = ""
         Dim tmpInfo_Stampanti_PC As New ADODB.Recordset
         ' 3, 3 are the ADODB static cursor and optimistic lock values.
-        tmpInfo_Stampanti_PC.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        tmpInfo_Stampanti_PC.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ' The port is closed first, so the IsOpen test below always passes here and the port is
         ' reconfigured on every call.

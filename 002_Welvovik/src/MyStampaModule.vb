@@ -33,7 +33,7 @@ Module MyStampaModule
 
         ' Cursor type 3 and lock type 3 are ADODB adOpenStatic and adLockOptimistic.
         Dim RsTipo As New ADODB.Recordset
-        RsTipo.Open("select * from tipointerventi order by descrizione", Conn, 3, 3)
+        RsTipo.Open("select * from tipointerventi order by descrizione", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' Items are cleared first so repeated calls don't pile up entries; an empty table leaves
         ' the list empty.
         controllo.Items.Clear()

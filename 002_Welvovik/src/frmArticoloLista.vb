@@ -84,11 +84,11 @@ Public Class frmArticoloLista
             If CdblX(myformfrmArticoloscarico.Moltiplicatore.Text) > 1 Then
                 Dim frmartvendita As New ADODB.Recordset
                 Dim frmartvendita2 As New ADODB.Recordset
-                frmartvendita2.Open("select * from magazz where id=" & CdblX(griglia.CurrentRow.Cells(0).Value), Conn, 3, 3)
+                frmartvendita2.Open("select * from magazz where id=" & CdblX(griglia.CurrentRow.Cells(0).Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 ' The row for this idpos is reopened and filled in, then saved with Update before
                 ' the sale grid reads it by the same idpos.
                 Dim variabr As Long = RecordVuotoMysql("vendite", Conn, "idpos", 0)
-                frmartvendita.Open("select * from vendite where idpos=" & variabr, Conn, 3, 3)
+                frmartvendita.Open("select * from vendite where idpos=" & variabr, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                 frmartvendita.Fields("tipooperazione").Value = 1
                 frmartvendita.Fields("idarticolo").Value = CdblX(griglia.CurrentRow.Cells(0).Value)
@@ -132,7 +132,7 @@ Public Class frmArticoloLista
         End If
 
         Dim parametrir As New ADODB.Recordset
-        parametrir.Open("Select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        parametrir.Open("Select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If TipoOperazioneV_A = 2 Then
             Dim form As New FrmArticolocarico
             form.myformfrmArticoloscarico = myformfrmArticoloscarico

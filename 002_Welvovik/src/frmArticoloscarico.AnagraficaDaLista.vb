@@ -19,7 +19,7 @@ Partial Public Class frmArticoloscarico
         Dim Stampantecon As String
         ' The delivery-note printer is set per PC. With no row, or an empty name, the printer
         ' already set on PrintDocumentF11 is used.
-        cn.Open("Select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        cn.Open("Select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Stampantecon = ""
         If cn.BOF = False Then
             If cn.Fields("nomestampantebolletta").Value.ToString <> "" Then
@@ -50,7 +50,7 @@ Partial Public Class frmArticoloscarico
 
         ' The vendite recordset is opened only to add the imported rows. Static cursor (3)
         ' with optimistic locking (3) allows AddNew and Update.
-        cn.Open("select * from vendite where tipooperazione=" & tipooperazione & " and cassan=" & Cassan & " and sottocassan=" & IIf(tipooperazione = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, 3, 3)
+        cn.Open("select * from vendite where tipooperazione=" & tipooperazione & " and cassan=" & Cassan & " and sottocassan=" & IIf(tipooperazione = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim wherecombo As String = ""
         Dim stocomrag As String = "Select * from storico "
         ' The leading "where true" lets every filter be appended as " and ...". The same
@@ -65,7 +65,7 @@ Partial Public Class frmArticoloscarico
         stocomrag += wherecombo
         stocomrag += " order by idnum"
         Dim recset As Recordset
-        stocom.Open(stocomrag, Conn, 3, 3)
+        stocom.Open(stocomrag, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim presennova As Boolean = False
         recset = stocom
         While recset.EOF = False
@@ -141,7 +141,7 @@ Partial Public Class frmArticoloscarico
                 ' Picks the highest five-character code, ordered numerically, so the next code
                 ' is one above it, e.g. 41 gives giust(42, "0", 5). With no match the first
                 ' code is 00001.
-                riscodice.Open("select * from magazz where codice REGEXP '[0-9]+' and  LENGTH(codice)=5 order by cast(codice as UNSIGNED) desc limit 1", Conn, 3, 3)
+                riscodice.Open("select * from magazz where codice REGEXP '[0-9]+' and  LENGTH(codice)=5 order by cast(codice as UNSIGNED) desc limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If riscodice.BOF Then
                     bar = "00001"
                 Else
@@ -155,7 +155,7 @@ Partial Public Class frmArticoloscarico
                         Do
                             n += 1
                             Dim va = giust(n, "0", 5)
-                            riscodice2.Open("select * from magazz where codice='" & Rp(va) & "'", Conn, 3, 3)
+                            riscodice2.Open("select * from magazz where codice='" & Rp(va) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                             If riscodice2.BOF Then
                                 bar = va
                                 riscodice2.Close()
@@ -301,7 +301,7 @@ Partial Public Class frmArticoloscarico
         ' Only a sale list (TipoOperazioneV_A = 1) can update sale prices. Rows with a blank
         ' code are left out by the trim(codice) filter.
         If TipoOperazioneV_A = 1 Then
-            magazz.Open("select * from Vendite where trim(codice)<>'' and tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+            magazz.Open("select * from Vendite where trim(codice)<>'' and tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Else
             MsgBox("Lista acquisto non attiva", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -340,7 +340,7 @@ Partial Public Class frmArticoloscarico
         ' The cost update reads the purchase list, which uses SottocassaCn instead of
         ' Sottocassan.
         If TipoOperazioneV_A = 2 Then
-            origine.Open("select * from Vendite where trim(codice)<>'' and tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & SottocassaCn & " order by idpos", Conn, 3, 3)
+            origine.Open("select * from Vendite where trim(codice)<>'' and tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & SottocassaCn & " order by idpos", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Else
             Exit Sub
         End If
@@ -368,7 +368,7 @@ Partial Public Class frmArticoloscarico
         Dim statement As String
         ' There is no codice filter here, so every row of the active list is included. The
         ' sub-till is chosen by the list type.
-        origine.Open("select * from Vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, 3, 3)
+        origine.Open("select * from Vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         If MsgBox("Confermi l'aggiornamenti esistenza1 a zero?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
             origine.Close()
@@ -393,7 +393,7 @@ Partial Public Class frmArticoloscarico
         Dim myco As Recordset = New Recordset
         Dim myw As String = ""
         Dim statement As String
-        origine.Open("select * from Vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, 3, 3)
+        origine.Open("select * from Vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If MsgBox("Confermi l'aggiornamenti esistenza1 a quantità da lista?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
             origine.Close()
             Exit Sub
@@ -420,7 +420,7 @@ Partial Public Class frmArticoloscarico
         If IsNothing(griglia.CurrentRow) = False Then
             If CdblX(griglia.CurrentRow.Cells("idpos").Value) <> 0 Then
                 Dim dettaglio As Recordset = New Recordset
-                dettaglio.Open("Select * from vendite where idpos=" & CdblX(griglia.CurrentRow.Cells("idpos").Value), Conn, 3, 3)
+                dettaglio.Open("Select * from vendite where idpos=" & CdblX(griglia.CurrentRow.Cells("idpos").Value), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If dettaglio.BOF = False Then
                     ' Item1 of the result picks the message icon, and Item2 is the text shown.
                     Dim l = InserisciinDaOrdinare(dettaglio.Fields("idarticolo").Value, 1)
@@ -446,7 +446,7 @@ Partial Public Class frmArticoloscarico
 
     Private Sub ToolStripMenuItem43_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem43.Click
         Dim sql As Recordset = New Recordset
-        sql.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        sql.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim chesarebbe As String = ""
         If sql.BOF = False Then chesarebbe = sql.Fields("nomestampantef11").Value.ToString
         sql.Close()

@@ -277,14 +277,14 @@ Partial Public Class frmArticoloscarico
                 Dim idfatturearticoli As Int32 = ff.Idpos
 
                 If idfatturearticoli = 0 Then
-                    fd.Open("select * from fatturearticoli order by idpos desc limit 1", Conn, 3, 3)
+                    fd.Open("select * from fatturearticoli order by idpos desc limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                     idfatturearticoli = fd.Fields("idpos").Value
                     fd.Close()
                 End If
 
 
                 Dim nn2 As New ADODB.Recordset
-                nn2.Open("select * from fattureDATI where idnumber=" & iddocumentofatturedati, Conn, 3, 3)
+                nn2.Open("select * from fattureDATI where idnumber=" & iddocumentofatturedati, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                 '*********        STORICO
 

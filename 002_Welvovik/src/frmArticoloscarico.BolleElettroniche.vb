@@ -84,7 +84,7 @@ Partial Public Class frmArticoloscarico
                     If Not IsNothing(quan) Then
                         If Not IsNothing(codicebarre) Then
                             If codicebarre <> "" Or codicebarre.Length > 2 Then
-                                i.Open("Select * from magazz where codice='" & Rp(codicebarre) & "'", Conn, 3, 3)
+                                i.Open("Select * from magazz where codice='" & Rp(codicebarre) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                                 Dim idgr As Long = 0
                                 ' When no article has this code, the id from RecordVuotoMysql is
@@ -120,7 +120,7 @@ Partial Public Class frmArticoloscarico
                                 s2 = "select * from magazztaglie "
                                 s2 = s2 + " where idarticolo=" & idgr
                                 s2 = s2 + " and taglia='" & Rp(taglia) & "'"
-                                i.Open(s2, Conn, 3, 3)
+                                i.Open(s2, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                 idt = 0
                                 If i.BOF = True Then
                                     idt = RecordVuotoMysql("magazztaglie", Conn, "id", 0)
@@ -140,7 +140,7 @@ Partial Public Class frmArticoloscarico
                                 Dim v As Integer = -1
                                 ' The article is read again after the update so the sale line
                                 ' takes the stored code, description, unit and VAT code.
-                                i.Open("Select * from magazz where codice='" & Rp(codicebarre) & "'", Conn, 3, 3)
+                                i.Open("Select * from magazz where codice='" & Rp(codicebarre) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                                 If i.BOF = False Then
                                     s2 = ""
@@ -283,7 +283,7 @@ Partial Public Class frmArticoloscarico
                         If Not IsNothing(codiceinterno) Then
                             If codiceinterno <> "" Or codiceinterno.Length > 2 Then
 
-                                i.Open("Select * from magazz where codice='" & Rp(codiceinterno) & "'", Conn, 3, 3)
+                                i.Open("Select * from magazz where codice='" & Rp(codiceinterno) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                 Dim idmagazz As Long = 0
                                 If i.BOF = True Then
                                     idmagazz = RecordVuotoMysql("magazz", Conn, "id", 0)
@@ -311,7 +311,7 @@ Partial Public Class frmArticoloscarico
                                 s2 = "select * from magazztaglie "
                                 s2 = s2 + " where idarticolo=" & idmagazz
                                 s2 = s2 + " and taglia='" & Rp(taglia1) & "'"
-                                i.Open(s2, Conn, 3, 3)
+                                i.Open(s2, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                 Dim idmagazztaglie As Long = 0
                                 If i.BOF = True Then
                                     idmagazztaglie = RecordVuotoMysql("magazztaglie", Conn, "id", 0)
@@ -327,7 +327,7 @@ Partial Public Class frmArticoloscarico
 
                                 '****************** VENDITE **************************
                                 Dim v As Integer = -1
-                                i.Open("Select * from magazz where codice='" & Rp(codiceinterno) & "'", Conn, 3, 3)
+                                i.Open("Select * from magazz where codice='" & Rp(codiceinterno) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                                 If i.BOF = False Then
                                     s2 = ""
@@ -381,7 +381,7 @@ Partial Public Class frmArticoloscarico
         Me.Cursor = Cursors.WaitCursor
         ' Same document filter as the imports, ordered by idpos so lines keep insertion order; the
         ' inner join leaves out lines whose article is not in magazz.
-        ric.Open("Select vendite.*,magazz.reparto from vendite inner join magazz on magazz.id=vendite.idarticolo where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, 3, 3)
+        ric.Open("Select vendite.*,magazz.reparto from vendite inner join magazz on magazz.id=vendite.idarticolo where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by idpos", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Do While ric.EOF = False
             oC &= GiustSX(Parametri.Fields("codicelogisticocrai").Value, 5)
             ' Year has four digits and month and day are padded to two, e.g. month 7 and day 4

@@ -133,7 +133,7 @@ Partial Public Class frmArticoloscarico
         sql = sql & ")"
 
         sql = sql & " order by grigliacassa"
-        rs.Open(sql, Conn, 3, 3)
+        rs.Open(sql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         While Not rs.EOF
             ' A grid position beyond mymassimo has no button and is skipped.
             If rs.Fields("grigliacassa").Value <= mymassimo Then
@@ -172,7 +172,7 @@ Partial Public Class frmArticoloscarico
         Dim conta As Integer
         Dim sbarra As String
         conta = CdblX(CType(sender, Label).Tag)
-        rs.Open("select * from magazz where id=" & conta, Conn, 3, 3)
+        rs.Open("select * from magazz where id=" & conta, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             If rs.Fields("codicebarre").Value <> "" Then
                 sbarra = ""
@@ -213,7 +213,7 @@ Partial Public Class frmArticoloscarico
                 'categoriamerc
                 If Not IsNothing(griglia.CurrentRow) Then
                     If CdblX(griglia.CurrentRow.Cells("idarticolo").Value) <> 0 Then
-                        rs.Open("Select * from magazz where id=" & CdblX(griglia.CurrentRow.Cells("idarticolo").Value), Conn, 3, 3)
+                        rs.Open("Select * from magazz where id=" & CdblX(griglia.CurrentRow.Cells("idarticolo").Value), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                         If Not rs.BOF Then
                             Conn.Execute("update magazz set grigliacassacategoria='" & Replace(CategoriaAttiva, "'", "''") & "',grigliacassa=" & sender.name.ToString.Split("_")(1) & " where id=" & CdblX(griglia.CurrentRow.Cells("idarticolo").Value))
                             conta = CdblX(griglia.CurrentRow.Cells("idarticolo").Value)
@@ -229,7 +229,7 @@ Partial Public Class frmArticoloscarico
                     End If
                 End If
             Else
-                rs.Open("Select * from magazz where id=" & conta, Conn, 3, 3)
+                rs.Open("Select * from magazz where id=" & conta, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If Not rs.BOF Then
                     Dim frm As New FrmArticolo
                     frm.id.Text = conta

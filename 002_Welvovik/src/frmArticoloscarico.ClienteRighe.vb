@@ -156,7 +156,7 @@ Partial Public Class frmArticoloscarico
             NPrezzo.Text = "1"
             cliente_desc.Text = ""
             codagente.Text = ""
-            rs.Open("select * from clienti where codice=" & CdblX(sender.text), Conn, 3, 3)
+            rs.Open("select * from clienti where codice=" & CdblX(sender.text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If Not rs.BOF Then
                 ' Example: listino 2, sconto1 10, sconto2 5 gives "Name (Listino:  2 Sc. 10+5)".
                 cliente_desc.Text = rs.Fields("ragione").Value & IIf(rs.Fields("listino").Value <> 0, " (Listino:  " & rs.Fields("listino").Value, "") & " Sc. " & rs.Fields("sconto1").Value & "+" & rs.Fields("sconto2").Value & IIf(rs.Fields("listino").Value <> 0, ")", "")
@@ -166,7 +166,7 @@ Partial Public Class frmArticoloscarico
                 End If
             End If
             rs.Close()
-            rs.Open("select * from venditeclienteattivo where tipooperazione=" & TipoOperazioneV_A & " And  cassan=" & Cassan & " And sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn), Conn, 3, 3)
+            rs.Open("select * from venditeclienteattivo where tipooperazione=" & TipoOperazioneV_A & " And  cassan=" & Cassan & " And sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
             ' This keeps one active-customer row per operation type, till and sub-till. It is
             ' updated if present and inserted otherwise.
@@ -192,7 +192,7 @@ Partial Public Class frmArticoloscarico
                 operatore.Focus()
                 Exit Sub
             End If
-            rs.Open("select * from NomiUtenti where concat(codiceoperatore,codiceoperatore2)='" & Rp(operatore.Text) & "'", Conn, 3, 3)
+            rs.Open("select * from NomiUtenti where concat(codiceoperatore,codiceoperatore2)='" & Rp(operatore.Text) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If rs.BOF() Then
                 operatore.Focus()
                 rs.Close()
@@ -250,9 +250,9 @@ Partial Public Class frmArticoloscarico
                             Dim idfa As Long = Val(row.Cells("iddocumentofatturearticoli").Value)
                             Dim rs As New Recordset
                             Dim rs1 As New Recordset
-                            rs1.Open("select * from storico where idfatturearticoli=" & idfa, Conn, 3, 3)
+                            rs1.Open("select * from storico where idfatturearticoli=" & idfa, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                             If Not rs1.BOF Then
-                                rs.Open("select * from magazz where id=" & Nulloto0(rs1.Fields("idarticolo").Value), Conn, 3, 3)
+                                rs.Open("select * from magazz where id=" & Nulloto0(rs1.Fields("idarticolo").Value), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                 If Not rs.BOF Then
                                     If rs1.Fields("Magazzino").Value <> 0 Then
                                         ' quantita * Segno * -1 reverses the original movement.
@@ -319,13 +319,13 @@ Partial Public Class frmArticoloscarico
         Dim rs1 = New Recordset
         ' Runs only when the first cell holds a positive id.
         If Val(griglia.CurrentRow.Cells(0).Value) > 0 Then
-            rs.Open("select * from vendite where idpos=" & Val(griglia.CurrentRow.Cells(0).Value), Conn, 3, 3)
+            rs.Open("select * from vendite where idpos=" & Val(griglia.CurrentRow.Cells(0).Value), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If Not rs.BOF Then
                 ' When the row has no article id, the article is found by its code instead.
                 If Nulloto0(rs.Fields("idarticolo").Value) <> 0 Then
-                    rs1.Open("select * from magazz where id=" & rs.Fields("idarticolo").Value, Conn, 3, 3)
+                    rs1.Open("select * from magazz where id=" & rs.Fields("idarticolo").Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 Else
-                    rs1.Open("select * from magazz where codice='" & Rp(rs.Fields("codice").Value) & "'", Conn, 3, 3)
+                    rs1.Open("select * from magazz where codice='" & Rp(rs.Fields("codice").Value) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 End If
                 If Not rs1.BOF Then
                     Dim aForm As FrmArticolo = New FrmArticolo

@@ -297,8 +297,8 @@ Partial Public Class frmArticoloscarico
         Dim rs1 As New Recordset
         ConnOrg.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;" & "Data Source=" & Parametri!filearchiviowelvovik6.Value & ";Jet OLEDB:Database Password=123;Persist Security Info=False;"
         ConnOrg.Open()
-        rs.Open("select * from vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & SottocassaLista & " order by idpos", ConnOrg, 3, 3)
-        rs1.Open("select * from vendite limit 1", Conn, 3, 3)
+        rs.Open("select * from vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & SottocassaLista & " order by idpos", ConnOrg, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        rs1.Open("select * from vendite limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             rs1.AddNew()
             CopiaRecord(rs, rs1)

@@ -23,7 +23,7 @@ Partial Public Class frmArticoloscarico
         Dim rs As New ADODB.Recordset
         Dim listascontrini As New List(Of String)
         Dim num9 As Integer
-        rs.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        rs.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         percorsoscontrini = rs.Fields("percorsoscontrini").Value.ToString
         rs.Close()
         num9 = CdblX(LeggiValoredefault("Numero caratteri descrizione scontrino di cortesia/preconto", 0))
@@ -65,7 +65,7 @@ Partial Public Class frmArticoloscarico
         ' A reprint issues a new fiscal receipt, so the clerk must confirm first.
         If MsgBox("Attenzione, verrà emesso uno scontrino fiscale. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
 
-        rs1.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        rs1.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim percorsoscontrini As String = rs1.Fields("percorsoscontrini").Value.ToString
         ' With no XON/XOFF port configured, nothing is sent and no message is shown.
         If rs1.Fields("CommXonXoffPorta").Value.ToString.Trim <> "" Then
@@ -117,7 +117,7 @@ Partial Public Class frmArticoloscarico
         '1) CUSTOM 2) CUSTOMVB6 3) NCR 4) RTSINCRONO 5)ELA 6)XON/XOFF 7)DITRONCUSTOM
         Dim rs1 As New ADODB.Recordset
         Dim nomeChiave As String
-        rs1.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        rs1.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' The first true model flag wins. The ditron, ela, xonxoffplus and vita branches send
         ' nothing.
         If rs1.Fields("xonxoff").Value Then
@@ -194,7 +194,7 @@ Partial Public Class frmArticoloscarico
         '1) CUSTOM 2) CUSTOMVB6 3) NCR 4) RTSINCRONO 5)ELA 6)XON/XOFF 7)DITRONCUSTOM
         Dim rs1 As New ADODB.Recordset
         Dim nomeChiave As String
-        rs1.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        rs1.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rs1.Fields("xonxoff").Value Then
             nomeChiave = "Azzeramento registratore cassa"
             If LeggiValoredefault(nomeChiave, 0) = "" Then
@@ -261,7 +261,7 @@ Partial Public Class frmArticoloscarico
         '1) CUSTOM 2) CUSTOMVB6 3) NCR 4) RTSINCRONO 5)ELA 6)XON/XOFF 7)DITRONCUSTOM
         Dim rs1 As New ADODB.Recordset
         Dim nomeChiave As String
-        rs1.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        rs1.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rs1.Fields("xonxoff").Value Then
 
             nomeChiave = "Apertura cassetto"

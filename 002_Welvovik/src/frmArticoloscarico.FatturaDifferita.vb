@@ -18,7 +18,7 @@ Partial Public Class frmArticoloscarico
         ' passed directly must still carry magazz_id, scaffale and esistenza1, which are read
         ' below.
         If idvendita <> 0 Then
-            rr.Open("Select vendite.*,magazz.categoria,magazz.scaffale,magazz.esistenza1,magazz.id As magazz_id,magazz.scortaminima from vendite left join magazz On magazz.id=vendite.idarticolo where  idpos=" & idvendita, Conn, 3, 3)
+            rr.Open("Select vendite.*,magazz.categoria,magazz.scaffale,magazz.esistenza1,magazz.id As magazz_id,magazz.scortaminima from vendite left join magazz On magazz.id=vendite.idarticolo where  idpos=" & idvendita, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             vendite = rr.Fields
         End If
         With vendite
@@ -120,13 +120,13 @@ Partial Public Class frmArticoloscarico
             If operatore.Text = "" Then operatore.Focus() : Exit Sub
             ' The operator is matched on both codes concatenated. The field is then reset to
             ' codiceoperatore alone.
-            rs.Open("select * from NomiUtenti where concat(codiceoperatore,codiceoperatore2)='" & Rp(operatore.Text) & "'", Conn, 3, 3)
+            rs.Open("select * from NomiUtenti where concat(codiceoperatore,codiceoperatore2)='" & Rp(operatore.Text) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.BOF Then operatore.Focus() : rs.Close() : Exit Sub
             operatore.Text = rs.Fields("codiceoperatore").Value
             rs.Close()
         End If
 
-        rr.Open("select * from vendite where  tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+        rr.Open("select * from vendite where  tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' With no lines for this till and sub-till there is nothing to invoice.
         If rr.BOF Then rr.Close() : Exit Sub
         rr.Close()

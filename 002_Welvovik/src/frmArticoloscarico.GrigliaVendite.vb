@@ -101,7 +101,7 @@ Partial Public Class frmArticoloscarico
         griglia.Columns("taglia").Visible = Parametri.Fields("gestionetaglia").Value
         griglia.Columns("codfornitoreda").Visible = Parametri.Fields("richiestacodfornitoreda").Value
         Dim rs As New ADODB.Recordset
-        rs.Open("Select vendite.*,magazz.categoria,magazz.scaffale,magazz.esistenza1,magazz.id As magazz_id,magazz.scortaminima from vendite left join magazz On magazz.id=vendite.idarticolo where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & SottocassaLista & " order by idpos", Conn, 3, 3)
+        rs.Open("Select vendite.*,magazz.categoria,magazz.scaffale,magazz.esistenza1,magazz.id As magazz_id,magazz.scortaminima from vendite left join magazz On magazz.id=vendite.idarticolo where tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & SottocassaLista & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim i As Integer = -1
         Do Until rs.EOF
             i += 1

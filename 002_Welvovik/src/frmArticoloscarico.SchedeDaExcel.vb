@@ -34,7 +34,7 @@ Partial Public Class frmArticoloscarico
         WS.Activate()
         WS = ARR.ActiveSheet
         ' Opened only to read the magazz field names. No row data is used.
-        RS.Open("Select * from magazz limit 1", Conn, 3, 3)
+        RS.Open("Select * from magazz limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim Stringa As String = ""
         Dim flagcreato As Boolean
         Dim T As String
@@ -152,7 +152,7 @@ Partial Public Class frmArticoloscarico
                 If Codice = "" Then Continue For
                 ' Only the first row for the code is read. If the code is not in the catalogue,
                 ' idarticolo stays 0 and the line keeps only the values taken from the sheet.
-                RS.Open("Select * from magazz where codice='" & Rp(Codice) & "' limit 1", Conn, 3, 3)
+                RS.Open("Select * from magazz where codice='" & Rp(Codice) & "' limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If Not RS.BOF Then
                     idarticolo = RS.Fields("id").Value
                     ' The catalogue fills a field only when the sheet has no column with that
@@ -219,13 +219,13 @@ Partial Public Class frmArticoloscarico
         Dim rs As Recordset = New Recordset, Rsc As Recordset = New Recordset, rsy As Recordset = New Recordset
         ' Nothing is changed when no customer code is set or the customer does not exist.
         If CdblX(clienteattivo.Text) = 0 Then Return
-        Rsc.Open("Select * from clienti where codice=" & CdblX(clienteattivo.Text), Conn, 3, 3)
+        Rsc.Open("Select * from clienti where codice=" & CdblX(clienteattivo.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim clientetrovato As Boolean = Not Rsc.BOF
         Rsc.Close()
         If Not clientetrovato Then Return
         ' Walks the lines of the current document, using the same filter as the spreadsheet
         ' import.
-        rs.Open("select * from vendite where  tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by vendite.idpos", Conn, 3, 3)
+        rs.Open("select * from vendite where  tipooperazione=" & TipoOperazioneV_A & " and cassan=" & Cassan & " and sottocassan=" & IIf(TipoOperazioneV_A = 1, Sottocassan, SottocassaCn) & " order by vendite.idpos", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             ' The current price is the default, so a line with no matching history keeps its
             ' price.
@@ -240,7 +240,7 @@ Partial Public Class frmArticoloscarico
             ' Takes the customer's most recent movement for the item, with IDNUM breaking ties on
             ' the same date.
             Stringa = Stringa & " order by storico.data desc,storico.IDNUM DESC limit 1"
-            rsy.Open(Stringa, Conn, 3, 3)
+            rsy.Open(Stringa, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If rsy.BOF = False Then prezzod = Nulloto0(rsy.Fields("prezzou").Value)
             rsy.Close()
             Conn.Execute("update vendite set Prezzo_unitario=" & RValuta(prezzod) & "  where idpos=" & rs.Fields("idpos").Value)
@@ -258,7 +258,7 @@ Partial Public Class frmArticoloscarico
         If MsgBox("Confermi l'operazione di inserimento della lista in ordine suddiviso per fornitore?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Dim RS As Recordset = New Recordset
             ' Always reads sales lines of Sottocassan, whatever the current operation type.
-            RS.Open("select * from Vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan, Conn, 3, 3)
+            RS.Open("select * from Vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             Do Until RS.EOF
                 ' Each line gets its own message. A failed line is reported and the loop continues
                 ' with the next one.

@@ -117,8 +117,8 @@ Partial Public Class frmArticoloscarico
         format1 = New StringFormat
         ' Rows come in idpos order for this till and sub-till, and only rows with tipooperazione 1
         ' are included.
-        rs.Open("select * from Vendite  where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
-        rs2.Open("select * from clienti where codice=" & Val(clienteattivo.Text), Conn, 3, 3)
+        rs.Open("select * from Vendite  where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        rs2.Open("select * from clienti where codice=" & Val(clienteattivo.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF = False Then rs.MoveFirst()
 
         q1 = 0.0
@@ -171,7 +171,7 @@ Partial Public Class frmArticoloscarico
         Do While rs.EOF = False
             lastindexpos = rs!idpos
 
-            rs3.Open("select * from magazz where id=" & mylibreria.Nulloto0(rs!idarticolo), Conn, 3, 3)
+            rs3.Open("select * from magazz where id=" & mylibreria.Nulloto0(rs!idarticolo), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
             totquantita = totquantita + rs!Quantità
 

@@ -46,7 +46,7 @@ Public Class frmBanche
         Griglia.Columns("id").Visible = False
         LeggilarghezzaColonne(Griglia)
         Dim Linea = "select * from " & MyTabella & " order by descrizione"
-        rs.Open(Linea, Conn, 3, 3)
+        rs.Open(Linea, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         Dim Indice As Integer = -1
         While Not rs.EOF
@@ -88,7 +88,7 @@ Public Class frmBanche
         Dim CampoTesto As Control
         Dim campo As ADODB.Field
         Linea = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        rs.Open(Linea, Conn, 3, 3)
+        rs.Open(Linea, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             For Each campo In rs.Fields
                 Dim a, b As String

@@ -5,7 +5,7 @@ Partial Class frmBolletta
 
 
         Dim rec As New ADODB.Recordset
-        rec.Open("select * from clienti where codice=" & Val(idcliente.Text), Conn, 3, 3)
+        rec.Open("select * from clienti where codice=" & Val(idcliente.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Try
         ' A missing customer row gets the same message as an invalid address.
         If rec.BOF Then

@@ -9,7 +9,7 @@ Partial Public Class frmBolletta
     ''' </summary>
     Private Sub frmBolletta_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim rs As New ADODB.Recordset
-        rs.Open(ComandoParametri("select * from Progressivi1 WHERE TIPO=? and (magazzino=0 or magazzino=?) order by lettera", FlagProvenienza, MagazzinoMain), , 3, 3)
+        rs.Open(ComandoParametri("select * from Progressivi1 WHERE TIPO=? and (magazzino=0 or magazzino=?) order by lettera", FlagProvenienza, MagazzinoMain), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             lettera.Text = NullotoVuoto(rs!lettera.Value)
             Nfattura.Text = Nulloto0(rs!numero.Value) + 1
@@ -17,7 +17,7 @@ Partial Public Class frmBolletta
         End If
         rs.Close()
         datafattura.Text = Format(Today, "dd/MM/yyyy")
-        rs.Open(ComandoParametri("select * from fatturedati where idnumber=?", CdblX(idfatturaDaRistampa.Text)), , 3, 3)
+        rs.Open(ComandoParametri("select * from fatturedati where idnumber=?", CdblX(idfatturaDaRistampa.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             lettera.Text = NullotoVuoto(rs!lettera.Value)
             Nfattura.Text = NullotoVuoto(rs!numdoc.Value)
@@ -31,13 +31,13 @@ Partial Public Class frmBolletta
         Text = "Emissione documento " & FlagProvenienza
         nfattura_completo.Text = Nfattura.Text & IIf(lettera.Text <> "", "/" & lettera.Text, "")
         Noscontrinodopobolletta.Checked = Nulloto0(Parametri!Noscontrinodopobolletta.Value) <> 0
-        rs.Open(ComandoParametri("select * from clienti where codice=?", CdblX(idcliente.Text)), , 3, 3)
+        rs.Open(ComandoParametri("select * from clienti where codice=?", CdblX(idcliente.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             cliente_d.Text = NullotoVuoto(rs!ragione.Value)
             idpagamento.Text = Nulloto0(rs!ModPag.Value)
         End If
         rs.Close()
-        rs.Open(ComandoParametri("select descrizione from pagamento where codice=?", CdblX(idpagamento.Text)), , 3, 3)
+        rs.Open(ComandoParametri("select descrizione from pagamento where codice=?", CdblX(idpagamento.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then modpag.Text = NullotoVuoto(rs!descrizione.Value)
         rs.Close()
 
@@ -75,7 +75,7 @@ Partial Public Class frmBolletta
         End If
         If Not FlagMemorizzaDocumenti Then Exit Sub
         Dim cliente As New ADODB.Recordset
-        cliente.Open(ComandoParametri("select codice from clienti where codice=?", Val(idcliente.Text)), , 3, 3)
+        cliente.Open(ComandoParametri("select codice from clienti where codice=?", Val(idcliente.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim nuovo As Boolean = CdblX(idfatturaDaRistampa.Text) = 0 AndAlso Not cliente.BOF
         cliente.Close()
         memfattura()

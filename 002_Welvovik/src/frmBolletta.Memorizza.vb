@@ -44,7 +44,7 @@ Partial Public Class frmBolletta
 
 
         ' Nothing is written when the customer code does not exist.
-        rsx.Open("select * from clienti where codice=" & Val(idcliente.Text), Conn, 3, 3)
+        rsx.Open("select * from clienti where codice=" & Val(idcliente.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rsx.BOF Then
             Exit Sub
         End If
@@ -92,8 +92,8 @@ Partial Public Class frmBolletta
         End If
 
 
-        rsf.Open("select * from Fatturedati where idnumber=" & CdblX(idfatturaDaRistampa.Text), Conn, 3, 3)
-        rs.Open("Fatturearticoli  limit 1", Conn, 3, 3)
+        rsf.Open("select * from Fatturedati where idnumber=" & CdblX(idfatturaDaRistampa.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        rs.Open("Fatturearticoli  limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         ' Returns the header id, used below as idtestata for every linked table.
         Dim idtestata As Long = ScriviCampiDaFormMySql("Fatturedati", Conn, Me, "idnumber", CdblX(idfatturaDaRistampa.Text))
@@ -220,10 +220,10 @@ Partial Public Class frmBolletta
 
                     Dim rsA As New ADODB.Recordset
                     Dim rsAVENDITE As New ADODB.Recordset
-                    rsA.Open("select * from clienti where codice=" & Val(idagente.Text), Conn, 3, 3)
+                    rsA.Open("select * from clienti where codice=" & Val(idagente.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                     If rsA.BOF = False Then
 
-                        rsAVENDITE.Open("select * from vendite Where tipooperazione=1 and cassan = " & Cassan & " And SottoCassaN = 77", Conn, 3, 3)
+                        rsAVENDITE.Open("select * from vendite Where tipooperazione=1 and cassan = " & Cassan & " And SottoCassaN = 77", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
 
                         With rsAVENDITE
@@ -235,7 +235,7 @@ Partial Public Class frmBolletta
                                 If Nulloto0(.Fields("Quantità2").Value) <> 0 Then qta = Nulloto0(.Fields("Quantità2").Value)
                                 Dim pr As Decimal = .Fields("prezzo_unitario").Value
                                 ' determina provv
-                                rsx.Open("select * from magazz where codice='" & TestoSql(.Fields("Codice").Value & "") & "'", Conn, 3, 3)
+                                rsx.Open("select * from magazz where codice='" & TestoSql(.Fields("Codice").Value & "") & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                 Dim prov As Single = Nulloto0(rsAVENDITE.Fields("Provvigione").Value)
                                 Dim pr_iva As Decimal = CercaCodiceIva(rsAVENDITE.Fields("Aliquota").Value)
                                 If ParametriObj.provvigioneineuro = False Then
@@ -266,7 +266,7 @@ Partial Public Class frmBolletta
                         End With
                         rsAVENDITE.Close()
 
-                        rsPartitarioClienti.Open("select * from partitarioclienti limit 1", Conn, 3, 3)
+                        rsPartitarioClienti.Open("select * from partitarioclienti limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
 
                         ' Agent entry: type A, a single instalment due on the invoice date,
@@ -323,12 +323,12 @@ Partial Public Class frmBolletta
                     condizionePartita = condizionePartita & " or  (numdoc='" & TestoSql(nfattura_completo.Text) & "' and year(data)=" & CDate(datafattura.Text).Year & " and Tipodocumento = '" & FlagProvenienza & "' and tipo='" & TestoSql(tipo.Text) & "')"
                     condizionePartita = condizionePartita & ")"
 
-                    rsx.Open("Select * " & condizionePartita, Conn, 3, 3)
+                    rsx.Open("Select * " & condizionePartita, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                     If rsx.BOF = False Then
 
                         ' Payments are looked up for the first matching ledger row only.
-                        rsPartitarioClientiPag.Open("select * from Partitarioclientipag where idpartita=" & rsx.Fields("idnum").Value, Conn, 3, 3)
+                        rsPartitarioClientiPag.Open("select * from Partitarioclientipag where idpartita=" & rsx.Fields("idnum").Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
 
                         If rsPartitarioClientiPag.BOF = False Then
@@ -341,7 +341,7 @@ Partial Public Class frmBolletta
                         Else
 
                             rsPartitarioClientiPag.Close()
-                            rsPartitarioClientiPag.Open("select * from clienti where codice=" & rsx.Fields("codCliente").Value, Conn, 3, 3)
+                            rsPartitarioClientiPag.Open("select * from clienti where codice=" & rsx.Fields("codCliente").Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                             Dim txt As String = "Attenzione, numero documento già presente in partitario, associato al cliente "
                             txt = txt + rsPartitarioClientiPag.Fields("ragione").Value & " " & rsPartitarioClientiPag.Fields("ragione2").Value & " " & Format(rsx.Fields("data").Value, "d") & " n. " & rsx.Fields("numdoc").Value & ", sovrascrivo?"
@@ -372,9 +372,9 @@ Partial Public Class frmBolletta
 
                     rsx.Close()
 
-                    rspag.Open("select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, 3, 3)
+                    rspag.Open("select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
-                    rsPartitarioClienti.Open("select * from partitarioclienti limit 1 ", Conn, 3, 3)
+                    rsPartitarioClienti.Open("select * from partitarioclienti limit 1 ", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
 
                     ' One ledger row per due-date row. Column 1 is the date and column 2 the
@@ -407,7 +407,7 @@ Partial Public Class frmBolletta
 
                         Dim idPartita As Integer = 0
                         ' Takes the highest idnum as the row just added, and links payments to it.
-                        rsPartitarioClienti.Open("select * from partitarioclienti order by idnum desc  limit 1", Conn, 3, 3)
+                        rsPartitarioClienti.Open("select * from partitarioclienti order by idnum desc  limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                         idPartita = rsPartitarioClienti.Fields("idnum").Value
 
 
@@ -416,7 +416,7 @@ Partial Public Class frmBolletta
                         If rspag.Fields("contanti").Value Then
 
 
-                            rsPartitarioClientiPag.Open("select * from partitarioclientipag limit 1", Conn, 3, 3)
+                            rsPartitarioClientiPag.Open("select * from partitarioclientipag limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                             rsPartitarioClientiPag.AddNew()
                             rsPartitarioClientiPag.Fields("idpartita").Value = idPartita
@@ -432,7 +432,7 @@ Partial Public Class frmBolletta
                             ' first instalment row.
                             If r = 0 AndAlso CdblX(acconto.Text) <> 0 Then
 
-                                rsPartitarioClientiPag.Open("select * from partitarioclientipag limit 1", Conn, 3, 3)
+                                rsPartitarioClientiPag.Open("select * from partitarioclientipag limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                 rsPartitarioClientiPag.AddNew()
                                 rsPartitarioClientiPag.Fields("idpartita").Value = idPartita
 
@@ -482,7 +482,7 @@ fine:
             regis.btn_salva_Click(Nothing, Nothing)
             regis.Dispose()
 
-            rsx.Open("Select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, 3, 3)
+            rsx.Open("Select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If rsx.BOF = False Then
 
                 If rsx.Fields("contanti").Value Then

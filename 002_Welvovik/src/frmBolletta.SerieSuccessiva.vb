@@ -15,7 +15,7 @@ Partial Public Class frmBolletta
         ' Rows with magazzino 0 apply to every warehouse. Sorting by lettera makes the following
         ' row the next series letter. Quotes in FlagProvenienza are doubled to fit the SQL
         ' literal.
-        CnT.Open("Select * from Progressivi1 WHERE TIPO='" & Replace(FlagProvenienza, "'", "''") & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, 3, 3)
+        CnT.Open("Select * from Progressivi1 WHERE TIPO='" & Replace(FlagProvenienza, "'", "''") & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' If no row matches the current letter, both fields stay unchanged.
         While Not CnT.EOF
             If CnT.Fields("lettera").Value = lettera.Text Then

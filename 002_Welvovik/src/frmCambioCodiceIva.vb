@@ -33,7 +33,7 @@ Public Class frmCambioCodiceIva
         descrIva1.Text = ""
         aliquota1.Text = ""
         Dim rs As New ADODB.Recordset
-        rs.Open("Select * from tab_iva where codice=" & mylibreria.CdblX(Vecchiocodiceiva.Text), Conn, 3, 3)
+        rs.Open("Select * from tab_iva where codice=" & mylibreria.CdblX(Vecchiocodiceiva.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.EOF Then
             descrIva1.Text = rs.Fields("Descrizione").Value
             aliquota1.Text = rs.Fields("aliquota").Value
@@ -46,7 +46,7 @@ Public Class frmCambioCodiceIva
         descrIva2.Text = ""
         aliquota2.Text = ""
         Dim rs As New ADODB.Recordset
-        rs.Open("Select * from tab_iva where codice=" & mylibreria.CdblX(NuovoCodiceIva.Text), Conn, 3, 3)
+        rs.Open("Select * from tab_iva where codice=" & mylibreria.CdblX(NuovoCodiceIva.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.EOF Then
             descrIva2.Text = rs.Fields("Descrizione").Value
             aliquota2.Text = rs.Fields("aliquota").Value

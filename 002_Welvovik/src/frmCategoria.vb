@@ -43,7 +43,7 @@ Public Class frmCategoria
         LeggilarghezzaColonne(Griglia)
 
         MySql = "select * from " & MyTabella & " order by codice"
-        Rs.Open(MySql, Conn, 3, 3)
+        Rs.Open(MySql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         j = -1
 
         Do While Not Rs.EOF
@@ -109,7 +109,7 @@ Public Class frmCategoria
         If Val(Id.Text) = 0 Then Exit Sub
 
         Sql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        Rs.Open(Sql, Conn, 3, 3)
+        Rs.Open(Sql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim Riga As ADODB.Field
         Dim nome As String
         Dim nome2 As String
@@ -222,7 +222,7 @@ Public Class frmCategoria
         ' whose code keeps the first three characters followed by "00". For example, "01203" shows
         ' the description of "01200". The box is cleared first, so a code shorter than three
         ' characters or one with no master leaves it empty.
-        Rs.Open("Select * from categoria where codice='" & Rp(codice.Text.Substring(0, 3) & "00") & "'", Conn, 3, 3)
+        Rs.Open("Select * from categoria where codice='" & Rp(codice.Text.Substring(0, 3) & "00") & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not Rs.BOF Then desccategoriamaster.Text = Rs.Fields("descrizione").Value
         Rs.Close()
     End Sub

@@ -53,7 +53,7 @@ Dim MyTabella As String = "causalimovimenti"
 
         sql += " order by id"
         ' 3, 3 are the ADODB static cursor and optimistic lock.
-        rs.Open(sql, conn, 3, 3)
+        rs.Open(sql, conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         i = -1
         Do While Not rs.EOF

@@ -31,7 +31,7 @@ Public Class frmCodiceIva
         Griglia.Columns.Add("Descrizione", "Descrizione")
         Griglia.Columns("id").Visible = False
         LeggilarghezzaColonne(Griglia)
-        rs.Open("select * from " & MyTabella & " order by codice", Conn, 3, 3)
+        rs.Open("select * from " & MyTabella & " order by codice", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim Indice As Integer = -1
         While Not rs.EOF
             Griglia.Rows.Add()

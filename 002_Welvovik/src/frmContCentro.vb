@@ -137,7 +137,7 @@ Public Class frmContCentro
             Dim rs As New ADODB.Recordset
             Dim NomeCampo = "categoria"
             Dim Tabella As String = MyTabella
-            rs.Open("select distinct " & NomeCampo & " from operazioni where " & NomeCampo & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & NomeCampo, Conn, 3, 3)
+            rs.Open("select distinct " & NomeCampo & " from operazioni where " & NomeCampo & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & NomeCampo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             FrmListaGen.Text = "Elenco voci"
             With FrmListaGen.Lista
                 .ColumnCount = 1
@@ -175,7 +175,7 @@ Public Class frmContCentro
             Exit Sub
         End If
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from contpiano where codice like '" & Rp(codice.Text) & "%' order by codice desc", Conn, 3, 3)
+        rs.Open("select * from contpiano where codice like '" & Rp(codice.Text) & "%' order by codice desc", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF Then
             MsgBox("Conto mastro inesistente", vbCritical)
             Exit Sub

@@ -37,7 +37,7 @@ Public Class frmContPiano
             .Columns("saldoavere").ReadOnly = True
             mylibreria.LeggilarghezzaColonne(Griglia)
             Dim rs As New ADODB.Recordset
-            rs.Open(ComandoParametri("select * from contpiano where codice like ? or descrizione like ? order by codice", filtro.Text & "%", "%" & filtro.Text & "%"), , 3, 3)
+            rs.Open(ComandoParametri("select * from contpiano where codice like ? or descrizione like ? order by codice", filtro.Text & "%", "%" & filtro.Text & "%"), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim i As Integer = -1
             Do While Not rs.EOF
                 i += 1

@@ -35,7 +35,7 @@ Public Class frmContRiepilogo
             sql &= " where dataregistrazione>=? and dataregistrazione<=?"
             sql &= " group by contregistrazionidett.codice,contpiano.descrizione order by contregistrazionidett.codice"
             Dim rs As New ADODB.Recordset
-            rs.Open(ComandoParametri(sql, dal, al), , 3, 3)
+            rs.Open(ComandoParametri(sql, dal, al), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim tdare As Double = 0
             Dim tavere As Double = 0
             Dim i As Integer = -1

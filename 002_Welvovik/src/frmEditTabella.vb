@@ -46,7 +46,7 @@ Public Class frmEditTabella
         sql = sql & MyOrder
 
         cmd.CommandText = sql
-        rec.Open(cmd, Type.Missing, 3, 3)
+        rec.Open(cmd, Type.Missing, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         griglia.Visible = False
         griglia.Rows.Clear()
@@ -89,7 +89,7 @@ Public Class frmEditTabella
         Dim rec As New ADODB.Recordset
         ' When no record has this id, as for a row just typed into the grid, a new empty record is
         ' created and its id is used instead.
-        rec.Open("select * from " & mytabella & " where id=" & CdblX(Me.griglia.CurrentRow.Cells("id").Value), MyConn, 3, 3)
+        rec.Open("select * from " & mytabella & " where id=" & CdblX(Me.griglia.CurrentRow.Cells("id").Value), MyConn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Dim idriga As Long = 0
         If rec.BOF Then

@@ -57,11 +57,11 @@ Partial Public Class frmFatturaRichiamaRistampa
         If Not System.IO.Directory.Exists(cartella) Then System.IO.Directory.CreateDirectory(cartella)
 
 
-        rsstp.Open("Select * from " & TipoDB & " where idnumber=" & griglia.SelectedRows(0).Cells("idnumber").Value, Conn, 3, 3)
+        rsstp.Open("Select * from " & TipoDB & " where idnumber=" & griglia.SelectedRows(0).Cells("idnumber").Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ProgressBar1.Value = 0 : ProgressBar1.Maximum = rsstp.RecordCount
         Do Until rsstp.EOF
 
-            rsrighe.Open("select * from " & TipoDBRighe & " where numrecdati=" & rsstp.Fields("idnumber").Value & " ORDER BY idpos", Conn, 3, 3)
+            rsrighe.Open("select * from " & TipoDBRighe & " where numrecdati=" & rsstp.Fields("idnumber").Value & " ORDER BY idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
             Dim segnorighe As Integer = 0
             Dim segnografico As Integer = 1
@@ -75,9 +75,9 @@ Partial Public Class frmFatturaRichiamaRistampa
             If segnorighe = -1 Then segnografico = -1
 
 
-            rspagamento.Open("select * from " & TipoDB & " where idnumber=" & rsstp.Fields("idnumber").Value, Conn, 3, 3)
+            rspagamento.Open("select * from " & TipoDB & " where idnumber=" & rsstp.Fields("idnumber").Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
-            rscliente.Open("select * from clienti where codice=" & rspagamento.Fields("codcliente").Value, Conn, 3, 3)
+            rscliente.Open("select * from clienti where codice=" & rspagamento.Fields("codcliente").Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
             ' This check runs before the counter is read, so an invoice with a CIG but no order
             ' number consumes no progressive number. Files already written for earlier rows stay
@@ -91,7 +91,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             'Calcolo Progressivo
             Dim Idprogressivo As Integer = 0
             ' A missing counter row is created with 0, so the first file gets number 1.
-            rsprog.Open("select * from progressivi1 where tipo='FATTURAELETTRONICA'", Conn, 3, 3)
+            rsprog.Open("select * from progressivi1 where tipo='FATTURAELETTRONICA'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If Not rsprog.BOF Then
                 Idprogressivo = rsprog.Fields("numero").Value
             Else
@@ -406,7 +406,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' If causale_d is empty, the description of the transport reason is used. When no
             ' causalimovimenti row matches, Causale is written empty.
             If caus = "" Then
-                rsc.Open("select * from causalimovimenti where id=" & CdblX(rspagamento.Fields("Causaletrasporto").Value), Conn, 3, 3)
+                rsc.Open("select * from causalimovimenti where id=" & CdblX(rspagamento.Fields("Causaletrasporto").Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If Not rsc.BOF Then
                     caus = rsc.Fields("descrizione").Value
                 End If
@@ -443,7 +443,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             End If
             If rspagamento.Fields("DatiConvenzioneIdDocuemnto").Value.ToString <> "" Then
                 xmlw.WriteStartElement("DatiConvenzione")
-                rsrighe.Open("select * from " & TipoDBRighe & " where numrecdati=" & rspagamento.Fields("idnumber").Value & " ORDER BY idpos", Conn, 3, 3)
+                rsrighe.Open("select * from " & TipoDBRighe & " where numrecdati=" & rspagamento.Fields("idnumber").Value & " ORDER BY idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 ' Lines are numbered by counting only rows with a non-blank description, in idpos
                 ' order, so the references follow the row order of the DettaglioLinee.
                 Dim crg As Integer = 0
@@ -460,7 +460,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             'aggiunta DDT e numero Ordins.
             Dim Prologa As String = "RIF. DDT "
             Dim prologadata As String = " DEL "
-            rsrighe.Open("select * from " & TipoDBRighe & " where numrecdati=" & rspagamento.Fields("idnumber").Value & " ORDER BY idpos", Conn, 3, 3)
+            rsrighe.Open("select * from " & TipoDBRighe & " where numrecdati=" & rspagamento.Fields("idnumber").Value & " ORDER BY idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not rsrighe.EOF
                 If rsrighe.Fields("descrizione").Value.ToString.Trim <> "" Then
                     pointer += 1
@@ -514,7 +514,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             xmlw.WriteStartElement("DatiBeniServizi")
 
 
-            rsrighe.Open("select * from " & TipoDBRighe & " where numrecdati=" & rspagamento.Fields("idnumber").Value & " ORDER BY idpos", Conn, 3, 3)
+            rsrighe.Open("select * from " & TipoDBRighe & " where numrecdati=" & rspagamento.Fields("idnumber").Value & " ORDER BY idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             pointer = 0
 
             Dim sconti As Boolean = False
@@ -561,7 +561,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim UM As String = rsrighe.Fields("um").Value
 
                     If Nulloto0(rsrighe.Fields("Quantità2").Value) <> 0 Then
-                        rsprog.Open("Select * from magazz where codice='" & Rp(rsrighe.Fields("codice").Value) & "'", Conn, 3, 3)
+                        rsprog.Open("Select * from magazz where codice='" & Rp(rsrighe.Fields("codice").Value) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If Not rsprog.BOF Then
                             If rsprog.Fields("um2").Value <> "" Then
                                 UM = rsprog.Fields("um2").Value

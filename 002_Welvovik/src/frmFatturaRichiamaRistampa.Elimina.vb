@@ -61,7 +61,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     frm.Dispose()
                     Exit Sub
                 Else
-                    rs.Open("select * from fatturedati where idnumber=" & iddoc, Conn, 3, 3)
+                    rs.Open("select * from fatturedati where idnumber=" & iddoc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                     If MsgBox("Eliminare il documento " & rs.Fields("Dizione").Value & " n. " & rs.Fields("NumDoc").Value & " del " & rs.Fields("DataDoc").Value & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
 
@@ -79,7 +79,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                         End If
                         ' The counter row matches on type and letter, and on either the shared
                         ' warehouse 0 or the main warehouse.
-                        rs6.Open("select * from progressivi1 where tipo='" & Rp(Convert.ToString(tipodoc)) & "' and lettera='" & Rp(Convert.ToString(rs.Fields("lettera").Value)) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ")", Conn, 3, 3)
+                        rs6.Open("select * from progressivi1 where tipo='" & Rp(Convert.ToString(tipodoc)) & "' and lettera='" & Rp(Convert.ToString(rs.Fields("lettera").Value)) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ")", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                         If rs6.BOF = False Then
                             ' The counter is decremented only when this document holds the last
@@ -102,7 +102,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
                         '-----partite clienti
 
-                        rs4.Open("select * from partitarioclienti where iddocumento=" & iddoc, Conn, 3, 3)
+                        rs4.Open("select * from partitarioclienti where iddocumento=" & iddoc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
 
                         If rs4.BOF = False Then
@@ -117,7 +117,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
                         '-----partite agenti
 
-                        rs4.Open("select * from partitarioagenti where iddocumento=" & iddoc, Conn, 3, 3)
+                        rs4.Open("select * from partitarioagenti where iddocumento=" & iddoc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
 
                         If rs4.BOF = False Then
@@ -133,11 +133,11 @@ Partial Public Class frmFatturaRichiamaRistampa
                         ' Accounting detail rows go before their headers for the same reason.
                         Conn.Execute("delete contregistrazionidett   from contregistrazionidett left join contregistrazioni on contregistrazioni.id=contregistrazionidett.idregistrazione where idfatturazione=" & iddoc)
                         Conn.Execute("delete  from contregistrazioni where idfatturazione=" & iddoc)
-                        rs5.Open("select * from storico where idnumberfattura=" & iddoc, Conn, 3, 3)
+                        rs5.Open("select * from storico where idnumberfattura=" & iddoc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                         If rs5.BOF = False Then
                             If MsgBox("Eliminare i movimenti di magazzinocollegati al documento da eliminare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                                 Do Until rs5.EOF
-                                    rs3.Open("select * from magazz where id=" & Nulloto0(rs5.Fields("idarticolo").Value), Conn, 3, 3)
+                                    rs3.Open("select * from magazz where id=" & Nulloto0(rs5.Fields("idarticolo").Value), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                     If rs3.BOF = False Then
                                         If rs5.Fields("Magazzino").Value <> 0 Then
                                             ' Undoing a movement adds quantity × Segno × -1. For

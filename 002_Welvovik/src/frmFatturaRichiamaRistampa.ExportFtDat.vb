@@ -306,7 +306,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             Sql &= " order by datadoc desc"
             ' Cursor type 3 is adOpenStatic, which makes RecordCount valid for the progress bars.
             ' Lock type 3 is adLockOptimistic.
-            det1.Open(Sql, cn1, 3, 3)
+            det1.Open(Sql, cn1, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If det1.BOF = False Then
                 dalladata.Text = det1!datadoc
                 alladata.Text = det1!datadoc
@@ -318,8 +318,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         Conn.Execute("delete from pagamento")
         Sql = ""
         Sql &= "Select * from pagamento"
-        art1.Open(Sql, cn1, 3, 3)
-        det1.Open("Select  * from pagamento limit 1", Conn, 3, 3)
+        art1.Open(Sql, cn1, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        det1.Open("Select  * from pagamento limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim IdTabella As Long = 0
         Do Until art1.EOF = True
             IdTabella = 0
@@ -333,8 +333,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         Conn.Execute("delete from tab_iva")
         Sql = ""
         Sql &= "Select * from tab_iva"
-        art1.Open(Sql, cn1, 3, 3)
-        det1.Open("Select   * from tab_iva limit 1", Conn, 3, 3)
+        art1.Open(Sql, cn1, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        det1.Open("Select   * from tab_iva limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until art1.EOF = True
             IdTabella = 0
             ' Aggiuta Nuovo Record Tabella Principale
@@ -353,7 +353,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         If IsDate(dalladata.Text) = True Then Sql &= " and fatture.datadoc >= datevalue('" & dalladata.Text & "') "
         If IsDate(alladata.Text) = True Then Sql &= " and fatture.datadoc <= datevalue('" & alladata.Text & "') "
         Sql &= ")"
-        art1.Open(Sql, cn1, 3, 3)
+        art1.Open(Sql, cn1, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ProgressBar1.Value = 0
         ' The +1 keeps Maximum above the number of increments the loop makes.
         ProgressBar1.Maximum = art1.RecordCount + 1
@@ -361,7 +361,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ProgressBar1.Value += 1
             ' A MySQL client matches an Access client when codice equals the Access id. Otherwise
             ' a new row is made.
-            det1.Open("Select * from clienti where codice=" & art1!id.Value, Conn, 3, 3)
+            det1.Open("Select * from clienti where codice=" & art1!id.Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim Id_Clienti As Long = 0
             If det1.BOF = True Then
                 Id_Clienti = RecordVuotoMysql("clienti", Conn, "id", 0)
@@ -394,7 +394,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         Sql &= " and tipodocumento in ('IMMEDIATA','DIFFERITA')"
         If IsDate(dalladata.Text) = True Then Sql &= " and fatture.datadoc >= datevalue('" & dalladata.Text & "') "
         If IsDate(alladata.Text) = True Then Sql &= " and fatture.datadoc <= datevalue('" & alladata.Text & "') "
-        rs1.Open(Sql, cn1, 3, 3)
+        rs1.Open(Sql, cn1, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim conteggio As Integer = 0
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = rs1.RecordCount + 1
@@ -403,7 +403,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             conteggio += 1
 
             ' A one-row recordset is opened only to get a writable target for AddNew.
-            acc1.Open("Select * from fatturedati limit 1", Conn, 3, 3)
+            acc1.Open("Select * from fatturedati limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             acc1.AddNew()
             ' The generic copy runs first, then fields whose names differ between the two schemas
             ' are set by hand.
@@ -436,9 +436,9 @@ Partial Public Class frmFatturaRichiamaRistampa
             Sql = ""
             Sql &= "Select * from fatturedett where true"
             Sql &= " and idfattura= " & rs1!id.Value
-            art1.Open(Sql, cn1, 3, 3)
+            art1.Open(Sql, cn1, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do Until art1.EOF = True
-                det1.Open("Select * from fatturearticoli limit 1", Conn, 3, 3)
+                det1.Open("Select * from fatturearticoli limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 det1.AddNew()
                 CopiaRecord(art1, det1)
                 ' Links each line to the header just inserted.

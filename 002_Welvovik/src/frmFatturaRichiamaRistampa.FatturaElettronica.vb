@@ -288,7 +288,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
             ' CursorType 3 is a static cursor, which gives a real RecordCount for the progress
             ' bar. LockType 3 is optimistic locking.
-            rsTesta.Open(condizioni, Conn, 3, 3)
+            rsTesta.Open(condizioni, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             ProgressBar1.Value = 0
             ProgressBar1.Maximum = rsTesta.RecordCount
 
@@ -304,7 +304,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' saved before the XML is produced, so every invoice processed consumes a
                     ' number even if a later step fails.
                     Dim progressivoFattura As Integer = 0
-                    rsDettagli.Open("select * from progressivi1 where tipo='FATTURAELETTRONICA'", Conn, 3, 3)
+                    rsDettagli.Open("select * from progressivi1 where tipo='FATTURAELETTRONICA'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     If rsDettagli.BOF = False Then
                         progressivoFattura = rsDettagli!numero.Value
                     Else
@@ -483,7 +483,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' quantities, withholdings, stamp duty, discount, total and payment amounts.
                     ' With quantities 3 and -1, segno2 is -1 and the lines are written as -3 and
                     ' 1.
-                    rsDescr.Open("select * from " & tabellafArticoli & " where numrecdati=" & rsTesta!idnumber.Value & " ORDER BY idpos", Conn, 3, 3)
+                    rsDescr.Open("select * from " & tabellafArticoli & " where numrecdati=" & rsTesta!idnumber.Value & " ORDER BY idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     Dim valoreriga As Integer = 0
                     Dim segno2 As Integer = 1
                     Do While rsDescr.EOF = False
@@ -497,8 +497,8 @@ Partial Public Class frmFatturaRichiamaRistampa
                         segno2 = -1
                     End If
 
-                    rsPagamento.Open("select * from " & tabellafatture & " where idnumber=" & rsTesta!idnumber.Value, Conn, 3, 3)
-                    rsCliente.Open("select * from clienti where codice=" & rsPagamento!codcliente.Value, Conn, 3, 3)
+                    rsPagamento.Open("select * from " & tabellafatture & " where idnumber=" & rsTesta!idnumber.Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                    rsCliente.Open("select * from clienti where codice=" & rsPagamento!codcliente.Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     ' A CIG without an order number stops the whole run, not just this invoice.
                     ' Files already written earlier in the loop remain on disk, and the zip, JSON
                     ' and summary steps are skipped.
@@ -513,7 +513,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' PROGRESSIVO FATTURA ELETTRONICA
 
                     Dim progressivoFattura As Integer = 0
-                    rsDettagli.Open("select * from progressivi1 where tipo='FATTURAELETTRONICA'", Conn, 3, 3)
+                    rsDettagli.Open("select * from progressivi1 where tipo='FATTURAELETTRONICA'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     If rsDettagli.BOF = False Then
                         progressivoFattura = rsDettagli!numero.Value
                     Else
@@ -956,7 +956,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' that reason is not found either, an empty Causale element is written.
                     Dim Causale As String = rsPagamento!causale_d.Value
                     If Causale = "" Then
-                        rsDicitura.Open("select * from causalimovimenti where id=" & CdblX(rsPagamento!Causaletrasporto.Value), Conn, 3, 3)
+                        rsDicitura.Open("select * from causalimovimenti where id=" & CdblX(rsPagamento!Causaletrasporto.Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If rsDicitura.BOF = False Then
                             Causale = rsDicitura!descrizione.Value
                         End If
@@ -1012,7 +1012,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     If rsPagamento!DatiConvenzioneIdDocuemnto.Value.ToString <> "" Then
                         XMLWriter1.WriteStartElement("DatiConvenzione")
 
-                        rsDescr.Open("select * from " & tabellafArticoli & " where numrecdati=" & rsPagamento!idnumber.Value & " ORDER BY idpos", Conn, 3, 3)
+                        rsDescr.Open("select * from " & tabellafArticoli & " where numrecdati=" & rsPagamento!idnumber.Value & " ORDER BY idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         Dim nriga As Integer = 0
                         While rsDescr.EOF = False
                             If rsDescr!descrizione.Value.ToString.Trim <> "" Then
@@ -1040,7 +1040,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim riferimentodocumenti1 As String = "RIF. DDT "
                     Dim riferimentodocumenti2 As String = " DEL "
 
-                    rsDescr.Open("select * from " & tabellafArticoli & " where numrecdati=" & rsPagamento!idnumber.Value & " ORDER BY idpos", Conn, 3, 3)
+                    rsDescr.Open("select * from " & tabellafArticoli & " where numrecdati=" & rsPagamento!idnumber.Value & " ORDER BY idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     While rsDescr.EOF = False
                         If rsDescr!descrizione.Value.ToString.Trim <> "" Then
                             nriga3 += 1
@@ -1115,7 +1115,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
                     '  ****scrivi dettaglio articoli
                     XMLWriter1.WriteStartElement("DatiBeniServizi")
-                    rsDescr.Open("select * from " & tabellafArticoli & " where numrecdati=" & rsPagamento!idnumber.Value & " ORDER BY idpos", Conn, 3, 3)
+                    rsDescr.Open("select * from " & tabellafArticoli & " where numrecdati=" & rsPagamento!idnumber.Value & " ORDER BY idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     nrighes = 0
                     Dim allegacondiToolStripMenuItem As Boolean = False
                     Dim importo As Decimal = 0
@@ -1182,7 +1182,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                             Dim um1 As String = rsDescr!um.Value
                             If Nulloto0(rsDescr!Quantità2.Value) <> 0 Then
 
-                                rsDettagli.Open("Select * from magazz where codice='" & Rp(rsDescr!codice.Value) & "'", Conn, 3, 3)
+                                rsDettagli.Open("Select * from magazz where codice='" & Rp(rsDescr!codice.Value) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If rsDettagli.BOF = False Then
                                     If rsDettagli!um2.Value <> "" Then
                                         um1 = rsDettagli!um2.Value
@@ -1449,7 +1449,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim istitutofin As String = ""
                     Dim CondizioniPag As String = "TP02"
 
-                    rsDicitura.Open("select * from pagamento where codice=" & Nulloto0(rsPagamento!idpagamento.Value), Conn, 3, 3)
+                    rsDicitura.Open("select * from pagamento where codice=" & Nulloto0(rsPagamento!idpagamento.Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     Dim IdPag1 As String = ""
                     Dim Des_Pag1 As String = ""
                     If rsDicitura.BOF = False Then
@@ -1492,7 +1492,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     condizioni = condizioni & " and iddocumento=" & rsTesta!IdNumber.Value
                     condizioni = condizioni & "  order by idnum"
 
-                    partitario.Open(condizioni, Conn, 3, 3)
+                    partitario.Open(condizioni, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                     Dim totalenetto As Decimal = 0
                     Do While partitario.EOF = False

@@ -56,11 +56,11 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' Rows whose id does not convert to a positive number are skipped without any message.
             If d > 0 Then
 
-                rs.Open("select * from fatturedati where idnumber=" & d, Conn, 3, 3)
-                rsarticoli.Open("select * from fatturearticoli where numrecdati=" & d, Conn, 3, 3)
-                rsclienti.Open("select * from clienti where codice=" & rs!codcliente.Value, Conn, 3, 3)
+                rs.Open("select * from fatturedati where idnumber=" & d, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+                rsarticoli.Open("select * from fatturearticoli where numrecdati=" & d, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+                rsclienti.Open("select * from clienti where codice=" & rs!codcliente.Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
-                rsiva.Open("select * from tab_iva where codice=" & rsarticoli!aliquota.Value, Conn, 3, 3)
+                rsiva.Open("select * from tab_iva where codice=" & rsarticoli!aliquota.Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
                 ' A customer with no SDI code, a 16-character fiscal code and no VAT number gets
                 ' '0000000' saved. The customer is then read again so the JSON below uses the
@@ -68,7 +68,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 If rsclienti!codicedestinatariopa.Value.ToString = "" And rsclienti!codicefiscale.Value.ToString.Trim.Length = 16 And rsclienti!partitaiva.Value.ToString.Trim = "" Then
                     Conn.Execute("update clienti set codicedestinatariopa='0000000' where codice=" & rsclienti!codice.Value)
                     rsclienti.Close()
-                    rsclienti.Open("select * from clienti where codice=" & rs!codcliente.Value, Conn, 3, 3)
+                    rsclienti.Open("select * from clienti where codice=" & rs!codcliente.Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 End If
 
 
@@ -136,7 +136,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' whole units before pricing. Quantities over 32767 throw.
                     Dim imp As Decimal = Arrot(System.Convert.ToInt16(rsarticoli!quantita.Value) * rsarticoli!prezzo_unitario.Value, 0.01D, CdblX(iva))
                     rsiva.Close() ' the rate of this line's VAT code
-                    rsiva.Open("select * from tab_iva where codice=" & rsarticoli!aliquota.Value, Conn, 3, 3)
+                    rsiva.Open("select * from tab_iva where codice=" & rsarticoli!aliquota.Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                     ' This adds VAT to the line net. For example, 100.00 at a 22 rate gives
                     ' 122.00. The running total ivan becomes the payment amount.
                     Dim iv As Decimal = Arrot(imp * (1 + (rsiva!aliquota.Value / 100)), 0.01D, CdblX(imponibile))

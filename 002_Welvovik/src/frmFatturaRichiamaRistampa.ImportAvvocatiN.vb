@@ -73,7 +73,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             sql = sql & " order by data desc"
             ' Cursor type 3 and lock type 3 are a static cursor with optimistic locking; the
             ' static cursor is what makes RecordCount usable for the progress bar.
-            rs0.Open(sql, ConArchivioAvvocatiN, 3, 3)
+            rs0.Open(sql, ConArchivioAvvocatiN, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If Not rs0.BOF Then
                 dalladata.Text = rs0.Fields("data").Value
                 alladata.Text = rs0.Fields("data").Value
@@ -88,8 +88,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         sql = ""
         sql = sql + "Select * from pagamento"
 
-        rs.Open(sql, ConArchivioAvvocatiN, 3, 3)
-        rs1.Open("Select  * from pagamento limit 1", Conn, 3, 3)
+        rs.Open(sql, ConArchivioAvvocatiN, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        rs1.Open("Select  * from pagamento limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         Do Until rs.EOF
             Dim idrec As Long = 0
@@ -105,8 +105,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         sql = ""
         sql = sql + "Select * from tab_iva"
 
-        rs.Open(sql, ConArchivioAvvocatiN, 3, 3)
-        rs1.Open("Select   * from tab_iva limit 1", Conn, 3, 3)
+        rs.Open(sql, ConArchivioAvvocatiN, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+        rs1.Open("Select   * from tab_iva limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         Do Until rs.EOF
             Dim idrec As Long = 0
@@ -129,7 +129,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             sql = sql & " and bollette.data <= datevalue('" & alladata.Text & "') "
         End If
         sql = sql & ")"
-        rs.Open(sql, ConArchivioAvvocatiN, 3, 3)
+        rs.Open(sql, ConArchivioAvvocatiN, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ProgressBar1.Value = 0
         ' Value goes up to RecordCount, one less than Maximum, so it never exceeds Maximum,
         ' including when there are no rows.
@@ -139,7 +139,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ProgressBar1.Value += 1
             ' Clients are matched on codice, which stores the archive id, so importing again
             ' updates the existing client instead of adding a second one.
-            rs1.Open("Select * from clienti where codice=" & rs.Fields("id").Value, Conn, 3, 3)
+            rs1.Open("Select * from clienti where codice=" & rs.Fields("id").Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             Dim idrec As Long = 0
             If rs1.BOF Then
                 idrec = RecordVuotoMysql("clienti", Conn, "id", 0)
@@ -185,7 +185,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             sql = sql & " and bollette.data <= datevalue('" & alladata.Text & "') "
         End If
 
-        rs0.Open(sql, ConArchivioAvvocatiN, 3, 3)
+        rs0.Open(sql, ConArchivioAvvocatiN, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim i As Integer = 0
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = rs0.RecordCount + 1
@@ -193,7 +193,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ProgressBar1.Value += 1
             i = i + 1
 
-            rs2.Open("Select * from fatturedati limit 1", Conn, 3, 3)
+            rs2.Open("Select * from fatturedati limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
             rs2.AddNew()
             ' The fields set after CopiaRecord override whatever it copied.
@@ -221,7 +221,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' the row just added.
             NumRecDati = PrimoCampoPrimoRecord("Select idnumber from fatturedati order by idnumber desc limit 1", Nothing)
 
-            rs3.Open("Select * from fatturearticoli limit 1", Conn, 3, 3)
+            rs3.Open("Select * from fatturearticoli limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             ' An archive invoice has up to four amount slots; slots with a zero amount produce no
             ' line.
             For n As Integer = 1 To 4
@@ -229,7 +229,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim desc As String = rs0.Fields("descrizione" & n).Value
                     ' descrizione holds a chart-of-accounts code; a matching contpiano row gives
                     ' the readable text, otherwise the code itself is the description.
-                    rspiano.Open("Select * from contpiano where codice='" & Replace(desc, "'", "''") & "'", ConArchivioAvvocatiN, 3, 3)
+                    rspiano.Open("Select * from contpiano where codice='" & Replace(desc, "'", "''") & "'", ConArchivioAvvocatiN, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                     If Not rspiano.BOF Then
                         desc = rspiano.Fields("descrizione").Value
                     End If

@@ -42,7 +42,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             stringasql = ""
             stringasql &= "select top 1 * from fatture1 where true"
             stringasql &= " order by datadoc desc"
-            TR2.Open(stringasql, ConnOrg, 3, 3)
+            TR2.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If TR2.BOF = False Then
                 dalladata.Text = TR2.Fields("datadoc").Value
                 alladata.Text = TR2.Fields("datadoc").Value
@@ -54,8 +54,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         Conn.Execute("delete from pagamento")
         stringasql = ""
         stringasql &= "Select * from pagamento"
-        TR.Open(stringasql, ConnOrg, 3, 3)
-        TRap.Open("Select  * from pagamento limit 1", Conn, 3, 3)
+        TR.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        TRap.Open("Select  * from pagamento limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While TR.EOF = False
             Dim id As Long = 0
             ' The id from RecordVuotoMysql, not the archive id, is passed to CopiaRecordMySql as
@@ -71,8 +71,8 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         stringasql = ""
         stringasql &= "Select * from codiceiva"
-        TR.Open(stringasql, ConnOrg, 3, 3)
-        TRap.Open("Select   * from tab_iva limit 1", Conn, 3, 3)
+        TR.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        TRap.Open("Select   * from tab_iva limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While TR.EOF = False
             Dim id As Long = 0
             id = RecordVuotoMysql("tab_iva", Conn, "id", 0)
@@ -91,7 +91,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         If IsDate(alladata.Text) Then stringasql &= " and fatture1.datadoc <= datevalue('" & alladata.Text & "') "
         stringasql &= ")"
 
-        TR.Open(stringasql, ConnOrg, 3, 3)
+        TR.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ProgressBar1.Value = 0
         ' Cursor type 3 (static) gives a usable RecordCount. The extra 1 keeps Maximum above the
         ' highest Value the loop reaches.
@@ -100,7 +100,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ProgressBar1.Value += 1
             ' Customers are matched on clienti.codice equal to the archive idnum, so a repeated
             ' import updates the same row instead of adding another.
-            TRap.Open("Select * from clienti where codice=" & TR.Fields("idnum").Value, Conn, 3, 3)
+            TRap.Open("Select * from clienti where codice=" & TR.Fields("idnum").Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim idclienteapp As Long = 0
             If TRap.BOF Then
                 idclienteapp = RecordVuotoMysql("clienti", Conn, "id", 0)
@@ -136,7 +136,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         stringasql &= " and tipodocumento in ('IMMEDIATA','DIFFERITA')"
         If IsDate(dalladata.Text) Then stringasql &= " and fatture1.datadoc >= datevalue('" & dalladata.Text & "') "
         If IsDate(alladata.Text) Then stringasql &= " and fatture1.datadoc <= datevalue('" & alladata.Text & "') "
-        TR2.Open(stringasql, ConnOrg, 3, 3)
+        TR2.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim Numimportati As Integer = 0
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = TR2.RecordCount + 1
@@ -145,7 +145,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             Numimportati += 1
             ' This is opened for each invoice with limit 1, only to get an updatable recordset on
             ' fatturedati for AddNew.
-            TR3.Open("Select * from fatturedati limit 1", Conn, 3, 3)
+            TR3.Open("Select * from fatturedati limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             TR3.AddNew()
             ' CopiaRecord runs first, so the assignments below override any same-named field it
             ' copied.
@@ -180,9 +180,9 @@ Partial Public Class frmFatturaRichiamaRistampa
             stringasql &= "Select * from fatturedett where true"
             ' Lines are fetched by the archive invoice id, not by the new idnumber.
             stringasql &= " and idfattura= " & TR2.Fields("id").Value
-            TR4.Open(stringasql, ConnOrg, 3, 3)
+            TR4.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             While TR4.EOF = False
-                TR1.Open("Select * from fatturearticoli limit 1", Conn, 3, 3)
+                TR1.Open("Select * from fatturearticoli limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 TR1.AddNew()
                 CopiaRecord(TR4, TR1)
                 TR1.Fields("numrecdati").Value = idanagrafica
@@ -242,7 +242,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             stringasql = ""
             stringasql &= "select top 1 * from fatturedati where true"
             stringasql &= " order by datadoc desc"
-            TR2.Open(stringasql, ConnOrg, 3, 3)
+            TR2.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If TR2.BOF = False Then
                 dalladata.Text = TR2.Fields("datadoc").Value
                 alladata.Text = TR2.Fields("datadoc").Value
@@ -252,8 +252,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         Conn.Execute("delete from pagamento")
         stringasql = ""
         stringasql &= "Select * from pagamento"
-        TR.Open(stringasql, ConnOrg, 3, 3)
-        TRap.Open("Select  * from pagamento limit 1", Conn, 3, 3)
+        TR.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        TRap.Open("Select  * from pagamento limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While TR.EOF = False
             Dim id As Long = 0
             id = RecordVuotoMysql("pagamento", Conn, "id", 0)
@@ -267,8 +267,8 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         stringasql = ""
         stringasql &= "Select * from tab_iva"
-        TR.Open(stringasql, ConnOrg, 3, 3)
-        TRap.Open("Select   * from tab_iva limit 1", Conn, 3, 3)
+        TR.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        TRap.Open("Select   * from tab_iva limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While TR.EOF = False
             Dim id As Long = 0
             id = RecordVuotoMysql("tab_iva", Conn, "id", 0)
@@ -285,14 +285,14 @@ Partial Public Class frmFatturaRichiamaRistampa
         If IsDate(alladata.Text) Then stringasql &= " and fatturedati.datadoc <= datevalue('" & alladata.Text & "') "
         stringasql &= ")"
 
-        TR.Open(stringasql, ConnOrg, 3, 3)
+        TR.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = TR.RecordCount + 1
         While TR.EOF = False
             ProgressBar1.Value += 1
             ' The archive row is copied by its id, but the target row is found or created by
             ' codice.
-            TRap.Open("Select * from clienti where codice=" & TR.Fields("codice").Value, Conn, 3, 3)
+            TRap.Open("Select * from clienti where codice=" & TR.Fields("codice").Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim idclienteapp As Long = 0
             If TRap.BOF Then
                 idclienteapp = RecordVuotoMysql("clienti", Conn, "id", 0)
@@ -318,14 +318,14 @@ Partial Public Class frmFatturaRichiamaRistampa
         stringasql &= " and dizione in ('Fattura','DIFFERITA')"
         If IsDate(dalladata.Text) Then stringasql &= " and fatturedati.datadoc >= datevalue('" & dalladata.Text & "') "
         If IsDate(alladata.Text) Then stringasql &= " and fatturedati.datadoc <= datevalue('" & alladata.Text & "') "
-        TR2.Open(stringasql, ConnOrg, 3, 3)
+        TR2.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim Numimportati As Integer = 0
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = TR2.RecordCount + 1
         While TR2.EOF = False
             ProgressBar1.Value += 1
             Numimportati += 1
-            TR3.Open("Select * from fatturedati limit 1", Conn, 3, 3)
+            TR3.Open("Select * from fatturedati limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             TR3.AddNew()
             CopiaRecord(TR2, TR3)
             TR3.Fields("tipodocumento").Value = "IMMEDIATA"
@@ -351,9 +351,9 @@ Partial Public Class frmFatturaRichiamaRistampa
             stringasql = ""
             stringasql &= "Select * from fatturedett where true"
             stringasql &= " and idfattura= " & TR2.Fields("id").Value
-            TR4.Open(stringasql, ConnOrg, 3, 3)
+            TR4.Open(stringasql, ConnOrg, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             While TR4.EOF = False
-                TR1.Open("Select * from fatturearticoli limit 1", Conn, 3, 3)
+                TR1.Open("Select * from fatturearticoli limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 TR1.AddNew()
                 CopiaRecord(TR4, TR1)
                 TR1.Fields("numrecdati").Value = idanagrafica

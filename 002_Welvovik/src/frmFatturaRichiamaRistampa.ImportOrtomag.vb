@@ -130,7 +130,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             a = ""
             a = a & "select top 1 * from fatturedati where true"
             a = a & " order by datadoc desc"
-            rsfattureorto.Open(a, Connorto, 3, 3)
+            rsfattureorto.Open(a, Connorto, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If Not rsfattureorto.BOF Then
                 dalladata.Text = rsfattureorto.Fields("datadoc").Value
                 alladata.Text = rsfattureorto.Fields("datadoc").Value
@@ -157,7 +157,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         a = a & ")"
 
-        rsfatture.Open(a, Connorto, 3, 3)
+        rsfatture.Open(a, Connorto, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ProgressBar1.Value = 0
         ' Static cursor (3) gives a real RecordCount; the +1 keeps Value within Maximum.
@@ -165,7 +165,7 @@ Partial Public Class frmFatturaRichiamaRistampa
         Try
             While Not rsfatture.EOF
                 ProgressBar1.Value = ProgressBar1.Value + 1
-                rsclientidest.Open("Select * from clienti where codice=" & rsfatture.Fields("codice").Value, Conn, 3, 3)
+                rsclientidest.Open("Select * from clienti where codice=" & rsfatture.Fields("codice").Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Dim codiceclienteDest As Long = 0
                 If rsclientidest.BOF Then
                     ' When no destination customer has this codice, the id from RecordVuotoMysql
@@ -214,7 +214,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 a = a & " and fatturedati.numdoc ='" & Replace(numdoc.Text, "'", "''") & "' "
             End If
 
-            rsfattureorto.Open(a, Connorto, 3, 3)
+            rsfattureorto.Open(a, Connorto, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim Conta As Integer
             Conta = 0
 
@@ -222,7 +222,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ProgressBar1.Maximum = rsfattureorto.RecordCount + 1
 
             ' Opened only to get an updatable recordset for AddNew.
-            rs.Open("Select * from fatturedati limit 1", Conn, 3, 3)
+            rs.Open("Select * from fatturedati limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
             While Not rsfattureorto.EOF
                 ProgressBar1.Value = ProgressBar1.Value + 1
@@ -270,7 +270,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 a = a & " and idfattura= " & rsfattureorto.Fields("id").Value
 
 
-                rsfattureart.Open(a, Connorto, 3, 3)
+                rsfattureart.Open(a, Connorto, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                 Dim ContaIVA As Integer = 0
                 ' Slots 1 to 10 hold distinct rates, and slot 0 is unused. An eleventh distinct
@@ -279,7 +279,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Dim Totali(10) As Decimal
 
                 While Not rsfattureart.EOF
-                    rsfatturearti.Open("Select * from fatturearticoli limit 1", Conn, 3, 3)
+                    rsfatturearti.Open("Select * from fatturearticoli limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     rsfatturearti.AddNew()
                     CopiaRecord(rsfattureart, rsfatturearti)
                     rsfatturearti.Fields("numrecdati").Value = chiave

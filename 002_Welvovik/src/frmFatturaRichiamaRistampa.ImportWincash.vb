@@ -36,7 +36,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             Sql = ""
             Sql = Sql & "select top 1 * from fatture where true"
             Sql = Sql & " order by datadoc desc"
-            Rs3.Open(Sql, Cn, 3, 3)
+            Rs3.Open(Sql, Cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If Not Rs3.BOF Then
                 dalladata.Text = Rs3!datadoc
                 alladata.Text = Rs3!datadoc
@@ -46,8 +46,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         Conn.Execute("delete from pagamento")
         Sql = ""
         Sql = Sql & "Select * from pagamento"
-        rs1.Open(Sql, Cn, 3, 3)
-        Rs.Open("Select  * from pagamento limit 1", Conn, 3, 3)
+        rs1.Open(Sql, Cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Rs.Open("Select  * from pagamento limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs1.EOF
             Dim lcodice As Long = 0
             lcodice = RecordVuotoMysql("pagamento", Conn, "id", 0)
@@ -60,8 +60,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         Conn.Execute("delete from tab_iva")
         Sql = ""
         Sql = Sql & "Select * from tab_iva"
-        rs1.Open(Sql, Cn, 3, 3)
-        Rs.Open("Select   * from tab_iva limit 1", Conn, 3, 3)
+        rs1.Open(Sql, Cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Rs.Open("Select   * from tab_iva limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs1.EOF
             Dim lcodice As Long = 0
             lcodice = RecordVuotoMysql("tab_iva", Conn, "id", 0)
@@ -85,12 +85,12 @@ Partial Public Class frmFatturaRichiamaRistampa
             Sql = Sql & " and fatture.datadoc <= datevalue('" & alladata.Text & "') "
         End If
         Sql = Sql & ")"
-        rs1.Open(Sql, Cn, 3, 3)
+        rs1.Open(Sql, Cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = rs1.RecordCount + 1
         Do Until rs1.EOF
             ProgressBar1.Value += 1
-            Rs.Open("Select * from clienti where codice=" & rs1!id, Conn, 3, 3)
+            Rs.Open("Select * from clienti where codice=" & rs1!id, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             lcliente = 0
             If Rs.BOF Then
                 lcliente = RecordVuotoMysql("clienti", Conn, "id", 0)
@@ -129,14 +129,14 @@ Partial Public Class frmFatturaRichiamaRistampa
             Sql = Sql & " and fatture.datadoc <= datevalue('" & alladata.Text & "') "
         End If
 
-        rs1.Open(Sql, Cn, 3, 3)
+        rs1.Open(Sql, Cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim Ln% = 0
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = rs1.RecordCount + 1
         Do Until rs1.EOF
             ProgressBar1.Value += 1
             Ln += 1
-            rs2.Open("Select * from fatturedati limit 1", Conn, 3, 3)
+            rs2.Open("Select * from fatturedati limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             rs2.AddNew()
             CopiaRecord(rs1, rs2)
             rs2!codcliente = rs1!idcliente
@@ -164,9 +164,9 @@ Partial Public Class frmFatturaRichiamaRistampa
             Sql = Sql & "Select * from fatturedett where true"
             Sql = Sql & " and idfattura= " & rs1!id
 
-            Rsdett.Open(Sql, Cn, 3, 3)
+            Rsdett.Open(Sql, Cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do Until Rsdett.EOF
-                rsdett2.Open("Select * from fatturearticoli limit 1", Conn, 3, 3)
+                rsdett2.Open("Select * from fatturearticoli limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 rsdett2.AddNew()
                 CopiaRecord(Rsdett, rsdett2)
                 rsdett2!numrecdati = Np

@@ -49,8 +49,8 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Dim documento = zz.Split("_"c)
                 Dim idnumber As Integer = CdblX(documento(6))
                 Dim codicecliente As Integer = CdblX(documento(5))
-                rs.Open("Select * from fatturedati where idnumber=" & idnumber, Conn, 3, 3)
-                rsLog.Open("Select * from clienti where codice=" & codicecliente, Conn, 3, 3)
+                rs.Open("Select * from fatturedati where idnumber=" & idnumber, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                rsLog.Open("Select * from clienti where codice=" & codicecliente, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                 ' A document with no invoice row or no customer row is skipped without a log
                 ' entry, but it still counts in contaDocumenti.

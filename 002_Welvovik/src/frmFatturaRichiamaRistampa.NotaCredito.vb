@@ -29,7 +29,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 		Dim d As String = Today.ToShortDateString
 		Dim numero As Integer = 0
 		Dim lett As String = ""
-		rs.Open("Select * from fatturedati where idnumber=" & d1, Conn, 3, 3)
+		rs.Open("Select * from fatturedati where idnumber=" & d1, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 		lett = rs.Fields("lettera").Value
 		Dim causaleaggiuntiva As String = "Storno fattura del " & Format(rs.Fields("datadoc").Value, "d") & " n. " & rs.Fields("nfattura_completo").Value
 		rs.Close()
@@ -37,7 +37,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 		Dim numdoccomplete As String = ""
 		' A counter row must match both type and letter and belong to the shared warehouse (0) or
 		' the current one. Without a match nothing is numbered.
-		rs1.Open("select * from Progressivi1 WHERE TIPO='" & Rp(tipodoc) & "' and lettera='" & Rp(lett) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, 3, 3)
+		rs1.Open("select * from Progressivi1 WHERE TIPO='" & Rp(tipodoc) & "' and lettera='" & Rp(lett) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 		If rs1.BOF Then
 			MsgBox("Progressivo documento inesistente. Impossibile continuare", MsgBoxStyle.Exclamation)
 			EseguiComando("delete from fatturedati where idnumber=?", idNewPN)
@@ -66,7 +66,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 		' TD04 marks the copy as a credit note. The XML file name is cleared so the copy does not
 		' carry the original's file.
 		Conn.Execute("update fatturedati set tipodocumentofe='TD04',Causaleaggiuntivafe='" & Rp(causaleaggiuntiva) & "',dizione='Nota di credito',datadoc=" & str_to_date(d) & ",nfattura_completo='" & Rp(numdoccomplete) & "',numdoc=" & numero & ",nomefilexml='',lettera='" & Rp(lett) & "'where idnumber = " & idNewPN)
-		rs.Open("Select * from fatturearticoli where numrecdati=" & d1, Conn, 3, 3)
+		rs.Open("Select * from fatturearticoli where numrecdati=" & d1, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 		Do Until rs.EOF
 			Dim idpos As Long = RecordVuotoMysql("fatturearticoli", Conn, "idpos")
 			CopiaRecordMySql("fatturearticoli", "fatturearticoli", Conn, "idpos", rs.Fields("idpos").Value, idpos)
@@ -155,7 +155,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 		StrSql &= " group by clienti.codice,clienti.ragione "
 		StrSql &= " order by clienti.ragione,clienti.codice "
 		Cursor = Cursors.WaitCursor
-		RS.Open(StrSql, Conn, 3, 3)
+		RS.Open(StrSql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 		If RS.BOF = False Then
 			RS.MoveLast()
 			' The maximum is one above the record count, so the bar never exceeds its limit.
@@ -219,7 +219,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 						Dim d As String = Today.ToShortDateString
 						Dim numero As Integer = 0
 						Dim lett As String = ""
-						rs.Open("Select * from fatturedati where idnumber=" & d1, Conn, 3, 3)
+						rs.Open("Select * from fatturedati where idnumber=" & d1, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 						' Here the counter follows the original document's own type, so each
 						' credit note and reissued invoice stays in the original's numbering
 						' series.
@@ -230,7 +230,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 						If tipodoc = "IMMEDIATA" And Parametri.Fields("NumerazioneFattureunica").Value Then tipodoc = "DIFFERITA"
 
 						Dim numdoccomplete As String = ""
-						rs1.Open("select * from Progressivi1 WHERE TIPO='" & Rp(tipodoc) & "' and lettera='" & Rp(lett) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, 3, 3)
+						rs1.Open("select * from Progressivi1 WHERE TIPO='" & Rp(tipodoc) & "' and lettera='" & Rp(lett) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 						If rs1.BOF Then
 							MsgBox("Progressivo documento inesistente. Impossibile continuare", MsgBoxStyle.Exclamation)
 							EseguiComando("delete from fatturedati where idnumber=?", idNewPN)
@@ -263,7 +263,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 						End If
 						' Line items are always copied from the original document, never from the
 						' credit note made in pass 1.
-						rs.Open("Select * from fatturearticoli where numrecdati=" & d1, Conn, 3, 3)
+						rs.Open("Select * from fatturearticoli where numrecdati=" & d1, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 						Do Until rs.EOF
 							Dim idpos As Long = RecordVuotoMysql("fatturearticoli", Conn, "idpos")
 							CopiaRecordMySql("fatturearticoli", "fatturearticoli", Conn, "idpos", rs.Fields("idpos").Value, idpos)

@@ -17,7 +17,7 @@ Public Class frmFitosanitariregistro
         cmd.Parameters.Append(cmd.CreateParameter("dal", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 10, DataToMySql(dal.Text)))
         cmd.Parameters.Append(cmd.CreateParameter("al", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 10, DataToMySql(al.Text)))
         Dim rs As New Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         RiempiGrigliaFromRst(rs, griglia)
         rs.Close()
         griglia.Columns("id").Visible = False

@@ -61,7 +61,7 @@ Public Class frmMagazzinoAnagrafica
         Griglia.Columns(5).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
         Dim SQL As String
         SQL = "select * from " & MyTabella & " order by descrizione"
-        MyRecordSet.Open(SQL, Conn, 3, 3)
+        MyRecordSet.Open(SQL, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         i = -1
         Do While Not MyRecordSet.EOF
             i += 1
@@ -98,7 +98,7 @@ Public Class frmMagazzinoAnagrafica
         ' The record being edited is excluded by id, so saving an item under its own code is not a
         ' duplicate.
         SQL = "select * from " & MyTabella & " where codice='" & Rp(codice.Text) & "' and id<>" & CdblX(Id.Text)
-        MyRecordset.Open(SQL, Conn, 3, 3)
+        MyRecordset.Open(SQL, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not MyRecordset.BOF Then
             MsgBox("Codice già utilizzato", MsgBoxStyle.Critical)
             MyRecordset.Close()
@@ -107,7 +107,7 @@ Public Class frmMagazzinoAnagrafica
         MyRecordset.Close()
 
         SQL = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        MyRecordset.Open(SQL, Conn, 3, 3)
+        MyRecordset.Open(SQL, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' With no row for this id, a new row is added, so the same path both inserts and updates.
         If MyRecordset.BOF Then
             MyRecordset.AddNew()
@@ -161,7 +161,7 @@ Public Class frmMagazzinoAnagrafica
         ' An empty or zero Id loads nothing, so clearing the fields does not trigger a reload.
         If Val(Id.Text) = 0 Then Exit Sub
         SQL = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        MyRecordSet.Open(SQL, Conn, 3, 3)
+        MyRecordSet.Open(SQL, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If MyRecordSet.BOF Then MyRecordSet.Close() : Exit Sub
         For Each MyCampo In MyRecordSet.Fields
             NomeCampo = UCase(MyCampo.Name)
@@ -207,7 +207,7 @@ Public Class frmMagazzinoAnagrafica
         codcat = "categoria"
         Tabella = MyTabella
         ' This is a prefix search on the typed text, with quotes doubled.
-        MyRecordset.Open("select distinct " & codcat & " from " & MyTabella & " where " & codcat & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & codcat, Conn, 3, 3)
+        MyRecordset.Open("select distinct " & codcat & " from " & MyTabella & " where " & codcat & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & codcat, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         FrmListaGen.Text = "Elenco voci"
         FrmListaGen.Lista.ColumnCount = 1
         FrmListaGen.Lista.RowCount = 10000
@@ -242,7 +242,7 @@ Public Class frmMagazzinoAnagrafica
         ActControl = Me.ActiveControl
         codcat = "codice"
         Tabella = "codiceiva"
-        MyRecordset.Open("select * from " & Tabella & "  order by " & codcat, Conn, 3, 3)
+        MyRecordset.Open("select * from " & Tabella & "  order by " & codcat, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim FrmL As New FrmListaGen()
         FrmL.Text = "Elenco codici iva"
         FrmL.Lista.Rows.Clear()
@@ -266,7 +266,7 @@ Public Class frmMagazzinoAnagrafica
             ' ActControl.Text is re-read after the dialog closes. Only a code found in codiceiva
             ' is written back.
             If Not CdblX(ActControl.Text) = 0 Then
-                MyRecordset.Open("Select * from " & Tabella & " where codice=" & CdblX(ActControl.Text), Conn, 3, 3)
+                MyRecordset.Open("Select * from " & Tabella & " where codice=" & CdblX(ActControl.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 If Not MyRecordset.BOF Then
                     DirectCast(sender, TestoG).Text = MyRecordset.Fields("codice").Value
                 End If
@@ -277,7 +277,7 @@ Public Class frmMagazzinoAnagrafica
 
     Private Sub codiceiva_TextChanged(sender As Object, e As EventArgs) Handles codiceiva.TextChanged
         Dim MyRecordSet As New ADODB.Recordset
-        MyRecordSet.Open("select * from codiceiva where codice=" & CdblX(codiceiva.Text), Conn, 3, 3)
+        MyRecordSet.Open("select * from codiceiva where codice=" & CdblX(codiceiva.Text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' The description is cleared first, so an unknown code shows nothing.
         codiceiva_d.Text = ""
         If Not MyRecordSet.EOF Then
@@ -300,7 +300,7 @@ Public Class frmMagazzinoAnagrafica
         ' matches numeric order. For example, 00041 becomes 42, which is passed to giust with "0"
         ' and a width of 5.
         mySQL = "select * from " & MyTabella & " where len(codice)=5 and isnumeric(codice) order by codice desc"
-        tRecordSet.Open(mySQL, Conn, 3, 3)
+        tRecordSet.Open(mySQL, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If tRecordSet.BOF Then
             codice.Text = "00001"
         Else

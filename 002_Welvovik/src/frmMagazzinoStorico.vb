@@ -17,7 +17,7 @@ Public Class frmMagazzinoStorico
         Next
         ' Cursor 3 is adOpenStatic and lock 3 is adLockOptimistic. The static cursor is what lets
         ' the callers use MoveLast and RecordCount for the progress bar.
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_chiudi.Click
@@ -89,7 +89,7 @@ Public Class frmMagazzinoStorico
 
         ' Opened only to get an updatable recordset on vendite for AddNew. The row it reads is
         ' never used.
-        rs1.Open("select * from vendite limit 1", Conn, 3, 3)
+        rs1.Open("select * from vendite limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Do While Not rs.EOF
             Dim Addizione
@@ -469,7 +469,7 @@ salta:
             Dim Rs As New ADODB.Recordset
             nometabella = "causalimovimento"
             sql = " where tipo='S' "
-            Rs.Open("select * from " & nometabella & sql & " order by id", Conn, 3, 3)
+            Rs.Open("select * from " & nometabella & sql & " order by id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim I As Integer
             Dim Frm As FrmListaGen
             Frm = New FrmListaGen

@@ -106,7 +106,7 @@ Public Class frmOrdineSelezionaArticoli
         ' At most 1000 articles are shown, in description order.
         sqld = sqld & " order by magazz.descrizione limit 1000 "
 
-        abe.Open(sqld, Conn, 3, 3)
+        abe.Open(sqld, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         With griglia
 
@@ -189,7 +189,7 @@ Public Class frmOrdineSelezionaArticoli
                 If Not RiempimentoRapido.Checked Then
                     If CdblX(codfornitore.Text) <> 0 Then
                         'prende l'ultimo costo acqusto scaricato da quel fornitore
-                        abe2.Open("Select costou from storico where idarticolo=" & abe.Fields("id").Value & " and  codclifor=" & CdblX(codfornitore.Text) & " and tipomov=2 order by data desc limit 1", Conn, 3, 3)
+                        abe2.Open("Select costou from storico where idarticolo=" & abe.Fields("id").Value & " and  codclifor=" & CdblX(codfornitore.Text) & " and tipomov=2 order by data desc limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                         ' With no history row the recordset is at BOF, and the default cost stays.
                         If Not abe2.BOF Then co = abe2.Fields("costou").Value
                         abe2.Close()
@@ -215,7 +215,7 @@ Public Class frmOrdineSelezionaArticoli
         Dim abe As New Recordset
         IdClienteModifica(sender, Nothing)
         ragioneCli.Text = ""
-        abe.Open("select * from clienti where codice=" & CdblX(sender.text), Conn, 3, 3)
+        abe.Open("select * from clienti where codice=" & CdblX(sender.text), Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not abe.BOF Then
             ' Changing this label's text rebuilds the grid through ragioneCli_TextChanged.
             ' Clearing it first can raise one more rebuild.
@@ -232,7 +232,7 @@ Public Class frmOrdineSelezionaArticoli
     Private Sub categoria_TextChanged(sender As Object, e As EventArgs) Handles categoria.TextChanged
         categoria_desc.Text = ""
         Dim abe As New Recordset
-        abe.Open("Select * from categoria where codice='" & Rp(categoria.Text) & "'", Conn, 3, 3)
+        abe.Open("Select * from categoria where codice='" & Rp(categoria.Text) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' A change in categoria_desc also rebuilds the grid, so one edit here can rebuild it up to
         ' three times.
         If Not abe.EOF Then categoria_desc.Text = abe.Fields("Descrizione").Value
@@ -381,7 +381,7 @@ Public Class frmOrdineSelezionaArticoli
         Dim rec As New Recordset
         Dim rec2 As New Recordset
         Dim rec3 As New Recordset
-        rec.Open("Select magazz.Esistenza1,magazz.documentofile,ordinidett.*,ordinidett.idpos As ordinidett_idpos from ordinidett left join magazz On magazz.id=ordinidett.idarticolo where idordine=" & IDordine & " order by idpos", Conn, 3, 3)
+        rec.Open("Select magazz.Esistenza1,magazz.documentofile,ordinidett.*,ordinidett.idpos As ordinidett_idpos from ordinidett left join magazz On magazz.id=ordinidett.idarticolo where idordine=" & IDordine & " order by idpos", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         With grigliaOrdine
             .Rows.Clear()
             .ForeColor = Color.Black
@@ -497,7 +497,7 @@ Public Class frmOrdineSelezionaArticoli
                 ' A new row is taken first. Its fields are written afterwards with an UPDATE on
                 ' that idpos.
                 Dim newidpos As Int64 = RecordVuotoMysql(Mytabella, Conn, "idpos", 0)
-                rec.Open("Select * from magazz where id=" & qr.idarticolo, Conn, 3, 3)
+                rec.Open("Select * from magazz where id=" & qr.idarticolo, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 Dim filtro As String = ""
                 ' Every piece starts with a comma; Substring(1) in the UPDATE drops the first one.
                 filtro = filtro & ",idordine=" & IDordine

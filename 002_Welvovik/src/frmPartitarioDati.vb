@@ -26,7 +26,7 @@ Public Class frmPartitarioDati
     Private Sub codpagamento_TextChanged(sender As Object, e As EventArgs) Handles codpagamento.TextChanged
         If Val(codpagamento.Text) > 1000 Then Exit Sub
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from Pagamento  where codice=" & CdblX(codpagamento.Text), Conn, 3, 3)
+        rs.Open("select * from Pagamento  where codice=" & CdblX(codpagamento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         modpag.Text = ""
         If rs.BOF = False Then modpag.Text = rs.Fields("descrizione").Value
         rs.Close()

@@ -35,7 +35,7 @@ Public Class frmQueryDatabase
 
         Try
             db.Open(stringaConnessione)
-            rs.Open(sql, db, 3, 3)
+            rs.Open(sql, db, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             RiempiGrigliaFromRst(rs, frm.griglia)
 
         Catch ex As Exception

@@ -5,7 +5,7 @@ Public Class frmTestECR
     Private Sub frmTestECR_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Collegamento del registratore come lo legge la cassa (FrmCassa): parametri di questo pc.
         Dim prt As New ADODB.Recordset
-        prt.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, 3, 3)
+        prt.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If Not prt.BOF Then
             Registratore.Seriale = prt("seriale").Value
             Registratore.CommXonXoffPorta = prt("CommXonXoffPorta").Value.ToString

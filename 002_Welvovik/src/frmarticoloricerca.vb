@@ -8,7 +8,7 @@ Public Class frmarticoloricerca
         cmd.Parameters.Append(cmd.CreateParameter("codice", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, Len(ricerca.Text) + 2, ricerca.Text & "%"))
         cmd.Parameters.Append(cmd.CreateParameter("descrizione", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, Len(ricerca.Text) + 3, "%" & ricerca.Text & "%"))
         Dim rs As New Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         RiempiGrigliaFromRst(rs, griglia)
         rs.Close()
         griglia.Columns("id").Visible = False

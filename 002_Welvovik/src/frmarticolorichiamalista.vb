@@ -13,7 +13,7 @@ Partial Public Class frmarticolorichiamalista
             griglia.Columns.Add(c, c)
         Next
         Dim rs As New ADODB.Recordset
-        rs.Open("select cassan, sottocassan, count(*) as righe, sum(quantità) as q from vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan<>" & Cassan & " and sottocassan<99 group by cassan, sottocassan order by cassan, sottocassan", Conn, 3, 3)
+        rs.Open("select cassan, sottocassan, count(*) as righe, sum(quantità) as q from vendite where tipooperazione=" & TipoOperazioneV_A & " and cassan<>" & Cassan & " and sottocassan<99 group by cassan, sottocassan order by cassan, sottocassan", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             griglia.Rows.Add(rs.Fields("cassan").Value, rs.Fields("sottocassan").Value, rs.Fields("righe").Value, Format(Nulloto0(rs.Fields("q").Value), "0.###"))
             rs.MoveNext()

@@ -24,7 +24,7 @@ Partial Public Class frmarticoloscaricoetichette
         cmd.Parameters.Append(cmd.CreateParameter("cassan", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, 4, Cassan))
         cmd.Parameters.Append(cmd.CreateParameter("sottocassan", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, 4, Sottocassan))
         Dim rs As New Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             ' Senza codice a barre in anagrafica l'etichetta porta il codice articolo.
             Dim codice As String = NullotoVuoto(rs.Fields("codicebarre").Value)

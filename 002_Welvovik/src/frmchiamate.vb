@@ -33,7 +33,7 @@ Public Class frmchiamate
         apparecchi_ids.Clear()
 
         ''APPARECCHI
-        inse.Open("select * from apparecchi where idcliente=" & CdblX(idcliente.Text), Conn, 3, 3)
+        inse.Open("select * from apparecchi where idcliente=" & CdblX(idcliente.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not inse.EOF
             ' The item text is the device type, brand and model joined by spaces. Only the
             ' parallel id identifies the device.
@@ -65,7 +65,7 @@ Public Class frmchiamate
             Dim cont As String = "id"
             Dim tabella As String = "tecnici"
 
-            rs.Open("select * from " & tabella & " order by " & cont, Conn, 3, 3)
+            rs.Open("select * from " & tabella & " order by " & cont, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             listaartform.Text = "Elenco voci"
 
             listaartform.Lista.ColumnCount = 2
@@ -100,7 +100,7 @@ Public Class frmchiamate
         Dim inse As New ADODB.Recordset
         ' Cleared first so that an unknown or empty technician code leaves no stale name.
         tecnico_d.Text = ""
-        inse.Open("select * from tecnici where id=" & CdblX(idtecnico.Text), Conn, 3, 3)
+        inse.Open("select * from tecnici where id=" & CdblX(idtecnico.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not inse.BOF Then
             tecnico_d.Text = inse.Fields("nominativo").Value
         End If
@@ -127,7 +127,7 @@ Public Class frmchiamate
         Dim msg As Boolean = False
 
         scorciacampo = "select * from " & tabella & " where id=" & CdblX(id.Text)
-        inse.Open(scorciacampo, Conn, 3, 3)
+        inse.Open(scorciacampo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' No row with this id means a new call. msg marks that case for the ID rule below.
         If inse.BOF Then
             msg = True
@@ -329,7 +329,7 @@ Public Class frmchiamate
         Dim inse As ADODB.Recordset
         inse = New ADODB.Recordset
         Dim scorciacampo As String = "select * from " & mytabella & " where id=" & CdblX(id.Text)
-        inse.Open(scorciacampo, Conn, 3, 3)
+        inse.Open(scorciacampo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         If Not inse.BOF Then
             For Each cl As ADODB.Field In inse.Fields
@@ -424,7 +424,7 @@ Public Class frmchiamate
         For i As Integer = 0 To apparecchi.Items.Count - 1
             apparecchi.SetItemChecked(i, False)
         Next i
-        inse.Open("select * from chiamateapparecchi where idchiamata=" & CdblX(id.Text), Conn, 3, 3)
+        inse.Open("select * from chiamateapparecchi where idchiamata=" & CdblX(id.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Do While Not inse.EOF()
 
@@ -483,7 +483,7 @@ Public Class frmchiamate
 
         Dim rs As ADODB.Recordset
         rs = New ADODB.Recordset
-        rs.Open("select * from tipointerventi order by descrizione", Conn, 3, 3)
+        rs.Open("select * from tipointerventi order by descrizione", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         idtipointervento.Items.Clear()
         Dim index As Integer = -1

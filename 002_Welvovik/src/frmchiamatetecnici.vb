@@ -35,7 +35,7 @@ Public Class frmchiamatetecnici
         Griglia.Columns(0).Visible = False
 
         Dim sql As String = "select * from " & MyTabella & " order by Nominativo"
-        Rec.Open(sql, Conn, 3, 3)
+        Rec.Open(sql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' Starting at -1 puts the first record on row 0, and with no records RowCount ends at 0.
         Dim counter As Integer = -1
         Do Until Rec.EOF
@@ -68,7 +68,7 @@ Public Class frmchiamatetecnici
         Dim Rec As New ADODB.Recordset ' Creazione Object
 
         Dim sql As String = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        Rec.Open(sql, Conn, 3, 3)
+        Rec.Open(sql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Try
         ' When no row matches the id, the recordset is empty and a new record is added; otherwise
         ' the existing one is overwritten.
@@ -131,7 +131,7 @@ Public Class frmchiamatetecnici
         If Val(Id.Text) = 0 Then Exit Sub
         Dim Rec As New ADODB.Recordset
         Dim sql As String = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        Rec.Open(sql, Conn, 3, 3)
+        Rec.Open(sql, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         If Rec.BOF = False Then
             Dim fld As Field
@@ -182,7 +182,7 @@ Public Class frmchiamatetecnici
             Dim tabella As String = MyTabella
             ' Quotes are doubled so typed text stays inside the literal, and the trailing % makes
             ' it a prefix match.
-            rsc.Open("select distinct " & campo & " from operazioni where " & campo & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & campo, Conn, 3, 3)
+            rsc.Open("select distinct " & campo & " from operazioni where " & campo & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & campo, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             FrmListaGen.Text = "Elenco voci"
             FrmListaGen.Lista.ColumnCount = 1
             FrmListaGen.Lista.RowCount = 10000

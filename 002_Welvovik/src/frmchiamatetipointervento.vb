@@ -51,7 +51,7 @@ Public Class frmchiamatetipointervento
         Griglia.Columns(0).Visible = False
 
         myasql = "select * from " & MyTabella & " order by descrizione"
-        R.Open(myasql, Conn, 3, 3)
+        R.Open(myasql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         I = -1
         Do While Not R.EOF
             I = I + 1
@@ -80,7 +80,7 @@ Public Class frmchiamatetipointervento
         End If
 
         myasql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
-        R.Open(myasql, Conn, 3, 3)
+        R.Open(myasql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ' An Id matching no row leaves the recordset empty, so a new record is added instead of an
         ' existing one being updated.
@@ -148,7 +148,7 @@ Public Class frmchiamatetipointervento
 
         myasql = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
 
-        R.Open(myasql, Conn, 3, 3)
+        R.Open(myasql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' With no matching row, the controls keep whatever text they already had.
         If R.BOF Then R.Close() : Exit Sub
         For Each MyCampo In R.Fields
@@ -191,7 +191,7 @@ Public Class frmchiamatetipointervento
             Dim rs As New ADODB.Recordset
             Dim Campo As String = "categoria"
             Dim Tabella As String = MyTabella
-            rs.Open("select distinct " & Campo & " from operazioni where " & Campo & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & Campo, Conn, 3, 3)
+            rs.Open("select distinct " & Campo & " from operazioni where " & Campo & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & Campo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             FrmListaGen.Text = "Elenco voci"
             FrmListaGen.Lista.ColumnCount = 1
             FrmListaGen.Lista.RowCount = 10000

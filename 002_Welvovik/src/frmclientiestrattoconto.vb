@@ -49,7 +49,7 @@ Public Class frmclientiestrattoconto
             End If
             sql &= " order by dataregistrazione,contregistrazioni.id"
             Dim rs As New ADODB.Recordset
-            rs.Open(ComandoParametri(sql, valori.ToArray), , 3, 3)
+            rs.Open(ComandoParametri(sql, valori.ToArray), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim progressivo As Double = 0
             Dim i As Integer = -1
             Do While Not rs.EOF
@@ -82,11 +82,11 @@ Public Class frmclientiestrattoconto
     Private Sub codice_TextChanged(sender As Object, e As EventArgs) Handles codice.TextChanged, sottoconto.TextChanged
         Dim rs As New ADODB.Recordset
         Dim descr As String = ""
-        rs.Open(ComandoParametri("select descrizione from contpiano where codice=?", codice.Text), , 3, 3)
+        rs.Open(ComandoParametri("select descrizione from contpiano where codice=?", codice.Text), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then descr = NullotoVuoto(rs.Fields("descrizione").Value)
         rs.Close()
         If CdblX(sottoconto.Text) <> 0 Then
-            rs.Open(ComandoParametri("select ragione from clienti where codice=?", CdblX(sottoconto.Text)), , 3, 3)
+            rs.Open(ComandoParametri("select ragione from clienti where codice=?", CdblX(sottoconto.Text)), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If Not rs.BOF Then descr = descr & " - " & NullotoVuoto(rs.Fields("ragione").Value)
             rs.Close()
         End If

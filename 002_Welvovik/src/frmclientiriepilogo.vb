@@ -38,7 +38,7 @@ Public Class frmclientiriepilogo
 
             selez = selez & " ORDER BY Clienti.ragione "
 
-            rs.Open(selez, Module1.Conn, 3, 3)
+            rs.Open(selez, Module1.Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.BOF = False Then
                 ' The cursor is moved to the end and back so that RecordCount is complete. The
                 ' extra 1 keeps the bar's value within Maximum after one step per record. An empty
@@ -79,7 +79,7 @@ Public Class frmclientiriepilogo
                 selez = selez & " GROUP BY categoria "
 
                 ' rs1 is reused for every customer and must be closed before it is opened again.
-                rs1.Open(selez, Module1.Conn, 3, 3)
+                rs1.Open(selez, Module1.Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Do While rs1.EOF = False
                     Dim trovata As Boolean = False
                     ' Columns 0 to 3 are the fixed id, Cliente, Città and Totale columns, so
@@ -160,7 +160,7 @@ Public Class frmclientiriepilogo
             selez = "select * from clienti where true"
             selez = selez & " order by ragione"
 
-            rs.Open(selez, Module1.Conn, 3, 3)
+            rs.Open(selez, Module1.Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.BOF = False Then
                 rs.MoveLast()
                 ProgressBar1.Maximum = rs.RecordCount + 1
@@ -180,7 +180,7 @@ Public Class frmclientiriepilogo
                 selez = selez & " and tipomov=1 "
                 selez = selez & " and codclifor=" & rs.Fields("Codice").Value
 
-                rs1.Open(selez, Module1.Conn, 3, 3)
+                rs1.Open(selez, Module1.Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 ' Only customers with a non-zero total get a row, so negative totals are listed,
                 ' unlike in the documents summary.
                 If mylibreria.Nulloto0(rs1.Fields("tot").Value) <> 0 Then
@@ -201,7 +201,7 @@ Public Class frmclientiriepilogo
                     selez = selez & " and codclifor=" & rs.Fields("Codice").Value
                     selez = selez & " group by categoria"
 
-                    rs2.Open(selez, Module1.Conn, 3, 3)
+                    rs2.Open(selez, Module1.Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     Do While rs2.EOF = False
                         Dim trovata As Boolean = False
                         For icol As Integer = 4 To .ColumnCount - 1

@@ -42,7 +42,7 @@ Public Class frmcontabilitaRic
             End If
             sql &= " order by data,id"
             Dim rs As New ADODB.Recordset
-            rs.Open(ComandoParametri(sql, valori.ToArray), , 3, 3)
+            rs.Open(ComandoParametri(sql, valori.ToArray), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim i As Integer = -1
             Do While Not rs.EOF
                 i += 1

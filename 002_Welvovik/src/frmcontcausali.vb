@@ -41,7 +41,7 @@ Public Class frmcontcausali
             ' Cursor type 3 and lock type 3 are adOpenStatic and adLockOptimistic.
             Dim mysql = "select contcausali.*   from contcausali  order by id"
             Dim Rs_Tabella As New ADODB.Recordset
-            Rs_Tabella.Open(mysql, Conn, 3, 3)
+            Rs_Tabella.Open(mysql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             i = -1
 
             Do While Not Rs_Tabella.EOF
@@ -85,7 +85,7 @@ Public Class frmcontcausali
         ' When no cause has this code yet, RecordVuotoMysql supplies the id of the row to update.
         ' The update then sets that row's id to the typed code.
         Dim id As Long = CLng((mylibreria.CdblX(idcausale.Text)))
-        Rs_T.Open("select * from contcausali where id=" & (mylibreria.CdblX(idcausale.Text)), Conn, 3, 3)
+        Rs_T.Open("select * from contcausali where id=" & (mylibreria.CdblX(idcausale.Text)), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Rs_T.BOF Then
             id = mylibreria.RecordVuotoMysql(mYTABELLA, Conn, "id", 0)
         End If
@@ -180,7 +180,7 @@ Public Class frmcontcausali
 
         Dim campo As String = "banca"
         Dim tabella As String = "assegni"
-        Rs_Diz.Open(ComandoTesto("select distinct(" & campo & ") from " & tabella & " where " & campo & " like ?  order by " & campo, ActControl.Text & "%"), Type.Missing, 3, 3)
+        Rs_Diz.Open(ComandoTesto("select distinct(" & campo & ") from " & tabella & " where " & campo & " like ?  order by " & campo, ActControl.Text & "%"), Type.Missing, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         x.Text = "Elenco voci"
         x.Lista.ColumnCount = 1
         x.Lista.RowCount = 1000
@@ -250,13 +250,13 @@ Public Class frmcontcausali
         Dim Rs_Dett As New ADODB.Recordset
         Dim i As Integer
         grigliadett.Rows.Clear()
-        Rs_T.Open("select * from contcausali where id=" & (mylibreria.CdblX(idcausale.Text)), Conn, 3, 3)
+        Rs_T.Open("select * from contcausali where id=" & (mylibreria.CdblX(idcausale.Text)), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' BOF is true here only when the query returned no rows.
         If Not Rs_T.BOF Then
 
             ' The left join keeps lines whose code is missing from contpiano. Their description
             ' comes back empty.
-            Rs_Dett.Open("select contcausalidett.*,contpiano.descrizione as contpiano_descrizione from contcausalidett left join contpiano on contpiano.codice=contcausalidett.codice where idcausale=" & Rs_T.Fields("Id").Value & " order by contcausalidett.id", Conn, 3, 3)
+            Rs_Dett.Open("select contcausalidett.*,contpiano.descrizione as contpiano_descrizione from contcausalidett left join contpiano on contpiano.codice=contcausalidett.codice where idcausale=" & Rs_T.Fields("Id").Value & " order by contcausalidett.id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             i = -1
             Do While Not Rs_Dett.EOF
                 i += 1
@@ -283,7 +283,7 @@ Public Class frmcontcausali
         End With
 
         Dim Rs_T As New ADODB.Recordset
-        Rs_T.Open(ComandoTesto("select * from contpiano where codice=?", CStr(sender.Text)), Type.Missing, 3, 3)
+        Rs_T.Open(ComandoTesto("select * from contpiano where codice=?", CStr(sender.Text)), Type.Missing, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not Rs_T.BOF Then
             Controls.Item("descrizione_" & num).Text = Rs_T.Fields("descrizione").Value
         Else
@@ -368,7 +368,7 @@ Public Class frmcontcausali
                 Exit Sub
             End If
             grigliadett.CurrentRow.Cells("descrizione").Value = ""
-            Rs_T.Open(ComandoTesto("select * from contpiano where codice=?", CStr(valore)), Type.Missing, 3, 3)
+            Rs_T.Open(ComandoTesto("select * from contpiano where codice=?", CStr(valore)), Type.Missing, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If Not Rs_T.BOF Then
                 grigliadett.CurrentRow.Cells("descrizione").Value = Rs_T.Fields("descrizione").Value
             End If

@@ -52,7 +52,7 @@ Partial Public Class frmcontricerca
         Dim rs1 As New ADODB.Recordset
 
         ' 3, 3 open a static cursor with optimistic locking.
-        rs.Open("select * from ContPiano where right(codice,3)='000' and sezionebilancio='P'", Conn, 3, 3)
+        rs.Open("select * from ContPiano where right(codice,3)='000' and sezionebilancio='P'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While rs.EOF = False
             ' Room is kept for this row and the totals and header rows written after the loop.
             If Math.Max(i, y) + 10 >= Grid.RowCount Then Grid.RowCount += 5000
@@ -71,7 +71,7 @@ Partial Public Class frmcontricerca
 
             ' The parameters bind to the ? placeholders by position, so the code comes first and
             ' the year second, matching the SQL.
-            rs1.Open(ComandoParametri(Sql, codice, MyAnnoContabile), , 3, 3)
+            rs1.Open(ComandoParametri(Sql, codice, MyAnnoContabile), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
             Dim tdare As Decimal = Nulloto0(rs1.Fields("Td").Value)
             Dim tavere As Decimal = Nulloto0(rs1.Fields("Ta").Value)
@@ -143,7 +143,7 @@ Partial Public Class frmcontricerca
         totpassivita = 0
         totattivita = 0
 
-        rs.Open("select * from ContPiano where right(codice,3)='000' and sezionebilancio='E'", Conn, 3, 3)
+        rs.Open("select * from ContPiano where right(codice,3)='000' and sezionebilancio='E'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While rs.EOF = False
             If Math.Max(i, y) + 10 >= Grid.RowCount Then Grid.RowCount += 5000
 
@@ -156,7 +156,7 @@ Partial Public Class frmcontricerca
             Sql = Sql & " and year(dataregistrazione)=?"
 
 
-            rs1.Open(ComandoParametri(Sql, codice, MyAnnoContabile), , 3, 3)
+            rs1.Open(ComandoParametri(Sql, codice, MyAnnoContabile), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
             Dim tdare As Decimal = Nulloto0(rs1.Fields("Td").Value)
             Dim tavere As Decimal = Nulloto0(rs1.Fields("Ta").Value)
@@ -231,7 +231,7 @@ Partial Public Class frmcontricerca
         MSQL = MSQL & " and year(dataregistrazione)=?"
         MSQL = MSQL & " group by codice"
 
-        rs.Open(ComandoParametri(MSQL, MyAnnoContabile), , 3, 3)
+        rs.Open(ComandoParametri(MSQL, MyAnnoContabile), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ' The recordset is walked to the end and back to read the record count. The +1 keeps the
         ' progress value within the maximum, and an empty result skips this and the loop.
@@ -258,7 +258,7 @@ Partial Public Class frmcontricerca
         MSQL = MSQL & " group by sottoconto"
         MSQL = MSQL & " order by sottoconto"
 
-        rs.Open(ComandoParametri(MSQL, MyAnnoContabile), , 3, 3)
+        rs.Open(ComandoParametri(MSQL, MyAnnoContabile), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         If rs.BOF = False Then
             rs.MoveLast()

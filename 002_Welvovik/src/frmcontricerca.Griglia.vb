@@ -136,7 +136,7 @@ Partial Public Class frmcontricerca
                     vi.Add(CInt(CdblX(sottoconto.Text)))
                 End If
                 Dim rsi As New ADODB.Recordset
-                rsi.Open(ComandoValori("select sum(importodare-importoavere) as s from contregistrazionidett inner join contregistrazioni on contregistrazioni.id=contregistrazionidett.idregistrazione" & wi, vi), , 3, 3)
+                rsi.Open(ComandoValori("select sum(importodare-importoavere) as s from contregistrazionidett inner join contregistrazioni on contregistrazioni.id=contregistrazionidett.idregistrazione" & wi, vi), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 progressivo = Nulloto0(rsi.Fields("s").Value)
                 rsi.Close()
                 .Rows.Add()
@@ -145,7 +145,7 @@ Partial Public Class frmcontricerca
             End If
 
             Dim rs As New ADODB.Recordset
-            rs.Open(ComandoValori(sql, valori), , 3, 3)
+            rs.Open(ComandoValori(sql, valori), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not rs.EOF
                 Dim i As Integer = .Rows.Add()
                 Dim d As Double = Nulloto0(rs.Fields("importodare").Value)
@@ -222,7 +222,7 @@ Partial Public Class frmcontricerca
     Private Sub codice_TextChanged(sender As Object, e As EventArgs) Handles codice.TextChanged
         Dim rs As New ADODB.Recordset
         descrizione.Text = ""
-        rs.Open(ComandoValori("select descrizione from contpiano where codice=?", New List(Of Object) From {codice.Text}), , 3, 3)
+        rs.Open(ComandoValori("select descrizione from contpiano where codice=?", New List(Of Object) From {codice.Text}), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then descrizione.Text = NullotoVuoto(rs.Fields("descrizione").Value)
         rs.Close()
     End Sub
@@ -234,7 +234,7 @@ Partial Public Class frmcontricerca
     Private Sub sottoconto_TextChanged(sender As Object, e As EventArgs) Handles sottoconto.TextChanged
         Dim rs As New ADODB.Recordset
         descrizionec.Text = ""
-        rs.Open(ComandoValori("select ragione from clienti where codice=?", New List(Of Object) From {CdblX(sottoconto.Text)}), , 3, 3)
+        rs.Open(ComandoValori("select ragione from clienti where codice=?", New List(Of Object) From {CdblX(sottoconto.Text)}), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then descrizionec.Text = NullotoVuoto(rs.Fields("ragione").Value)
         rs.Close()
     End Sub
@@ -246,7 +246,7 @@ Partial Public Class frmcontricerca
     Private Sub idcausale_TextChanged(sender As Object, e As EventArgs) Handles idcausale.TextChanged
         Dim rs As New ADODB.Recordset
         causale.Text = ""
-        rs.Open(ComandoValori("select descrizione from contcausali where id=?", New List(Of Object) From {CdblX(idcausale.Text)}), , 3, 3)
+        rs.Open(ComandoValori("select descrizione from contcausali where id=?", New List(Of Object) From {CdblX(idcausale.Text)}), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then causale.Text = NullotoVuoto(rs.Fields("descrizione").Value)
         rs.Close()
     End Sub

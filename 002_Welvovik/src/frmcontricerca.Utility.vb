@@ -43,7 +43,7 @@ Partial Public Class frmcontricerca
         Dim netto As Double = 0
         For Each idr In ids
             Dim rs As New ADODB.Recordset
-            rs.Open(ComandoValori("select sum(importodare-importoavere) as s from contregistrazionidett where idregistrazione=? and codice=?", New List(Of Object) From {idr, codice.Text}), , 3, 3)
+            rs.Open(ComandoValori("select sum(importodare-importoavere) as s from contregistrazionidett where idregistrazione=? and codice=?", New List(Of Object) From {idr, codice.Text}), , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             netto += Nulloto0(rs.Fields("s").Value)
             rs.Close()
         Next

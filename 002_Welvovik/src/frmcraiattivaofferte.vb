@@ -24,7 +24,7 @@ Public Class frmcraiattivaofferte
         LeggilarghezzaColonne(griglia)
         Dim i As Integer
         i = -1
-        rs.Open("Select datainiziopromozione,datafinepromozione from magazz group by datainiziopromozione,datafinepromozione order by datainiziopromozione", Conn, 3, 3)
+        rs.Open("Select datainiziopromozione,datafinepromozione from magazz group by datainiziopromozione,datafinepromozione order by datainiziopromozione", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While rs.EOF = False
             ' Groups without a start date are not listed; the end date may stay blank.
             If IsDate(rs.Fields("datainiziopromozione").Value) Then
@@ -59,7 +59,7 @@ Public Class frmcraiattivaofferte
             Exit Sub
         End If
         ' The filter uses the dates shown in the grid, converted back through str_to_date.
-        rs.Open("Select * from magazz where datainiziopromozione=" & str_to_date(griglia.CurrentRow.Cells("dal").Value) & " and datafinepromozione=" & str_to_date(griglia.CurrentRow.Cells("al").Value) & "  order by descrizione", Conn, 3, 3)
+        rs.Open("Select * from magazz where datainiziopromozione=" & str_to_date(griglia.CurrentRow.Cells("dal").Value) & " and datafinepromozione=" & str_to_date(griglia.CurrentRow.Cells("al").Value) & "  order by descrizione", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         While rs.EOF = False
             i = i + 1
             grigliaarticoli.Rows.Add()

@@ -32,13 +32,13 @@ Partial Public Class frmcraietichette
         ' ACQUISTO selects tipooperazione 2, anything else 1; lines come in idpos order, so labels
         ' print in that order.
         If FlagProvenienza = "ACQUISTO" Then
-            rs.Open("select * from vendite where tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+            rs.Open("select * from vendite where tipooperazione=2 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Else
-            rs.Open("select * from Vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+            rs.Open("select * from Vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         End If
         scrivi = ""
         While Not rs.EOF = True
-            rsa.Open("Select * from magazz where codice='" & Rp(rs.Fields("Codice").Value) & "'", Conn, 3, 3)
+            rsa.Open("Select * from magazz where codice='" & Rp(rs.Fields("Codice").Value) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             ' Sale lines whose code has no magazz row produce no label.
             If rsa.BOF = False Then
                 ' Four discounts applied one after another, e.g. 10.00 with sconto1=10 and
@@ -63,7 +63,7 @@ Partial Public Class frmcraietichette
                     ' Stays "00" when the sale line has no size or no magazztaglie row matches it.
                     tagliagenerata = "00"
                     If rs.Fields("taglia").Value <> "" Then
-                        rsb.Open("Select * from magazztaglie where idarticolo=" & rs.Fields("idarticolo").Value & " and taglia='" & Rp(rs.Fields("taglia").Value) & "'", Conn, 3, 3)
+                        rsb.Open("Select * from magazztaglie where idarticolo=" & rs.Fields("idarticolo").Value & " and taglia='" & Rp(rs.Fields("taglia").Value) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If rsb.BOF = False Then
                             tagliagenerata = giust(rsb.Fields("riga").Value, "0", 2)
                             taglia = rsb.Fields("taglia").Value

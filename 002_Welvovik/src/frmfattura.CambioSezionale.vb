@@ -15,7 +15,7 @@ Partial Public Class frmfattura
         If namet = "IMMEDIATA" And Parametri!NumerazioneFattureunica.Value Then namet = "DIFFERITA"
         ' Series for warehouse 0 apply to every warehouse. Priority, then letter, sets which
         ' series follows which.
-        Rs.Open("select * from Progressivi1 WHERE TIPO='" & namet & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by priorita desc, lettera", Conn, 3, 3)
+        Rs.Open("select * from Progressivi1 WHERE TIPO='" & namet & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by priorita desc, lettera", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' If the current letter is not in the list, or no series exist, nothing on the form
         ' changes.
         Do Until Rs.EOF

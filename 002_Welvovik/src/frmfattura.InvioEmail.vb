@@ -37,7 +37,7 @@ Partial Public Class frmfattura
 
 
         Dim rs1 As New ADODB.Recordset
-        rs1.Open("select * from clienti where codice=" & Val(idcliente.Text), Conn, 3, 3)
+        rs1.Open("select * from clienti where codice=" & Val(idcliente.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Try
 
         ' BOF right after opening means no customer has this code; Val gives 0 for non-numeric

@@ -21,7 +21,7 @@ Partial Public Class frmfattura
         Dim namet As String = FlagProvenienza
         If namet = "IMMEDIATA" And Parametri!NumerazioneFattureunica.Value Then namet = "DIFFERITA"
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from Progressivi1 WHERE TIPO='" & Rp(namet) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ")" & IIf(Flag_Fattura_Assegna_lettera <> "", " and lettera='" & Rp(Flag_Fattura_Assegna_lettera) & "'", "") & " order by priorita desc, lettera", Conn, 3, 3)
+        rs.Open("select * from Progressivi1 WHERE TIPO='" & Rp(namet) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ")" & IIf(Flag_Fattura_Assegna_lettera <> "", " and lettera='" & Rp(Flag_Fattura_Assegna_lettera) & "'", "") & " order by priorita desc, lettera", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim fattura As Fattura = Nothing
         If CdblX(idfatturaDaRistampa.Text) <> 0 Then
             Using ctx As New DBWelvovik
@@ -54,7 +54,7 @@ Partial Public Class frmfattura
             End If
             datafattura.Text = IIf(Flag_Stampa_DDT_Fine_Mese And IsDate(RicordaData), RicordaData, Format(Today, "dd/MM/yyyy"))
             Dim cli As New ADODB.Recordset
-            cli.Open("select * from clienti where codice=" & CdblX(idcliente.Text), Conn, 3, 3)
+            cli.Open("select * from clienti where codice=" & CdblX(idcliente.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If Not cli.BOF Then
                 cliente_d.Text = NullotoVuoto(cli!ragione.Value)
                 idpagamento.Text = Nulloto0(cli!ModPag.Value)

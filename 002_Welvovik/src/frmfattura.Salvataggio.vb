@@ -174,14 +174,14 @@ Partial Public Class frmfattura
                         VmAgenti = New ADODB.Recordset
                         VmVendite = New ADODB.Recordset
 
-                        VmAgenti.Open("select * from clienti where codice=" & Val(idagente.Text), Conn, 3, 3)
+                        VmAgenti.Open("select * from clienti where codice=" & Val(idagente.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If Not VmAgenti.BOF Then
-                            VmVendite.Open("select * from vendite Where tipooperazione=1 and cassan = " & Cassan & " And SottoCassaN = 77", Conn, 3, 3)
+                            VmVendite.Open("select * from vendite Where tipooperazione=1 and cassan = " & Cassan & " And SottoCassaN = 77", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                             With VmVendite
                                 While Not VmVendite.EOF
                                     Dim tot As Decimal
                                     tot = CDec(.Fields("prezzo_unitario").Value)
-                                    v.Open("select * from magazz where codice='" & Rp(.Fields("Codice").Value & "") & "'", Conn, 3, 3)
+                                    v.Open("select * from magazz where codice='" & Rp(.Fields("Codice").Value & "") & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                     Dim provv As Single
                                     provv = Nulloto0(VmVendite!Provvigione.Value)
                                     Dim Iva As Decimal
@@ -291,11 +291,11 @@ Partial Public Class frmfattura
                             stringapartitario = stringapartitario & " (iddocumento=" & idnumberfatturaInserita & " and tipo='" & Rp(tipo.Text) & "')"
                             stringapartitario = stringapartitario & " or  (numdoc='" & Rp(nfattura_completo.Text) & "' and year(data)=" & CDate(datafattura.Text).Year & " and Tipodocumento = '" & Rp(dizione.Text) & "' and tipo='" & Rp(tipo.Text) & "')"
                             stringapartitario = stringapartitario & ")"
-                            v.Open("Select * " & stringapartitario, Conn, 3, 3)
+                            v.Open("Select * " & stringapartitario, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                             If Not v.BOF Then
                                 ' Only the first matching entry is checked for payments. Declining
                                 ' any prompt skips the whole customer ledger step.
-                                vpIva.Open("select * from Partitarioclientipag where idpartita=" & v!idnum.Value, Conn, 3, 3)
+                                vpIva.Open("select * from Partitarioclientipag where idpartita=" & v!idnum.Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If Not vpIva.BOF Then
                                     If MsgBox("Documento presente in partitario con pagamenti. Aggiornare comunque il partitario? (Codice anagrafica: " & v!codcliente.Value & " N.doc. " & v!numdoc.Value & ")", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                                         vpIva.Close()
@@ -304,7 +304,7 @@ Partial Public Class frmfattura
                                     End If
                                 End If
                                 vpIva.Close()
-                                vpIva.Open("select * from clienti where codice=" & v!codCliente.Value, Conn, 3, 3)
+                                vpIva.Open("select * from clienti where codice=" & v!codCliente.Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 Dim doms As String
                                 doms = "Attenzione, numero documento già presente in partitario, associato al cliente "
                                 If Not vpIva.BOF Then
@@ -332,9 +332,9 @@ Partial Public Class frmfattura
                             End If
                             v.Close()
 
-                            v4.Open("select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, 3, 3)
+                            v4.Open("select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                             ' This opens an updatable recordset only to append rows with AddNew.
-                            v2.Open("select * from partitarioclienti  limit 1", Conn, 3, 3)
+                            v2.Open("select * from partitarioclienti  limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                             Dim campidate As Integer
                             Dim primaRataScritta As Boolean = False
                             For campidate = 0 To grigliascadenze.RowCount - 1
@@ -365,12 +365,12 @@ Partial Public Class frmfattura
                                     ' The new key is read back as the highest idnum. This step
                                     ' therefore expects no other ledger row to be inserted between
                                     ' the Update above and this read.
-                                    v2.Open("select * from partitarioclienti order by idnum desc  limit 1", Conn, 3, 3)
+                                    v2.Open("select * from partitarioclienti order by idnum desc  limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                     lddtt = v2!idnum.Value
                                     ' With cash payment terms, each instalment is recorded as paid
                                     ' at once, with its own amount and due date.
                                     If v4!contanti.Value Then
-                                        v3.Open("select * from partitarioclientipag  limit 1", Conn, 3, 3)
+                                        v3.Open("select * from partitarioclientipag  limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                         v3.AddNew()
                                         v3!idpartita.Value = lddtt
                                         v3!Importo.Value = grigliascadenze(2, campidate).Value
@@ -499,7 +499,7 @@ saltapartitario:
                                 End If
                                 ' With cash payment terms, a further collection entry is written
                                 ' for the whole nettodapagare.
-                                v.Open("select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, 3, 3)
+                                v.Open("select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If Not v.BOF Then
                                     If v!contanti Then
                                         Dim f1 As New FrmContRegistrazione
@@ -558,7 +558,7 @@ saltapartitario:
                                     f.btn_salva_Click(Nothing, Nothing)
                                     f.Dispose()
                                 End If
-                                v.Open("select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, 3, 3)
+                                v.Open("select * from pagamento where codice=" & CdblX(idpagamento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If Not v.BOF Then
                                     If v!contanti Then
                                         Dim f1 As New FrmContRegistrazione

@@ -16,7 +16,7 @@ Public Class frmfatturaddt
         Dim xFattureDati As New ADODB.Recordset
         Dim xFattureArticoli As New ADODB.Recordset
         Dim tipo As Integer = 1  'vendite
-        xvendite.Open("select * from vendite where tipooperazione=" & tipo & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+        xvendite.Open("select * from vendite where tipooperazione=" & tipo & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         If xvendite.RecordCount > 0 Then
             If MsgBox("L'archivio VENDITE contiene degli articoli, aggiungere gli articoli?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
@@ -26,7 +26,7 @@ Public Class frmfatturaddt
         For i As Integer = griglia.SelectedRows.Count - 1 To 0 Step -1
             Dim row As DataGridViewRow = griglia.SelectedRows(i)
 
-            xFattureDati.Open("select * from Fatturedati where idnumber=" & CdblX(row.Cells(0).Value), Conn, 3, 3)
+            xFattureDati.Open("select * from Fatturedati where idnumber=" & CdblX(row.Cells(0).Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If griglia.SelectedRows.Count > 1 Then
                 xvendite.AddNew()
                 For Each x As ADODB.Field In xvendite.Fields
@@ -51,7 +51,7 @@ Public Class frmfatturaddt
             End If
             xFattureDati.Update()
 
-            xFattureArticoli.Open("selEct * from Fatturearticoli where numrecdati=" & xFattureDati.Fields("Idnumber").Value & " order by idpos", Conn, 3, 3)
+            xFattureArticoli.Open("selEct * from Fatturearticoli where numrecdati=" & xFattureDati.Fields("Idnumber").Value & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not xFattureArticoli.EOF
                 xvendite.AddNew()
                 For Each x As ADODB.Field In xvendite.Fields
@@ -104,7 +104,7 @@ Public Class frmfatturaddt
         If IsDate(dalladata.Text) Then sql = sql & " and fatturedati.datadoc >= str_to_date('" & dalladata.Text & "','%d/%m/%Y') "
         If IsDate(alladata.Text) Then sql = sql & " and fatturedati.datadoc <= str_to_date('" & alladata.Text & "','%d/%m/%Y') "
         sql &= " order by fatturedati.datadoc,cast(fatturedati.numdoc as unsigned) "
-        xFatturedatiperddtnonfatturati.Open(sql, Conn, 3, 3)
+        xFatturedatiperddtnonfatturati.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         With xFatturedatiperddtnonfatturati
             griglia.Rows.Clear()
             griglia.ColumnCount = 0
@@ -134,7 +134,7 @@ Public Class frmfatturaddt
                 griglia.Item("fatturatodatafattura", i).Value = FormatoData(.Fields("fatturatodatafattura").Value)
                 griglia.Item("fatturatonumerofattura", i).Value = .Fields("fatturatonumerofattura").Value
                 If chk_condettaglioarticoli.Checked Then
-                    xFattureArticoli.Open("select * from fatturearticoli where numrecdati=" & .Fields("idnumber").Value & " order by idpos", Conn, 3, 3)
+                    xFattureArticoli.Open("select * from fatturearticoli where numrecdati=" & .Fields("idnumber").Value & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     Do While Not xFattureArticoli.EOF
                         i += 1
                         griglia.Rows.Add()
@@ -181,7 +181,7 @@ Public Class frmfatturaddt
         sql &= " on fatturearticoli.numrecdati=fatturedati.idnumber) "
         sql = sql & " where fatturedati.idnumber=" & griglia.CurrentRow.Cells(0).Value
         sql &= " order by fatturearticoli.idpos"
-        xFattureArticoli.Open(sql, Conn, 3, 3)
+        xFattureArticoli.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         k.IdFattura = griglia.CurrentRow.Cells("idnumber").Value
         i = -1
         With xFattureArticoli
@@ -216,9 +216,9 @@ Public Class frmfatturaddt
         Dim fatturearticoli As New ADODB.Recordset
         Dim Sottocassamemo As Integer = 7
         Conn.Execute("delete  from vendite where tipooperazione=1 and cassan=" & Cassan & " and  sottocassan=" & Sottocassamemo)
-        vendite.Open("select * from vendite", Conn, 3, 3)
-        fatturedati.Open("select * from Fatturedati where idnumber=" & griglia.CurrentRow.Cells(0).Value, Conn, 3, 3)
-        fatturearticoli.Open("selEct * from Fatturearticoli where numrecdati=" & fatturedati.Fields("Idnumber").Value & " order by idpos", Conn, 3, 3)
+        vendite.Open("select * from vendite", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        fatturedati.Open("select * from Fatturedati where idnumber=" & griglia.CurrentRow.Cells(0).Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        fatturearticoli.Open("selEct * from Fatturearticoli where numrecdati=" & fatturedati.Fields("Idnumber").Value & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         With fatturearticoli
             Do While Not .EOF
                 vendite.AddNew()
@@ -299,7 +299,7 @@ Public Class frmfatturaddt
         Dim codicesocio As String = giust(Parametri.Fields("filconadcodicesocio").Value, " ", 15)
         For i As Short = griglia.SelectedRows.Count - 1 To 0 Step -1
             Dim row As DataGridViewRow = griglia.SelectedRows(i)
-            xFattureDati.Open("select * from fatturedati where idnumber=" & row.Cells("idnumber").Value, Conn, 3, 3)
+            xFattureDati.Open("select * from fatturedati where idnumber=" & row.Cells("idnumber").Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             progressivo += 1
             Print(nfile, "01")
             Print(nfile, giust(progressivo, "0", 5))
@@ -317,7 +317,7 @@ Public Class frmfatturaddt
             Print(nfile, "EUR")
             Print(nfile, "                              ")
             PrintLine(nfile, "*")
-            xFattureArticoli.Open("SELECT * FROM FATTUREARTICOLI WHERE NUMRECDATI=" & xFattureDati.Fields("IDNUMBER").Value & " order by idpos", Conn, 3, 3)
+            xFattureArticoli.Open("SELECT * FROM FATTUREARTICOLI WHERE NUMRECDATI=" & xFattureDati.Fields("IDNUMBER").Value & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not xFattureArticoli.EOF
                 Print(nfile, "02")
                 Print(nfile, giust(progressivo, "0", 5))
@@ -391,7 +391,7 @@ Public Class frmfatturaddt
         Flag_Stampa_DDT_Fine_Mese_NonInviareSuCarta = chk_NonInviaresuCarta.Checked
         Flag_Stampa_DDT_Fine_Mese_eliminaddtpartitario = chk_eliminaddtpartitario.Checked
         Dim mylista As New ADODB.Recordset
-        mylista.Open("select * from Progressivi1 where tipo='DIFFERITA' " + IIf(letteradaassegnare.Text <> "", " and lettera='" & Rp(letteradaassegnare.Text) & "'", "") + " and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by priorita desc,lettera", Conn, 3, 3)
+        mylista.Open("select * from Progressivi1 where tipo='DIFFERITA' " + IIf(letteradaassegnare.Text <> "", " and lettera='" & Rp(letteradaassegnare.Text) & "'", "") + " and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by priorita desc,lettera", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Dim numprog As Integer = 1
         If Not mylista.BOF Then
@@ -420,7 +420,7 @@ Public Class frmfatturaddt
         s &= " and not fatturato "
         s &= " group by Fatturedati.codcliente "
         s &= " order by codcliente "
-        xFattureDati.Open(s, Conn, 3, 3)
+        xFattureDati.Open(s, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If MsgBox("Verranno emessi n. " & xFattureDati.RecordCount & " fatture differite. Continuare?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = vbNo Then Exit Sub
         Dim mysottocassaini As Integer = Sottocassan
         Sottocassan = 8
@@ -438,7 +438,7 @@ Public Class frmfatturaddt
             Dim myfatturedati As New ADODB.Recordset
             Dim myfatturearticoli As New ADODB.Recordset
             Dim tipo As Integer = 1  'vendite
-            myvendita.Open("select * from vendite where tipooperazione=" & tipo & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, 3, 3)
+            myvendita.Open("select * from vendite where tipooperazione=" & tipo & " and cassan=" & Cassan & " and sottocassan=" & Sottocassan & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             s = "select idnumber,fatturato, Fatturedati.codcliente,numdoc,nfattura_completo,datadoc  from FattureDati"
             s &= " where true "
             s &= " and tipodocumento = 'DDT' "
@@ -451,7 +451,7 @@ Public Class frmfatturaddt
             s &= " and not fatturato "
             s &= " and    codcliente=" & xFattureDati.Fields("codcliente").Value
             s &= " order by idnumber "
-            myfatturedati.Open(s, Conn, 3, 3)
+            myfatturedati.Open(s, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not myfatturedati.EOF
                 myvendita.AddNew()
                 For Each x As ADODB.Field In myvendita.Fields
@@ -474,7 +474,7 @@ Public Class frmfatturaddt
                 End If
                 myfatturedati.Update()
 
-                myfatturearticoli.Open("selEct * from Fatturearticoli where numrecdati=" & myfatturedati.Fields("Idnumber").Value & " order by idpos", Conn, 3, 3)
+                myfatturearticoli.Open("selEct * from Fatturearticoli where numrecdati=" & myfatturedati.Fields("Idnumber").Value & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Do Until myfatturearticoli.EOF
                     myvendita.AddNew()
                     CopiaRecord(myfatturearticoli, myvendita)
@@ -570,7 +570,7 @@ Public Class frmfatturaddt
         RiempiStampanti(Me.cmbstampanti)
         Me.datafattura.Text = Today.ToShortDateString
         Dim mylista1 As New ADODB.Recordset
-        mylista1.Open("select * from Progressivi1 WHERE TIPO='DIFFERITA' and lettera='" & Rp(letteradaassegnare.Text) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by priorita desc ", Conn, 3, 3)
+        mylista1.Open("select * from Progressivi1 WHERE TIPO='DIFFERITA' and lettera='" & Rp(letteradaassegnare.Text) & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by priorita desc ", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim numprog As Integer = 1
         If Not mylista1.BOF Then
             numprog = Nulloto0(mylista1.Fields("numero").Value) + 1 'rimmaniamo sul progressivo, poi lo incrementiamo quando effettuiamo la stampa definitiva
@@ -591,9 +591,9 @@ Public Class frmfatturaddt
         If Me.griglia.RowCount = 0 Then Exit Sub
         Dim c As Double = CdblX(Me.griglia.CurrentRow.Cells(0).Value)
         If c > 0 Then     'cella non vuota
-            fatture.Open("select * from fatturedati where idnumber=" & c, Conn, 3, 3)
+            fatture.Open("select * from fatturedati where idnumber=" & c, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If MsgBox("Eliminare il documento " & fatture.Fields("Dizione").Value & " n. " & fatture.Fields("NumDoc").Value & " del " & fatture.Fields("DataDoc").Value & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
-                vendite.Open("select * from progressivi1 where tipo='" & Rp(fatture.Fields("TipoDocumento").Value & "") & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ")", Conn, 3, 3)
+                vendite.Open("select * from progressivi1 where tipo='" & Rp(fatture.Fields("TipoDocumento").Value & "") & "' and (magazzino=0 or magazzino=" & MagazzinoMain & ")", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If vendite.Fields("numero").Value = fatture.Fields("NumDoc").Value And vendite.Fields("lettera").Value = fatture.Fields("lettera").Value Then
                     vendite.Fields("numero").Value -= 1
                     vendite.Update()
@@ -601,7 +601,7 @@ Public Class frmfatturaddt
                 End If
                 vendite.Close()
                 Me.griglia.Rows.Remove(Me.griglia.CurrentRow)
-                partitario.Open("select * from partitarioclienti where iddocumento=" & c, Conn, 3, 3)
+                partitario.Open("select * from partitarioclienti where iddocumento=" & c, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If Not partitario.BOF Then
                     If MsgBox("Ci sono partite in partitario clienti riferite a questo documento. Eliminarli?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
                         Conn.Execute("delete  from partitarioclienti where iddocumento=" & c)
@@ -634,9 +634,9 @@ Public Class frmfatturaddt
             If IsNothing(row.Cells(0).Value) = False Then
                 Dim idfatturaddt = row.Cells(0).Value()
                 Conn.Execute("delete  from vendite where tipooperazione=1 and cassan=" & Cassan & " and  sottocassan=" & Sottocassamemo)
-                vendite.Open("select * from vendite", Conn, 3, 3)
-                fatturedati.Open("select * from Fatturedati where idnumber=" & row.Cells(0).Value, Conn, 3, 3)
-                fatturearticoli.Open("selEct * from Fatturearticoli where numrecdati=" & fatturedati.Fields("Idnumber").Value & " order by idpos", Conn, 3, 3)
+                vendite.Open("select * from vendite", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                fatturedati.Open("select * from Fatturedati where idnumber=" & row.Cells(0).Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                fatturearticoli.Open("selEct * from Fatturearticoli where numrecdati=" & fatturedati.Fields("Idnumber").Value & " order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Do Until fatturearticoli.EOF
                     vendite.AddNew()
                     CopiaRecord(fatturearticoli, vendite)
@@ -738,11 +738,11 @@ Public Class frmfatturaddt
         Dim idfatturadati1 As Double = CdblX(griglia.CurrentRow.Cells(0).Value)
         Conn.Execute("delete  from Vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=7")
 
-        myvendite.Open("select * from vendite", Conn, 3, 3)
+        myvendite.Open("select * from vendite", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Dim s As String = "select  * from fatturedati "
         s &= " where idnumber=" & idfatturadati
-        myfatturedati.Open(s, Conn, 3, 3)
+        myfatturedati.Open(s, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim numdoc As Object = myfatturedati.Fields("numdoc").Value
         Dim numerodifattura As Object = myfatturedati.Fields("numdoc").Value
         Dim datadoc As Object = myfatturedati.Fields("DataDoc").Value
@@ -752,7 +752,7 @@ Public Class frmfatturaddt
         myfatturedati.Close()
         s = "select * from fatturearticoli where NumRecDati=" & idfatturadati1
         s &= " order by idpos"
-        myfatturearticoli.Open(s, Conn, 3, 3)
+        myfatturearticoli.Open(s, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Do While Not myfatturearticoli.EOF
             myvendite.AddNew()
@@ -791,7 +791,7 @@ Public Class frmfatturaddt
         p.Dispose()
 
         'Creiamo un documento di modifica, lo contabilizziamo ed aggiorniamo il documento originale
-        myordini.Open("select * from ordini LIMIT 1", Conn, 3, 3)
+        myordini.Open("select * from ordini LIMIT 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         myordini.AddNew()
         myordini.Fields("data").Value = Today
         myordini.Fields("numero").Value = CdblX(numdoc)
@@ -801,13 +801,13 @@ Public Class frmfatturaddt
         myordini.Update()
         myordini.Close()
 
-        myordini.Open("select last_insert_id() as id", Conn, 3, 3)
+        myordini.Open("select last_insert_id() as id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim idordine As Object = myordini.Fields("id").Value
         myordini.Close()
 
         'Mettere idordine in testata dettaglio
-        myvendite.Open("select * from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=7 order by idpos", Conn, 3, 3)
-        myordinidett.Open("select * from ordinidett LIMIT 1", Conn, 3, 3)
+        myvendite.Open("select * from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=7 order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        myordinidett.Open("select * from ordinidett LIMIT 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Do While Not myvendite.EOF
             myordinidett.AddNew()
@@ -821,8 +821,8 @@ Public Class frmfatturaddt
         'Aggiorna fatturearticoli
         Conn.Execute("update fatturearticoli set flagDaEliminare=true where numrecdati=" & idfatturadati1)
 
-        myvendite.Open("select * from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=7 order by idpos", Conn, 3, 3)
-        myfatturearticoli.Open("select * from fatturearticoli limit 1", Conn, 3, 3)
+        myvendite.Open("select * from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=7 order by idpos", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        myfatturearticoli.Open("select * from fatturearticoli limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Do While Not myvendite.EOF
             myfatturearticoli.AddNew()
@@ -837,7 +837,7 @@ Public Class frmfatturaddt
         Sottocassan = wSottocassan
 
         'Aggiornare TOTALEfattura in fatturedati, totale in partitarioclienti e la griglia
-        myfatturedati.Open("select * from fatturedati where idnumber=" & idfatturadati1, Conn, 3, 3)
+        myfatturedati.Open("select * from fatturedati where idnumber=" & idfatturadati1, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim cliente As Object = myfatturedati.Fields("codcliente").Value
         myfatturedati.Fields("NettoDaPagare").Value = totfat
         myfatturedati.Update()

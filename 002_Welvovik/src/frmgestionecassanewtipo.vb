@@ -47,7 +47,7 @@ Public Class frmgestionecassanewtipo
         End With
 
         SQL = "select * from " & Me.MyTabella & " order by descrizione"
-        rs.Open(SQL, Conn, 3, 3)
+        rs.Open(SQL, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Conta = -1
         Do While Not rs.EOF
             Conta = Conta + 1
@@ -81,7 +81,7 @@ Public Class frmgestionecassanewtipo
         ' When no row has this id the recordset is empty and BOF is true, so AddNew turns the save
         ' into an insert; an existing id updates that row.
         SQL = "select * from " & Me.MyTabella & " where id=" & CdblX(Me.Id.Text)
-        rs.Open(SQL, Conn, 3, 3)
+        rs.Open(SQL, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF Then rs.AddNew()
         Myrs = rs
         With Myrs
@@ -145,7 +145,7 @@ Public Class frmgestionecassanewtipo
         ' Id 0 or blank means a new record, so nothing is loaded.
         If Val(Me.Id.Text) = 0 Then Exit Sub
         SQL = "select * from " & Me.MyTabella & " where id=" & CdblX(Me.Id.Text)
-        rs.Open(SQL, Conn, 3, 3)
+        rs.Open(SQL, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not rs.BOF Then
             For Each fld In rs.Fields
                 NomeCampo = UCase(fld.Name)

@@ -167,7 +167,7 @@ Public Class frmlistiniimport
                     ' The cursor and lock type 3 are adOpenStatic and adLockOptimistic. With BOF
                     ' there is no article with this code, so a new id is taken; otherwise the
                     ' existing id is reused, and both paths share the same UPDATE by id.
-                    r.Open(ComandoSql("select * from magazz where codice=?", Codiceart), , 3, 3)
+                    r.Open(ComandoSql("select * from magazz where codice=?", Codiceart), , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                     If r.BOF Then
                         idriga = RecordVuotoMysql("magazz", Conn, "id", 0)
                     Else
@@ -353,7 +353,7 @@ Public Class frmlistiniimport
 
             If riga1 <> "" Then
 
-                r.Open(ComandoSql("select * from magazz where codice=?", riga1), , 3, 3)
+                r.Open(ComandoSql("select * from magazz where codice=?", riga1), , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 ' Codes already present are only counted and left unchanged; this path creates
                 ' articles and never updates existing ones.
                 If Not r.BOF Then

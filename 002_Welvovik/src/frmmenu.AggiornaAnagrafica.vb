@@ -143,7 +143,7 @@ Partial Public Class frmmenu
 
         ' 3 is adUseClient. A client-side cursor lets RecordCount below return the real row count,
         ' which sizes the progress bar.
-        cnorig.CursorLocation = 3
+        cnorig.CursorLocation = CursorLocationEnum.adUseClient
         cnorig.Open(StringaConnessioneMySql)
 
         Dim immortare As Boolean
@@ -153,7 +153,7 @@ Partial Public Class frmmenu
         Dim aggiornati As Integer
         inseriti = 0
         aggiornati = 0
-        rsborig.Open("select id,descrizione,codice,codicebarre,costo,prezzo1,prezzo2,prezzo3,esistenza1 from magazz  ", cnorig, 3, 3)
+        rsborig.Open("select id,descrizione,codice,codicebarre,costo,prezzo1,prezzo2,prezzo3,esistenza1 from magazz  ", cnorig, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ' The extra 1 keeps Value within range when counter reaches RecordCount. For example, 250
         ' rows give a Maximum of 251 and a last Value of 250, and an empty source still gives a
         ' Maximum of 1.
@@ -165,7 +165,7 @@ Partial Public Class frmmenu
             ProgressBar1.Value = counter
             ' Articles are matched on codice alone. An open recordset with BOF set has no rows, so
             ' the code is new locally.
-            rs.Open("Select * from magazz where codice='" & Rp(rsborig.Fields("codice").Value) & "'", Conn, 3, 3)
+            rs.Open("Select * from magazz where codice='" & Rp(rsborig.Fields("codice").Value) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If rs.BOF Then
                 inseriti = inseriti + 1
                 idc = RecordVuotoMysql("magazz", Conn, "id", 0)
@@ -277,7 +277,7 @@ Partial Public Class frmmenu
         StringaConnessioneMySql = StringaConnessioneMySql & "port=3306;"
         StringaConnessioneMySql = StringaConnessioneMySql & "password=" & PasswordOrig
 
-        cnorig.CursorLocation = 3
+        cnorig.CursorLocation = CursorLocationEnum.adUseClient
         cnorig.Open(StringaConnessioneMySql)
 
         Dim immortare As Boolean
@@ -363,7 +363,7 @@ Partial Public Class frmmenu
         StringaConnessioneMySql = StringaConnessioneMySql & "port=3306;"
         StringaConnessioneMySql = StringaConnessioneMySql & "password=" & PasswordOrig
 
-        cnorig.CursorLocation = 3
+        cnorig.CursorLocation = CursorLocationEnum.adUseClient
         cnorig.Open(StringaConnessioneMySql)
 
         Dim immortare As Boolean
@@ -373,14 +373,14 @@ Partial Public Class frmmenu
         presenti = 0
         ' Only rows not yet flagged as imported and not hidden are read. The reset menu item sets
         ' the flag back to 0 for every row.
-        rsborig.Open("select id,descrizione,codice,codicebarre,costo,prezzo1,prezzo2,prezzo3,esistenza1,documentofile from magazz where importdaaltratabella=0 and nonvisibile=0 ", cnorig, 3, 3)
+        rsborig.Open("select id,descrizione,codice,codicebarre,costo,prezzo1,prezzo2,prezzo3,esistenza1,documentofile from magazz where importdaaltratabella=0 and nonvisibile=0 ", cnorig, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         ProgressBar1.Maximum = rsborig.RecordCount + 1
         ProgressBar1.Value = 0
         Dim strSqlTag As String
         Do While Not rsborig.EOF
             counter = counter + 1
             ProgressBar1.Value = counter
-            rs.Open("Select * from magazz where codice='" & Rp(rsborig.Fields("codice").Value) & "'", Conn, 3, 3)
+            rs.Open("Select * from magazz where codice='" & Rp(rsborig.Fields("codice").Value) & "'", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             If rs.BOF Then
                 inseriti = inseriti + 1
                 idc = RecordVuotoMysql("magazz", Conn, "id", 0)
@@ -392,7 +392,7 @@ Partial Public Class frmmenu
                 strSqlTag = strSqlTag & " where idarticolo=" & rsborig.Fields("id").Value
                 ' Ordering by id keeps the local insertion order the same as the source order.
                 strSqlTag = strSqlTag & " order by  id"
-                rsc.Open(strSqlTag, cnorig, 3, 3)
+                rsc.Open(strSqlTag, cnorig, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 While Not rsc.EOF
                     Conn.Execute("Insert into magazztaglie (idarticolo,taglia) values (" & idc & ",'" & Rp(rsc.Fields("taglia").Value) & "')")
                     rsc.MoveNext()

@@ -223,7 +223,7 @@ Partial Public Class frmmenu
         ' Backslashes and single quotes in the schema name are doubled so it stays inside the
         ' MySQL string literal. Cursor type 3 is a static cursor, which gives a real RecordCount
         ' for the progress bar maximum.
-        rsN.Open("SELECT * FROM INFORMATION_SCHEMA.TABLES where table_schema='" & Replace(Replace(NomeSchemaMySql, "\", "\\"), "'", "''") & "'", Conn, 3, 3)
+        rsN.Open("SELECT * FROM INFORMATION_SCHEMA.TABLES where table_schema='" & Replace(Replace(NomeSchemaMySql, "\", "\\"), "'", "''") & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ProgressBar1.Value = 0
         ' With no tables the maximum is 0 and the loop never runs. Otherwise the value is raised
@@ -339,7 +339,7 @@ Partial Public Class frmmenu
         ' Only visible items whose total stock over the three stock fields is below a positive
         ' minimum. For example, 2+1+0 = 3 against a minimum of 5 is listed, while a minimum of 0
         ' never is.
-        rsScorta.Open("select * from magazz where not nonvisibile and esistenza1+esistenza2+esistenza3<scortaminima and scortaminima>0 order by descrizione", Conn, 3, 3)
+        rsScorta.Open("select * from magazz where not nonvisibile and esistenza1+esistenza2+esistenza3<scortaminima and scortaminima>0 order by descrizione", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ' BOF right after opening means no rows. The grid then keeps whatever it showed before.
         If rsScorta.BOF Then

@@ -165,11 +165,11 @@ Partial Public Class frmmenu
     Private Sub BackgroundWorkerFidelity_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorkerFidelity.DoWork
         Dim cnorig As New ADODB.Connection
         Dim rsorig As New ADODB.Recordset
-        cnorig.CursorLocation = 3
+        cnorig.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         cnorig.Open(e.Argument)
         Using cn As New MySqlConnection(ConnBuilder.ConnectionString)
             cn.Open()
-            rsorig.Open("select barcode,telefono,cap,nominativo,email from fidelityanagrafica", cnorig, 3, 3)
+            rsorig.Open("select barcode,telefono,cap,nominativo,email from fidelityanagrafica", cnorig, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not rsorig.EOF
                 Using cmd As New MySqlCommand("insert into fidelityanagrafica (barcode,telefono,cap,nominativo,email) select @barcode,@telefono,@cap,@nominativo,@email from dual " &
                                               "where not exists (select 1 from fidelityanagrafica where barcode=@barcode)", cn)
@@ -181,7 +181,7 @@ Partial Public Class frmmenu
                 rsorig.MoveNext()
             Loop
             rsorig.Close()
-            rsorig.Open("select data,barcode,importo,punti,noperazione,puntovendita,puntiutilizzati from fidelity", cnorig, 3, 3)
+            rsorig.Open("select data,barcode,importo,punti,noperazione,puntovendita,puntiutilizzati from fidelity", cnorig, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not rsorig.EOF
                 Using cmd As New MySqlCommand("insert into fidelity (data,barcode,importo,punti,noperazione,puntovendita,puntiutilizzati) select @data,@barcode,@importo,@punti,@noperazione,@puntovendita,@puntiutilizzati from dual " &
                                               "where not exists (select 1 from fidelity where data<=>@data and barcode=@barcode and noperazione=@noperazione and puntovendita=@puntovendita)", cn)

@@ -14,7 +14,7 @@ Partial Public Class frmmenu
         TabellaAnagrafica(codice, "C")
         If CdblX(codice.Text) = 0 Then Exit Sub
         Dim rs1 As New ADODB.Recordset
-        rs1.Open("Select * from clienti where codice=" & CdblX(codice.Text), Conn, 3, 3)
+        rs1.Open("Select * from clienti where codice=" & CdblX(codice.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs1.BOF Then Exit Sub
         Dim idlis As Integer = Nulloto0(rs1.Fields("listino").Value)
         If idlis = 0 Then idlis = 1
@@ -28,7 +28,7 @@ Partial Public Class frmmenu
         ff.griglia.Columns("id").Visible = False
         ff.griglia.Columns("prezzo").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         Dim rs As New ADODB.Recordset
-        rs.Open("select magazz.*,aliquota from magazz left join tab_iva on tab_iva.codice=magazz.codiceiva where not nonvisibile order by descrizione", Conn, 3, 3)
+        rs.Open("select magazz.*,aliquota from magazz left join tab_iva on tab_iva.codice=magazz.codiceiva where not nonvisibile order by descrizione", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             Dim pr As Decimal
             If idlis > 0 Then
@@ -100,7 +100,7 @@ Partial Public Class frmmenu
         f.Lista.Columns(0).HeaderText = "Codice"
         f.Lista.Columns(1).HeaderText = "Nominativo"
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from tecnici order by id", Conn, 3, 3)
+        rs.Open("select * from tecnici order by id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             f.Lista.Rows.Add(rs.Fields("id").Value, rs.Fields("nominativo").Value)
             rs.MoveNext()

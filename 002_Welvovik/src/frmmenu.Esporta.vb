@@ -34,7 +34,7 @@ Partial Public Class frmmenu
         If nomefile = "" Then Exit Sub
         Cursor = Cursors.WaitCursor
         Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
+        rs.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Using dgv As New DataGridView
             dgv.AllowUserToAddRows = False
             RiempiGrigliaFromRst(rs, dgv)
@@ -54,7 +54,7 @@ Partial Public Class frmmenu
         If nomefile = "" Then Exit Sub
         Cursor = Cursors.WaitCursor
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from magazz where not nonvisibile order by codice", Conn, 3, 3)
+        rs.Open("select * from magazz where not nonvisibile order by codice", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Using w As New StreamWriter(nomefile, False, System.Text.Encoding.UTF8)
             Do Until rs.EOF
                 Dim campi As New List(Of String)

@@ -31,7 +31,7 @@ Partial Public Class frmmenu
         If Not LoginSucceeded Then Exit Sub
         If MsgBox("Confermi questa operazione?", vbYesNo + vbQuestion) = vbNo Then Exit Sub
         Dim rs As New ADODB.Recordset
-        rs.Open("Select idnumber,lettera,numdoc from fatturedati", Conn, 3, 3)
+        rs.Open("Select idnumber,lettera,numdoc from fatturedati", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not rs.EOF
             Dim cmd As New ADODB.Command
             cmd.ActiveConnection = Conn
@@ -115,7 +115,7 @@ Partial Public Class frmmenu
         Dim rs As New ADODB.Recordset
         Dim n As Integer = 0
         Cursor = Cursors.WaitCursor
-        rs.Open("select id from magazz where ifnull(codicebarre,'')=''", Conn, 3, 3)
+        rs.Open("select id from magazz where ifnull(codicebarre,'')=''", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
             Dim cmd As New ADODB.Command
             cmd.ActiveConnection = Conn

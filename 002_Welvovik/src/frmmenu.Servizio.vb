@@ -62,9 +62,9 @@ Partial Public Class frmmenu
         Dim rs As New ADODB.Recordset
         Dim aggiornati As Integer = 0
         Cursor = Cursors.WaitCursor
-        cnorig.CursorLocation = 3
+        cnorig.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         cnorig.Open(Join(File.ReadAllLines(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt"), ";"))
-        rsorig.Open("select codice,esistenza1 from magazz", cnorig, 3, 3)
+        rsorig.Open("select codice,esistenza1 from magazz", cnorig, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not rsorig.EOF
             ApriPerCodice(rs, "magazz", rsorig.Fields("codice"), Conn)
             If Not rs.BOF Then
@@ -139,10 +139,10 @@ Partial Public Class frmmenu
         Dim scheda As New FRMprestashop
         If scheda.connect = "KO" Then Exit Sub
         Dim cn As New ADODB.Connection
-        cn.CursorLocation = 3
+        cn.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         cn.Open(StringaConnessione)
         Dim rec As New ADODB.Recordset
-        rec.Open("select magazz.*,ifnull(tab_iva.aliquota,0) as aliquotaprestashop from magazz left join tab_iva on tab_iva.codice=magazz.codiceiva where idprodottoprestashop<>0", cn, 3, 3)
+        rec.Open("select magazz.*,ifnull(tab_iva.aliquota,0) as aliquotaprestashop from magazz left join tab_iva on tab_iva.codice=magazz.codiceiva where idprodottoprestashop<>0", cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not rec.EOF
             scheda.idprodotto.Text = rec.Fields("idprodottoprestashop").Value
             scheda.quantitaweb.Text = rec.Fields("esistenza1").Value
@@ -226,7 +226,7 @@ Partial Public Class frmmenu
     Private Sub ToolStripMenuItem61_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem61.Click
         Dim rsN As New ADODB.Recordset
         Cursor = Cursors.WaitCursor
-        rsN.Open("SELECT table_name FROM INFORMATION_SCHEMA.TABLES where table_schema=database()", Conn, 3, 3)
+        rsN.Open("SELECT table_name FROM INFORMATION_SCHEMA.TABLES where table_schema=database()", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rsN.EOF
             Conn.Execute("repair table `" & rsN!table_name.Value & "`")
             rsN.MoveNext()

@@ -40,7 +40,7 @@ Public Class frmpartitarioModRiga
             stringa = "ragione"
             tabella = "clienti"
             Dim rs As New ADODB.Recordset
-            rs.Open("select * from " & tabella & " where ragione like '" & rp(sender.Text) & "%' order by ragione", Conn, 3, 3)
+            rs.Open("select * from " & tabella & " where ragione like '" & rp(sender.Text) & "%' order by ragione", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim frmLista As New FrmListaGen
             frmLista.Text = "Elenco " & stringa
             Dim DataGridList As DataGridView = frmLista.Lista
@@ -75,7 +75,7 @@ Public Class frmpartitarioModRiga
     Private Sub idcliente_TextChanged(sender As Object, e As EventArgs)
         If Val(sender.Text) > 50000 Then Exit Sub
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from clienti where codice=" & Val(sender.Text), Conn, 3, 3)
+        rs.Open("select * from clienti where codice=" & Val(sender.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rs.Close()
     End Sub
 
@@ -99,7 +99,7 @@ Public Class frmpartitarioModRiga
     Private Sub codpagamento_TextChanged(sender As Object, e As EventArgs)
         If Val(codpagamento.Text) > 1000 Then Exit Sub
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from Pagamento  where codice=" & CdblX(codpagamento.Text), Conn, 3, 3)
+        rs.Open("select * from Pagamento  where codice=" & CdblX(codpagamento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         modpag.Text = ""
         If rs.BOF = False Then modpag.Text = rs!descrizione.Value
         rs.Close()
@@ -113,7 +113,7 @@ Public Class frmpartitarioModRiga
             stringa = "descrizione"
             tabella = "causalitrasporto"
             Dim rs As New ADODB.Recordset
-            rs.Open("select * from " & tabella & "  order by " & stringa, Conn, 3, 3)
+            rs.Open("select * from " & tabella & "  order by " & stringa, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim frmLista As New FrmListaGen
             frmLista.Text = "Elenco " & stringa
             Dim DataGridList As DataGridView = frmLista.Lista
@@ -151,7 +151,7 @@ Public Class frmpartitarioModRiga
         ' and filled again only if a Pagamento row with that code exists.
         If Val(codpagamento.Text) > 1000 Then Exit Sub
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from Pagamento  where codice=" & CdblX(codpagamento.Text), Conn, 3, 3)
+        rs.Open("select * from Pagamento  where codice=" & CdblX(codpagamento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         modpag.Text = ""
         If rs.BOF = False Then modpag.Text = rs!descrizione.Value
         rs.Close()
@@ -200,7 +200,7 @@ Public Class frmpartitarioModRiga
             ' The next received-invoice number is the first Progressivi1 row, ordered by letter,
             ' that is shared (magazzino 0) or belongs to this warehouse. A stored Numero of 41
             ' shows 42, and with no row it shows 1.
-            rs.Open("select * from Progressivi1 where tipo='FATTURERICEVUTE' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, 3, 3)
+            rs.Open("select * from Progressivi1 where tipo='FATTURERICEVUTE' and (magazzino=0 or magazzino=" & MagazzinoMain & ") order by lettera", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             ProgFattureRicevute.Text = 1
             If rs.BOF = False Then ProgFattureRicevute.Text = rs!Numero.Value + 1
             rs.Close()
@@ -233,7 +233,7 @@ Public Class frmpartitarioModRiga
             Dim nome, nomec As String, SQL As String
 
             SQL = "select * from " & mytabella & " where idnum=" & CdblX(id.Text)
-            rs.Open(SQL, Conn, 3, 3)
+            rs.Open(SQL, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If rs.BOF = False Then
                 ' Controls are searched on three levels: the form, then the children of a control
                 ' that does not match, then their children. On the top level the first control
@@ -357,7 +357,7 @@ Public Class frmpartitarioModRiga
         SQL = SQL & " and fatturedati.idnumber=" & CdblX(iddocumento.Text)
         SQL = SQL & " or idPartitarioPerCorpoDocumento=" & CdblX(id.Text)
         SQL = SQL & " order by idnumber"
-        myrec.Open(SQL, Conn, 3, 3)
+        myrec.Open(SQL, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Riga = -1
         Do Until myrec.EOF
             Riga = Riga + 1
@@ -371,7 +371,7 @@ Public Class frmpartitarioModRiga
             SQL = SQL & " where fatturedati.idnumber=" & myrec.Fields("idnumber").Value
 
             SQL = SQL & " order by fatturearticoli.idpos"
-            mymovimenti.Open(SQL, Conn, 3, 3)
+            mymovimenti.Open(SQL, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             ' IdFattura is overwritten for every header, so it ends up holding the idnumber of the
             ' last invoice listed.
             frmLista.IdFattura = myrec.Fields("idnumber").Value
@@ -457,7 +457,7 @@ Public Class frmpartitarioModRiga
     Private Sub Elencoaccount_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles elencoaccount.CellEndEdit
         Dim rs As New ADODB.Recordset
         Dim nuovo As Boolean = False
-        rs.Open("select * from documentiallegati where id=" & CdblX(elencoaccount.CurrentRow.Cells("id").Value) & " and tabellacollegata='" & mytabella & "'", Conn, 3, 3)
+        rs.Open("select * from documentiallegati where id=" & CdblX(elencoaccount.CurrentRow.Cells("id").Value) & " and tabellacollegata='" & mytabella & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If rs.BOF Then
             nuovo = True
             rs.AddNew()
@@ -478,7 +478,7 @@ Public Class frmpartitarioModRiga
         ' connection is written into the hidden cell, so later edits to the row update that
         ' record instead of adding another.
         If CdblX(elencoaccount.CurrentRow.Cells("id").Value) = 0 Then
-            rs.Open("select last_insert_id() as id", Conn, 3, 3)
+            rs.Open("select last_insert_id() as id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             elencoaccount.CurrentRow.Cells("id").Value = rs!id.value
             rs.Close()
         End If
@@ -510,7 +510,7 @@ Public Class frmpartitarioModRiga
         stringa = stringa & " where (idprimario=" & CdblX(id.Text) & " or idprimario=" & IdentificativoPc * -1 & ")"
         stringa = stringa & " and tabellacollegata='" & mytabella & "'"
         stringa = stringa & " order by  id"
-        rs.Open(stringa, Conn, 3, 3)
+        rs.Open(stringa, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         Dim Riga As Integer = -1
         With rs
@@ -571,7 +571,7 @@ Public Class frmpartitarioModRiga
             ' A dropped path that is not an existing file, such as a folder, is skipped.
             If Not System.IO.File.Exists(file) Then Continue For
             Dim rs As New ADODB.Recordset
-            rs.Open("select * from documentiallegati", Conn, 3, 3)
+            rs.Open("select * from documentiallegati", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim nuovo As Boolean = True
             rs.AddNew()
             Dim idprimario As Long = CdblX(id.Text)
@@ -581,7 +581,7 @@ Public Class frmpartitarioModRiga
 
             rs.Update()
             rs.Close()
-            rs.Open("select last_insert_id() as id", Conn, 3, 3)
+            rs.Open("select last_insert_id() as id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Dim idallegato = rs.Fields("id").Value
             rs.Close()
 
@@ -641,7 +641,7 @@ Public Class frmpartitarioModRiga
         SQL = SQL & " and numerodoc='" & rp(numdoc.Text) & "'"
         SQL = SQL & " and codclifor=" & CdblX(codcliente.Text)
         SQL = SQL & " order by storico.idnum"
-        myrec.Open(SQL, Conn, 3, 3)
+        myrec.Open(SQL, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         frmLista.IdFattura = iddocumento.Text
         Riga = -1
         With myrec

@@ -42,7 +42,7 @@ Public Class frmpartitarioagenti
         End If
         cmd.CommandText = sql & " order by datadoc, numdoc"
         Dim rs As New ADODB.Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim riga As Integer = -1
         Dim somma As Decimal = 0
         While Not rs.EOF

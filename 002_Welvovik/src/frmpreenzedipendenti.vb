@@ -51,7 +51,7 @@ Public Class frmpreenzedipendenti
         h = MyLeft
         Dim FormatoStringa As New StringFormat(StringFormatFlags.LineLimit)
         Dim RecDestinatario As New ADODB.Recordset
-        RecDestinatario.Open("select * from clienti where id=" & CdblX(idanagrafica.Text), Conn, 3, 3)
+        RecDestinatario.Open("select * from clienti where id=" & CdblX(idanagrafica.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         xx = "Spett."
 
         If Not RecDestinatario.BOF Then
@@ -138,7 +138,7 @@ Public Class frmpreenzedipendenti
     Private Sub IdCliente_TextChanged(sender As Object, e As EventArgs)
 
         Dim mmrec As New ADODB.Recordset
-        mmrec.Open("select * from clienti where id=" & mylibreria.CdblX(idanagrafica.Text), Conn, 3, 3)
+        mmrec.Open("select * from clienti where id=" & mylibreria.CdblX(idanagrafica.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If Not mmrec.BOF Then
             ClienteDescrizione.Text = mmrec.Fields("nominativo").Value & " " & mmrec.Fields("indirizzo").Value & " " & mmrec.Fields("citta").Value
         End If
@@ -158,7 +158,7 @@ Public Class frmpreenzedipendenti
         Dim mioSql As String
         Dim RecTurbo As New ADODB.Recordset
         mioSql = "select * from " & MyTabella & " where id=" & mylibreria.CdblX(id.Text)
-        rs.Open(mioSql, Conn, 3, 3)
+        rs.Open(mioSql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         If Not rs.BOF Then
             ' Each record field is bound to the control with the same name, compared without case.
@@ -309,7 +309,7 @@ Public Class frmpreenzedipendenti
             SqlMese = SqlMese & " and year(data)=" & CdblX(anno.Text)
             SqlMese = SqlMese & " group by presenzetipo.id,descrizione "
             SqlMese = SqlMese & " order by presenzetipo.id"
-            RecMese.Open(SqlMese, Conn, 3, 3)
+            RecMese.Open(SqlMese, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             TotaleOre = 0
             Do While Not RecMese.EOF
                 .Rows.Add()
@@ -340,7 +340,7 @@ Public Class frmpreenzedipendenti
             SqlAnno = SqlAnno & " and year(data)=" & CdblX(anno.Text)
             SqlAnno = SqlAnno & " group by presenzetipo.id,descrizione "
             SqlAnno = SqlAnno & " order by presenzetipo.id"
-            RecAnno.Open(SqlAnno, Conn, 3, 3)
+            RecAnno.Open(SqlAnno, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             TotaleOre = 0
             Do While Not RecAnno.EOF
                 .Rows.Add()
@@ -448,14 +448,14 @@ Public Class frmpreenzedipendenti
         RecPresenze = New ADODB.Recordset
         ' Type columns follow id order. The summary queries at 286 and 316 use the same order, so
         ' the summary rows match the columns.
-        RecPresenze.Open("select * from presenzetipo order by id", Conn, 3, 3)
+        RecPresenze.Open("select * from presenzetipo order by id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not RecPresenze.EOF
             datario.Columns.Add(RecPresenze.Fields("id").Value, RecPresenze.Fields("descrizione").Value)
             RecPresenze.MoveNext()
         Loop
         RecPresenze.Close()
 
-        RecPresenze.Open("select * from presenze where idanagrafica=" & CdblX(idanagrafica.Text) & " and month(data)=" & CdblX(Mese.Text) & " and year(data)=" & CdblX(anno.Text) & " order by data", Conn, 3, 3)
+        RecPresenze.Open("select * from presenze where idanagrafica=" & CdblX(idanagrafica.Text) & " and month(data)=" & CdblX(Mese.Text) & " and year(data)=" & CdblX(anno.Text) & " order by data", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While Not RecPresenze.EOF
             Dim giornoMese As Integer = CDate(RecPresenze.Fields("data").Value).Day
             For colonna As Integer = datario.Columns("sett").Index + 1 To datario.ColumnCount - 1
@@ -516,7 +516,7 @@ Public Class frmpreenzedipendenti
         ' The column name is the presence type id and RowIndex + 1 is the day. Each entry is one
         ' record per person, type and day. If a record already exists it is overwritten, otherwise
         ' one is added at 463.
-        RecPresenza.Open("select * from presenze where idpresenzetipo = " & datario.Columns(e.ColumnIndex).Name & " and  idanagrafica=" & CdblX(idanagrafica.Text) & " and month(data)=" & CdblX(Mese.Text) & " and year(data)=" & CdblX(anno.Text) & " and day(data)=" & e.RowIndex + 1, Conn, 3, 3)
+        RecPresenza.Open("select * from presenze where idpresenzetipo = " & datario.Columns(e.ColumnIndex).Name & " and  idanagrafica=" & CdblX(idanagrafica.Text) & " and month(data)=" & CdblX(Mese.Text) & " and year(data)=" & CdblX(anno.Text) & " and day(data)=" & e.RowIndex + 1, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If RecPresenza.BOF Then RecPresenza.AddNew()
         RecPresenza.Fields("idanagrafica").Value = CdblX(idanagrafica.Text)
         RecPresenza.Fields("idpresenzetipo").Value = datario.Columns(e.ColumnIndex).Name
@@ -543,7 +543,7 @@ Public Class frmpreenzedipendenti
             Dim rec As New ADODB.Recordset
             Dim campo As String = "note"
             Dim tabella As String = "operazioni"
-            rec.Open("select distinct(" & campo & ") from " & tabella & " order by " & campo, Conn, 3, 3)
+            rec.Open("select distinct(" & campo & ") from " & tabella & " order by " & campo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             My.Forms.FrmListaGen.Text = "Elenco voci"
             My.Forms.FrmListaGen.Lista.ColumnCount = 1
             ' Room is made for 1000 distinct values and grown when more are read. RowCount is
@@ -592,7 +592,7 @@ Public Class frmpreenzedipendenti
             Else
                 tabella = "sottoconto"
             End If
-            rec.Open("select * from " & tabella & " order by " & campo, Conn, 3, 3)
+            rec.Open("select * from " & tabella & " order by " & campo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             My.Forms.FrmListaGen.Text = "Elenco voci"
             My.Forms.FrmListaGen.Lista.ColumnCount = 1
             My.Forms.FrmListaGen.Lista.RowCount = 0
@@ -628,7 +628,7 @@ Public Class frmpreenzedipendenti
         ' runs only at or below this value.
         If Val(idanagrafica.Text) > 15000 Then Exit Sub
         Dim rec As New ADODB.Recordset
-        rec.Open("select * from CLIENTI where codice=" & Val(idanagrafica.Text), Conn, 3, 3)
+        rec.Open("select * from CLIENTI where codice=" & Val(idanagrafica.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' The description is cleared first so a previous name does not stay when no record
         ' matches.
         ClienteDescrizione.Text = ""

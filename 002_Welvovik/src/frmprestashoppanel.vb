@@ -312,7 +312,7 @@ Public Class frmprestashoppanel
         StringaConnessioneMySql = StringaConnessioneMySql & "database=" & databasemysql & ";"
         StringaConnessioneMySql = StringaConnessioneMySql & "port=3306;"
         StringaConnessioneMySql = StringaConnessioneMySql & "password=" & passwordmysql
-        ConnMysql.CursorLocation = 3
+        ConnMysql.CursorLocation = CursorLocationEnum.adUseClient
         ConnMysql.Open(StringaConnessioneMySql)
         On Error Resume Next
 
@@ -353,7 +353,7 @@ Public Class frmprestashoppanel
         StringaConnessioneMySql = StringaConnessioneMySql & "database=" & databasemysql & ";"
         StringaConnessioneMySql = StringaConnessioneMySql & "port=3306;"
         StringaConnessioneMySql = StringaConnessioneMySql & "password=" & passwordmysql
-        ConnMysql.CursorLocation = 3
+        ConnMysql.CursorLocation = CursorLocationEnum.adUseClient
         ConnMysql.Open(StringaConnessioneMySql)
         ConnMysql.Close()
 

@@ -9,7 +9,7 @@ Public Class frmricetta
         cmd.CommandText = "select id,descrizione from magazz where codice=?"
         cmd.Parameters.Append(cmd.CreateParameter("codice", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, cod))
         Dim rs As New Recordset
-        rs.Open(cmd, , 3, 3)
+        rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         IdDaCodice = If(rs.EOF, 0, CLng(rs.Fields("id").Value))
         rs.Close()
     End Function
@@ -22,7 +22,7 @@ Public Class frmricetta
     ''' <summary>Componenti della ricetta (composti) dell'articolo, come li mostra FrmArticolo.</summary>
     Sub RiempiGriglia()
         Dim rs As New Recordset
-        rs.Open("select descrizione from magazz where id=" & IdArticolo, Conn, 3, 3)
+        rs.Open("select descrizione from magazz where id=" & IdArticolo, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         descrizione.Text = If(rs.EOF, "", NullotoVuoto(rs.Fields("descrizione").Value))
         rs.Close()
         rs.Open("select composti.id,magazz.codice,magazz.descrizione,magazz.um1,composti.quantità,magazz.costo,composti.quantità*magazz.costo as totale from composti " &

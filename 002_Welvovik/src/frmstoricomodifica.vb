@@ -39,13 +39,13 @@ Public Class frmstoricomodifica
         If ris = MsgBoxResult.Yes Then
             n = CdblX(idstorico.Text)
 
-            myrs.Open("select * from storico where idnum=" & n, Conn, 3, 3)
+            myrs.Open("select * from storico where idnum=" & n, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             ' The linked id must be read before the row is deleted.
             idcollegato = Convert.ToInt64(Nulloto0(myrs.Fields("idstoricocollegato").Value))
             ' When EliminaSenzaReintegro is checked, rows are deleted without giving their
             ' quantity back to stock. The same choice also applies to the linked row.
             If EliminaSenzaReintegro.Checked = False Then
-                myrsa.Open("select * from magazz where id=" & Nulloto0(myrs.Fields("idarticolo").Value), Conn, 3, 3)
+                myrsa.Open("select * from magazz where id=" & Nulloto0(myrs.Fields("idarticolo").Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If myrsa.BOF = False Then
                     If (Nulloto0(myrs.Fields("Magazzino").Value)) <> 0 Then
                         ' The deleted quantity is reversed in both the warehouse stock and the
@@ -62,11 +62,11 @@ Public Class frmstoricomodifica
             myrs.Close()
             ' The linked movement is reopened by its own id, and the user is asked again before it
             ' is deleted.
-            myrs.Open("select * from storico where idnum=" & idcollegato, Conn, 3, 3)
+            myrs.Open("select * from storico where idnum=" & idcollegato, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If myrs.BOF = False Then
                 If MsgBox("Esistente movimento di magazzino collegato. Eliminarlo?", vbQuestion + vbYesNo) = MsgBoxResult.Yes Then
                     If EliminaSenzaReintegro.Checked = False Then
-                        myrsa.Open("select * from magazz where id=" & Nulloto0(myrs.Fields("idarticolo").Value), Conn, 3, 3)
+                        myrsa.Open("select * from magazz where id=" & Nulloto0(myrs.Fields("idarticolo").Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         If myrsa.BOF = False Then
                             If myrs.Fields("Magazzino").Value <> 0 Then
                                 Conn.Execute("update magazz set esistenza" & myrs.Fields("Magazzino").Value & "=esistenza" & myrs.Fields("Magazzino").Value & "+" & RValuta(myrs.Fields("quantita").Value * myrs.Fields("Segno").Value * -1) & " where id=" & Nulloto0(myrs.Fields("idarticolo").Value))
@@ -125,7 +125,7 @@ Public Class frmstoricomodifica
         ' The first pass handles the movement shown and stores the linked movement's id in id(2),
         ' so the second pass handles that linked movement.
         For js = 1 To 2
-            myrs.Open("select * from storico where idnum=" & id(js), Conn, 3, 3)
+            myrs.Open("select * from storico where idnum=" & id(js), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             If myrs.BOF = False Then
                 ' The causale comes from the form, not from the stored row, so both passes use the
                 ' newly chosen movement type: warehouse 1 and sign 1 for the first row, warehouse
@@ -134,7 +134,7 @@ Public Class frmstoricomodifica
 
                 id(js + 1) = Convert.ToInt64(Nulloto0(myrs("IDSTORICOCOLLEGATO").value))
 
-                myrsm.Open("select * from magazz where id=" & myrs.Fields("idarticolo").Value, Conn, 3, 3)
+                myrsm.Open("select * from magazz where id=" & myrs.Fields("idarticolo").Value, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If myrsm.BOF = False Then
                     '     RICALCOLO DI TUTTO IN STORICO
                     If myrs("Magazzino").Value <> 0 Then
@@ -165,7 +165,7 @@ Public Class frmstoricomodifica
                         ' row for the article by date and then idnum.
                         If (myrs.Fields("tipomov").Value = IdCausaleAcquistoMain) And (Parametri.Fields("NonAggiornareAnagraficadacarico").Value = 0) Then
                             'ultimo record su magazziom
-                            myrsartsegna.Open("select * from storico where tipomov=2 and idarticolo=" & myrs.Fields("idarticolo").Value & " order by data desc,idnum desc", Conn, 3, 3)
+                            myrsartsegna.Open("select * from storico where tipomov=2 and idarticolo=" & myrs.Fields("idarticolo").Value & " order by data desc,idnum desc", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                             If myrsartsegna.BOF = False Then
                                 If myrsartsegna.Fields("idnum").Value = myrs.Fields("idnum").Value Then
                                     stringainsert = stringainsert + ",costo = " + RValuta(CdblX(costou.Text))
@@ -181,7 +181,7 @@ Public Class frmstoricomodifica
                 myrs.Close()
 
                 nometabella = "select * from " & mytabella & " where idnum=" & id(js)
-                myrsT.Open(nometabella, Conn, 3, 3)
+                myrsT.Open(nometabella, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                 If myrsT.BOF = False Then
                     ' The stock updates above read the stored values, so they must run before this
@@ -203,7 +203,7 @@ Public Class frmstoricomodifica
                     ' on or after the form date gets its unit cost recomputed by CostoFifo, using
                     ' that row's own quantity and date.
                     If tipomov.Text = "2" Then 'RICALCOLO SE MODIFICO TIPO MOV=CARICO
-                        myrsartsegna.Open("select * from storico where tipomov=1 and idarticolo=" & myrsT.Fields("idarticolo").Value & " and data>=" & str_to_date(data.Text), Conn, 3, 3)
+                        myrsartsegna.Open("select * from storico where tipomov=1 and idarticolo=" & myrsT.Fields("idarticolo").Value & " and data>=" & str_to_date(data.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         Dim costoCalcolato As Decimal
                         While myrsartsegna.EOF = False
                             costoCalcolato = CostoFifo(myrsartsegna.Fields("idarticolo").Value, myrsartsegna.Fields("quantita").Value, myrsartsegna.Fields("data").Value)
@@ -243,7 +243,7 @@ Public Class frmstoricomodifica
 
 
         ' The article form is opened only if the article id exists in magazz.
-        myrs.Open("SELECT * FROM MAGAZZ WHERE ID=" & CdblX(idarticolo.Text), Conn, 3, 3)
+        myrs.Open("SELECT * FROM MAGAZZ WHERE ID=" & CdblX(idarticolo.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If myrs.BOF = False Then
             Dim frm As New FrmArticolo
             frm.id.Text = CdblX(idarticolo.Text)
@@ -267,7 +267,7 @@ Public Class frmstoricomodifica
         Dim myrs As New ADODB.Recordset
 
         ' An unknown causale id leaves the description empty.
-        myrs.Open("select * from cAUSALImovimenti where id=" & CdblX(tipomov.Text), Conn, 3, 3)
+        myrs.Open("select * from cAUSALImovimenti where id=" & CdblX(tipomov.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         If myrs.BOF = False Then
             DescrizioneMovimento.Text = myrs.Fields("Descrizione").Value
         Else
@@ -304,7 +304,7 @@ Public Class frmstoricomodifica
         Dim umArticolo As String = ""
 
         ' imposto l'articolo storico
-        myrs.Open("select * from magazz where codice='" & Rp(nuovocodice.Text) & "'", Conn, 3, 3)
+        myrs.Open("select * from magazz where codice='" & Rp(nuovocodice.Text) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' The new code must exist before anything is changed.
         If myrs.BOF = True Then
             MsgBox("Codice articolo inesistente", vbExclamation)
@@ -315,10 +315,10 @@ Public Class frmstoricomodifica
             id = 0
             descrizioneArticolo = ""
             umArticolo = ""
-            myrss.Open("select * from storico where idnum=" & CdblX(idstorico.Text), Conn, 3, 3)
+            myrss.Open("select * from storico where idnum=" & CdblX(idstorico.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
             If myrss.BOF = False Then
-                myrs.Open("select * from magazz where codice='" & Rp(CODICE.Text) & "'", Conn, 3, 3)
+                myrs.Open("select * from magazz where codice='" & Rp(CODICE.Text) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If myrs.BOF = False Then
                     If (myrss.Fields("Magazzino").Value) <> 0 Then
                         ' The movement is taken out of the old article's stock and put into the
@@ -330,7 +330,7 @@ Public Class frmstoricomodifica
                 End If
                 myrs.Close()
 
-                myrs.Open("select * from magazz where codice='" & Rp(nuovocodice.Text) & "'", Conn, 3, 3)
+                myrs.Open("select * from magazz where codice='" & Rp(nuovocodice.Text) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If myrs.BOF = False Then
                     If (myrss.Fields("Magazzino").Value) <> 0 Then
                         myrs.Fields("esistenza" & myrss.Fields("Magazzino").Value).Value = myrs.Fields("esistenza" & myrss.Fields("Magazzino").Value).Value + (myrss.Fields("quantita").Value * myrss.Fields("Segno").Value)

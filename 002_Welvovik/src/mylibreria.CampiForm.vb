@@ -101,13 +101,13 @@ Partial Module mylibreria
         If IsNothing(myconn) Then myconn = Conn
         If myconn.State = 0 Then myconn = Conn
         If IsNothing(myconn) OrElse myconn.State = 0 Then
-            rs.Open("Select  * from " & mytabella & "  limit 1", Conn, 3, 3)
+            rs.Open("Select  * from " & mytabella & "  limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             For Each f As ADODB.Field In rs.Fields
                 If f.Name.ToUpper = Campo.ToUpper Then Return True
             Next
             Return False
         End If
-        rs.Open("Select  * from " & mytabella & "  limit 1", myconn, 3, 3)
+        rs.Open("Select  * from " & mytabella & "  limit 1", myconn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         For Each f As ADODB.Field In rs.Fields
             If f.Name.ToUpper = Campo.ToUpper Then Return True
         Next
@@ -202,7 +202,7 @@ Partial Module mylibreria
         Dim c As Control
         Dim insiemecontrolli As New ControlsCollection(myform)
         Dim rst As New ADODB.Recordset
-        rst.Open("Select  * from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " order by " & NomeCampoChiave & " desc  limit 1", MyConn, 3, 3)
+        rst.Open("Select  * from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " order by " & NomeCampoChiave & " desc  limit 1", MyConn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rst.BOF Then Exit Sub
 
         For Each f As ADODB.Field In rst.Fields
@@ -235,7 +235,7 @@ Partial Module mylibreria
     Public Function SeEsisteRecordMySql(Mytabella As String, ByVal MyConn As ADODB.Connection, NomeCampoChiave As String, Chiave As Object) As Boolean
         Dim rst As New ADODB.Recordset
 
-        rst.Open("Select " & NomeCampoChiave & " from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " limit 1", MyConn, 3, 3)
+        rst.Open("Select " & NomeCampoChiave & " from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " limit 1", MyConn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim esiste As Boolean = Not rst.BOF
         rst.Close()
         Return esiste
@@ -245,7 +245,7 @@ Partial Module mylibreria
         Dim rst As New ADODB.Recordset
 
         Dim query As String = "SELECT COUNT( * ) as t  FROM information_schema.tables WHERE table_schema =  '" & Replace(Replace(Nomedatabase, "\", "\\"), "'", "''") & "' and table_name =  '" & Replace(Replace(Mytabella, "\", "\\"), "'", "''") & "'"
-        rst.Open(query, MyConn, 3, 3)
+        rst.Open(query, MyConn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
         Dim esiste As Boolean = Nulloto0(rst.Fields("t").Value) > 0
         rst.Close()
@@ -279,7 +279,7 @@ Partial Module mylibreria
         Dim insiemecontrolli As New ControlsCollection(myform)
         Dim strSQL As String = ""
         Dim valoriTesto As New List(Of String)
-        rst.Open("Select  * from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " order by " & NomeCampoChiave & " desc  limit 1", MyConn, 3, 3)
+        rst.Open("Select  * from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " order by " & NomeCampoChiave & " desc  limit 1", MyConn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         If rst.BOF Then Chiave = RecordVuotoMysql(Mytabella, MyConn, NomeCampoChiave, Chiave)
         With rst
             For Each f As ADODB.Field In rst.Fields
@@ -365,7 +365,7 @@ Partial Module mylibreria
         Dim rst As New ADODB.Recordset
         Dim rst2 As New ADODB.Recordset
         Dim strSQL As String = ""
-        rst.Open("Select  * from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " order by " & NomeCampoChiave & " desc  limit 1", MyConn, 3, 3)
+        rst.Open("Select  * from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave & " order by " & NomeCampoChiave & " desc  limit 1", MyConn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         With rst
             If rst.BOF Then
                 Dim aggiornato As Boolean
@@ -376,7 +376,7 @@ Partial Module mylibreria
                 Dim erroreInserimento As Exception = Err.GetException()
                 On Error GoTo 0
                 If Not aggiornato Then Throw erroreInserimento
-                rst2.Open("Select max(" & NomeCampoChiave & ") as m  from " & Mytabella, MyConn, 3, 3)
+                rst2.Open("Select max(" & NomeCampoChiave & ") as m  from " & Mytabella, MyConn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                 Chiave = rst2.Fields("m").Value
                 rst2.Close()
             End If
@@ -410,7 +410,7 @@ Partial Module mylibreria
         Dim rst As New ADODB.Recordset
         Dim rst_sc As New ADODB.Recordset
         Dim mychiave As Long = Chiave
-        rst.Open("select * from " & Mytabella & " where " & NomeCampoChiave & ">=" & mychiave & " order by " & NomeCampoChiave & " desc", MyConn, 3, 3)
+        rst.Open("select * from " & Mytabella & " where " & NomeCampoChiave & ">=" & mychiave & " order by " & NomeCampoChiave & " desc", MyConn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         Dim NuovaChiave As Long = RecordVuotoMysql(Mytabella, MyConn, NomeCampoChiave)
         Do While Not rst.EOF
             CopiaRecordMySql(Mytabella, Mytabella, MyConn, NomeCampoChiave, rst.Fields(NomeCampoChiave).Value, NuovaChiave, "", Nothing)

@@ -77,7 +77,7 @@ Partial Module mylibreria
         Dim autoComplete As New AutoCompleteStringCollection()
         ' Cursor and lock type 3 are static and optimistic. Values come back distinct and sorted
         ' by the field.
-        Recordsetx.Open("select distinct " & Campo & " from " & Tabella & " order  by " & Campo, Conn, 3, 3)
+        Recordsetx.Open("select distinct " & Campo & " from " & Tabella & " order  by " & Campo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         autoComplete.Clear()
 
         Do While Not Recordsetx.EOF
@@ -208,7 +208,7 @@ Partial Module mylibreria
         Next
 
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from larghezzacolonne where codice=" & TotAsc, Conn, 3, 3)
+        rs.Open("select * from larghezzacolonne where codice=" & TotAsc, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' BOF on a fresh result means no row has this key yet, so a new row is added; otherwise
         ' the existing row is overwritten.
         If rs.BOF Then

@@ -125,7 +125,7 @@ Public Class FrmArticoloCaricoUscita
                     rs.Open("select * from fatturedati where tipomovimento=1 and codcliente=" & CdblX(idanagrafica.Text) & " and datadoc=str_to_date('" & Rp(datadoc.Text) & "','%d/%m/%Y') and numdoc='" & Rp(numerodoc.Text) & "'" & _
                             " and TipoDocumento='" & Rp(tipodocumento.Text) & "'", Conn, 3, 3)
                     If rs.BOF = False Then
-                        If MsgBox("Documento già presente in archivio documenti ricevuti. Continuare?", 36) = MsgBoxResult.No Then Exit Sub
+                        If MsgBox("Documento già presente in archivio documenti ricevuti. Continuare?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
                     End If
                     rs.Close()
                 End If
@@ -139,7 +139,7 @@ Public Class FrmArticoloCaricoUscita
                 ' the signs used below.
                 rs.Open("select * from cAUSALImovimenti where ID=" & CdblX(codmovimento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If rs.BOF = True Then
-                    MsgBox("Operazione non ammessa", 64)
+                    MsgBox("Operazione non ammessa", MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 lascialista = rs!lascialista
@@ -162,7 +162,7 @@ Public Class FrmArticoloCaricoUscita
                             rs.MoveNext()
                         End While
                         rs.Close()
-                        MsgBox("Operazione completata", 64)
+                        MsgBox("Operazione completata", MsgBoxStyle.Information)
                         Me.Close()
                         Exit Sub
                     End If
@@ -182,7 +182,7 @@ Public Class FrmArticoloCaricoUscita
                     If MsgBox("Attenzione, sono state specificate valori da ripartire. I costi dei singoli articoli verranno variati proporzionalmente. Continuare?", vbQuestion + vbYesNo) = vbNo Then Exit Sub
                 End If
                 If IsDate(pdata(data.Text)) = False Then
-                    MsgBox("Data obbligatoria", 16)
+                    MsgBox("Data obbligatoria", MsgBoxStyle.Critical)
                     data.Focus()
                     Exit Sub
                 End If

@@ -18,7 +18,7 @@ Partial Public Class FrmArticoloScaricoUscita
                 Dim rs As New ADODB.Recordset
                 rs.Open("select * from cAUSALImovimenti where ID=" & CdblX(codmovimento.Text), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If rs.BOF = True Then
-                    MsgBox("Operazione non ammessa", 64)
+                    MsgBox("Operazione non ammessa", MsgBoxStyle.Information)
                     Exit Sub
                 End If
                 Arma(1) = Nulloto0(rs!magazzino1.Value)
@@ -29,7 +29,7 @@ Partial Public Class FrmArticoloScaricoUscita
                 Arem(2) = Nulloto0(rs!segno2.Value)
                 rs.Close()
                 If IsDate(data.Text) = False Then
-                    MsgBox("Data obbligatoria", 16)
+                    MsgBox("Data obbligatoria", MsgBoxStyle.Critical)
                     data.Focus()
                     Exit Sub
                 End If

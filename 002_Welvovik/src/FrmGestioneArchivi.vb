@@ -106,7 +106,7 @@ Public Class FrmGestioneArchivi
 
     Private Sub FrmClientiLista_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' Chr(27) is Esc; KeyPreview lets the form see it before the focused control.
-        If e.KeyChar = Chr(27) Then
+        If e.KeyChar = ChrW(Keys.Escape) Then
             Me.Close()
         End If
     End Sub

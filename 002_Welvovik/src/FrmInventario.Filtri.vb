@@ -101,7 +101,7 @@ Partial Public Class FrmInventario
     End Sub
     Private Sub FrmClientiLista_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Chr(27) is Escape.
-        If e.KeyChar = Chr(27) Then Me.Close()
+        If e.KeyChar = ChrW(Keys.Escape) Then Me.Close()
     End Sub
     Private Sub FrmClientiLista_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim db As New Welvovik0.DBWelvovik

@@ -201,7 +201,7 @@ Public Class FrmRiepilogativa
 
     Private Sub FrmClientiLista_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' KeyPreview lets the form see Esc even while a child control has focus.
-        If e.KeyChar = Chr(27) Then Me.Close()
+        If e.KeyChar = ChrW(Keys.Escape) Then Me.Close()
     End Sub
 
     Private Sub FrmClientiLista_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -317,7 +317,7 @@ Public Class FrmRiepilogativa
     End Sub
 
     Private Sub Categoria_KeyDown(sender As Object, e As KeyEventArgs) Handles Categoria.KeyDown
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
             Call TabellaCategorie(sender)
         End If
     End Sub

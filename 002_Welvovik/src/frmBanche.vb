@@ -170,7 +170,7 @@ Public Class frmBanche
         If CdblX(Id.Text) = 0 Then Exit Sub
         Dim risposta As Short
         ' 36 is 4 (Yes/No buttons) plus 32 (question icon).
-        risposta = MsgBox("Eliminare la riga corrente?", 36)
+        risposta = MsgBox("Eliminare la riga corrente?", MsgBoxStyle.YesNo + MsgBoxStyle.Question)
         If risposta = MsgBoxResult.No Then Exit Sub
         Conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
         ' Only the grid row with the deleted id is removed. The grid is not reloaded.

@@ -159,7 +159,7 @@ Public Class frmCategoria
     Private Sub categoria_KeyDown(sender As Object, e As KeyEventArgs)
         Dim Rs As New Recordset
         Dim Px As Short
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
             ActControl = Me.ActiveControl
             Dim Campo As String = "categoria"
             Dim Tabella As String = MyTabella
@@ -203,7 +203,7 @@ Public Class frmCategoria
 
     Private Sub master_KeyDown(sender As Object, e As KeyEventArgs) Handles master.KeyDown
         'Seleziona una categoria master
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
             ' Key code 113 is F2.
             TabellaDistinct(sender, MyTabella, "", True, "", "")
         End If

@@ -249,7 +249,7 @@ Public Class frmGestioneCassa
     End Sub
 
     Private Sub categoria_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
             ActControl = Me.ActiveControl
 
             Dim mydatareader As New Recordset
@@ -367,7 +367,7 @@ Public Class frmGestioneCassa
     End Sub
 
     Private Sub Note_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Note.KeyDown
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
 
             TabellaDistinct(sender, MyTabella, sender.name, True, "", "")
 
@@ -392,7 +392,7 @@ Public Class frmGestioneCassa
     End Sub
 
     Private Sub Tipodoc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Tipodoc.KeyDown
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
 
 
             TabellaDistinct(sender, MyTabella, sender.name, True, "", "")
@@ -403,7 +403,7 @@ Public Class frmGestioneCassa
     End Sub
 
     Private Sub Tipodocfiltro_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Tipodocfiltro.KeyDown
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
 
 
             TabellaDistinct(sender, "gestionecassanewtipo", "descrizione", True, "", "")
@@ -417,7 +417,7 @@ Public Class frmGestioneCassa
     End Sub
 
     Private Sub Filtronote_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles notefiltro.KeyDown
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
             TabellaDistinct(sender, MyTabella, "", True, "", "")
         End If
 

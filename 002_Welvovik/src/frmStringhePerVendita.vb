@@ -163,7 +163,7 @@ Public Class frmStringhePerVendita
     End Sub
 
     Private Sub categoria_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
-        If e.KeyCode = 113 Then
+        If e.KeyCode = Keys.F2 Then
             ActControl = Me.ActiveControl
             Dim rec As Recordset = New Recordset
             Dim MyCampo As String = "categoria"

@@ -2,7 +2,7 @@ Imports ADODB
 Public Class frmchiamatetecnici
     Dim MyTabella As String = "tecnici"
     Private Sub FrmUtenti_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        If e.KeyCode = 27 Then Me.Close()
+        If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
     Private Sub FrmUtenti_Load(sender As Object, e As EventArgs) Handles Me.Load

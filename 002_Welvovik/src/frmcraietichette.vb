@@ -128,8 +128,8 @@ Partial Public Class frmcraietichette
         ' All labels go into one file, each template line ending in CRLF.
         File.WriteAllText(My.Application.Info.DirectoryPath & "\assets\etic_PRTRPD41.txt", scrivi)
         NomeF = ""
-        NomeF = NomeF & "Echo Attendere..." & Chr(13) & Chr(10)
-        NomeF = NomeF & "type " & My.Application.Info.DirectoryPath & "\assets\etic_PRTRPD41.txt > lpt1:" & Chr(13) & Chr(10)
+        NomeF = NomeF & "Echo Attendere..." & vbCrLf
+        NomeF = NomeF & "type " & My.Application.Info.DirectoryPath & "\assets\etic_PRTRPD41.txt > lpt1:" & vbCrLf
         File.WriteAllText(My.Application.Info.DirectoryPath & "\assets\etic_PRTRPD41.cmd", NomeF)
         Dim myProcess As New System.Diagnostics.ProcessStartInfo()
         myProcess.FileName = My.Application.Info.DirectoryPath & "\assets\etic_PRTRPD41.cmd"

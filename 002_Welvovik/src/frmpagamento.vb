@@ -74,7 +74,7 @@ Public Class frmpagamento
 
     Private Sub btn_elimina_Click(sender As Object, e As EventArgs) Handles btn_elimina.Click
         If CdblX(Id.Text) = 0 Then Exit Sub
-        If MsgBox("Eliminare la riga corrente?", 36) = MsgBoxResult.No Then Exit Sub
+        If MsgBox("Eliminare la riga corrente?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then Exit Sub
         Conn.Execute("delete from " & MyTabella & " where id=" & CdblX(Id.Text))
         puliscicampi(Me)
         RiempiGriglia()

@@ -148,7 +148,7 @@ namespace Elreren
         public static string DataRovescio(this DateTime value)
         {
 
-            return Convert.ToDateTime(value).Year.ToString().PadLeft(4, '0') + '_' + Convert.ToDateTime(value).Month.ToString().PadLeft(2, '0') + '_' + Convert.ToDateTime(value).Day.ToString().PadLeft(2, '0') + '_' + Convert.ToDateTime(value).Hour.ToString().PadLeft(2, '0') + '_' + Convert.ToDateTime(value).Minute.ToString().PadLeft(2, '0') + '_' + Convert.ToDateTime(value).Second.ToString().PadLeft(2, '0');
+            return value.Year.ToString().PadLeft(4, '0') + '_' + value.Month.ToString().PadLeft(2, '0') + '_' + value.Day.ToString().PadLeft(2, '0') + '_' + value.Hour.ToString().PadLeft(2, '0') + '_' + value.Minute.ToString().PadLeft(2, '0') + '_' + value.Second.ToString().PadLeft(2, '0');
         }
 
         public static string UppercaseFirstLetter(this string value)
@@ -612,7 +612,7 @@ namespace Elreren
                     {
                         unchecked
                         {
-                            num += (short)i2;
+                            num += i2;
                         }
 
                         num -= 65;
@@ -660,7 +660,7 @@ namespace Elreren
             }
 
 
-            return testo.ToString().Replace(",", ".").ToString().RP();
+            return testo.Replace(",", ".").RP();
 
 
 
@@ -875,7 +875,7 @@ namespace Elreren
             }
 
 
-            return testo.ToString().Replace(",", ".").ToString().RP();
+            return testo.ToString().Replace(",", ".").RP();
 
 
 

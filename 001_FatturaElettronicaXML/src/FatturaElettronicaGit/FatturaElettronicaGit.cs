@@ -90,10 +90,10 @@ namespace FatturaElettronicaGit
             // numeric is split into a country prefix and a code. For example "DE123456789" gives
             // Paese "DE" and Piva "123456789". Otherwise the country stays "IT" and the whole
             // string is the code.
-            if (!string.IsNullOrEmpty(Cedente.PartitaIva) && Cedente.PartitaIva.Length > 3 && !(Cedente.PartitaIva.ToString().Substring(0, 2).Trim().IsNumeric()))
+            if (!string.IsNullOrEmpty(Cedente.PartitaIva) && Cedente.PartitaIva.Length > 3 && !(Cedente.PartitaIva.Substring(0, 2).Trim().IsNumeric()))
             {
-                Paese = Cedente.PartitaIva.ToString().ToUpper().Substring(0, 2).Trim();
-                Piva = Cedente.PartitaIva.ToString().Trim().Substring(2);
+                Paese = Cedente.PartitaIva.ToUpper().Substring(0, 2).Trim();
+                Piva = Cedente.PartitaIva.Trim().Substring(2);
             }
             // The seller's IdFiscaleIVA is written only when the seller (Cedente) has a VAT
             // number.
@@ -172,10 +172,10 @@ namespace FatturaElettronicaGit
             // Paese and Piva are reused variables, reset here for the buyer. They still hold "IT"
             // when the buyer has no VAT number.
             Piva = Cessionario.PartitaIva;
-            if (!string.IsNullOrEmpty(Cessionario.PartitaIva) && Cessionario.PartitaIva.Length > 3 && !(Cessionario.PartitaIva.ToString().Substring(0, 2).Trim().IsNumeric()))
+            if (!string.IsNullOrEmpty(Cessionario.PartitaIva) && Cessionario.PartitaIva.Length > 3 && !(Cessionario.PartitaIva.Substring(0, 2).Trim().IsNumeric()))
             {
-                Paese = Cessionario.PartitaIva.ToString().ToUpper().Substring(0, 2).Trim();
-                Piva = Cessionario.PartitaIva.ToString().Trim().Substring(2);
+                Paese = Cessionario.PartitaIva.ToUpper().Substring(0, 2).Trim();
+                Piva = Cessionario.PartitaIva.Trim().Substring(2);
             }
             if (!string.IsNullOrEmpty(Cessionario.PartitaIva))
             {
@@ -197,7 +197,7 @@ namespace FatturaElettronicaGit
 
             header.CessionarioCommittente.Sede.Indirizzo = Cessionario.Indirizzo;
             if (!string.IsNullOrEmpty(Cessionario.NumeroCivico))
-                header.CessionarioCommittente.Sede.NumeroCivico = Cessionario.NumeroCivico.ToString();
+                header.CessionarioCommittente.Sede.NumeroCivico = Cessionario.NumeroCivico;
             // A buyer whose VAT number carries a non-Italian prefix gets CAP "00000". Nazione is
             // taken from the VAT prefix, not from Cessionario.Nazione.
             if (Paese == "IT")
@@ -205,8 +205,8 @@ namespace FatturaElettronicaGit
             else
                 header.CessionarioCommittente.Sede.CAP = "00000";
             header.CessionarioCommittente.Sede.Comune = Cessionario.Citta;
-            // Provincia must not be null, because ToString is called on it before ToUpper.
-            header.CessionarioCommittente.Sede.Provincia = Cessionario.Provincia.ToString().ToUpper();
+            // Provincia must not be null, because ToUpper is called on it.
+            header.CessionarioCommittente.Sede.Provincia = Cessionario.Provincia.ToUpper();
             header.CessionarioCommittente.Sede.Nazione = Paese;
 
 
@@ -220,10 +220,10 @@ namespace FatturaElettronicaGit
                 Piva = fattura.CedentePrestatore.PartitaIva;
                 // Unlike the seller and buyer blocks, this test has no null check. With
                 // SoggettoEmittente true, CedentePrestatore.PartitaIva must not be null.
-                if (fattura.CedentePrestatore.PartitaIva.Length > 3 && !(fattura.CedentePrestatore.PartitaIva.ToString().Substring(0, 2).Trim().IsNumeric()))
+                if (fattura.CedentePrestatore.PartitaIva.Length > 3 && !(fattura.CedentePrestatore.PartitaIva.Substring(0, 2).Trim().IsNumeric()))
                 {
-                    Paese = fattura.CedentePrestatore.PartitaIva.ToString().ToUpper().Substring(0, 2).Trim();
-                    Piva = fattura.CedentePrestatore.PartitaIva.ToString().Trim().Substring(2);
+                    Paese = fattura.CedentePrestatore.PartitaIva.ToUpper().Substring(0, 2).Trim();
+                    Piva = fattura.CedentePrestatore.PartitaIva.Trim().Substring(2);
                 }
                 if (!string.IsNullOrEmpty(fattura.CedentePrestatore.PartitaIva))
                 {
@@ -252,7 +252,7 @@ namespace FatturaElettronicaGit
             body.DatiGenerali.DatiGeneraliDocumento.TipoDocumento = fattura.TipoDocumentoFE;
             body.DatiGenerali.DatiGeneraliDocumento.Divisa = "EUR";
             body.DatiGenerali.DatiGeneraliDocumento.Data = fattura.Data;
-            body.DatiGenerali.DatiGeneraliDocumento.Numero = fattura.NumeroCompleto.ToString();
+            body.DatiGenerali.DatiGeneraliDocumento.Numero = fattura.NumeroCompleto;
 
             if (fattura.ImportoRitenuta != 0)
             {
@@ -446,9 +446,7 @@ namespace FatturaElettronicaGit
                 DettaglioLinea.PrezzoTotale = FattDett.PrezzoTotale;
                 imponibilefattura = imponibilefattura + FattDett.PrezzoTotale;
                 int aliquota;
-                // The rate is cast to int, so any fractional part of AliquotaIva is dropped before
-                // it is written and before tax is computed.
-                aliquota = (int)FattDett.AliquotaIva;
+                aliquota = FattDett.AliquotaIva;
                 DettaglioLinea.AliquotaIVA = aliquota;
                 if (fattura.ImportoRitenuta != 0)
                     DettaglioLinea.Ritenuta = "SI";

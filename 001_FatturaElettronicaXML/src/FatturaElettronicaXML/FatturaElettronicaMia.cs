@@ -192,10 +192,10 @@ namespace  FatturaElettronicaXML
 				{
 					if (FromAnagrafica.PartitaIva.Length > 3)
 					{
-						if (FromAnagrafica.PartitaIva.ToString().Substring(0, 2).Trim().IsNumeric() == false)
+						if (FromAnagrafica.PartitaIva.Substring(0, 2).Trim().IsNumeric() == false)
 						{
-							IDPaeseP = FromAnagrafica.PartitaIva.ToString().ToUpper().Substring(0, 2).Trim();
-							IDCodiceP = FromAnagrafica.PartitaIva.ToString().Trim().Substring(2);
+							IDPaeseP = FromAnagrafica.PartitaIva.ToUpper().Substring(0, 2).Trim();
+							IDCodiceP = FromAnagrafica.PartitaIva.Trim().Substring(2);
 						}
 					}
 				}
@@ -290,10 +290,10 @@ namespace  FatturaElettronicaXML
 				{// 20/04/2021 (ha grandezza 12 )
 					if (ToAnagrafica.PartitaIva.Length > 3)
 					{
-						if (ToAnagrafica.PartitaIva.ToString().Substring(0, 2).Trim().IsNumeric() == false)
+						if (ToAnagrafica.PartitaIva.Substring(0, 2).Trim().IsNumeric() == false)
 						{
-							IDPaeseP = ToAnagrafica.PartitaIva.ToString().ToUpper().Substring(0, 2).Trim();
-							IDCodiceP = ToAnagrafica.PartitaIva.ToString().Trim().Substring(2);
+							IDPaeseP = ToAnagrafica.PartitaIva.ToUpper().Substring(0, 2).Trim();
+							IDCodiceP = ToAnagrafica.PartitaIva.Trim().Substring(2);
 						}
 					}
 				}
@@ -326,7 +326,7 @@ namespace  FatturaElettronicaXML
 				w.WriteStartElement("Sede");
 				w.WriteElementString("Indirizzo", PulisciDaCaratteriSpecialiFE(ToAnagrafica.Indirizzo));
 				if (!string.IsNullOrEmpty(ToAnagrafica.NumeroCivico))
-				{ w.WriteElementString("NumeroCivico", PulisciDaCaratteriSpecialiFE(ToAnagrafica.NumeroCivico.ToString())); };
+				{ w.WriteElementString("NumeroCivico", PulisciDaCaratteriSpecialiFE(ToAnagrafica.NumeroCivico)); };
 				// 20/04/2021  BV,CH,EE,EL... hanno codici  stati esteri con CAP inesistente
 				if (IDPaeseP =="IT")
 				{
@@ -335,7 +335,7 @@ namespace  FatturaElettronicaXML
 				else { w.WriteElementString("CAP", "00000"); }
 
 				w.WriteElementString("Comune", ToAnagrafica.Citta);
-				w.WriteElementString("Provincia", ToAnagrafica.Provincia.ToString().ToUpper());
+				w.WriteElementString("Provincia", ToAnagrafica.Provincia.ToUpper());
 				// Nazione is the country taken from the VAT prefix, or IT, never the party's
 				// Nazione field.
 				w.WriteElementString("Nazione", IDPaeseP);
@@ -354,10 +354,10 @@ namespace  FatturaElettronicaXML
 					// before the null check below.
 					if (fattura.CedentePrestatore.PartitaIva.Length > 3)
 					{
-						if (fattura.CedentePrestatore.PartitaIva.ToString().Substring(0, 2).Trim().IsNumeric() == false)
+						if (fattura.CedentePrestatore.PartitaIva.Substring(0, 2).Trim().IsNumeric() == false)
 						{
-							IDPaeseP = fattura.CedentePrestatore.PartitaIva.ToString().ToUpper().Substring(0, 2).Trim();
-							IDCodiceP = fattura.CedentePrestatore.PartitaIva.ToString().Trim().Substring(2);
+							IDPaeseP = fattura.CedentePrestatore.PartitaIva.ToUpper().Substring(0, 2).Trim();
+							IDCodiceP = fattura.CedentePrestatore.PartitaIva.Trim().Substring(2);
 						}
 					}
 
@@ -399,7 +399,7 @@ namespace  FatturaElettronicaXML
 				w.WriteElementString("TipoDocumento", fattura.TipoDocumentoFE);
 				w.WriteElementString("Divisa", "EUR");
 				w.WriteElementString("Data", fattura.Data.DataXMLW());
-				w.WriteElementString("Numero", fattura.NumeroCompleto.ToString());
+				w.WriteElementString("Numero", fattura.NumeroCompleto);
 
 				//<!-- Dati specifici per la ritenuta d'acconto -->
 				if (fattura.ImportoRitenuta != 0)

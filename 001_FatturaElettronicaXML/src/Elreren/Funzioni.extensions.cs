@@ -316,8 +316,7 @@ namespace Elreren
         {
             if (testo == null) { return false; }
             decimal val = 0;
-            bool isNumeric = Decimal.TryParse(testo, out val);
-            return isNumeric;
+            return Decimal.TryParse(testo, out val);
         }
 
 
@@ -329,8 +328,7 @@ namespace Elreren
         {
             try
             {
-                DateTime myDate = DateTime.ParseExact(date, "dd/MM/yyyy", CultureInfo.InvariantCulture);
-                return myDate;
+                return DateTime.ParseExact(date, "dd/MM/yyyy", CultureInfo.InvariantCulture);
             }
             catch
             {

@@ -691,14 +691,13 @@ namespace FatturaElettronicaGit
 
             //Set viewport as PageSize - To enable proper view of the fullscreen HTML. 
             settings.ViewPortSize = new Size(0, 0);
-            string htmlText = stringaHtmlFattura;
             // The temp folder is the base URL, so relative references in the HTML resolve there.
             string url = Path.GetTempPath();
             //Assign BlinkConverter settings to HTML converter. 
             htmlConverter.ConverterSettings = settings;
 
             //Convert HTML to PDF document. 
-            PdfDocument document = htmlConverter.Convert(htmlText, url);
+            PdfDocument document = htmlConverter.Convert(stringaHtmlFattura, url);
             MemoryStream ms = new MemoryStream();
             document.Save(ms);
             // The PDF bytes are copied out of the stream before the caller receives them.

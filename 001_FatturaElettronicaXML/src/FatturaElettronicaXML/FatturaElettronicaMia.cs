@@ -842,12 +842,7 @@ namespace  FatturaElettronicaXML
 				{
 					w.WriteStartElement("DettaglioPagamento");
 
-					var codiceFROM = fattura.CodiceFE;
-					var descrizioneFE1 = fattura.DescrizioneFE;
-
-
-
-					w.WriteElementString("ModalitaPagamento", codiceFROM);
+					w.WriteElementString("ModalitaPagamento", codiceFE);
 					// The due date of the single payment is always the invoice date.
 					var ScadenzaFE = fattura.Data.ToString();
 
@@ -862,7 +857,7 @@ namespace  FatturaElettronicaXML
 
 
 					MyInvoice.PaymentMethodID = 1954402;
-					MyInvoice.PaymentMethod = codiceFROM;
+					MyInvoice.PaymentMethod = codiceFE;
 					MyInvoice.BankBeneficiary = fattura.CedentePrestatore.DenominazioneFinale;
 					MyInvoice.BankIban = IbanDaInserire;
 					MyInvoice.BankName = IstitutoFinanziarioFE;
@@ -871,8 +866,8 @@ namespace  FatturaElettronicaXML
 					if (!string.IsNullOrEmpty(IbanDaInserire))
 					{ w.WriteElementString("IBAN", IbanDaInserire); }
 
-					if (!string.IsNullOrEmpty(descrizioneFE1))
-					{ w.WriteElementString("CodicePagamento", descrizioneFE1.Left(60)); }
+					if (!string.IsNullOrEmpty(descrizioneFE))
+					{ w.WriteElementString("CodicePagamento", descrizioneFE.Left(60)); }
 
 					w.WriteEndElement();
 				}

@@ -68,11 +68,7 @@ namespace FattureInCloudName
             configuration.AccessToken = _token;
             IssuedDocumentsApi issuedDocumentsApi = new IssuedDocumentsApi(configuration);
 
-            var InvoiceInput=Invoices;
-
-            var CompanyID = _companyID;
-
-            foreach (var item in InvoiceInput)
+            foreach (var item in Invoices)
             {
                 // Arguments are positional; their order must follow the SDK constructor, or fields
                 // land in the wrong slots.
@@ -128,7 +124,7 @@ namespace FattureInCloudName
                     // The option passed is true for every document in the batch.
                     request.Options = new IssuedDocumentOptions(true);
 
-                    var response = issuedDocumentsApi.CreateIssuedDocument(CompanyID, request);
+                    var response = issuedDocumentsApi.CreateIssuedDocument(_companyID, request);
                     // The count grows only after the service accepts the document.
                     res++;
 

@@ -604,9 +604,9 @@ namespace Elreren
                 for (short i2 = 65; i2 <= 90; i2 += 1)
                 {
 
-                    char[] ok = text.Substring(i - 1, 1).ToArray();
+                    char[] carattere = text.Substring(i - 1, 1).ToArray();
 
-                    if (ok[0] == i2)
+                    if (carattere[0] == i2)
                     {
                         unchecked
                         {

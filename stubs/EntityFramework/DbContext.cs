@@ -42,16 +42,15 @@ namespace System.Data.Entity
 
         protected DbContext(string nameOrConnectionString)
         {
-            var s = nameOrConnectionString;
             ConnectionStringSettings cs;
-            if (s.StartsWith("name=", StringComparison.OrdinalIgnoreCase))
+            if (nameOrConnectionString.StartsWith("name=", StringComparison.OrdinalIgnoreCase))
             {
-                var name = s.Substring(5).Trim();
+                var name = nameOrConnectionString.Substring(5).Trim();
                 cs = ConfigurationManager.ConnectionStrings[name];
                 if (cs == null) throw new InvalidOperationException("No connection string named '" + name + "' could be found in the application config file.");
                 ConnectionString = cs.ConnectionString;
             }
-            else ConnectionString = (cs = ConfigurationManager.ConnectionStrings[s]) != null ? cs.ConnectionString : s;
+            else ConnectionString = (cs = ConfigurationManager.ConnectionStrings[nameOrConnectionString]) != null ? cs.ConnectionString : nameOrConnectionString;
             Database = new Database(this);
             Configuration = new DbContextConfiguration();
             foreach (var p in GetType().GetProperties(BindingFlags.Public | BindingFlags.Instance))

@@ -35,9 +35,9 @@ namespace ADODB
             get
             {
                 if (Col.IsAutoIncrement) return 90;
-                int a = 8;
-                if (Col.Tipo != DataTypeEnum.adBinary && (int)Col.Tipo < 200) a |= 0x10;
-                if (Col.AllowNull) a |= 0x60;
+                int a = (int)FieldAttributeEnum.adFldUnknownUpdatable;
+                if (Col.Tipo != DataTypeEnum.adBinary && (int)Col.Tipo < 200) a |= (int)FieldAttributeEnum.adFldFixed;
+                if (Col.AllowNull) a |= (int)(FieldAttributeEnum.adFldIsNullable | FieldAttributeEnum.adFldMayBeNull);
                 return a;
             }
         }

@@ -11,10 +11,15 @@ Imports Welvovik
 <Collection("Anagrafica")>
 Public Class AnagraficaTests
 
+    ' Il cliente del riepilogo contabile con le date.
+    Private Const CodiceCliente As Integer = 4933
+
     Public Sub New()
         ApriArchivioDiProva()
         CaricaParametri()
         Conn.Execute("delete from clienti where codice between 90001 and 90099")
+        Conn.Execute("delete from clienti where codice=" & CodiceCliente)
+        Conn.Execute("insert into clienti (codice,tipo,ragione,citta) values (" & CodiceCliente & ",'C','CLIENTE RIEPILOGO DATE','MILANO')")
     End Sub
 
     Friend Shared Sub NuovaScheda(codice As Integer, tipo As String, ragione As String)
@@ -161,5 +166,36 @@ Public Class AnagraficaTests
 
         ' senza servizio la chiamata fallisce con un errore di rete
         Assert.Equal("WebException", EsitoVies("http://127.0.0.1:1/vies"))
+    End Sub
+
+    ' Il valore della colonna nella riga del cliente della lista FrmElenco.
+    Private Shared Function CellaCliente(e As FrmElenco, colonna As String) As Object
+        Return e.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) Convert.ToString(x.Cells("id").Value) = CStr(CodiceCliente)).Cells(colonna).Value
+    End Function
+
+    <Fact>
+    Public Sub RiepilogoContabileConLeDateDaDocumentiEDaMovimenti()
+        Conn.Execute("delete from magazz where codice='GUASTI3'")
+        Conn.Execute("insert into magazz (codice,descrizione,categoria) values ('GUASTI3','ARTICOLO GUASTI','GUASTICAT')")
+        Dim idArticolo = Valore("select max(id) from magazz where codice='GUASTI3'")
+        Conn.Execute("insert into fatturedati (codcliente,tipodocumento,datadoc) values (" & CodiceCliente & ",'FATTURA',curdate())")
+        Dim idFattura = Valore("select max(idnumber) from fatturedati where codcliente=" & CodiceCliente)
+        Conn.Execute("insert into fatturearticoli (numrecdati,codice,descrizione,`quantità`,prezzo_unitario) values (" & idFattura & ",'GUASTI3','ARTICOLO GUASTI',2,10)")
+        Conn.Execute("insert into storico (idarticolo,codice,descrizione,tipomov,codclifor,quantita,prezzou,segno,magazzino,data) values (" & idArticolo & ",'GUASTI3','ARTICOLO GUASTI',1," & CodiceCliente & ",3,4,-1,1,curdate())")
+
+        ' Anagrafica > Riepilogo contabile, dal giorno d'oggi a oggi, poi i due pulsanti
+        Dim oggi = Today.ToString("dd/MM/yyyy")
+        Dim documenti As String = "", movimenti As String = ""
+        Dim menu As New frmmenu
+        ConMaschera(Of frmclientiriepilogo)(Sub() menu.RiepilogoContabileToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.dalladata.Text = oggi
+                r.alladata.Text = oggi
+                ConMaschera(Of FrmElenco)(Sub() Clic(r.btn_dadocumentiemessi), Sub(e) documenti = CellaCliente(e, "totale") & "|" & CellaCliente(e, "GUASTICAT"))
+                ConMaschera(Of FrmElenco)(Sub() Clic(r.btn_ingrigliascarico), Sub(e) movimenti = CellaCliente(e, "totale") & "|" & CellaCliente(e, "GUASTICAT"))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(Format(20D, SFormato) & "|" & Format(20D, SFormato), documenti)
+        Assert.Equal(Format(12D, SFormato) & "|" & Format(12D, SFormato), movimenti)
     End Sub
 End Class

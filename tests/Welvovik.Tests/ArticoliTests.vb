@@ -401,4 +401,69 @@ Public Class ArticoliTests
         Assert.Equal("CAFFE MACINATO" & vbCrLf & "800123456789|1250 |" & vbCrLf, scritto)
     End Sub
 
+    ' I prezzi si arrotondano al centesimo (due cifre), non a multipli di 2.
+    <Fact>
+    Public Sub NuovoArticoloCostoPiuRicaricoDaIlPrezzoAlCentesimo()
+        Conn.Execute("delete from tab_iva where codice=91")
+        Conn.Execute("insert into tab_iva (codice,descrizione,aliquota) values (91,'IVA 10',10)")
+        Dim menu As New frmmenu
+        Dim prezzo As String = ""
+        Aiuti.ConMaschera(Of FrmArticolo)(Sub() menu.NuovoArticoloToolStripMenuItem.PerformClick(),
+            Sub(a)
+                a.codiceIva.Text = "91"
+                a.Costo.Text = "1,20"
+                a.Ric1.Text = "50"
+                PerdeFuoco(a.Ric1)
+                prezzo = a.Prezzo1.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(1.98, CdblX(prezzo))
+    End Sub
+
+    ' Il prezzo cambiato sulla scheda resta in magazzprezzimodificati, che Controllo
+    ' prezzi modificati legge, e nella data di modifica prezzo dell'articolo.
+    <Fact>
+    Public Sub PrezzoCambiatoSullaSchedaResta()
+        Conn.Execute("delete from magazz where codice='MOD32'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('MOD32','FARINA DI GRANO','1')")
+        Dim menu As New frmmenu
+        Aiuti.ConMessaggi(Sub() Aiuti.ConMaschera(Of frmarticoloricerca)(Sub() menu.ModificaSchedaArticoloToolStripMenuItem.PerformClick(),
+            Sub(r)
+                r.ricerca.Text = "FARINA DI GRANO"
+                r.btn_cerca.PerformClick()
+                Aiuti.ConMaschera(Of FrmArticolo)(Sub() r.btn_scheda.PerformClick(),
+                    Sub(a)
+                        a.Prezzo1.Text = "1,15"
+                        a.btn_salva.PerformClick()
+                    End Sub)
+            End Sub))
+        menu.Dispose()
+        Dim id = Valore("select id from magazz where codice='MOD32'")
+        Assert.Equal("1,0000|1,1500", CStr(Valore("select concat(prezzoprima,'|',prezzodopo) from magazzprezzimodificati where data=curdate() and idarticolo=" & id)).Replace(".", ","))
+        Assert.Equal(Today, CDate(Valore("select datamodificaprezzo from magazz where id=" & id)).Date)
+    End Sub
+
+    ' La scheda fitofarmaci riaperta dal registro si salva dopo aver scritto il tipo movimento.
+    <Fact>
+    Public Sub FitofarmaciSalvaLaSchedaRiaperta()
+        Conn.Execute("delete from magazz where codice='GUA10'")
+        Conn.Execute("insert into magazz (codice, descrizione) values ('GUA10','RAMEICO')")
+        Conn.Execute("delete from registrocaricoscaricofitofarmaci")
+        Conn.Execute("insert into registrocaricoscaricofitofarmaci (idarticolo, datacaricoscarico, tipomov, quantitacarico) select id, curdate(), '2', 3 from magazz where codice='GUA10'")
+        Dim menu As New frmmenu
+        Dim messaggi As New List(Of String)
+        ConMaschera(Of frmFitosanitariregistro)(Sub() menu.ToolStripMenuItem69.PerformClick(),
+            Sub(r) ConMaschera(Of Frmfitofarmaci)(
+                Sub() r.griglia.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r.griglia, {New DataGridViewCellEventArgs(1, 0)}),
+                Sub(f)
+                    f.tipomov.Focus()
+                    f.tipomov.Text = "1"
+                    f.btn_salva.Focus()
+                    messaggi = ConMessaggi(Sub() Clic(f.btn_salva))
+                End Sub))
+        menu.Dispose()
+        Assert.Empty(messaggi)
+        Assert.Equal("1", Valore("select tipomov from registrocaricoscaricofitofarmaci"))
+        Assert.Equal(Today, CDate(Valore("select datacaricoscarico from registrocaricoscaricofitofarmaci")))
+    End Sub
 End Class

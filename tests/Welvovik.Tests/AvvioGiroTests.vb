@@ -4,7 +4,8 @@ Imports Welvovik
 
 ''' <summary>
 ''' Il giro di un nuovo utente dall'avvio: frmmenu → Scarico-Emissione doc. → Fattura immediata →
-''' Salva documento. Cliente 90161, articolo AVVGIRO1, aliquota 90162, causale di vendita 90163.
+''' Salva documento; la prima vendita dopo il login. Cliente 90161, articolo AVVGIRO1, aliquota 90162,
+''' causale di vendita 90163.
 ''' </summary>
 <Collection("Vendita")>
 Public Class AvvioGiroTests
@@ -43,4 +44,37 @@ Public Class AvvioGiroTests
         Assert.Equal(0, CInt(Valore("select count(*) from vendite where tipooperazione=1 and cassan=" & Cassan & " and sottocassan=1")))
     End Sub
 
+    ' Sul database nuovo l'amministratore ha il magazzino 1 e le causali di vendita e di
+    ' carico; la prima vendita dalla lista si chiude con la causale proposta e scarica il magazzino 1.
+    <Fact>
+    Public Sub PrimaVenditaDelDatabaseNuovoConLaCausaleDellUtente()
+        Using l As New frmLogin
+            Assert.True(l.Accedi("admin", "admin"))
+        End Using
+        Sottocassan = 1
+        SottocassaCn = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=1")
+        Conn.Execute("delete from storico where codice='VEN32'")
+        Conn.Execute("delete from magazz where codice='VEN32'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,prezzo1,costo) values ('VEN32','ACQUA MINERALE','PZ',10,0.5,0.2)")
+        Dim menu As New frmmenu
+        Dim causale As String = ""
+        Dim messaggi = Aiuti.ConMessaggi(Sub() Aiuti.ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l)
+                Using db As New Welvovik0.DBWelvovik
+                    l.ScaricoFlash.Checked = True
+                    l.Trovato(db.Magazzs.First(Function(x) x.Codice = "VEN32"), True, False, "", 0)
+                End Using
+                Aiuti.ConMaschera(Of FrmArticoloScaricoUscita)(Sub() Clic(l.btn_scarico),
+                    Sub(u)
+                        causale = u.codmovimento.Text
+                        Clic(u.btn_scarico)
+                    End Sub)
+            End Sub))
+        menu.Dispose()
+        Assert.Equal("1", causale)
+        Assert.DoesNotContain("Operazione non ammessa", messaggi)
+        Assert.Equal(9D, CDec(Valore("select esistenza1 from magazz where codice='VEN32'")))
+        Assert.Equal(-1, CInt(Valore("select segno from storico where codice='VEN32' and tipomov=1")))
+    End Sub
 End Class

@@ -370,4 +370,61 @@ Public Class CassaTests
         Assert.Equal(0D, CDec(Valore("select sum(punti-puntiutilizzati) from fidelity where barcode='CARDFERMA'")))
         Assert.Equal(4D, CDec(Valore("select sum(punti-puntiutilizzati) from fidelity where barcode='CARDVIVA'")))
     End Sub
+
+    ' Su un database nuovo parametriperpcB è vuoto; l'avvio vi mette le impostazioni vuote
+    ' e l'elenco articoli arriva al registratore.
+    <Fact>
+    Public Sub TrasmettiElencoEcrSenzaImpostazioniPerPcSalvate()
+        Conn.Execute("delete from magazz where codice='ECR32'")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1) values ('ECR32','PANE CASERECCIO',2.5)")
+        Dim menu As New frmmenu
+        Dim ricevuto = Aiuti.DalRegistratore(Sub() Aiuti.ConMessaggi(Sub() menu.TrasmettiElencoArticoliECRToolStripMenuItem.PerformClick(), DialogResult.Yes), ",parametriperpcb=''")
+        menu.Dispose()
+        Assert.Contains("IM,ECR32,'PANE CASERECCIO',0,0,1,250,0,0" & vbCrLf, ricevuto)
+    End Sub
+
+    ' Ogni movimento di cassa sta nella colonna del suo tipo e la rimanenza ne tiene il segno.
+    <Fact>
+    Public Sub GestioneCassaMetteOgniTipoNellaSuaColonna()
+        Conn.Execute("delete from gestionecassanew")
+        Conn.Execute("delete from gestionecassanewtipo")
+        Conn.Execute("insert into gestionecassanewtipo (descrizione,segno) values ('Incasso contanti',1),('Uscita',-1)")
+        Dim menu As New frmmenu
+        Dim colonne As New List(Of String)
+        Dim rimanenza As String = ""
+        Aiuti.ConMaschera(Of frmGestioneCassa)(Sub() menu.GestioneCassaToolStripMenuItem.PerformClick(),
+            Sub(g)
+                g.Idtipo.SelectedIndex = 0
+                g.Importo.Text = "150"
+                g.Note.Text = "ENTRATA32"
+                g.btn_salva.PerformClick()
+                g.Idtipo.SelectedIndex = 1
+                g.Importo.Text = "40"
+                g.Note.Text = "USCITA32"
+                g.btn_salva.PerformClick()
+                For Each r As DataGridViewRow In g.Griglia.Rows
+                    Dim nota = Convert.ToString(r.Cells("Note").Value)
+                    If nota.EndsWith("32") Then colonne.Add(nota & " " & Convert.ToString(r.Cells("Incasso contanti").Value) & "|" & Convert.ToString(r.Cells("Uscita").Value))
+                Next
+                rimanenza = g.Rimanenza.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"ENTRATA32 " & Format(150D, SFormato) & "|", "USCITA32 |" & Format(40D, SFormato)}, colonne.ToArray)
+        Assert.Equal(Format(110D, SFormato), rimanenza)
+    End Sub
+
+    ' Frmtentatavendita: Stampa con il magazzino vuoto, come la maschera si apre su un
+    ' database nuovo, dice che il magazzino è errato e non chiude il programma.
+    <Fact>
+    Public Sub DdtTentataVenditaSenzaMagazzino()
+        Dim menu As New frmmenu
+        Dim messaggi As New List(Of String)
+        ConMaschera(Of Frmtentatavendita)(Sub() menu.ToolStripMenuItem67.PerformClick(),
+            Sub(t)
+                t.magazzino.Text = ""
+                messaggi = ConMessaggi(Sub() t.Button6.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"Magazzino indicato errato"}, messaggi)
+    End Sub
 End Class

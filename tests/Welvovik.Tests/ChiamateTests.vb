@@ -310,4 +310,67 @@ Public Class ChiamateTests
         Assert.Equal(10D, CDec(Valore("select sconto1 from fogliviaggiodett where id=" & rigaV)))
         Assert.Equal(5D, CDec(Valore("select sconto2 from fogliviaggiodett where id=" & rigaV)))
     End Sub
+
+    <Fact>
+    Public Sub SchedaInterventoPrendeLaChiamataSceltaDallaLista()
+        Conn.Execute("delete from chiamate where motivo='Chiamata guasti'")
+        Conn.Execute("insert into chiamate (idcliente,datachiamata,dataappuntamento,orainizio,orafine,motivo) values (" & CodiceCliente & ",'2026-03-12',curdate(),'10:00','10:30','Chiamata guasti')")
+        Dim id = CInt(Valore("select max(id) from chiamate"))
+
+        ' Chiamate > home, Nuovo intervento, cliente, un tasto in Id chiamata, doppio clic sulla chiamata
+        Dim scelta As String = "", datachiamata As String = ""
+        Dim menu As New frmmenu
+        ConMaschera(Of frmchiamatehome)(Sub() menu.ToolStripMenuItem52.PerformClick(),
+            Sub(h) ConMaschera(Of frmchiamateintervento)(Sub() Clic(h.Controls.Find("Button5", True)(0)),
+                Sub(i)
+                    i.idcliente.Text = CodiceCliente
+                    ConMaschera(Of FrmElenco)(Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(i.idchiamata, {New KeyEventArgs(Keys.F2)}),
+                        Sub(e) GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(e.griglia, {New DataGridViewCellEventArgs(1, 0)}))
+                    scelta = i.idchiamata.Text
+                    datachiamata = i.datachiamata.Text
+                End Sub))
+        menu.Dispose()
+        Assert.Equal(CStr(id), scelta)
+        Assert.Equal(New Date(2026, 3, 12), CDate(datachiamata))
+    End Sub
+
+    <Fact>
+    Public Sub ListaFogliViaggioMostraIlNumero()
+        Conn.Execute("delete from fogliviaggio where Numero='FV-3304'")
+        Conn.Execute("insert into fogliviaggio (Numero,data,idcliente) values ('FV-3304',curdate()," & CodiceCliente & ")")
+        Dim id = CInt(Valore("select max(id) from fogliviaggio"))
+
+        ' Chiamate > home, Lista fogli viaggio
+        Dim numero As Object = Nothing
+        Dim menu As New frmmenu
+        ConMaschera(Of frmchiamatehome)(Sub() menu.ToolStripMenuItem52.PerformClick(),
+            Sub(h) ConMaschera(Of FrmElenco)(Sub() Clic(h.Controls.Find("Button12", True)(0)),
+                Sub(e) numero = e.griglia.Rows.Cast(Of DataGridViewRow).First(Function(x) CInt(x.Cells("id").Value) = id).Cells("Numero").Value))
+        menu.Dispose()
+        Assert.Equal("FV-3304", numero)
+    End Sub
+
+    ' Il testo compatto del PDF che stampa manda alla stampante (la cartella WELVOVIK_STAMPANTE).
+    Private Shared Function Stampato(stampa As Action) As String
+        Dim cartella = Path.Combine(Path.GetTempPath, "guasti10-stampante")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", cartella)
+        stampa()
+        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", Nothing)
+        Return TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single, True)
+    End Function
+
+    ' L'elenco stampato (Piano di lavoro, 7 colonne) ha le intestazioni e nessun segnaposto.
+    <Fact>
+    Public Sub ElencoStampatoSenzaSegnaposto()
+        Conn.Execute("delete from chiamate where motivo like 'GUASTI10%'")
+        Conn.Execute("insert into chiamate (dataappuntamento, orainizio, orafine, motivo) values (curdate(),'09:00','10:00','GUASTI10 CALDAIA')")
+        Dim menu As New frmmenu
+        menu.MonthCalendar1.SetDate(Today)
+        Dim testo = Stampato(Sub() ConMaschera(Of FrmElenco)(Sub() menu.PianoDiLavoroGiornalieroToolStripMenuItem.PerformClick(), Sub(el) Clic(el.btn_stampa)))
+        menu.Dispose()
+        Assert.Contains("GUASTI10CALDAIA", testo)
+        Assert.Contains("Motivo", testo)
+        Assert.DoesNotContain("<<", testo)
+    End Sub
 End Class

@@ -384,4 +384,67 @@ Public Class ContabilitaTests
         Conn.Execute("delete from contregistrazionidett where codice='9903001'")
         f.Close()
     End Sub
+
+    ' Il codice scritto per primo in una riga nuova del piano dei conti è salvato.
+    <Fact>
+    Public Sub PianoDeiContiSalvaIlCodiceDellaRigaNuova()
+        Conn.Execute("delete from contpiano where codice='9909001' or descrizione='CONTO GUASTI'")
+        Dim menu As New frmmenu
+        ConMaschera(Of frmcontricerca)(Sub() menu.PrimanotaPDToolStripMenuItem.PerformClick(),
+            Sub(g) ConMaschera(Of frmContPiano)(Sub() g.PianoDeiContiToolStripMenuItem.PerformClick(),
+                Sub(p)
+                    With p.Griglia
+                        .CurrentCell = .Rows(.NewRowIndex).Cells("codice")
+                        .BeginEdit(True)
+                        .EditingControl.Text = "9909001"
+                        .CurrentCell = .Rows(.CurrentCell.RowIndex).Cells("descrizione")
+                        .BeginEdit(True)
+                        .EditingControl.Text = "conto guasti"
+                        .EndEdit()
+                    End With
+                End Sub))
+        menu.Dispose()
+        Assert.Equal("9909001", Valore("select codice from contpiano where descrizione='CONTO GUASTI'"))
+    End Sub
+
+    ' La descrizione scritta in una riga nuova degli allegati del protocollo è salvata.
+    <Fact>
+    Public Sub ProtocolloSalvaLaDescrizioneDellAllegato()
+        Conn.Execute("delete from documentiallegati where descrizione='ALLEGATO GUASTI'")
+        Dim menu As New frmmenu
+        ConMaschera(Of frmProtocolloRicerca)(Sub() menu.ToolStripMenuItem79.PerformClick(),
+            Sub(r) ConMaschera(Of FrmProtocollo)(Sub() r.Button2.PerformClick(),
+                Sub(p)
+                    With p.elencoaccount
+                        .CurrentCell = .Rows(.NewRowIndex).Cells("descrizione")
+                        .BeginEdit(True)
+                        .EditingControl.Text = "ALLEGATO GUASTI"
+                        .EndEdit()
+                    End With
+                End Sub))
+        menu.Dispose()
+        Assert.Equal("ALLEGATO GUASTI", Valore("select Descrizione from documentiallegati where descrizione='ALLEGATO GUASTI'"))
+    End Sub
+
+    ' Il conto scritto nella riga nuova di una causale contabile è salvato.
+    <Fact>
+    Public Sub CausaleContabileSalvaLaRigaNuova()
+        Conn.Execute("delete from contcausali where id=910")
+        Conn.Execute("delete from contcausalidett where idcausale=910")
+        Conn.Execute("insert into contcausali (id,descrizione,registro) values (910,'GUASTI10 CAUSALE','V')")
+        Dim menu As New frmmenu
+        ConMaschera(Of frmcontricerca)(Sub() menu.PrimanotaPDToolStripMenuItem.PerformClick(),
+            Sub(r) ConMaschera(Of frmcontcausali)(Sub() r.CausaliContabilitàToolStripMenuItem.PerformClick(),
+                Sub(c)
+                    c.idcausale.Text = "910"
+                    With c.grigliadett
+                        .CurrentCell = .Rows(.NewRowIndex).Cells("codice")
+                        .BeginEdit(True)
+                        .EditingControl.Text = "9910001"
+                        .EndEdit()
+                    End With
+                End Sub))
+        menu.Dispose()
+        Assert.Equal("9910001", Valore("select codice from contcausalidett where idcausale=910"))
+    End Sub
 End Class

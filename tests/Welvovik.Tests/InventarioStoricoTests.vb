@@ -186,4 +186,95 @@ Public Class InventarioStoricoTests
         Assert.Equal({"Transazioni inviate: 1 di 1"}, testi.ToArray)
         Assert.Contains("az=AZ30&card=CARTA30&data_ora=2026-03-05%2010:15:00&cassa=1&scontrino=7&importo=10&sec=", richiesta)
     End Sub
+
+    ' Controllo prezzi modificati con la data iniziale elenca le variazioni da quel giorno.
+    <Fact>
+    Public Sub ControlloPrezziModificatiDallaData()
+        Conn.Execute("delete from magazz where codice='PRZ32'")
+        Conn.Execute("insert into magazz (codice,descrizione) values ('PRZ32','BURRO')")
+        Conn.Execute("insert into magazzprezzimodificati (idarticolo,data,prezzoprima,prezzodopo) select id,curdate(),2,2.3 from magazz where codice='PRZ32'")
+        Conn.Execute("insert into magazzprezzimodificati (idarticolo,data,prezzoprima,prezzodopo) select id,curdate()-interval 10 day,1.8,2 from magazz where codice='PRZ32'")
+        Dim menu As New frmmenu
+        Dim righe As New List(Of String)
+        Aiuti.ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+            Sub(st)
+                st.dalladata.Text = Today.AddDays(-1).ToString("dd/MM/yyyy")
+                Aiuti.ConMaschera(Of FrmElenco)(Sub() st.ControlloPrezziModificatiToolStripMenuItem.PerformClick(),
+                    Sub(el) righe.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) Convert.ToString(r.Cells("codice").Value) = "PRZ32").Select(Function(r) CStr(r.Cells("prezzo prima").Value & " " & r.Cells("prezzo dopo").Value))))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({Format(2D, SFormato) & " " & Format(2.3D, SFormatop)}, righe.ToArray)
+    End Sub
+
+    ' Il registro HACCP 1B stampa la scadenza del carico.
+    <Fact>
+    Public Sub RegistroHaccpStampaLaScadenza()
+        Conn.Execute("delete from storico where descrizione like 'GUASTI10%'")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,datascadenza,lotto) values ('G10','GUASTI10 MOZZARELLA',curdate(),2,5,1,'2031-07-14','L10')")
+        Dim pdf = Path.Combine(My.Application.Info.DirectoryPath, "assets", "haccpallegato1b.pdf")
+        File.Delete(pdf)
+        Dim menu As New frmmenu
+        ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+            Sub(st)
+                st.descrizioneiniziale.Text = "GUASTI10"
+                ConMessaggi(Sub()
+                                Try
+                                    st.RegistroHACCPToolStripMenuItem.PerformClick()
+                                Catch ex As System.ComponentModel.Win32Exception ' nessun programma per aprire il PDF
+                                End Try
+                            End Sub)
+            End Sub)
+        menu.Dispose()
+        Assert.Contains("14/07/2031", TestoPdf(pdf, True))
+    End Sub
+
+    ' Un movimento del giorno dell'ultima stampa, inserito dopo, va nella stampa seguente.
+    <Fact>
+    Public Sub RegistroUtfStampaIlMovimentoInseritoDopoLaStampa()
+        Conn.Execute("delete from utfprogressivi")
+        Conn.Execute("delete from storico where descrizione like 'GUASTI10%'")
+        Conn.Execute("insert into storico (idarticolo,descrizione,data,tipomov,quantita,segno) values (1,'GUASTI10 PRIMA',curdate(),2,10,1)")
+        Call New ClassiVarie().VerificaAttivazioneFatturaElettronica() ' come all'avvio: i ParametriUTF di partenza
+        Dim menu As New frmmenu
+        Dim stampa = Function() As List(Of String)
+                         Dim righe As New List(Of String)
+                         ConMaschera(Of FrmElenco)(Sub() menu.RegitroUTFToolStripMenuItem.PerformClick(),
+                             Sub(el) righe.AddRange(el.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells("Descrizione").Value)).Where(Function(d) d.StartsWith("GUASTI10"))))
+                         Return righe
+                     End Function
+        Dim prima = stampa()
+        Conn.Execute("insert into storico (idarticolo,descrizione,data,tipomov,quantita,segno) values (1,'GUASTI10 DOPO',curdate(),1,4,-1)")
+        Dim seconda = stampa()
+        menu.Dispose()
+        Assert.Equal({"GUASTI10 PRIMA"}, prima.ToArray)
+        Assert.Equal({"GUASTI10 DOPO"}, seconda.ToArray)
+    End Sub
+
+    ' Il testo compatto del PDF che stampa manda alla stampante (la cartella WELVOVIK_STAMPANTE).
+    Private Shared Function Stampato(stampa As Action) As String
+        Dim cartella = Path.Combine(Path.GetTempPath, "guasti10-stampante")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", cartella)
+        stampa()
+        Environment.SetEnvironmentVariable("WELVOVIK_STAMPANTE", Nothing)
+        Return TestoPdf(Directory.GetFiles(cartella, "*.pdf").Single, True)
+    End Function
+
+    ' Lo Storico movimenti stampato (43 colonne) ha anche NumDoc, Quantità, CostoU e PrezzoU.
+    <Fact>
+    Public Sub StoricoStampatoConTutteLeColonne()
+        Conn.Execute("delete from storico where descrizione like 'GUASTI10%'")
+        Conn.Execute("insert into storico (codice,descrizione,data,tipomov,quantita,segno,numerodoc,costou,prezzou) values ('G10','GUASTI10 STAMPA',curdate(),1,7,-1,'ND4455',3.25,8.75)")
+        Dim menu As New frmmenu
+        Dim testo = Stampato(Sub() ConMaschera(Of Frmstorico)(Sub() menu.ToolStripButton6.PerformClick(),
+            Sub(st)
+                st.descrizioneiniziale.Text = "GUASTI10 STAMPA"
+                ConMaschera(Of FrmElenco)(Sub() st.Button1.PerformClick(), Sub(el) Clic(el.btn_stampa))
+            End Sub))
+        menu.Dispose()
+        For Each atteso In {"NumDoc", "Quantità", "CostoU", "PrezzoU", "ND4455", "3,25", "8,75", "GUASTI10STAMPA"}
+            Assert.Contains(atteso, testo)
+        Next
+        Assert.DoesNotContain("<<", testo)
+    End Sub
 End Class

@@ -357,4 +357,55 @@ Public Class ServizioTests
         menu.Dispose()
         Assert.Equal({"BAR1", "BAR2"}, codici.Where(Function(c) c.StartsWith("BAR")).ToArray())
     End Sub
+
+    ' Esegue azione, che apre il dialogo file (Mono): scelta prende i nomi elencati nel dialogo e
+    ' restituisce quello da aprire ("" annulla); i messaggi mostrati intanto hanno risposta e sono
+    ' restituiti.
+    Private Shared Function ConFile(dialogo As FileDialog, scelta As Func(Of List(Of String), String), azione As Action, Optional risposta As DialogResult = DialogResult.OK) As List(Of String)
+        Dim campo = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialogo)
+        Dim bottone = CType(campo("openSaveButton"), Button)
+        Dim nome = CType(campo("fileNameComboBox"), ComboBox)
+        Dim elenco = CType(campo("mwfFileView"), ListView)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 300}
+        Dim visto As Integer = 0
+        AddHandler timer.Tick, Sub()
+                                   If bottone.FindForm() Is Nothing OrElse Not bottone.FindForm().Visible Then Exit Sub
+                                   visto += 1
+                                   If visto < 3 Then Exit Sub ' l'elenco si filtra dopo che il dialogo si mostra
+                                   timer.Stop()
+                                   nome.Text = scelta(elenco.Items.Cast(Of ListViewItem).Select(Function(x) x.Text).ToList)
+                                   If nome.Text = "" Then CType(campo("cancelButton"), Button).PerformClick() Else bottone.PerformClick()
+                               End Sub
+        timer.Start()
+        Try
+            Return ConMessaggi(azione, risposta)
+        Finally
+            timer.Dispose()
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub ImportListiniElencaIFileXlsx()
+        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-listini")
+        Directory.CreateDirectory(cartella)
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            wb.AddWorksheet("Listino").Cell(1, 1).Value = "Codice"
+            wb.SaveAs(Path.Combine(cartella, "listino.xlsx"))
+        End Using
+        Dim elencati As New List(Of String)
+        Dim scelto = ""
+        Dim menu As New frmmenu
+        ConMaschera(Of frmlistiniimport)(Sub() menu.ToolStripMenuItem28.PerformClick(),
+            Sub(f)
+                f.OpenFileDialog1.InitialDirectory = cartella
+                ConFile(f.OpenFileDialog1, Function(x)
+                                               elencati = x
+                                               Return If(x.FirstOrDefault(Function(n) n.StartsWith("listino")), "")
+                                           End Function, Sub() f.Button1.PerformClick())
+                scelto = f.nomefiletxt.Text
+            End Sub)
+        menu.Dispose()
+        Assert.Contains(elencati, Function(n) n.StartsWith("listino"))
+        Assert.Equal(Path.Combine(cartella, "listino.xlsx"), scelto)
+    End Sub
 End Class

@@ -272,4 +272,25 @@ Public Class VenditaRigaTests
                  End Sub)
         Assert.Equal({"VRVETTORE"}, voci)
     End Sub
+
+    ' La finestra di riga di vendita mostra i prezzi 1-3, la data dell'ultimo scarico e
+    ' l'ultimo scarico al cliente.
+    <Fact>
+    Public Sub RigaDiVenditaMostraPrezziEUltimoScarico()
+        Conn.Execute("delete from magazz where codice='GUA12'")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, prezzo2, prezzo3, ultimadtve) values ('GUA12','ARTICOLO RIGA','PZ',10,5,4.5,4,'2026-11-20')")
+        Dim id = CInt(Valore("select id from magazz where codice='GUA12'"))
+        Conn.Execute("insert into storico (idarticolo, codice, descrizione, data, quantita, prezzou, scontov1, tipomov, segno, codclifor) values (" & id & ",'GUA12','ARTICOLO RIGA','2026-11-20',2,4.8,10,1,-1,0)")
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Dim menu As New frmmenu
+        Dim letto As String = ""
+        ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l)
+                l.Chiave.Text = "GUA12"
+                ConMaschera(Of FrmArticolovendita)(Sub() Clic(l.ricerca),
+                    Sub(v) letto = String.Join("|", CDec(v.prezzo1.Text), CDec(v.prezzo2.Text), CDec(v.prezzo3.Text), v.DataUltima.Text, CDec(v.PrezzoUltimo.Text), v.sconto1ultimo.Text))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("5,00|4,50|4,00|20/11/2026|4,80|10", letto)
+    End Sub
 End Class

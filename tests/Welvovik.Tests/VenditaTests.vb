@@ -511,4 +511,76 @@ Public Class VenditaTests
         Assert.Equal(2.5D, CDec(PrimoCampoPrimoRecord("select `quantità` from vendite where codice='VENDTEST2'")))
     End Sub
 
+    ' La fattura immediata dalla lista senza cliente non si salva.
+    <Fact>
+    Public Sub FatturaSenzaClienteNonSiSalva()
+        Sottocassan = 1
+        TipoOperazioneV_A = 1
+        Conn.Execute("delete from vendite where cassan=" & Cassan & " and sottocassan=1")
+        Conn.Execute("delete from magazz where codice='FAT32'")
+        Conn.Execute("insert into magazz (codice,descrizione,um1,esistenza1,prezzo1) values ('FAT32','CARTA A4','PZ',10,4)")
+        Dim prima = CLng(Valore("select count(*) from fatturedati"))
+        Dim menu As New frmmenu
+        Dim messaggi = Aiuti.ConMessaggi(Sub() Aiuti.ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l)
+                Using db As New Welvovik0.DBWelvovik
+                    l.ScaricoFlash.Checked = True
+                    l.Trovato(db.Magazzs.First(Function(x) x.Codice = "FAT32"), True, False, "", 0)
+                End Using
+                Aiuti.ConMaschera(Of frmfattura)(Sub() Clic(l.btn_fattura),
+                    Sub(f)
+                        f.idcliente.Text = ""
+                        Clic(f.btn_salvanonstampa)
+                    End Sub)
+            End Sub))
+        menu.Dispose()
+        Assert.Contains("Cliente mancante", messaggi)
+        Assert.Equal(prima, CLng(Valore("select count(*) from fatturedati")))
+    End Sub
+
+    ' Il carico con numero documento lo scrive sull'articolo (magazz.numdocac).
+    <Fact>
+    Public Sub CaricoScriveIlNumeroDocumentoSullArticolo()
+        Conn.Execute("delete from magazz where codice='GUA8'")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1, costo) values ('GUA8','ARTICOLO CARICO','PZ',0,5,3)")
+        Conn.Execute("delete from causalimovimenti where id=90802")
+        Conn.Execute("insert into causalimovimenti (id, descrizione, tipomovimento, magazzino1, segno1) values (90802,'ACQUISTO','C',1,1)")
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, costo, taglia) values (2," & Cassan & "," & SottocassaCn & "," & CInt(Valore("select id from magazz where codice='GUA8'")) & ",'GUA8','ARTICOLO CARICO','PZ',5,4,3,'')")
+        Dim menu As New frmmenu
+        ConMaschera(Of frmArticoloscarico)(Sub() menu.CaricoToolStripMenuItem.PerformClick(),
+            Sub(l) ConMaschera(Of FrmArticoloCaricoUscita)(Sub() Clic(l.btn_scarico),
+                Sub(u)
+                    u.codmovimento.Text = "90802"
+                    u.chk_partita.Checked = False
+                    u.datadoc.Text = "10/12/2026"
+                    u.numerodoc.Text = "F100"
+                    ConMessaggi(Sub() Clic(u.btn_scarico))
+                End Sub))
+        menu.Dispose()
+        Assert.Equal(5D, CDec(Valore("select esistenza1 from magazz where codice='GUA8'")))
+        Assert.Equal("F100", Valore("select numdocac from magazz where codice='GUA8'"))
+    End Sub
+
+    ' Il tipo documento FE scelto sulla fattura ne cambia la dicitura (tipodocumentofe
+    ' di nuovo unito al suo TextChanged), letta dai tipi documento forniti con il database.
+    <Fact>
+    Public Sub FatturaTipoDocumentoFeCambiaLaDicitura()
+        Conn.Execute("delete from magazz where codice='GUA14'")
+        Conn.Execute("insert into magazz (codice, descrizione, um1, esistenza1, prezzo1) values ('GUA14','ARTICOLO FATTURA','PZ',10,5)")
+        Conn.Execute("delete from vendite where cassan=" & Cassan)
+        Conn.Execute("insert into vendite (tipooperazione, cassan, sottocassan, idarticolo, codice, descrizione, um, `quantità`, prezzo_unitario, taglia) values (1," & Cassan & ",1," & CInt(Valore("select id from magazz where codice='GUA14'")) & ",'GUA14','ARTICOLO FATTURA','PZ',1,5,'')")
+        Dim menu As New frmmenu
+        Dim dicitura As String = ""
+        ConMaschera(Of frmArticoloscarico)(Sub() menu.ScaricoToolStripMenuItem.PerformClick(),
+            Sub(l) ConMaschera(Of frmfattura)(Sub() ConMessaggi(Sub() Clic(l.btn_fattura)),
+                Sub(f)
+                    ' la fattura immediata resta TD01; il tipo si sceglie nella griglia dei tipi
+                    dicitura = f.tipodocumentofe.Text
+                    f.grigliatipodocumento.CurrentCell = f.grigliatipodocumento.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("codice").Value = "TD04").Cells(1)
+                    dicitura &= " " & f.tipodocumentofe.Text & " " & f.dizione.Text
+                End Sub))
+        menu.Dispose()
+        Assert.Equal("TD01 TD04 Nota di credito", dicitura)
+    End Sub
 End Class

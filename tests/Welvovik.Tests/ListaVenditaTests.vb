@@ -3,12 +3,12 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio, terzo giro: finestra di riga, chiusura della
-''' vendita e suo scontrino, cassa al banco, invio email. Articolo G7TEST1 (aliquota 93922),
-''' fornitore 93901, cliente 93902.
+''' Lista di vendita dal menu: finestra di riga e prezzi per quantità, Canc su una riga,
+''' chiusura della vendita e suo scontrino, cassa al banco, invio email. Articolo G7TEST1
+''' (aliquota 93922), fornitore 93901, cliente 93902.
 ''' </summary>
 <Collection("Vendita")>
-Public Class Guasti7Tests
+Public Class ListaVenditaTests
 
     Public Sub New()
         ApriArchivioDiProva()

@@ -6,7 +6,7 @@ Imports Welvovik
 ''' confronti con NULL falsi, testi senza distinzione di maiuscole, navigazioni Overridable lette
 ''' al bisogno. Articoli G6TEST1-3, aliquota 922.
 ''' </summary>
-Public Class Guasti6Tests
+Public Class EntityFrameworkTests
 
     Public Sub New()
         ApriArchivioDiProva()

@@ -6,11 +6,11 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio, secondo giro: bolletta, bolla elettronica, fidelity e
-''' scontrino dalla lista di vendita, righe e colonne dello schema, import listini. Articolo
-''' GUASTI4, cliente 90501, causale 90511 sul database di prova in modalità demo.
+''' Documenti e scontrini emessi dalla lista di vendita: bolletta, DDT e bolla elettronica,
+''' fidelity e scontrino al registratore. Articolo GUASTI4, cliente 90501, causale 90511 sul
+''' database di prova in modalità demo.
 ''' </summary>
-Public Class Guasti4Tests
+Public Class EmissioneDocumentiTests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
@@ -247,31 +247,6 @@ Public Class Guasti4Tests
         Dim scontrino = File.ReadAllText(Path.Combine(cartella, "scontrino.txt"))
         Assert.Contains("DES='ARTICOLO GUASTI',QTY=2", scontrino)
         Assert.Contains("ALLEG RIGA='Punti assegnati.: 2'", scontrino)
-    End Sub
-
-    <Fact>
-    Public Sub ImportListiniElencaIFileXlsx()
-        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti4-listini")
-        Directory.CreateDirectory(cartella)
-        Using wb As New ClosedXML.Excel.XLWorkbook()
-            wb.AddWorksheet("Listino").Cell(1, 1).Value = "Codice"
-            wb.SaveAs(Path.Combine(cartella, "listino.xlsx"))
-        End Using
-        Dim elencati As New List(Of String)
-        Dim scelto = ""
-        Dim menu As New frmmenu
-        ConMaschera(Of frmlistiniimport)(Sub() menu.ToolStripMenuItem28.PerformClick(),
-            Sub(f)
-                f.OpenFileDialog1.InitialDirectory = cartella
-                ConFile(f.OpenFileDialog1, Function(x)
-                                               elencati = x
-                                               Return If(x.FirstOrDefault(Function(n) n.StartsWith("listino")), "")
-                                           End Function, Sub() f.Button1.PerformClick())
-                scelto = f.nomefiletxt.Text
-            End Sub)
-        menu.Dispose()
-        Assert.Contains(elencati, Function(n) n.StartsWith("listino"))
-        Assert.Equal(Path.Combine(cartella, "listino.xlsx"), scelto)
     End Sub
 
 

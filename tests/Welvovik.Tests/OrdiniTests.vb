@@ -5,10 +5,9 @@ Imports System.Windows.Forms
 Imports Welvovik
 
 ''' <summary>
-''' Guasti visti dall'avvio: preventivi e ordini dalla barra di frmmenu, sul
-''' database di prova in modalità demo.
+''' Preventivi e ordini dalla barra di frmmenu, sul database di prova in modalità demo.
 ''' </summary>
-Public Class Guasti8Tests
+Public Class OrdiniTests
 
     Public Sub New()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")

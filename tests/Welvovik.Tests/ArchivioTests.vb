@@ -287,8 +287,8 @@ Public Class ArchivioTests
         Assert.Equal("Emissione documento DIFFERITA|DIFFERITA|FATTURA|CLIENTE FE|DIFFERITA", letto & "|" & Valore("select tipodocumento from fatturedati where idnumber=" & id).ToString)
     End Sub
 
-    ' Un documento senza dicitura, del tipo vuoto che il guasto della differita riaperta
-    ' salvava (senza progressivo), si riapre invece di fermarsi su "Either BOF or EOF is True".
+    ' Un documento senza dicitura e con il tipo vuoto (senza progressivo) si riapre invece di
+    ' fermarsi su "Either BOF or EOF is True".
     <Fact>
     Public Sub RistampaDiDocumentoSenzaDicitura()
         Dim id = FatturaElettronicaTests.FatturaSalvata()

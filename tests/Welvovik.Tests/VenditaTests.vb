@@ -562,8 +562,8 @@ Public Class VenditaTests
         Assert.Equal("F100", Valore("select numdocac from magazz where codice='GUA8'"))
     End Sub
 
-    ' Il tipo documento FE scelto sulla fattura ne cambia la dicitura (tipodocumentofe
-    ' di nuovo unito al suo TextChanged), letta dai tipi documento forniti con il database.
+    ' Il tipo documento FE scelto sulla fattura ne cambia la dicitura (dal TextChanged di
+    ' tipodocumentofe), letta dai tipi documento forniti con il database.
     <Fact>
     Public Sub FatturaTipoDocumentoFeCambiaLaDicitura()
         Conn.Execute("delete from magazz where codice='GUA14'")

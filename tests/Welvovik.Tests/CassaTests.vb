@@ -20,14 +20,6 @@ Public Class CassaTests
         Conn.Execute("insert into magazz (codice,descrizione,prezzo1,esistenza1,codiceiva,grigliacassa,grigliacassacategoria) values ('CASSA01','ACQUA NATURALE',1.5,10,22,1,'A')")
     End Sub
 
-    Private Shared Function Valore(sql As String) As Object
-        Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
-        rs.Close()
-        Return v
-    End Function
-
     ' Una CASSA01 al banco, chiusa col tasto alto dato (F9 scontrino, F12 senza).
     Private Shared Sub VendiCassa01(tasto As String)
         Dim f As New FrmCassa

@@ -123,7 +123,7 @@ Namespace Welvovik0
             Get
                 ' A missing ragione2 counts as empty. For example, "ACME " and " srl" give "ACME
                 ' srl", while "Rossi" and Nothing give "Rossi " with a trailing space.
-                If Not IsNothing(ragione) Then Return ragione.Trim() & " " & (If(ragione2, "")).ToString().Trim()
+                If Not IsNothing(ragione) Then Return ragione.Trim() & " " & If(ragione2, "").Trim()
                 ' When ragione is Nothing the result is empty, even if ragione2 has a value.
                 Return ""
             End Get

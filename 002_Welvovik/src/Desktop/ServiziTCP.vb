@@ -6,15 +6,13 @@ Public Class ServiziTCP
     Public Function ArticoloDiretto(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
 
         Dim db As Welvovik.Welvovik0.DBWelvovik = New Welvovik.Welvovik0.DBWelvovik
-        Dim risultato As String = ""
         Try
 
             SendKeys.SendWait(EscapeSendKeys(filtro.CodiceBarre) & "{ENTER}")
 
             Dim numero As Integer = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = Sottocassan).Count()
-            risultato = numero
 
-            Return risultato
+            Return numero
         Catch ex As Exception
             Dim err As String = ex.Message
             Throw
@@ -27,12 +25,10 @@ Public Class ServiziTCP
     Public Function NumeroRigheVendita(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
 
         Dim db As Welvovik.Welvovik0.DBWelvovik = New Welvovik.Welvovik0.DBWelvovik
-        Dim risultato As String = ""
         Try
             Dim numero As Integer = db.Venditas.Where(Function(x) x.TipoOperazione = TipoOperazioneV_A And x.Cassan = Cassan And x.SottoCassaN = Sottocassan).Count()
-            risultato = numero
 
-            Return risultato
+            Return numero
         Catch ex As Exception
             Dim err As String = ex.Message
             Throw
@@ -44,12 +40,9 @@ Public Class ServiziTCP
     Public Function DistinctListaStringa(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
 
         Dim db As Welvovik.Welvovik0.DBWelvovik = New Welvovik.Welvovik0.DBWelvovik
-        Dim risultato As String = ""
 
         Dim lista As List(Of String) = db.Database.SqlQuery(Of String)(filtro.StringaSql).ToList
-        risultato = JsonConvert.SerializeObject(lista)
-
-        Return risultato
+        Return JsonConvert.SerializeObject(lista)
 
 
     End Function
@@ -57,13 +50,10 @@ Public Class ServiziTCP
     Public Function Test(ByVal myComando As String, ByVal filtro As Welvovik.Welvovik0.Filtro) As String
 
         Dim db As Welvovik.Welvovik0.DBWelvovik = New Welvovik.Welvovik0.DBWelvovik
-        Dim risultato As String = ""
 
         Dim rispEsito As Welvovik.Welvovik0.RispostaEsito = New Welvovik.Welvovik0.RispostaEsito With {.Esito = True}
 
-        risultato = JsonConvert.SerializeObject(rispEsito)
-
-        Return risultato
+        Return JsonConvert.SerializeObject(rispEsito)
 
     End Function
 

@@ -54,9 +54,7 @@ Namespace Welvovik0
                                   "res://*/Models.TestModel.ssdl|" +
                                   "res://*/Models.TestModel.msl"
             ' The connection is returned unopened, and the caller must dispose it.
-            Dim entityConnection As DbConnection = New EntityConnection(sqlBuilder.ToString())
-
-            Return entityConnection
+            Return New EntityConnection(sqlBuilder.ToString())
         End Function
     End Class
 

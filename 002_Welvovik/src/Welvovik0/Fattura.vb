@@ -216,11 +216,7 @@ Public Class Fattura
 
             ' Nullable addition propagates Nothing, so any taxable amount that is Nothing is
             ' counted as zero to get a total.
-            Dim _ti1 As Decimal? = Me.Imponibile1.GetValueOrDefault + Me.Imponibile2.GetValueOrDefault
-            Dim _ti2 As Decimal? = _ti1 + Me.Imponibile3.GetValueOrDefault
-            Dim _tit As Decimal? = _ti2 + Me.Imponibile4.GetValueOrDefault
-
-            Return _tit
+            Return Me.Imponibile1.GetValueOrDefault + Me.Imponibile2.GetValueOrDefault + Me.Imponibile3.GetValueOrDefault + Me.Imponibile4.GetValueOrDefault
         End Get
     End Property
     <NotMapped()> _
@@ -229,11 +225,7 @@ Public Class Fattura
 
             ' Same rule as TotaleImponibile: any VAT amount that is Nothing is counted as
             ' zero.
-            Dim _ti1 As Decimal? = Me.Iva1.GetValueOrDefault + Me.Iva2.GetValueOrDefault
-            Dim _ti2 As Decimal? = _ti1 + Me.Iva3.GetValueOrDefault
-            Dim _tit As Decimal? = _ti2 + Me.Iva4.GetValueOrDefault
-
-            Return _tit
+            Return Me.Iva1.GetValueOrDefault + Me.Iva2.GetValueOrDefault + Me.Iva3.GetValueOrDefault + Me.Iva4.GetValueOrDefault
         End Get
     End Property
     <NotMapped()> _

@@ -86,8 +86,7 @@ Public Class Ordine
     Public ReadOnly Property TotaleQuantita As Decimal
         Get
             ' Not rounded, unlike TotaleDocumento.
-            Dim ret As Decimal = (From c In Me.OrdineDetts Select c.Quantità).Sum
-            Return ret
+            Return (From c In Me.OrdineDetts Select c.Quantità).Sum
         End Get
     End Property
 

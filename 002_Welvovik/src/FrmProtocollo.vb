@@ -74,8 +74,7 @@ Public Class FrmProtocollo
         Dim tct As Control
         For Each tct In Container.Controls
             If TypeOf tct Is TextBox Or TypeOf tct Is TestoG Then
-                Dim ar As Control = tct
-                ar.Text = ""
+                tct.Text = ""
             End If
             If tct.HasChildren Then
                 puliscicampi(tct)

@@ -31,11 +31,10 @@ Public Class FrmProtocollo100
     End Sub
 
     Sub puliscicampi(ByVal Container As Windows.Forms.Control)
-        Dim ctl As Control, txt As Control
+        Dim ctl As Control
         For Each ctl In Container.Controls
             If TypeOf ctl Is TextBox Or TypeOf ctl Is TestoG Then
-                txt = ctl
-                txt.Text = ""
+                ctl.Text = ""
             End If
             If ctl.HasChildren Then Call puliscicampi(ctl)
         Next

@@ -27,15 +27,11 @@ Public Class Frmfitofarmaci
     End Sub
     Sub puliscicampi(ByVal Container As Control)
         Dim ctrl2 As Control
-        Dim ctlo2 As Control
-        Dim i As Decimal
-        i = 1
         For Each ctrl2 In Container.Controls
             ' Only TextBox and TestoG controls are cleared, and the loop goes down into
             ' containers. Labels such as idarticolo and Nomearticolo keep their text.
             If TypeOf ctrl2 Is TextBox Or TypeOf ctrl2 Is TestoG Then
-                ctlo2 = ctrl2
-                ctlo2.Text = ""
+                ctrl2.Text = ""
             End If
             If ctrl2.HasChildren Then
                 puliscicampi(ctrl2)

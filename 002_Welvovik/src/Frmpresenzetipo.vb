@@ -17,12 +17,10 @@ Public Class Frmpresenzetipo
         LeggilarghezzaColonne(Me.Griglia)
     End Sub
     Public Sub puliscicampi(ByVal Container As Windows.Forms.Control)
-        Dim Txt As Windows.Forms.Control
         For Each ctl As Windows.Forms.Control In Container.Controls
             ' Recursing into child containers clears nested boxes too.
             If TypeOf ctl Is TextBox Or TypeOf ctl Is TestoG Then
-                Txt = ctl
-                Txt.Text = ""
+                ctl.Text = ""
             End If
             If ctl.HasChildren Then puliscicampi(ctl)
         Next

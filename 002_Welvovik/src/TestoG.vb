@@ -149,7 +149,6 @@ Public Class TestoG
     End Sub
 
     Private Sub TestoG_Resize(sender As Object, e As EventArgs) Handles MyBase.TextChanged
-        Dim mexp As String = ""
         Dim mformato As String
 
         ' Text set while the box has focus is left unformatted so typing is not rewritten under
@@ -237,8 +236,7 @@ Public Class TestoG
                 mformato = SFormato
                 ' Non-numeric input is replaced by a formatted zero.
                 If IsNumeric(Me.Text) Then
-                    Dim stringa As String = Me.Text
-                    Me.Text = Format(CdblX(stringa), mformato)
+                    Me.Text = Format(CdblX(Me.Text), mformato)
                 Else
 
                     Me.Text = Format(0, mformato)

@@ -18,13 +18,10 @@ Public Class frmBanche
         Dim elemento As Control
 
         For Each elemento In Container.Controls
-            Dim ctrl As Control
-
             ' Only text fields are cleared. Containers are searched recursively, so nested fields
             ' are cleared as well.
             If (TypeOf (elemento) Is TextBox) Or (TypeOf (elemento) Is TestoG) Then
-                ctrl = elemento
-                ctrl.Text = ""
+                elemento.Text = ""
             End If
             If elemento.HasChildren = True Then
                 puliscicampi(elemento)

@@ -13,8 +13,7 @@ Public Class frmCategoria
     Sub puliscicampi(Container As Control)
         For Each ctrl As Control In Container.Controls
             If TypeOf (ctrl) Is TextBox Or TypeOf (ctrl) Is TestoG Then
-                Dim objTextBox As Control = ctrl
-                objTextBox.Text = ""
+                ctrl.Text = ""
             End If
             If ctrl.HasChildren Then
                 puliscicampi(ctrl)
@@ -162,7 +161,6 @@ Public Class frmCategoria
         If e.KeyCode = Keys.F2 Then
             ActControl = Me.ActiveControl
             Dim Campo As String = "categoria"
-            Dim Tabella As String = MyTabella
             Rs.Open("select distinct " & Campo & " from operazioni where " & Campo & " like '" & Rp(ActControl.Text) &
                     "%' order by " & Campo, Conn, 3, 3)
             FrmListaGen.Text = "Elenco voci"

@@ -23,9 +23,7 @@ Public Class frmGestioneCassa
         Dim Ctrl As System.Windows.Forms.Control
         For Each Ctrl In Container.Controls
             If TypeOf Ctrl Is System.Windows.Forms.TextBox Or TypeOf Ctrl Is Welvovik.TestoG Then
-                Dim Casella As System.Windows.Forms.Control
-                Casella = Ctrl
-                Casella.Text = ""
+                Ctrl.Text = ""
             End If
             If Ctrl.HasChildren Then
                 puliscicampi(Ctrl)
@@ -254,9 +252,7 @@ Public Class frmGestioneCassa
 
             Dim mydatareader As New Recordset
             Dim campo As String
-            Dim myasp As String
             campo = "categoria"
-            myasp = MyTabella
             mydatareader.Open("select distinct " & campo & " from " & "operazioni" & " where " & campo & " like '" & ActControl.Text.Replace("\", "\\").Replace("'", "''") & "%' order by " & campo, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             FrmListaGen.Text = "Elenco voci"
             FrmListaGen.Lista.ColumnCount = 1

@@ -18,8 +18,7 @@ Public Class frmStringhePerVendita
         ' cleared.
         For Each c As Control In Container.Controls
             If TypeOf c Is TextBox Or TypeOf c Is TestoG Then
-                Dim txtbox As Control = c
-                txtbox.Text = ""
+                c.Text = ""
             End If
             If c.HasChildren Then
                 puliscicampi(c)
@@ -167,7 +166,6 @@ Public Class frmStringhePerVendita
             ActControl = Me.ActiveControl
             Dim rec As Recordset = New Recordset
             Dim MyCampo As String = "categoria"
-            Dim Tabella As String = MyTabella
             rec.Open("select distinct " & MyCampo & " from operazioni where " & MyCampo & " like '" & Replace(ActControl.Text, "'", "''") & "%' order by " & MyCampo, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
 
             FrmListaGen.Text = "Elenco voci"

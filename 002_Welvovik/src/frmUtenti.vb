@@ -44,12 +44,10 @@ Public Class frmUtenti
     End Sub
 
     Public Sub puliscicampi(ByVal Container As Control)
-        Dim ctl As Control
         Dim Item As Control
         For Each Item In Container.Controls
             If TypeOf Item Is System.Windows.Forms.TextBox Or TypeOf Item Is TestoG Then
-                ctl = Item
-                ctl.Text = ""
+                Item.Text = ""
             End If
             If Item.HasChildren Then puliscicampi(Item)
         Next
@@ -177,7 +175,6 @@ Public Class frmUtenti
         If e.KeyCode = Keys.F2 Then
             ActControl = Me.ActiveControl
             Dim campo As String = "categoria"
-            Dim tabella As String = MyTabella
             Dim rs As New Recordset
             rs.Open("select distinct " & campo & " from operazioni where " & campo & " like '" & mylibreria.Rp(ActControl.Text) & "%' order by " & campo, Conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             FrmListaGen.Text = "Elenco voci"

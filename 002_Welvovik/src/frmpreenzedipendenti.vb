@@ -242,18 +242,13 @@ Public Class frmpreenzedipendenti
     ''' depth.
     ''' </summary>
     Public Sub puliscicampi(ByVal Container As Control)
-        Dim w As Control
-        Dim ctrl As Control
-
         Dim ccp As Control
         For Each ccp In Container.Controls
-            w = CType(ccp, Control)
-            If TypeOf w Is TextBox Or TypeOf w Is TestoG Then
-                ctrl = w
-                ctrl.Text = ""
+            If TypeOf ccp Is TextBox Or TypeOf ccp Is TestoG Then
+                ccp.Text = ""
             End If
-            If Not w.HasChildren = False Then
-                puliscicampi(w)
+            If Not ccp.HasChildren = False Then
+                puliscicampi(ccp)
             End If
         Next
     End Sub

@@ -224,12 +224,9 @@ Public Class Magazz
     ''' </summary>
     Public ReadOnly Property EsistenzaTotale() As Decimal
         Get
-            Dim Esistenza1 As Single? = Me.Esistenza1
-            Dim esistenza2 As Single? = Me.Esistenza2
-            Dim esistenza3 As Single? = Me.Esistenza3
             ' A warehouse with no stock recorded counts as 0. The sum is done in Single, so large
             ' or fractional quantities carry Single precision into the Decimal.
-            Dim giaci As Single? = Esistenza1.GetValueOrDefault + esistenza2.GetValueOrDefault + esistenza3.GetValueOrDefault
+            Dim giaci As Single? = Me.Esistenza1.GetValueOrDefault + Me.Esistenza2.GetValueOrDefault + Me.Esistenza3.GetValueOrDefault
             Return CDec(giaci)
         End Get
     End Property

@@ -230,19 +230,10 @@ Public Class FrmProtocollo
         'passare il nome del file da copiare nomefile1
         On Error GoTo L0
         Dim xTemp As ADODB.Recordset
-        Dim miPron
-        Dim prevprn
-        Dim miadestinatario
-        Dim miperale
         Dim myprima
         Dim mydopo
-        Dim miX
-        Dim miRs
         Dim miw1 As Microsoft.Office.Interop.Word.Application
         Dim i
-        Dim appoggio As String
-        Dim fso As Object
-        Dim mydirectory As IO.DirectoryInfo
         Dim Myfile As IO.FileInfo
         Dim Rs2 As ADODB.Recordset
 

@@ -70,22 +70,13 @@ Public Class FrmRiepilogativa
                 End If
             End If
             Cursor = Cursors.WaitCursor
-            Dim GiacInizParz As Decimal : GiacInizParz = 0
-            Dim GiacQCarP As Decimal : GiacQCarP = 0
-            Dim GiacQSCarP As Decimal : GiacQSCarP = 0
-            Dim GiacEsist As Decimal : GiacEsist = 0
-            Dim Esistenzap As Decimal : Esistenzap = 0
-            Dim ESist2P As Decimal : ESist2P = 0
-            Dim ValScaricoP As Decimal : ValScaricoP = 0
             Dim Esistenza As Decimal : Esistenza = 0
-            Dim ValScaricoP1 As Decimal : ValScaricoP1 = 0
 
             Cursor = Cursors.WaitCursor
             ' Gt1 starts at -1 and is incremented before each Rows.Add, so it always indexes the
             ' row just added. This holds only because the grid is cleared first and rows are added
             ' nowhere else.
             Dim Gt1 As Integer : Gt1 = -1
-            Dim Gt2 As Integer : Gt2 = -1
             Dim GiacEsis As Single : GiacEsis = 0
             While TS.EOF = False
                 ProgressBar1.Value += 1

@@ -45,10 +45,6 @@ Public Class Frmtentatavendita
             Dim totquantita As Decimal = 0
             Dim totvalore As Decimal = 0
             Dim qta As Decimal = 0
-            Dim qta1 As Decimal = 0
-            Dim qtaed As Decimal = 0
-            Dim vval As Decimal = 0
-            Dim vval1 As Decimal = 0
             Me.Cursor = Cursors.WaitCursor
             Dim esistenza As Single = 0
             Dim CONTARIGA As Integer = -1

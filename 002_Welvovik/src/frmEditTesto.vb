@@ -7,7 +7,6 @@ Public Class frmEditTesto
     Private Sub frmparametriModuli_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Text = Titolo
 
-        Dim Testo As String = ""
 
 
         Me.WindowState = FormWindowState.Maximized

@@ -277,7 +277,6 @@ Public Class frmGestioneCassa
 
     Private Sub btn_salva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_salva.Click
         Dim mydatareader As New Recordset
-        Dim mytitoloselezionato As String = ""
 
         If CdblX(Id.Text) <> 0 Then
         End If

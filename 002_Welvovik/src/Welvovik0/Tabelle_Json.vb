@@ -47,8 +47,6 @@ Public Class TabelleJson
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
         Dim valueItem As TabelleJsonObject = JsonConvert.DeserializeObject(Of TabelleJsonObject)(item.Campo)
-        Dim listaoriginale As List(Of String) = valueItem.TipoDocumentoPartitarios
-        If listaoriginale Is Nothing Then listaoriginale = New List(Of String)
         valueItem.TipoDocumentoPartitarios = lista
         ' Written without indentation, unlike the initial document; both forms parse the same.
         item.Campo = JsonConvert.SerializeObject(valueItem)
@@ -76,8 +74,6 @@ Public Class TabelleJson
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
         Dim valueItem As TabelleJsonObject = JsonConvert.DeserializeObject(Of TabelleJsonObject)(item.Campo)
-        Dim listaoriginale As List(Of String) = valueItem.NomeMagazzinos
-        If listaoriginale Is Nothing Then listaoriginale = New List(Of String)
         valueItem.NomeMagazzinos = lista
         item.Campo = JsonConvert.SerializeObject(valueItem)
         db.TabelleJsonCampos.AddOrUpdate(item)
@@ -101,8 +97,6 @@ Public Class TabelleJson
         InizializzaTabellaJson()
         Dim item As TabelleJsonCampo = db.TabelleJsonCampos.FirstOrDefault
         Dim valueItem As TabelleJsonObject = JsonConvert.DeserializeObject(Of TabelleJsonObject)(item.Campo)
-        Dim listaoriginale As List(Of String) = valueItem.RicevutoConsegnatoAltros
-        If listaoriginale Is Nothing Then listaoriginale = New List(Of String)
         valueItem.RicevutoConsegnatoAltros = lista
         item.Campo = JsonConvert.SerializeObject(valueItem)
         db.TabelleJsonCampos.AddOrUpdate(item)

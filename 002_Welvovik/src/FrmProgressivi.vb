@@ -108,17 +108,16 @@ Public Class FrmProgressivi
         'Lettura record
         Dim Rs As New Recordset
         Dim Appoggio As String
-        Dim Vuovo As Integer
+        Dim IdRecord As Integer
         Appoggio = "select * from " & MyTabella & " where id=" & CdblX(Id.Text)
         Rs.Open(Appoggio, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
-        Vuovo = CInt(CdblX(Id.Text))
+        IdRecord = CInt(CdblX(Id.Text))
         ' An empty recordset means no row has this id, so a blank record is created first and its
         ' id is the one written to.
         If Rs.BOF = True Then
-            'VUOVO
-            Vuovo = RecordVuotoMysql(MyTabella, Conn, "id", 0)
+            IdRecord = RecordVuotoMysql(MyTabella, Conn, "id", 0)
         End If
-        ScriviCampiDaFormMySql(MyTabella, Conn, Me, "id", Vuovo)
+        ScriviCampiDaFormMySql(MyTabella, Conn, Me, "id", IdRecord)
         Rs.Close()
         tipo.Text = ""
         puliscicampi(Me)

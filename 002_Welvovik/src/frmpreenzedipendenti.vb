@@ -17,7 +17,7 @@ Public Class frmpreenzedipendenti
     Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Static pz As Short = 0
 
-        Dim RettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter As Rectangle
+        Dim rettangoloBordo As Rectangle
         Dim rettabordo As RectangleF
         Dim dimensionebordo As SizeF
 
@@ -65,9 +65,9 @@ Public Class frmpreenzedipendenti
         DescrizioneNormale = New System.Drawing.Font("Verdana", 12, System.Drawing.FontStyle.Regular)
         dimensionebordo = e.Graphics.MeasureString(xx, DescrizioneNormale)
         rettabordo = New RectangleF(500, 100, 300, dimensionebordo.Height)
-        rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
+        rettangoloBordo = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
         FormatoStringa.Alignment = StringAlignment.Near
-        e.Graphics.DrawRectangle(Pens.Black, rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter)
+        e.Graphics.DrawRectangle(Pens.Black, rettangoloBordo)
         e.Graphics.DrawString(xx, DescrizioneNormale, Brushes.Black, rettabordo, FormatoStringa)
 
         altezzariga_effettiva = 200
@@ -75,10 +75,10 @@ Public Class frmpreenzedipendenti
         xx = "Presenze personale "
         dimensionebordo = e.Graphics.MeasureString(xx, DescrizioneNormale)
         rettabordo = New RectangleF(MyLeft, altezzariga_effettiva, e.MarginBounds.Width + 150, dimensionebordo.Height)
-        rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
+        rettangoloBordo = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
         FormatoStringa.Alignment = StringAlignment.Center
         DescrizioneNormale = New System.Drawing.Font("Verdana", 14, System.Drawing.FontStyle.Bold)
-        e.Graphics.DrawRectangle(Pens.Black, rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter)
+        e.Graphics.DrawRectangle(Pens.Black, rettangoloBordo)
         e.Graphics.DrawString(xx, DescrizioneNormale, Brushes.Black, rettabordo, FormatoStringa)
         altezzariga_effettiva = CShort(altezzariga_effettiva + AltezzaRigaDescrizione)
 
@@ -96,14 +96,14 @@ Public Class frmpreenzedipendenti
             ' Each form control is drawn at its form position scaled by 1.5 and shifted by (10,
             ' 230). For example, a control at (12, 34) prints at (28, 281).
             rettabordo = New RectangleF(pentrata + c.Location.X * perc, pdentata + c.Location.Y * perc, c.Size.Width * perc, c.Size.Height * perc)
-            rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
+            rettangoloBordo = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
             FormatoStringa.Alignment = StringAlignment.Near
             If TypeOf (c) Is Label Then
 
 
             End If
 
-            e.Graphics.DrawRectangle(Pens.Black, rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter)
+            e.Graphics.DrawRectangle(Pens.Black, rettangoloBordo)
             e.Graphics.DrawString(xx, DescrizioneNormale, Brushes.Black, rettabordo, FormatoStringa)
 
         Next
@@ -121,9 +121,9 @@ Public Class frmpreenzedipendenti
         dimensionebordo = e.Graphics.MeasureString(xx, DescrizioneNormale)
         ' The signature box is aligned so its bottom edge sits at the bottom of the margin area.
         rettabordo = New RectangleF(500, CSng(e.MarginBounds.Bottom - dimensionebordo.Height), 300, dimensionebordo.Height)
-        rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
+        rettangoloBordo = New Rectangle(rettabordo.X, rettabordo.Y, rettabordo.Width, rettabordo.Height)
         FormatoStringa.Alignment = StringAlignment.Near
-        e.Graphics.DrawRectangle(Pens.Black, rettaColonnaCogliMeCiSempreLaColonnaCheVoPrenderPremendoControlEnter)
+        e.Graphics.DrawRectangle(Pens.Black, rettangoloBordo)
         e.Graphics.DrawString(xx, DescrizioneNormale, Brushes.Black, rettabordo, FormatoStringa)
 
         ' Everything fits on one page. The row index is reset so the next print starts from the

@@ -154,11 +154,11 @@ Public Class frmprestashoppanel
         Loop
 
         rsTmp.Close()
-        Dim taglierasite As String = ""
+        Dim anomalia As String = ""
 
         Do While rec.EOF = False
 
-            taglierasite = ""
+            anomalia = ""
 
             ProgressBar1.Value += 1
 
@@ -190,10 +190,10 @@ Public Class frmprestashoppanel
                 If System.IO.File.Exists(PercorsoArchivio & "\docum\" & rec.Fields("documentofile").Value) = True Then
                     F1.timagen_principal.Text = PercorsoArchivio & "\docum\" & rec.Fields("documentofile").Value
                 Else
-                    taglierasite = "Immagine non presente - "
+                    anomalia = "Immagine non presente - "
                 End If
             Else
-                taglierasite = "Immagine non presente - "
+                anomalia = "Immagine non presente - "
             End If
 
 
@@ -237,13 +237,13 @@ Public Class frmprestashoppanel
 
             If Flag = False Then
                 'ERRORE CATEGORIA INESISTENTE
-                taglierasite &= "Categoria inesistente"
+                anomalia &= "Categoria inesistente"
             End If
 
 
 
 
-            If taglierasite = "" Then
+            If anomalia = "" Then
                 'SE IL PRODOTTO è GIA NEL SITO LO AGGIORNO
                 If rec.Fields("idprodottoprestashop").Value = 0 Then
                     F1.btn_aggiungiprodotto_click(sender, e)
@@ -263,7 +263,7 @@ Public Class frmprestashoppanel
                 Elenco.griglia("id", indice).Value = rec.Fields("id").Value
                 Elenco.griglia("codice", indice).Value = rec.Fields("codice").Value
                 Elenco.griglia("Descrizione", indice).Value = rec.Fields("descrizione").Value
-                Elenco.griglia("Anomalia", indice).Value = taglierasite
+                Elenco.griglia("Anomalia", indice).Value = anomalia
 
             End If
 

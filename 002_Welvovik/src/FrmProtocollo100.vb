@@ -151,14 +151,14 @@ Public Class FrmProtocollo100
                                 ' These are ADO type codes. 7 and 135 are date types and 2 to 6
                                 ' are numeric. A date field whose text is not a date is stored as
                                 ' null.
-                                If f.Type = 7 Or f.Type = 135 Then
+                                If f.Type = DataTypeEnum.adDate Or f.Type = DataTypeEnum.adDBTimeStamp Then
                                     If IsDate(c.Text) Then
                                         f.Value = c.Text
                                     Else
                                         f.Value = DBNull.Value
                                     End If
                                 Else
-                                    If f.Type = 6 Or f.Type = 5 Or f.Type = 4 Or f.Type = 3 Or f.Type = 2 Then
+                                    If f.Type = DataTypeEnum.adCurrency Or f.Type = DataTypeEnum.adDouble Or f.Type = DataTypeEnum.adSingle Or f.Type = DataTypeEnum.adInteger Or f.Type = DataTypeEnum.adSmallInt Then
                                         f.Value = CdblX(c.Text)
                                     Else
                                         f.Value = c.Text
@@ -203,7 +203,7 @@ Public Class FrmProtocollo100
                         CampoAct = UCase(c.Name)
                         If Campo = CampoAct Then
                             b = c
-                            If f.Type = 11 Then
+                            If f.Type = DataTypeEnum.adBoolean Then
                                 b.Text = IIf(NullotoVuoto(f.Value), 1, 0)
                             Else
                                 b.Text = RTrim(NullotoVuoto(f.Value))

@@ -284,8 +284,8 @@ Public Class FrmRiepilogativa
                 ' types up to 6 plus 131 are numeric. Fields with the same name in the source then
                 ' overwrite these defaults, so the defaults must come first.
                 If Not CAMPO.Properties("IsAutoIncrement").Value Then
-                    If CAMPO.Type = 202 Then CAMPO.Value = "" 'testo
-                    If CAMPO.Type <= 6 Or CAMPO.Type = 131 Then CAMPO.Value = 0 ' numero
+                    If CAMPO.Type = ADODB.DataTypeEnum.adVarWChar Then CAMPO.Value = "" 'testo
+                    If CAMPO.Type <= 6 Or CAMPO.Type = ADODB.DataTypeEnum.adNumeric Then CAMPO.Value = 0 ' numero
                 End If
                 If EsisteCampo(Tr.Fields, CAMPO.Name) = True Then
                     CAMPO.Value = Tr(CAMPO.Name).Value

@@ -87,7 +87,7 @@ Public Class Frmpresenzetipo
                     If StrCampi = StrControls Then
 
                         ' ADODB type 7 is adDate. Text that is not a date is stored as Null.
-                        If Fld.Type = 7 Then
+                        If Fld.Type = ADODB.DataTypeEnum.adDate Then
                             If IsDate(Ctl.Text) Then
                                 Fld.Value = Ctl.Text
                             Else

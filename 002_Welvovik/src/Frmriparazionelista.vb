@@ -96,7 +96,7 @@ Public Class Frmriparazionelista
                     ' ADO types 200-203 are the varchar, long varchar and their Unicode forms.
                     ' Only these text columns go into the free-text search, each followed by a
                     ' space separator.
-                    If rs.Fields(i).Type = 200 Or rs.Fields(i).Type = 202 Or rs.Fields(i).Type = 201 Or rs.Fields(i).Type = 203 Then
+                    If rs.Fields(i).Type = DataTypeEnum.adVarChar Or rs.Fields(i).Type = DataTypeEnum.adVarWChar Or rs.Fields(i).Type = DataTypeEnum.adLongVarChar Or rs.Fields(i).Type = DataTypeEnum.adLongVarWChar Then
                         SQL = SQL & "riparazioni." & rs.Fields(i).Name & ",' '" & IIf(i < rs.Fields.Count - 1, ",", "")
 
                     End If

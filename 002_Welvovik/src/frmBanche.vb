@@ -98,7 +98,7 @@ Public Class frmBanche
                         CampoTesto = c
                         If campo.Type = 1 Then
                             CampoTesto.Text = IIf(NullotoVuoto(campo.Value), 1, 0)
-                        ElseIf campo.Type = 11 Then
+                        ElseIf campo.Type = DataTypeEnum.adBoolean Then
                             Dim b1 As CheckBox = CampoTesto
                             b1.Checked = campo.Value
 

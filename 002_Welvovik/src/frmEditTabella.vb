@@ -104,7 +104,7 @@ Public Class frmEditTabella
         Tipo = rec.Fields(griglia.Columns(e.ColumnIndex).HeaderText)
 
         ' A date that parses is stored; any other text clears the field to null.
-        If Tipo.Type = 133 Or Tipo.Type = 135 Then
+        If Tipo.Type = ADODB.DataTypeEnum.adDBDate Or Tipo.Type = ADODB.DataTypeEnum.adDBTimeStamp Then
 
             If IsDate(griglia.CurrentCell.Value) Then
 
@@ -116,7 +116,7 @@ Public Class frmEditTabella
 
             End If
 
-        ElseIf Tipo.Type = 131 Or Tipo.Type = ADODB.DataTypeEnum.adBoolean Or Tipo.Type = ADODB.DataTypeEnum.adCurrency Or Tipo.Type = ADODB.DataTypeEnum.adDouble Or Tipo.Type = ADODB.DataTypeEnum.adSingle Or Tipo.Type = ADODB.DataTypeEnum.adInteger Or Tipo.Type = ADODB.DataTypeEnum.adSmallInt Then
+        ElseIf Tipo.Type = ADODB.DataTypeEnum.adNumeric Or Tipo.Type = ADODB.DataTypeEnum.adBoolean Or Tipo.Type = ADODB.DataTypeEnum.adCurrency Or Tipo.Type = ADODB.DataTypeEnum.adDouble Or Tipo.Type = ADODB.DataTypeEnum.adSingle Or Tipo.Type = ADODB.DataTypeEnum.adInteger Or Tipo.Type = ADODB.DataTypeEnum.adSmallInt Then
             ' Numeric and boolean values are written unquoted.
             MyConn.Execute("update " & mytabella & " set " & griglia.Columns(e.ColumnIndex).HeaderText & "=" & RValuta(CdblX(griglia.CurrentCell.Value)) & " where id=" & idriga)
         Else

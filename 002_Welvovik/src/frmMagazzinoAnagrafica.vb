@@ -126,15 +126,15 @@ Public Class frmMagazzinoAnagrafica
 
                     ' For date fields, text that is not a valid date is stored as null rather than
                     ' rejected.
-                    If myField.Type = 7 Or myField.Type = ADODB.DataTypeEnum.adDBTimeStamp Then
+                    If myField.Type = ADODB.DataTypeEnum.adDate Or myField.Type = ADODB.DataTypeEnum.adDBTimeStamp Then
                         If IsDate(myControl.Text) Then
                             myField.Value = myControl.Text
                         Else
                             myField.Value = DBNull.Value
                         End If
-                    ElseIf myField.Type = 6 Or myField.Type = 5 Or myField.Type = 4 Or myField.Type = 3 Or myField.Type = 2 Then
+                    ElseIf myField.Type = ADODB.DataTypeEnum.adCurrency Or myField.Type = ADODB.DataTypeEnum.adDouble Or myField.Type = ADODB.DataTypeEnum.adSingle Or myField.Type = ADODB.DataTypeEnum.adInteger Or myField.Type = ADODB.DataTypeEnum.adSmallInt Then
                         myField.Value = CdblX(myControl.Text)
-                    ElseIf myField.Type = 11 Then
+                    ElseIf myField.Type = ADODB.DataTypeEnum.adBoolean Then
                         Dim pControl As CheckBox
                         pControl = myControl
                         myField.Value = pControl.Checked
@@ -172,7 +172,7 @@ Public Class frmMagazzinoAnagrafica
                     ' Type 1 fields are shown as 1 or 0.
                     If MyCampo.Type = 1 Then
                         pControl.Text = IIf(CBool(NullotoVuoto(MyCampo.Value)), 1, 0)
-                    ElseIf MyCampo.Type = 11 Then
+                    ElseIf MyCampo.Type = ADODB.DataTypeEnum.adBoolean Then
                         Dim pControl1 As CheckBox
                         pControl1 = pControl
                         pControl1.Checked = CBool(MyCampo.Value)

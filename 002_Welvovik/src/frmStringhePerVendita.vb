@@ -92,15 +92,15 @@ Public Class frmStringhePerVendita
                         ' These are ADO type codes. 7 and 135 are dates, and text that is not a
                         ' date is stored as null. 2 to 6 are numeric, 11 is Boolean, and anything
                         ' else is stored as text.
-                        If campo.Type = 7 Or campo.Type = 135 Then
+                        If campo.Type = DataTypeEnum.adDate Or campo.Type = DataTypeEnum.adDBTimeStamp Then
                             If IsDate(controllo.Text) Then
                                 campo.Value = controllo.Text
                             Else
                                 campo.Value = DBNull.Value
                             End If
-                        ElseIf campo.Type = 6 Or campo.Type = 5 Or campo.Type = 4 Or campo.Type = 3 Or campo.Type = 2 Then
+                        ElseIf campo.Type = DataTypeEnum.adCurrency Or campo.Type = DataTypeEnum.adDouble Or campo.Type = DataTypeEnum.adSingle Or campo.Type = DataTypeEnum.adInteger Or campo.Type = DataTypeEnum.adSmallInt Then
                             campo.Value = CdblX(controllo.Text)
-                        ElseIf campo.Type = 11 Then
+                        ElseIf campo.Type = DataTypeEnum.adBoolean Then
                             ' A Boolean column must match a CheckBox, or this cast throws.
                             Dim ck As CheckBox = controllo
                             campo.Value = ck.Checked
@@ -137,7 +137,7 @@ Public Class frmStringhePerVendita
                     Dim txtbox As Control = controllo
                     If campo.Type = 1 Then
                         txtbox.Text = IIf(NullotoVuoto(campo.Value), 1, 0)
-                    ElseIf campo.Type = 11 Then
+                    ElseIf campo.Type = DataTypeEnum.adBoolean Then
                         Dim ck As CheckBox = txtbox
                         ck.Checked = campo.Value
                     Else

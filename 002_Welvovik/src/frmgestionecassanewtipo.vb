@@ -96,15 +96,15 @@ Public Class frmgestionecassanewtipo
 
                     If NomeCampo = Nomecontrollo Then
                         ' ADO type codes: 7 is a date, 2 to 6 are numeric types, 11 is boolean.
-                        If fld.Type = 7 Then
+                        If fld.Type = ADODB.DataTypeEnum.adDate Then
                             If IsDate(obj.Text) Then
                                 fld.Value = obj.Text
                             Else
                                 fld.Value = DBNull.Value
                             End If
-                        ElseIf fld.Type = 6 Or fld.Type = 5 Or fld.Type = 4 Or fld.Type = 3 Or fld.Type = 2 Then
+                        ElseIf fld.Type = ADODB.DataTypeEnum.adCurrency Or fld.Type = ADODB.DataTypeEnum.adDouble Or fld.Type = ADODB.DataTypeEnum.adSingle Or fld.Type = ADODB.DataTypeEnum.adInteger Or fld.Type = ADODB.DataTypeEnum.adSmallInt Then
                             fld.Value = CdblX(obj.Text)
-                        ElseIf fld.Type = 11 Then
+                        ElseIf fld.Type = ADODB.DataTypeEnum.adBoolean Then
                             ' A boolean column must be bound to a CheckBox, or this conversion
                             ' throws.
                             Dim ck As CheckBox
@@ -156,7 +156,7 @@ Public Class frmgestionecassanewtipo
                         MyObj = obj
                         If fld.Type = 1 Then
                             MyObj.Text = IIf(NullotoVuoto(fld.Value), 1, 0)
-                        ElseIf fld.Type = 11 Then
+                        ElseIf fld.Type = ADODB.DataTypeEnum.adBoolean Then
                             Dim ck As CheckBox
                             ck = MyObj
                             ck.Checked = fld.Value

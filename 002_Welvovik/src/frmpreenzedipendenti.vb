@@ -175,7 +175,7 @@ Public Class frmpreenzedipendenti
 
                         If rsGenericCampi.Type = 1 Then
                             estengoControllo.Text = IIf(NullotoVuoto(rsGenericCampi.Value), 1, 0)
-                        ElseIf rsGenericCampi.Type = 11 Then
+                        ElseIf rsGenericCampi.Type = ADODB.DataTypeEnum.adBoolean Then
                             'checkbox
                             Dim mychk As CheckBox
                             mychk = estengoControllo
@@ -199,7 +199,7 @@ Public Class frmpreenzedipendenti
 
                                 If rsGenericCampi.Type = 1 Then
                                     estengoControllo.Text = IIf(NullotoVuoto(rsGenericCampi.Value), 1, 0)
-                                ElseIf rsGenericCampi.Type = 11 Then
+                                ElseIf rsGenericCampi.Type = ADODB.DataTypeEnum.adBoolean Then
                                     'checkbox
                                     Dim mychk As CheckBox
                                     mychk = estengoControllo

@@ -131,7 +131,7 @@ Partial Public Class frmfattura
             progre += obj_rec.Quantità
 
             ff9 = New XFont(fontfatturaArial, CType(Dammi(150).car, Single), FontStyle.Regular)
-            LineHeight = DirectCast(gr, XGraphics).MeasureString("A", ff9).Height
+            LineHeight = gr.MeasureString("A", ff9).Height
             unpezzo = 0
             If FlagProvenienza <> "ORDINE" Then
 
@@ -190,7 +190,7 @@ Partial Public Class frmfattura
                 End If
             End If
             ff9 = New XFont(fontfatturaArial, CType(Dammi(152).car, Single), FontStyle.Regular)
-            LineHeight = DirectCast(gr, XGraphics).MeasureString("A", ff9).Height
+            LineHeight = gr.MeasureString("A", ff9).Height
 
             riferimentostampa = NullotoVuoto(obj_rec.UM)
             If saltaUMbool = False Then
@@ -473,7 +473,7 @@ Partial Public Class frmfattura
                         End If
                     End If
                     ' Row spacing in the VAT box follows the font of column 171.
-                    LineHeight = DirectCast(gr, XGraphics).MeasureString("100", New XFont(fontfatturaArial, CType(Dammi(171).car, Single), FontStyle.Regular)).Height
+                    LineHeight = gr.MeasureString("100", New XFont(fontfatturaArial, CType(Dammi(171).car, Single), FontStyle.Regular)).Height
 
                     fine += LineHeight
 

@@ -404,7 +404,7 @@ Partial Public Class frmfattura
                         If Not Ven.Magazz?.documentofile = "" Then
                             Dim nome_file As String = My.Application.Info.DirectoryPath + "\docum\" & Ven.Magazz.documentofile
                             If IO.File.Exists(nome_file) Then
-                                Dim larghezzamassima As Single = CType((Dammi(151).x - Dammi(150).x - 4) * FattorePointMillimeter, Single)
+                                Dim larghezzamassima As Single = (Dammi(151).x - Dammi(150).x - 4) * FattorePointMillimeter
 
                                 img = Image.FromFile(nome_file)
                                 yimmag = larghezzamassima * img.Height / img.Width
@@ -440,7 +440,7 @@ Partial Public Class frmfattura
                 Dim per As Integer = 152
                 If datiriferiti = True Then per = 156
 
-                Dim larghezzame As Single = CType((Dammi(per).x - Dammi(151).x - 4) * FattorePointMillimeter, Single)
+                Dim larghezzame As Single = (Dammi(per).x - Dammi(151).x - 4) * FattorePointMillimeter
 
                 importo = Ven.Descrizione
                 If Not Ven.Magazz Is Nothing Then
@@ -473,7 +473,7 @@ Partial Public Class frmfattura
                 nettoimmpfu = inizio * (prz_E_pfu - (Nulloto0(Ven.ScontoValore) / IIf(inizio <> 0, inizio, 1))) * (1 - Nulloto0(Ven.Sconto1) / 100) * (1 - Nulloto0(Ven.Sconto2) / 100) * (1 - Nulloto0(Ven.Sconto3) / 100) * (1 - Nulloto0(Ven.Sconto4) / 100)
                 importo = NullotoVuoto(Ven.UM)
 
-                If datiriferiti = False Then e.Graphics.DrawString(importo, New Font(fontfatturaArial, Dammi(152).car, FontStyle.Regular), Brushes.Black, CType(Dammi(152).x * FattorePointMillimeter, Single), CType(iposy, Single))
+                If datiriferiti = False Then e.Graphics.DrawString(importo, New Font(fontfatturaArial, Dammi(152).car, FontStyle.Regular), Brushes.Black, Dammi(152).x * FattorePointMillimeter, iposy)
 
                 ' Multicolli
 
@@ -481,7 +481,7 @@ Partial Public Class frmfattura
                     ' The package count prints only when slot 553 has a non-zero size.
                     If Dammi(553).car <> 0 Then
                         Dim font As New Font(fontfatturaArial, Dammi(553).car, FontStyle.Regular)
-                        Giustprn(e, Nulloto0(Ven.Colli), font, Brushes.Black, CType(Dammi(553).x * FattorePointMillimeter, Single), iposy)
+                        Giustprn(e, Nulloto0(Ven.Colli), font, Brushes.Black, Dammi(553).x * FattorePointMillimeter, iposy)
                     End If
                 End If
 
@@ -494,13 +494,13 @@ Partial Public Class frmfattura
                     If datiriferiti = False Then
                         If Nulloto0(Ven.Quantità2) <> 0 Then
                             Dim font As New Font(fontfatturaArial, Dammi(153).car, FontStyle.Regular)
-                            Giustprn(e, Nulloto0(Ven.Quantità), font, Brushes.Black, CType(Dammi(153).x * FattorePointMillimeter, Single), iposy)
+                            Giustprn(e, Nulloto0(Ven.Quantità), font, Brushes.Black, Dammi(153).x * FattorePointMillimeter, iposy)
                             Dim font2 As New Font(fontfatturaArial, Dammi(159).car, FontStyle.Regular)
-                            Giustprn(e, iniziopr, font2, Brushes.Black, CType(Dammi(159).x * FattorePointMillimeter, Single), iposy)
+                            Giustprn(e, iniziopr, font2, Brushes.Black, Dammi(159).x * FattorePointMillimeter, iposy)
 
                         Else
                             Dim font As New Font(fontfatturaArial, Dammi(153).car, FontStyle.Regular)
-                            Giustprn(e, iniziopr, font, Brushes.Black, CType(Dammi(153).x * FattorePointMillimeter, Single), iposy)
+                            Giustprn(e, iniziopr, font, Brushes.Black, Dammi(153).x * FattorePointMillimeter, iposy)
                         End If
                     End If
                 End If
@@ -513,14 +513,14 @@ Partial Public Class frmfattura
                     ' at 22% prints 100. If both are ticked, it is multiplied: 100 at 22%
                     ' prints 122.
                     If (Prezziivainclusa.Checked = True And dettaglioaprezziivaesclusa.Checked = False) Or (Prezziivainclusa.Checked = False And dettaglioaprezziivaesclusa.Checked = True) Then
-                        If datiriferiti = False Then Giustprn(e, Format(prz_E_pfu, SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, CType(Dammi(154).x * FattorePointMillimeter, Single), iposy)
-                        Giustprn(e, Format(nettoimmpfu, SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, CType(Dammi(156).x * FattorePointMillimeter, Single), iposy)
+                        If datiriferiti = False Then Giustprn(e, Format(prz_E_pfu, SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, Dammi(154).x * FattorePointMillimeter, iposy)
+                        Giustprn(e, Format(nettoimmpfu, SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, Dammi(156).x * FattorePointMillimeter, iposy)
                     ElseIf (Prezziivainclusa.Checked = False And dettaglioaprezziivaesclusa.Checked = False) Then
-                        If datiriferiti = False Then Giustprn(e, Format(prz_E_pfu / (CDec(1) + (CercaCodiceIva(Ven.Aliquota) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, CType(Dammi(154).x * FattorePointMillimeter, Single), iposy)
-                        Giustprn(e, Format(nettoimmpfu / (CDec(1) + (CercaCodiceIva(Ven.Aliquota) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, CType(Dammi(156).x * FattorePointMillimeter, Single), iposy)
+                        If datiriferiti = False Then Giustprn(e, Format(prz_E_pfu / (CDec(1) + (CercaCodiceIva(Ven.Aliquota) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, Dammi(154).x * FattorePointMillimeter, iposy)
+                        Giustprn(e, Format(nettoimmpfu / (CDec(1) + (CercaCodiceIva(Ven.Aliquota) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, Dammi(156).x * FattorePointMillimeter, iposy)
                     Else
-                        If datiriferiti = False Then Giustprn(e, Format(prz_E_pfu * (CDec(1) + (CercaCodiceIva(Ven.Aliquota) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, CType(Dammi(154).x * FattorePointMillimeter, Single), iposy)
-                        Giustprn(e, Format(nettoimmpfu * (CDec(1) + (CercaCodiceIva(Ven.Aliquota) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, CType(Dammi(156).x * FattorePointMillimeter, Single), iposy)
+                        If datiriferiti = False Then Giustprn(e, Format(prz_E_pfu * (CDec(1) + (CercaCodiceIva(Ven.Aliquota) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, Dammi(154).x * FattorePointMillimeter, iposy)
+                        Giustprn(e, Format(nettoimmpfu * (CDec(1) + (CercaCodiceIva(Ven.Aliquota) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, Dammi(156).x * FattorePointMillimeter, iposy)
                     End If
 
                     If datiriferiti = False Then
@@ -541,9 +541,9 @@ Partial Public Class frmfattura
                         If Nulloto0(Ven.Sconto4) <> 0 Then
                             importo = importo & IIf(Nulloto0(Ven.Sconto4) <> 0, "+" & Format(Nulloto0(Ven.Sconto4), "#.#"), "")
                         End If
-                        AllineaPrn(e, importo, New Font(fontfatturaArial, Dammi(155).car, FontStyle.Regular), Brushes.Black, CType(Dammi(155).x * FattorePointMillimeter, Single), iposy, StringAlignment.Near)
+                        AllineaPrn(e, importo, New Font(fontfatturaArial, Dammi(155).car, FontStyle.Regular), Brushes.Black, Dammi(155).x * FattorePointMillimeter, iposy, StringAlignment.Near)
                     End If
-                    AllineaPrn(e, NullotoVuoto(Ven.Aliquota), New Font(fontfatturaArial, Dammi(157).car, FontStyle.Regular), Brushes.Black, CType(Dammi(157).x * FattorePointMillimeter, Single), iposy, StringAlignment.Near)
+                    AllineaPrn(e, NullotoVuoto(Ven.Aliquota), New Font(fontfatturaArial, Dammi(157).car, FontStyle.Regular), Brushes.Black, Dammi(157).x * FattorePointMillimeter, iposy, StringAlignment.Near)
 
                 End If
 
@@ -576,29 +576,29 @@ Partial Public Class frmfattura
                                 nettoimmpfu = inizio * prz_E_pfu
 
                                 importo = NullotoVuoto(rsMagazz.Fields("UM1").Value)
-                                e.Graphics.DrawString(importo, New Font(fontfatturaArial, Dammi(152).car, FontStyle.Regular), Brushes.Black, CType(Dammi(152).x * FattorePointMillimeter, Single), iposy)
+                                e.Graphics.DrawString(importo, New Font(fontfatturaArial, Dammi(152).car, FontStyle.Regular), Brushes.Black, Dammi(152).x * FattorePointMillimeter, iposy)
 
                                 If inizio <> 0 Then
                                     Dim iniziopr As String
                                     iniziopr = Trim(Str(inizio))
                                     If Strings.Left(iniziopr, 1) = "." Then iniziopr = "0" & iniziopr
-                                    Giustprn(e, iniziopr, New Font(fontfatturaArial, Dammi(153).car, FontStyle.Regular), Brushes.Black, CType(Dammi(153).x * FattorePointMillimeter, Single), iposy)
+                                    Giustprn(e, iniziopr, New Font(fontfatturaArial, Dammi(153).car, FontStyle.Regular), Brushes.Black, Dammi(153).x * FattorePointMillimeter, iposy)
                                 End If
                                 ' 9.11 controllo la presenza di prezzo e quantità
                                 If Not (FlagProvenienza = "DDT" And Prezziinbolla.Checked = False) And prz_E_pfu <> 0 Then
                                     'Controllo per la stampa dei prezzi 
                                     If (Prezziivainclusa.Checked = True And dettaglioaprezziivaesclusa.Checked = False) Or (Prezziivainclusa.Checked = False And dettaglioaprezziivaesclusa.Checked = True) Then
-                                        Giustprn(e, Format(prz_E_pfu, SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, CType(Dammi(154).x * FattorePointMillimeter, Single), iposy)
-                                        Giustprn(e, Format(nettoimmpfu, SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, CType(Dammi(156).x * FattorePointMillimeter, Single), iposy)
+                                        Giustprn(e, Format(prz_E_pfu, SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, Dammi(154).x * FattorePointMillimeter, iposy)
+                                        Giustprn(e, Format(nettoimmpfu, SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, Dammi(156).x * FattorePointMillimeter, iposy)
                                     ElseIf (Prezziivainclusa.Checked = False And dettaglioaprezziivaesclusa.Checked = False) Then
-                                        Giustprn(e, Format(prz_E_pfu / (1 + (CercaCodiceIva(rsMagazz.Fields("codiceiva").Value) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, CType(Dammi(154).x * FattorePointMillimeter, Single), iposy)
-                                        Giustprn(e, Format(nettoimmpfu / (1 + (CercaCodiceIva(rsMagazz.Fields("codiceiva").Value) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, CType(Dammi(156).x * FattorePointMillimeter, Single), iposy)
+                                        Giustprn(e, Format(prz_E_pfu / (1 + (CercaCodiceIva(rsMagazz.Fields("codiceiva").Value) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, Dammi(154).x * FattorePointMillimeter, iposy)
+                                        Giustprn(e, Format(nettoimmpfu / (1 + (CercaCodiceIva(rsMagazz.Fields("codiceiva").Value) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, Dammi(156).x * FattorePointMillimeter, iposy)
                                     Else
-                                        Giustprn(e, Format(prz_E_pfu * (1 + (CercaCodiceIva(rsMagazz.Fields("codiceiva").Value) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, CType(Dammi(154).x * FattorePointMillimeter, Single), iposy)
-                                        Giustprn(e, Format(nettoimmpfu * (1 + (CercaCodiceIva(rsMagazz.Fields("codiceiva").Value) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, CType(Dammi(156).x * FattorePointMillimeter, Single), iposy)
+                                        Giustprn(e, Format(prz_E_pfu * (1 + (CercaCodiceIva(rsMagazz.Fields("codiceiva").Value) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(154).car, FontStyle.Regular), Brushes.Black, Dammi(154).x * FattorePointMillimeter, iposy)
+                                        Giustprn(e, Format(nettoimmpfu * (1 + (CercaCodiceIva(rsMagazz.Fields("codiceiva").Value) / 100)), SFormatoF), New Font(fontfatturaArial, Dammi(156).car, FontStyle.Regular), Brushes.Black, Dammi(156).x * FattorePointMillimeter, iposy)
                                     End If
 
-                                    AllineaPrn(e, NullotoVuoto(Ven.Aliquota), New Font(fontfatturaArial, Dammi(157).car, FontStyle.Regular), Brushes.Black, CType(Dammi(157).x * FattorePointMillimeter, Single), iposy, StringAlignment.Near)
+                                    AllineaPrn(e, NullotoVuoto(Ven.Aliquota), New Font(fontfatturaArial, Dammi(157).car, FontStyle.Regular), Brushes.Black, Dammi(157).x * FattorePointMillimeter, iposy, StringAlignment.Near)
 
                                 End If
                                 iposy = iposy + y
@@ -713,20 +713,20 @@ Partial Public Class frmfattura
                     ' loop stops one row before it. A row with a description prints that text
                     ' instead of rate, tax and total.
                     For i = 0 To grigliaiva.RowCount - 2
-                        AllineaPrn(e, grigliaiva("codiceiva", i).Value, New Font(fontfatturaArial, Dammi(170).car, FontStyle.Regular), Brushes.Black, CType(Dammi(170).x * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
-                        Giustprn(e, Format(CdblX((grigliaiva("imponibile", i).Value)), SFormato), New Font(fontfatturaArial, Dammi(171).car, FontStyle.Regular), Brushes.Black, CType(Dammi(171).x * FattorePointMillimeter, Single), ypos)
+                        AllineaPrn(e, grigliaiva("codiceiva", i).Value, New Font(fontfatturaArial, Dammi(170).car, FontStyle.Regular), Brushes.Black, Dammi(170).x * FattorePointMillimeter, ypos, StringAlignment.Near)
+                        Giustprn(e, Format(CdblX((grigliaiva("imponibile", i).Value)), SFormato), New Font(fontfatturaArial, Dammi(171).car, FontStyle.Regular), Brushes.Black, Dammi(171).x * FattorePointMillimeter, ypos)
                         If grigliaiva("descrizione", i).Value <> "" Then
-                            AllineaPrn(e, grigliaiva("descrizione", i).Value, New Font(fontfatturaArial, Dammi(172).car, FontStyle.Regular), Brushes.Black, CType(Dammi(172).x * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
+                            AllineaPrn(e, grigliaiva("descrizione", i).Value, New Font(fontfatturaArial, Dammi(172).car, FontStyle.Regular), Brushes.Black, Dammi(172).x * FattorePointMillimeter, ypos, StringAlignment.Near)
                         Else
-                            AllineaPrn(e, grigliaiva("aliquota", i).Value, New Font(fontfatturaArial, Dammi(172).car, FontStyle.Regular), Brushes.Black, CType(Dammi(172).x * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
-                            Giustprn(e, Format(CdblX((grigliaiva("imposta", i).Value)), SFormato), New Font(fontfatturaArial, Dammi(173).car, FontStyle.Regular), Brushes.Black, CType(Dammi(173).x * FattorePointMillimeter, Single), ypos)
+                            AllineaPrn(e, grigliaiva("aliquota", i).Value, New Font(fontfatturaArial, Dammi(172).car, FontStyle.Regular), Brushes.Black, Dammi(172).x * FattorePointMillimeter, ypos, StringAlignment.Near)
+                            Giustprn(e, Format(CdblX((grigliaiva("imposta", i).Value)), SFormato), New Font(fontfatturaArial, Dammi(173).car, FontStyle.Regular), Brushes.Black, Dammi(173).x * FattorePointMillimeter, ypos)
                             ' Dots are removed from the grid text before conversion. With
                             ' comma decimals, "1.234,56" becomes "1234,56". A zero total is
                             ' not printed.
                             Dim DaLegge As Double = CdblX(Replace(grigliaiva("imponibile", i).Value, ".", "")) + CdblX(Replace(grigliaiva("imposta", i).Value, ".", ""))
                             If DaLegge <> 0 Then
 
-                                Giustprn(e, Format(DaLegge, SFormato), New Font(fontfatturaArial, Dammi(174).car, FontStyle.Regular), Brushes.Black, CType(Dammi(174).x * FattorePointMillimeter, Single), ypos)
+                                Giustprn(e, Format(DaLegge, SFormato), New Font(fontfatturaArial, Dammi(174).car, FontStyle.Regular), Brushes.Black, Dammi(174).x * FattorePointMillimeter, ypos)
                             End If
 
                         End If
@@ -754,14 +754,14 @@ Partial Public Class frmfattura
                     ' 20 mm apart, starting 20 mm right of the label. The row gap is the y
                     ' last measured above.
                     Dim ypos As Single = Dammi(230).y * FattorePointMillimeter
-                    AllineaPrn(e, "Scadenze: ", New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, CType(Dammi(230).x * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
+                    AllineaPrn(e, "Scadenze: ", New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, Dammi(230).x * FattorePointMillimeter, ypos, StringAlignment.Near)
                     For i2 = 0 To grigliascadenze.RowCount - 1
-                        If IsDate(grigliascadenze("Scadenza", i2).Value) Then AllineaPrn(e, grigliascadenze("Scadenza", i2).Value, New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, CType((Dammi(230).x + (i2 + 1) * 20) * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
+                        If IsDate(grigliascadenze("Scadenza", i2).Value) Then AllineaPrn(e, grigliascadenze("Scadenza", i2).Value, New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, (Dammi(230).x + (i2 + 1) * 20) * FattorePointMillimeter, ypos, StringAlignment.Near)
                     Next
 
                     ypos = Dammi(230).y * FattorePointMillimeter + y
                     For i2 = 0 To grigliascadenze.RowCount - 1
-                        If CdblX(grigliascadenze("Importo", i2).Value) <> 0 Then AllineaPrn(e, Format(CdblX(grigliascadenze("Importo", i2).Value), SFormato), New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, CType((Dammi(230).x + (i2 + 1) * 20) * FattorePointMillimeter, Single), ypos, StringAlignment.Near)
+                        If CdblX(grigliascadenze("Importo", i2).Value) <> 0 Then AllineaPrn(e, Format(CdblX(grigliascadenze("Importo", i2).Value), SFormato), New Font(fontfatturaArial, Dammi(230).car, FontStyle.Regular), Brushes.Black, (Dammi(230).x + (i2 + 1) * 20) * FattorePointMillimeter, ypos, StringAlignment.Near)
                     Next
 
 

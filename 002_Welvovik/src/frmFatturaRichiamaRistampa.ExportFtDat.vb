@@ -62,7 +62,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Next
                 ' ToShortDateString follows the regional settings, so this field's width and order
                 ' depend on the machine's culture.
-                Dim Data As String = CDate(ValoreElementoNodoXml(xmlnode.Item(0), "Data")).ToShortDateString.ToString
+                Dim Data As String = CDate(ValoreElementoNodoXml(xmlnode.Item(0), "Data")).ToShortDateString
 
                 Dim Numero As String = ValoreElementoNodoXml(xmlnode.Item(0), "Numero")
                 Dim totale As Decimal = CdblX(ValoreElementoNodoXml(xmlnode.Item(0), "ImportoTotaleDocumento"))

@@ -198,12 +198,12 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Directory.CreateDirectory(AlberoCartelle)
             End If
 
-            AlberoCartelle = AlberoCartelle & "\" & data2.ToString.Substring(3).Replace("/", "-")
+            AlberoCartelle = AlberoCartelle & "\" & data2.Substring(3).Replace("/", "-")
 
             If Not Directory.Exists(AlberoCartelle) Then
                 Directory.CreateDirectory(AlberoCartelle)
             End If
-            AlberoCartelle = AlberoCartelle & "\" & data2.ToString.Replace("/", "-")
+            AlberoCartelle = AlberoCartelle & "\" & data2.Replace("/", "-")
 
 
             ' Runs limited to selected rows or to one client write into a folder ending in "_S",
@@ -221,7 +221,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             'controllo se la cartella è vuota
             If sender.Tag = "massiva" Then  'Se non è massiva non faccio il controllo
                 If New DirectoryInfo(AlberoCartelle).GetFiles().Length > 0 Then
-                    If MsgBox("Attenzione, la cartella '" & data2.ToString.Replace("/", "-") & "' contiene già dei file. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = vbNo Then
+                    If MsgBox("Attenzione, la cartella '" & data2.Replace("/", "-") & "' contiene già dei file. Continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = vbNo Then
                         If Directory.Exists(AlberoCartelle) Then
                             Process.Start(AlberoCartelle)
                         End If
@@ -1648,8 +1648,8 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' This path is only text for the final message and is never used to reach files.
             percorso = "FatturazioneElettronicaXML" & "\" & CDate(data2).Year
 
-            percorso = percorso & "\" & data2.ToString.Substring(3).Replace("/", "-")
-            percorso = percorso & "\" & data2.ToString.Replace("/", "-")
+            percorso = percorso & "\" & data2.Substring(3).Replace("/", "-")
+            percorso = percorso & "\" & data2.Replace("/", "-")
 
             If (sender.Tag <> "massiva") Or (CdblX(idcliente.Text) <> 0) Then
                 percorso = percorso & "_S"

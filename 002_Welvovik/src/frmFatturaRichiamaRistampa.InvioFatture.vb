@@ -140,7 +140,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Dim result_user = api_userObj.ListUserCompanies()
                 Console.Write(result_user.Data.Companies(0).Id)
             Catch ex As It.FattureInCloud.Sdk.Client.ApiException
-                Console.Write("Exception when calling UserApi.ListUserCompanies: " + ex.Message.ToString())
+                Console.Write("Exception when calling UserApi.ListUserCompanies: " + ex.Message)
                 Console.Write("Status Code: " + ex.ErrorCode.ToString())
                 Console.Write(ex.StackTrace)
             End Try
@@ -241,11 +241,11 @@ Partial Public Class frmFatturaRichiamaRistampa
         If Not System.IO.Directory.Exists(percorso) Then
             System.IO.Directory.CreateDirectory(percorso)
         End If
-        percorso = percorso & "\" & datasist.ToString.Substring(3).Replace("/", "-")
+        percorso = percorso & "\" & datasist.Substring(3).Replace("/", "-")
         If Not System.IO.Directory.Exists(percorso) Then
             System.IO.Directory.CreateDirectory(percorso)
         End If
-        percorso = percorso & "\" & datasist.ToString.Replace("/", "-")
+        percorso = percorso & "\" & datasist.Replace("/", "-")
         ' A single-document run or a run with a customer filter goes to a separate "_S" folder, so
         ' it never mixes with a full mass run for the same date.
         If sender.tag <> "massiva" Or CdblX(Me.idcliente.Text) <> 0 Then
@@ -260,7 +260,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             Dim fileList As Integer = New System.IO.DirectoryInfo(percorso).GetFiles().Length
 
             If fileList > 0 Then
-                If MsgBox("Attenzione, la cartella '" & datasist.ToString.Replace("/", "-") & "' contiene già dei file. Continuare?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
+                If MsgBox("Attenzione, la cartella '" & datasist.Replace("/", "-") & "' contiene già dei file. Continuare?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
                     If System.IO.Directory.Exists(percorso) Then
                         Process.Start(percorso)
                     End If
@@ -298,8 +298,8 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         ' This rebuilds the same relative folder path, only for the completion message.
         Dim info As String = "FatturazioneElettronicaXML" & "\" & CDate(datasist).Year
-        info = info & "\" & datasist.ToString.Substring(3).Replace("/", "-")
-        info = info & "\" & datasist.ToString.Replace("/", "-")
+        info = info & "\" & datasist.Substring(3).Replace("/", "-")
+        info = info & "\" & datasist.Replace("/", "-")
         If sender.tag <> "massiva" Or CdblX(Me.idcliente.Text) <> 0 Then
             info = info & "_S"
         End If
@@ -342,11 +342,11 @@ Partial Public Class frmFatturaRichiamaRistampa
         If Not System.IO.Directory.Exists(percorso) Then
             System.IO.Directory.CreateDirectory(percorso)
         End If
-        percorso = percorso & "\" & datasist.ToString.Substring(3).Replace("/", "-")
+        percorso = percorso & "\" & datasist.Substring(3).Replace("/", "-")
         If Not System.IO.Directory.Exists(percorso) Then
             System.IO.Directory.CreateDirectory(percorso)
         End If
-        percorso = percorso & "\" & datasist.ToString.Replace("/", "-")
+        percorso = percorso & "\" & datasist.Replace("/", "-")
         If sender.tag <> "massiva" Or CdblX(Me.idcliente.Text) <> 0 Then
             percorso = percorso & "_S"
         End If
@@ -357,7 +357,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
             Dim fileList As Integer = New System.IO.DirectoryInfo(percorso).GetFiles().Length
             If fileList > 0 Then
-                If MsgBox("Attenzione, la cartella '" & datasist.ToString.Replace("/", "-") & "' contiene già dei file. Continuare?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
+                If MsgBox("Attenzione, la cartella '" & datasist.Replace("/", "-") & "' contiene già dei file. Continuare?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
                     If System.IO.Directory.Exists(percorso) Then
                         Process.Start(percorso)
                     End If
@@ -398,8 +398,8 @@ Partial Public Class frmFatturaRichiamaRistampa
         Next
 
         Dim info As String = "FatturazioneElettronicaXML" & "\" & CDate(datasist).Year
-        info = info & "\" & datasist.ToString.Substring(3).Replace("/", "-")
-        info = info & "\" & datasist.ToString.Replace("/", "-")
+        info = info & "\" & datasist.Substring(3).Replace("/", "-")
+        info = info & "\" & datasist.Replace("/", "-")
         If sender.tag <> "massiva" Or CdblX(Me.idcliente.Text) <> 0 Then
             info = info & "_S"
         End If

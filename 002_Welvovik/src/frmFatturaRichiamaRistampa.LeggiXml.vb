@@ -105,7 +105,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                         Next
                         ' The date shows in the machine's short date format, not as written in the
                         ' XML.
-                        Dim Data As String = CDate(ValoreElementoNodoXml(nodi(0), "Data")).ToShortDateString.ToString
+                        Dim Data As String = CDate(ValoreElementoNodoXml(nodi(0), "Data")).ToShortDateString
                         Dim Numero As String = ValoreElementoNodoXml(nodi(0), "Numero")
                         Dim ImportoTotaleDocumento As Decimal = CdblX(ValoreElementoNodoXml(nodi(0), "ImportoTotaleDocumento"))
 

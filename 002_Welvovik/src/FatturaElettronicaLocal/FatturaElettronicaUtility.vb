@@ -508,8 +508,8 @@ Public Class FatturaElettronicaUtility
                 ' A VAT number of more than 3 characters that starts with two non-numeric
                 ' characters is split into a country and a code. "DE123456789" gives "DE" and
                 ' "123456789". Otherwise the country stays "IT" and the number is kept whole.
-                If Not String.IsNullOrEmpty(cedentevero.PartitaIva) AndAlso cedentevero.PartitaIva.Length > 3 AndAlso Not cedentevero.PartitaIva.ToString.Substring(0, 2).Trim.IsNumeric Then _
-                  Paese = cedentevero.PartitaIva.ToString.ToUpper.Substring(0, 2).Trim : Partiva = cedentevero.PartitaIva.ToString.Trim.Substring(2)
+                If Not String.IsNullOrEmpty(cedentevero.PartitaIva) AndAlso cedentevero.PartitaIva.Length > 3 AndAlso Not cedentevero.PartitaIva.Substring(0, 2).Trim.IsNumeric Then _
+                  Paese = cedentevero.PartitaIva.ToUpper.Substring(0, 2).Trim : Partiva = cedentevero.PartitaIva.Trim.Substring(2)
 
                 If Not String.IsNullOrEmpty(cedentevero.PartitaIva) Then
                     .CedentePrestatore.DatiAnagrafici.IdFiscaleIVA.IdPaese = Paese
@@ -553,8 +553,8 @@ Public Class FatturaElettronicaUtility
                 'Parte III - Dati cessionario committente
                 Paese = "IT"
                 Partiva = destinatarioveroperDate.PartitaIva
-                If Not String.IsNullOrEmpty(destinatarioveroperDate.PartitaIva) AndAlso destinatarioveroperDate.PartitaIva.Length > 3 AndAlso Not destinatarioveroperDate.PartitaIva.ToString.Substring(0, 2).Trim.IsNumeric Then _
-                    Paese = destinatarioveroperDate.PartitaIva.ToString.ToUpper.Substring(0, 2).Trim : Partiva = (destinatarioveroperDate.PartitaIva.ToString.Trim.Substring(2))
+                If Not String.IsNullOrEmpty(destinatarioveroperDate.PartitaIva) AndAlso destinatarioveroperDate.PartitaIva.Length > 3 AndAlso Not destinatarioveroperDate.PartitaIva.Substring(0, 2).Trim.IsNumeric Then _
+                    Paese = destinatarioveroperDate.PartitaIva.ToUpper.Substring(0, 2).Trim : Partiva = (destinatarioveroperDate.PartitaIva.Trim.Substring(2))
 
                 If Not String.IsNullOrEmpty(destinatarioveroperDate.PartitaIva) Then
                     .CessionarioCommittente.DatiAnagrafici.IdFiscaleIVA.IdPaese = Paese
@@ -570,12 +570,12 @@ Public Class FatturaElettronicaUtility
                 End If
 
                 .CessionarioCommittente.Sede.Indirizzo = destinatarioveroperDate.Indirizzo
-                If Not String.IsNullOrEmpty(destinatarioveroperDate.NumeroCivico) Then .CessionarioCommittente.Sede.NumeroCivico = destinatarioveroperDate.NumeroCivico.ToString
+                If Not String.IsNullOrEmpty(destinatarioveroperDate.NumeroCivico) Then .CessionarioCommittente.Sede.NumeroCivico = destinatarioveroperDate.NumeroCivico
                 ' Any country other than IT gets the CAP "00000" instead of the customer's postal
                 ' code.
                 If Object.Equals(Paese, "IT") Then .CessionarioCommittente.Sede.CAP = destinatarioveroperDate.CAP Else .CessionarioCommittente.Sede.CAP = "00000"
                 .CessionarioCommittente.Sede.Comune = destinatarioveroperDate.Citta
-                .CessionarioCommittente.Sede.Provincia = destinatarioveroperDate.Provincia.ToString.ToUpper
+                .CessionarioCommittente.Sede.Provincia = destinatarioveroperDate.Provincia.ToUpper
                 .CessionarioCommittente.Sede.Nazione = Paese
 
                 'Parte IV - Rappresentante fiscale o soggetto emittente
@@ -583,8 +583,8 @@ Public Class FatturaElettronicaUtility
                     Paese = "IT"
                     Partiva = cedent.PartitaIva
 
-                    If cedent.PartitaIva.Length > 3 AndAlso Not cedent.PartitaIva.ToString.Substring(0, 2).Trim.IsNumeric Then _
-                      Paese = cedent.PartitaIva.ToString.ToUpper.Substring(0, 2).Trim : Partiva = cedent.PartitaIva.ToString.Trim.Substring(2)
+                    If cedent.PartitaIva.Length > 3 AndAlso Not cedent.PartitaIva.Substring(0, 2).Trim.IsNumeric Then _
+                      Paese = cedent.PartitaIva.ToUpper.Substring(0, 2).Trim : Partiva = cedent.PartitaIva.Trim.Substring(2)
 
                     If Not String.IsNullOrEmpty(cedent.PartitaIva) Then
                         .TerzoIntermediarioOSoggettoEmittente.DatiAnagrafici.IdFiscaleIVA.IdCodice = Partiva

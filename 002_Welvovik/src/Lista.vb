@@ -61,8 +61,7 @@ Class Lista
             Dim responseBody = response.Content.ReadAsStringAsync().Result
             ' Newtonsoft matches the reply's "data" array to Data ignoring case. Unknown fields
             ' are dropped.
-            Dim vatTypes = JsonConvert.DeserializeObject(Of Vat_type_Data)(responseBody)
-            Return vatTypes
+            Return JsonConvert.DeserializeObject(Of Vat_type_Data)(responseBody)
 
         Else
             Console.WriteLine("Errore nella chiamata all'API. Codice di stato: " & response.StatusCode)
@@ -81,8 +80,7 @@ Class Lista
         Dim request As RestRequest = New RestRequest("", Method.Get)
         request.AddHeader("authorization", "Bearer " + token)
         Dim response As RestResponse = client.Execute(request)
-        Dim entities = JsonConvert.DeserializeObject(Of Vat_type_Data)(response.Content.ToString)
-        Return entities
+        Return JsonConvert.DeserializeObject(Of Vat_type_Data)(response.Content.ToString)
     End Function
 
     ''' <summary>
@@ -94,8 +92,7 @@ Class Lista
         Dim request As RestRequest = New RestRequest("", Method.Get)
         request.AddHeader("authorization", "Bearer " + token)
         Dim response As RestResponse = client.Execute(request)
-        Dim entities = JsonConvert.DeserializeObject(Of Vat_type_Data)(response.Content.ToString)
-        Return entities
+        Return JsonConvert.DeserializeObject(Of Vat_type_Data)(response.Content.ToString)
     End Function
 
     Public Shared Function InvioFatturaElettronica(token As String, companyId As Integer, document_id As Long) As Boolean

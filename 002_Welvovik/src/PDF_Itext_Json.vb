@@ -40,9 +40,7 @@ Public Class PDF_Itext_Json
 
     Public Sub CreaPDF(parametri As String, outputPath As String)
 
-        Dim json As String = parametri
-
-        Dim lista As ListaOggetti = JsonConvert.DeserializeObject(Of ListaOggetti)(json)
+        Dim lista As ListaOggetti = JsonConvert.DeserializeObject(Of ListaOggetti)(parametri)
 
         Using writer As New PdfWriter(outputPath)
             Using pdfDocument As New PdfDocument(writer)
@@ -201,8 +199,7 @@ Public Class PDF_Itext_Json
     End Class
 
     Public Sub CreaPDFTable(parametri As String, outputPath As String)
-        Dim json As String = parametri
-        Dim config As PdfConfig = JsonConvert.DeserializeObject(Of PdfConfig)(json)
+        Dim config As PdfConfig = JsonConvert.DeserializeObject(Of PdfConfig)(parametri)
         Using writer As New PdfWriter(outputPath)
             Using pdfDocument As New PdfDocument(writer)
                 pdfDocument.AddNewPage

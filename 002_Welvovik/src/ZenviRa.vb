@@ -380,8 +380,7 @@ Public Class ZenviRa
             Using response As WebResponse = request.GetResponse()
                 Using responseStream As Stream = response.GetResponseStream()
                     Using reader As New StreamReader(responseStream)
-                        Dim responseText As String = reader.ReadToEnd()
-                        Return responseText
+                        Return reader.ReadToEnd()
                     End Using
                 End Using
             End Using

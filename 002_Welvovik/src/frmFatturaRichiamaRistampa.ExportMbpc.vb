@@ -235,8 +235,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ds.ReadXml(xrd)
             ' ReadXml infers table names from element names, so tabella must match an element
             ' inside the node.
-            Dim dt As DataTable = ds.Tables(tabella)
-            Return dt
+            Return ds.Tables(tabella)
         End If
 
 

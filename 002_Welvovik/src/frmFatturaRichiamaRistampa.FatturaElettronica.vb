@@ -292,10 +292,10 @@ Partial Public Class frmFatturaRichiamaRistampa
             ProgressBar1.Value = 0
             ProgressBar1.Maximum = rsTesta.RecordCount
 
-            Dim FatturaBGM As Fattura
+            Dim fatturaDb As Fattura
             Do While rsTesta.EOF = False
                 Dim Idfattura As Integer = rsTesta.Fields("idnumber").Value
-                FatturaBGM = ctx.Fatturas.Where(Function(x) x.idnumber = Idfattura).FirstOrDefault
+                fatturaDb = ctx.Fatturas.Where(Function(x) x.idnumber = Idfattura).FirstOrDefault
 
                 If Not ParametriObj.UtilizzaFELocal Then
 
@@ -319,21 +319,21 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' ProgressivoInvio on the local path, while the stored counter still advances.
                     ' Document 57 of a year ending in 25 gives 57 × 100 + 25 = 5725.
                     If ParametriObjB.progressivoparlanteFatturaelettronica Then
-                        progressivoFattura = (FatturaBGM.numdoc * 100) + (Year(FatturaBGM.Datadoc) Mod 2000)
+                        progressivoFattura = (fatturaDb.numdoc * 100) + (Year(fatturaDb.Datadoc) Mod 2000)
                     End If
 
                     ' The file name is built from "IT", the company VAT number and the
                     ' progressive. The same name is reused for the copy in "ultima".
                     filexml = AlberoCartelle & "\IT" & Parametri!partitaiva.Value & "_" & giust(progressivoFattura, "0", 5) & ".xml"
                     Dim fatturaElettronicaUtility As New FatturaElettronicaLocal.FatturaElettronicaUtility
-                    Dim FatturaLcN As Global.FatturaElettronica.Ordinaria.FatturaOrdinaria = fatturaElettronicaUtility.RiempiFatturaOrdinariaGit(FatturaBGM, progressivoFattura)
+                    Dim fatturaOrdinaria As Global.FatturaElettronica.Ordinaria.FatturaOrdinaria = fatturaElettronicaUtility.RiempiFatturaOrdinariaGit(fatturaDb, progressivoFattura)
 
 
                     ' ***************Validazione************
                     Dim validatoreFattura As New Global.FatturaElettronica.Validators.FatturaOrdinariaValidator
                     ' Each validation failure becomes one row in the error report. The file is
                     ' written whether or not the invoice is valid.
-                    Dim risultato = validatoreFattura.Validate(FatturaLcN)
+                    Dim risultato = validatoreFattura.Validate(fatturaOrdinaria)
                     Console.WriteLine(risultato.IsValid)
 
                     For Each erroref As ValidationFailure In risultato.Errors
@@ -343,23 +343,23 @@ Partial Public Class frmFatturaRichiamaRistampa
 
 
                         Console.WriteLine(erroref.PropertyName)
-                        frmrpt.griglia.Rows(iriga).Cells("id").Value = FatturaBGM.NumeroCompleto
-                        frmrpt.griglia.Rows(iriga).Cells("datadoc").Value = FatturaLcN.FatturaElettronicaBody.First.DatiGenerali.DatiGeneraliDocumento.Data.ToShortDateString
-                        frmrpt.griglia.Rows(iriga).Cells("numdoc").Value = FatturaLcN.FatturaElettronicaBody.First.DatiGenerali.DatiGeneraliDocumento.Numero
+                        frmrpt.griglia.Rows(iriga).Cells("id").Value = fatturaDb.NumeroCompleto
+                        frmrpt.griglia.Rows(iriga).Cells("datadoc").Value = fatturaOrdinaria.FatturaElettronicaBody.First.DatiGenerali.DatiGeneraliDocumento.Data.ToShortDateString
+                        frmrpt.griglia.Rows(iriga).Cells("numdoc").Value = fatturaOrdinaria.FatturaElettronicaBody.First.DatiGenerali.DatiGeneraliDocumento.Numero
                         frmrpt.griglia.Rows(iriga).Cells("descrizione").Value = erroref.ErrorMessage
                         ' For a company only Denominazione is expected to be set, and for a person
                         ' Cognome and Nome. All three are joined so either case shows. The
                         ' DirectCasts require exactly these header types.
-                        frmrpt.griglia.Rows(iriga).Cells("anagrafica").Value = DirectCast(DirectCast(FatturaLcN.FatturaElettronicaHeader.CessionarioCommittente.DatiAnagrafici, Global.FatturaElettronica.Common.DatiAnagrafici).Anagrafica, Global.FatturaElettronica.Common.DenominazioneNomeCognome).Denominazione &
-                            DirectCast(DirectCast(FatturaLcN.FatturaElettronicaHeader.CessionarioCommittente.DatiAnagrafici, Global.FatturaElettronica.Common.DatiAnagrafici).Anagrafica, Global.FatturaElettronica.Common.DenominazioneNomeCognome).Cognome & " " &
-                            DirectCast(DirectCast(FatturaLcN.FatturaElettronicaHeader.CessionarioCommittente.DatiAnagrafici, Global.FatturaElettronica.Common.DatiAnagrafici).Anagrafica, Global.FatturaElettronica.Common.DenominazioneNomeCognome).Nome
+                        frmrpt.griglia.Rows(iriga).Cells("anagrafica").Value = DirectCast(DirectCast(fatturaOrdinaria.FatturaElettronicaHeader.CessionarioCommittente.DatiAnagrafici, Global.FatturaElettronica.Common.DatiAnagrafici).Anagrafica, Global.FatturaElettronica.Common.DenominazioneNomeCognome).Denominazione &
+                            DirectCast(DirectCast(fatturaOrdinaria.FatturaElettronicaHeader.CessionarioCommittente.DatiAnagrafici, Global.FatturaElettronica.Common.DatiAnagrafici).Anagrafica, Global.FatturaElettronica.Common.DenominazioneNomeCognome).Cognome & " " &
+                            DirectCast(DirectCast(fatturaOrdinaria.FatturaElettronicaHeader.CessionarioCommittente.DatiAnagrafici, Global.FatturaElettronica.Common.DatiAnagrafici).Anagrafica, Global.FatturaElettronica.Common.DenominazioneNomeCognome).Nome
 
                         Console.WriteLine(erroref.ErrorCode)
                     Next
 
 
                     '*******************Validazione della fattura******************************
-                    risultato = FatturaLcN.Validate
+                    risultato = fatturaOrdinaria.Validate
                     Console.WriteLine(risultato.IsValid)
 
                     'Validatore del cedente prestatore
@@ -377,7 +377,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                         File.Delete(filexml)
                     End If
                     Using w As XmlWriter = XmlWriter.Create(filexml, Impostazioni)
-                        FatturaLcN.WriteXml(w)
+                        fatturaOrdinaria.WriteXml(w)
                     End Using
 
 
@@ -391,12 +391,12 @@ Partial Public Class frmFatturaRichiamaRistampa
                         ' Remove receives Nothing once no "AC" line is left and then returns
                         ' False, which ends the loop. Every "AC" detail is dropped from the entity
                         ' before it is saved, after the XML has already been written.
-                        Do While FatturaBGM.FatturaDetts.Remove(FatturaBGM.FatturaDetts.Where(Function(x) x.TipoCessionePrestazione = "AC").FirstOrDefault())
+                        Do While fatturaDb.FatturaDetts.Remove(fatturaDb.FatturaDetts.Where(Function(x) x.TipoCessionePrestazione = "AC").FirstOrDefault())
                         Loop
-                        FatturaBGM.nomefilexml = filexml
-                        FatturaBGM.XML = IO.File.ReadAllText(filexml)
+                        fatturaDb.nomefilexml = filexml
+                        fatturaDb.XML = IO.File.ReadAllText(filexml)
 
-                        ctx.Fatturas.AddOrUpdate(FatturaBGM)
+                        ctx.Fatturas.AddOrUpdate(fatturaDb)
                         ctx.SaveChanges()
                     Catch ex As Exception
                         MsgBox(ex.Message)
@@ -406,41 +406,41 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim documentoFic As New IssuedDocument()
                     Dim entitaFic As New It.FattureInCloud.Sdk.Model.Entity()
                     entitaFic.Type = EntityType.Company
-                    If FatturaBGM.Cliente.anagraficapubblicaamministrazione.GetValueOrDefault Then
+                    If fatturaDb.Cliente.anagraficapubblicaamministrazione.GetValueOrDefault Then
                         entitaFic.Type = EntityType.Pa
                     End If
-                    entitaFic.Name = FatturaBGM.Cliente.RagioneRagione2
-                    entitaFic.AddressStreet = PulisciDaCaratteriSpecialiFE(FatturaBGM.Cliente.indirizzo)
-                    entitaFic.AddressPostalCode = FatturaBGM.Cliente.cap
-                    entitaFic.AddressCity = PulisciDaCaratteriSpecialiFE(FatturaBGM.Cliente.citta)
-                    entitaFic.AddressProvince = FatturaBGM.Cliente.provincia
+                    entitaFic.Name = fatturaDb.Cliente.RagioneRagione2
+                    entitaFic.AddressStreet = PulisciDaCaratteriSpecialiFE(fatturaDb.Cliente.indirizzo)
+                    entitaFic.AddressPostalCode = fatturaDb.Cliente.cap
+                    entitaFic.AddressCity = PulisciDaCaratteriSpecialiFE(fatturaDb.Cliente.citta)
+                    entitaFic.AddressProvince = fatturaDb.Cliente.provincia
                     entitaFic.Country = "Italia"
-                    entitaFic.VatNumber = FatturaBGM.Cliente.partitaiva
+                    entitaFic.VatNumber = fatturaDb.Cliente.partitaiva
                     ' A VAT number that starts with a code from the list is split into country
                     ' name and number: "DE123456789" becomes Germania and "123456789". Unknown
                     ' prefixes keep Italia and the full number.
-                    If FatturaBGM.Cliente.partitaiva.Length > 2 AndAlso Regex.IsMatch(FatturaBGM.Cliente.partitaiva.Substring(0, 2), "^[A-Za-z]{2}$") Then
+                    If fatturaDb.Cliente.partitaiva.Length > 2 AndAlso Regex.IsMatch(fatturaDb.Cliente.partitaiva.Substring(0, 2), "^[A-Za-z]{2}$") Then
                         ' Trova il paese corrispondente nella lista dei paesi
-                        Dim paese As CodicePaeseISO = paesiISO.Where(Function(x) x.Codice = FatturaBGM.Cliente.partitaiva.Substring(0, 2)).FirstOrDefault()
+                        Dim paese As CodicePaeseISO = paesiISO.Where(Function(x) x.Codice = fatturaDb.Cliente.partitaiva.Substring(0, 2)).FirstOrDefault()
                         If paese IsNot Nothing Then
                             entitaFic.Country = paese.Nome
-                            entitaFic.VatNumber = FatturaBGM.Cliente.partitaiva.Substring(2)
+                            entitaFic.VatNumber = fatturaDb.Cliente.partitaiva.Substring(2)
                         End If
                     End If
-                    entitaFic.TaxCode = FatturaBGM.Cliente.codicefiscale
-                    entitaFic.EiCode = FatturaBGM.Cliente.codicedestinatarioPA
-                    entitaFic.CertifiedEmail = FatturaBGM.Cliente.pec
+                    entitaFic.TaxCode = fatturaDb.Cliente.codicefiscale
+                    entitaFic.EiCode = fatturaDb.Cliente.codicedestinatarioPA
+                    entitaFic.CertifiedEmail = fatturaDb.Cliente.pec
                     entitaFic.EInvoice = True
                     documentoFic.Entity = entitaFic
                     documentoFic.Type = IssuedDocumentType.Invoice
-                    If FatturaBGM.tipodocumentofe = "TD04" Then
+                    If fatturaDb.tipodocumentofe = "TD04" Then
                         documentoFic.Type = IssuedDocumentType.CreditNote
                     End If
-                    documentoFic.Number = CInt(FatturaBGM.numdoc)
+                    documentoFic.Number = CInt(fatturaDb.numdoc)
                     ' A non-blank letter becomes a numeration with a leading slash, so "A" becomes
                     ' "/A".
-                    documentoFic.Numeration = IIf(FatturaBGM.lettera.Trim <> "", "/", "") & FatturaBGM.lettera
-                    documentoFic.Date = FatturaBGM.Datadoc
+                    documentoFic.Numeration = IIf(fatturaDb.lettera.Trim <> "", "/", "") & fatturaDb.lettera
+                    documentoFic.Date = fatturaDb.Datadoc
                     documentoFic.EInvoice = True
                     documentoFic.Subject = ""
                     documentoFic.VisibleSubject = ""
@@ -450,7 +450,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     documentoFic.Language = New Language("it", "italiano")
                     documentoFic.Template = New DocumentTemplate(150)
                     documentoFic.ItemsList = New List(Of IssuedDocumentItemsListItem)
-                    For Each dettaglio As FatturaDett In FatturaBGM.FatturaDetts
+                    For Each dettaglio As FatturaDett In fatturaDb.FatturaDetts
                         Dim voce As New IssuedDocumentItemsListItem()
                         voce.ProductId = If(dettaglio.IdArticolo, 0)
                         voce.Code = PulisciDaCaratteriSpecialiFE(dettaglio.Codice)
@@ -458,7 +458,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                         voce.Qty = dettaglio.Quantità
                         ' IIf evaluates both prices before choosing, so both properties are read
                         ' for every line.
-                        voce.NetPrice = IIf(FatturaBGM.DettaglioAPrezziIvaEsclusa.Value, dettaglio.Prezzo_Unitario, dettaglio.PrezzoUnitarioTogliIva)
+                        voce.NetPrice = IIf(fatturaDb.DettaglioAPrezziIvaEsclusa.Value, dettaglio.Prezzo_Unitario, dettaglio.PrezzoUnitarioTogliIva)
                         voce.Discount = dettaglio.ScontoPercComplessivo
                         voce.Measure = dettaglio.UM
                         voce.Vat = New VatType(dettaglio.CodiceIva.IdFattureInCloud)
@@ -467,12 +467,12 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Dim ibanFic As String = ""
                     Dim istitutoFic As String = ""
                     Dim codicePagamentoFic As String = ""
-                    If FatturaBGM.Pagamento IsNot Nothing Then
-                        codicePagamentoFic = FatturaBGM.Pagamento.Codice_FE
-                        ibanFic = FatturaBGM.Pagamento.IbanFE
-                        istitutoFic = FatturaBGM.Pagamento.IstitutoFinanziarioFE
+                    If fatturaDb.Pagamento IsNot Nothing Then
+                        codicePagamentoFic = fatturaDb.Pagamento.Codice_FE
+                        ibanFic = fatturaDb.Pagamento.IbanFE
+                        istitutoFic = fatturaDb.Pagamento.IstitutoFinanziarioFE
                     End If
-                    documentoFic.EiData = New IssuedDocumentEiData(VatKind.D, Nothing, FatturaBGM.NOrdine, Nothing, FatturaBGM.codicecig, FatturaBGM.codicecup, codicePagamentoFic, istitutoFic, ibanFic, ParametriObj.RagioneSoc)
+                    documentoFic.EiData = New IssuedDocumentEiData(VatKind.D, Nothing, fatturaDb.NOrdine, Nothing, fatturaDb.codicecig, fatturaDb.codicecup, codicePagamentoFic, istitutoFic, ibanFic, ParametriObj.RagioneSoc)
                     ficworker.Invoices.Add(documentoFic)
 
                 End If
@@ -525,7 +525,7 @@ Partial Public Class frmFatturaRichiamaRistampa
 
 
                     If ParametriObjB.progressivoparlanteFatturaelettronica Then
-                        progressivoFattura = (FatturaBGM.numdoc * 100) + (Year(FatturaBGM.Datadoc) Mod 2000)
+                        progressivoFattura = (fatturaDb.numdoc * 100) + (Year(fatturaDb.Datadoc) Mod 2000)
                     End If
 
 
@@ -543,15 +543,15 @@ Partial Public Class frmFatturaRichiamaRistampa
                     inputFor.Entity.addressProvince = rsCliente!provincia.Value
                     inputFor.Entity.country = "Italia"
 
-                    inputFor.Entity.VatNumber = FatturaBGM.Cliente.partitaiva
-                    If FatturaBGM.Cliente.partitaiva.Length > 2 AndAlso Regex.IsMatch(FatturaBGM.Cliente.partitaiva.Substring(0, 2), "^[A-Za-z]{2}$") Then
+                    inputFor.Entity.VatNumber = fatturaDb.Cliente.partitaiva
+                    If fatturaDb.Cliente.partitaiva.Length > 2 AndAlso Regex.IsMatch(fatturaDb.Cliente.partitaiva.Substring(0, 2), "^[A-Za-z]{2}$") Then
 
 
                         ' Trova il paese corrispondente nella lista dei paesi
-                        Dim paese As CodicePaeseISO = paesiISO.Where(Function(x) x.Codice = FatturaBGM.Cliente.partitaiva.Substring(0, 2)).FirstOrDefault()
+                        Dim paese As CodicePaeseISO = paesiISO.Where(Function(x) x.Codice = fatturaDb.Cliente.partitaiva.Substring(0, 2)).FirstOrDefault()
                         If paese IsNot Nothing Then
                             inputFor.Entity.country = paese.Nome
-                            inputFor.Entity.VatNumber = FatturaBGM.Cliente.partitaiva.Substring(2)
+                            inputFor.Entity.VatNumber = fatturaDb.Cliente.partitaiva.Substring(2)
                         End If
 
                     End If
@@ -1594,9 +1594,9 @@ Partial Public Class frmFatturaRichiamaRistampa
                     File.Copy(percorsoFileSorgente, percorsoFileDestinazione)
 
                     ' On this path a save failure is not caught, so it ends the run.
-                    FatturaBGM.nomefilexml = filexml
-                    FatturaBGM.XML = IO.File.ReadAllText(filexml)
-                    ctx.Fatturas.AddOrUpdate(FatturaBGM)
+                    fatturaDb.nomefilexml = filexml
+                    fatturaDb.XML = IO.File.ReadAllText(filexml)
+                    ctx.Fatturas.AddOrUpdate(fatturaDb)
                     ctx.SaveChanges()
 
 

@@ -341,7 +341,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             Do Until .EOF
                 conta = conta + 1
 
-                Dim vvv As Decimal
+                Dim totaleRiga As Decimal
                 frm.griglia.Rows.Add()
                 frm.griglia("codice", conta).Value = .Fields("codice").Value
                 frm.griglia("descrizione", conta).Value = .Fields("Descrizione").Value
@@ -351,8 +351,8 @@ Partial Public Class frmFatturaRichiamaRistampa
                 frm.griglia("Prezzo U.", conta).Value = Format(.Fields("prezzo_unitario").Value, SFormato)
                 frm.griglia("Prezzo tot.", conta).Value = Format(.Fields("tp").Value, SFormato)
                 frm.griglia("aliquota", conta).Value = .Fields("aliquota").Value
-                vvv = Nulloto0(.Fields("tp").Value)
-                totprezzo += vvv
+                totaleRiga = Nulloto0(.Fields("tp").Value)
+                totprezzo += totaleRiga
                 ' Cost is counted per summary row as unit cost times total quantity. Cost 4 with
                 ' tq 3 adds 12.
                 totCosto = totCosto + Nulloto0(.Fields("costo").Value) * .Fields("tq").Value

@@ -34,17 +34,17 @@ Partial Public Class frmFatturaRichiamaRistampa
     ''' </summary>
     Private Sub btn_modificadettaglio_Click(sender As Object, e As EventArgs)
         Using mycontext As New Welvovik.Welvovik0.DBWelvovik
-            Dim bgk As Double = 0
+            Dim idFatturaSelezionata As Double = 0
             Dim rfatturedati As New ADODB.Recordset
             Dim rvendite1 As New ADODB.Recordset
             Dim rvendite As New ADODB.Recordset
             Dim rordini As New ADODB.Recordset
             Dim rordinidett As New ADODB.Recordset
-            Dim randsetbrowser As New ADODB.Recordset
+            Dim rsClienteAttivo As New ADODB.Recordset
             With mycontext
-                bgk = CdblX(idfattura.Text)
+                idFatturaSelezionata = CdblX(idfattura.Text)
                 ' An id that converts to 0 means no invoice is selected, so nothing is touched.
-                If bgk = 0 Then Exit Sub
+                If idFatturaSelezionata = 0 Then Exit Sub
                 Dim nomefile As String = ""
                 Dim numerodoc As String = ""
                 Dim ddata As Nullable(Of DateTime) = Nothing
@@ -62,16 +62,16 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Conn.Execute("delete  from Vendite where tipooperazione=1 And cassan=" & Cassan & " And sottocassan=" & 77)
                 ' Makes sure exactly one active-customer row exists for this cash and sub-cash,
                 ' with no discount and an empty fidelity code.
-                randsetbrowser.Open("Select * from venditeclienteattivo where tipooperazione=1 And  cassan=" & Cassan & " And sottocassan=" & 77, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
-                If Not randsetbrowser.BOF Then
+                rsClienteAttivo.Open("Select * from venditeclienteattivo where tipooperazione=1 And  cassan=" & Cassan & " And sottocassan=" & 77, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+                If Not rsClienteAttivo.BOF Then
                     Conn.Execute("update venditeclienteattivo Set scontovenditac=0,fidelity='' where tipooperazione=1 and  cassan=" & Cassan & " and sottocassan=" & 77)
                 Else
                     Conn.Execute("insert into venditeclienteattivo (tipooperazione,scontovenditac,fidelity,cassan,sottocassan) values (" & 1 & ",0,''," & Cassan & ",77)")
                 End If
-                randsetbrowser.Close()
+                rsClienteAttivo.Close()
                 ' Opened with LIMIT 1 only to get an updatable recordset for AddNew.
                 rvendite.Open("select * from vendite limit 1", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
-                Dim f = .Fatturas.Where(Function(x) x.idnumber = bgk).FirstOrDefault
+                Dim f = .Fatturas.Where(Function(x) x.idnumber = idFatturaSelezionata).FirstOrDefault
                 ' An empty transport reason is set to "1" and saved before the edit starts.
                 If f.CausaleTrasporto = "" Then
                     f.CausaleTrasporto = "1"
@@ -134,7 +134,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Dim FlagAggiornafumento As Boolean = False
                 ' Stock is adjusted only when a Storico row is linked to this invoice. Otherwise
                 ' the user is warned afterwards.
-                Dim scaricoCollegato As Boolean = .Storicos.Any(Function(x) x.IdNumberFattura = bgk)
+                Dim scaricoCollegato As Boolean = .Storicos.Any(Function(x) x.IdNumberFattura = idFatturaSelezionata)
                 frm.FlagScaricoMagazzinoAvvennuto = scaricoCollegato
                 frm.iddocumentofatturedati = idnumberfattura
                 frm.ShowDialog()

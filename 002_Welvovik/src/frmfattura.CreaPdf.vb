@@ -467,9 +467,9 @@ Partial Public Class frmfattura
 
                         ' Dots are stripped before CdblX so thousands separators do not reach the
                         ' conversion.
-                        Dim cosap As Double = CdblX(Replace(grigliaiva.Item("imponibile", i).Value, ".", "")) + CdblX(Replace(grigliaiva.Item("imposta", i).Value, ".", ""))
-                        If cosap <> 0 Then
-                            xGiustprn(gr, Format(cosap, SFormato), New XFont(fontfatturaArial, Dammi(174).car, FontStyle.Regular), Brushes.Black, Dammi(174).x * FattorePointMillimeter, fine)
+                        Dim totaleIvato As Double = CdblX(Replace(grigliaiva.Item("imponibile", i).Value, ".", "")) + CdblX(Replace(grigliaiva.Item("imposta", i).Value, ".", ""))
+                        If totaleIvato <> 0 Then
+                            xGiustprn(gr, Format(totaleIvato, SFormato), New XFont(fontfatturaArial, Dammi(174).car, FontStyle.Regular), Brushes.Black, Dammi(174).x * FattorePointMillimeter, fine)
                         End If
                     End If
                     ' Row spacing in the VAT box follows the font of column 171.

@@ -54,14 +54,14 @@ Partial Public Class frmfattura
 
         'disegno linee se presenti
 
-        Dim playnrighe As String()
+        Dim righeModello As String()
 
 
         ' The layout file is read once, and both passes use it. Fields are separated by ";" and
         ' field 0 is the record code.
-        playnrighe = File.ReadAllLines(nomeMod)
+        righeModello = File.ReadAllLines(nomeMod)
 
-        For Each objRow In playnrighe
+        For Each objRow In righeModello
             If Trim(objRow) <> "" Then
                 riga = Split(objRow, ";")
                 'linea orizzontale
@@ -198,7 +198,7 @@ Partial Public Class frmfattura
 
         ' Second pass over the same lines: texts are drawn only after every line, box and logo, so
         ' they land on top of filled rectangles.
-        For Each objRow In playnrighe
+        For Each objRow In righeModello
 
 
             riga = Split(objRow, ";")

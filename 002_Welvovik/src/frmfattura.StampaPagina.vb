@@ -723,10 +723,10 @@ Partial Public Class frmfattura
                             ' Dots are removed from the grid text before conversion. With
                             ' comma decimals, "1.234,56" becomes "1234,56". A zero total is
                             ' not printed.
-                            Dim DaLegge As Double = CdblX(Replace(grigliaiva("imponibile", i).Value, ".", "")) + CdblX(Replace(grigliaiva("imposta", i).Value, ".", ""))
-                            If DaLegge <> 0 Then
+                            Dim totaleIvato As Double = CdblX(Replace(grigliaiva("imponibile", i).Value, ".", "")) + CdblX(Replace(grigliaiva("imposta", i).Value, ".", ""))
+                            If totaleIvato <> 0 Then
 
-                                Giustprn(e, Format(DaLegge, SFormato), New Font(fontfatturaArial, Dammi(174).car, FontStyle.Regular), Brushes.Black, Dammi(174).x * FattorePointMillimeter, ypos)
+                                Giustprn(e, Format(totaleIvato, SFormato), New Font(fontfatturaArial, Dammi(174).car, FontStyle.Regular), Brushes.Black, Dammi(174).x * FattorePointMillimeter, ypos)
                             End If
 
                         End If

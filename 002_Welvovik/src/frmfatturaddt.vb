@@ -659,11 +659,11 @@ Public Class frmfatturaddt
                 s.venditaDaGestires = Funzioni.CreateDeepCopy(Of List(Of Welvovik0.Vendita))(ListCreator.getListaVenditeGestione(Context, fatturedati.Fields("Idnumber").Value)).ToList()
 
                 Dim wtipodocumento = fatturedati.Fields("tipodocumento").Value
-                Dim faticmed As Boolean = wtipodocumento = "IMMEDIATA" Or wtipodocumento = "BOLLETTA" Or wtipodocumento = "PRO-FORMA"
+                Dim faimmediata As Boolean = wtipodocumento = "IMMEDIATA" Or wtipodocumento = "BOLLETTA" Or wtipodocumento = "PRO-FORMA"
                 Dim fadifferita As Boolean = wtipodocumento = "DIFFERITA"
                 Dim faddt As Boolean = wtipodocumento = "DDT"
 
-                If faticmed Then
+                If faimmediata Then
 
                     s.FlagMemorizzaDocumenti = True
                     s.FlagMemorizzaPartitario = True

@@ -286,7 +286,7 @@ Public Class FatturaElettronicaUtility
             Dim descrizio As String() = {"Spese di trasporto", "Spese d'imballo", "Spese accessorie"}
             For i = 0 To campospeseaccess.Length - 1
                 If rsdatiFatt.Fields(campospeseaccess(i)).Value <> 0 Then
-                    Dim addd As New FatturaElettronicaXML.FatturaDett
+                    Dim rigaSpesa As New FatturaElettronicaXML.FatturaDett
                     ProssimoProgressivoRiga = ProssimoProgressivoRiga + 1
                     Dim qta As Decimal = 1
                     Dim tot As Double = rsdatiFatt.Fields(campospeseaccess(i)).Value
@@ -299,14 +299,14 @@ Public Class FatturaElettronicaUtility
                     ' The format rounds to six decimals. Under a comma-decimal culture the comma
                     ' is turned into a dot before CDblX reads the value back.
                     tot = CDblX(Format(tot, strformat0Decimali).Replace(",", "."))
-                    addd.TipoCessionePrestazione = "AC"
-                    addd.Descrizione = descrizio(i)
-                    addd.Prezzo = tot
+                    rigaSpesa.TipoCessionePrestazione = "AC"
+                    rigaSpesa.Descrizione = descrizio(i)
+                    rigaSpesa.Prezzo = tot
                     ' The expense line's VAT comes from the invoice's aliquotaivamax field, which
                     ' is a different source from adm used for the conversion above.
-                    Dim aliquotaivamaxddd As Single = rsdatiFatt.Fields("aliquotaivamax").Value
-                    addd.AliquotaIva = aliquotaivamaxddd
-                    fatturadaEmetterez.FatturaDetts.Add(addd)
+                    Dim aliquotaSpesa As Single = rsdatiFatt.Fields("aliquotaivamax").Value
+                    rigaSpesa.AliquotaIva = aliquotaSpesa
+                    fatturadaEmetterez.FatturaDetts.Add(rigaSpesa)
 
                 End If
             Next

@@ -28,7 +28,6 @@ Partial Public Class frmFatturaRichiamaRistampa
         If Parametri.Fields("Trattamentoivaadebito").Value = 0 Then scorpora = True
 
 
-        '#7609
         Dim listavariazioni As IList(Of Integer) = New List(Of Integer)
         Dim percorsoFileConfigurazione As String = ""
 
@@ -543,7 +542,6 @@ Partial Public Class frmFatturaRichiamaRistampa
                     ' Scorporo divides by 1 plus the line rate: 122 at 22% becomes 100.
                     If scorpora Then PU /= 1 + (CercaCodiceIva(Nulloto0(rsrighe.Fields("aliquota").Value)) / 100)
 
-                    '#7751
                     PU = CdblX(Format(PU, formato_pu).Replace(",", "."))
 
                     ' Discounts apply in cascade, and then the value discount is subtracted once,

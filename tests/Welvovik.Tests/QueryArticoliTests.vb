@@ -2,11 +2,11 @@ Imports System.IO
 Imports Welvovik
 
 ''' <summary>
-''' Le query del programma come le esegue EF6 su MariaDB (stubs/EntityFramework):
+''' Le query sugli articoli della lista di vendita e del carico, come le esegue EF6 su MariaDB:
 ''' confronti con NULL falsi, testi senza distinzione di maiuscole, navigazioni Overridable lette
 ''' al bisogno. Articoli G6TEST1-3, aliquota 922.
 ''' </summary>
-Public Class EntityFrameworkTests
+Public Class QueryArticoliTests
 
     Public Sub New()
         ApriArchivioDiProva()

@@ -175,7 +175,7 @@ Partial Public Class FrmParametri
 
                 Dim w As IBarcodeWriter = BarcodeWriter
 
-                Dim imgbarcode As Bitmap = w.Write(textControl.ToString)
+                Dim imgbarcode As Bitmap = w.Write(textControl)
                 Dim QrcodeImg As Bitmap = New Bitmap(imgbarcode)
                 Dim QrcodeImgPiccolo As Bitmap = New Bitmap(CInt((QrcodeImg.Width * 0.8)), CInt((QrcodeImg.Height * 0.8)))
                 Dim MyGraphics As Graphics = Graphics.FromImage(QrcodeImgPiccolo)

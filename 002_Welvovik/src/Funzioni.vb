@@ -697,7 +697,7 @@ Public Module Funzioni
                 gfx.DrawRectangle(XPens.Black, rectDatiColonne)
 
 
-                tf.DrawString(myTitolo.ToString(), XFonts, XBrushes.Black, rectColumn, sformat)
+                tf.DrawString(myTitolo, XFonts, XBrushes.Black, rectColumn, sformat)
 
                 'Setting ordinata
                 ordinata = ordinata + CInt(myWidth.Height)

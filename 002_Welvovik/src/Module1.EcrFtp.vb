@@ -225,12 +225,12 @@ Partial Friend Module Module1
 
         Dim yy As Integer
 
-        If ParametriPerPCObj.ipaddressecr.ToString.Trim = "" Then
+        If ParametriPerPCObj.ipaddressecr.Trim = "" Then
             MsgBox("Nessun indirizzo IP indicato", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
 
-        If ParametriPerPCObj.portaecr.ToString.Trim = "" Then
+        If ParametriPerPCObj.portaecr.Trim = "" Then
             MsgBox("Nessuna porta indicata", MsgBoxStyle.Exclamation)
             Exit Sub
         End If

@@ -78,7 +78,7 @@ Partial Module Module1
             End If
             If rata = 1 Then
                 DEsc = DateAdd(nesc, Nscadgio, ndata)
-                DScad = CDate(DEsc)
+                DScad = DEsc
                 If rsp.Fields("TipoScadenza1").Value = 1 Then
                     ' TipoScadenza1 = 1 moves the date to the last day of its own month: one month
                     ' on, back to day 1, then one day back. A date on the 15th ends up on the 30th

@@ -849,7 +849,7 @@ Module MyStampaModule
                 mystringFormat.Alignment = XStringAlignment.Near
                 g.DrawRectangle(Pens.Black, myRectg)
                 ' The format stays Near, which is the only alignment XTextFormatter accepts.
-                tf.DrawString(mytesto.ToString(), myFont, Brushes.Black, myRect, mystringFormat)
+                tf.DrawString(mytesto, myFont, Brushes.Black, myRect, mystringFormat)
                 y += myDimesioni.Height
                 y += rigaHeight
                 myFont = New XFont(griglia.DefaultCellStyle.Font.Name, griglia.DefaultCellStyle.Font.Size, XFontStyleEx.Regular)

@@ -355,7 +355,7 @@ Partial Module mylibreria
     Public Function RValuta(ByVal testo As Object) As String
 
         If Not IsNothing(testo) Then
-            Return testo.ToString.Replace(",", ".").ToString.Replace("'", "''")
+            Return testo.ToString.Replace(",", ".").Replace("'", "''")
         Else
             Return 0
         End If

@@ -123,7 +123,7 @@ Partial Module mylibreria
             Return "KO:ArgumentNullException : " & ArgumentNullException.ToString()
 
         Catch SocketException As SocketException
-            Return "KO:SocketException : " & SocketException.ToString().ToString()
+            Return "KO:SocketException : " & SocketException.ToString()
 
         Catch e As Exception
             Return "KO:Unexpected exception : " & e.ToString()

@@ -475,7 +475,7 @@ Partial Module mylibreria
     ''' </summary>
     Public Function Rp(ByVal testo As String) As String
         If Not IsNothing(testo) Then
-            Return testo.ToString.Replace("'", "''").Replace("\", "\\")
+            Return testo.Replace("'", "''").Replace("\", "\\")
         End If
         Return ""
     End Function

@@ -92,7 +92,7 @@ Partial Module mylibreria
                         'Stampo in orizzontale (le righe)
                         Dim mygriglia As DataGridView = Objcontrol.Controls(myvar)
                         Dim myclone As New DataGridView
-                        myclone.Columns.AddRange(DirectCast(mygriglia.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) DirectCast(c.Clone(), DataGridViewColumn)).ToArray(), DataGridViewColumn()))
+                        myclone.Columns.AddRange(mygriglia.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) DirectCast(c.Clone(), DataGridViewColumn)).ToArray())
 
                         For Each row As DataGridViewRow In mygriglia.Rows
                             If Not row.IsNewRow Then
@@ -193,7 +193,7 @@ Partial Module mylibreria
                                 If Not IsNothing(myfind2) Then
 
                                     Dim nuovo_valore As String
-                                    nuovo_valore = Objcontrol.Controls(myvar).Text.ToString.Replace(vbCr, "")
+                                    nuovo_valore = Objcontrol.Controls(myvar).Text.Replace(vbCr, "")
 
                                     Dim ListameStringhe As New List(Of String)
                                     ' Empty text still gets one empty piece, so the placeholder is

@@ -198,7 +198,7 @@ Partial Module mylibreria
                     ' untouched.
                     lookupString = "<<" & xk & ">>"
 
-                    replacewithString = xControls.Controls(xk).Text.ToString.Replace(vbCrLf, vbLf)
+                    replacewithString = xControls.Controls(xk).Text.Replace(vbCrLf, vbLf)
 
                     WordApp.Selection.Find.ClearFormatting()
                     WordApp.Selection.Find.Replacement.ClearFormatting()

@@ -114,12 +114,12 @@ Partial Module Module1
         For Each Campo As ADODB.Field In vendite.Fields
             If Not Campo.Properties("IsAutoIncrement").Value Then
                 ' 202 is ADO's wide variable-length string type.
-                If Campo.Type = 202 Then
+                If Campo.Type = ADODB.DataTypeEnum.adVarWChar Then
                     Campo.Value = ""
                 End If
                 ' Types 2 to 6 are ADO's small integer, integer, single, double and currency
                 ' types, and 131 is numeric.
-                If Campo.Type <= 6 Or Campo.Type = 131 Then
+                If Campo.Type <= 6 Or Campo.Type = ADODB.DataTypeEnum.adNumeric Then
                     Campo.Value = 0
                 End If
             End If
@@ -161,16 +161,16 @@ Partial Module Module1
 
                 ' 135 is ADO's timestamp type. Text that is not a date is stored as a database
                 ' null.
-                If Campo.Type = ADODB.DataTypeEnum.adDate Or Campo.Type = 135 Then
+                If Campo.Type = ADODB.DataTypeEnum.adDate Or Campo.Type = ADODB.DataTypeEnum.adDBTimeStamp Then
                     If IsDate(x.Text) Then
                         Campo.Value = x.Text
                     Else
                         Campo.Value = System.DBNull.Value
                     End If
 
-                ElseIf Campo.Type = 131 Or Campo.Type = ADODB.DataTypeEnum.adCurrency Or Campo.Type = ADODB.DataTypeEnum.adDouble Or Campo.Type = ADODB.DataTypeEnum.adSingle Or Campo.Type = ADODB.DataTypeEnum.adInteger Or Campo.Type = ADODB.DataTypeEnum.adSmallInt Then
+                ElseIf Campo.Type = ADODB.DataTypeEnum.adNumeric Or Campo.Type = ADODB.DataTypeEnum.adCurrency Or Campo.Type = ADODB.DataTypeEnum.adDouble Or Campo.Type = ADODB.DataTypeEnum.adSingle Or Campo.Type = ADODB.DataTypeEnum.adInteger Or Campo.Type = ADODB.DataTypeEnum.adSmallInt Then
                     Campo.Value = CdblX(x.Text)
-                ElseIf Campo.Type = 11 Or Campo.Type = 16 Then 'bit
+                ElseIf Campo.Type = ADODB.DataTypeEnum.adBoolean Or Campo.Type = ADODB.DataTypeEnum.adTinyInt Then 'bit
                     If TypeOf x Is RadioButton Then
                         Dim myradio As RadioButton = x
                         Campo.Value = myradio.Checked

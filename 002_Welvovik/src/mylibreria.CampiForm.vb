@@ -172,13 +172,13 @@ Partial Module mylibreria
                 If Not f.Properties.Item("IsAutoIncrement").Value And insiemecontrolli.Controls.Contains(nomecampo) Then
                     Dim ctrl = insiemecontrolli.Controls(nomecampo)
                     c = ctrl
-                    If f.Type = DataTypeEnum.adDate Or f.Type = 133 Or f.Type = 135 Then
+                    If f.Type = DataTypeEnum.adDate Or f.Type = DataTypeEnum.adDBDate Or f.Type = DataTypeEnum.adDBTimeStamp Then
                         If IsDate(pdata(c.Text)) Then
                             f.Value = pdata(c.Text)
                         Else
                             f.Value = DBNull.Value
                         End If
-                    ElseIf f.Type = 131 Or f.Type = DataTypeEnum.adCurrency Or f.Type = DataTypeEnum.adDouble Or f.Type = DataTypeEnum.adSingle Or f.Type = DataTypeEnum.adInteger Or f.Type = DataTypeEnum.adSmallInt Then
+                    ElseIf f.Type = DataTypeEnum.adNumeric Or f.Type = DataTypeEnum.adCurrency Or f.Type = DataTypeEnum.adDouble Or f.Type = DataTypeEnum.adSingle Or f.Type = DataTypeEnum.adInteger Or f.Type = DataTypeEnum.adSmallInt Then
                         f.Value = CdblX(c.Text)
                     ElseIf (f.Type = DataTypeEnum.adTinyInt Or f.Type = DataTypeEnum.adUnsignedTinyInt Or f.Type = DataTypeEnum.adBoolean) And (TypeOf c Is RadioButton Or TypeOf c Is CheckBox) Then
                         If TypeOf c Is RadioButton Then
@@ -290,7 +290,7 @@ Partial Module mylibreria
                 If Not f.Properties.Item("IsAutoIncrement").Value And insiemecontrolli.Controls.Contains(nomecampo) Then
                     Dim ctrl = insiemecontrolli.Controls(nomecampo)
                     c = ctrl
-                    If f.Type = 133 Or f.Type = 135 Then
+                    If f.Type = DataTypeEnum.adDBDate Or f.Type = DataTypeEnum.adDBTimeStamp Then
                         If IsDate(pdata(c.Text)) Then strSQL += "," & f.Name & "='" & DataToMySql(pdata(c.Text)) & "'" Else strSQL += "," & f.Name & "=null"
                     ElseIf TypeOf c Is RadioButton Or TypeOf c Is CheckBox Then
                         If TypeOf c Is RadioButton Then
@@ -300,7 +300,7 @@ Partial Module mylibreria
                             Dim miocheck As CheckBox = c
                             strSQL += "," & f.Name & "=" & IIf(miocheck.Checked, 1, 0)
                         End If
-                    ElseIf f.Type = 131 Or f.Type = DataTypeEnum.adCurrency Or f.Type = DataTypeEnum.adDouble Or f.Type = DataTypeEnum.adSingle Or f.Type = DataTypeEnum.adInteger Or f.Type = DataTypeEnum.adSmallInt Then
+                    ElseIf f.Type = DataTypeEnum.adNumeric Or f.Type = DataTypeEnum.adCurrency Or f.Type = DataTypeEnum.adDouble Or f.Type = DataTypeEnum.adSingle Or f.Type = DataTypeEnum.adInteger Or f.Type = DataTypeEnum.adSmallInt Then
                         Dim valore As String = RValuta(CdblX(c.Text))
                         strSQL += "," & f.Name & "=" & valore
                     Else
@@ -382,9 +382,9 @@ Partial Module mylibreria
             End If
             For Each F As ADODB.Field In .Fields
                 If Not F.Properties.Item("IsAutoIncrement").Value And F.Name.ToUpper <> NomeCampoChiave.ToUpper Then
-                    If F.Type = 133 Or F.Type = 135 Then
+                    If F.Type = DataTypeEnum.adDBDate Or F.Type = DataTypeEnum.adDBTimeStamp Then
                         strSQL += "," & F.Name & "=null"
-                    ElseIf F.Type = 131 Or F.Type = DataTypeEnum.adCurrency Or F.Type = DataTypeEnum.adDouble Or F.Type = DataTypeEnum.adSingle Or F.Type = DataTypeEnum.adInteger Or F.Type = DataTypeEnum.adSmallInt Then
+                    ElseIf F.Type = DataTypeEnum.adNumeric Or F.Type = DataTypeEnum.adCurrency Or F.Type = DataTypeEnum.adDouble Or F.Type = DataTypeEnum.adSingle Or F.Type = DataTypeEnum.adInteger Or F.Type = DataTypeEnum.adSmallInt Then
                         strSQL += "," & F.Name & "=0"
                     Else
                         If F.Type = DataTypeEnum.adTinyInt Or F.Type = DataTypeEnum.adUnsignedTinyInt Or F.Type = DataTypeEnum.adBoolean Then

@@ -477,13 +477,13 @@ Partial Module mylibreria
 
                 If Not Myfield.Properties("IsAutoIncrement").Value Then
                     If EsisteCampo(Aa_recordset.Fields, Myfield.Name) Then
-                        If Myfield.Type = DataTypeEnum.adDate Or Myfield.Type = 133 Or Myfield.Type = 135 Then
+                        If Myfield.Type = DataTypeEnum.adDate Or Myfield.Type = DataTypeEnum.adDBDate Or Myfield.Type = DataTypeEnum.adDBTimeStamp Then
                             If IsDate(Day_Recordset.Fields(Myfield.Name).Value) Then
                                 valore = valore & "," & campo & Myfield.Name & valoretemp & "='" & DataToMySql(Day_Recordset.Fields(Myfield.Name).Value) & "'"
                             Else
                                 valore = valore & "," & campo & Myfield.Name & valoretemp & "=null"
                             End If
-                        ElseIf Myfield.Type = 128 Or Myfield.Type = 131 Or Myfield.Type = DataTypeEnum.adCurrency Or Myfield.Type = DataTypeEnum.adDouble Or Myfield.Type = DataTypeEnum.adSingle Or Myfield.Type = DataTypeEnum.adInteger Or Myfield.Type = DataTypeEnum.adSmallInt Then
+                        ElseIf Myfield.Type = DataTypeEnum.adBinary Or Myfield.Type = DataTypeEnum.adNumeric Or Myfield.Type = DataTypeEnum.adCurrency Or Myfield.Type = DataTypeEnum.adDouble Or Myfield.Type = DataTypeEnum.adSingle Or Myfield.Type = DataTypeEnum.adInteger Or Myfield.Type = DataTypeEnum.adSmallInt Then
                             valore = valore & "," & campo & Myfield.Name & valoretemp & "=" & RValuta(CdblX(Day_Recordset.Fields.Item(Myfield.Name).Value.ToString))
                         ElseIf Myfield.Type = DataTypeEnum.adTinyInt Or Myfield.Type = DataTypeEnum.adBoolean Then
                             valore = valore & "," & campo & Myfield.Name & valoretemp & "=" & IIf(Not IsDBNull(Day_Recordset.Fields(Myfield.Name).Value), Day_Recordset.Fields(Myfield.Name).Value, False)

@@ -127,11 +127,11 @@ Partial Module mylibreria
             Indice += 1
             griglia.Rows.Add()
             For Each campo In rst.Fields
-                If campo.Type = 133 Or campo.Type = 135 Then
+                If campo.Type = DataTypeEnum.adDBDate Or campo.Type = DataTypeEnum.adDBTimeStamp Then
                     If IsDate(campo.Value) Then
                         griglia.Item(campo.Name, Indice).Value = Format(campo.Value, "d")
                     End If
-                ElseIf campo.Type = 131 Then
+                ElseIf campo.Type = DataTypeEnum.adNumeric Then
                     griglia.Item(campo.Name, Indice).Value = Format(Nulloto0(campo.Value), SFormato)
                 Else
                     griglia.Item(campo.Name, Indice).Value = campo.Value
@@ -159,11 +159,11 @@ Partial Module mylibreria
 
             For Each campo In rst.Fields
                 If EsisteColonnaGriglia(griglia, campo.Name) Then
-                    If campo.Type = 133 Or campo.Type = 135 Then
+                    If campo.Type = DataTypeEnum.adDBDate Or campo.Type = DataTypeEnum.adDBTimeStamp Then
                         If IsDate(campo.Value) Then
                             griglia.Item(campo.Name, Indice).Value = Format(campo.Value, "d")
                         End If
-                    ElseIf campo.Type = 6 Then
+                    ElseIf campo.Type = DataTypeEnum.adCurrency Then
                         griglia.Item(campo.Name, Indice).Value = Format(campo.Value, SFormato)
                     Else
                         griglia.Item(campo.Name, Indice).Value = campo.Value

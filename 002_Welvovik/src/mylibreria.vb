@@ -144,13 +144,13 @@ Partial Module mylibreria
                             ' ADO types 16 and 11 (tinyint, boolean) map to True for any nonzero
                             ' value. 131 and 6 go to Decimal, 5 goes through CdblX to Decimal, and
                             ' 4 goes to Single.
-                            If (field.Type = 16) Or (field.Type = 16) Or (field.Type = 11) Then
+                            If (field.Type = DataTypeEnum.adTinyInt) Or (field.Type = DataTypeEnum.adTinyInt) Or (field.Type = DataTypeEnum.adBoolean) Then
                                 tc(newObject, proprieta) = rst.Fields(i).Value <> 0
-                            ElseIf (field.Type = 131) Or (field.Type = 131) Or (field.Type = 6) Then '6adCurrency adNumeric
+                            ElseIf (field.Type = DataTypeEnum.adNumeric) Or (field.Type = DataTypeEnum.adNumeric) Or (field.Type = DataTypeEnum.adCurrency) Then
                                 tc(newObject, proprieta) = CDec(rst.Fields(i).Value)
-                            ElseIf (field.Type = 5) Then '5adDouble
+                            ElseIf (field.Type = DataTypeEnum.adDouble) Then
                                 tc(newObject, proprieta) = Convert.ToDecimal(CdblX(rst.Fields(i).Value))
-                            ElseIf field.Type = 4 Then '4adSingle
+                            ElseIf field.Type = DataTypeEnum.adSingle Then
                                 tc(newObject, proprieta) = CSng(rst.Fields(i).Value)
                             Else
                                 tc(newObject, proprieta) = IIf(IsNothing(rst.Fields(i).Value), Nothing, rst.Fields(i).Value)
@@ -284,11 +284,11 @@ Partial Module mylibreria
                 ' These are ADO numeric types (adNumeric, adCurrency, adDouble, adSingle,
                 ' adInteger, adSmallInt). Their nulls become 0, tinyint and boolean nulls become
                 ' false, and timestamps (135) are left null.
-                If (fldz.Type = 131) Or (fldz.Type = 6) Or (fldz.Type = 5) Or (fldz.Type = 4) Or (fldz.Type = 3) Or (fldz.Type = 2) Then '6adCurrency adNumeric'prova
+                If (fldz.Type = DataTypeEnum.adNumeric) Or (fldz.Type = DataTypeEnum.adCurrency) Or (fldz.Type = DataTypeEnum.adDouble) Or (fldz.Type = DataTypeEnum.adSingle) Or (fldz.Type = DataTypeEnum.adInteger) Or (fldz.Type = DataTypeEnum.adSmallInt) Then
                     Conn.Execute("update  `" & NomeSchemaMySql & "`.`" & nometabella & "` set `" & fldz.Name & "`=0 where `" & fldz.Name & "`  is null")
-                ElseIf (fldz.Type = 16) Or (fldz.Type = 16) Or (fldz.Type = 11) Then
+                ElseIf (fldz.Type = DataTypeEnum.adTinyInt) Or (fldz.Type = DataTypeEnum.adTinyInt) Or (fldz.Type = DataTypeEnum.adBoolean) Then
                     Conn.Execute("update  `" & NomeSchemaMySql & "`.`" & nometabella & "` set `" & fldz.Name & "`=false where `" & fldz.Name & "`  is null")
-                ElseIf fldz.Type = 135 Then
+                ElseIf fldz.Type = DataTypeEnum.adDBTimeStamp Then
                 Else
                     ' A failed update to '' on a column is ignored, and the loop goes on with the
                     ' next column.
@@ -298,7 +298,7 @@ Partial Module mylibreria
                     End Try
                 End If
             End If
-            If fldz.Type = 16 And fldz.Attributes = 24 Then
+            If fldz.Type = DataTypeEnum.adTinyInt And fldz.Attributes = 24 Then
                 Conn.Execute("ALTER TABLE `" & NomeSchemaMySql & "`.`" & nometabella & "` CHANGE COLUMN `" & fldz.Name & "` `" & fldz.Name & "` TINYINT(4) NOT NULL DEFAULT 0")
             End If
         Next

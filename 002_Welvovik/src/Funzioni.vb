@@ -246,8 +246,7 @@ Public Module Funzioni
                 myConn.Open()
                 myCommand.CommandText = myquery
                 myCommand.ExecuteNonQuery()
-                Dim idInserito As Long = myCommand.LastInsertedId
-                Return idInserito
+                Return myCommand.LastInsertedId
             End Using
         End Using
     End Function

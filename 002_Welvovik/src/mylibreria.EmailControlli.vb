@@ -223,7 +223,6 @@ Partial Module mylibreria
 
     Public Function InviaEmailoutlook2(emaildestinatario As String, oggetto As String, messaggio As String, allegato As String, Optional da As String = "") As Boolean
 
-        Dim daMandare As Boolean = False
 
         Dim attatch As String = ""
         Dim messaggiohtml As String = ""
@@ -283,8 +282,7 @@ Partial Module mylibreria
 
             oMsg.Send()
         Catch ex As SmtpException
-            daMandare = False
-            Return daMandare
+            Return False
         End Try
 
         oAttachment = Nothing
@@ -293,9 +291,7 @@ Partial Module mylibreria
         oMsg = Nothing
 
 
-        daMandare = True
-
-        Return daMandare
+        Return True
 
     End Function
 

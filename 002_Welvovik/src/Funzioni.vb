@@ -793,13 +793,13 @@ Public Module Funzioni
 
         Loop
 
-        Dim PiyDir = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\pdfmeg"
-        Dim PiyDirPdf As String = PiyDir & "\" & adessorovescio() & ".pdf"
-        If Not Directory.Exists(PiyDir) Then Directory.CreateDirectory(PiyDir)
-        If File.Exists(PiyDirPdf) Then File.Delete(PiyDirPdf) 'cancello se è già esistente
-        PdfDoc.Save(PiyDirPdf)
+        Dim cartellaPdf = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\pdfmeg"
+        Dim filePdf As String = cartellaPdf & "\" & adessorovescio() & ".pdf"
+        If Not Directory.Exists(cartellaPdf) Then Directory.CreateDirectory(cartellaPdf)
+        If File.Exists(filePdf) Then File.Delete(filePdf) 'cancello se è già esistente
+        PdfDoc.Save(filePdf)
 
-        Process.Start(PiyDirPdf)
+        Process.Start(filePdf)
     End Sub
 
     Public Function IsValidEmail(email As String) As Boolean

@@ -25,7 +25,7 @@ Partial Friend Module Module1
 
         Dim rsp As New Recordset
         Dim PorteCOMM() As String
-        Dim Della, D As TimeSpan
+        Dim Trascorso, D As TimeSpan
         Dim XX As Integer
         rsp.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         Dim ParametriPerPCObjB As New Welvovik0.ParametriPerPCB
@@ -77,10 +77,10 @@ Partial Friend Module Module1
                     If rsp.Fields("ecoecr").Value Then
                         D = My.Computer.Clock.LocalTime.TimeOfDay
                         Do
-                            Della = My.Computer.Clock.LocalTime.TimeOfDay.Subtract(D)
+                            Trascorso = My.Computer.Clock.LocalTime.TimeOfDay.Subtract(D)
                             ' Replies to each command are listened for for up to 20 seconds
                             ' after that command was written.
-                            If (Della.Minutes * 60 + Della.Seconds) >= 20 Then
+                            If (Trascorso.Minutes * 60 + Trascorso.Seconds) >= 20 Then
                                 Exit Do
                             End If
                             Thread.Sleep(20)
@@ -337,8 +337,8 @@ Partial Friend Module Module1
         Dim rpdf_in As iTextSharp.text.pdf.PdfReader = Nothing
         Dim num_pagine As Integer = 0
         Dim rdoc As iTextSharp.text.Document = Nothing
-        Dim ricwrite As iTextSharp.text.pdf.PdfWriter = Nothing
-        Dim renderweb As iTextSharp.text.pdf.PdfContentByte = Nothing
+        Dim rwriter As iTextSharp.text.pdf.PdfWriter = Nothing
+        Dim rcontent As iTextSharp.text.pdf.PdfContentByte = Nothing
         Dim refpage As iTextSharp.text.pdf.PdfImportedPage = Nothing
         Dim rpagerotation As Integer = 0
         Dim fsOut As FileStream = Nothing
@@ -359,11 +359,11 @@ Partial Friend Module Module1
                 ' 18-point margins have no effect on the imported templates.
                 rdoc = New iTextSharp.text.Document(rpdf_in.GetPageSizeWithRotation(1), 18, 18, 18, 18)
                 fsOut = New FileStream(outputPath, FileMode.Create)
-                ricwrite = iTextSharp.text.pdf.PdfWriter.GetInstance(rdoc, fsOut)
+                rwriter = iTextSharp.text.pdf.PdfWriter.GetInstance(rdoc, fsOut)
                 With rdoc
                     .Open()
                 End With
-                renderweb = ricwrite.DirectContent
+                rcontent = rwriter.DirectContent
 
                 Do While cont_doc < num_doc
 
@@ -375,18 +375,18 @@ Partial Friend Module Module1
                         ' applied, so landscape pages stay landscape.
                         rdoc.SetPageSize(rpdf_in.GetPageSizeWithRotation(pageNum))
                         rdoc.NewPage()
-                        refpage = ricwrite.GetImportedPage(rpdf_in, pageNum)
+                        refpage = rwriter.GetImportedPage(rpdf_in, pageNum)
                         rpagerotation = rpdf_in.GetPageRotation(pageNum)
 
                         If rpagerotation = 90 Then
                             ' Ruota di +90 gradi il contenuto della pagina
-                            renderweb.AddTemplate(refpage, 0, -1, 1, 0, 0, rpdf_in.GetPageSizeWithRotation(pageNum).Height)
+                            rcontent.AddTemplate(refpage, 0, -1, 1, 0, 0, rpdf_in.GetPageSizeWithRotation(pageNum).Height)
                         ElseIf rpagerotation = 270 Then
                             ' Ruota di -90 gradi il contenuto della pagina
-                            renderweb.AddTemplate(refpage, 0, 1, -1, 0, rpdf_in.GetPageSizeWithRotation(pageNum).Width + 60, -30) ' ('+' 60 magheggio di tentativi!!!)
+                            rcontent.AddTemplate(refpage, 0, 1, -1, 0, rpdf_in.GetPageSizeWithRotation(pageNum).Width + 60, -30) ' ('+' 60 magheggio di tentativi!!!)
                         Else
                             ' Mantieni l'orientamento originale
-                            renderweb.AddTemplate(refpage, 1, 0, 0, 1, 0, 0)
+                            rcontent.AddTemplate(refpage, 1, 0, 0, 1, 0, 0)
                         End If
 
                     Loop
@@ -395,7 +395,7 @@ Partial Friend Module Module1
                     ' The next reader is opened only when another file remains, and the outer
                     ' loop ends once cont_doc reaches num_doc.
                     If cont_doc < num_doc Then
-                        ricwrite.FreeReader(rpdf_in)
+                        rwriter.FreeReader(rpdf_in)
                         rpdf_in.Close()
                         rpdf_in = Nothing
                         nome_doc = pdfFiles(cont_doc)

@@ -389,9 +389,9 @@ Partial Module mylibreria
         mylista.Lista.Columns(0).Width = FrmListaGen.Width
         mylista.Lista.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         Dim ir As Int16 : ir = -1
-        Dim mylorem() As String = Testo.Split(vbCrLf)
+        Dim lineeTesto() As String = Testo.Split(vbCrLf)
 
-        For Each linea In mylorem
+        For Each linea In lineeTesto
 
             ir += 1
             mylista.Lista.Rows.Add()

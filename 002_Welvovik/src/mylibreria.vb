@@ -372,7 +372,7 @@ Partial Module mylibreria
         ' spessore X
         Dim unità As Single = 1
         Dim mypen As New Pen(Color.Black, unità)
-        Dim spenow As New Pen(Color.White, unità)
+        Dim penBianca As New Pen(Color.White, unità)
         '    ' eAN-13   (080330)
         ' L Codes
         Dim Lcodes As String = "0D 19 13 3D 23 31 2F 3B 37 0B"
@@ -417,11 +417,11 @@ Partial Module mylibreria
             If barre.Substring(iCnt, 1) = "1" Then
                 g.DrawLine(mypen, xpos + (iCnt * unità), 0, xpos + (iCnt * unità), pPic.Height)
             Else
-                g.DrawLine(spenow, xpos + (iCnt * unità), 0, xpos + (iCnt * unità), pPic.Height)
+                g.DrawLine(penBianca, xpos + (iCnt * unità), 0, xpos + (iCnt * unità), pPic.Height)
             End If
         Next
         mypen.Dispose()
-        spenow.Dispose()
+        penBianca.Dispose()
         Return pPic.Image
         Finally
             g.Dispose()

@@ -146,7 +146,6 @@ Partial Public Class frmmenu
         cnorig.CursorLocation = CursorLocationEnum.adUseClient
         cnorig.Open(StringaConnessioneMySql)
 
-        Dim immortare As Boolean
         Dim idc As Long
         counter = 0
         Dim inseriti As Integer
@@ -280,7 +279,6 @@ Partial Public Class frmmenu
         cnorig.CursorLocation = CursorLocationEnum.adUseClient
         cnorig.Open(StringaConnessioneMySql)
 
-        Dim immortare As Boolean
         Dim idc As Long
 
 
@@ -366,7 +364,6 @@ Partial Public Class frmmenu
         cnorig.CursorLocation = CursorLocationEnum.adUseClient
         cnorig.Open(StringaConnessioneMySql)
 
-        Dim immortare As Boolean
         Dim idc As Long
         counter = 0
         inseriti = 0

@@ -14,7 +14,6 @@ Public Class frmparametriModuli
 
     Private Sub btnsalva_Click(sender As Object, e As EventArgs) Handles btnsalva.Click
         Using _dbWelvovik0 = New Welvovik0.DBWelvovik
-            Dim scommessaId As String = ""
             Try
                 ' Close runs only after a successful write, so on error the form stays open with
                 ' the edits kept.

@@ -92,14 +92,14 @@ Public Class ClassiVarie
                 Select g
                 ).SelectMany(Function(g) g).OrderBy(Function(x) x.CodiceBarre).ThenByDescending(Function(x) x.IdArticolo).ToList()
 
-            Dim azz As String = ""
+            Dim codicePrecedente As String = ""
             ' Keeps the first row of each barcode and removes the rest. For code "X" on articles
             ' 7, 5 and 5, the row of 7 stays and both rows of 5 go.
             For Each item In Giaclist
-                If azz = item.CodiceBarre Then
+                If codicePrecedente = item.CodiceBarre Then
                     DB.ArticoloBarres.Remove(item)
                 Else
-                    azz = item.CodiceBarre
+                    codicePrecedente = item.CodiceBarre
                 End If
             Next
             DB.SaveChanges()
@@ -254,9 +254,9 @@ Public Class ClassiVarie
         Dim g As List(Of Tuple(Of String, Decimal)) = Lfull.GroupBy(Function(d) (d.Codice)).Select(Function(grp) Tuple.Create(grp.Key, grp.Sum(Function(d) d.Quantità))).ToList
         Dim Lm As IQueryable(Of Welvovik0.Magazz) = DB.Magazzs
         Lm = Lm.Include(Function(x) x.CodiceIva0).OrderBy(Function(x) x.Descrizione)
-        Dim LGIF As List(Of Welvovik0.Magazz) = Lm.ToList()
+        Dim listaMagazz As List(Of Welvovik0.Magazz) = Lm.ToList()
         Dim LRet As New List(Of GiacenzeRealeImpegnata)
-        For Each Mag In LGIF
+        For Each Mag In listaMagazz
             Dim ImpegZ As Decimal = 0D
             Dim q = g.Where(Function(x) x.Item1 = Mag.Codice).FirstOrDefault()
             ' Articles on no open order keep Impegnato at 0.

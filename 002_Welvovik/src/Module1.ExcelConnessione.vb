@@ -123,13 +123,13 @@ Partial Module Module1
     Public Function PrimoCodiceaBarredisponibile() As String
         Dim CIFRA As Integer
         Dim TESTO As String
-        Dim CONTarghee As Integer
+        Dim contaCifre As Integer
         Dim TESTOTROvato As String
         Dim tmpcodicebarre As String
         Randomize()
         While True
             TESTO = ""
-            For CONTarghee = 1 To 12
+            For contaCifre = 1 To 12
                 ' Int(Rnd() * 10) gives a digit from 0 to 9.
                 CIFRA = CInt(Int(Rnd() * 10))
                 TESTO = TESTO & CIFRA

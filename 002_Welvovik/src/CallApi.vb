@@ -24,8 +24,6 @@ Public Class CallApi
     ''' so the body is the JSON text null.
     ''' </summary>
     Public Function GetJson() As String
-        Dim ds As String = ""
-
         Using wb As New WebClient()
 
             Dim data As New Collections.Specialized.NameValueCollection()
@@ -39,9 +37,7 @@ Public Class CallApi
             ' UploadValues sends the fields form-urlencoded. An error status throws WebException,
             ' so the function never returns a partial reply.
             Dim response2 As Byte() = wb.UploadValues("http://www.service.example/service/" & servizio, "POST", data)
-            ds = Text.Encoding.UTF8.GetString(response2)
-
-            Return ds
+            Return Text.Encoding.UTF8.GetString(response2)
 
         End Using
 
@@ -62,16 +58,11 @@ Public Class CallApi
         mail.Headers.Add("Message-Id", String.Format("<{0}@{1}>", Guid.NewGuid.ToString(), parametriMail.ServerUscita))
 
 
-        Dim Oggetto As String = parametriMail.Oggetto
-        Dim Messaggio As String = parametriMail.Messaggio
-
-
-        mail.Subject = Oggetto
-        mail.Body = Messaggio
+        mail.Subject = parametriMail.Oggetto
+        mail.Body = parametriMail.Messaggio
         mail.IsBodyHtml = True
 
-        Dim nomeAllegato = parametriMail.Allegato
-        Dim fileAccess As String = Path.GetFullPath(nomeAllegato)
+        Dim fileAccess As String = Path.GetFullPath(parametriMail.Allegato)
 
         mail.Attachments.Add(New System.Net.Mail.Attachment(fileAccess))
 

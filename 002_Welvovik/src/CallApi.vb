@@ -62,9 +62,9 @@ Public Class CallApi
         mail.Body = parametriMail.Messaggio
         mail.IsBodyHtml = True
 
-        Dim fileAccess As String = Path.GetFullPath(parametriMail.Allegato)
+        Dim percorsoAllegato As String = Path.GetFullPath(parametriMail.Allegato)
 
-        mail.Attachments.Add(New System.Net.Mail.Attachment(fileAccess))
+        mail.Attachments.Add(New System.Net.Mail.Attachment(percorsoAllegato))
 
         Dim smtp As New System.Net.Mail.SmtpClient()
         smtp.UseDefaultCredentials = False

@@ -819,13 +819,12 @@ Public Module Funzioni
 
             Dim impostazioniStampante As New System.Drawing.Printing.PrinterSettings() With {.PrinterName = printer, .Copies = copies}
 
-            Dim printerPaperSize = impostazioniStampante
-            Dim pd As New System.Drawing.Printing.PageSettings(printerPaperSize) With {
+            Dim pd As New System.Drawing.Printing.PageSettings(impostazioniStampante) With {
                 .Margins = New System.Drawing.Printing.Margins(0, 0, 0, 0)
             }
 
             ' set the page size for the printer settings
-            For Each ps As System.Drawing.Printing.PaperSize In printerPaperSize.PaperSizes
+            For Each ps As System.Drawing.Printing.PaperSize In impostazioniStampante.PaperSizes
                 If ps.PaperName = paperName Then
                     pd.PaperSize = ps
                     Exit For

@@ -153,14 +153,12 @@ GestioneErrori:
 
         On Error GoTo GestioneErrori
 
-        Dim stringaPulita As String = StringaConnessioneParam
-
 
         ' Creazione di una lista per memorizzare le coppie chiave-valore
         Dim coppie As New List(Of KeyValuePair(Of String, String))()
 
         ' Divisione della stringa in coppie chiave-valore
-        Dim paia As String() = stringaPulita.Split(";"c)
+        Dim paia As String() = StringaConnessioneParam.Split(";"c)
 
         ' Analisi delle coppie chiave-valore e memorizzazione nella lista
         For Each coppia As String In paia

@@ -119,7 +119,7 @@ Partial Public Class FrmContRegistrazione
         node = doc.DocumentElement.SelectNodes(condizione)
         DataDoc = ValoreElementoNodoXml(node.Item(0), "Data")
         ' The XML date is shown as a short date in the current culture.
-        Datadocumento.Text = CDate(DataDoc).ToShortDateString.ToString
+        Datadocumento.Text = CDate(DataDoc).ToShortDateString
         NumeroDoc = ValoreElementoNodoXml(node.Item(0), "Numero")
         Me.NumeroDocumento.Text = NumeroDoc
         Dim TipoDocumento = ValoreElementoNodoXml(node.Item(0), "TipoDocumento")

@@ -72,7 +72,7 @@ Public Class FrmContabilita
         cnt = 1
         For Each ctl In Container.Controls
             If TypeOf ctl Is TextBox Or TypeOf ctl Is TestoG Then
-                With CType(ctl, Control)
+                With ctl
                     .Text = ""
                 End With
             End If

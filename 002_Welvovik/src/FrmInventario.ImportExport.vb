@@ -179,7 +179,7 @@ Partial Public Class FrmInventario
         Do Until rs.EOF
             Dim id = IdDaCodice(cn1, NullotoVuoto(rs!codice))
             Dim altro As Object = If(id = 0, Nothing, PrimoCampoPrimoRecord("select prezzo1 from magazz where id=" & id, cn1))
-            If altro Is Nothing OrElse CDec(Nulloto0(altro)) <> CDec(Nulloto0(rs!prezzo1)) Then
+            If altro Is Nothing OrElse Nulloto0(altro) <> Nulloto0(rs!prezzo1) Then
                 ff.griglia.Rows.Add(rs!codice, rs!descrizione, Format(Nulloto0(rs!prezzo1), SFormatop), If(altro Is Nothing, "mancante", Format(Nulloto0(altro), SFormatop)))
             End If
             rs.MoveNext()

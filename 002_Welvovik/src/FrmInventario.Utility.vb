@@ -15,8 +15,8 @@ Partial Public Class FrmInventario
         Dim rs As New ADODB.Recordset
         rs.Open("select magazz.id,magazz.costo,magazz.prezzo1,magazz.codiceiva from magazz where " & Creawhere(), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
-            Dim prezzo As Decimal = CDec(Nulloto0(rs.Fields("prezzo1").Value))
-            If PartendoDalCosto.Checked Then prezzo = CDec(Nulloto0(rs.Fields("costo").Value)) * (1 + CercaCodiceIva(Nulloto0(rs.Fields("codiceiva").Value)) / 100)
+            Dim prezzo As Decimal = Nulloto0(rs.Fields("prezzo1").Value)
+            If PartendoDalCosto.Checked Then prezzo = Nulloto0(rs.Fields("costo").Value) * (1 + CercaCodiceIva(Nulloto0(rs.Fields("codiceiva").Value)) / 100)
             prezzo = prezzo * (1 + CDec(CdblX(Percentuale.Text)) / 100)
             If CdblX(arrotondaa.Text) > 0 Then prezzo = Math.Round(prezzo / CDec(CdblX(arrotondaa.Text))) * CDec(CdblX(arrotondaa.Text))
             Dim cmd As New ADODB.Command
@@ -60,9 +60,9 @@ Partial Public Class FrmInventario
         Dim n As Integer = 0
         rs.Open("select magazz.id,esistenza1+esistenza2+esistenza3 as esistenza,scortaminima,scortamassima from magazz where " & Creawhere() & " and esistenza1+esistenza2+esistenza3<scortaminima and scortaminima>0", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do Until rs.EOF
-            Dim scorta As Decimal = CDec(Nulloto0(rs.Fields("scortamassima").Value))
-            If scorta <= 0 Then scorta = CDec(Nulloto0(rs.Fields("scortaminima").Value))
-            If InserisciinDaOrdinare(rs.Fields("id").Value, scorta - CDec(Nulloto0(rs.Fields("esistenza").Value))).Item1 Then n += 1
+            Dim scorta As Decimal = Nulloto0(rs.Fields("scortamassima").Value)
+            If scorta <= 0 Then scorta = Nulloto0(rs.Fields("scortaminima").Value)
+            If InserisciinDaOrdinare(rs.Fields("id").Value, scorta - Nulloto0(rs.Fields("esistenza").Value)).Item1 Then n += 1
             rs.MoveNext()
         Loop
         rs.Close()
@@ -319,7 +319,7 @@ Partial Public Class FrmInventario
             cmd.CommandText = "select id,codice,descrizione,prezzo1 from magazz where codice=? limit 1"
             cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, campi(0).Trim.Length), campi(0).Trim))
             Dim rs As ADODB.Recordset = cmd.Execute()
-            If Not rs.EOF AndAlso CDec(Nulloto0(rs.Fields("prezzo1").Value)) <> CDec(CdblX(campi(1))) Then
+            If Not rs.EOF AndAlso Nulloto0(rs.Fields("prezzo1").Value) <> CDec(CdblX(campi(1))) Then
                 ff.griglia.Rows.Add(rs.Fields("id").Value, rs.Fields("codice").Value, rs.Fields("descrizione").Value, Format(rs.Fields("prezzo1").Value, SFormatop), Format(CdblX(campi(1)), SFormatop))
             End If
             rs.Close()

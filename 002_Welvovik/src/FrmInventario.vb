@@ -375,7 +375,7 @@ Partial Public Class FrmInventario
                         rs5.Close()
                     End If
                     Dim costo1 As Decimal
-                    costo1 = CDec(mylibreria.Nulloto0(rs1.Fields("costo").Value))
+                    costo1 = mylibreria.Nulloto0(rs1.Fields("costo").Value)
                     If chk_minore0.Checked = False And quantita < 0 Then GoTo fineciclo
                     If chk_uguale0.Checked = False And quantita = 0 Then GoTo fineciclo
                     If chk_maggiore0.Checked = False And quantita > 0 Then GoTo fineciclo
@@ -396,18 +396,18 @@ Partial Public Class FrmInventario
                             Dim datacosto As String = DateValue(Data.Text).ToString("dd'/'MM'/'yyyy", System.Globalization.CultureInfo.InvariantCulture)
                             rs2.Open("select costou from storico where idarticolo=" & rs1.Fields("ID").Value & " and tipomov=2 and data<=str_to_date('" & datacosto & "','%d/%m/%Y') order by data desc", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                             If rs2.BOF = False Then
-                                costo1 = CDec(mylibreria.Nulloto0(rs2.Fields("CostoU").Value))
+                                costo1 = mylibreria.Nulloto0(rs2.Fields("CostoU").Value)
                             Else
-                                costo1 = CDec(mylibreria.Nulloto0(rs1.Fields("Costo").Value))
+                                costo1 = mylibreria.Nulloto0(rs1.Fields("Costo").Value)
                             End If
                             rs2.Close()
                         Else
-                            costo1 = CDec(mylibreria.Nulloto0(rs1.Fields("Costo").Value))
+                            costo1 = mylibreria.Nulloto0(rs1.Fields("Costo").Value)
                         End If
 
                     End If
                     If rb_costoanagrafica.Checked = True Then
-                        costo1 = CDec(mylibreria.Nulloto0(rs1.Fields("Costo").Value))
+                        costo1 = mylibreria.Nulloto0(rs1.Fields("Costo").Value)
                     End If
                     If k = vbNo And contatore > 2000 Then
                         Me.Cursor = Cursors.Default

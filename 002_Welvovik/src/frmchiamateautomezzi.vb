@@ -22,7 +22,7 @@ Public Class frmchiamateautomezzi
             ' Only text fields are cleared, and container controls are searched recursively.
             If TypeOf x Is TextBox Or TypeOf x Is TestoG Then
                 Dim txt As Control
-                txt = CType(x, Control)
+                txt = x
                 txt.Text = ""
             End If
             If x.HasChildren Then
@@ -154,7 +154,7 @@ Public Class frmchiamateautomezzi
                     F2 = UCase(myc.Name)
                     If F1 = F2 Then
                         Dim ctrltxt As Control
-                        ctrltxt = CType(myc, Control)
+                        ctrltxt = myc
 
                         If myf.Type = 1 Then
                             ctrltxt.Text = IIf(NullotoVuoto(myf.Value), 1, 0)

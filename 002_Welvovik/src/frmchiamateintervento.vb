@@ -446,7 +446,7 @@ Public Class frmchiamateintervento
             rs1.Fields("idchiamateinterventi").Value = idriferimento
 
             rs1.Fields("idarticolo").Value = idarticolo.Text
-            rs1.Fields("codice").Value = CStr(codice.Text)
+            rs1.Fields("codice").Value = codice.Text
             ' Unit of measure and VAT code are copied from the article each time the line is
             ' saved.
             rs1.Fields("um").Value = (rs.Fields("um1").Value)

@@ -158,7 +158,7 @@ Public Class frmcontcausali
 
         For Each c In Container.Controls
             If TypeOf c Is TextBox Or TypeOf c Is TestoG Then
-                d = CType(c, Control)
+                d = c
                 d.Text = ""
 
             End If

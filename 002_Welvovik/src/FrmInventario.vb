@@ -125,14 +125,14 @@ Partial Public Class FrmInventario
                 Dim mylista = qa.ToList()
 
                 If Me.RiepilogoPerCategoria.Checked = True Then
-                    Dim potolist = mylista.GroupBy(Function(x) x.Categoria).Select(Function(x) New With {.Primo = x.Key, .Secondo = x.Sum(Function(y) (y.Esistenza1 + y.Esistenza2 + y.Esistenza3) * y.Prezzo1)}).
+                    Dim importipercategoria = mylista.GroupBy(Function(x) x.Categoria).Select(Function(x) New With {.Primo = x.Key, .Secondo = x.Sum(Function(y) (y.Esistenza1 + y.Esistenza2 + y.Esistenza3) * y.Prezzo1)}).
                                 Where(Function(x) x.Secondo > 0).OrderBy(Function(x) x.Primo).ToList()
-                    Dim totalesummary = potolist.Sum(Function(x) x.Secondo)
-                    Dim potolist2 = potolist.Select(Function(x) New With {.Categoria = x.Primo, .TotaleImporto = x.Secondo.GetValueOrDefault().ToString("N2")}).ToList
-                    potolist2.Add(Nothing)
-                    potolist2.Add(New With {.Categoria = "TOTALE", .TotaleImporto = totalesummary.GetValueOrDefault().ToString("N2")})
+                    Dim totalesummary = importipercategoria.Sum(Function(x) x.Secondo)
+                    Dim righeriepilogo = importipercategoria.Select(Function(x) New With {.Categoria = x.Primo, .TotaleImporto = x.Secondo.GetValueOrDefault().ToString("N2")}).ToList
+                    righeriepilogo.Add(Nothing)
+                    righeriepilogo.Add(New With {.Categoria = "TOTALE", .TotaleImporto = totalesummary.GetValueOrDefault().ToString("N2")})
 
-                    ff.griglia.DataSource = potolist2
+                    ff.griglia.DataSource = righeriepilogo
                     .Columns("TotaleImporto").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     .Columns("TotaleImporto").ValueType = GetType(Decimal)
 
@@ -150,11 +150,11 @@ Partial Public Class FrmInventario
                     art = art.Where(Function(x) dbcontext.Storicos.Where(Function(y) y.Tipomov = 2).Where(Function(y) y.IdArticolo = x.Id).Any(Function(y) y.data > ds)).ToList
                     ProgressBar1.Value = 0
                     ProgressBar1.Maximum = art.Count
-                    For Each articololecp In art.ToList()
+                    For Each voce In art.ToList()
                         ProgressBar1.Value += 1
-                        Dim dataultimaVendita = dbcontext.Storicos.Where(Function(x) x.Tipomov = 2).Where(Function(x) x.IdArticolo = articololecp.Id).GroupBy(Function(x) x.IdArticolo).Select(Function(x) x.OrderByDescending(Function(y) y.data).FirstOrDefault)
+                        Dim dataultimaVendita = dbcontext.Storicos.Where(Function(x) x.Tipomov = 2).Where(Function(x) x.IdArticolo = voce.Id).GroupBy(Function(x) x.IdArticolo).Select(Function(x) x.OrderByDescending(Function(y) y.data).FirstOrDefault)
                         Dim datastoricavenditagr = dataultimaVendita.Where(Function(x) x.data > ds).ToList
-                        If datastoricavenditagr.Any Then art.Remove(articololecp)
+                        If datastoricavenditagr.Any Then art.Remove(voce)
                     Next
                 End If
                 If IsDate(Data.Text) AndAlso DateValue(Data.Text) <> DateValue(Today.ToShortDateString) Then
@@ -164,21 +164,21 @@ Partial Public Class FrmInventario
                     Dim datariferimento = Convert.ToDateTime(Data.Text)
                     Dim magazzinoselezionato = CInt(Val(magazzino.Text))
                     For indice = art.Count - 1 To 0 Step -1
-                        Dim articololecp = art(indice)
+                        Dim voce = art(indice)
                         ProgressBar1.Value += 1
                         Dim quantitacalcolovenduto As Decimal = 0
                         Dim movimentisuccessivi = dbcontext.Storicos.
-                            Where(Function(x) x.IdArticolo = articololecp.Id).
+                            Where(Function(x) x.IdArticolo = voce.Id).
                             Where(Function(x) x.data > datariferimento).
                             Where(Function(x) magazzinoselezionato = 0 Or x.magazzino = magazzinoselezionato).
                             Where(Function(x) x.quantita <> Nothing And x.segno <> Nothing)
                         If movimentisuccessivi.Any Then quantitacalcolovenduto = movimentisuccessivi.Sum(Function(x) x.quantita * x.segno * -1)
-                        articololecp.Esistenza1 += quantitacalcolovenduto
-                        articololecp.GiacenzaStringa = Convert.ToDecimal(articololecp.Esistenza1 * articololecp.Costo).ToString("n2")
+                        voce.Esistenza1 += quantitacalcolovenduto
+                        voce.GiacenzaStringa = Convert.ToDecimal(voce.Esistenza1 * voce.Costo).ToString("n2")
 
-                        If articololecp.Esistenza1 = 0 And chk_uguale0.Checked = False Then art.RemoveAt(indice)
-                        If articololecp.Esistenza1 > 0 And chk_maggiore0.Checked = False Then art.RemoveAt(indice)
-                        If articololecp.Esistenza1 < 0 And chk_minore0.Checked = False Then art.RemoveAt(indice)
+                        If voce.Esistenza1 = 0 And chk_uguale0.Checked = False Then art.RemoveAt(indice)
+                        If voce.Esistenza1 > 0 And chk_maggiore0.Checked = False Then art.RemoveAt(indice)
+                        If voce.Esistenza1 < 0 And chk_minore0.Checked = False Then art.RemoveAt(indice)
                     Next
                 End If
 

@@ -63,8 +63,8 @@ Partial Public Class Frmpartitariogriglia
             Next
             For i = 0 To griglia.RowCount - 1
                 ' An empty first cell becomes 0 and is looked up like any other id.
-                Dim alb = CInt(If(griglia.Rows(i).Cells(0).Value, 0))
-                Dim row = db.Partitarios.Where(Function(x) x.Idnum = alb).FirstOrDefault
+                Dim idnum = CInt(If(griglia.Rows(i).Cells(0).Value, 0))
+                Dim row = db.Partitarios.Where(Function(x) x.Idnum = idnum).FirstOrDefault
                 ' Each matched row adds exactly six cells, one per header. A record that is not
                 ' found adds none, so the following rows stay aligned to their columns.
                 If row IsNot Nothing Then
@@ -112,8 +112,8 @@ Partial Public Class Frmpartitariogriglia
 
             ' Val gives 0 for an empty or non-numeric cell. The lookup then finds nothing unless a
             ' record with Idnum 0 exists.
-            Dim alc = Val(griglia.CurrentRow.Cells("idnum").Value)
-            Dim row = db.Partitarios.Where(Function(x) x.Idnum = alc).FirstOrDefault
+            Dim idnum = Val(griglia.CurrentRow.Cells("idnum").Value)
+            Dim row = db.Partitarios.Where(Function(x) x.Idnum = idnum).FirstOrDefault
             If row Is Nothing Then
                 MsgBox("Selezionare una partita", vbInformation)
                 Return
@@ -175,35 +175,35 @@ Partial Public Class Frmpartitariogriglia
 
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         Using db As New DBWelvovik
-            Dim listaalbero = New List(Of Integer)
+            Dim righeviste = New List(Of Integer)
             Dim listaidnumxinviare = New List(Of Integer)
 
             'determino quante partite mi mancano l'indirizzo email
-            Dim conteggiokirindirizzoemailmancante As Int16 = 0
+            Dim conteggioindirizzoemailmancante As Int16 = 0
             Dim cella As DataGridViewCell
             For Each cella In griglia.SelectedCells
                 ' SelectedCells holds every cell of a selected row. Row indexes are kept here so
                 ' that each invoice is counted and queued only once.
-                If Not listaalbero.Contains(cella.RowIndex) Then
-                    listaalbero.Add(cella.RowIndex)
-                    Dim alc = Val(griglia.Rows(cella.RowIndex).Cells("idnum").Value)
-                    Dim rowpartitario = db.Partitarios.Where(Function(x) x.Idnum = alc).FirstOrDefault
+                If Not righeviste.Contains(cella.RowIndex) Then
+                    righeviste.Add(cella.RowIndex)
+                    Dim idnum = Val(griglia.Rows(cella.RowIndex).Cells("idnum").Value)
+                    Dim rowpartitario = db.Partitarios.Where(Function(x) x.Idnum = idnum).FirstOrDefault
                     If rowpartitario IsNot Nothing Then
                         Dim emails = (rowpartitario.Cliente.indirizzoemail & "").Split(";")
                         ' Only the first address before ";" is checked. Rows with an invalid first
                         ' address are still queued for sending; they are only counted.
-                        If Not Funzioni.IsValidEmail(emails(0)) Then conteggiokirindirizzoemailmancante += 1
-                        listaidnumxinviare.Add(alc)
+                        If Not Funzioni.IsValidEmail(emails(0)) Then conteggioindirizzoemailmancante += 1
+                        listaidnumxinviare.Add(idnum)
                     End If
                 End If
             Next
 
             ' The prompt shows queued invoices / invoices whose first address failed the check.
-            If MsgBox("Inviare " & listaidnumxinviare.Count & "/" & conteggiokirindirizzoemailmancante & " copie di Fatture elettroniche via email?", vbQuestion + vbYesNo) = vbNo Then Return
+            If MsgBox("Inviare " & listaidnumxinviare.Count & "/" & conteggioindirizzoemailmancante & " copie di Fatture elettroniche via email?", vbQuestion + vbYesNo) = vbNo Then Return
 
             Dim cc As Int16 = 0
-            For Each alf In listaidnumxinviare
-                Dim row = db.Partitarios.Where(Function(x) x.Idnum = alf).FirstOrDefault
+            For Each idnum In listaidnumxinviare
+                Dim row = db.Partitarios.Where(Function(x) x.Idnum = idnum).FirstOrDefault
                 If row Is Nothing Then
                     MsgBox("Selezionare una partita", vbInformation)
                     ' Return ends the whole batch. Invoices later in the list are not sent and the

@@ -120,14 +120,14 @@ Public Class frmchiamate
             Exit Sub
         End If
 
-        Dim scorciacampo As String = ""
+        Dim sql As String = ""
         Dim tabella As String = mytabella
         Dim inse As ADODB.Recordset
         inse = New ADODB.Recordset
         Dim msg As Boolean = False
 
-        scorciacampo = "select * from " & tabella & " where id=" & CdblX(id.Text)
-        inse.Open(scorciacampo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        sql = "select * from " & tabella & " where id=" & CdblX(id.Text)
+        inse.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' No row with this id means a new call. msg marks that case for the ID rule below.
         If inse.BOF Then
             msg = True
@@ -328,8 +328,8 @@ Public Class frmchiamate
         End If
         Dim inse As ADODB.Recordset
         inse = New ADODB.Recordset
-        Dim scorciacampo As String = "select * from " & mytabella & " where id=" & CdblX(id.Text)
-        inse.Open(scorciacampo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Dim sql As String = "select * from " & mytabella & " where id=" & CdblX(id.Text)
+        inse.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         If Not inse.BOF Then
             For Each cl As ADODB.Field In inse.Fields
@@ -379,8 +379,8 @@ Public Class frmchiamate
                                                     ctrlapp.Text = IIf(NullotoVuoto(cl.Value), 1, 0)
                                                 ElseIf cl.Type = 11 Then
                                                     If TypeOf ctrlapp Is CheckBox Then
-                                                        Dim Ctrlradio As CheckBox = CType(ctrlapp, CheckBox)
-                                                        Ctrlradio.Checked = cl.Value
+                                                        Dim Ctrlcheck As CheckBox = CType(ctrlapp, CheckBox)
+                                                        Ctrlcheck.Checked = cl.Value
                                                     End If
                                                     If TypeOf ctrlapp Is RadioButton Then
                                                         Dim Ctrlradio As RadioButton = CType(ctrlapp, RadioButton)

@@ -232,13 +232,13 @@ Partial Public Class frmcontricerca
                     ' rs1 is reused for every account, so it must be closed before the next Open.
                     rs1.Open(cmd, , CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
                     ' An account with no movements gives NULL sums, which become 0.
-                    Dim tttd As Decimal = mylibreria.Nulloto0(rs1.Fields("Td").Value)
-                    Dim ttta As Decimal = mylibreria.Nulloto0(rs1.Fields("Ta").Value)
+                    Dim td As Decimal = mylibreria.Nulloto0(rs1.Fields("Td").Value)
+                    Dim ta As Decimal = mylibreria.Nulloto0(rs1.Fields("Ta").Value)
 
                     ' Net balance is Dare minus Avere. For example, td 500 and ta 200 show 300
                     ' under Dare. A zero balance leaves both cells blank and adds nothing to the
                     ' totals.
-                    Dim st As Double = mylibreria.CdblX(tttd) - mylibreria.CdblX(ttta)
+                    Dim st As Double = mylibreria.CdblX(td) - mylibreria.CdblX(ta)
                     If st > 0 Then
                         .Item("dare", lastRow).Value = Format(st, SFormato)
                         tdare += st

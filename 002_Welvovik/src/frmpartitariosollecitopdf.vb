@@ -167,10 +167,10 @@ Public Class frmpartitariosollecitopdf
         Dim str As String = ""
 
         Using dbx = New DBWelvovik
-            Dim acv As Double
+            Dim codcliente As Double
             ' Needs a current row in the parent grid. The customer code is read from its
             ' "codcliente" cell.
-            acv = CdblX(myformpartitariogriglia.griglia("codcliente", myformpartitariogriglia.griglia.CurrentRow.Index).Value)
+            codcliente = CdblX(myformpartitariogriglia.griglia("codcliente", myformpartitariogriglia.griglia.CurrentRow.Index).Value)
 
 
             Dim i As Integer = 0
@@ -208,7 +208,7 @@ Public Class frmpartitariosollecitopdf
             luogoedata.Text = str
 
             Dim clienteSel As Cliente
-            clienteSel = (From x In dbx.Clientes Where x.codice = acv).FirstOrDefault
+            clienteSel = (From x In dbx.Clientes Where x.codice = codcliente).FirstOrDefault
 
             If clienteSel IsNot Nothing Then
 
@@ -241,7 +241,7 @@ Public Class frmpartitariosollecitopdf
             griglia.Rows.Clear()
 
             ListaElementix = (From x In dbx.Partitarios
-                                                Where x.codcliente = acv
+                                                Where x.codcliente = codcliente
                                                 Order By x.data, x.idnum).ToList
 
 
@@ -274,7 +274,7 @@ Public Class frmpartitariosollecitopdf
             ' Walks back from the selected row to the first row of this customer's block. This
             ' relies on the parent grid keeping each customer's rows next to each other.
             For k = riga To 0 Step -1
-                If CdblX(myformpartitariogriglia.griglia.Rows(k).Cells("codcliente").Value) <> acv Then
+                If CdblX(myformpartitariogriglia.griglia.Rows(k).Cells("codcliente").Value) <> codcliente Then
                     riga = k + 1
                     Exit For
                 End If
@@ -289,7 +289,7 @@ Public Class frmpartitariosollecitopdf
             ' first row that belongs to another customer.
             For k = riga To myformpartitariogriglia.griglia.RowCount - 6
 
-                If CdblX(myformpartitariogriglia.griglia.Rows(k).Cells("codcliente").Value) <> acv Then Exit For
+                If CdblX(myformpartitariogriglia.griglia.Rows(k).Cells("codcliente").Value) <> codcliente Then Exit For
 
                 i2 += 1
                 griglia.Rows.Add()
@@ -369,11 +369,11 @@ Public Class frmpartitariosollecitopdf
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim myform As FrmAnagrafica
         myform = New FrmAnagrafica
-        Dim acv As Double
+        Dim codcliente As Double
         ' Opens the customer record for the same code the letter was built for.
-        acv = CdblX(myformpartitariogriglia.griglia("codcliente", myformpartitariogriglia.griglia.CurrentRow.Index).Value)
+        codcliente = CdblX(myformpartitariogriglia.griglia("codcliente", myformpartitariogriglia.griglia.CurrentRow.Index).Value)
 
-        myform.codice.Text = acv
+        myform.codice.Text = codcliente
         myform.ShowDialog()
         myform.Dispose()
     End Sub
@@ -442,18 +442,18 @@ Public Class frmpartitariosollecitopdf
 
             RiempiHtmlMail()
 
-            Dim acu As Double
+            Dim codcliente As Double
 
-            acu = CdblX(myformpartitariogriglia.griglia("codcliente", myformpartitariogriglia.griglia.CurrentRow.Index).Value)
+            codcliente = CdblX(myformpartitariogriglia.griglia("codcliente", myformpartitariogriglia.griglia.CurrentRow.Index).Value)
 
             Dim clienteSel As Cliente
 
-            clienteSel = (From x In dbx.Clientes Where x.codice = acu).FirstOrDefault
+            clienteSel = (From x In dbx.Clientes Where x.codice = codcliente).FirstOrDefault
 
 
             If clienteSel Is Nothing Then
 
-                MsgBox("Indirizzo email errato: " & vbCrLf & acu, MsgBoxStyle.Critical)
+                MsgBox("Indirizzo email errato: " & vbCrLf & codcliente, MsgBoxStyle.Critical)
                 Exit Sub
 
             End If
@@ -555,7 +555,7 @@ Public Class frmpartitariosollecitopdf
 
                                 Dim codem As New EmailInviata
                                 codem.Data = Now()
-                                codem.CodCliente = acu
+                                codem.CodCliente = codcliente
                                 codem.IndirizzoEmail = datiMail.ToDest
                                 codem.Subject = datiMail.Subject
                                 codem.Esito = result.Item1

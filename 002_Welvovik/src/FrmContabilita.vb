@@ -113,12 +113,12 @@ Public Class FrmContabilita
                             myCntrl = cntrl
                             If field.Type = 1 Then
                                 myCntrl.Text = IIf(NullotoVuoto(field.Value), 1, 0)
-                            ElseIf field.Type = 11 Then
+                            ElseIf field.Type = DataTypeEnum.adBoolean Then
 
                                 TestchkBox = cntrl
                                 TestchkBox.Checked = field.Value
 
-                            ElseIf (field.Type = 7 Or field.Type = &H87) And Not IsDBNull(field.Value) Then
+                            ElseIf (field.Type = DataTypeEnum.adDate Or field.Type = DataTypeEnum.adDBTimeStamp) And Not IsDBNull(field.Value) Then
                                 ' A null date falls through to the plain text branch below.
                                 myCntrl.Text = Strings.Left(CStr(field.Value), 6) & Strings.Right(CStr(field.Value), 2)
                             Else

@@ -146,8 +146,8 @@ Partial Public Class Frmstorico
         Dim rs As New ADODB.Recordset
         rs.Open("select * from storico where false", Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
         For Each x As ADODB.Field In rs.Fields
-            If x.Type = 202 Then Conn.Execute("update storico set `" & x.Name & "`='' where `" & x.Name & "` is null")
-            If x.Type <= 6 Or x.Type = 131 Then Conn.Execute("update storico set `" & x.Name & "`=0 where `" & x.Name & "` is null")
+            If x.Type = DataTypeEnum.adVarWChar Then Conn.Execute("update storico set `" & x.Name & "`='' where `" & x.Name & "` is null")
+            If x.Type <= 6 Or x.Type = DataTypeEnum.adNumeric Then Conn.Execute("update storico set `" & x.Name & "`=0 where `" & x.Name & "` is null")
         Next
         rs.Close()
         MsgBox("Operazione completata", vbInformation)

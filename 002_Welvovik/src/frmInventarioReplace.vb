@@ -35,7 +35,7 @@ Public Class frmInventarioReplace
 
         ' Accepts only the ADO numeric types: adNumeric 131, adCurrency 6, adDouble 5, adSingle 4,
         ' adInteger 3 and adSmallInt 2.
-        If fa.Type = 131 Or fa.Type = 131 Or fa.Type = 6 Or fa.Type = 5 Or fa.Type = 4 Or fa.Type = 3 Or fa.Type = 2 Then
+        If fa.Type = ADODB.DataTypeEnum.adNumeric Or fa.Type = ADODB.DataTypeEnum.adNumeric Or fa.Type = ADODB.DataTypeEnum.adCurrency Or fa.Type = ADODB.DataTypeEnum.adDouble Or fa.Type = ADODB.DataTypeEnum.adSingle Or fa.Type = ADODB.DataTypeEnum.adInteger Or fa.Type = ADODB.DataTypeEnum.adSmallInt Then
         Else
             MsgBox("Tipo campo non valido. Impossibile continuare.", vbCritical)
             rs.Close()
@@ -99,7 +99,7 @@ Public Class frmInventarioReplace
 
         ' Rejects the ADO numeric types (adNumeric, adCurrency, adDouble, adSingle, adInteger,
         ' adSmallInt), so text replacement only reaches non-numeric fields.
-        If fa.Type = 131 Or fa.Type = 131 Or fa.Type = 6 Or fa.Type = 5 Or fa.Type = 4 Or fa.Type = 3 Or fa.Type = 2 Then
+        If fa.Type = ADODB.DataTypeEnum.adNumeric Or fa.Type = ADODB.DataTypeEnum.adNumeric Or fa.Type = ADODB.DataTypeEnum.adCurrency Or fa.Type = ADODB.DataTypeEnum.adDouble Or fa.Type = ADODB.DataTypeEnum.adSingle Or fa.Type = ADODB.DataTypeEnum.adInteger Or fa.Type = ADODB.DataTypeEnum.adSmallInt Then
             MsgBox("Tipo campo non valido. Impossibile continuare.", vbCritical)
             rs.Close()
             Exit Sub

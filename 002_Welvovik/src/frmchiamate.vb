@@ -148,15 +148,15 @@ Public Class frmchiamate
                             ' These are ADO DataTypeEnum codes: 7 and 135 are dates, 6/5/4/3 are
                             ' currency, double, single and integer, 11 is boolean. Text that fails
                             ' IsDate is stored as Null rather than rejected.
-                            If cl.Type = 7 Or cl.Type = 135 Then
+                            If cl.Type = ADODB.DataTypeEnum.adDate Or cl.Type = ADODB.DataTypeEnum.adDBTimeStamp Then
                                 If IsDate(ctrl.Text) Then
                                     cl.Value = ctrl.Text
                                 Else
                                     cl.Value = DBNull.Value
                                 End If
-                            ElseIf cl.Type = 6 Or cl.Type = 5 Or cl.Type = 4 Or cl.Type = 3 Then
+                            ElseIf cl.Type = ADODB.DataTypeEnum.adCurrency Or cl.Type = ADODB.DataTypeEnum.adDouble Or cl.Type = ADODB.DataTypeEnum.adSingle Or cl.Type = ADODB.DataTypeEnum.adInteger Then
                                 cl.Value = CdblX(ctrl.Text)
-                            ElseIf cl.Type = 11 Then
+                            ElseIf cl.Type = ADODB.DataTypeEnum.adBoolean Then
                                 If TypeOf ctrl Is RadioButton Then
                                     Dim Ctrlradio As RadioButton = CType(ctrl, RadioButton)
                                     cl.Value = Ctrlradio.Checked
@@ -175,15 +175,15 @@ Public Class frmchiamate
                                 For Each subctrl As Control In ctrl.Controls
                                     Dim nomeobj1 As String = UCase(subctrl.Name)
                                     If nomecampo = nomeobj1 Then
-                                        If cl.Type = 7 Or cl.Type = 135 Then
+                                        If cl.Type = ADODB.DataTypeEnum.adDate Or cl.Type = ADODB.DataTypeEnum.adDBTimeStamp Then
                                             If IsDate(subctrl.Text) Then
                                                 cl.Value = subctrl.Text
                                             Else
                                                 cl.Value = DBNull.Value
                                             End If
-                                        ElseIf cl.Type = 6 Or cl.Type = 5 Or cl.Type = 4 Or cl.Type = 3 Then
+                                        ElseIf cl.Type = ADODB.DataTypeEnum.adCurrency Or cl.Type = ADODB.DataTypeEnum.adDouble Or cl.Type = ADODB.DataTypeEnum.adSingle Or cl.Type = ADODB.DataTypeEnum.adInteger Then
                                             cl.Value = CdblX(subctrl.Text)
-                                        ElseIf cl.Type = 11 Then
+                                        ElseIf cl.Type = ADODB.DataTypeEnum.adBoolean Then
                                             If TypeOf subctrl Is RadioButton Then
                                                 Dim Ctrlradio As RadioButton = CType(subctrl, RadioButton)
                                                 cl.Value = Ctrlradio.Checked
@@ -204,15 +204,15 @@ Public Class frmchiamate
 
                                                 Dim nomeobj2 As String = UCase(subsubctrl.Name)
                                                 If nomecampo = nomeobj2 Then
-                                                    If cl.Type = 7 Or cl.Type = 135 Then
+                                                    If cl.Type = ADODB.DataTypeEnum.adDate Or cl.Type = ADODB.DataTypeEnum.adDBTimeStamp Then
                                                         If IsDate(subsubctrl.text) Then
                                                             cl.Value = subsubctrl.Text
                                                         Else
                                                             cl.Value = DBNull.Value
                                                         End If
-                                                    ElseIf cl.Type = 6 Or cl.Type = 5 Or cl.Type = 4 Or cl.Type = 3 Or cl.Type = 2 Then
+                                                    ElseIf cl.Type = ADODB.DataTypeEnum.adCurrency Or cl.Type = ADODB.DataTypeEnum.adDouble Or cl.Type = ADODB.DataTypeEnum.adSingle Or cl.Type = ADODB.DataTypeEnum.adInteger Or cl.Type = ADODB.DataTypeEnum.adSmallInt Then
                                                         cl.Value = CdblX(subsubctrl.Text)
-                                                    ElseIf cl.Type = 11 Then
+                                                    ElseIf cl.Type = ADODB.DataTypeEnum.adBoolean Then
                                                         If TypeOf subsubctrl Is RadioButton Then
                                                             Dim Ctrlradio As RadioButton = CType(subsubctrl, RadioButton)
                                                             cl.Value = Ctrlradio.Checked
@@ -340,7 +340,7 @@ Public Class frmchiamate
                         Dim ctrlapp As Control = ctrl
                         If cl.Type = 1 Then
                             ctrlapp.Text = IIf(NullotoVuoto(cl.Value), 1, 0)
-                        ElseIf cl.Type = 11 Then
+                        ElseIf cl.Type = ADODB.DataTypeEnum.adBoolean Then
                             If TypeOf ctrlapp Is RadioButton Then
                                 Dim Ctrlradio As RadioButton = CType(ctrlapp, RadioButton)
                                 Ctrlradio.Checked = cl.Value
@@ -362,7 +362,7 @@ Public Class frmchiamate
                                     Dim ctrlapp As Control = subctrl
                                     If cl.Type = 1 Then
                                         ctrlapp.Text = IIf(NullotoVuoto(cl.Value), 1, 0)
-                                    ElseIf cl.Type = 11 Then
+                                    ElseIf cl.Type = ADODB.DataTypeEnum.adBoolean Then
                                         Dim Ctrlcheck As CheckBox = CType(ctrlapp, CheckBox)
                                         Ctrlcheck.Checked = cl.Value
                                     Else
@@ -377,7 +377,7 @@ Public Class frmchiamate
                                                 Dim ctrlapp As Control = ctrlfiglio
                                                 If cl.Type = 1 Then
                                                     ctrlapp.Text = IIf(NullotoVuoto(cl.Value), 1, 0)
-                                                ElseIf cl.Type = 11 Then
+                                                ElseIf cl.Type = ADODB.DataTypeEnum.adBoolean Then
                                                     If TypeOf ctrlapp Is CheckBox Then
                                                         Dim Ctrlcheck As CheckBox = CType(ctrlapp, CheckBox)
                                                         Ctrlcheck.Checked = cl.Value

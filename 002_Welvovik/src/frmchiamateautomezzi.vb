@@ -107,9 +107,9 @@ Public Class frmchiamateautomezzi
                             Else
                                 myf.Value = DBNull.Value
                             End If
-                        ElseIf myf.Type = 6 Or myf.Type = 5 Or myf.Type = 4 Or myf.Type = 3 Or myf.Type = 2 Then
+                        ElseIf myf.Type = ADODB.DataTypeEnum.adCurrency Or myf.Type = ADODB.DataTypeEnum.adDouble Or myf.Type = ADODB.DataTypeEnum.adSingle Or myf.Type = ADODB.DataTypeEnum.adInteger Or myf.Type = ADODB.DataTypeEnum.adSmallInt Then
                             myf.Value = CdblX(myc.Text)
-                        ElseIf myf.Type = 11 Then
+                        ElseIf myf.Type = ADODB.DataTypeEnum.adBoolean Then
                             Dim ch As CheckBox = CType(myc, CheckBox)
                             myf.Value = ch.Checked
                         Else
@@ -159,7 +159,7 @@ Public Class frmchiamateautomezzi
                         If myf.Type = 1 Then
                             ctrltxt.Text = IIf(NullotoVuoto(myf.Value), 1, 0)
                         Else
-                            If myf.Type = 11 Then
+                            If myf.Type = ADODB.DataTypeEnum.adBoolean Then
                                 Dim ch As CheckBox = CType(ctrltxt, CheckBox)
                                 ch.Checked = Not IsDBNull(myf.Value) AndAlso CBool(myf.Value)
                             Else

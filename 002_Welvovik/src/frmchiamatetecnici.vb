@@ -87,18 +87,18 @@ Public Class frmchiamatetecnici
                     If A = b Then
 
                         ' ADO types 2 to 6 are the numeric types, 7 is date and 11 is boolean.
-                        If fld.Type = 7 Then     ' adtDate
+                        If fld.Type = DataTypeEnum.adDate Then
                             If IsDate(c.Text) Then fld.Value = c.Text Else fld.Value = DBNull.Value
 
 
-                        ElseIf fld.Type = 6 Or
-                         fld.Type = 5 Or
-                         fld.Type = 4 Or
-                         fld.Type = 3 Or
-                         fld.Type = 2 Then
+                        ElseIf fld.Type = DataTypeEnum.adCurrency Or
+                         fld.Type = DataTypeEnum.adDouble Or
+                         fld.Type = DataTypeEnum.adSingle Or
+                         fld.Type = DataTypeEnum.adInteger Or
+                         fld.Type = DataTypeEnum.adSmallInt Then
                             fld.Value = CdblX(c.Text)
 
-                        ElseIf fld.Type = 11 Then    ' adtBoolean
+                        ElseIf fld.Type = DataTypeEnum.adBoolean Then
                             ' A boolean field needs a CheckBox with the same name, or this cast
                             ' fails.
                             Dim t As CheckBox = c
@@ -145,7 +145,7 @@ Public Class frmchiamatetecnici
                         Dim txt As Control = c
                         If fld.Type = 1 Then
                             txt.Text = IIf(NullotoVuoto(fld.Value), 1, 0)
-                        ElseIf fld.Type = 11 Then
+                        ElseIf fld.Type = DataTypeEnum.adBoolean Then
                             Dim t As CheckBox = txt
                             t.Checked = fld.Value
                         Else

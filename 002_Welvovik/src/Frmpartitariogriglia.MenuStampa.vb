@@ -47,9 +47,9 @@ Partial Public Class Frmpartitariogriglia
 
             Dim fontSize As Integer = 10
             Dim headers = {"Ditta", "Tipo", "Data", "Numero", "Importo", "Note"}
-            ' Entries pair with headers by index. Importo uses 2, like the amount cells below; the
-            ' other columns use 0, like their text cells.
-            Dim alignment = {0, 0, 0, 0, 2, 0}
+            ' Entries pair with headers by index. Importo is RIGHT, like the amount cells below; the
+            ' other columns are LEFT, like their text cells.
+            Dim alignment = {iText.Layout.Properties.TextAlignment.LEFT, iText.Layout.Properties.TextAlignment.LEFT, iText.Layout.Properties.TextAlignment.LEFT, iText.Layout.Properties.TextAlignment.LEFT, iText.Layout.Properties.TextAlignment.RIGHT, iText.Layout.Properties.TextAlignment.LEFT}
 
             ' Widths are in twelfths of the usable width (4+2+1+2+1+2 = 12), so the columns fill
             ' it exactly. With iText's default A4 page, 595 - 20 = 575 points and each unit is
@@ -68,12 +68,12 @@ Partial Public Class Frmpartitariogriglia
                 ' Each matched row adds exactly six cells, one per header. A record that is not
                 ' found adds none, so the following rows stay aligned to their columns.
                 If row IsNot Nothing Then
-                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(row.Cliente.RagioneRagione2).SetFontSize(fontSize).SetMaxHeight(15).SetTextAlignment(0)).SetPaddingBottom(2))
-                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(row.tipodocumento).SetFontSize(fontSize).SetTextAlignment(0)).SetPaddingBottom(2))
-                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(row.data).SetFontSize(fontSize).SetTextAlignment(0)).SetPaddingBottom(2))
-                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(row.numdoc).SetFontSize(fontSize).SetTextAlignment(0)).SetPaddingBottom(2))
-                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(Format(row.Totale, SFormato)).SetFontSize(fontSize).SetTextAlignment(2)).SetPaddingBottom(2))
-                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(If(row.note, " ")).SetFontSize(fontSize).SetTextAlignment(0)).SetPaddingBottom(2))
+                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(row.Cliente.RagioneRagione2).SetFontSize(fontSize).SetMaxHeight(15).SetTextAlignment(iText.Layout.Properties.TextAlignment.LEFT)).SetPaddingBottom(2))
+                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(row.tipodocumento).SetFontSize(fontSize).SetTextAlignment(iText.Layout.Properties.TextAlignment.LEFT)).SetPaddingBottom(2))
+                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(row.data).SetFontSize(fontSize).SetTextAlignment(iText.Layout.Properties.TextAlignment.LEFT)).SetPaddingBottom(2))
+                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(row.numdoc).SetFontSize(fontSize).SetTextAlignment(iText.Layout.Properties.TextAlignment.LEFT)).SetPaddingBottom(2))
+                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(Format(row.Totale, SFormato)).SetFontSize(fontSize).SetTextAlignment(iText.Layout.Properties.TextAlignment.RIGHT)).SetPaddingBottom(2))
+                    table.AddCell(New iText.Layout.Element.Cell().Add(New Paragraph(If(row.note, " ")).SetFontSize(fontSize).SetTextAlignment(iText.Layout.Properties.TextAlignment.LEFT)).SetPaddingBottom(2))
                 End If
             Next
 

@@ -121,12 +121,11 @@ Public Class frmchiamate
         End If
 
         Dim sql As String = ""
-        Dim tabella As String = mytabella
         Dim inse As ADODB.Recordset
         inse = New ADODB.Recordset
         Dim msg As Boolean = False
 
-        sql = "select * from " & tabella & " where id=" & CdblX(id.Text)
+        sql = "select * from " & mytabella & " where id=" & CdblX(id.Text)
         inse.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         ' No row with this id means a new call. msg marks that case for the ID rule below.
         If inse.BOF Then

@@ -21,9 +21,7 @@ Public Class frmchiamateautomezzi
         For Each x In Container.Controls
             ' Only text fields are cleared, and container controls are searched recursively.
             If TypeOf x Is TextBox Or TypeOf x Is TestoG Then
-                Dim txt As Control
-                txt = x
-                txt.Text = ""
+                x.Text = ""
             End If
             If x.HasChildren Then
                 puliscicampi(x)
@@ -153,17 +151,15 @@ Public Class frmchiamateautomezzi
                 For Each myc In Me.Controls
                     F2 = UCase(myc.Name)
                     If F1 = F2 Then
-                        Dim ctrltxt As Control
-                        ctrltxt = myc
 
                         If myf.Type = 1 Then
-                            ctrltxt.Text = IIf(NullotoVuoto(myf.Value), 1, 0)
+                            myc.Text = IIf(NullotoVuoto(myf.Value), 1, 0)
                         Else
                             If myf.Type = ADODB.DataTypeEnum.adBoolean Then
-                                Dim ch As CheckBox = CType(ctrltxt, CheckBox)
+                                Dim ch As CheckBox = CType(myc, CheckBox)
                                 ch.Checked = Not IsDBNull(myf.Value) AndAlso CBool(myf.Value)
                             Else
-                                ctrltxt.Text = RTrim(NullotoVuoto(myf.Value))
+                                myc.Text = RTrim(NullotoVuoto(myf.Value))
 
                             End If
                         End If

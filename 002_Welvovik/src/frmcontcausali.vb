@@ -153,13 +153,11 @@ Public Class frmcontcausali
     End Sub
 
     Sub puliscicampi(ByVal Container As Control)
-        Dim d As Control 'il control generico al quale accedere
         Dim c As Control 'il control contenuto nelle Controls
 
         For Each c In Container.Controls
             If TypeOf c Is TextBox Or TypeOf c Is TestoG Then
-                d = c
-                d.Text = ""
+                c.Text = ""
 
             End If
             If c.HasChildren Then puliscicampi(c)

@@ -16,8 +16,7 @@ Public Class frmchiamatetecnici
     Public Sub puliscicampi(Container As Control)
         For Each ctrl As Control In Container.Controls
             If TypeOf ctrl Is TextBox Or TypeOf ctrl Is TestoG Then
-                Dim txt As Control = ctrl
-                txt.Text = ""
+                ctrl.Text = ""
             End If
             If ctrl.HasChildren Then puliscicampi(ctrl)
         Next

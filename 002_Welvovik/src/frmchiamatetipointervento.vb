@@ -19,15 +19,12 @@ Public Class frmchiamatetipointervento
         LeggilarghezzaColonne(Griglia)
     End Sub
     Sub puliscicampi(ByVal Container As Control)
-        Dim c As Control
         ' Per tutti i controlli contenuti nella forma
         For Each ctl As Control In Container.Controls
             ' Controllo se è del tipo richiesto
             If TypeOf ctl Is TextBox Or TypeOf ctl Is TestoG Then
-                ' Imposto il riferimento
-                c = ctl
                 ' Modifico il valore della proprietà Text
-                c.Text = ""
+                ctl.Text = ""
             End If
             ' Recurses so that boxes inside containers are cleared too.
             If ctl.HasChildren Then
@@ -138,7 +135,7 @@ Public Class frmchiamatetipointervento
         Dim myasql As String
         Dim R As New ADODB.Recordset
         Dim MyCampo As ADODB.Field
-        Dim C, Cx As Control
+        Dim C As Control
         Dim NomeCampoVideo As String
         Dim NomeCampoTabella As String
 
@@ -157,15 +154,14 @@ Public Class frmchiamatetipointervento
             For Each C In Me.Controls
                 NomeCampoVideo = UCase(C.Name)
                 If NomeCampoTabella = NomeCampoVideo Then
-                    Cx = C
                     If MyCampo.Type = 1 Then
-                        Cx.Text = CStr(IIf(NullotoVuoto(MyCampo.Value), 1, 0))
+                        C.Text = CStr(IIf(NullotoVuoto(MyCampo.Value), 1, 0))
 
                     ElseIf MyCampo.Type = ADODB.DataTypeEnum.adBoolean Then
-                        Dim ck As CheckBox = CType(Cx, CheckBox)
+                        Dim ck As CheckBox = CType(C, CheckBox)
                         ck.Checked = CBool(MyCampo.Value)
                     Else
-                        Cx.Text = RTrim(NullotoVuoto(MyCampo.Value))
+                        C.Text = RTrim(NullotoVuoto(MyCampo.Value))
                     End If
                     Exit For
                 End If

@@ -178,13 +178,11 @@ Public Class frmcontassegnipart
     ''' Clears TextBox and TestoG text at any nesting depth, recursing into child containers.
     ''' </summary>
     Public Sub puliscicampi(ByVal Container As Windows.Forms.Control)
-        Dim txt As System.Windows.Forms.Control
         Dim c As System.Windows.Forms.Control
 
         For Each c In Container.Controls
             If TypeOf c Is System.Windows.Forms.TextBox Or TypeOf c Is Welvovik.TestoG Then
-                txt = c
-                txt.Text = ""
+                c.Text = ""
             End If
 
             If c.HasChildren Then puliscicampi(c)

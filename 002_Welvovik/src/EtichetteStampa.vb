@@ -187,10 +187,10 @@ Public Class EtichetteStampa
                     ' Caps each description at nrighedescrizione lines. With 2 lines of height 14
                     ' the cap is 28. Text wrapping to 42 is clipped to 28, and a single line keeps
                     ' 14.
-                    Dim hrighe As Single = e.Graphics.MeasureString(CType("A", String), MyFont, 1000).Height() * _parametri.nrighedescrizione
+                    Dim hrighe As Single = e.Graphics.MeasureString("A", MyFont, 1000).Height() * _parametri.nrighedescrizione
 
                     ' Text is wrapped to the column pitch less 5 units.
-                    Dim hriga As Single = e.Graphics.MeasureString(CType(txt, String), MyFont, CInt((_parametri.DistanzaColonne - 5) * dimrect)).Height
+                    Dim hriga As Single = e.Graphics.MeasureString(txt, MyFont, CInt((_parametri.DistanzaColonne - 5) * dimrect)).Height
                     If hriga < hrighe Then hrighe = hriga
 
 

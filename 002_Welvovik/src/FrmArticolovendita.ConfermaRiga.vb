@@ -360,7 +360,7 @@ Partial Public Class FrmArticolovendita
             For Each rigas As DataGridViewRow In griglianumeroseriale.Rows
                 If Not IsNothing(rigas) Then
                     If Not IsNothing(rigas.Cells(0).Value) Then
-                        If rigas.Cells(0).Value.ToString.Trim <> "" And rigas.Cells(0).Value.ToString.Trim <> Numeroseriale.Text.ToString Then
+                        If rigas.Cells(0).Value.ToString.Trim <> "" And rigas.Cells(0).Value.ToString.Trim <> Numeroseriale.Text Then
                             lNS.Add(rigas.Cells(0).Value.ToString.Trim)
                         End If
                     End If

@@ -947,7 +947,7 @@ Partial Public Class frmArticoloscarico
                 percorsofilebilancia = ParametriPerPC?.percorsofilebilancia
                 If percorsofilebilancia <> "" Then
                     Dim percorsocartella As String
-                    percorsocartella = percorsofilebilancia & "\" & Today.ToShortDateString.ToString.Replace("/", "-")
+                    percorsocartella = percorsofilebilancia & "\" & Today.ToShortDateString.Replace("/", "-")
                     If Directory.Exists(percorsocartella) Then
                         Dim nomefilexpilota As String = percorsocartella & "\C0000" & barcodearticolo & "1" & ".txt"
 

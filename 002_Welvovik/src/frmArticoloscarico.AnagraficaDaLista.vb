@@ -77,8 +77,8 @@ Partial Public Class frmArticoloscarico
             ' storico is then overwritten by the storico value of the same name.
             For Each f As ADODB.Field In cn.Fields
                 If Not f.Properties("IsAutoIncrement").Value Then
-                    If f.Type = 202 Then f.Value = ""
-                    If f.Type <= 6 Or f.Type = 131 Then f.Value = 0
+                    If f.Type = DataTypeEnum.adVarWChar Then f.Value = ""
+                    If f.Type <= 6 Or f.Type = DataTypeEnum.adNumeric Then f.Value = 0
                 End If
                 If EsisteCampo(stocom.Fields, f.Name) Then
                     f.Value = stocom.Fields(f.Name).Value

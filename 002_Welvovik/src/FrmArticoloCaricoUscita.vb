@@ -921,15 +921,13 @@ Public Class FrmArticoloCaricoUscita
             wav = rs!id
             rs.Close()
             If IO.Directory.Exists(PercorsoArchivio & "\docum") = False Then IO.Directory.CreateDirectory(PercorsoArchivio & "\docum")
-            Dim x As String = mytabella
-            Dim myfile1 As String = myf
-            Dim myfileNomeOnly As String = System.IO.Path.GetFileName(myfile1)
-            Dim y1 As String = x & "_" & giust(wav, "0", 5) & "_" & myfileNomeOnly
+            Dim myfileNomeOnly As String = System.IO.Path.GetFileName(myf)
+            Dim y1 As String = mytabella & "_" & giust(wav, "0", 5) & "_" & myfileNomeOnly
             If My.Computer.FileSystem.FileExists(PercorsoArchivio & "\docum\" & y1) Then
                 My.Computer.FileSystem.DeleteFile(PercorsoArchivio & "\docum\" & y1)
             End If
-            My.Computer.FileSystem.CopyFile(myfile1, PercorsoArchivio & "\docum\" & y1)
-            Conn.Execute("update documentiallegati set documentofile='" & Rp(y1) & "' where id=" & wav & " and tabellacollegata='" & x & "'")
+            My.Computer.FileSystem.CopyFile(myf, PercorsoArchivio & "\docum\" & y1)
+            Conn.Execute("update documentiallegati set documentofile='" & Rp(y1) & "' where id=" & wav & " and tabellacollegata='" & mytabella & "'")
         Next
         RiempiGrigliaAllegati()
     End Sub

@@ -57,8 +57,7 @@ Friend Class Socket100
             '####################################################################################################################
             '### SCRITTURA VERSO IL SERVER
             '####################################################################################################################
-            Dim ComandoString As String = myComando
-            Dim ComandoByte As Byte() = Encoding.Unicode.GetBytes(ComandoString)
+            Dim ComandoByte As Byte() = Encoding.Unicode.GetBytes(myComando)
             Dim NumByteInviato As Integer = hostSocket.Send(ComandoByte)
 
             '####################################################################################################################

@@ -300,10 +300,9 @@ Partial Public Class frmArticoloscarico
             Dim parzialeMD5 As String = AziendaPromoshop & Today.ToShortDateString & passwordPromoshop & cardfidelity
 
             Dim hash As String = ""
-            Dim input As String = parzialeMD5
             Using md5Hash As MD5 = MD5.Create()
                 ' Chiamata alla funzione per generare l'hash MD5
-                hash = GetMd5Hash(md5Hash, input)
+                hash = GetMd5Hash(md5Hash, parzialeMD5)
             End Using
 
             'richimamo API promoshop

@@ -418,10 +418,9 @@ Partial Public Class frmArticoloscarico
 
             ' Read MemoryStream contents into a StreamReader.
             Dim SR As New StreamReader(MS)
-            Dim formattedText = SR.ReadToEnd()
             ' Extract the text from the StreamReader.
 
-            Result = formattedText
+            Result = SR.ReadToEnd()
 
         Catch ex As XmlException
         End Try

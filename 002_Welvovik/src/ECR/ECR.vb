@@ -235,11 +235,10 @@ Public Class ECR
             Dim xAux As String = AzSisa & Today.ToShortDateString() & PWSisa & xCard
             Dim hash As String = ""
 
-            Dim input As String = xAux
 
             Using md5Hash As MD5 = MD5.Create()
 
-                hash = GetMd5Hash(md5Hash, input)
+                hash = GetMd5Hash(md5Hash, xAux)
 
             End Using
 

@@ -132,7 +132,7 @@ Public Class FrmArticoloCaricoUscita
                 Dim mytipomov As String = "S"
                 Dim Arma(2) As Long
                 Dim Arem(2) As Integer
-                Dim razien(2) As Long
+                Dim idStoricoMagazzino(2) As Long
 
                 Dim lascialista As Boolean = False
                 ' The movement code must exist. It supplies the list handling, the warehouses and
@@ -232,7 +232,7 @@ Public Class FrmArticoloCaricoUscita
                 Dim Lista = mydb.Venditas.Where(Function(x) x.TipoOperazione = 2 And x.Cassan = Cassan And x.SottoCassaN = SottocassaCn).OrderBy(Function(x) x.IdPos).ToList
                 Dim costounitarioIniziale As Single = 0
                 Dim costounitarioFinale As Single = 0
-                Dim givecefINI As Single = 0
+                Dim esistenzaAttesa As Single = 0
                 Dim mycodag As String = ""
 
                 If Lista.Count > 0 Then
@@ -241,7 +241,7 @@ Public Class FrmArticoloCaricoUscita
                         mycodag = Lista.Item(0).Codice
                         ' Expected stock of the first line's article after loading, in warehouse
                         ' 1. It is checked against the stored value once all lines are done.
-                        givecefINI = rsm("esistenza" & Arma(1)).Value + Lista.Item(0).Quantità * Arem(1)
+                        esistenzaAttesa = rsm("esistenza" & Arma(1)).Value + Lista.Item(0).Quantità * Arem(1)
                     End If
                     rsm.Close()
                 End If
@@ -252,8 +252,8 @@ Public Class FrmArticoloCaricoUscita
                 For Each myrowpos As Vendita In Lista
                     ProgressBar1.Value += 1
                     mystr = myrowpos.Descrizione
-                    razien(1) = 0
-                    razien(2) = 0
+                    idStoricoMagazzino(1) = 0
+                    idStoricoMagazzino(2) = 0
                     ' Runs once for each warehouse set on the movement code. Each pass updates the
                     ' article, adds its own invoice detail row and, when enabled, its own history
                     ' row. A second warehouse of 0 skips the second pass.
@@ -298,16 +298,16 @@ Public Class FrmArticoloCaricoUscita
                             Dim cpcomp As String = ""
                             w = NullotoVuoto(rt2!categoria)
                             costoanagrafica = rt2!Costo
-                            Dim givecef As Single = 0
+                            Dim costoCarico As Single = 0
                             Dim costoAumentato As Single = 0
-                            givecef = costounitario
+                            costoCarico = costounitario
                             If (rt2!esistenza1 + rt2!esistenza2 + Nulloto0(rt2!esistenza3)) > 0 Then
                                 ' Weighted mean of the incoming cost and the cost of the stock
                                 ' already held, summed over all three warehouses. rt2 was read
                                 ' before this line's stock update, so the held quantity is the old
                                 ' one. For example, 10 held at 8 plus 5 received at 11 gives (55 +
                                 ' 80) / 15 = 9.
-                                costoAumentato = ((givecef * myrowpos.Quantità) + rt2!costo * (rt2!esistenza1 + rt2!esistenza2 + Nulloto0(rt2!esistenza3))) / (myrowpos.Quantità + rt2!esistenza1 + rt2!esistenza2 + Nulloto0(rt2!esistenza3))
+                                costoAumentato = ((costoCarico * myrowpos.Quantità) + rt2!costo * (rt2!esistenza1 + rt2!esistenza2 + Nulloto0(rt2!esistenza3))) / (myrowpos.Quantità + rt2!esistenza1 + rt2!esistenza2 + Nulloto0(rt2!esistenza3))
                             Else
                                 costoAumentato = costounitario
                             End If
@@ -335,8 +335,8 @@ Public Class FrmArticoloCaricoUscita
                                         ' Locked markup: prices are recomputed from the new cost.
                                         ' With BloccoRicaricaSoloinAumento set, this happens only
                                         ' when the cost rises above the stored one.
-                                        If myrowpos.BloccoRicarica = True And (ParametriObj.BloccoRicaricaSoloinAumento = False Or (ParametriObj.BloccoRicaricaSoloinAumento = True And givecef > rt2!Costo)) Then
-                                            If givecef > 0 Then
+                                        If myrowpos.BloccoRicarica = True And (ParametriObj.BloccoRicaricaSoloinAumento = False Or (ParametriObj.BloccoRicaricaSoloinAumento = True And costoCarico > rt2!Costo)) Then
+                                            If costoCarico > 0 Then
                                                 If art IsNot Nothing Then
                                                     ' When no fixed markup is stored yet, the current
                                                     ' computed markups are frozen first, truncated by
@@ -351,7 +351,7 @@ Public Class FrmArticoloCaricoUscita
                                                     End If
                                                     ' Item1 to Item3 of the result become Prezzo1 to
                                                     ' Prezzo3.
-                                                    Dim pz = Welvovik0.Magazz.CalcolaPrezziConRicaricaBloccata(art, givecef, ParametriObj.RicaricheFisseRange, ParametriObj.BloccoRicaricaSoloinAumento, ParametriObj.BloccoricaricaEscludi1)
+                                                    Dim pz = Welvovik0.Magazz.CalcolaPrezziConRicaricaBloccata(art, costoCarico, ParametriObj.RicaricheFisseRange, ParametriObj.BloccoRicaricaSoloinAumento, ParametriObj.BloccoricaricaEscludi1)
                                                     art.Prezzo1 = pz.Item1
                                                     art.Prezzo2 = pz.Item2
                                                     art.Prezzo3 = pz.Item3
@@ -362,7 +362,7 @@ Public Class FrmArticoloCaricoUscita
                                         If ParametriObj.CostoMedioDaCarico = True Then
                                             art.Costo = costoAumentato
                                         Else
-                                            art.Costo = givecef
+                                            art.Costo = costoCarico
                                         End If
                                         If True Or ParametriObj.BloccoRicarica = False Then
                                             ' A non-zero price typed on the receipt line overrides
@@ -406,7 +406,7 @@ Public Class FrmArticoloCaricoUscita
                                 ' Copies the new cost and supplier to every article that shares
                                 ' this supplier article code. Articles with an empty code are
                                 ' excluded.
-                                If ParametriObj.ultimoprezzopraticatoacliente <> 0 Then Conn.Execute("update magazz set costo=" & RValuta(givecef) & ", codfornitore=" & RValuta(idanagrafica.Text) & " where CodArtFornitore<>'' and codartfornitore='" & Rp(rt2!codartfornitore) & "'")
+                                If ParametriObj.ultimoprezzopraticatoacliente <> 0 Then Conn.Execute("update magazz set costo=" & RValuta(costoCarico) & ", codfornitore=" & RValuta(idanagrafica.Text) & " where CodArtFornitore<>'' and codartfornitore='" & Rp(rt2!codartfornitore) & "'")
                             End If
                         End If
                         '*************************************************************
@@ -502,7 +502,7 @@ Public Class FrmArticoloCaricoUscita
                             Dim myidNumStoryDefinitivo As Integer = st.Idnum
                             ' Keeps the history id of each warehouse pass. The lines below
                             ' cross-link the pair, which is complete only after the second pass.
-                            razien(ky) = myidNumStoryDefinitivo
+                            idStoricoMagazzino(ky) = myidNumStoryDefinitivo
 
                             ' Bill-of-materials unload: components are expanded, grouped and
                             ' staged at sub-till 101 with operation type 1. They are then unloaded
@@ -554,8 +554,8 @@ Public Class FrmArticoloCaricoUscita
                                     Sottocassan = SottoCassaCaricoBaseSave
                                 End If
                             End If
-                            Conn.Execute("update storico set idstoricocollegato=" & razien(2) & " where idnum=" & razien(1))
-                            Conn.Execute("update storico set idstoricocollegato=" & razien(1) & " where idnum=" & razien(2))
+                            Conn.Execute("update storico set idstoricocollegato=" & idStoricoMagazzino(2) & " where idnum=" & idStoricoMagazzino(1))
+                            Conn.Execute("update storico set idstoricocollegato=" & idStoricoMagazzino(1) & " where idnum=" & idStoricoMagazzino(2))
                         End If
                         rt2.Close()
                     Next
@@ -588,7 +588,7 @@ Public Class FrmArticoloCaricoUscita
                     rt1.Open("select * from magazz where codice='" & Rp(mycodag) & "'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     If rt1.BOF = False Then
                         ' A mismatch only warns; nothing is undone.
-                        If givecefINI <> rt1.Fields("esistenza" & Arma(1)).Value Then MsgBox("Attenzionare quantità caricata in anagrafica", vbExclamation)
+                        If esistenzaAttesa <> rt1.Fields("esistenza" & Arma(1)).Value Then MsgBox("Attenzionare quantità caricata in anagrafica", vbExclamation)
                     End If
                     rt1.Close()
                 End If
@@ -804,11 +804,11 @@ Public Class FrmArticoloCaricoUscita
             mynew = True
             rs.AddNew()
         End If
-        Dim yw As Long = CdblX(id.Text)
+        Dim idPrimario As Long = CdblX(id.Text)
         ' Before the invoice is saved, new attachments are keyed to the negated workstation id.
         ' Saving moves them to the invoice.
-        If yw = 0 Then yw = IdentificativoPc * -1
-        rs.Fields("idprimario").Value = yw
+        If idPrimario = 0 Then idPrimario = IdentificativoPc * -1
+        rs.Fields("idprimario").Value = idPrimario
         rs.Fields("tabellacollegata").Value = mytabella
         ' Dots are stored as commas, except in the description text.
         If Not IsNothing(elencoaccount.CurrentCell.Value) Then rs.Fields(elencoaccount.Columns(e.ColumnIndex).Name).Value = ValoreAllegato(elencoaccount.Columns(e.ColumnIndex).Name, elencoaccount.CurrentCell.Value.ToString)
@@ -906,28 +906,28 @@ Public Class FrmArticoloCaricoUscita
             If Not IO.File.Exists(myf) Then Continue For
             Dim mynew As Boolean = False
             Dim rs As New ADODB.Recordset
-            Dim wav As Object
+            Dim idAllegato As Object
             rs.Open("select * from documentiallegati", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             mynew = True
             rs.AddNew()
-            Dim yw As Long = CdblX(id.Text)
-            If yw = 0 Then yw = IdentificativoPc * -1
-            rs.Fields("idprimario").Value = yw
+            Dim idPrimario As Long = CdblX(id.Text)
+            If idPrimario = 0 Then idPrimario = IdentificativoPc * -1
+            rs.Fields("idprimario").Value = idPrimario
             rs.Fields("tabellacollegata").Value = mytabella
             rs.Update()
             rs.Close()
             ' Takes the id generated by this connection's insert as the id of the row just added.
             rs.Open("select last_insert_id() as id", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-            wav = rs!id
+            idAllegato = rs!id
             rs.Close()
             If IO.Directory.Exists(PercorsoArchivio & "\docum") = False Then IO.Directory.CreateDirectory(PercorsoArchivio & "\docum")
             Dim myfileNomeOnly As String = System.IO.Path.GetFileName(myf)
-            Dim y1 As String = mytabella & "_" & giust(wav, "0", 5) & "_" & myfileNomeOnly
+            Dim y1 As String = mytabella & "_" & giust(idAllegato, "0", 5) & "_" & myfileNomeOnly
             If My.Computer.FileSystem.FileExists(PercorsoArchivio & "\docum\" & y1) Then
                 My.Computer.FileSystem.DeleteFile(PercorsoArchivio & "\docum\" & y1)
             End If
             My.Computer.FileSystem.CopyFile(myf, PercorsoArchivio & "\docum\" & y1)
-            Conn.Execute("update documentiallegati set documentofile='" & Rp(y1) & "' where id=" & wav & " and tabellacollegata='" & mytabella & "'")
+            Conn.Execute("update documentiallegati set documentofile='" & Rp(y1) & "' where id=" & idAllegato & " and tabellacollegata='" & mytabella & "'")
         Next
         RiempiGrigliaAllegati()
     End Sub

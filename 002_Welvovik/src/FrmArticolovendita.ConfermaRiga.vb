@@ -149,11 +149,11 @@ Partial Public Class FrmArticolovendita
 
         If Totaletaglie <> 0 Then
             'gestione dettagli taglie
-            For Each rtoId As DataGridViewRow In grigliataglie.Rows
+            For Each rigaTaglia As DataGridViewRow In grigliataglie.Rows
 
-                If Not IsNothing(rtoId) Then
+                If Not IsNothing(rigaTaglia) Then
 
-                    If CdblX(rtoId.Cells("qu").Value) <> 0 Then
+                    If CdblX(rigaTaglia.Cells("qu").Value) <> 0 Then
 
                         Dim MaxIdPosDettaglioTaglie As Long
 
@@ -169,7 +169,7 @@ Partial Public Class FrmArticolovendita
                         rsArt.Fields("descrizione").Value = rsArticolo.Fields("descrizione").Value
                         rsArt.Fields("SottoCassaN").Value = Sottocassan
                         rsArt.Fields("cassan").Value = Cassan
-                        rsArt.Fields("Quantità").Value = CdblX(rtoId.Cells("qu").Value)
+                        rsArt.Fields("Quantità").Value = CdblX(rigaTaglia.Cells("qu").Value)
                         rsArt.Fields("Numeroseriale").Value = ""
                         ' With this PC setting on, the barcode replaces the empty serial
                         ' number.
@@ -196,7 +196,7 @@ Partial Public Class FrmArticolovendita
                         rsArt.Fields("sconto4").Value = CdblX(sconto4.Text)
                         rsArt.Fields("um").Value = rsArticolo.Fields("um1").Value
                         rsArt.Fields("aliquota").Value = rsArticolo.Fields("codiceiva").Value
-                        rsArt.Fields("taglia").Value = rtoId.Cells("taglia").Value
+                        rsArt.Fields("taglia").Value = rigaTaglia.Cells("taglia").Value
                         rsArt.Fields("lotto").Value = lotto.Text
                         rsArt.Fields("provvigione").Value = CdblX(Provvigione.Text)
                         rsArt.Fields("colli").Value = CdblX(colli.Text)
@@ -264,8 +264,8 @@ Partial Public Class FrmArticolovendita
                                 sqlStorico &= ",DESCRIZIONE='" & Rp(descrizione.Text) & "'"
                                 sqlStorico &= ",UM='" & Rp(UM1.Text) & "'"
                                 sqlStorico &= ",lotto='" & Rp(lotto.Text) & "'"
-                                sqlStorico &= ",taglia='" & Rp(rtoId.Cells("taglia").Value & "") & "'"
-                                sqlStorico &= ",quantita=" & RValuta(CdblX(CdblX(rtoId.Cells("qu").Value)))
+                                sqlStorico &= ",taglia='" & Rp(rigaTaglia.Cells("taglia").Value & "") & "'"
+                                sqlStorico &= ",quantita=" & RValuta(CdblX(CdblX(rigaTaglia.Cells("qu").Value)))
                                 sqlStorico &= ",prezzou=" & RValuta(CdblX(prezzo.Text) * (1 - CdblX(sconto1.Text) / 100) * (1 - CdblX(sconto2.Text) / 100) * (1 - CdblX(sconto3.Text) / 100) * (1 - CdblX(sconto4.Text) / 100))
                                 sqlStorico &= ",prezzononscontato=" & RValuta(CdblX(prezzo.Text))
                                 sqlStorico &= ",costou=" & RValuta(lfatturearticoli.Fields("costo").Value)
@@ -277,8 +277,8 @@ Partial Public Class FrmArticolovendita
                                 Conn.Execute("update storico set " & sqlStorico.Substring(1) & " where idnum=" & idStorico)
                                 ' The stock column name is built from MagazzinoMain; for
                                 ' example, MagazzinoMain = 2 updates esistenza2.
-                                Conn.Execute("update magazz set esistenza" & MagazzinoMain & "=esistenza" & MagazzinoMain & " - " & RValuta(CdblX(CdblX(rtoId.Cells("qu").Value))) & "  where id=" & CdblX(idarticolo.Text))
-                                Conn.Execute("update magazztaglie set quantita=quantita - " & RValuta(CdblX(CdblX(rtoId.Cells("qu").Value))) & "  where idarticolo=" & CdblX(idarticolo.Text) & " and taglia='" & Rp(rtoId.Cells("taglia").Value & "") & "'")
+                                Conn.Execute("update magazz set esistenza" & MagazzinoMain & "=esistenza" & MagazzinoMain & " - " & RValuta(CdblX(CdblX(rigaTaglia.Cells("qu").Value))) & "  where id=" & CdblX(idarticolo.Text))
+                                Conn.Execute("update magazztaglie set quantita=quantita - " & RValuta(CdblX(CdblX(rigaTaglia.Cells("qu").Value))) & "  where idarticolo=" & CdblX(idarticolo.Text) & " and taglia='" & Rp(rigaTaglia.Cells("taglia").Value & "") & "'")
                                 ' This links the sales row back to the invoice line just
                                 ' created.
                                 Conn.Execute("update vendite set iddocumentofatturearticoli=" & idfatturearticoli & " where idpos=" & IdPosVenditaCollegata)
@@ -394,7 +394,7 @@ Partial Public Class FrmArticolovendita
                 iterationsQuantita = CdblX(quantità.Text)
             End If
 
-            For iteyyy As Integer = 1 To iterationsQuantita
+            For nPezzo As Integer = 1 To iterationsQuantita
                 Dim prezzoNuovoPFU As Decimal = 0
                 ' The levy amount comes from the article's PFUVALORE. If that is zero, it
                 ' comes from prezzo1 of the article whose codice equals newart.pfu.
@@ -431,7 +431,7 @@ Partial Public Class FrmArticolovendita
                     .SottoCassaN = Sottocassan,
                     .Cassan = Cassan,
                     .Quantità = CDec(quantitatoIterare),
-                    .NumeroSeriale = If((iteyyy <= lNS.Count), lNS(iteyyy - 1), ""),
+                    .NumeroSeriale = If((nPezzo <= lNS.Count), lNS(nPezzo - 1), ""),
                     .Quantità2 = CDec(CdblX(quantità2.Text))
                 }
 
@@ -617,7 +617,7 @@ Partial Public Class FrmArticolovendita
                         rsArtConsumo.Close()
                     End If
                 End If
-            Next iteyyy
+            Next nPezzo
 
             rsArticolo.Close()
 

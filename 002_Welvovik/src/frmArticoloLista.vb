@@ -87,8 +87,8 @@ Public Class frmArticoloLista
                 frmartvendita2.Open("select * from magazz where id=" & CdblX(griglia.CurrentRow.Cells(0).Value), Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 ' The row for this idpos is reopened and filled in, then saved with Update before
                 ' the sale grid reads it by the same idpos.
-                Dim variabr As Long = RecordVuotoMysql("vendite", Conn, "idpos", 0)
-                frmartvendita.Open("select * from vendite where idpos=" & variabr, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                Dim idposNuovo As Long = RecordVuotoMysql("vendite", Conn, "idpos", 0)
+                frmartvendita.Open("select * from vendite where idpos=" & idposNuovo, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                 frmartvendita.Fields("tipooperazione").Value = 1
                 frmartvendita.Fields("idarticolo").Value = CdblX(griglia.CurrentRow.Cells(0).Value)
@@ -120,7 +120,7 @@ Public Class frmArticoloLista
                 frmartvendita.Update()
                 frmartvendita.Close()
                 frmartvendita2.Close()
-                myformfrmArticoloscarico.ScriviRigaGrigliaVendita(True, Nothing, variabr, False)
+                myformfrmArticoloscarico.ScriviRigaGrigliaVendita(True, Nothing, idposNuovo, False)
                 Me.Close()
             Else
                 Dim form As New FrmArticolovendita

@@ -447,14 +447,14 @@ Partial Public Class frmArticoloscarico
     Private Sub ToolStripMenuItem43_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem43.Click
         Dim sql As Recordset = New Recordset
         sql.Open("select * from parametriperpc where identificativopc=" & IdentificativoPc, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
-        Dim chesarebbe As String = ""
-        If sql.BOF = False Then chesarebbe = sql.Fields("nomestampantef11").Value.ToString
+        Dim stampanteF11 As String = ""
+        If sql.BOF = False Then stampanteF11 = sql.Fields("nomestampantef11").Value.ToString
         sql.Close()
-        If chesarebbe <> "" Then
+        If stampanteF11 <> "" Then
             ' Portrait orientation is forced before every print from this menu. Nothing prints
             ' when no printer name is configured.
             PrintDocumentSTf11.DefaultPageSettings.Landscape = False
-            PrintDocumentSTf11.DefaultPageSettings.PrinterSettings.PrinterName = chesarebbe
+            PrintDocumentSTf11.DefaultPageSettings.PrinterSettings.PrinterName = stampanteF11
 
             PrintDocumentSTf11.Print()
         End If

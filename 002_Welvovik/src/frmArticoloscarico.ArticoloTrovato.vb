@@ -9,7 +9,7 @@ Partial Public Class frmArticoloscarico
     Inherits Form
 
     Public Sub Trovato(ByVal magazz As Welvovik0.Magazz, ByVal FlagDaCodiceBarre As Boolean, ByVal flagVisualizzaprezzo As Boolean, ByVal taglia As String, ByVal MyQuantitaPerVendita As Single)
-        Dim espo As Single
+        Dim qtaVendita As Single
 
         Dim bac As Welvovik0.Magazz = magazz
         Dim dati As New Welvovik0.DBWelvovik
@@ -132,20 +132,20 @@ Partial Public Class frmArticoloscarico
                                                 And x.IdArticolo = bac.Id _
                                                 And Math.Abs(x.Prezzo_Unitario - prezzoDaApplicare) < 0.001 _
                                                         And x.Taglia = taglia).FirstOrDefault
-                espo = 0
+                qtaVendita = 0
                 'se è già nello scontrino
                 If ParametriObj.raggruppavenditestessoidarticolo = True And Not MyVenditaarticolo Is Nothing Then
                     'prendo l'esistente
-                    espo = Convert.ToSingle(MyVenditaarticolo.Quantità)
+                    qtaVendita = Convert.ToSingle(MyVenditaarticolo.Quantità)
                     dati.Venditas.Remove(MyVenditaarticolo)
                     dati.SaveChanges()
                 End If
 
                 ' An empty or zero multiplier counts as one piece.
                 If CdblX(Moltiplicatore.Text) <> 0 Then
-                    espo += CdblX(Moltiplicatore.Text)
+                    qtaVendita += CdblX(Moltiplicatore.Text)
                 Else
-                    espo += 1
+                    qtaVendita += 1
                 End If
 
 
@@ -156,7 +156,7 @@ Partial Public Class frmArticoloscarico
                 venditaCorrente.IdArticolo = bac.Id
                 venditaCorrente.Codice = bac.Codice
                 venditaCorrente.Descrizione = bac.Descrizione
-                venditaCorrente.Quantità = espo
+                venditaCorrente.Quantità = qtaVendita
                 venditaCorrente.Prezzo_Unitario = prezzoDaApplicare
                 venditaCorrente.Prezzointero = PrezzoInteroDaApplicare
                 venditaCorrente.Costo = costo

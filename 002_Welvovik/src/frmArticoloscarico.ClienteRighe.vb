@@ -238,12 +238,12 @@ Partial Public Class frmArticoloscarico
                 Next
                 For q = rws.Count - 1 To 0 Step -1
                     Dim row = rws(q)
-                    Dim baj As VenditaGrigliaViewModel = row.DataBoundItem
-                    If Not IsNothing(baj) Then
+                    Dim rigaVista As VenditaGrigliaViewModel = row.DataBoundItem
+                    If Not IsNothing(rigaVista) Then
                         ' The entity is read before its row is deleted, so the clipboard JSON can
                         ' still carry it. When no record matches, Nothing is added and is
                         ' serialized as null.
-                        aa = (From x In db.Venditas Where x.IdPos = baj.IdPos).FirstOrDefault
+                        aa = (From x In db.Venditas Where x.IdPos = rigaVista.IdPos).FirstOrDefault
                         l.Add(aa)
                         Conn.Execute("delete  from vendite where idpos=" & Val(row.Cells("idpos").Value))
                         If FlagDaModificaArticoliDocumento Then

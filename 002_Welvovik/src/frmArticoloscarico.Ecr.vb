@@ -15,7 +15,7 @@ Partial Public Class frmArticoloscarico
         '"Articolo1" @PROGRESSIVO art @qta @"PREZZO"+@
         '"Articolo2" @PROGRESSIVO art @qta @"PREZZO"+@
         'J@
-        Dim bau As Integer
+        Dim numOperazione As Integer
         Dim DbWelvovik1 As New DBWelvovik
         Dim percorsoscontrini As String
         Dim valores As String = ""
@@ -47,15 +47,15 @@ Partial Public Class frmArticoloscarico
         ' handler stops when there is none.
         Dim ultimaOp = (From x In DbWelvovik1.Storicos Where x.data = Today Order By x.NOperazione Descending Select x.NOperazione).FirstOrDefault
         If Not ultimaOp.HasValue Then Exit Sub
-        bau = ultimaOp.Value
+        numOperazione = ultimaOp.Value
         Dim righe As List(Of Storico)
-        righe = (From x In DbWelvovik1.Storicos Where x.NOperazione = bau And x.data = Today Order By x.Idnum).ToList
+        righe = (From x In DbWelvovik1.Storicos Where x.NOperazione = numOperazione And x.data = Today Order By x.Idnum).ToList
         For Each it As Storico In righe
             listascontrini.Add(Chr(34) & GiustSX(it.descrizione, num9) & Chr(34) & "@")
         Next
         listascontrini.Add(Chr(34) & " " & Chr(34) & "@")
         listascontrini.Add(Chr(34) & "Valido per effettuare cambi merce" & Chr(34) & "@")
-        listascontrini.Add(Chr(34) & righe.First.data.ToShortDateString & " - N. op. " & bau & Chr(34) & "@")
+        listascontrini.Add(Chr(34) & righe.First.data.ToShortDateString & " - N. op. " & numOperazione & Chr(34) & "@")
         listascontrini.Add("J")
         SendDataToEcr(listascontrini)
     End Sub

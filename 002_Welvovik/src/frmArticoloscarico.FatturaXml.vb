@@ -324,7 +324,7 @@ Partial Public Class frmArticoloscarico
 
                 sqlu1 &= ",quantità=" & mylibreria.RValuta(qta)
                 sqlu1 &= ",prezzo_unitario=" & mylibreria.RValuta(pru)
-                Dim ziv1 As Integer = 0
+                Dim nSconto As Integer = 0
 
                 If Not IsNothing(detl.ScontoMaggiorazione) Then
                     ' Each nonzero percentage fills the next column, sconto1, sconto2 and so on,
@@ -337,9 +337,9 @@ Partial Public Class frmArticoloscarico
                         perc = sc.Percentuale
                         importosc = sc.Importo
                         If Not perc = 0 Then
-                            ziv1 += 1
+                            nSconto += 1
 
-                            sqlu1 &= ",sconto" & ziv1 & "=" & mylibreria.RValuta(perc)
+                            sqlu1 &= ",sconto" & nSconto & "=" & mylibreria.RValuta(perc)
 
                         End If
                         If Not importosc = 0 Then

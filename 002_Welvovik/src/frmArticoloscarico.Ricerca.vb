@@ -785,14 +785,14 @@ Partial Public Class frmArticoloscarico
             ' Serial numbers are looked up in the history. If several articles carry the same
             ' serial, the lowest IdArticolo is taken.
             If ParametriObjB.RichiestaNumeroSeriale = True Then
-                Dim stesternate2 = db.Storicos.AsNoTracking.Where(Function(x) x.NumeroSeriale = Chiave.Text).OrderBy(Function(x) x.IdArticolo).FirstOrDefault
+                Dim storicoSeriale = db.Storicos.AsNoTracking.Where(Function(x) x.NumeroSeriale = Chiave.Text).OrderBy(Function(x) x.IdArticolo).FirstOrDefault
 
                 Dim rsB As Welvovik0.Magazz
 
-                If stesternate2 IsNot Nothing Then
+                If storicoSeriale IsNot Nothing Then
 
 
-                    rsB = db.Magazzs.FirstOrDefault(Function(x) x.Id = stesternate2.IdArticolo)
+                    rsB = db.Magazzs.FirstOrDefault(Function(x) x.Id = storicoSeriale.IdArticolo)
 
                     If rsB IsNot Nothing Then
                         trovato1 = True

@@ -203,8 +203,8 @@ Partial Class frmArticoloscarico
             Exit Sub
         ElseIf id = 0 Then
             ' Column 0 is "id", so this reads the Id of the single row.
-            Dim baa As Double = CdblX(mygriglia.griglia(0, 0).Value)
-            Dim myarticolo = (From x In CM.Magazzs Where x.Id = baa).FirstOrDefault
+            Dim idArticoloScelto As Double = CdblX(mygriglia.griglia(0, 0).Value)
+            Dim myarticolo = (From x In CM.Magazzs Where x.Id = idArticoloScelto).FirstOrDefault
             ' If the item is no longer found, the method leaves without calling Trovato.
             If myarticolo Is Nothing Then
                 mygriglia.Dispose()

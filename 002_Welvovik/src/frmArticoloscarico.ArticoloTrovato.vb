@@ -11,7 +11,6 @@ Partial Public Class frmArticoloscarico
     Public Sub Trovato(ByVal magazz As Welvovik0.Magazz, ByVal FlagDaCodiceBarre As Boolean, ByVal flagVisualizzaprezzo As Boolean, ByVal taglia As String, ByVal MyQuantitaPerVendita As Single)
         Dim qtaVendita As Single
 
-        Dim bac As Welvovik0.Magazz = magazz
         Dim dati As New Welvovik0.DBWelvovik
 
         Dim venditaCorrente As New Welvovik0.Vendita
@@ -39,15 +38,15 @@ Partial Public Class frmArticoloscarico
         ' The direct path runs only for a checked ScaricoFlash, barcode input and a sale
         ' operation. Every other case opens a quantity dialog in the Else branch.
         If ScaricoFlash.Checked = True And FlagDaCodiceBarre = True And Welvovik.Module1.TipoOperazioneV_A = 1 Then
-            Dim prezzoDaApplicare As Decimal = bac.Prezzo1
-            If myListino = 2 Then prezzoDaApplicare = bac.Prezzo2
-            If myListino = 3 Then prezzoDaApplicare = bac.Prezzo3
+            Dim prezzoDaApplicare As Decimal = magazz.Prezzo1
+            If myListino = 2 Then prezzoDaApplicare = magazz.Prezzo2
+            If myListino = 3 Then prezzoDaApplicare = magazz.Prezzo3
 
             ' Price list -1 prices at VAT-inclusive cost, reduced by the four customer discounts
             ' in cascade. For example, 100 with 10% and 5% gives 100 × 0.90 × 0.95 = 85.50. The
             ' discounts are then zeroed so the receipt line does not apply them a second time.
             If myListino = -1 Then
-                prezzoDaApplicare = bac.CostoIvato
+                prezzoDaApplicare = magazz.CostoIvato
                 If cod_2 <> 0 Then
                     cli = dati.Clientes.AsNoTracking.Where(Function(x) x.codice = cod_2).FirstOrDefault
                     If Not cli Is Nothing Then
@@ -67,23 +66,23 @@ Partial Public Class frmArticoloscarico
             End If
             ' The full price starts at Prezzo1 and is raised to prezzointero only when that is
             ' higher than the price being applied.
-            Dim PrezzoInteroDaApplicare = bac.Prezzo1
+            Dim PrezzoInteroDaApplicare = magazz.Prezzo1
             If fidelity.Visible = True _
-                And bac.prezzofidelity > 0 _
-                And bac.prezzofidelity < bac.Prezzo1 Then
-                prezzoDaApplicare = bac.prezzofidelity
+                And magazz.prezzofidelity > 0 _
+                And magazz.prezzofidelity < magazz.Prezzo1 Then
+                prezzoDaApplicare = magazz.prezzofidelity
 
             End If
             'se non ci scheda fidelity e c'è un prezzo promozionale e vale senza card
             If fidelity.Visible = False _
-                And bac.prezzointerosenzacard _
-                And bac.prezzofinepromozione <> 0 _
-                And bac.Prezzo1 < bac.prezzofinepromozione Then
-                prezzoDaApplicare = bac.prezzofinepromozione
+                And magazz.prezzointerosenzacard _
+                And magazz.prezzofinepromozione <> 0 _
+                And magazz.Prezzo1 < magazz.prezzofinepromozione Then
+                prezzoDaApplicare = magazz.prezzofinepromozione
             End If
 
-            If bac.prezzointero <> 0 Then
-                If bac.prezzointero > prezzoDaApplicare Then PrezzoInteroDaApplicare = bac.prezzointero
+            If magazz.prezzointero <> 0 Then
+                If magazz.prezzointero > prezzoDaApplicare Then PrezzoInteroDaApplicare = magazz.prezzointero
             End If
             'ricerca ultimo prezzo fatturato a cliente
             If CdblX(clienteattivo.Text) <> 0 Then
@@ -97,7 +96,7 @@ Partial Public Class frmArticoloscarico
                     dataultimoprezzo = ""
                     'di magazzino
                     Dim sto = dati.Storicos.AsNoTracking.Where(Function(x) x.Tipomov = 1 _
-                                                                               And x.IdArticolo = bac.Id _
+                                                                               And x.IdArticolo = magazz.Id _
                                                                                And x.CodCliFor = cod_2).OrderByDescending(Function(x) x.data).FirstOrDefault
                     If sto IsNot Nothing Then
                         prezzoDaApplicare = sto.prezzou
@@ -105,7 +104,7 @@ Partial Public Class frmArticoloscarico
                     End If
                     'di fatturazione
                     Dim sto2 = dati.FatturaDetts.Include(Function(x) x.Fattura).AsNoTracking.Where(Function(x) x.Fattura.tipomovimento = 0 _
-                                                                               And x.IdArticolo = bac.Id _
+                                                                               And x.IdArticolo = magazz.Id _
                                                                                And x.Fattura.codcliente = cod_2).OrderByDescending(Function(x) x.Fattura.Datadoc).FirstOrDefault
                     If sto2 IsNot Nothing Then
                         If IsDate(dataultimoprezzo) = False OrElse sto2.Fattura.Datadoc > dataultimoprezzo Then
@@ -119,17 +118,17 @@ Partial Public Class frmArticoloscarico
 
             End If
 
-            Dim costo As Decimal = bac.Costo
+            Dim costo As Decimal = magazz.Costo
             ' Prices are stored with VAT. Here they are brought to net: 122 at a 22% rate gives
             ' 122 / 1.22 = 100.
             If Welvovik.Module1.ParametriObj.TrattamentoIvaADebito Then
-                prezzoDaApplicare = prezzoDaApplicare / (1 + Welvovik.Module1.CercaCodiceIva(bac.CodiceIva) / 100)
+                prezzoDaApplicare = prezzoDaApplicare / (1 + Welvovik.Module1.CercaCodiceIva(magazz.CodiceIva) / 100)
             End If
             If flagVisualizzaprezzo = False Then
                 'potrebbe starci già un articolo nello scontrino e se ha lo stesso idarticolo allora aggiungo ...
                 Dim MyVenditaarticolo = dati.Venditas.Where(Function(x) x.TipoOperazione = 1 _
                                                 And x.Cassan = Cassan And x.SottoCassaN = Sottocassan _
-                                                And x.IdArticolo = bac.Id _
+                                                And x.IdArticolo = magazz.Id _
                                                 And Math.Abs(x.Prezzo_Unitario - prezzoDaApplicare) < 0.001 _
                                                         And x.Taglia = taglia).FirstOrDefault
                 qtaVendita = 0
@@ -153,9 +152,9 @@ Partial Public Class frmArticoloscarico
                 venditaCorrente.TipoOperazione = 1
                 venditaCorrente.Cassan = Cassan
                 venditaCorrente.SottoCassaN = Sottocassan
-                venditaCorrente.IdArticolo = bac.Id
-                venditaCorrente.Codice = bac.Codice
-                venditaCorrente.Descrizione = bac.Descrizione
+                venditaCorrente.IdArticolo = magazz.Id
+                venditaCorrente.Codice = magazz.Codice
+                venditaCorrente.Descrizione = magazz.Descrizione
                 venditaCorrente.Quantità = qtaVendita
                 venditaCorrente.Prezzo_Unitario = prezzoDaApplicare
                 venditaCorrente.Prezzointero = PrezzoInteroDaApplicare
@@ -167,8 +166,8 @@ Partial Public Class frmArticoloscarico
 
 
                 ' The unit of measure is cut to two characters.
-                venditaCorrente.UM = Strings.Left(bac.UM1, 2)
-                venditaCorrente.Aliquota = bac.CodiceIva
+                venditaCorrente.UM = Strings.Left(magazz.UM1, 2)
+                venditaCorrente.Aliquota = magazz.CodiceIva
                 venditaCorrente.Taglia = taglia
                 venditaCorrente.Lotto = ""
                 ' This keeps HH:mm from the short time string.
@@ -180,14 +179,14 @@ Partial Public Class frmArticoloscarico
 
                 dati.SaveChanges()
                 'leggi prendi x paghi y da magazzino
-                If bac.prendi _
+                If magazz.prendi _
                     AndAlso Welvovik.Module1.ParametriObj.raggruppavenditestessoidarticolo = True Then
                     Dim quantita As Decimal
 
                     Dim xdata = dati.Venditas.Where(Function(v) v.TipoOperazione = 1 _
                                       AndAlso v.Cassan = Welvovik.Module1.Cassan _
                                       AndAlso v.SottoCassaN = Welvovik.Module1.Sottocassan _
-                                      AndAlso v.IdArticolo = bac.Id) _
+                                      AndAlso v.IdArticolo = magazz.Id) _
                                 .GroupBy(Function(v) v.Prezzo_Unitario) _
                                 .Select(Function(gruppo) New With {.Q = gruppo.Sum(Function(v) v.Quantità), .Prezzo_Unitario = gruppo.Key})
 
@@ -199,9 +198,9 @@ Partial Public Class frmArticoloscarico
 
                     quantita = qs.Q
                     Dim nvolte As Decimal
-                    nvolte = Int(quantita / bac.prendi)
+                    nvolte = Int(quantita / magazz.prendi)
                     Dim scontoadeuro As Decimal
-                    scontoadeuro = nvolte * (bac.prendi - bac.paghi) * qs.Prezzo_Unitario
+                    scontoadeuro = nvolte * (magazz.prendi - magazz.paghi) * qs.Prezzo_Unitario
                     Dim strsku = ""
                     strsku &= "update vendite  "
                     strsku &= " Set scontovalore =" & RValuta(scontoadeuro)
@@ -211,7 +210,7 @@ Partial Public Class frmArticoloscarico
                     strsku &= " And tipooperazione=1 "
                     strsku &= " And cassan=" & Cassan
                     strsku &= " And sottocassan=" & Sottocassan
-                    strsku &= " And idarticolo=" & bac.Id
+                    strsku &= " And idarticolo=" & magazz.Id
                     strsku &= " And abs(prezzo_unitario - " & RValuta(prezzoDaApplicare) & ")<0.001"
                     strsku &= " And taglia='" & Rp(taglia) & "'"
 
@@ -229,25 +228,25 @@ Partial Public Class frmArticoloscarico
             ' prezzoquantita3. The later update wins, so with tiers 6 and 12 a total of 12 ends at
             ' Prezzo3. These updates replace any customer or last-invoice price on those rows.
             ' They run even when flagVisualizzaprezzo skipped the receipt insert.
-            If bac.prezzoquantita2 + bac.prezzoquantita3 > 0 Then
+            If magazz.prezzoquantita2 + magazz.prezzoquantita3 > 0 Then
                 Dim PrezzoDaPreservare As Decimal = 0
-                PrezzoDaPreservare = bac.Prezzo1
-                dati.Database.ExecuteSqlCommand("update vendite set prezzo_unitario=" & RValuta(PrezzoDaPreservare) & " where codice='" & Rp(bac.Codice) & "' and cassan=" & Cassan & " and sottocassan=" & Sottocassan)
+                PrezzoDaPreservare = magazz.Prezzo1
+                dati.Database.ExecuteSqlCommand("update vendite set prezzo_unitario=" & RValuta(PrezzoDaPreservare) & " where codice='" & Rp(magazz.Codice) & "' and cassan=" & Cassan & " and sottocassan=" & Sottocassan)
 
-                Dim quantita As Decimal = dati.Venditas.Where(Function(x) x.Codice = bac.Codice _
+                Dim quantita As Decimal = dati.Venditas.Where(Function(x) x.Codice = magazz.Codice _
                                     And x.Cassan = Cassan And x.SottoCassaN = Sottocassan) _
                                     .Sum(Function(x) x.Quantità)
 
-                If bac.prezzoquantita2 <> 0 Then
-                    PrezzoDaPreservare = bac.Prezzo2
-                    If quantita >= bac.prezzoquantita2 Then
-                        dati.Database.ExecuteSqlCommand("update vendite Set prezzo_unitario=" & RValuta(PrezzoDaPreservare) & " where codice='" & Rp(bac.Codice) & "' and cassan=" & Cassan & " and sottocassan=" & Sottocassan)
+                If magazz.prezzoquantita2 <> 0 Then
+                    PrezzoDaPreservare = magazz.Prezzo2
+                    If quantita >= magazz.prezzoquantita2 Then
+                        dati.Database.ExecuteSqlCommand("update vendite Set prezzo_unitario=" & RValuta(PrezzoDaPreservare) & " where codice='" & Rp(magazz.Codice) & "' and cassan=" & Cassan & " and sottocassan=" & Sottocassan)
                     End If
                 End If
-                If bac.prezzoquantita3 <> 0 Then
-                    PrezzoDaPreservare = bac.Prezzo3
-                    If quantita >= bac.prezzoquantita3 Then
-                        dati.Database.ExecuteSqlCommand("update vendite set prezzo_unitario=" & RValuta(PrezzoDaPreservare) & " where codice='" & Rp(bac.Codice) & "' and cassan=" & Cassan & " and sottocassan=" & Sottocassan)
+                If magazz.prezzoquantita3 <> 0 Then
+                    PrezzoDaPreservare = magazz.Prezzo3
+                    If quantita >= magazz.prezzoquantita3 Then
+                        dati.Database.ExecuteSqlCommand("update vendite set prezzo_unitario=" & RValuta(PrezzoDaPreservare) & " where codice='" & Rp(magazz.Codice) & "' and cassan=" & Cassan & " and sottocassan=" & Sottocassan)
                     End If
                 End If
 
@@ -317,22 +316,22 @@ Partial Public Class frmArticoloscarico
                 Dim qtaScaricata As Decimal = 1D
                 If CdblX(Moltiplicatore.Text) <> 0 Then qtaScaricata = Convert.ToDecimal(CdblX(Moltiplicatore.Text))
                 ssql &= ",segno = -1"
-                ssql &= ",IDARTICOLO  =" & bac.Id
-                ssql &= ",codice = '" & Rp(bac.Codice) & "'"
-                ssql &= ",DESCRIZIONE='" & Rp(bac.Descrizione) & "'"
-                ssql &= ",UM ='" & Rp(bac.UM1) & "'"
+                ssql &= ",IDARTICOLO  =" & magazz.Id
+                ssql &= ",codice = '" & Rp(magazz.Codice) & "'"
+                ssql &= ",DESCRIZIONE='" & Rp(magazz.Descrizione) & "'"
+                ssql &= ",UM ='" & Rp(magazz.UM1) & "'"
 
                 ssql &= ",quantita=" & RValuta(qtaScaricata)
-                ssql &= ",prezzou =" & RValuta(bac.Prezzo1)
-                ssql &= ",costou=" & RValuta(bac.Costo)
-                ssql &= ",aliquotaiva =" & bac.CodiceIva
+                ssql &= ",prezzou =" & RValuta(magazz.Prezzo1)
+                ssql &= ",costou=" & RValuta(magazz.Costo)
+                ssql &= ",aliquotaiva =" & magazz.CodiceIva
                 ssql &= ",idfatturearticoli =" & idfatturearticoli
                 ssql &= ",IdNumberFattura =" & iddocumentofatturedati
 
                 dati.Database.ExecuteSqlCommand("update storico set " & ssql.Substring(1) & " where idnum=" & idstorico)
                 nn2.Close()
 
-                dati.Database.ExecuteSqlCommand("update magazz set esistenza1 = esistenza1 - " & RValuta(qtaScaricata) & " where id=" & bac.Id)
+                dati.Database.ExecuteSqlCommand("update magazz set esistenza1 = esistenza1 - " & RValuta(qtaScaricata) & " where id=" & magazz.Id)
 
 
                 ' This links the receipt row to its invoice article row.
@@ -359,7 +358,7 @@ Partial Public Class frmArticoloscarico
                 If MyQuantitaPerVendita <> Nothing Then
                     gg.quantità.Text = MyQuantitaPerVendita
                 End If
-                gg.idarticolo.Text = bac.Id
+                gg.idarticolo.Text = magazz.Id
 
                 gg.taglia.Text = taglia
                 gg.ShowDialog()
@@ -370,7 +369,7 @@ Partial Public Class frmArticoloscarico
                 Dim gg As New FrmArticolocarico
                 gg.myformfrmArticoloscarico = Me
                 gg.quantità.Text = IIf(MyQuantitaPerVendita = Nothing, "", MyQuantitaPerVendita)
-                gg.idarticolo.Text = bac.Id
+                gg.idarticolo.Text = magazz.Id
                 gg.ShowDialog()
                 gg.Dispose()
             End If

@@ -212,7 +212,7 @@ Partial Public Class FrmCassa
 
                 ' Percentage lines skip the item row and go straight to the subtotal block below.
                 If InStr(rs("descrizione").Value, "Sconto %") > 0 Then
-                    GoTo xxxxx
+                    GoTo RigaScontoPercentuale
                 End If
 
                 i = i + 1
@@ -278,7 +278,7 @@ Partial Public Class FrmCassa
                 For r As Integer = iRiga To i
                     TotaleColonnaPrezzoTotaleIVA = TotaleColonnaPrezzoTotaleIVA + CdblV(Griglia.Item(3, r).Value)
                 Next
-xxxxx:
+RigaScontoPercentuale:
 
                 ' For a "Sconto %" line the Prezzo field holds the percentage, and the line adds
                 ' Subtotale, discount and Totale rows in place of an item row.

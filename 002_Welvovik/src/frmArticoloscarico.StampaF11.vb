@@ -301,11 +301,11 @@ Partial Public Class frmArticoloscarico
         testo = "Provv. 12%"
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(2), Yt), format1)
 
-        Dim tot8 As Decimal
+        Dim importoProvvigione As Decimal
         ' Commission and net amount due. For example, 250.00 gives 30.00 commission and 220.00
         ' due.
-        tot8 = mylibreria.CdblX(Totaleeuro.Text) * 0.12
-        testo = Format(tot8, SFormato)
+        importoProvvigione = mylibreria.CdblX(Totaleeuro.Text) * 0.12
+        testo = Format(importoProvvigione, SFormato)
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(6), Yt), format1)
         Yt = Yt + e.Graphics.MeasureString(testo, fontTitoloBig).Height
 
@@ -315,7 +315,7 @@ Partial Public Class frmArticoloscarico
 
         testo = "Totale dovuto"
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(2), Yt), format1)
-        testo = Format(mylibreria.CdblX(Totaleeuro.Text) - tot8, SFormato)
+        testo = Format(mylibreria.CdblX(Totaleeuro.Text) - importoProvvigione, SFormato)
         e.Graphics.DrawString(testo, fontTitoloBig, Brushes.Black, New Point(arrx(6), Yt), format1)
         Yt = Yt + e.Graphics.MeasureString(testo, fontTitoloBig).Height
         format1 = New StringFormat(StringFormatFlags.LineLimit)

@@ -207,7 +207,7 @@ Partial Module Module1
                 If Campo.Type = 1 Then
                     myctrl.Text = IIf(NullotoVuoto(Campo.Value), 1, 0)
                 Else
-                    If Campo.Type = 11 Then
+                    If Campo.Type = DataTypeEnum.adBoolean Then
                         If TypeOf myctrl Is RadioButton Then
                             Dim myradio As RadioButton = myctrl
                             myradio.Checked = Campo.Value

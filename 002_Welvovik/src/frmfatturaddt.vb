@@ -31,8 +31,8 @@ Public Class frmfatturaddt
                 xvendite.AddNew()
                 For Each x As ADODB.Field In xvendite.Fields
                     If Not x.Properties.Item("IsAutoIncrement").Value Then
-                        If x.Type = 202 Then x.Value = ""
-                        If x.Type <= 6 Or x.Type = 131 Then x.Value = 0
+                        If x.Type = ADODB.DataTypeEnum.adVarWChar Then x.Value = ""
+                        If x.Type <= 6 Or x.Type = ADODB.DataTypeEnum.adNumeric Then x.Value = 0
                     End If
                 Next
 
@@ -56,8 +56,8 @@ Public Class frmfatturaddt
                 xvendite.AddNew()
                 For Each x As ADODB.Field In xvendite.Fields
                     If Not x.Properties.Item("IsAutoIncrement").Value Then
-                        If x.Type = 202 Then x.Value = ""
-                        If x.Type <= 6 Or x.Type = 131 Then x.Value = 0
+                        If x.Type = ADODB.DataTypeEnum.adVarWChar Then x.Value = ""
+                        If x.Type <= 6 Or x.Type = ADODB.DataTypeEnum.adNumeric Then x.Value = 0
                     End If
                     If EsisteCampo(xFattureArticoli.Fields, x.Name) Then    'controllo che il campo esista nella tabella per evitare che si fermi il programma
                         x.Value = xFattureArticoli.Fields(x.Name).Value
@@ -456,8 +456,8 @@ Public Class frmfatturaddt
                 myvendita.AddNew()
                 For Each x As ADODB.Field In myvendita.Fields
                     If Not x.Properties.Item("IsAutoIncrement").Value Then
-                        If x.Type = 202 Then x.Value = ""
-                        If x.Type <= 6 Or x.Type = 131 Then x.Value = 0
+                        If x.Type = ADODB.DataTypeEnum.adVarWChar Then x.Value = ""
+                        If x.Type <= 6 Or x.Type = ADODB.DataTypeEnum.adNumeric Then x.Value = 0
                     End If
                 Next
                 myvendita.Fields("tipooperazione").Value = 1

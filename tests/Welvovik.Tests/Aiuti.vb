@@ -11,7 +11,7 @@ Friend Module Aiuti
     ' Primo campo del primo record della query; Nothing se non ne restituisce.
     Function Valore(sql As String) As Object
         Dim rs As New ADODB.Recordset
-        rs.Open(sql, Conn, 3, 3)
+        rs.Open(sql, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim v As Object = If(rs.EOF, Nothing, rs.Fields(0).Value)
         rs.Close()
         Return v

@@ -150,7 +150,7 @@ Public Class ArchivioTests
         f.Close()
         f.Dispose()
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from fatturedati where codcliente=90301 and idnumber<>" & id, Conn, 3, 3)
+        rs.Open("select * from fatturedati where codcliente=90301 and idnumber<>" & id, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Assert.False(rs.EOF)
         Assert.Equal("TD04", rs.Fields("tipodocumentofe").Value.ToString)
         Assert.Equal("Nota di credito", rs.Fields("dizione").Value.ToString)
@@ -329,7 +329,7 @@ Public Class ArchivioTests
         Conn.Execute("update parametrigenerali set fattureincloud_api_uid='uid', fattureincloud_url='" & url & "'")
         ' riletti come li rilegge Parametri al salvataggio
         Parametri.Close()
-        Parametri.Open("select * from parametrigenerali order by id limit 1", Conn, 3, 3)
+        Parametri.Open("select * from parametrigenerali order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim ascolto As New Net.HttpListener
         ascolto.Prefixes.Add(url)
         ascolto.Start()

@@ -45,7 +45,7 @@ Public Class ArticoliTests
         Conn.Execute("insert into magazz (codice,descrizione) values ('ART9A','MAGLIA')")
         Conn.Execute("insert into magazz (codice,descrizione) values ('ART9B','CALZINI')")
         Dim rs As New ADODB.Recordset
-        rs.Open("select id from magazz where codice='ART9A'", Conn, 3, 3)
+        rs.Open("select id from magazz where codice='ART9A'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim id As Integer = rs.Fields(0).Value
         rs.Close()
         Conn.Execute("delete from magazztaglie where idarticolo=" & id)

@@ -50,7 +50,7 @@ Public Class DocumentiTests
         Assert.Equal("42", f.Nfattura.Text)
         Clic(f.btn_salvanonstampa)
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from fatturedati where codcliente=90201", Conn, 3, 3)
+        rs.Open("select * from fatturedati where codcliente=90201", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Assert.False(rs.BOF)
         Assert.Equal("42", rs.Fields("numdoc").Value.ToString)
         Assert.Equal("IMMEDIATA", rs.Fields("tipodocumento").Value.ToString)
@@ -66,7 +66,7 @@ Public Class DocumentiTests
         Assert.Equal("8", f.Nfattura.Text)
         Clic(f.btn_salvanonstampa)
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from fatturedati where codcliente=90201 and tipodocumento='DIFFERITA'", Conn, 3, 3)
+        rs.Open("select * from fatturedati where codcliente=90201 and tipodocumento='DIFFERITA'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Assert.False(rs.BOF)
         ' una riga del riepilogo per codice iva: 24,40 ivato al 22% e 11 al 10%
         Assert.Equal(20D, CDec(rs.Fields("imponibile1").Value))
@@ -137,7 +137,7 @@ Public Class DocumentiTests
         avvia.Dispose()
         menu.Dispose()
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from fatturedati where codcliente=90201 and tipodocumento='DIFFERITA'", Conn, 3, 3)
+        rs.Open("select * from fatturedati where codcliente=90201 and tipodocumento='DIFFERITA'", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Assert.False(rs.BOF)
         Assert.Equal("8", rs.Fields("numdoc").Value.ToString)
         rs.Close()
@@ -171,7 +171,7 @@ Public Class DocumentiTests
         Dim f = Documento("IMMEDIATA")
         Clic(f.btn_salvanonstampa)
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from partitarioclienti where codcliente=90201 order by idnum", Conn, 3, 3)
+        rs.Open("select * from partitarioclienti where codcliente=90201 order by idnum", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Assert.False(rs.EOF)
         Assert.Equal("1/2", rs.Fields("nrata").Value.ToString)
         Assert.Equal(17.7D, CDec(rs.Fields("totale").Value))

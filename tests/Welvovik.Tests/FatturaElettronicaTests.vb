@@ -129,7 +129,7 @@ Public Class FatturaElettronicaTests
         fe.CreaXMLs()
         ' l'XML e il suo nome come li registra la creazione della fattura elettronica
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from fatturedati where idnumber=" & id, Conn, 3, 3)
+        rs.Open("select * from fatturedati where idnumber=" & id, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rs.Fields("XML").Value = fattura.XML
         rs.Fields("nomefilexml").Value = "IT01234567897_J62.xml"
         rs.Update()
@@ -184,7 +184,7 @@ Public Class FatturaElettronicaTests
         fe.Fatturas.Add(fattura)
         fe.CreaXMLs()
         Dim rs As New ADODB.Recordset
-        rs.Open("select * from fatturedati where idnumber=" & id, Conn, 3, 3)
+        rs.Open("select * from fatturedati where idnumber=" & id, Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rs.Fields("XML").Value = fattura.XML
         rs.Fields("nomefilexml").Value = "IT01234567897_J63.xml"
         rs.Update()

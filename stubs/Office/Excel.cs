@@ -24,7 +24,6 @@ namespace Microsoft.Office.Interop.Excel
         public bool Visible { get; set; }
         public bool DisplayAlerts { get; set; }
         internal Workbook Attiva;
-        public Workbook ActiveWorkbook => Attiva;
         public Worksheet ActiveSheet => Attiva?.FoglioAttivo;
         public void Quit() { Workbooks.Close(); }
     }
@@ -253,8 +252,6 @@ namespace Microsoft.Office.Interop.Excel
         public string Text => ws.Cell(r1, c1).GetFormattedString();
         public int Row => r1;
         public int Column => c1;
-
-        public string get_Address(object RowAbsolute = null, object ColumnAbsolute = null, object ReferenceStyle = null, object External = null, object RelativeTo = null) => Address;
         public string Address
         {
             get

@@ -94,7 +94,6 @@ namespace Microsoft.Office.Interop.Word
             if (FileName != null) percorso = Convert.ToString(FileName);
             Save();
         }
-        public void SaveAs2(object FileName = null, object FileFormat = null) => SaveAs(FileName, FileFormat);
         public void Save()
         {
             Doc.Save();

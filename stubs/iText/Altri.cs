@@ -34,11 +34,7 @@ namespace iText.Barcodes
         private float modulo = 0.8f, altezza = 24f, dimensioneTesto = 8f;
         public Barcode128(PdfDocument document) { }
         public void SetCode(string code) { codice = code ?? ""; }
-        public string GetCode() => codice;
         public void SetCodeType(int codeType) { }
-        public void SetBarHeight(float barHeight) { altezza = barHeight; }
-        public void SetX(float x) { modulo = x; }
-        public void SetSize(float size) { dimensioneTesto = size; }
 
         // The bars (Code 128 by ZXing.Net) with the code written below them.
         public PdfFormXObject CreateFormXObject(PdfDocument document)
@@ -74,7 +70,6 @@ namespace iText.Html2pdf
     public class ConverterProperties
     {
         public ConverterProperties SetMediaDeviceDescription(MediaDeviceDescription mediaDeviceDescription) => this;
-        public ConverterProperties SetBaseUri(string baseUri) => this;
     }
 
     // The HTML becomes plain text: block tags and <br> break lines, the rest of the markup is dropped.

@@ -25,10 +25,6 @@ namespace iText.Kernel.Geom
         public float GetY() => y;
         public float GetWidth() => width;
         public float GetHeight() => height;
-        public float GetLeft() => x;
-        public float GetBottom() => y;
-        public float GetRight() => x + width;
-        public float GetTop() => y + height;
         // As in iText, the rectangle itself shrinks (or grows when reverse) and is returned.
         public Rectangle ApplyMargins(float topIndent, float rightIndent, float bottomIndent, float leftIndent, bool reverse)
         {
@@ -48,7 +44,6 @@ namespace iText.Kernel.Geom
         public static PageSize Default = A4;
         public PageSize(float width, float height) : base(0, 0, width, height) { }
         public PageSize(Rectangle box) : base(box.GetX(), box.GetY(), box.GetWidth(), box.GetHeight()) { }
-        public PageSize Rotate() => new PageSize(height, width);
     }
 }
 
@@ -71,7 +66,6 @@ namespace iText.Kernel.Colors
         public static readonly Color WHITE = new DeviceRgb(255, 255, 255);
         public static readonly Color LIGHT_GRAY = new DeviceRgb(192, 192, 192);
         public static readonly Color GRAY = new DeviceRgb(128, 128, 128);
-        public static readonly Color DARK_GRAY = new DeviceRgb(64, 64, 64);
         public static readonly Color RED = new DeviceRgb(255, 0, 0);
         public static readonly Color GREEN = new DeviceRgb(0, 255, 0);
         public static readonly Color BLUE = new DeviceRgb(0, 0, 255);
@@ -163,7 +157,6 @@ namespace iText.Kernel.Pdf
         public int GetNumberOfPages() => pagine.Count;
         public PageSize GetDefaultPageSize() => predefinita;
         public void SetDefaultPageSize(PageSize pageSize) { predefinita = pageSize; }
-        public bool IsClosed() => chiuso;
 
         public void Close()
         {
@@ -185,7 +178,6 @@ namespace iText.Kernel.Pdf
         private XGraphics grafica;
         internal PdfPage(PdfDocument doc, PdfSharp.Pdf.PdfPage p) { Documento = doc; Pagina = p; }
         public Rectangle GetPageSize() => new Rectangle((float)Pagina.Width.Point, (float)Pagina.Height.Point);
-        public PdfDocument GetDocument() => Documento;
         // One XGraphics per page, shared by every canvas and by the layout, kept until the document closes.
         internal XGraphics Grafica
         {

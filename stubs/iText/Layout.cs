@@ -77,22 +77,14 @@ namespace iText.Layout.Element
         public T SetFontSize(float fontSize) => Metti("size", fontSize);
         public T SetBold() => Metti("bold", true);
         public T SetTextAlignment(TextAlignment alignment) => Metti("align", alignment);
-        public T SetFontColor(Color color) => Metti("color", color);
         public T SetBackgroundColor(Color backgroundColor) => Metti("bg", backgroundColor);
         public T SetBorder(Border border) => Metti("border", new Tuple<Border>(border));
         public T SetPadding(float padding) { Metti("pt", padding); Metti("pb", padding); Metti("pl", padding); return Metti("pr", padding); }
-        public T SetPaddingTop(float padding) => Metti("pt", padding);
         public T SetPaddingBottom(float padding) => Metti("pb", padding);
-        public T SetPaddingLeft(float padding) => Metti("pl", padding);
-        public T SetPaddingRight(float padding) => Metti("pr", padding);
-        public T SetMarginTop(float value) => Metti("mt", value);
-        public T SetMarginBottom(float value) => Metti("mb", value);
         public T SetMultipliedLeading(float leading) => Metti("lead", leading);
         public T SetWidth(float width) => Metti("width", UnitValue.CreatePointValue(width));
         public T SetWidth(UnitValue width) => Metti("width", width);
-        public T SetHeight(float height) => Metti("height", height);
         public T SetMaxHeight(float maxHeight) => Metti("maxh", maxHeight);
-        public T SetVerticalAlignment(VerticalAlignment verticalAlignment) => Metti("valign", verticalAlignment);
         public T SetFixedPosition(float left, float bottom) { Metti("fx", left); return Metti("fy", bottom); }
         public T SetFixedPosition(float left, float bottom, float width) { Metti("width", UnitValue.CreatePointValue(width)); return SetFixedPosition(left, bottom); }
     }
@@ -144,7 +136,6 @@ namespace iText.Layout.Element
         public Image(iText.Kernel.Pdf.Xobject.PdfFormXObject xObject) { Oggetto = xObject; }
         public float GetImageWidth() => Oggetto != null ? Oggetto.Larghezza : (float)Dati.Immagine.PointWidth;
         public float GetImageHeight() => Oggetto != null ? Oggetto.Altezza : (float)Dati.Immagine.PointHeight;
-        public Image ScaleToFit(float fitWidth, float fitHeight) { float s = Math.Min(fitWidth / GetImageWidth(), fitHeight / GetImageHeight()); return SetWidth(GetImageWidth() * s); }
 
         internal double Scala(double larghezzaMax)
         {
@@ -213,7 +204,6 @@ namespace iText.Layout.Element
         public Table AddCell(IBlockElement blockElement) => AddCell(new Cell().Add(blockElement));
         public Table AddHeaderCell(Cell headerCell) { headerCell.Genitore = this; Intestazione.Add(headerCell); return this; }
         public Table AddHeaderCell(string content) => AddHeaderCell(new Cell().Add(new Paragraph(content)));
-        public int GetNumberOfColumns() => colonne.Length;
         TP IProprieta.Leggi<TP>(string nome, TP predefinito) => Leggi(nome, predefinito);
 
         internal double[] Larghezze(double disponibile)
@@ -302,8 +292,6 @@ namespace iText.Layout
         public void SetMargins(float topMargin, float rightMargin, float bottomMargin, float leftMargin) { alto = topMargin; destro = rightMargin; basso = bottomMargin; sinistro = leftMargin; }
         public float GetLeftMargin() => sinistro;
         public float GetRightMargin() => destro;
-        public float GetTopMargin() => alto;
-        public float GetBottomMargin() => basso;
         public Document SetFont(PdfFont font) { Prop["font"] = font; return this; }
         public Document SetFontSize(float fontSize) { Prop["size"] = fontSize; return this; }
         public Document SetTextAlignment(TextAlignment alignment) { Prop["align"] = alignment; return this; }

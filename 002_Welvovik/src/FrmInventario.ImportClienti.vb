@@ -13,7 +13,6 @@ Partial Public Class FrmInventario
         Dim xls As Excel.Worksheet
         Dim recSet As New ADODB.Recordset
         Dim recFamiglia As New ADODB.Recordset
-        Dim fn As String
 
         Dim f As String
         Dim nf As String

@@ -14,7 +14,6 @@ Partial Public Class FrmInventario
         OpenFileDialog1.Filter = "File Excel|*.xlsx;*.xls"
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.ShowDialog()
-        Dim zumarr() As String
         Dim strfile As String = OpenFileDialog1.FileName
         Dim nomefile As String = OpenFileDialog1.SafeFileName
         If Not System.IO.File.Exists(strfile) Then

@@ -11,7 +11,6 @@ Partial Public Class FrmInventario
         Dim rs4 As New ADODB.Recordset
         Dim rs5 As New ADODB.Recordset
         Dim ff As New FrmElenco
-        Dim costo As Decimal
         Dim mystring As String = ""
         Using dbcontext As New DBWelvovik
         If Me.RiempimentoRapido.Checked = True Then

@@ -153,8 +153,7 @@ Public Class Frmfitofarmaci
   
     Private Sub btn_salva_Click(sender As System.Object, e As System.EventArgs) Handles btn_salva.Click
         Dim C As New Recordset
-        Dim ctlo As Control, ctlo2 As Windows.Forms.CheckBox
-        Dim STRSQL As String, CampoP As String
+        Dim STRSQL As String
         If Not IsDate((datacaricoscarico.Text)) Then
             MsgBox("Scheda incompleta", MsgBoxStyle.Critical)
             datacaricoscarico.Focus()

@@ -120,7 +120,6 @@ Partial Public Class Frmpartitario
         Dim rscliente As New Recordset
         Dim rspagate As New Recordset
         Dim SQL As String
-        Dim scad As Decimal
         Dim immesso As Decimal
         Dim incassato As Decimal
         Dim ImportoCliente As Decimal = 0

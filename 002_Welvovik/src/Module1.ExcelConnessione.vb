@@ -266,15 +266,11 @@ Partial Module Module1
         Dim Padre1 As Integer = 0
         Dim Padre2 As Integer = 0
         Dim Figlio As Integer = 0
-        Dim tmpstringa As String
-        Dim tmpvalore As String
-        Dim tmpnumerovalenco As Integer
         Dim tmpPosIniziale As Integer
         Dim tmppOSfINALE As Integer
         Dim laLETTURA As New System.Xml.XmlTextReader(nomefile)
         Dim myvalore As String = ""
         Dim tmpValoreCorrente As String = ""
-        Dim ValoreNodo As String
         Dim objReadFile As Integer
         objReadFile = FreeFile()
         ' The file is read as plain text, line by line, with shared read access.

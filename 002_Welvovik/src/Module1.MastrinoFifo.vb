@@ -18,7 +18,6 @@ Partial Module Module1
         Dim Dare As Decimal
         Dim Avere As Decimal
         Dim Riga As Integer
-        Dim dataApp
         Dim raggruppamodificato As Boolean
         frm.Flag = "contregistrazione"
         Dim griglia = frm.griglia
@@ -241,15 +240,11 @@ Partial Module Module1
         Dim Rs As Recordset = New Recordset
         Dim Rstemp1 As Recordset = New Recordset
         Dim ImportoRiga As Single
-        Dim ImportoIva As Single
         Dim Aliq As Integer
-        Dim ImponibileTotale As Single
-        Dim ImportoDaScontare As Single
         Dim ImportoScontato As Single
         Dim ContigliTotaleMerce As Single
         Dim CodiceIVa As Decimal
         Dim PrezzoListino As Single
-        Dim MEsStock As Integer
         'In quest funzione vengono ricalcolate tutte le informazioni inerenti il documento
         'in base alla tipologia del documento
         RsArt.Open("select * from fatturearticoli where numrecdati=" & idnumber, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
@@ -392,13 +387,8 @@ success:
         Dim Rs As Recordset = New Recordset
         Dim RsArt As Recordset = New Recordset
         Dim Somma
-        Dim SommaTotale As Single
         Dim Contaquantità As Single
-        Dim NumRec As Integer
         Dim i As Integer
-        Dim QuantitàDoc As Single 'Memorizza la quantità totale della riga del documento
-        Dim CostoMEdio As Decimal
-        Dim costoCarico As Decimal
         Dim costoArt As Decimal
         Dim Quantitàcosto As Quantitacosto
         Dim VQuantita As List(Of Quantitacosto) = New List(Of Quantitacosto)

@@ -37,8 +37,6 @@ Partial Module Module1
         If Not IsDate(Data) Then Data = Today.ToShortDateString()
 
         Dim ndata As Date
-        Dim ScadD As Date
-        Dim ScadMese As Date
         If rsp.Fields("TipoScadenza1").Value = 1 Then
             ndata = DateSerial(CDate(Data).Year, CDate(Data).Month, CDate(Data).Day)
         Else

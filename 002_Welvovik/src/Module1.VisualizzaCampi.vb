@@ -28,11 +28,9 @@ Partial Module Module1
 
         Dim rscal As New ADODB.Recordset
         Dim rsmag As New ADODB.Recordset
-        Dim cm As String
         Dim sommaq As Single = 0
         Dim sommavalore As Decimal = 0
         Dim valore As Decimal = 0
-        Dim q As Single
         Dim quantità As Single
         ' The default date is today's short date string. The filter below parses it as
         ' day/month/year, so the query depends on the machine's date format.

@@ -65,7 +65,6 @@ L2:
     End Function
 
     Public Function fChiudi_Seriale()
-        Dim tmpScartoTime As Long
         Dim TimeOut As Long = 2
 
         ' Closing is skipped when the port is not open, so repeated calls are harmless.
@@ -132,7 +131,6 @@ LeggiErrore:
     End Function
 
     Public Function fGestione_Custom(tmpDescrizione As String, tmpPrezzo As String, tmpQta As String, tmpReparto_Cassa As String, tmpSconto As String, tmpAbbuono As String, tmpNumero_Tender As String, tmpFiscale As Boolean, tmpComando As String, Optional tmpIndice_Aliquota_Iva As String = "", Optional tmpNumero_ScontrinoRT As Integer = 0, Optional tmpNumero_AzzeramentoRT As Integer = 0, Optional tmpData_OperazioneRT As String = "", Optional tmpMatricola As String = "") As String
-        Dim tmpRicevuto As String
         Dim tmpNumeroRiga As Integer
 
         Dim tmpNome_Campo() As String = New String(10) {}
@@ -701,7 +699,6 @@ LeggiErrore:
         Dim tmpInizioAttesa As Date = Now
         Dim tmpParzialeRicezione As String
         Dim tmpTotaleRicezione As String
-        Dim tmpSconosciuto As Integer
 
         'controllo il timer è serve per non creare loop infiniti e dare modo di uscire dalla stringa in attesa per errore con la
         'cassa(non risposta esempio)

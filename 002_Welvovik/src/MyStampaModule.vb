@@ -464,7 +464,6 @@ Module MyStampaModule
     Public Sub StampaOggettiModulo(e As PrintPageEventArgs, nomefilemodulo As String)
         Dim MyTesto As String
         Dim myRect As PointF
-        Dim MyFormato As RectangleF
         Dim mystringFormat As StringFormat = New StringFormat()
         Dim myfont As Font
         If File.Exists(nomefilemodulo) Then

@@ -37,7 +37,6 @@ Friend Class Socket100
 
         Dim hostSocket As Socket = Nothing
         Try
-            Dim risposta As Byte
 
             Dim ipAddress As IPAddress = GetIPfromHostName(ipServer)  'Permette di convertire un HOSTNAME o un IP
 

@@ -119,10 +119,6 @@ Partial Public Class frmArticoloscarico
     End Sub
 
     Private Sub btn_indietro_Click(sender As Object, e As EventArgs)
-        Dim dizip As String
-        Dim ritenute As Boolean
-        Dim aliquotaivazero As Integer
-        Dim NonModificabileInserimentoArticolo As Boolean
     End Sub
 
     Private Sub ToolStripMenuItem39_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem39.Click

@@ -62,21 +62,14 @@ Partial Public Class frmFatturaRichiamaRistampa
     Sub creafatturapdfsharp(nomefile As String)
 
         Static PosizioneSuccessiva As Long = 0
-        Dim StartY As Single
 
         Dim numpag As Integer
         Dim carattere As Integer
-        Dim NRichiesta As String
         Dim myfont As XFont
         Dim TotaleFatturaT As Decimal
         Dim Testo As String
         Dim MyPosizione As Single
-        Dim IdRigaOrdine As Long
-        Dim azzeraQuantita As Boolean
-        Dim MyOggetto As String
 
-        Dim xvuotarow As Boolean
-        Dim myrigahtml As String
 
         numpag = 0
 
@@ -115,7 +108,6 @@ Partial Public Class frmFatturaRichiamaRistampa
 
 
         Dim itemsx As XmlNodeList
-        Dim itemsx2 As XmlNodeList
 
 
         Dim doc2 As New System.Xml.XmlDocument

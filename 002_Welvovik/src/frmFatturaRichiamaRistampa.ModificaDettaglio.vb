@@ -51,7 +51,6 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Dim tipodoc As String = ""
                 Dim descr As String = ""
                 Dim codcli As Integer?
-                Dim nfattura_completo As String
                 Dim numdoc As String
                 Dim totalefattura As Double = 0
                 Dim anno As String = ""

@@ -55,8 +55,6 @@ Partial Public Class frmFatturaRichiamaRistampa
         Dim prnformat As New XStringFormat
         Dim prnfont As XFont
         Dim st As String
-        Dim dt1 As System.Data.DataTable
-        Dim col0 As Object
         Dim Margine As Integer = 0, MargineB As Integer = 0
         Dim termina As Boolean = False
         Dim font1 As New XFont("Arial", 10, 0 Or 0)

@@ -66,7 +66,6 @@ Partial Public Class frmFatturaRichiamaRistampa
 
         Dim bNotIvaEsigibilita As Boolean = Parametri!Trattamentoivaadebito = 0
 
-        Dim CondizionePagamento As String
 
         Dim msql As String
 

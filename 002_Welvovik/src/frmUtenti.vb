@@ -90,8 +90,6 @@ Public Class frmUtenti
     End Sub
     Private Sub SalvaToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_salva.Click
         Dim rs As New ADODB.Recordset
-        Dim sql As String
-        Dim fld As ADODB.Field
         If RTrim(Nomeutente.Text) = "" Then
             MsgBox("Scheda incompleta", MsgBoxStyle.Critical)
             Nomeutente.Focus()

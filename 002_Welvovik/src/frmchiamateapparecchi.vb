@@ -55,13 +55,6 @@ Public Class frmchiamateapparecchi
     Private Sub Salvabutt_Click(sender As Object, e As EventArgs) Handles Salvabutt.Click
 
         Dim rs As Recordset = New Recordset
-        Dim fld As Field
-        Dim ctl As Control
-        Dim dove As Control
-        Dim ctrlname As String
-        Dim ctlname As String
-        Dim i As Integer
-        Dim permessi As Boolean
         Dim myapppassword As String = ""
 
 

@@ -11,9 +11,6 @@ Partial Public Class frmcontricerca
         Dim vXLS As Excel.Application
         Dim ShB As Excel.Worksheet
         Dim rs As New Recordset
-        Dim Ok As Boolean
-        Dim itmp As Integer
-        Dim ss As String
         Dim riga As String
         Dim colonne() As String = {"Data", "Causale", "DataDocumento", "NumeroDocumento", "Note", "ContoDare", "ContoAvere", "Importo", "Dare", "Avere"}
         Dim Mess As String = "Struttura file Excel: Prima riga con intestazione colonne: " & vbNewLine

@@ -19,7 +19,6 @@ Partial Public Class frmfattura
         Dim vecchiaversione As Boolean = False   'se impostato true è obsoleto
         Dim immageup, riferimentostampa As String
         Dim immagine As Image
-        Dim result As Point
         Dim destrect1 As Rectangle
 
 
@@ -63,7 +62,7 @@ Partial Public Class frmfattura
         Dim document As PdfDocument
         Dim doc0 As PdfPage
         Dim gr As XGraphics
-        Dim tf, Regular1 As XTextFormatter
+        Dim Regular1 As XTextFormatter
 
         Dim LineHeight As Single
         Dim unpezzo As Decimal

@@ -36,8 +36,6 @@ Partial Public Class frmfattura
             vettore = 0
         End If
 
-        Dim deltax As Integer
-        Dim deltay As Integer
 
         Dim StampaDescVettore As Boolean = False
 

@@ -25,8 +25,6 @@ Partial Public Class frmfatturamodulo
         ' the last full line instead of showing half a line.
         Dim format As New StringFormat(StringFormatFlags.LineLimit)
         Dim stampa As String = ""
-        Dim Xpoint As Int16
-        Dim Ypoint As Int16
         DefaultPrinterName = PrintDocument1.PrinterSettings.PrinterName
 
         printfont = New Font("Verdana", 14, FontStyle.Regular)

@@ -53,10 +53,7 @@ Partial Public Class frmmenu
         Dim rs As New ADODB.Recordset
         Dim rsborig As New ADODB.Recordset
         Dim cnorig As New ADODB.Connection
-        Dim strSql As String
         Dim counter As Integer
-        Dim campowhere As String
-        Dim RapportoBarCode As Double
         ' Without the parameter file the handler returns without any message.
         If File.Exists(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt") = False Then Exit Sub
         If MsgBox("Questa procedura importa l'anagrafica articoli da altro archivio e può richiedere diversi minuti. Continuare?", vbQuestion + vbYesNo) = vbNo Then
@@ -217,10 +214,6 @@ Partial Public Class frmmenu
         Dim rs As New ADODB.Recordset
         Dim rsb As New ADODB.Recordset
         Dim cnorig As New ADODB.Connection
-        Dim strSql As String
-        Dim counter As Integer
-        Dim campowhere As String
-        Dim RapportoBarCode As Double
         If File.Exists(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt") = False Then Exit Sub
         If MsgBox("Condermi l'operazione di reset 'Articoli importati'?", vbQuestion + vbYesNo) = vbNo Then
             Exit Sub
@@ -279,7 +272,6 @@ Partial Public Class frmmenu
         cnorig.CursorLocation = CursorLocationEnum.adUseClient
         cnorig.Open(StringaConnessioneMySql)
 
-        Dim idc As Long
 
 
         ' There is no WHERE, so hidden rows are reset as well.
@@ -300,12 +292,9 @@ Partial Public Class frmmenu
         Dim rsborig As New ADODB.Recordset
         Dim rsc As New ADODB.Recordset
         Dim cnorig As New ADODB.Connection
-        Dim strSql As String
         Dim counter As Integer
-        Dim campowhere As String
         Dim inseriti As Integer
         Dim presenti As Integer
-        Dim RapportoBarCode As Double
         If File.Exists(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt") = False Then Exit Sub
         If MsgBox("Questa procedura importa l'anagrafica articoli da altro archivio e può richiedere diversi minuti. Continuare?", vbQuestion + vbYesNo) = vbNo Then
             Exit Sub
@@ -325,7 +314,6 @@ Partial Public Class frmmenu
         NomeDriverOrig = ""
         PasswordOrig = ""
         Dim valsplit() As String
-        Dim cn2 As ADODB.Connection
         Dim StringaFile As String
         valsplit = File.ReadAllLines(My.Application.Info.DirectoryPath & "\2parametrimysql2.txt")
         StringaFile = ""

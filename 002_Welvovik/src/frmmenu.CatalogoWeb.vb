@@ -12,7 +12,6 @@ Partial Public Class frmmenu
         'genera un catalogo articoli al momento attuale
         Dim rs As New ADODB.Recordset
         Dim rs1 As New ADODB.Recordset
-        Dim nomeDoc, nomedocdetail As String
         Dim Lista As New List(Of perCatalogoHtml)
 
         Dim Ftp As New Welvovik.Utilities.FTP.FTPclient
@@ -159,12 +158,7 @@ Partial Public Class frmmenu
 
         If a = MsgBoxResult.Yes Then
             Dim rs As New ADODB.Recordset
-            Dim pz As ADODB.Field
-            Dim s As String
             Dim nome As String
-            Dim coll As Collection
-            Dim str As String
-            Dim a1 As String
 
             Cursor = Cursors.WaitCursor
             rs.Open("Select * from magazz", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
@@ -196,10 +190,6 @@ Partial Public Class frmmenu
 
             If rr = MsgBoxResult.Yes Then
                 Dim rs As New ADODB.Recordset
-                Dim pz As ADODB.Field
-                Dim s As String
-                Dim nome As String
-                Dim coll As Collection
                 Dim str As String
                 Dim a1 As String
 

@@ -6,9 +6,6 @@ Partial Public Class frmmenu
     ''' Only users with TipoUtente 1 can run this import; any other user leaves without a prompt.
     ''' </summary>
     Private Sub ToolStripMenuItem21_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem21.Click
-        Dim objexcel As Microsoft.Office.Interop.Excel.Application
-        Dim objwb As Microsoft.Office.Interop.Excel.Workbook
-        Dim ws As Microsoft.Office.Interop.Excel.Worksheet
         Dim rs = New ADODB.Recordset
         Dim sql = ""
         Dim Ricerca_Nome = ""

@@ -41,7 +41,6 @@ Public Class frmpartitariosollecitopdf
             Exit Sub
         End If
 
-        Dim mrk As Integer
 
 
         Dim joindoc As New ArrayList

@@ -116,7 +116,7 @@ Public Class frmprestashoppanel
         iniFile = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath & "\assets\prestashop.ini")
 
         Dim databasemysql As String
-        Dim servermysql As String, ConnectionMysql As String
+        Dim servermysql As String
         Dim usernamemysql As String
         Dim passwordmysql As String
         databasemysql = LeggiFileIni(iniFile, "DatabaseName_mysql")
@@ -336,7 +336,7 @@ Public Class frmprestashoppanel
         iniFile = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath & "\assets\prestashop.ini")
 
         Dim databasemysql As String
-        Dim servermysql As String, ConnectionMysql As String
+        Dim servermysql As String
         Dim usernamemysql As String
         Dim passwordmysql As String
         databasemysql = LeggiFileIni(iniFile, "DatabaseName_mysql")
@@ -383,7 +383,7 @@ Public Class frmprestashoppanel
         iniFile = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath & "\assets\prestashop.ini")
 
         Dim databasemysql As String
-        Dim servermysql As String, ConnectionMysql As String
+        Dim servermysql As String
         Dim usernamemysql As String
         Dim passwordmysql As String
         databasemysql = LeggiFileIni(iniFile, "DatabaseName_mysql")
@@ -415,7 +415,7 @@ Public Class frmprestashoppanel
         iniFile = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath & "\assets\prestashop.ini")
 
         Dim databasemysql As String
-        Dim servermysql As String, ConnectionMysql As String
+        Dim servermysql As String
         Dim usernamemysql As String
         Dim passwordmysql As String
         databasemysql = LeggiFileIni(iniFile, "DatabaseName_mysql")
@@ -490,7 +490,7 @@ Public Class frmprestashoppanel
         iniFile = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath & "\assets\prestashop.ini")
 
         Dim databasemysql As String
-        Dim servermysql As String, ConnectionMysql As String
+        Dim servermysql As String
         Dim usernamemysql As String
         Dim passwordmysql As String
         databasemysql = LeggiFileIni(iniFile, "DatabaseName_mysql")

@@ -10,9 +10,6 @@ Public Class frmstoricomodifica
     End Sub
 
     Private Sub idstorico_TextChanged(sender As Object, e As EventArgs) Handles idstorico.TextChanged
-        Dim f As Control
-        Dim campo As ADODB.Field
-        Dim nometabella As String
         Dim myrs As New ADODB.Recordset
 
         ' Fields are only loaded for a nonzero id, so clearing idstorico leaves the form
@@ -110,9 +107,7 @@ Public Class frmstoricomodifica
         Dim recset As New ADODB.Recordset
         Dim myrsartsegna As New ADODB.Recordset
         Dim idmovimento As Long = 0
-        Dim campo As ADODB.Field
-        Dim text As Control
-        Dim nometabella, campi As String
+        Dim nometabella As String
         Dim id As Long()
         Dim recordmovimento As CausaleMovimento
 

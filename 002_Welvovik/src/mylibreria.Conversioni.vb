@@ -513,7 +513,7 @@ Partial Module mylibreria
 chi:
         Next c
         'registra era in dati
-        Dim Era, Dispari, OK2 As String
+        Dim Era, Dispari As String
         Era = "BAKPLCQDREVOSFTGUHMINJWZYX"
         Dispari = "10---2-3-4---5-6-7-8-9"
         For c = 1 To 15 Step 2

@@ -78,7 +78,6 @@ Partial Module mylibreria
         Dim lookupString As String = "<<me.text>>"
         Dim replacewithString As String = myform.Text
         Dim tbl As Word.Table
-        Dim NColonne As Integer
 
         WordApp.Selection.Find.ClearFormatting()
         WordApp.Selection.Find.Replacement.ClearFormatting()

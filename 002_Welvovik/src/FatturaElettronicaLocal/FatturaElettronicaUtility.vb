@@ -166,7 +166,6 @@ Public Class FatturaElettronicaUtility
         Dim tabFatturaDati = "fatturedati"
         Dim tabFatturaArticoli = "fatturearticoli"
         Dim tabPagamento = "pagamento"
-        Dim exist As String
         Dim sql = ""
 
         Dim rsprogr1 As New ADODB.Recordset

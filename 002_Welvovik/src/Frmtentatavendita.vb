@@ -15,6 +15,7 @@ Public Class Frmtentatavendita
         Dim mfiltro As String
         mfiltro = ""
         If magazzino.Text <> "1" And magazzino.Text <> "2" And magazzino.Text <> "3" Then
+            griglia.Rows.Clear()
             MsgBox("Magazzino indicato errato", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -154,7 +155,7 @@ saltariga:
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         numero.Text = CdblX(PrimoCampoPrimoRecord("select numero from progressivi1 where tipo='DDTTentatavendita' and (magazzino=0 or magazzino=" & MagazzinoMain & ")", Nothing)) + 1
         riempigriglia()
-        If griglia.RowCount < 2 Then Exit Sub ' wrong warehouse: riempigriglia said so and built no rows
+        If griglia.RowCount < 2 Then Exit Sub ' wrong warehouse: riempigriglia said so and emptied the grid
         griglia.RowCount -= 2
         Stampaxlsx(My.Application.Info.DirectoryPath & "\filecampione\tentatavendita.xlsx", Me, Nothing, cmbstampanti.Text, False, "", True, 1, False)
         If MsgBox("Avanzare il numero progressivo?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then

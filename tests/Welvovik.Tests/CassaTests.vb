@@ -419,4 +419,20 @@ Public Class CassaTests
         menu.Dispose()
         Assert.Equal({"Magazzino indicato errato"}, messaggi)
     End Sub
+
+    ' Frmtentatavendita: Stampa col magazzino errato dopo Visualizza non stampa l'elenco di prima.
+    <Fact>
+    Public Sub DdtTentataVenditaConMagazzinoErratoNonStampaLElencoDiPrima()
+        Dim menu As New frmmenu
+        Dim messaggi As New List(Of String)
+        ConMaschera(Of Frmtentatavendita)(Sub() menu.ToolStripMenuItem67.PerformClick(),
+            Sub(t)
+                t.magazzino.Text = "1"
+                ConMaschera(Of FrmElenco)(Sub() t.Button1.PerformClick(), Sub(l) l.Text = "")
+                t.magazzino.Text = ""
+                messaggi = ConMessaggi(Sub() t.Button6.PerformClick())
+            End Sub)
+        menu.Dispose()
+        Assert.Equal({"Magazzino indicato errato"}, messaggi)
+    End Sub
 End Class

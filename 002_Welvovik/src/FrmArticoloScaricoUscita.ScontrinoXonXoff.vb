@@ -131,11 +131,11 @@ Partial Public Class FrmArticoloScaricoUscita
                     End If
 
 
-                    ' A whole quantity goes in thousandths (4 gives 4000), not as the column's 4,0000 & "000".
+                    ' A quantity goes in thousandths (4 gives 4000, 1,5 gives 1500), not as the column's 4,0000 & "000".
                     If myreord!quantità.Value = Int(myreord!quantità.Value) Then
                         prezzopos = Math.Abs(CLng(myreord!quantità.Value)) & "000"
                     Else
-                        prezzopos = Math.Abs(myreord!quantità.Value)
+                        prezzopos = CLng(Math.Abs(myreord!quantità.Value) * 1000)
                     End If
 
                     Dim var As Double

@@ -189,6 +189,24 @@ Public Class ListaVenditaTests
         Assert.Equal(98.0, CDbl(Valore("select esistenza1 from magazz where codice='G7TEST1'")))
     End Sub
 
+    ' Col registratore Vita una quantità con decimali va in millesimi come le intere: 1,5 dà 1500.
+    <Fact>
+    Public Sub VitaMandaLaQuantitaConDecimaliInMillesimi()
+        Dim cartella = Path.Combine(Path.GetTempPath(), "welvovik-vita")
+        If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
+        Directory.CreateDirectory(cartella)
+        Conn.Execute("update parametriperpc set vita=1,percorsoscontrini='" & cartella & "' where identificativopc=" & IdentificativoPc)
+        Try
+            Chiusura(Sub(u)
+                         Conn.Execute("update vendite set `quantità`=1.5 where cassan=" & Cassan)
+                         ConMessaggi(Sub() Clic(u.btn_scarico))
+                     End Sub)
+        Finally
+            Conn.Execute("update parametriperpc set vita=0 where identificativopc=" & IdentificativoPc)
+        End Try
+        Assert.StartsWith("1" & Chr(127) & "ARTICOLO GUASTI" & Chr(127) & "1500" & Chr(127), File.ReadAllText(Path.Combine(cartella, "vitamia", "scontrino.txt")))
+    End Sub
+
     ' Col registratore Custom VB6 su un archivio nuovo (PortaEcr 0, la COM1) la chiusura scarica.
     <Fact>
     Public Sub CustomVb6SuArchivioNuovoScarica()

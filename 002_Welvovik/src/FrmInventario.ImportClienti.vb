@@ -82,9 +82,9 @@ Partial Public Class FrmInventario
             Exit Sub
         End If
         Try
-        ' Every customer is deleted before the first row is written. Answering No above is the
-        ' last point where the table is untouched.
-        Conn.Execute("delete from clienti")
+        ' Every customer is deleted before the first row is written; suppliers (tipo F) stay. Answering
+        ' No above is the last point where the table is untouched.
+        Conn.Execute("delete from clienti where tipo<>'F'")
         ' The bar value runs from 2 up to the counted end row, which stays below this maximum. For
         ' an end row of 5 the maximum is 6.
         ProgressBar1.Maximum = xnumeroriga + 1
@@ -161,9 +161,9 @@ Partial Public Class FrmInventario
             Next
             If xcodice <> "" Then
                 Dim XId As Long = 0
-                ' After the delete, this can only find a row written earlier in this import. A
-                ' code repeated in the sheet therefore overwrites that row instead of adding
-                ' another.
+                ' After the delete, this can only find a supplier with the same code or a row
+                ' written earlier in this import. A code repeated in the sheet therefore overwrites
+                ' that row instead of adding another.
                 recSet.Open("Select * from   CLIENTI WHERE codice=" & RValuta(xcodice) & " limit 1", Conn, ADODB.CursorTypeEnum.adOpenDynamic)
                 If recSet.BOF = False Then
                     XId = recSet.Fields("id").Value

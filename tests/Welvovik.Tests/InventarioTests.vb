@@ -322,6 +322,20 @@ Public Class InventarioTests
         Assert.Null(Valore("select id from magazz where codice='NONCE'"))
     End Sub
 
+    ' Import clienti: sostituisce i clienti e lascia i fornitori (tipo F).
+    <Fact>
+    Public Sub ImportClientiLasciaIFornitori()
+        Conn.Execute("delete from clienti where codice in (96011,99012)")
+        Conn.Execute("insert into clienti (codice,ragione,tipo) values (96011,'INVTEST FORNITORE','F')")
+        Dim file = FileExcel("invtest-clienti.xlsx", {"Codice", "Ragione"}, {99012, "INVTEST CLIENTE"})
+        Dim f As New FrmInventario
+        f.Show()
+        ConFile(f.OpenFileDialog1, file, Sub() PrestashopTests.ConfermaMessaggi(Sub() f.ImportClientiToolStripMenuItem.PerformClick()))
+        f.Close()
+        Assert.Equal("INVTEST CLIENTE", Valore("select ragione from clienti where codice=99012"))
+        Assert.Equal("INVTEST FORNITORE", Valore("select ragione from clienti where codice=96011"))
+    End Sub
+
     ' Crea schede articoli da file Excel: un codice nuovo diventa una scheda.
     <Fact>
     Public Sub CreaSchedeArticoliDaExcel()

@@ -467,7 +467,7 @@ Partial Class Frmpartitario
                     On Error Resume Next
                     Pos = 0
                     If Not IsDBNull(.Fields("Scadenza").Value) Then Pos = .Fields("codcliente").Value
-                    On Error GoTo 0
+                    On Error GoTo Errore_Handler
                     ' idnum is the grid row index. While the grid is being filled, every increment
                     ' must be paired with exactly one Rows.Add, or later writes by idnum land on
                     ' the wrong row. When daRiassuntivo is set the counter still moves but no rows
@@ -485,7 +485,7 @@ Partial Class Frmpartitario
                         If IsDate(.Fields("Data").Value) Then
                             frm.griglia("data", idnum).Value = Format(.Fields("Data").Value, "d")
                         End If
-                        On Error GoTo 0
+                        On Error GoTo Errore_Handler
                         frm.griglia("iddocumento", idnum).Value = NullotoVuoto(.Fields("iddocumento").Value)
                         frm.griglia("tipodocumento", idnum).Value = NullotoVuoto(.Fields("TipoDocumento").Value)
                         frm.griglia("numdoc", idnum).Value = NullotoVuoto(.Fields("NumDoc").Value)
@@ -497,7 +497,7 @@ Partial Class Frmpartitario
                         If IsDate(.Fields("Scadenza").Value) Then
                             frm.griglia("Scadenza", idnum).Value = Format(.Fields("Scadenza").Value, "d")
                         End If
-                        On Error GoTo 0
+                        On Error GoTo Errore_Handler
 
                         frm.griglia("totale", idnum).Value = Format(Nulloto0(.Fields("Totale").Value), SFormato)
 

@@ -102,6 +102,19 @@ Public Class PartitarioTests
         Assert.Equal(True, chiusa)
     End Sub
 
+    ' Un errore nelle righe (qui un pagamento senza importo) mostra il messaggio invece di fermare il programma.
+    <Fact>
+    Public Sub ErroreNelleRigheMostraIlMessaggio()
+        Dim id = NuovaPartita(100, "P/14")
+        Conn.Execute("insert into partitarioclientipag (idpartita, data, importo, assegno) values (" & id & ",'2026-03-20',null,0)")
+        Messaggi.Clear()
+        Dim f = Partitario()
+        Dim aperta = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(), Function(g) True)
+        f.Dispose()
+        Assert.Null(aperta)
+        Assert.NotEmpty(Messaggi)
+    End Sub
+
     <Fact>
     Public Sub NuovaVoceCreaUnaRigaPerRata()
         Conn.Execute("insert into pagamento (codice, descrizione, nrate, scadenzagg, decorrenza, frequenza, tiposcadenza1) values (916,'RATE PROVA',3,30,60,30,0)")

@@ -364,7 +364,7 @@ Partial Class Frmpartitario
                     End If
 
                     If PartiteScadute.Checked Then
-                        If Not (((.Fields("Scadenza").Value) <= Today) And (Nulloto0(.Fields("totale").Value) - Importo <> 0)) Then GoTo Salta
+                        If Not (IsDate(.Fields("Scadenza").Value) AndAlso ((.Fields("Scadenza").Value) <= Today) And (Nulloto0(.Fields("totale").Value) - Importo <> 0)) Then GoTo Salta
                     End If
                     Dim pag As String
                     pag = Trim(NullotoVuoto(.Fields("ragione").Value)) & " " & Trim(NullotoVuoto(.Fields("ragione2").Value)) & " (" & .Fields("codcliente").Value & ")"
@@ -512,7 +512,7 @@ Partial Class Frmpartitario
 
                         frm.griglia.Rows(idnum).DefaultCellStyle.BackColor = Color.White
                         If ParametriObjB.EvidenziaPartiteScadute Then
-                            If CDate(.Fields("Scadenza").Value) <= Today Then
+                            If IsDate(.Fields("Scadenza").Value) AndAlso CDate(.Fields("Scadenza").Value) <= Today Then
 
                                 frm.griglia.Rows(idnum).DefaultCellStyle.Font = New Font("Segoe UI", 8, FontStyle.Italic)
 

@@ -115,6 +115,32 @@ Public Class PartitarioTests
         Assert.NotEmpty(Messaggi)
     End Sub
 
+    ' Una partita senza scadenza è elencata anche con l'evidenziazione delle scadute.
+    <Fact>
+    Public Sub PartitaSenzaScadenzaConEvidenziaScadute()
+        Dim id = NuovaPartita(60, "P/15")
+        Conn.Execute("update partitarioclienti set scadenza=null where idnum=" & id)
+        ParametriObjB.EvidenziaPartiteScadute = True
+        Dim f = Partitario()
+        Dim numdoc = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(), Function(g) Riga(g, id).Cells("numdoc").Value)
+        f.Dispose()
+        Assert.Equal("P/15", numdoc)
+    End Sub
+
+    ' Fra le partite scadute non c'è quella senza scadenza, e le altre sono elencate.
+    <Fact>
+    Public Sub PartiteScaduteSenzaQuellaSenzaScadenza()
+        Dim senza = NuovaPartita(60, "P/16")
+        Conn.Execute("update partitarioclienti set scadenza=null where idnum=" & senza)
+        NuovaPartita(40, "P/17")
+        Dim f = Partitario()
+        f.PartiteScadute.Checked = True
+        Dim righe = Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g) g.griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("numdoc").Value)).Where(Function(x) x <> "").ToList)
+        f.Dispose()
+        Assert.Equal({"P/17"}, righe)
+    End Sub
+
     <Fact>
     Public Sub NuovaVoceCreaUnaRigaPerRata()
         Conn.Execute("insert into pagamento (codice, descrizione, nrate, scadenzagg, decorrenza, frequenza, tiposcadenza1) values (916,'RATE PROVA',3,30,60,30,0)")

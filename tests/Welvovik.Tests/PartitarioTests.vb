@@ -201,6 +201,23 @@ Public Class PartitarioTests
         Assert.Equal("", Valore("select documentofile from partitarioclienti where idnum=" & id).ToString)
     End Sub
 
+    ' In modalità modifica "Elimina righe selezionate" cancella la partita della riga scelta.
+    <Fact>
+    Public Sub EliminaRigheInModalitaModifica()
+        Dim id = NuovaPartita(70, "P/18")
+        Dim f = Partitario()
+        Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g)
+                g.AttivaModalitàModificaToolStripMenuItem.PerformClick()
+                g.griglia.ClearSelection()
+                Riga(g, id).Cells("numdoc").Selected = True
+                Modale(Of Mai)(Sub() g.EliminaRigheSelezionateToolStripMenuItem.PerformClick(), Function(x) Nothing)
+                Return Nothing
+            End Function)
+        f.Dispose()
+        Assert.Equal(0L, CLng(Valore("select count(*) from partitarioclienti where idnum=" & id)))
+    End Sub
+
     <Fact>
     Public Sub ModificaScadenzaDalDoppioClic()
         Dim id = NuovaPartita(70, "P/4")

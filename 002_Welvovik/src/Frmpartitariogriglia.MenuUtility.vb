@@ -183,7 +183,7 @@ Partial Public Class Frmpartitariogriglia
                 For Each cell As DataGridViewCell In griglia.SelectedCells
                     If cell.RowIndex > -1 Then
                         Dim row As DataGridViewRow = griglia.Rows(cell.RowIndex)
-                        If Val(row.Cells("idnum").Value) <> 0 Then
+                        If Val(row.Cells("idnum").Value) <> 0 And Val(row.Cells("idpagamento").Value) = 0 Then
                             If Parametri.Fields("EliminaBollettaDaPartitario").Value Then
                                 'inserito il 15/12/2021
                                 'Elimino i dati della fatture se sono una bolletta
@@ -208,8 +208,8 @@ Partial Public Class Frmpartitariogriglia
 
                             griglia.Rows.Remove(row)
                         Else
-                            ' Rows without idnum but with idpagamento are payments, so only the
-                            ' payment record is deleted.
+                            ' Rows with idpagamento are payments (they also carry their item's
+                            ' idnum), so only the payment record is deleted.
                             If Val(row.Cells("idpagamento").Value) <> 0 Then
                                 Conn.Execute("DELETE FROM partitarioclientipag WHERE ID=" & Val(row.Cells("idpagamento").Value))
                                 griglia.Rows.Remove(row)

@@ -218,6 +218,24 @@ Public Class PartitarioTests
         Assert.Equal(0L, CLng(Valore("select count(*) from partitarioclienti where idnum=" & id)))
     End Sub
 
+    ' Su una riga di pagamento "Elimina righe selezionate" cancella il pagamento e lascia la partita.
+    <Fact>
+    Public Sub EliminaRigaDiPagamentoLasciaLaPartita()
+        Dim id = NuovaPartita(70, "P/19", 30)
+        Dim f = Partitario()
+        Modale(Of Frmpartitariogriglia)(Sub() f.btn_Ok.PerformClick(),
+            Function(g)
+                g.AttivaModalitàModificaToolStripMenuItem.PerformClick()
+                g.griglia.ClearSelection()
+                g.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idpagamento").Value) <> 0).Cells("numdoc").Selected = True
+                Modale(Of Mai)(Sub() g.EliminaRigheSelezionateToolStripMenuItem.PerformClick(), Function(x) Nothing)
+                Return Nothing
+            End Function)
+        f.Dispose()
+        Assert.Equal(1L, CLng(Valore("select count(*) from partitarioclienti where idnum=" & id)))
+        Assert.Equal(0L, CLng(Valore("select count(*) from partitarioclientipag where idpartita=" & id)))
+    End Sub
+
     <Fact>
     Public Sub ModificaScadenzaDalDoppioClic()
         Dim id = NuovaPartita(70, "P/4")

@@ -96,6 +96,17 @@ Public Class FatturaElettronicaTests
         Assert.Equal(2, ddt.RiferimentoNumeroLinea)
     End Sub
 
+    ' Una fattura ricevuta con più di 255 righe: NumeroLinea arriva fino a 9999.
+    <Fact>
+    Public Sub LeggiFatturaConNumeroLineaOltre255()
+        Dim xml = "<p:FatturaElettronica versione=""FPR12"" xmlns:p=""http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2"">" &
+            "<FatturaElettronicaBody><DatiBeniServizi><DettaglioLinee><NumeroLinea>300</NumeroLinea><Descrizione>MERCE</Descrizione></DettaglioLinee>" &
+            "</DatiBeniServizi></FatturaElettronicaBody></p:FatturaElettronica>"
+        Dim s As New Xml.Serialization.XmlSerializer(GetType(FatturaElettronicaObj.FatturaElettronica))
+        Dim fattura As FatturaElettronicaObj.FatturaElettronica = s.Deserialize(New StringReader(xml))
+        Assert.Equal(300, fattura.FatturaElettronicaBody.First.DatiBeniServizi.DettaglioLinee.First.NumeroLinea)
+    End Sub
+
     <Fact>
     Public Sub Controllo_ClienteSenzaCodiceDestinatarioNePec()
         Dim id = FatturaSalvata()

@@ -502,7 +502,7 @@ End Class
 <XmlType(AnonymousType:=True)>
 Public Class FatturaElettronicaBodyDatiBeniServiziDettaglioLinee
 
-    Private numeroLineaField As Byte
+    Private numeroLineaField As Integer
 
     Private codiceArticoloField() As FatturaElettronicaBodyDatiBeniServiziDettaglioLineeCodiceArticolo
 
@@ -523,15 +523,13 @@ Public Class FatturaElettronicaBodyDatiBeniServiziDettaglioLinee
     Private ritenutaField As String
 
     ''' <summary>
-    ''' Byte limits line numbers to 0 through 255. Converting 256 into this property raises
-    ''' OverflowException, and reading XML with a NumeroLinea above 255 makes the whole
-    ''' deserialization fail.
+    ''' Integer holds every line number the schema allows (1 through 9999).
     ''' </summary>
-    Public Property NumeroLinea() As Byte
+    Public Property NumeroLinea() As Integer
         Get
             Return Me.numeroLineaField
         End Get
-        Set(value As Byte)
+        Set(value As Integer)
             Me.numeroLineaField = value
         End Set
     End Property

@@ -131,6 +131,28 @@ Public Class FatturaElettronicaTests
         Assert.Contains("<Denominazione>DITTA FE PROVA</Denominazione>", Convert.ToString(PrimoCampoPrimoRecord("select traccia_fe from parametrigenerali")))
     End Sub
 
+    ' Verifica della fattura selezionata prima di crearne l'XML: con il totale da risalvare e il
+    ' cliente non più in anagrafica finisce nell'elenco degli errori.
+    <Fact>
+    Public Sub VerificaFatturaConTotaleDiversoEClienteAssente()
+        Dim id = FatturaSalvata()
+        Dim f = ArchivioDelCliente()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        Conn.Execute("update fatturedati set codcliente=90399, totalefattura=99 where idnumber=" & id)
+        f.idcliente.Text = ""
+        Dim errori As New List(Of String)
+        Try
+            ConMaschera(Of FrmElenco)(Sub() f.GetType().GetMethod("verificaxml", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {""}),
+                Sub(e) errori.AddRange(e.griglia.Rows.Cast(Of DataGridViewRow).Where(Function(r) CdblX(r.Cells("id").Value) = id).Select(Function(r) Convert.ToString(r.Cells("descrizione").Value))))
+        Finally
+            f.Close()
+            f.Dispose()
+            Conn.Execute("delete from fatturearticoli where numrecdati=" & id)
+            Conn.Execute("delete from fatturedati where idnumber=" & id)
+        End Try
+        Assert.Equal("Documento con articoli modificati. Eseguire Salva Documento in Ristampa", Assert.Single(errori))
+    End Sub
+
     <Fact>
     Public Sub LeggiFatturaDaRigaSelezionata()
         Dim id = FatturaSalvata()

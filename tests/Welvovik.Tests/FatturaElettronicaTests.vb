@@ -250,4 +250,31 @@ Public Class FatturaElettronicaTests
         Assert.Contains("Subject: Fattura 42", ascolto.Result)
         Assert.Equal(1, CInt(PrimoCampoPrimoRecord("select count(*) from emailinviate where codcliente=90301 and esito=1")))
     End Sub
+
+    ' Un servizio FattureInCloud API su 127.0.0.1 (impostazione UrlFattureInCloudApi) che risponde
+    ' una volta con lo stato e il testo dati.
+    Private Shared Sub ApiFattureInCloud(stato As String, testo As String)
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     Using c = ascolto.AcceptTcpClient(), flusso = c.GetStream(), r As New StreamReader(flusso)
+                                         Do While r.ReadLine() <> ""
+                                         Loop
+                                         Dim risposta = Text.Encoding.UTF8.GetBytes("HTTP/1.0 " & stato & vbCrLf & "Content-Length: " & Text.Encoding.UTF8.GetByteCount(testo) & vbCrLf & vbCrLf & testo)
+                                         flusso.Write(risposta, 0, risposta.Length)
+                                     End Using
+                                     ascolto.Stop()
+                                 End Sub)
+        Global.Welvovik.My.MySettings.Default.Item("UrlFattureInCloudApi") = "http://127.0.0.1:" & CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port
+    End Sub
+
+    ' L'invio allo SDI rifiutato dal servizio (token scaduto) torna False, così il caricamento lo segnala.
+    <Fact>
+    Public Sub InvioAlloSdiRifiutatoDaFattureInCloudTornaFalse()
+        Dim indirizzo = Global.Welvovik.My.MySettings.Default.UrlFattureInCloudApi
+        ApiFattureInCloud("401 Unauthorized", "{""error"":{""message"":""token scaduto""}}")
+        Dim inviata = Lista.InvioFatturaElettronica("scaduto", 1, 42)
+        Global.Welvovik.My.MySettings.Default.Item("UrlFattureInCloudApi") = indirizzo
+        Assert.False(inviata)
+    End Sub
 End Class

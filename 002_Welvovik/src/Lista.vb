@@ -137,7 +137,7 @@ Class Lista
         Dim request As RestRequest = New RestRequest("", Method.Get)
         request.AddHeader("authorization", "Bearer " + token)
         Dim response As RestResponse = client.Execute(request)
-        Return response.ToString
+        Return response.Content
     End Function
 
 End Class

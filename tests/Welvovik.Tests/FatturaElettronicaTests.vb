@@ -277,4 +277,14 @@ Public Class FatturaElettronicaTests
         Global.Welvovik.My.MySettings.Default.Item("UrlFattureInCloudApi") = indirizzo
         Assert.False(inviata)
     End Sub
+
+    ' L'XML della fattura elettronica letto da FattureInCloud torna com'è arrivato.
+    <Fact>
+    Public Sub XmlRicevutoDaFattureInCloud()
+        Dim indirizzo = Global.Welvovik.My.MySettings.Default.UrlFattureInCloudApi
+        ApiFattureInCloud("200 OK", "<FatturaElettronica versione=""FPR12""/>")
+        Dim xml = Lista.RiceviXMLFatturaElettronica("token", 1, 42)
+        Global.Welvovik.My.MySettings.Default.Item("UrlFattureInCloudApi") = indirizzo
+        Assert.Equal("<FatturaElettronica versione=""FPR12""/>", xml)
+    End Sub
 End Class

@@ -66,16 +66,16 @@ Friend Class Socket100
             Dim RispostaServer As String = Nothing
             Dim Stream As NetworkStream = New NetworkStream(hostSocket)
             Dim BufferPerLeggere() As Byte = New Byte(1023) {}
-            Dim Builder As StringBuilder = New StringBuilder
+            Dim Ricevuti As MemoryStream = New MemoryStream
             Dim NumByteLetti As Integer = 0
 
             Do
                 NumByteLetti = Stream.Read(BufferPerLeggere, 0, BufferPerLeggere.Length)
-                Builder.AppendFormat("{0}", Encoding.Unicode.GetString(BufferPerLeggere, 0, NumByteLetti))
+                Ricevuti.Write(BufferPerLeggere, 0, NumByteLetti)
             Loop While Stream.DataAvailable
 
 
-            RispostaServer = Builder.ToString
+            RispostaServer = Encoding.Unicode.GetString(Ricevuti.ToArray)
 
             hostSocket.Shutdown(SocketShutdown.Both)
             hostSocket.Close()

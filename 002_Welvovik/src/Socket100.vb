@@ -15,12 +15,12 @@ Friend Class Socket100
     Public Sub New(Optional _myFiltro As Welvovik0.Filtro = Nothing, Optional _ipServer As String = "", Optional _portaServer As Integer = 0, Optional _timeout As Integer = 5)
 
         myFiltro = _myFiltro
-        If IsNothing(myFiltro) Then Return
 
         ipServer = _ipServer
         portaServer = _portaServer
 
         timeout = _timeout
+        If IsNothing(myFiltro) Then Return
 
         myComando = ""
         myComando &= "<" & myFiltro.Comando & ">"

@@ -1,7 +1,7 @@
 Imports Welvovik
 
 ''' <summary>
-''' Classi proprie mancanti: controllo IBAN e CIN italiano.
+''' Classi proprie mancanti: controllo IBAN e CIN italiano, collegamento al server (Socket100).
 ''' </summary>
 Public Class ClassiTests
 
@@ -20,6 +20,16 @@ Public Class ClassiTests
     Public Sub CalcolaCinDaAbiCabConto()
         Dim c As New CheckIban With {.Abi = "05428", .Cab = "11101", .ContoCorrente = "000000123456"}
         Assert.Equal("X", c.CalcolaCin)
+    End Sub
+
+    ' La verifica del collegamento non chiede un comando: senza filtro vede il server in ascolto.
+    <Fact>
+    Public Sub CheckConnessioneSenzaFiltroVedeIlServer()
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim collegato = New Socket100(, "127.0.0.1", CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port).CheckConnessione()
+        ascolto.Stop()
+        Assert.True(collegato)
     End Sub
 
 End Class

@@ -72,8 +72,8 @@ Public Class EtichetteStampa
         If riga = -1 Then riga = IniziaRiga
         If colonna = -1 Then colonna = iniziacolonna - 1
 
-        ' With zero rows or columns no label ever gets a valid cell.
-        If _parametri.NColonne = 0 Or _parametri.NRighe = 0 Then
+        ' With zero rows or columns no label ever gets a valid cell. Without the file they are unset.
+        If _parametri.NColonne.GetValueOrDefault = 0 Or _parametri.NRighe.GetValueOrDefault = 0 Then
             MsgBox("Parametri etichetta errati", MsgBoxStyle.Exclamation)
 
             Exit Sub
@@ -174,10 +174,10 @@ Public Class EtichetteStampa
 
             End If
 
-            ' Riga1(ix) is the font size for description line ix, and 0 hides that line. Rigas
-            ' must not have more entries than Riga1 holds, which is at most 10.
+            ' Riga1(ix) is the font size for description line ix, and 0 hides that line. A line
+            ' without a size in the file (Riga1 holds at most 10) is hidden too.
             For ix As Integer = 0 To Lista(x).Rigas.Count - 1
-                If _parametri.Riga1(ix) > 0 Then
+                If ix < _parametri.Riga1.Count AndAlso _parametri.Riga1(ix) > 0 Then
                     txt = Lista(x).Rigas(ix).ToString
 
                     sFormato = New StringFormat(StringFormatFlags.LineLimit)

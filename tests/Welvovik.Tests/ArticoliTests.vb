@@ -355,6 +355,25 @@ Public Class ArticoliTests
         Assert.Equal(2, pagine)
     End Sub
 
+    ' Senza file dei parametri la stampa avvisa; un file con i soli primi sei valori non dà corpi di
+    ' riga, e la descrizione non si stampa.
+    <Fact>
+    Public Sub EtichetteSenzaFileOSenzaCorpiDiRiga()
+        Dim parametri = Path.Combine(Path.GetTempPath, "etichette-sei.txt")
+        File.Delete(parametri)
+        Dim lista As New List(Of EtichetteStampa.RigaEtichetta) From {New EtichetteStampa.RigaEtichetta With {.Codice = "8001234567897", .Rigas = New List(Of String) From {"OLIO"}, .Prezzo = "€ 6,50", .PrezzoBarrato = ""}}
+        Using bmp As New Bitmap(600, 850), g = Graphics.FromImage(bmp)
+            Dim pe As New System.Drawing.Printing.PrintPageEventArgs(g, New Rectangle(0, 0, 600, 850), New Rectangle(0, 0, 600, 850), Nothing)
+            Dim senzaFile As New EtichetteStampa(parametri)
+            Assert.Equal({"Parametri etichetta errati"}, ConMessaggi(Sub() senzaFile.StampaEtichette(lista, pe, 1, 1)).ToArray)
+            File.WriteAllLines(parametri, {"5", "5", "3", "8", "70", "37"})
+            Dim seiValori As New EtichetteStampa(parametri)
+            seiValori.StampaEtichette(lista, pe, 1, 1)
+            File.Delete(parametri)
+            Assert.False(pe.HasMorePages)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub EliminaSchedaArticoloConfermataTogliArticoloETaglie()
         Conn.Execute("delete from magazz where codice='ART12E'")

@@ -1,7 +1,7 @@
 Public Class FormCF
     Private Sub cmdVerificaCF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVerificaCF.Click
-        Dim ObjFormCF As New FormCF
-        ObjFormCF.Show()
+        Dim codice As String = Trim(InputBox("Codice fiscale da verificare", Me.Text))
+        If codice <> "" Then MsgBox("Codice fiscale " & UCase(codice) & If(CON_CF_PI(codice), " corretto", " errato"))
     End Sub
 
     Private Sub GeneraCF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneraCF.Click

@@ -112,6 +112,29 @@ Public Class AnagraficaTests
         Assert.True(esci.IsDisposed)
     End Sub
 
+    ' Verifica Codice Fiscale chiede il codice e dice se il carattere di controllo torna.
+    <Fact>
+    Public Sub VerificaCodiceFiscaleChiedeIlCodiceELoControlla()
+        Dim f As New FormCF
+        f.Show()
+        Dim codici As New Queue(Of String)({"bncfnc75e55l219c", "BNCFNC75E55L219D"})
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim i = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso x.Controls.OfType(Of TextBox).Any)
+                               If i Is Nothing OrElse codici.Count = 0 Then Exit Sub
+                               i.Controls.OfType(Of TextBox).First.Text = codici.Dequeue
+                               i.AcceptButton.PerformClick()
+                           End Sub
+        t.Start()
+        Dim testi = ConMessaggi(Sub()
+                                    Clic(f.cmdVerificaCF)
+                                    Clic(f.cmdVerificaCF)
+                                End Sub)
+        t.Dispose()
+        f.Close()
+        Assert.Equal({"Codice fiscale BNCFNC75E55L219C corretto", "Codice fiscale BNCFNC75E55L219D errato"}, testi.ToArray)
+    End Sub
+
     ' Il client SOAP del VIES (eu.europa.ec.checkVatService), preso dall'assembly del programma.
     Private Shared Function NuovoClientVies() As Object
         Return Activator.CreateInstance(GetType(FormCF).Assembly.GetType("Welvovik.eu.europa.ec.checkVatService"))

@@ -501,7 +501,7 @@ Public Module Funzioni
                                 MysqlValori &= AggiungiParametro(myCommand, singleProperty.GetValue(p).ToString) & ","
                             ElseIf Object.Equals(singleProperty.PropertyType.Name, "DateTime") OrElse Object.Equals(singleProperty.PropertyType.Name, "Nullable`1") Then
                                 If Not singleProperty.GetValue(p) Is Nothing Then
-                                    MysqlValori &= AggiungiParametro(myCommand, CDate(singleProperty.GetValue(p)).Date) & ","
+                                    MysqlValori &= AggiungiParametro(myCommand, If(TypeOf singleProperty.GetValue(p) Is Date, CDate(singleProperty.GetValue(p)).Date, singleProperty.GetValue(p))) & ","
                                 Else
                                     MysqlValori &= "null,"
                                 End If

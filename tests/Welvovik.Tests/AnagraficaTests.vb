@@ -135,6 +135,21 @@ Public Class AnagraficaTests
         Assert.Equal({"Codice fiscale BNCFNC75E55L219C corretto", "Codice fiscale BNCFNC75E55L219D errato"}, testi.ToArray)
     End Sub
 
+    ' Una scheda con campi nullable, come le classi che ScriviObject scrive.
+    Private Class SchedaNullabile
+        Public Property codice As Integer?
+        Public Property ragione As String
+        Public Property tipo As String
+        Public Property DataNascita As Date?
+    End Class
+
+    ' ScriviObject inserisce un intero nullable col suo valore e una data nullable come data.
+    <Fact>
+    Public Sub ScriviObjectInserisceInteriEDateNullable()
+        ScriviObject("clienti", New SchedaNullabile With {.codice = 90008, .ragione = "SCHEDA NULLABILE", .tipo = "C", .DataNascita = #5/15/1975 10:30:00 AM#})
+        Assert.Equal("SCHEDA NULLABILE|1975-05-15", Valore("select concat(ragione,'|',DataNascita) from clienti where codice=90008"))
+    End Sub
+
     ' Il client SOAP del VIES (eu.europa.ec.checkVatService), preso dall'assembly del programma.
     Private Shared Function NuovoClientVies() As Object
         Return Activator.CreateInstance(GetType(FormCF).Assembly.GetType("Welvovik.eu.europa.ec.checkVatService"))

@@ -509,7 +509,7 @@ Public Module Funzioni
                             ElseIf Object.Equals(singleProperty.PropertyType.Name, "Int32") OrElse Object.Equals(singleProperty.PropertyType.Name, "Int16") OrElse Object.Equals(singleProperty.PropertyType.Name, "Int64") Then
                                 MysqlValori &= AggiungiParametro(myCommand, singleProperty.GetValue(p)) & ","
 
-                            ElseIf Object.Equals(singleProperty.PropertyType.Name, "Decimal") OrElse Object.Equals(singleProperty.PropertyType.Name, "Single") Then
+                            ElseIf Object.Equals(singleProperty.PropertyType.Name, "Decimal") OrElse Object.Equals(singleProperty.PropertyType.Name, "Single") OrElse Object.Equals(singleProperty.PropertyType.Name, "Double") Then
                                 MysqlValori &= AggiungiParametro(myCommand, singleProperty.GetValue(p)) & ","
                             ElseIf Object.Equals(singleProperty.PropertyType.Name, "Boolean") Then
                                 MysqlValori &= AggiungiParametro(myCommand, If(CBool(singleProperty.GetValue(p)), "1", "0")) & ","
@@ -560,7 +560,7 @@ Public Module Funzioni
                                 ElseIf singleProperty.GetValue(p).GetType Is GetType(Date) Then
                                     Dim dataValore As Date = CDate(singleProperty.GetValue(p))
                                     CampiValoriaggiorna &= AggiungiParametro(myCommand, dataValore.AddTicks(-(dataValore.Ticks Mod TimeSpan.TicksPerSecond))) & ","
-                                ElseIf singleProperty.GetValue(p).GetType Is GetType(System.Int32) OrElse singleProperty.GetValue(p).GetType Is GetType(System.Int32) OrElse singleProperty.GetValue(p).GetType Is GetType(Int16) OrElse singleProperty.GetValue(p).GetType Is GetType(Single) OrElse singleProperty.GetValue(p).GetType Is GetType(Long) OrElse singleProperty.GetValue(p).GetType Is GetType(Decimal) Then
+                                ElseIf singleProperty.GetValue(p).GetType Is GetType(System.Int32) OrElse singleProperty.GetValue(p).GetType Is GetType(Double) OrElse singleProperty.GetValue(p).GetType Is GetType(Int16) OrElse singleProperty.GetValue(p).GetType Is GetType(Single) OrElse singleProperty.GetValue(p).GetType Is GetType(Long) OrElse singleProperty.GetValue(p).GetType Is GetType(Decimal) Then
                                     CampiValoriaggiorna &= AggiungiParametro(myCommand, singleProperty.GetValue(p)) & ","
                                 ElseIf singleProperty.GetValue(p).GetType Is GetType(Boolean) Then
                                     CampiValoriaggiorna &= AggiungiParametro(myCommand, If(CBool(singleProperty.GetValue(p)), "1", "0")) & ","

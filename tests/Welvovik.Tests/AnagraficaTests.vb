@@ -141,6 +141,7 @@ Public Class AnagraficaTests
         Public Property ragione As String
         Public Property tipo As String
         Public Property DataNascita As Date?
+        Public Property Sconto1 As Double
     End Class
 
     ' ScriviObject inserisce un intero nullable col suo valore e una data nullable come data.
@@ -148,6 +149,15 @@ Public Class AnagraficaTests
     Public Sub ScriviObjectInserisceInteriEDateNullable()
         ScriviObject("clienti", New SchedaNullabile With {.codice = 90008, .ragione = "SCHEDA NULLABILE", .tipo = "C", .DataNascita = #5/15/1975 10:30:00 AM#})
         Assert.Equal("SCHEDA NULLABILE|1975-05-15", Valore("select concat(ragione,'|',DataNascita) from clienti where codice=90008"))
+    End Sub
+
+    ' ScriviObject scrive un Double coi decimali, nell'inserimento e nella modifica.
+    <Fact>
+    Public Sub ScriviObjectScriveIDecimaliDeiDouble()
+        ScriviObject("clienti", New SchedaNullabile With {.codice = 90009, .ragione = "SCHEDA SCONTO", .tipo = "C", .Sconto1 = 12.5})
+        Assert.Equal(12.5, CDbl(Valore("select Sconto1 from clienti where codice=90009")))
+        ScriviObject("clienti", New SchedaNullabile With {.codice = 90009, .ragione = "SCHEDA SCONTO", .tipo = "C", .Sconto1 = 7.25}, CInt(Valore("select Id from clienti where codice=90009")))
+        Assert.Equal(7.25, CDbl(Valore("select Sconto1 from clienti where codice=90009")))
     End Sub
 
     ' Il client SOAP del VIES (eu.europa.ec.checkVatService), preso dall'assembly del programma.

@@ -405,22 +405,8 @@ Public Class CassaTests
         Assert.Equal(Format(110D, SFormato), rimanenza)
     End Sub
 
-    ' Frmtentatavendita: Stampa con il magazzino vuoto, come la maschera si apre su un
-    ' database nuovo, dice che il magazzino è errato e non chiude il programma.
-    <Fact>
-    Public Sub DdtTentataVenditaSenzaMagazzino()
-        Dim menu As New frmmenu
-        Dim messaggi As New List(Of String)
-        ConMaschera(Of Frmtentatavendita)(Sub() menu.ToolStripMenuItem67.PerformClick(),
-            Sub(t)
-                t.magazzino.Text = ""
-                messaggi = ConMessaggi(Sub() t.Button6.PerformClick())
-            End Sub)
-        menu.Dispose()
-        Assert.Equal({"Magazzino indicato errato"}, messaggi)
-    End Sub
-
-    ' Frmtentatavendita: Stampa col magazzino errato dopo Visualizza non stampa l'elenco di prima.
+    ' Frmtentatavendita: Stampa col magazzino vuoto (come la maschera si apre su un database nuovo),
+    ' anche dopo Visualizza, dice che il magazzino è errato e non stampa l'elenco di prima.
     <Fact>
     Public Sub DdtTentataVenditaConMagazzinoErratoNonStampaLElencoDiPrima()
         Dim menu As New frmmenu

@@ -132,9 +132,8 @@ Partial Public Class frmFatturaRichiamaRistampa
                 Dim j As Integer = 0
                 While rsarticoli.EOF = False
                     j += 1
-                    ' Quantity goes through Int16 first, so fractional quantities are rounded to
-                    ' whole units before pricing. Quantities over 32767 throw.
-                    Dim imp As Decimal = Arrot(System.Convert.ToInt16(rsarticoli!quantita.Value) * rsarticoli!prezzo_unitario.Value, 0.01D, CdblX(iva))
+                    ' The line net is the quantity, fractions included, times the unit price.
+                    Dim imp As Decimal = Arrot(rsarticoli!quantita.Value * rsarticoli!prezzo_unitario.Value, 0.01D, CdblX(iva))
                     rsiva.Close() ' the rate of this line's VAT code
                     rsiva.Open("select * from tab_iva where codice=" & rsarticoli!aliquota.Value, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                     ' This adds VAT to the line net. For example, 100.00 at a 22 rate gives

@@ -360,4 +360,41 @@ Public Class ArchivioTests
         Assert.Contains("""indirizzo_citta"": ""ROMA"",", corpo)
         Assert.Contains("""importo"": 41.87,", corpo)
     End Sub
+
+    ' Una quantità frazionaria (2,5 x 12,20 al 22 % + 11,00 al 10 %) entra intera nel pagamento.
+    <Fact>
+    Public Sub InvioFattureInCloudConQuantitaFrazionaria()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("update fatturearticoli set `quantità`=2.5 where codice='FE1' and numrecdati=" & id)
+        Conn.Execute("update fatturedati set imponibile1=30.5, iva1=6.71, imponibile2=10, iva2=1, totalefattura=48.21 where idnumber=" & id)
+        Conn.Execute("update clienti set statoditta='IT' where codice=90301")
+        Dim porta = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        porta.Start()
+        Dim url = "http://127.0.0.1:" & CType(porta.LocalEndpoint, Net.IPEndPoint).Port & "/v1/fatture/nuovo/"
+        porta.Stop()
+        Conn.Execute("update parametrigenerali set fattureincloud_api_uid='uid', fattureincloud_url='" & url & "'")
+        Parametri.Close()
+        Parametri.Open("select * from parametrigenerali order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Dim ascolto As New Net.HttpListener
+        ascolto.Prefixes.Add(url)
+        ascolto.Start()
+        Dim corpo As String = ""
+        Dim t = Threading.Tasks.Task.Run(Sub()
+                                             Dim c = ascolto.GetContext()
+                                             corpo = New StreamReader(c.Request.InputStream).ReadToEnd()
+                                             Dim risposta = Text.Encoding.UTF8.GetBytes("{""success"":true}")
+                                             c.Response.OutputStream.Write(risposta, 0, risposta.Length)
+                                             c.Response.Close()
+                                         End Sub)
+        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
+        f.griglia.ClearSelection()
+        f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
+        ConMessaggi(Sub() f.ToolStripMenuItem13.PerformClick())
+        t.Wait(5000)
+        ascolto.Stop()
+        f.Close()
+        f.Dispose()
+        ' 30,50 + 22 % = 37,21 e 11,00 + 10 % = 12,10
+        Assert.Contains("""importo"": 49.31,", corpo)
+    End Sub
 End Class

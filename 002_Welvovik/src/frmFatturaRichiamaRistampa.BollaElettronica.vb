@@ -123,6 +123,15 @@ Partial Public Class frmFatturaRichiamaRistampa
             xmlw.WriteStartElement("p", "FatturaElettronica", "http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2")
             xmlw.WriteAttributeString("versione", tabella)
             xmlw.WriteStartElement("FatturaElettronicaHeader")
+            xmlw.WriteStartElement("DatiTrasmissione")
+            xmlw.WriteStartElement("IdTrasmittente")
+            xmlw.WriteElementString("IdPaese", "IT")
+            xmlw.WriteElementString("IdCodice", FatturaXmlOpzioni.IdTrasmittente)
+            xmlw.WriteEndElement()
+            xmlw.WriteElementString("ProgressivoInvio", giust(Idprogressivo, "0", 5))
+            xmlw.WriteElementString("FormatoTrasmissione", tabella)
+            xmlw.WriteElementString("CodiceDestinatario", rscliente.Fields("codicedestinatariopa").Value.ToString.Trim.ToUpper)
+            xmlw.WriteEndElement()
 
 
 

@@ -63,6 +63,7 @@ Public Class ArchivioTests
         Dim xml = File.ReadAllText(Assert.Single(Directory.GetFiles(cartella, "*.xml")))
         Assert.Contains("CLIENTE FE", xml)
         Assert.Contains("ARTICOLO 22", xml)
+        Assert.Matches("<FatturaElettronicaHeader>\s*<DatiTrasmissione>[\s\S]*<ProgressivoInvio>\d{5}</ProgressivoInvio>", xml)
     End Sub
 
     <Fact>

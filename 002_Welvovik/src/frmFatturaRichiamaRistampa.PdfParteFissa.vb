@@ -203,7 +203,11 @@ Partial Public Class frmFatturaRichiamaRistampa
                 End Select
 
                 prnfont = New XFont("Courier New", CSng(Split(3)), 0 Or 0)
-                tf.DrawString(Split(7), prnfont, Brushes.Black, prnrect, prnformat)
+                ' XTextFormatter draws only with a top-left format: the alignment goes through its
+                ' own Alignment, set back to Left for the text drawn after.
+                tf.Alignment = If(prnformat.Alignment = XStringAlignment.Center, XParagraphAlignment.Center, If(prnformat.Alignment = XStringAlignment.Far, XParagraphAlignment.Right, XParagraphAlignment.Left))
+                tf.DrawString(Split(7), prnfont, Brushes.Black, prnrect, XStringFormats.TopLeft)
+                tf.Alignment = XParagraphAlignment.Left
             End If
 
 

@@ -279,7 +279,11 @@ Partial Public Class frmfattura
                         sf.Alignment = XStringAlignment.Far
                 End Select
                 stile = New XFont(fontfatturaCurier, CSng(riga(3)), XFontStyleEx.Regular)
-                tf.DrawString(riga(7), stile, Brushes.Black, rectoggetto, sf)
+                ' XTextFormatter draws only with a top-left format: the alignment goes through its
+                ' own Alignment, set back to Left for the text drawn after.
+                tf.Alignment = If(sf.Alignment = XStringAlignment.Center, XParagraphAlignment.Center, If(sf.Alignment = XStringAlignment.Far, XParagraphAlignment.Right, XParagraphAlignment.Left))
+                tf.DrawString(riga(7), stile, Brushes.Black, rectoggetto, XStringFormats.TopLeft)
+                tf.Alignment = XParagraphAlignment.Left
             End If
         Next objRow
 

@@ -163,6 +163,24 @@ Public Class DocumentiTests
         f.Close()
     End Sub
 
+    ' Un testo del modulo (codice 998) centrato nel suo riquadro: il PDF si scrive lo stesso.
+    <Fact>
+    Public Sub PdfConTestoCentratoNelModulo()
+        Dim modulo = Path.Combine(Path.GetTempPath(), "parammod998.bia")
+        File.WriteAllLines(modulo, File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "assets", "parammod.bia")).Append("998;10;30;9;100;40;1;TESTO CENTRATO"))
+        Conn.Execute("update progressivi1 set nomefilemodulo='" & modulo & "' where tipo='IMMEDIATA'")
+        Dim f = Documento("IMMEDIATA")
+        flagDaCreaPDF = True
+        Try
+            Clic(f.btn_pdfanteprima)
+        Finally
+            flagDaCreaPDF = False
+        End Try
+        Assert.True(File.Exists(f.NomeFilePDFPubblico))
+        File.Delete(f.NomeFilePDFPubblico)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub Scadenze_RateNelPartitario()
         Conn.Execute("delete from pagamento where codice=9201")

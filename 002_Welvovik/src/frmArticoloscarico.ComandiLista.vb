@@ -74,7 +74,7 @@ Partial Public Class frmArticoloscarico
         End Using
         fnt.Dispose()
         fnt = New Font(nomeFont, dimFont, stile)
-        dimensione = e.Graphics.MeasureString(testo, fnt)
+        dimensione = e.Graphics.MeasureString(testo, fnt, larghezzaStampa)
         rett = New RectangleF(margineSx + 1, y, larghezzaStampa, dimensione.Height)
         rettI = New Rectangle(CInt(rett.X), CInt(rett.Y), CInt(rett.Width), CInt(rett.Height))
         fmt.Alignment = StringAlignment.Center

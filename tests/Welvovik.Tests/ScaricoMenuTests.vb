@@ -229,4 +229,41 @@ Public Class ScaricoMenuTests
         Assert.Contains("SCMTEST1", codici)
         Assert.Contains("SCMTEST2", codici)
     End Sub
+
+    ' Stampa testo su ST-F11: una testata più larga dei 70 mm va a capo e si stampa tutta (qui
+    ' nessuna stampante: la pagina si disegna su una bitmap col gestore PrintPage della lista).
+    <Fact>
+    Public Sub StampaTestoSuSTF11StampaTuttaLaTestataCheVaACapo()
+        Dim cartella = Path.Combine(Path.GetDirectoryName(GetType(frmLogin).Assembly.Location), "f11")
+        ' il logo lo apre anche libgdiplus, che legge il percorso con le barre rovesciate così com'è
+        Dim logo = cartella.Substring(0, cartella.Length - 4) & "\f11\logot.bmp"
+        Directory.CreateDirectory(cartella)
+        Using bmp As New Drawing.Bitmap(10, 10)
+            Drawing.Graphics.FromImage(bmp).Clear(Drawing.Color.White)
+            bmp.Save(logo, Drawing.Imaging.ImageFormat.Bmp)
+            bmp.Save(Path.Combine(cartella, "logot.bmp"), Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        File.WriteAllLines(Path.Combine(cartella, "parametrinf.txt"), {"10", "10"})
+        File.WriteAllText(Path.Combine(cartella, "testata.txt"), String.Join(" ", Enumerable.Repeat("NEGOZIO", 16)) & vbCrLf)
+        File.WriteAllText(Path.Combine(cartella, "messaggiopromozionef11.txt"), "")
+        Dim righe As Integer
+        DallaLista(Sub(f)
+                       Using bmp As New Drawing.Bitmap(400, 600), g = Drawing.Graphics.FromImage(bmp)
+                           g.Clear(Drawing.Color.White)
+                           Dim pe As New Drawing.Printing.PrintPageEventArgs(g, New Drawing.Rectangle(0, 0, 400, 600), New Drawing.Rectangle(0, 0, 400, 600), Nothing)
+                           GetType(Drawing.Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PrintDocumentSTf11, {pe})
+                           ' le righe stampate: le fasce di righe di pixel con inchiostro
+                           Dim prima As Boolean = False
+                           For y = 0 To bmp.Height - 1
+                               Dim inchiostro = Enumerable.Range(0, bmp.Width).Any(Function(x) bmp.GetPixel(x, y).R < 128)
+                               If inchiostro AndAlso Not prima Then righe += 1
+                               prima = inchiostro
+                           Next
+                       End Using
+                   End Sub)
+        Directory.Delete(cartella, True)
+        Diagnostics.Process.Start("rm", "-f """ & logo & """").WaitForExit()
+        ' 16 parole in 70 mm al corpo 10: almeno quattro righe, non la sola prima
+        Assert.True(righe >= 4, righe & " righe")
+    End Sub
 End Class

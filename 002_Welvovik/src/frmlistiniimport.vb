@@ -300,6 +300,7 @@ Public Class frmlistiniimport
                 Exit While
             End If
         End While
+        FileClose(1)
 
         Cursor = Cursors.Default
 

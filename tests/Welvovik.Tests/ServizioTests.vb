@@ -408,4 +408,23 @@ Public Class ServizioTests
         Assert.Contains(elencati, Function(n) n.StartsWith("listino"))
         Assert.Equal(Path.Combine(cartella, "listino.xlsx"), scelto)
     End Sub
+
+    <Fact>
+    Public Sub ImportListiniTestoDopoLAnteprimaCreaGliArticoli()
+        Conn.Execute("delete from magazz where codice='LST02'")
+        Dim cartella = Path.Combine(Path.GetTempPath(), "guasti5-listini")
+        Directory.CreateDirectory(cartella)
+        File.WriteAllLines(Path.Combine(cartella, "listino.csv"), {"codice", String.Join(vbTab, "LST02", "800", "vite tab", "10", "12", "15", "PZ", "22", "0", "CAT", "ACME", "FAM")})
+        Dim clic = Sub(f As frmlistiniimport, n As String) GetType(frmlistiniimport).GetMethod(n, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+        Dim menu As New frmmenu
+        ConMaschera(Of frmlistiniimport)(Sub() menu.ToolStripMenuItem28.PerformClick(),
+            Sub(f)
+                f.OpenFileDialog1.InitialDirectory = cartella
+                ' anteprima del file di testo, poi Import dello stesso file
+                ConFile(f.OpenFileDialog1, Function(x) "listino.csv", Sub() clic(f, "Button4_Click"))
+                ConRisposte(Sub() clic(f, "Button5_Click"))
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("VITE TAB", Valore("select descrizione from magazz where codice='LST02'"))
+    End Sub
 End Class

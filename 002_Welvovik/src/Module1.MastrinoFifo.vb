@@ -372,15 +372,15 @@ success:
 
         nreadrow = memStream.Read(myReadByte, 0, 128)
         'restituisco il valore
-        Dim StrRisp As New StringBuilder("")
+        Dim StrRisp As New System.IO.MemoryStream
 
         Do While nreadrow <> 0
-            StrRisp.Append(System.Text.Encoding.ASCII.GetString(myReadByte, 0, nreadrow))
+            StrRisp.Write(myReadByte, 0, nreadrow)
             nreadrow = memStream.Read(myReadByte, 0, 128)
         Loop
         memStream.Close()
         myResp.Close()
-        Return (StrRisp.ToString())
+        Return (System.Text.Encoding.UTF8.GetString(StrRisp.ToArray()))
 
     End Function
     Public Function CostoFifo(idarticolo As Long, Myquantità As Single, Optional Alladata As String = "") As Decimal

@@ -241,6 +241,25 @@ Public Class ContabilitaTests
         Assert.Equal(70D, CDec(saldo))
     End Sub
 
+    ' SqlRemoto restituisce la risposta del servizio con le lettere accentate.
+    <Fact>
+    Public Sub SqlRemotoLeggeLeLettereAccentate()
+        Dim ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        ascolto.Start()
+        Dim servizio = Tasks.Task.Run(Sub()
+                                          Using c = ascolto.AcceptTcpClient(), flusso = c.GetStream()
+                                              Dim domanda(4095) As Byte
+                                              flusso.Read(domanda, 0, domanda.Length)
+                                              Dim risposta = Text.Encoding.UTF8.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Type: text/plain; charset=utf-8" & vbCrLf & vbCrLf & "Città;Perché")
+                                              flusso.Write(risposta, 0, risposta.Length)
+                                          End Using
+                                      End Sub)
+        Dim letto = SqlRemoto("http://127.0.0.1:" & CType(ascolto.LocalEndpoint, Net.IPEndPoint).Port & "/sql.asp", "archivio.mdb", "select * from clienti")
+        servizio.Wait(5000)
+        ascolto.Stop()
+        Assert.Equal("Città;Perché", letto)
+    End Sub
+
     ' La ricostruzione saldi riporta sul piano dei conti i totali dell'anno contabile.
     <Fact>
     Public Sub RicostruzioneSaldiAggiornaIlPiano()

@@ -86,7 +86,7 @@ Partial Public Class frmArticoloscarico
                     End Select
                 End If
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.Exclamation) : griglia.CurrentCell.Value = ""
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation) : If TypeOf griglia.CurrentCell.Value Is String Then griglia.CurrentCell.Value = ""
             End Try
 
             If TipoOperazioneV_A = 1 Then
@@ -200,7 +200,7 @@ Partial Public Class frmArticoloscarico
                         End If
                     End If
                 Catch ex As Exception
-                    MsgBox(ex.Message, MsgBoxStyle.Exclamation) : griglia.CurrentCell.Value = ""
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation) : If TypeOf griglia.CurrentCell.Value Is String Then griglia.CurrentCell.Value = ""
                 End Try
                 'comando update articoli
                 If s1.EndsWith(",") Then

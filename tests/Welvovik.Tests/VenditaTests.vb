@@ -490,6 +490,33 @@ Public Class VenditaTests
         Assert.Equal("OLIO, ACETO", PrimoCampoPrimoRecord("select descrizione from fatturearticoli where idpos=" & idriga).ToString)
     End Sub
 
+    ' The line total, which neither the list nor the document line stores, edited on a line of a
+    ' document reopened for editing: the edit ends, the line shows its total again and the
+    ' document line is left as it was.
+    <Fact>
+    Public Sub TotaleInModificaDocumentoNonAggiornaLaRigaDelDocumento()
+        Dim idfattura = DocumentoDaModificare()
+        Conn.Execute("insert into fatturearticoli (numrecdati, codice, descrizione, um) values (" & idfattura & ",'VENDTEST1','ARTICOLO VENDITA','PZ')")
+        Dim idriga = CLng(PrimoCampoPrimoRecord("select idpos from fatturearticoli where numrecdati=" & idfattura))
+        RigaVendita(Cassan, 1, 1, 5)
+        Conn.Execute("update vendite set iddocumentofatturearticoli=" & idriga & " where cassan=" & Cassan & " and codice='VENDTEST1'")
+        Dim f = ListaAperta(1)
+        f.FlagDaModificaArticoliDocumento = True
+        f.iddocumentofatturedati = idfattura
+        ConMessaggi(Sub()
+                        With f.griglia
+                            .CurrentCell = .Rows(0).Cells("prezzototale")
+                            .BeginEdit(True)
+                            .EditingControl.Text = "20"
+                            .EndEdit()
+                        End With
+                    End Sub)
+        Dim totale = CDec(f.griglia.Rows(0).Cells("prezzototale").Value)
+        f.Close()
+        Assert.Equal(5D, totale)
+        Assert.Equal("ARTICOLO VENDITA", PrimoCampoPrimoRecord("select descrizione from fatturearticoli where idpos=" & idriga).ToString)
+    End Sub
+
     Private Shared Function DocumentoDaModificare() As Long
         Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where numdoc='VENDTEST9')")
         Conn.Execute("delete from fatturedati where numdoc='VENDTEST9'")

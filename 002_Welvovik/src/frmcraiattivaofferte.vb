@@ -110,9 +110,9 @@ Public Class frmcraiattivaofferte
     End Sub
 
     ''' <summary>
-    ''' Clicking a period reloads its items.
+    ''' Moving to a period, by click or arrow keys, reloads its items.
     ''' </summary>
-    Private Sub griglia_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles griglia.CellContentClick
+    Private Sub griglia_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles griglia.CellContentClick, griglia.CellEnter
         Riempigrigliaarticoli()
     End Sub
 

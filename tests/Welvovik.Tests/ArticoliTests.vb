@@ -199,6 +199,23 @@ Public Class ArticoliTests
         Assert.Equal(1.99D, CDec(Valore("select prezzo1 from magazz where codice='CRAI29'")))
     End Sub
 
+    ' Passati con le frecce a un altro periodo, si attivano i prezzi dei suoi articoli.
+    <Fact>
+    Public Sub AttivaPromozioneCraiDelPeriodoScelto()
+        Conn.Execute("update magazz set datainiziopromozione=null,datafinepromozione=null")
+        Conn.Execute("delete from magazz where codice in ('CRAI50A','CRAI50B')")
+        Conn.Execute("insert into magazz (codice,descrizione,prezzo1,prezzopromozione,prezzofinepromozione,datainiziopromozione,datafinepromozione) values ('CRAI50A','BISCOTTI',2.5,1.99,2.6,curdate(),curdate()+interval 7 day),('CRAI50B','CRACKERS',3,2.2,3.1,curdate()+interval 1 day,curdate()+interval 8 day)")
+        Dim menu As New frmmenu
+        Modale(Of frmcraiattivaofferte)(Sub() menu.UtilityCRAIToolStripMenuItem.PerformClick(),
+            Sub(f)
+                f.griglia.CurrentCell = f.griglia.Rows(1).Cells("dal")
+                f.btn_stampa.PerformClick()
+            End Sub)
+        menu.Dispose()
+        Assert.Equal(2.5D, CDec(Valore("select prezzo1 from magazz where codice='CRAI50A'")))
+        Assert.Equal(2.2D, CDec(Valore("select prezzo1 from magazz where codice='CRAI50B'")))
+    End Sub
+
     <Fact>
     Public Sub GestioneRecordMostraEdEliminaGliArticoliFiltrati()
         Conn.Execute("delete from magazz where descrizione like 'GESTTEST%'")

@@ -210,8 +210,9 @@ Public Class frmcontcausali
     End Sub
 
     ''' <summary>
-    ''' Reloads the form whenever the code changes. Fields are reset first so that a code with no
-    ''' matching cause leaves them blank. Val returns 0 for non-numeric text.
+    ''' Reloads the form whenever the code changes. Fields are reset first, and the detail lines
+    ''' cleared, so that a code with no matching cause leaves them blank. Val returns 0 for
+    ''' non-numeric text.
     ''' </summary>
     Private Sub idcausale_TextChanged(sender As Object, e As EventArgs) Handles idcausale.TextChanged
         Using ctx As New DBWelvovik()
@@ -221,7 +222,7 @@ Public Class frmcontcausali
             Dim id = Val(idcausale.Text)
             Dim x = (From a As ContCausale In ctx.ContCausales.Include("ContCausaleDetts.ContPiano")
                      Where a.ID = id).FirstOrDefault
-            If IsNothing(x) Then Exit Sub
+            If IsNothing(x) Then grigliadett.Rows.Clear() : Exit Sub
             ctx.Entry(x).Collection(Function(c) c.ContCausaleDetts).Load()
             ' Detail lines are sorted by id so that they appear in the same order Riempidett uses.
             x.ContCausaleDetts = x.ContCausaleDetts.OrderBy(Function(y) y.id).ToList()

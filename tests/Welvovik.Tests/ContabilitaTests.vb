@@ -198,6 +198,21 @@ Public Class ContabilitaTests
         Conn.Execute("delete from contcausali where id=902")
     End Sub
 
+    ' Un codice senza causale non lascia in griglia le righe della causale di prima.
+    <Fact>
+    Public Sub CausaleSenzaCodiceNonMostraLeRigheDiPrima()
+        Conn.Execute("delete from contcausali where id=911")
+        Conn.Execute("insert into contcausali (id,descrizione,registro) values (911,'GUASTI11 CAUSALE','V')")
+        Conn.Execute("insert into contcausalidett (idcausale,codice,sezione) values (911,'9901001','D')")
+        Dim f As New frmcontcausali
+        f.Show()
+        f.idcausale.Text = "911"
+        f.idcausale.Text = "9119"
+        Dim righe = f.grigliadett.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+        f.Close()
+        Assert.Equal(0, righe)
+    End Sub
+
     ' Piano dei conti modificato in griglia, riepilogo di verifica e mastrino.
     <Fact>
     Public Sub PianoRiepilogoEMastrino()

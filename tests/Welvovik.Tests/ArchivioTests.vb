@@ -323,6 +323,34 @@ Public Class ArchivioTests
         ' il riepilogo iva che il salvataggio scrive (il controllo lo confronta con il totale)
         Conn.Execute("update fatturedati set imponibile1=20, iva1=4.4, imponibile2=10, iva2=1 where idnumber=" & id)
         Conn.Execute("update clienti set statoditta='IT' where codice=90301")
+        Dim messaggi As List(Of String) = Nothing
+        Dim corpo = InviaAFattureInCloud(id, messaggi)
+        Assert.Equal("N. 1 fatture da elaborare. Continuare?|Operazione completata", String.Join("|", messaggi))
+        Assert.Equal("Esportata", Valore("select nomefilexml from fatturedati where idnumber=" & id))
+        Assert.Contains("""quantita"": 2.0000,""descrizione"": """",""categoria"": """",""prezzo_netto"": 12.2000,", corpo)
+        Assert.Contains("""cod_iva"": 922,", corpo)
+        Assert.Contains("""quantita"": 1.0000,", corpo)
+        Assert.Contains("""cod_iva"": 910,", corpo)
+        ' la città della scheda e il pagamento con l'iva di ciascuna riga (24,40 al 22 % + 11,00 al 10 %)
+        Assert.Contains("""indirizzo_citta"": ""ROMA"",", corpo)
+        Assert.Contains("""importo"": 41.87,", corpo)
+    End Sub
+
+    ' Una quantità frazionaria (2,5 x 12,20 al 22 % + 11,00 al 10 %) entra com'è nel pagamento.
+    <Fact>
+    Public Sub InvioFattureInCloudConQuantitaFrazionaria()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("update fatturearticoli set `quantità`=2.5 where codice='FE1' and numrecdati=" & id)
+        Conn.Execute("update fatturedati set imponibile1=30.5, iva1=6.71, imponibile2=10, iva2=1, totalefattura=48.21 where idnumber=" & id)
+        Conn.Execute("update clienti set statoditta='IT' where codice=90301")
+        Dim corpo = InviaAFattureInCloud(id, Nothing)
+        ' 30,50 + 22 % = 37,21 e 11,00 + 10 % = 12,10
+        Assert.Contains("""importo"": 49.31,", corpo)
+    End Sub
+
+    ' Fattura elettronica > Invio a FattureInCloud API della fattura id verso un ascolto su questa
+    ' macchina (l'indirizzo dei parametri): i messaggi mostrati e il corpo ricevuto.
+    Private Shared Function InviaAFattureInCloud(id As Integer, ByRef messaggi As List(Of String)) As String
         Dim porta = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         porta.Start()
         Dim url = "http://127.0.0.1:" & CType(porta.LocalEndpoint, Net.IPEndPoint).Port & "/v1/fatture/nuovo/"
@@ -346,56 +374,11 @@ Public Class ArchivioTests
         f.griglia.ClearSelection()
         f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
         ' Fattura elettronica > Invio a FattureInCloud API: conferma, poi fine
-        Dim messaggi = ConMessaggi(Sub() f.ToolStripMenuItem13.PerformClick())
+        messaggi = ConMessaggi(Sub() f.ToolStripMenuItem13.PerformClick())
         t.Wait(5000)
         ascolto.Stop()
         f.Close()
         f.Dispose()
-        Assert.Equal("N. 1 fatture da elaborare. Continuare?|Operazione completata", String.Join("|", messaggi))
-        Assert.Equal("Esportata", Valore("select nomefilexml from fatturedati where idnumber=" & id))
-        Assert.Contains("""quantita"": 2.0000,""descrizione"": """",""categoria"": """",""prezzo_netto"": 12.2000,", corpo)
-        Assert.Contains("""cod_iva"": 922,", corpo)
-        Assert.Contains("""quantita"": 1.0000,", corpo)
-        Assert.Contains("""cod_iva"": 910,", corpo)
-        ' la città della scheda e il pagamento con l'iva di ciascuna riga (24,40 al 22 % + 11,00 al 10 %)
-        Assert.Contains("""indirizzo_citta"": ""ROMA"",", corpo)
-        Assert.Contains("""importo"": 41.87,", corpo)
-    End Sub
-
-    ' Una quantità frazionaria (2,5 x 12,20 al 22 % + 11,00 al 10 %) entra intera nel pagamento.
-    <Fact>
-    Public Sub InvioFattureInCloudConQuantitaFrazionaria()
-        Dim id = FatturaElettronicaTests.FatturaSalvata()
-        Conn.Execute("update fatturearticoli set `quantità`=2.5 where codice='FE1' and numrecdati=" & id)
-        Conn.Execute("update fatturedati set imponibile1=30.5, iva1=6.71, imponibile2=10, iva2=1, totalefattura=48.21 where idnumber=" & id)
-        Conn.Execute("update clienti set statoditta='IT' where codice=90301")
-        Dim porta = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        porta.Start()
-        Dim url = "http://127.0.0.1:" & CType(porta.LocalEndpoint, Net.IPEndPoint).Port & "/v1/fatture/nuovo/"
-        porta.Stop()
-        Conn.Execute("update parametrigenerali set fattureincloud_api_uid='uid', fattureincloud_url='" & url & "'")
-        Parametri.Close()
-        Parametri.Open("select * from parametrigenerali order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-        Dim ascolto As New Net.HttpListener
-        ascolto.Prefixes.Add(url)
-        ascolto.Start()
-        Dim corpo As String = ""
-        Dim t = Threading.Tasks.Task.Run(Sub()
-                                             Dim c = ascolto.GetContext()
-                                             corpo = New StreamReader(c.Request.InputStream).ReadToEnd()
-                                             Dim risposta = Text.Encoding.UTF8.GetBytes("{""success"":true}")
-                                             c.Response.OutputStream.Write(risposta, 0, risposta.Length)
-                                             c.Response.Close()
-                                         End Sub)
-        Dim f = FatturaElettronicaTests.ArchivioDelCliente()
-        f.griglia.ClearSelection()
-        f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Selected = True
-        ConMessaggi(Sub() f.ToolStripMenuItem13.PerformClick())
-        t.Wait(5000)
-        ascolto.Stop()
-        f.Close()
-        f.Dispose()
-        ' 30,50 + 22 % = 37,21 e 11,00 + 10 % = 12,10
-        Assert.Contains("""importo"": 49.31,", corpo)
-    End Sub
+        Return corpo
+    End Function
 End Class

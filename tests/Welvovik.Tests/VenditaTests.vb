@@ -472,14 +472,8 @@ Public Class VenditaTests
     ' its comma on the document line.
     <Fact>
     Public Sub DescrizioneConVirgolaInModificaDocumentoRestaComeScritta()
-        Dim idfattura = DocumentoDaModificare()
-        Conn.Execute("insert into fatturearticoli (numrecdati, codice, descrizione, um) values (" & idfattura & ",'VENDTEST1','ARTICOLO VENDITA','PZ')")
-        Dim idriga = CLng(PrimoCampoPrimoRecord("select idpos from fatturearticoli where numrecdati=" & idfattura))
-        RigaVendita(Cassan, 1, 1, 5)
-        Conn.Execute("update vendite set iddocumentofatturearticoli=" & idriga & " where cassan=" & Cassan & " and codice='VENDTEST1'")
-        Dim f = ListaAperta(1)
-        f.FlagDaModificaArticoliDocumento = True
-        f.iddocumentofatturedati = idfattura
+        Dim idriga As Long
+        Dim f = ListaSullaRigaDelDocumento(idriga)
         With f.griglia
             .CurrentCell = .Rows(0).Cells("descrizione")
             .BeginEdit(True)
@@ -495,14 +489,8 @@ Public Class VenditaTests
     ' document line is left as it was.
     <Fact>
     Public Sub TotaleInModificaDocumentoNonAggiornaLaRigaDelDocumento()
-        Dim idfattura = DocumentoDaModificare()
-        Conn.Execute("insert into fatturearticoli (numrecdati, codice, descrizione, um) values (" & idfattura & ",'VENDTEST1','ARTICOLO VENDITA','PZ')")
-        Dim idriga = CLng(PrimoCampoPrimoRecord("select idpos from fatturearticoli where numrecdati=" & idfattura))
-        RigaVendita(Cassan, 1, 1, 5)
-        Conn.Execute("update vendite set iddocumentofatturearticoli=" & idriga & " where cassan=" & Cassan & " and codice='VENDTEST1'")
-        Dim f = ListaAperta(1)
-        f.FlagDaModificaArticoliDocumento = True
-        f.iddocumentofatturedati = idfattura
+        Dim idriga As Long
+        Dim f = ListaSullaRigaDelDocumento(idriga)
         ConMessaggi(Sub()
                         With f.griglia
                             .CurrentCell = .Rows(0).Cells("prezzototale")
@@ -516,6 +504,20 @@ Public Class VenditaTests
         Assert.Equal(5D, totale)
         Assert.Equal("ARTICOLO VENDITA", PrimoCampoPrimoRecord("select descrizione from fatturearticoli where idpos=" & idriga).ToString)
     End Sub
+
+    ' The list open on a line (1 x 5,00) of a document reopened for editing, linked to the
+    ' document line idriga.
+    Private Shared Function ListaSullaRigaDelDocumento(ByRef idriga As Long) As frmArticoloscarico
+        Dim idfattura = DocumentoDaModificare()
+        Conn.Execute("insert into fatturearticoli (numrecdati, codice, descrizione, um) values (" & idfattura & ",'VENDTEST1','ARTICOLO VENDITA','PZ')")
+        idriga = CLng(PrimoCampoPrimoRecord("select idpos from fatturearticoli where numrecdati=" & idfattura))
+        RigaVendita(Cassan, 1, 1, 5)
+        Conn.Execute("update vendite set iddocumentofatturearticoli=" & idriga & " where cassan=" & Cassan & " and codice='VENDTEST1'")
+        Dim f = ListaAperta(1)
+        f.FlagDaModificaArticoliDocumento = True
+        f.iddocumentofatturedati = idfattura
+        Return f
+    End Function
 
     Private Shared Function DocumentoDaModificare() As Long
         Conn.Execute("delete from fatturearticoli where numrecdati in (select idnumber from fatturedati where numdoc='VENDTEST9')")

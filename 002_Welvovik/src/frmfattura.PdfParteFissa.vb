@@ -351,7 +351,7 @@ Partial Public Class frmfattura
             ' vtu-pec2 inizio
             If Parametri!pecinintestazione Then
                 ' A space separates PEC and recipient code only when the PEC is not empty.
-                stringa = stringa & rsCliente!pec & IIf(rsCliente!pec <> "", " ", "") & Trim(rsCliente!codicedestinatariopa) & vbCrLf
+                stringa = stringa & rsCliente!pec & IIf(NullotoVuoto(rsCliente!pec) <> "", " ", "") & Trim(NullotoVuoto(rsCliente!codicedestinatariopa)) & vbCrLf
             End If
             ' vtu-pec2 fine
 

@@ -241,4 +241,24 @@ Public Class DocumentiTests
         Assert.StartsWith("5;0;0;0;", letto)
         Assert.Contains(vbLf & "150;10;95;9;", letto)
     End Sub
+
+    ' Cliente senza PEC né codice destinatario (campi nulli) con la PEC nell'intestazione: il PDF del documento si scrive lo stesso.
+    <Fact>
+    Public Sub PdfConPecNullaInIntestazione()
+        Conn.Execute("update clienti set pec=null, codicedestinatariopa=null where codice=90201")
+        Conn.Execute("update parametrigenerali set pecinintestazione=1")
+        Parametri.Close()
+        Parametri.Open("select * from parametrigenerali order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Dim f = Documento("IMMEDIATA")
+        flagDaCreaPDF = True
+        Try
+            Clic(f.btn_pdfanteprima)
+        Finally
+            flagDaCreaPDF = False
+            Conn.Execute("update parametrigenerali set pecinintestazione=0")
+        End Try
+        Assert.True(File.Exists(f.NomeFilePDFPubblico))
+        File.Delete(f.NomeFilePDFPubblico)
+        f.Close()
+    End Sub
 End Class

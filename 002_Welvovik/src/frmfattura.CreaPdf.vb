@@ -396,6 +396,7 @@ Partial Public Class frmfattura
                 xStampaPrnG(gr, "SEGUE >>-->", 203)
 
                 doc0 = document.AddPage()
+                If Dammi(10).x > 1 Then doc0.Orientation = PageOrientation.Landscape
                 gr = XGraphics.FromPdfPage(doc0)
                 Regular1 = New XTextFormatter(gr)
 

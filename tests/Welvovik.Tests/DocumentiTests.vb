@@ -261,4 +261,28 @@ Public Class DocumentiTests
         File.Delete(f.NomeFilePDFPubblico)
         f.Close()
     End Sub
+
+    ' Modulo orizzontale (Dammi(10).x > 1) e righe oltre il fondo della pagina (158): anche la pagina aggiunta è orizzontale.
+    <Fact>
+    Public Sub PdfOrizzontaleSuDuePagine()
+        Dim modulo = Path.Combine(Path.GetTempPath(), "parammod997.bia")
+        File.WriteAllLines(modulo, File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "assets", "parammod.bia")).Append("158;10;90;0;"))
+        Conn.Execute("update progressivi1 set nomefilemodulo='" & modulo & "' where tipo='IMMEDIATA'")
+        Dim f = Documento("IMMEDIATA")
+        flagDaCreaPDF = True
+        Dammi(10).x = 2
+        Try
+            Clic(f.btn_pdfanteprima)
+        Finally
+            flagDaCreaPDF = False
+            Dammi(10).x = 0
+        End Try
+        Using pdf As New iText.Kernel.Pdf.PdfDocument(New iText.Kernel.Pdf.PdfReader(f.NomeFilePDFPubblico))
+            Assert.Equal(2, pdf.GetNumberOfPages())
+            Assert.True(pdf.GetPage(1).GetPageSize().GetWidth() > pdf.GetPage(1).GetPageSize().GetHeight())
+            Assert.True(pdf.GetPage(2).GetPageSize().GetWidth() > pdf.GetPage(2).GetPageSize().GetHeight())
+        End Using
+        File.Delete(f.NomeFilePDFPubblico)
+        f.Close()
+    End Sub
 End Class

@@ -107,8 +107,14 @@ Public Class frmGestioneCassa
             Dim MyFiltro As String = "select * from  " & MyTabella & " where true "
             MyFiltro = MyFiltro & " and data=str_to_date('" & mydata & "','%d/%m/%Y')"
 
+            MyFiltro = MyFiltro & " and ifnull(tipodoc,'') like ? and ifnull(note,'') like ?"
             MyFiltro = MyFiltro & " order by id  "
-            mydatareader.Open(MyFiltro, Conn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
+            Dim cmd As New Command
+            cmd.ActiveConnection = Conn
+            cmd.CommandText = MyFiltro
+            cmd.Parameters.Append(cmd.CreateParameter("", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, "%" & Tipodocfiltro.Text & "%"))
+            cmd.Parameters.Append(cmd.CreateParameter("", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, "%" & notefiltro.Text & "%"))
+            mydatareader.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             While Not mydatareader.EOF
                 r = r + 1
                 .Rows.Add()

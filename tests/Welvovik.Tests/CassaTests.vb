@@ -421,4 +421,31 @@ Public Class CassaTests
         menu.Dispose()
         Assert.Equal({"Magazzino indicato errato"}, messaggi)
     End Sub
+    ' I filtri Tipo doc. e Note della gestione cassa lasciano in griglia solo i movimenti che li contengono.
+    <Fact>
+    Public Sub GestioneCassaFiltraPerTipoDocENote()
+        Conn.Execute("delete from gestionecassanew")
+        If Valore("select count(*) from gestionecassanewtipo") = 0 Then Conn.Execute("insert into gestionecassanewtipo (descrizione,segno) values ('Incasso',1)")
+        Dim menu As New frmmenu
+        Dim perNote As String = "", perTipo As String = ""
+        Aiuti.ConMaschera(Of frmGestioneCassa)(Sub() menu.GestioneCassaToolStripMenuItem.PerformClick(),
+            Sub(g)
+                For Each n In {"AFFITTO65", "LUCE65"}
+                    g.Idtipo.SelectedIndex = 0
+                    g.Importo.Text = "10"
+                    g.Tipodoc.Text = "FATT " & n
+                    g.Note.Text = n
+                    g.btn_salva.PerformClick()
+                Next
+                Dim note = Function() String.Join(",", g.Griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells("Note").Value)).Where(Function(n) n.EndsWith("65")))
+                g.notefiltro.Text = "LUCE"
+                perNote = note()
+                g.notefiltro.Text = ""
+                g.Tipodocfiltro.Text = "AFFITTO"
+                perTipo = note()
+            End Sub)
+        menu.Dispose()
+        Assert.Equal("LUCE65", perNote)
+        Assert.Equal("AFFITTO65", perTipo)
+    End Sub
 End Class

@@ -253,7 +253,7 @@ Partial Public Class FrmInventario
                 ff.RigaBassa.Text &= " - Totale magazzino: " & totaleimporto.ToString("n2")
 
                 Me.totalequantita.Text = art.Sum(Function(x) x.Esistenza1)
-                Me.totaleinventario.Text = art.Sum(Function(x) CType(x.GiacenzaStringa, Decimal?))
+                Me.totaleinventario.Text = totaleimporto
                 Me.totaleinventaioivainclusa.Text = art.Sum(Function(x) x.CostoIvato)
                 Me.Cursor = Cursors.Default
                 ff.ShowDialog()

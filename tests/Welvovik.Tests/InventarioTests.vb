@@ -386,4 +386,17 @@ Public Class InventarioTests
         Assert.Equal(1, righe.Count)
         Assert.StartsWith("INVTEST2 2,5", righe(0))
     End Sub
+    ' Riempimento rapido a una data passata: il totale inventario è la somma delle giacenze, senza la riga del totale.
+    <Fact>
+    Public Sub RiempimentoRapidoTotaleInventarioSenzaLaRigaDelTotale()
+        Dim f As New FrmInventario
+        f.Show()
+        f.RiempimentoRapido.Checked = True
+        f.Articolo.Text = "INVTEST"
+        f.Data.Text = Today.AddDays(-1).ToShortDateString
+        ConMaschera(Of FrmElenco)(Sub() Clic(f.Button1), Sub(el) Exit Sub)
+        Dim totale = CDec(f.totaleinventario.Text)
+        f.Close()
+        Assert.Equal(10D, totale) ' 4 x 2,50
+    End Sub
 End Class

@@ -141,7 +141,7 @@ Partial Public Class FrmInventario
                     Exit Sub
 
                 End If
-                Dim art = mylista.Select(Function(x) New InventarioViewModel() With {.Id = x.Id, .Codice = x.Codice, .Descrizione = x.Descrizione, .UM1 = x.UM1, .codicebarre = x.CodiceBarre, .Esistenza1 = x.Esistenza1, .Costo = x.Costo, .CostoIvato = x.CostoIvato, .Prezzo1 = x.Prezzo1, .Prezzo2 = x.Prezzo2, .Prezzo3 = x.Prezzo3, .Prezzo1IE = x.Prezzo1IE, .Prezzo2IE = x.Prezzo2IE, .Prezzo3IE = x.Prezzo3IE, .prezzoLISTINO = x.PrezzoLISTINO, .GiacenzaStringa = (0).ToString, .Categoria = x.Categoria, .Fornitore = x.Cliente?.RagioneRagione2, .codiceiva = x.CodiceIva}).ToList
+                Dim art = mylista.Select(Function(x) New InventarioViewModel() With {.Id = x.Id, .Codice = x.Codice, .Descrizione = x.Descrizione, .UM1 = x.UM1, .codicebarre = x.CodiceBarre, .Esistenza1 = x.Esistenza1, .Costo = x.Costo, .CostoIvato = x.CostoIvato, .Prezzo1 = x.Prezzo1, .Prezzo2 = x.Prezzo2, .Prezzo3 = x.Prezzo3, .Prezzo1IE = x.Prezzo1IE, .Prezzo2IE = x.Prezzo2IE, .Prezzo3IE = x.Prezzo3IE, .prezzoLISTINO = x.PrezzoLISTINO, .GiacenzaStringa = x.GiacenzaStringa, .Categoria = x.Categoria, .Fornitore = x.Cliente?.RagioneRagione2, .codiceiva = x.CodiceIva}).ToList
 
 
                 If ArticoliVecchiDiAcquisto.Checked Then

@@ -399,4 +399,22 @@ Public Class InventarioTests
         f.Close()
         Assert.Equal(10D, totale) ' 4 x 2,50
     End Sub
+    ' Riempimento rapido ad oggi: la giacenza di ogni articolo è esistenza per costo.
+    <Fact>
+    Public Sub RiempimentoRapidoMostraLaGiacenzaAdOggi()
+        Dim f As New FrmInventario
+        f.Show()
+        f.RiempimentoRapido.Checked = True
+        f.Articolo.Text = "INVTEST"
+        Dim giacenze As New List(Of String)
+        ConMaschera(Of FrmElenco)(
+            Sub() Clic(f.Button1),
+            Sub(el)
+                For Each r As DataGridViewRow In el.griglia.Rows
+                    giacenze.Add(r.Cells("Descrizione").Value & "=" & r.Cells("GiacenzaStringa").Value)
+                Next
+            End Sub)
+        f.Close()
+        Assert.Contains("INVTEST VITE=10,00", giacenze)
+    End Sub
 End Class

@@ -254,7 +254,7 @@ Partial Public Class FrmInventario
 
                 Me.totalequantita.Text = art.Sum(Function(x) x.Esistenza1)
                 Me.totaleinventario.Text = totaleimporto
-                Me.totaleinventaioivainclusa.Text = art.Sum(Function(x) x.CostoIvato)
+                Me.totaleinventaioivainclusa.Text = art.Sum(Function(x) x.Esistenza1 * x.CostoIvato)
                 Me.Cursor = Cursors.Default
                 ff.ShowDialog()
                 ff.Dispose()

@@ -417,4 +417,16 @@ Public Class InventarioTests
         f.Close()
         Assert.Contains("INVTEST VITE=10,00", giacenze)
     End Sub
+    ' Riempimento rapido: il totale iva inclusa è la somma di quantità per costo ivato.
+    <Fact>
+    Public Sub RiempimentoRapidoTotaleIvaInclusaPerQuantita()
+        Dim f As New FrmInventario
+        f.Show()
+        f.RiempimentoRapido.Checked = True
+        f.Articolo.Text = "INVTEST"
+        ConMaschera(Of FrmElenco)(Sub() Clic(f.Button1), Sub(el) Exit Sub)
+        Dim totale = CDec(f.totaleinventaioivainclusa.Text)
+        f.Close()
+        Assert.Equal(10D, totale) ' 4 x 2,50, senza codice iva
+    End Sub
 End Class

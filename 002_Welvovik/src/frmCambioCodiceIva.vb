@@ -1,5 +1,8 @@
 Public Class frmCambioCodiceIva
 
+    ' Ids of the products that the conversion in this window moved to the new code; Nothing
+    ' until a conversion runs.
+    Private Convertiti As String
 
     Private Sub Btn_chiudi_Click(sender As Object, e As EventArgs) Handles Btn_chiudi.Click
         Close()
@@ -8,6 +11,17 @@ Public Class frmCambioCodiceIva
     Private Sub btn_conversione_Click(sender As Object, e As EventArgs) Handles btn_conversione.Click
         ' Answering No closes the whole form, not just this step.
         If MsgBox("Confermi la conversione del codice iva presente nell'anagrafica articoli da " & Vecchiocodiceiva.Text & " a " & NuovoCodiceIva.Text & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Close() : Exit Sub
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = Conn
+        cmd.CommandText = "select id from magazz where codiceiva=?"
+        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adEmpty, ADODB.ParameterDirectionEnum.adParamInput, 0, mylibreria.CdblX(Vecchiocodiceiva.Text)))
+        Dim rs As ADODB.Recordset = cmd.Execute()
+        Convertiti = "0"
+        Do Until rs.EOF
+            Convertiti = Convertiti & "," & rs.Fields("id").Value
+            rs.MoveNext()
+        Loop
+        rs.Close()
         Conn.Execute(" update magazz set codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & " where codiceiva=" & mylibreria.CdblX(Vecchiocodiceiva.Text))
         MsgBox("Operazione completata", MsgBoxStyle.Information)
 
@@ -19,10 +33,11 @@ Public Class frmCambioCodiceIva
         ' price/(1+old/100)*(1+new/100). For 22% to 10%, 122/1.22*1.10 = 110. The comma becomes a
         ' dot so the factor stays a decimal literal in the SQL under a comma-decimal locale. Rows
         ' are chosen by the new code, so the code conversion must run first, and a second run
-        ' applies the factor again.
-        Conn.Execute("update magazz set prezzo1=prezzo1/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text))
-        Conn.Execute("update magazz set prezzo2=prezzo2/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text))
-        Conn.Execute("update magazz set prezzo3=prezzo3/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text))
+        ' applies the factor again. After a conversion in this window only the products it moved
+        ' are changed, not those that already had the new code.
+        Conn.Execute("update magazz set prezzo1=prezzo1/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & If(Convertiti Is Nothing, "", " and id in (" & Convertiti & ")"))
+        Conn.Execute("update magazz set prezzo2=prezzo2/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & If(Convertiti Is Nothing, "", " and id in (" & Convertiti & ")"))
+        Conn.Execute("update magazz set prezzo3=prezzo3/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & If(Convertiti Is Nothing, "", " and id in (" & Convertiti & ")"))
         MsgBox("Operazione completata", MsgBoxStyle.Information)
 
     End Sub

@@ -431,4 +431,22 @@ Public Class TabelleTests
         End Using
         Assert.Equal("non un archivio Access", File.ReadAllText(Path.Combine(My.Application.Info.DirectoryPath, "tabacchi", "aggt.mdb")))
     End Sub
+
+    ' I prezzi si ricalcolano solo sugli articoli convertiti, non su quelli che avevano già il
+    ' codice iva nuovo.
+    <Fact>
+    Public Sub CambioAliquotaRicalcolaSoloGliArticoliConvertiti()
+        Conn.Execute("delete from tab_iva where codice in (922,910)")
+        Conn.Execute("insert into tab_iva (codice,descrizione,aliquota) values (922,'IVA 22',22),(910,'IVA 10',10)")
+        Conn.Execute("insert into magazz (codice,codiceiva,prezzo1) values ('CIVA22',922,122),('CIVA10',910,110)")
+        Dim f As New frmCambioCodiceIva
+        f.Show()
+        f.Vecchiocodiceiva.Text = "922"
+        f.NuovoCodiceIva.Text = "910"
+        ConMessaggi(Sub() f.btn_conversione.PerformClick(), DialogResult.Yes)
+        ConMessaggi(Sub() f.btn_prezzi.PerformClick(), DialogResult.Yes)
+        f.Close()
+        Assert.Equal(110D, CDec(Valore("select prezzo1 from magazz where codice='CIVA22'")))
+        Assert.Equal(110D, CDec(Valore("select prezzo1 from magazz where codice='CIVA10'")))
+    End Sub
 End Class

@@ -102,7 +102,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             ' updated, or a row is inserted when there is none.
             rv.Open("select * from venditeclienteattivo where tipooperazione=" & Module1.TipoOperazioneV_A & " and  cassan=" & Module1.Cassan & " and sottocassan=" & IIf(Module1.TipoOperazioneV_A = 1, Module1.Sottocassan, Module1.SottocassaCn), Module1.Conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             If rv.BOF = False Then
-                Module1.Conn.Execute("update venditeclienteattivo set clienteattivo=" & mylibreria.RValuta(rsf.Fields("codcliente").Value) & " where tipooperazione=" & Module1.TipoOperazioneV_A & " and  cassan=" & Module1.Cassan & " and sottocassan=" & IIf(Module1.TipoOperazioneV_A = 1, Module1.Sottocassan, Module1.SottocassaCn))
+                Module1.Conn.Execute("update venditeclienteattivo set idcliente=" & mylibreria.RValuta(rsf.Fields("codcliente").Value) & " where tipooperazione=" & Module1.TipoOperazioneV_A & " and  cassan=" & Module1.Cassan & " and sottocassan=" & IIf(Module1.TipoOperazioneV_A = 1, Module1.Sottocassan, Module1.SottocassaCn))
             Else
                 Module1.Conn.Execute("insert into venditeclienteattivo (tipooperazione,idcliente,cassan,sottocassan) values (" & Module1.TipoOperazioneV_A & "," & mylibreria.RValuta(rsf.Fields("codcliente").Value) & "," & Module1.Cassan & "," & IIf(Module1.TipoOperazioneV_A = 1, Module1.Sottocassan, Module1.SottocassaCn) & ")")
             End If

@@ -274,4 +274,26 @@ Public Class EmissioneDocumentiTests
         Assert.True(dopoIlPrimo > 0)
         Assert.Equal(dopoIlPrimo, CInt(Valore("select count(*) from contregistrazioni where idfatturazione=" & id)))
     End Sub
+
+    ' In griglia scarico dall'archivio fa del cliente del documento il cliente attivo della lista,
+    ' anche quando la riga del cliente attivo della cassa c'è già.
+    <Fact>
+    Public Sub InGrigliaDallArchivioAggiornaIlClienteAttivo()
+        DdtDallaLista()
+        Conn.Execute("insert into venditeclienteattivo (tipooperazione, idcliente, cassan, sottocassan) values (1, 0, " & Cassan & ", 1)")
+        Dim menu As New frmmenu
+        ConMaschera(Of frmFatturaRichiamaRistampa)(Sub() menu.RistampaDocumentiToolStripMenuItem.PerformClick(),
+            Sub(a)
+                a.dalladata.Text = Format(Today, "dd/MM/yyyy")
+                a.idcliente.Text = "90501"
+                Clic(a.btn_ok)
+                a.griglia.ClearSelection()
+                a.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow).Selected = True
+                ConMessaggi(Sub() Clic(a.btn_ingriglia), DialogResult.Yes)
+            End Sub)
+        menu.Dispose()
+        Dim cliente = Valore("select idcliente from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan)
+        Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
+        Assert.Equal(90501, CInt(cliente))
+    End Sub
 End Class

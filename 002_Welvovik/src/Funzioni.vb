@@ -278,7 +278,7 @@ Public Module Funzioni
             Using myConn As New MySqlConnection(ConnBuilder.ConnectionString)
                 Using myCommand As MySqlCommand = myConn.CreateCommand
                     myConn.Open()
-                    myCommand.CommandText = "Select  * from " & Mytabella & " where id=" & Chiave.ToString
+                    myCommand.CommandText = "Select  * from " & Mytabella & " where " & NomeCampoChiave & "=" & Chiave.ToString
 
                     Using dataReader As MySqlDataReader = myCommand.ExecuteReader
                         If dataReader.Read Then

@@ -80,4 +80,17 @@ Public Class SharedFormsTests
         GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(data, {EventArgs.Empty})
         Assert.Equal("12/05/2024", data.Text)
     End Sub
+
+    ' Una scheda si riempie dalla riga che ha la chiave nel campo chiave dato, qui il codice IVA.
+    <Fact>
+    Public Sub SchedaDallaRigaDelCampoChiave()
+        Conn.Execute("delete from tab_iva where codice=9065")
+        Conn.Execute("insert into tab_iva (codice, descrizione) values (9065, 'IVA SCHEDA')")
+        Dim f As New Form
+        Dim descrizione As New TextBox With {.Name = "descrizione"}
+        f.Controls.Add(descrizione)
+        LeggiCampiDaFormMySql(Of Welvovik0.CodiceIva)("tab_iva", f, "codice", 9065)
+        f.Dispose()
+        Assert.Equal("IVA SCHEDA", descrizione.Text)
+    End Sub
 End Class

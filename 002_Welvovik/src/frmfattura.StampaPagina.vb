@@ -305,7 +305,7 @@ Partial Public Class frmfattura
 
                 End If
                 If Parametri.Fields("pecinintestazione").Value Then
-                    destinatario &= rs.Fields("pec").Value & IIf(rs.Fields("pec").Value <> "", " ", "") & Trim(rs.Fields("codicedestinatariopa").Value) & vbNewLine 'alias desinatario fattura pa
+                    destinatario &= rs.Fields("pec").Value & IIf(NullotoVuoto(rs.Fields("pec").Value) <> "", " ", "") & Trim(NullotoVuoto(rs.Fields("codicedestinatariopa").Value)) & vbNewLine 'alias desinatario fattura pa
                 End If
             Else
                 destinatario = IntestazioneAlternativa.Text

@@ -167,7 +167,7 @@ Partial Public Class frmFatturaRichiamaRistampa
             End If
             ' "ultima" is emptied at the start of every run, so it only ever holds this run's
             ' files, including any zip made at the end of the previous run. File.Copy below does
-            ' not overwrite, so two invoices with the same file name in one run would collide.
+            ' not overwrite, so a talking name already copied here falls back to the counter.
             If Not Directory.Exists(AlberoCartelle & "\ultima") Then
                 Directory.CreateDirectory(AlberoCartelle & "\ultima")
             End If
@@ -317,8 +317,10 @@ Partial Public Class frmFatturaRichiamaRistampa
 
                     ' The "talking" progressive replaces the counter in the file name, and also in
                     ' ProgressivoInvio on the local path, while the stored counter still advances.
-                    ' Document 57 of a year ending in 25 gives 57 × 100 + 25 = 5725.
-                    If ParametriObjB.progressivoparlanteFatturaelettronica Then
+                    ' Document 57 of a year ending in 25 gives 57 × 100 + 25 = 5725. An invoice whose
+                    ' talking name is already in "ultima" (the same number in another letter series
+                    ' in this run) keeps the counter.
+                    If ParametriObjB.progressivoparlanteFatturaelettronica AndAlso Not File.Exists(kk_percorsoradice & "\FatturaElettronicaXML\ultima\IT" & Parametri!partitaiva.Value & "_" & giust((fatturaDb.numdoc * 100) + (Year(fatturaDb.Datadoc) Mod 2000), "0", 5) & ".xml") Then
                         progressivoFattura = (fatturaDb.numdoc * 100) + (Year(fatturaDb.Datadoc) Mod 2000)
                     End If
 
@@ -524,7 +526,8 @@ Partial Public Class frmFatturaRichiamaRistampa
                     Conn.Execute("update progressivi1 set numero=" & progressivoFattura & " where tipo='FATTURAELETTRONICA'")
 
 
-                    If ParametriObjB.progressivoparlanteFatturaelettronica Then
+                    ' Same talking progressive as above, and the same counter for a name already used.
+                    If ParametriObjB.progressivoparlanteFatturaelettronica AndAlso Not File.Exists(kk_percorsoradice & "\FatturaElettronicaXML\ultima\IT" & Parametri!partitaiva.Value & "_" & giust((fatturaDb.numdoc * 100) + (Year(fatturaDb.Datadoc) Mod 2000), "0", 5) & ".xml") Then
                         progressivoFattura = (fatturaDb.numdoc * 100) + (Year(fatturaDb.Datadoc) Mod 2000)
                     End If
 

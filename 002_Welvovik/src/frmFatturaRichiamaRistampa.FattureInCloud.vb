@@ -77,10 +77,12 @@ Partial Public Class frmFatturaRichiamaRistampa
                 s &= """api_key"": """ & Parametri!fattureincloud_api_key.Value & ""","
                 s &= """id_cliente"": ""A" & rsclienti!codice.Value & """ ,"
                 s &= """id_fornitore"": ""0"","
-                s &= """nome"": """ & rsclienti!ragione.Value & " " & rsclienti!ragione1.Value & ""","
-                s &= """indirizzo_via"": """ & rsclienti!indirizzo.Value & ""","
+                ' JsonConvert.ToString quotes and escapes the free text, so a quote mark or a
+                ' backslash in a name, an address or a description stays inside its field.
+                s &= """nome"": " & JsonConvert.ToString(rsclienti!ragione.Value.ToString & " " & rsclienti!ragione1.Value.ToString) & ","
+                s &= """indirizzo_via"": " & JsonConvert.ToString(rsclienti!indirizzo.Value.ToString) & ","
                 s &= """indirizzo_cap"": """ & rsclienti!cap.Value & ""","
-                s &= """indirizzo_citta"": """ & rsclienti!citta.Value & ""","
+                s &= """indirizzo_citta"": " & JsonConvert.ToString(rsclienti!citta.Value.ToString) & ","
                 s &= """indirizzo_provincia"": """ & rsclienti!provincia.Value & ""","
                 s &= """paese"": ""Italia"","
                 ' The first two characters of statoditta are used as the ISO country. A value
@@ -143,7 +145,7 @@ Partial Public Class frmFatturaRichiamaRistampa
                     s &= "{"
                     s &= """id"": ""0"","
                     s &= """codice"": """","
-                    s &= """nome"": """ & rsarticoli!descrizione.Value & ""","
+                    s &= """nome"": " & JsonConvert.ToString(rsarticoli!descrizione.Value.ToString) & ","
                     s &= """um"": """ & rsarticoli!um.Value.ToString & ""","
                     s &= """quantita"": " & RValuta(rsarticoli!quantita.Value) & ","
                     s &= """descrizione"": """","

@@ -381,4 +381,15 @@ Public Class ArchivioTests
         f.Dispose()
         Return corpo
     End Function
+
+    ' Virgolette e barra rovesciata nel nome, nell'indirizzo e nella descrizione restano nel loro campo.
+    <Fact>
+    Public Sub InvioFattureInCloudConVirgoletteNelNome()
+        Dim id = FatturaElettronicaTests.FatturaSalvata()
+        Conn.Execute("update fatturedati set imponibile1=20, iva1=4.4, imponibile2=10, iva2=1 where idnumber=" & id)
+        Conn.Execute("update clienti set statoditta='IT', ragione='BAR ""SOLE""', ragione1='SRL', indirizzo='VIA ROMA 1\\B' where codice=90301")
+        Conn.Execute("update fatturearticoli set descrizione='TUBO 1/2""' where codice='FE1' and numrecdati=" & id)
+        Dim corpo = Newtonsoft.Json.Linq.JObject.Parse(InviaAFattureInCloud(id, Nothing))
+        Assert.Equal("BAR ""SOLE"" SRL|VIA ROMA 1\B|TUBO 1/2""", corpo("nome").ToString & "|" & corpo("indirizzo_via").ToString & "|" & corpo("lista_articoli")(0)("nome").ToString)
+    End Sub
 End Class

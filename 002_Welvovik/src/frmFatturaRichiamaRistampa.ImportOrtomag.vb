@@ -49,9 +49,10 @@ Partial Public Class frmFatturaRichiamaRistampa
         message.Body = "Fattura elettrronica"
         message.IsBodyHtml = True
 
-        ' The attachment is always assets\traccia_fe.xml under the program folder; if that file is
-        ' missing, the Attachment constructor throws before anything is sent.
-        Dim pathRelativoAlFile = My.Application.Info.DirectoryPath & "\assets\traccia_fe.xml"
+        ' The attachment is the electronic invoice generated for the current row (the file in its
+        ' nomefilexml); a row without that file sends nothing.
+        Dim pathRelativoAlFile = griglia.CurrentRow?.Cells("NomeFileXML").Value & ""
+        If Not File.Exists(pathRelativoAlFile) Then MsgBox("Nessuna fattura disponibile", MsgBoxStyle.Information) : Exit Sub
         Dim percorsodelfile As String = IO.Path.GetFullPath(pathRelativoAlFile)
         message.Attachments.Add(New Attachment(percorsodelfile))
 

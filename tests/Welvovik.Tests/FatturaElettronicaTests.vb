@@ -197,8 +197,13 @@ Public Class FatturaElettronicaTests
                                                End Sub)
         ParametriObj.traccia_fe = ParametriObj.traccia_fe.Replace("</TracciaFE>", "<PEC_SDI>sdi@pec.prova.it</PEC_SDI><PEC_Cedente>cedente@pec.prova.it</PEC_Cedente>" &
             "<NomeUtente_PEC_cedente>cedente</NomeUtente_PEC_cedente><ServerSMTP_PEC_cedente>127.0.0.1</ServerSMTP_PEC_cedente><PortaSMTP_PEC_cedente>" & porta & "</PortaSMTP_PEC_cedente></TracciaFE>")
-        Dim f As New frmFatturaRichiamaRistampa
-        f.Show()
+        ' la fattura del cliente, con il suo XML generato, riga corrente dell'archivio
+        Dim id = FatturaSalvata()
+        Dim xml = Path.Combine(Path.GetTempPath(), "IT01234567897_04224.xml")
+        File.WriteAllText(xml, "<FatturaElettronica/>")
+        Conn.Execute("update fatturedati set nomefilexml='" & xml & "' where idnumber=" & id)
+        Dim f = ArchivioDelCliente()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
         f.Hide()
         ' Fattura elettronica > Invia PEC al SDI: la conferma è chiusa, l'invio va al server impostato
         Assert.ThrowsAny(Of Net.Mail.SmtpException)(Sub() AnagraficaTests.LeggiMessaggio(Sub() f.InviaPECAdSDIToolStripMenuItem.PerformClick()))
@@ -286,5 +291,25 @@ Public Class FatturaElettronicaTests
         Dim xml = Lista.RiceviXMLFatturaElettronica("token", 1, 42)
         Global.Welvovik.My.MySettings.Default.Item("UrlFattureInCloudApi") = indirizzo
         Assert.Equal("<FatturaElettronica versione=""FPR12""/>", xml)
+    End Sub
+
+    ' Invia PEC al SDI sulla riga di una fattura senza XML generato non manda nulla: l'allegato è
+    ' la fattura elettronica della riga, non il modello assets\traccia_fe.xml.
+    <Fact>
+    Public Sub InvioPecAlSdiSenzaFatturaGenerataNonParte()
+        Dim id = FatturaSalvata()
+        ' una porta chiusa: un invio fallirebbe
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        server.Start()
+        Dim porta = CType(server.LocalEndpoint, Net.IPEndPoint).Port
+        server.Stop()
+        ParametriObj.traccia_fe = ParametriObj.traccia_fe.Replace("</TracciaFE>", "<PEC_SDI>sdi@pec.prova.it</PEC_SDI><PEC_Cedente>cedente@pec.prova.it</PEC_Cedente>" &
+            "<ServerSMTP_PEC_cedente>127.0.0.1</ServerSMTP_PEC_cedente><PortaSMTP_PEC_cedente>" & porta & "</PortaSMTP_PEC_cedente></TracciaFE>")
+        Dim f = ArchivioDelCliente()
+        f.griglia.CurrentCell = f.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) CdblX(r.Cells("idnumber").Value) = id).Cells("numdoc")
+        Dim messaggi = ConMessaggi(Sub() f.InviaPECAdSDIToolStripMenuItem.PerformClick())
+        f.Close()
+        f.Dispose()
+        Assert.Equal("Inviare l'email a sdi@pec.prova.it?|Nessuna fattura disponibile", String.Join("|", messaggi))
     End Sub
 End Class

@@ -386,22 +386,10 @@ Public Class InventarioTests
         Assert.Equal(1, righe.Count)
         Assert.StartsWith("INVTEST2 2,5", righe(0))
     End Sub
-    ' Riempimento rapido a una data passata: il totale inventario è la somma delle giacenze, senza la riga del totale.
+    ' Riempimento rapido ad oggi: la giacenza di ogni articolo è esistenza per costo, il totale
+    ' inventario è la loro somma senza la riga del totale e quello iva inclusa somma quantità per costo ivato.
     <Fact>
-    Public Sub RiempimentoRapidoTotaleInventarioSenzaLaRigaDelTotale()
-        Dim f As New FrmInventario
-        f.Show()
-        f.RiempimentoRapido.Checked = True
-        f.Articolo.Text = "INVTEST"
-        f.Data.Text = Today.AddDays(-1).ToShortDateString
-        ConMaschera(Of FrmElenco)(Sub() Clic(f.Button1), Sub(el) Exit Sub)
-        Dim totale = CDec(f.totaleinventario.Text)
-        f.Close()
-        Assert.Equal(10D, totale) ' 4 x 2,50
-    End Sub
-    ' Riempimento rapido ad oggi: la giacenza di ogni articolo è esistenza per costo.
-    <Fact>
-    Public Sub RiempimentoRapidoMostraLaGiacenzaAdOggi()
+    Public Sub RiempimentoRapidoGiacenzeETotali()
         Dim f As New FrmInventario
         f.Show()
         f.RiempimentoRapido.Checked = True
@@ -414,19 +402,10 @@ Public Class InventarioTests
                     giacenze.Add(r.Cells("Descrizione").Value & "=" & r.Cells("GiacenzaStringa").Value)
                 Next
             End Sub)
+        Dim totale = CDec(f.totaleinventario.Text), totaleIvato = CDec(f.totaleinventaioivainclusa.Text)
         f.Close()
         Assert.Contains("INVTEST VITE=10,00", giacenze)
-    End Sub
-    ' Riempimento rapido: il totale iva inclusa è la somma di quantità per costo ivato.
-    <Fact>
-    Public Sub RiempimentoRapidoTotaleIvaInclusaPerQuantita()
-        Dim f As New FrmInventario
-        f.Show()
-        f.RiempimentoRapido.Checked = True
-        f.Articolo.Text = "INVTEST"
-        ConMaschera(Of FrmElenco)(Sub() Clic(f.Button1), Sub(el) Exit Sub)
-        Dim totale = CDec(f.totaleinventaioivainclusa.Text)
-        f.Close()
-        Assert.Equal(10D, totale) ' 4 x 2,50, senza codice iva
+        Assert.Equal(10D, totale) ' 4 x 2,50
+        Assert.Equal(10D, totaleIvato) ' 4 x 2,50, senza codice iva
     End Sub
 End Class

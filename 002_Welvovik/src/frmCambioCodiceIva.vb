@@ -35,9 +35,10 @@ Public Class frmCambioCodiceIva
         ' are chosen by the new code, so the code conversion must run first, and a second run
         ' applies the factor again. After a conversion in this window only the products it moved
         ' are changed, not those that already had the new code.
-        Conn.Execute("update magazz set prezzo1=prezzo1/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & If(Convertiti Is Nothing, "", " and id in (" & Convertiti & ")"))
-        Conn.Execute("update magazz set prezzo2=prezzo2/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & If(Convertiti Is Nothing, "", " and id in (" & Convertiti & ")"))
-        Conn.Execute("update magazz set prezzo3=prezzo3/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & If(Convertiti Is Nothing, "", " and id in (" & Convertiti & ")"))
+        Dim soloConvertiti = If(Convertiti Is Nothing, "", " and id in (" & Convertiti & ")")
+        Conn.Execute("update magazz set prezzo1=prezzo1/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & soloConvertiti)
+        Conn.Execute("update magazz set prezzo2=prezzo2/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & soloConvertiti)
+        Conn.Execute("update magazz set prezzo3=prezzo3/" & Replace(1 + (mylibreria.CdblX(aliquota1.Text) / 100), ",", ".") & "*" & Replace(1 + (mylibreria.CdblX(aliquota2.Text) / 100), ",", ".") & " where codiceiva=" & mylibreria.CdblX(NuovoCodiceIva.Text) & soloConvertiti)
         MsgBox("Operazione completata", MsgBoxStyle.Information)
 
     End Sub

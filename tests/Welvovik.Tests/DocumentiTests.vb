@@ -44,6 +44,23 @@ Public Class DocumentiTests
         Return f
     End Function
 
+    ' PDF Anteprima col salvataggio su desktop (flagDaCreaPDF): il PDF è impaginato dal modulo del documento.
+    Private Shared Sub PdfAnteprima(f As frmfattura)
+        flagDaCreaPDF = True
+        Try
+            Clic(f.btn_pdfanteprima)
+        Finally
+            flagDaCreaPDF = False
+        End Try
+    End Sub
+
+    ' Il modulo assets\parammod.bia con una riga in più, come modulo della fattura immediata.
+    Private Shared Sub ModuloConRiga(nome As String, riga As String)
+        Dim modulo = Path.Combine(Path.GetTempPath(), nome)
+        File.WriteAllLines(modulo, File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "assets", "parammod.bia")).Append(riga))
+        Conn.Execute("update progressivi1 set nomefilemodulo='" & modulo & "' where tipo='IMMEDIATA'")
+    End Sub
+
     <Fact>
     Public Sub FatturaImmediataSalvata()
         Dim f = Documento("IMMEDIATA")
@@ -149,13 +166,8 @@ Public Class DocumentiTests
     <Fact>
     Public Sub PdfDelDocumentoSulDesktop()
         Dim f = Documento("IMMEDIATA")
-        ' PDF Anteprima col salvataggio su desktop (flagDaCreaPDF): il PDF è impaginato da assets\parammod.bia
-        flagDaCreaPDF = True
-        Try
-            Clic(f.btn_pdfanteprima)
-        Finally
-            flagDaCreaPDF = False
-        End Try
+        ' il PDF è impaginato da assets\parammod.bia
+        PdfAnteprima(f)
         Assert.True(File.Exists(f.NomeFilePDFPubblico))
         Dim testo = File.ReadAllText(f.NomeFilePDFPubblico, Text.Encoding.ASCII)
         Assert.StartsWith("%PDF", testo)
@@ -166,16 +178,9 @@ Public Class DocumentiTests
     ' Un testo del modulo (codice 998) centrato nel suo riquadro: il PDF si scrive lo stesso.
     <Fact>
     Public Sub PdfConTestoCentratoNelModulo()
-        Dim modulo = Path.Combine(Path.GetTempPath(), "parammod998.bia")
-        File.WriteAllLines(modulo, File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "assets", "parammod.bia")).Append("998;10;30;9;100;40;1;TESTO CENTRATO"))
-        Conn.Execute("update progressivi1 set nomefilemodulo='" & modulo & "' where tipo='IMMEDIATA'")
+        ModuloConRiga("parammod998.bia", "998;10;30;9;100;40;1;TESTO CENTRATO")
         Dim f = Documento("IMMEDIATA")
-        flagDaCreaPDF = True
-        Try
-            Clic(f.btn_pdfanteprima)
-        Finally
-            flagDaCreaPDF = False
-        End Try
+        PdfAnteprima(f)
         Assert.True(File.Exists(f.NomeFilePDFPubblico))
         File.Delete(f.NomeFilePDFPubblico)
         f.Close()
@@ -250,11 +255,9 @@ Public Class DocumentiTests
         Parametri.Close()
         Parametri.Open("select * from parametrigenerali order by id limit 1", Conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Dim f = Documento("IMMEDIATA")
-        flagDaCreaPDF = True
         Try
-            Clic(f.btn_pdfanteprima)
+            PdfAnteprima(f)
         Finally
-            flagDaCreaPDF = False
             Conn.Execute("update parametrigenerali set pecinintestazione=0")
         End Try
         Assert.True(File.Exists(f.NomeFilePDFPubblico))
@@ -265,16 +268,12 @@ Public Class DocumentiTests
     ' Modulo orizzontale (Dammi(10).x > 1) e righe oltre il fondo della pagina (158): anche la pagina aggiunta è orizzontale.
     <Fact>
     Public Sub PdfOrizzontaleSuDuePagine()
-        Dim modulo = Path.Combine(Path.GetTempPath(), "parammod997.bia")
-        File.WriteAllLines(modulo, File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "assets", "parammod.bia")).Append("158;10;90;0;"))
-        Conn.Execute("update progressivi1 set nomefilemodulo='" & modulo & "' where tipo='IMMEDIATA'")
+        ModuloConRiga("parammod997.bia", "158;10;90;0;")
         Dim f = Documento("IMMEDIATA")
-        flagDaCreaPDF = True
         Dammi(10).x = 2
         Try
-            Clic(f.btn_pdfanteprima)
+            PdfAnteprima(f)
         Finally
-            flagDaCreaPDF = False
             Dammi(10).x = 0
         End Try
         Using pdf As New iText.Kernel.Pdf.PdfDocument(New iText.Kernel.Pdf.PdfReader(f.NomeFilePDFPubblico))

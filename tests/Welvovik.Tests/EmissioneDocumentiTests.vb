@@ -146,6 +146,21 @@ Public Class EmissioneDocumentiTests
         Assert.Equal({"1,03", "1,03"}, totali)
     End Sub
 
+    ' Stampa > Ristampa documenti con i documenti di oggi del cliente 90501, la prima riga scelta: azione.
+    Private Shared Sub SullaRigaDelDdt(azione As Action(Of frmFatturaRichiamaRistampa))
+        Dim menu As New frmmenu
+        ConMaschera(Of frmFatturaRichiamaRistampa)(Sub() menu.RistampaDocumentiToolStripMenuItem.PerformClick(),
+            Sub(a)
+                a.dalladata.Text = Format(Today, "dd/MM/yyyy")
+                a.idcliente.Text = "90501"
+                Clic(a.btn_ok)
+                a.griglia.ClearSelection()
+                a.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow).Selected = True
+                azione(a)
+            End Sub)
+        menu.Dispose()
+    End Sub
+
     ' Un DDT di 2 GUASTI4 dalla lista (frmfattura) al suo cliente 90501, salvato senza stampa e
     ' senza scarico di magazzino.
     Private Shared Sub DdtDallaLista()
@@ -184,18 +199,8 @@ Public Class EmissioneDocumentiTests
         Dim cartella = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "BollaElettronicaXML")
         If Directory.Exists(cartella) Then Directory.Delete(cartella, True)
         Dim messaggi As List(Of String) = Nothing
-        Dim menu As New frmmenu
-        ' Stampa > Ristampa documenti, la riga del DDT, Utility > Crea bolla elettronica
-        ConMaschera(Of frmFatturaRichiamaRistampa)(Sub() menu.RistampaDocumentiToolStripMenuItem.PerformClick(),
-            Sub(a)
-                a.dalladata.Text = Format(Today, "dd/MM/yyyy")
-                a.idcliente.Text = "90501"
-                Clic(a.btn_ok)
-                a.griglia.ClearSelection()
-                a.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow).Selected = True
-                messaggi = ConMessaggi(Sub() a.ToolStripMenuItem14.PerformClick())
-            End Sub)
-        menu.Dispose()
+        ' Utility > Crea bolla elettronica
+        SullaRigaDelDdt(Sub(a) messaggi = ConMessaggi(Sub() a.ToolStripMenuItem14.PerformClick()))
         Assert.Equal({"Operazione completata"}, messaggi)
         Assert.Contains("ARTICOLO GUASTI", File.ReadAllText(Assert.Single(Directory.GetFiles(cartella, "*.xml"))))
     End Sub
@@ -281,17 +286,7 @@ Public Class EmissioneDocumentiTests
     Public Sub InGrigliaDallArchivioAggiornaIlClienteAttivo()
         DdtDallaLista()
         Conn.Execute("insert into venditeclienteattivo (tipooperazione, idcliente, cassan, sottocassan) values (1, 0, " & Cassan & ", 1)")
-        Dim menu As New frmmenu
-        ConMaschera(Of frmFatturaRichiamaRistampa)(Sub() menu.RistampaDocumentiToolStripMenuItem.PerformClick(),
-            Sub(a)
-                a.dalladata.Text = Format(Today, "dd/MM/yyyy")
-                a.idcliente.Text = "90501"
-                Clic(a.btn_ok)
-                a.griglia.ClearSelection()
-                a.griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow).Selected = True
-                ConMessaggi(Sub() Clic(a.btn_ingriglia), DialogResult.Yes)
-            End Sub)
-        menu.Dispose()
+        SullaRigaDelDdt(Sub(a) ConMessaggi(Sub() Clic(a.btn_ingriglia), DialogResult.Yes))
         Dim cliente = Valore("select idcliente from venditeclienteattivo where tipooperazione=1 and sottocassan=1 and cassan=" & Cassan)
         Conn.Execute("delete from venditeclienteattivo where cassan=" & Cassan)
         Assert.Equal(90501, CInt(cliente))
